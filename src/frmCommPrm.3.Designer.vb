@@ -1,0 +1,5 @@
+Partial Class frmCommPrm
+    Inherits System.Windows.Forms.Form
+
+
+End Class

@@ -1,0 +1,23 @@
+#Region "Import Directives"
+Imports System.IO.Ports
+#End Region
+
+Partial Friend Class frmConfigWUI211
+    Inherits System.Windows.Forms.Form
+
+#Region "Codigo gerado pelo Windows Form Designer"
+#End Region
+
+#Region "Cod manipulador de Botões"
+
+    ''' <summary>
+    ''' The Handles clause decides which button runs this, not the method name. Close raises
+    ''' FormClosing and FormClosed, so closing logic in those events still runs here.
+    ''' </summary>
+    Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
+        Me.Close()
+    End Sub
+
+#End Region
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmGeneralCalibration
+    Inherits System.Windows.Forms.Form
+
+End Class

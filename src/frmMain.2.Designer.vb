@@ -1,0 +1,54 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMonitoracao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuConfiguracao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuTestComm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuGrafico As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuExport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents stBarLblStatusIDEquip As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents MnuMonitAlarms As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuLangPortuguese As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLangEnglish As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuGoOnline As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tmrOnLineComm As System.Windows.Forms.Timer
+    Friend WithEvents _tbToolBar_Online As System.Windows.Forms.ToolStripButton
+    Friend WithEvents sbarLbl_Rx As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sbarLbl_Tx As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tmrFormShow As System.Windows.Forms.Timer
+    Friend WithEvents _tbToolBar_Download As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnuDownload As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _tbToolBar_Web As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuWebBrowser As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _tbToolBar_Grafico As System.Windows.Forms.ToolStripButton
+    Friend WithEvents _tbToolBar_Monitoracao As System.Windows.Forms.ToolStripButton
+    Friend WithEvents _tbToolBar_Configuracao As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents stBarLblStatusTypeComm As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents MnuCalibracao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEquipamento As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents stBarLblStatusBetaVersion As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents mnuPreferencia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator22 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHistoryFilePath1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHistoryFilePath2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHistoryFilePath3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SepHistoryFilePath3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHistoryFilePath0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _tbToolBar_Exportar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tmrReadModbusTable As System.Windows.Forms.Timer
+    Friend WithEvents bgwThread_Comm_1B As System.ComponentModel.BackgroundWorker
+    Friend WithEvents bgwThread_Comm_11 As System.ComponentModel.BackgroundWorker
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents HelpMenu As ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CloseAllToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents WindowsMenu As ToolStripMenuItem
+    Friend WithEvents CascadeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TileVerticalToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TileHorizontalToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnuComunicacao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _tbToolBar_Help As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents _tbToolBar_Print As System.Windows.Forms.ToolStripButton
+    Friend WithEvents _tbToolBar_New As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbToolBar As System.Windows.Forms.ToolStrip
+    Friend WithEvents _tbToolBar_Open As System.Windows.Forms.ToolStripButton
+    Friend WithEvents _tbToolBar_Save As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFilePrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents EditMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UndoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RedoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SelectAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusBarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsMenu As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents sbStatusBar As System.Windows.Forms.StatusStrip
+    Public WithEvents stBarLblWirebus As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents sbStatusBar_Panel3 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents stBarTitle As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents stBarLblOnOff As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents stBarLblEquip As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents stBarLblStatusFileModify As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents mnuFileOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileSaveAs As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents dlgCommonDialogSave As System.Windows.Forms.SaveFileDialog
+    Public WithEvents dlgCommonDialogOpen As System.Windows.Forms.OpenFileDialog
+    Public WithEvents dlgCommonDialogPrint As System.Windows.Forms.PrintDialog
+    Public WithEvents imlToolbarIcons As System.Windows.Forms.ImageList
+End Class

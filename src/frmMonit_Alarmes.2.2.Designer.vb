@@ -1,0 +1,4 @@
+Partial Class frmMonit_Alarmes
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmVBChart
+    Inherits System.Windows.Forms.Form
+
+End Class

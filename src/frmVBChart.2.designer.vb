@@ -1,0 +1,70 @@
+Partial Class frmVBChart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tmrTrendWUI211 As System.Windows.Forms.Timer
+    Friend WithEvents cmdHistorico As System.Windows.Forms.Button
+    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents cmdStop As System.Windows.Forms.Button
+    Friend WithEvents cmdStart As System.Windows.Forms.Button
+    Friend WithEvents HScrollBar1 As System.Windows.Forms.HScrollBar
+    Friend WithEvents cmdEscUser As System.Windows.Forms.Button
+    Friend WithEvents tstTesteBind As System.Windows.Forms.Button
+    Friend WithEvents VbChartWin1 As GraphicsServer.GSNet.Charting.VBChartWin
+    Friend WithEvents cmdZoomOut As System.Windows.Forms.Button
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents gbSelectChannel As System.Windows.Forms.GroupBox
+	#Region "Manter o conteúdo apenas para editar manualmente"
+	Friend WithEvents lblUnit_12 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_16 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_15 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_14 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_13 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_11 As System.Windows.Forms.Label
+	Friend WithEvents txtCanal_16 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_15 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_14 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_13 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_12 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_11 As System.Windows.Forms.TextBox
+	Friend WithEvents chkCanal_16 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_15 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_14 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_13 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_12 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_11 As System.Windows.Forms.CheckBox
+	Friend WithEvents lblUnit_4 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_10 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_9 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_8 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_7 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_6 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_5 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_3 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_2 As System.Windows.Forms.Label
+	Friend WithEvents lblUnit_1 As System.Windows.Forms.Label
+	Friend WithEvents txtCanal_10 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_9 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_8 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_7 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_6 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_5 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_4 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_3 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_2 As System.Windows.Forms.TextBox
+	Friend WithEvents txtCanal_1 As System.Windows.Forms.TextBox
+	Friend WithEvents chkCanal_10 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_9 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_8 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_7 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_6 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_5 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_4 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_3 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_2 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkCanal_1 As System.Windows.Forms.CheckBox
+	Friend WithEvents gbTemAmb As System.Windows.Forms.GroupBox
+	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Friend WithEvents txtTempAmb As System.Windows.Forms.TextBox
+	Friend WithEvents chkTempAmb As System.Windows.Forms.CheckBox
+#End Region
+End Class

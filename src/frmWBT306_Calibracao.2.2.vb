@@ -1,0 +1,6 @@
+Option Explicit On
+
+Partial Public Class frmWBT306_Calibracao
+    Inherits System.Windows.Forms.Form
+
+End Class

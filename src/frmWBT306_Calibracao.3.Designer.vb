@@ -1,0 +1,4 @@
+Partial Class frmWBT306_Calibracao
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,343 @@
+Option Compare Text
+Option Explicit On
+Imports VB = Microsoft.VisualBasic
+
+Partial Public Class frmWBT306_Calibracao
+    Inherits System.Windows.Forms.Form
+
+    ' *** Cuidado: a função desta tela é utilizada para saber a revisão do firmware do equipamento ******
+    ' *** Esta versão de firmware deve ser verificada pelo menos 2 vezes (antes de ligar equipamento *****
+    ' *** e após a ligação do equipamento), pois é alterada a tela de calibração cada vez que é ********
+    ' *** ligado o equipamento. **************************************************************************
+
+    Private Sub frmWBT306_Calibracao_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+        ' Passing MnuCalibracao with True re-enables the calibration menu entry once this screen
+        ' is gone.
+        Call frmMain.sub_AjustaMenuToolBar(frmMain.MnuCalibracao, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+
+        '******** Há também a necessidade de garantir que ao sair da tela de calibração não se permita a aquisição e nem o controle
+        '******** manual. EX: o cara esta no Modo Controle, põe na tela de Calibração (com o Modo Controle ainda ligado), faz toda a
+        '******** calibração e permanece com o Modo Controle ligado já que os requisitos da tela de calibração não abrangem isso.
+        gintOnLineStatus = gintOnLineStatus And (Not 8)
+    End Sub
+
+    Private Sub frmWBT306_Calibracao_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Try
+
+            ' All three action buttons start disabled on every load.
+            cmdSalvar.Enabled = False
+            cmdResetCalib.Enabled = False
+            cmdDefault.Enabled = False
+
+            Me.Size = New Size(860, 640)
+
+            txtDefaultSent.BackColor = DefColorError
+
+            'Mudança realizada em 02/04/2013
+            'Esta alteração foi realizada para alterar a leitura do nome do CLP,
+            'pois com a leitura do Modbus.Ini, a versão do WBT306 nº V2.0 e V2.1
+            'verificava o primeiro nome que surgia da leitura do arquivo.
+            Dim intAddr As Integer = 0
+            Dim straddr As String = ""
+            Call Sub_GetIDandNomeEqui(intAddr, straddr)
+            Dim strSQL As String
+            Dim sngValue As Single
+            ' The table name is built from the equipment name returned by Sub_GetIDandNomeEqui, so
+            ' each device reads its own "_Config" table.
+            strSQL = "SELECT * FROM [" & straddr & "_Config] WHERE Mnemonico = 'CTRL' ;"
+            sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
+
+            ' The code treats -1 as "no value found"; a stored value of -1 cannot be told apart
+            ' from a missing row.
+            If sngValue <> -1 Then
+                ' Only bit 0 matters here: a value of 6 (bit 0 clear) checks the enable option,
+                ' and 7 checks the disable option.
+                If (CLng(sngValue) And &H1) = 0 Then
+                    optCtlrXSHabilita.Checked = True
+                Else
+                    optCtrlXSDesabi.Checked = True
+                End If
+            Else
+                ' With no CTRL value, the enable option is unchecked and the disable option keeps
+                ' whatever state it had.
+                optCtlrXSHabilita.Checked = False
+            End If
+
+            strSQL = "SELECT * FROM [" & straddr & "_Config] WHERE Mnemonico = 'DA1' ;"
+            sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
+
+            If sngValue <> -1 Then
+                ' NumericUpDown.Value throws if the stored value is outside the control's Minimum
+                ' and Maximum, and the load stops the same way as for a missing value.
+                nDUDA1.Value = Convert.ToDecimal(sngValue)
+            Else
+                nDUDA1.Value = 0
+                ' This exception lands in the empty Catch below. The remaining fields keep their
+                ' previous values and Funbl_UpdateControls is not called.
+                Throw New Exception("An exception has occurred.")
+            End If
+
+            strSQL = "SELECT * FROM [" & straddr & "_Config] WHERE Mnemonico = 'DA2' ;"
+            sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
+            If sngValue <> -1 Then
+                nDUDA2.Value = Convert.ToDecimal(sngValue)
+            Else
+                nDUDA2.Value = 0
+                Throw New Exception("An exception has occurred.")
+            End If
+
+            strSQL = "SELECT * FROM [" & straddr & "_Config] WHERE Mnemonico = 'DA4' ;"
+            sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
+            If sngValue <> -1 Then
+                nDUDA4.Value = Convert.ToDecimal(sngValue)
+            Else
+                nDUDA4.Value = 0
+                Throw New Exception("An exception has occurred.")
+            End If
+
+            ' Any exception thrown inside Funbl_UpdateControls is also swallowed by this Catch, so
+            ' a missing Modbus value only leaves later fields unfilled.
+            Funbl_UpdateControls()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ' *****************************************************
+    ' *** Parte 1: Calibração
+    ' *****************************************************
+
+    Public Function Funbl_UpdateControls() As Boolean
+
+        Dim strSQL As String = ""
+        Dim sngValue As Single = 0
+
+        Dim intAddr As Integer = 0
+        Dim straddr As String = ""
+        ' These values come from the "_Modbus" table. DA1, DA2 and DA4 are also read from
+        ' "_Config" at load, and the two sets fill different controls.
+        Call Sub_GetIDandNomeEqui(intAddr, straddr)
+
+        ' ***************************************************
+        ' *** Tudo pela calibração em Modbus
+        ' ***************************************************
+
+        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'MXS' ;"
+        sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
+        If sngValue <> -1 Then
+            nDUMetaXs.Value = Convert.ToDecimal(sngValue)
+        Else
+            nDUMetaXs.Value = 0
+            ' The function has no Catch; callers must handle this exception. On a full success it
+            ' still returns False, because nothing assigns its result.
+            Throw New Exception("An exception has occurred.")
+        End If
+
+        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'DA1' ;"
+        sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
+        If sngValue <> -1 Then
+            nDUCanal1DA1.Value = Convert.ToDecimal(sngValue)
+        Else
+            nDUCanal1DA1.Value = 0
+            Throw New Exception("An exception has occurred.")
+        End If
+
+        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'DA2' ;"
+        sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
+        If sngValue <> -1 Then
+            nDU_DA2.Value = Convert.ToDecimal(sngValue)
+        Else
+            nDU_DA2.Value = 0
+            Throw New Exception("An exception has occurred.")
+        End If
+
+        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'DA4' ;"
+        sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
+        If sngValue <> -1 Then
+            nDUCanal4DA1.Value = Convert.ToDecimal(sngValue)
+        Else
+            nDUCanal4DA1.Value = 0
+            Throw New Exception("An exception has occurred.")
+        End If
+
+        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'FILD' ;"
+        sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
+        If sngValue <> -1 Then
+            nDUFiltroDefa.Value = Convert.ToDecimal(sngValue)
+        Else
+            nDUFiltroDefa.Value = 0
+            Throw New Exception("An exception has occurred.")
+        End If
+
+        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'ERRD' ;"
+        sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
+        If sngValue <> -1 Then
+            nDUErroDefa.Value = Convert.ToDecimal(sngValue)
+        Else
+            nDUErroDefa.Value = 0
+            Throw New Exception("An exception has occurred.")
+        End If
+
+    End Function
+
+    '*** Rotina que habilita os parâmetros de controle
+    Public Function FunBln_SD300_HabilitaRegs() As Boolean
+        Try
+            Dim strBuffer As String
+            Dim sngValue As Single
+
+            FunBln_SD300_HabilitaRegs = False
+
+            sngValue = 0
+            Dim intValue As Integer = 0
+            ' The nine-character frame is the ID byte, "@", the password split into two bytes with
+            ' the high byte first, "7", then four null characters. Example: a password of 1000
+            ' gives the bytes 3 and 232.
+            strBuffer = Chr(gbytID) & "@" & Chr((gintSenhaCalibWBT306 \ 256)) & Chr((gintSenhaCalibWBT306 Mod 256)) & "7" & vbNullChar & vbNullChar & vbNullChar & vbNullChar
+            ' This call uses a 15000 ms timeout instead of the 2000 ms default.
+            If FunBln_WBT306_CalibrarFloat(strBuffer, sngValue, 15000) Then
+                intValue = 17
+                ' Value starts at 0, because False converts to 0.
+                Dim Value As Integer = False
+                Funbl_GetValueToCheckStatusCalibWBT306(Value)
+                ' When bit &H200 is set, the adjustment panel is hidden and the button offers to
+                ' enable adjustments. Otherwise the panel is shown and the button offers to
+                ' disable them.
+                If (Value And &H200) = &H200 Then
+                    frmWBT306_Config.gbPrmControle.Visible = False
+                    frmWBT306_Config.cmdPassword.Text = "Habilita Ajustes"
+                    fun_blnCtrlShowRegCalibWBT306(False)
+                Else
+                    frmWBT306_Config.gbPrmControle.Visible = True
+                    frmWBT306_Config.cmdPassword.Text = "Desabilita Ajustes"
+                    fun_blnCtrlShowRegCalibWBT306(True)
+                End If
+
+                SubAtualizaValorCalib(intValue, sngValue, 0)
+                FunBln_SD300_HabilitaRegs = True
+
+            Else
+                MsgBox(GetStrings(380 + gintLanguage), vbCritical)
+            End If
+
+            ' The monitoring form is reopened after every attempt, successful or not, so that it
+            ' reflects the new state.
+            If MGE_CheckIsFormOpened("frmmonitoracao") = True Then
+                frmMonitoracao.Close()
+                frmMonitoracao.Show()
+                ' If bit 2 was set, the cyclic handler is started again on the reopened form.
+                If (gintOnLineStatus And 2) = 2 Then
+                    frmMonitoracao.cmdCyclic_Click(frmMonitoracao.cmdCyclic, New System.EventArgs)
+                End If
+            End If
+        Catch ex As Exception
+            Return (False)
+        End Try
+    End Function
+
+    Function FunBln_WBT306_CalibrarFloat(ByVal pstrBuffer As String, ByRef psngValue As Single, Optional ByVal pintTimeOut As Integer = 2000) As Boolean
+
+        Dim blnAnswer As Boolean
+        Dim i As Integer
+
+        Dim byteCalib(3) As Byte
+        Dim strASKValue As String = ""
+
+        FunBln_WBT306_CalibrarFloat = False
+        ' From here on, every exit must turn off the wait cursor, close frmPrgBar and hide the
+        ' status panel. L0 does the same when an error occurs.
+        Application.UseWaitCursor = True
+
+        On Error GoTo L0
+        frmPrgBar.Show()
+        sub_EnableImg(True)
+        frmPrgBar.imgRXOff.BringToFront()
+
+        Call Sub_SettingPartProg(1, 1)
+        frmMain.sbStatusBar_Panel3.Minimum = 0
+        frmMain.sbStatusBar_Panel3.Maximum = 1
+        frmMain.sbStatusBar_Panel3.Visible = True
+        Dim barPrgBar As Long = 0
+        sub_RxTxImg(False)
+
+        barPrgBar += 1
+        Call Sub_UpdatePrgBar(barPrgBar, False)
+        frmMain.sbStatusBar_Panel3.Value = barPrgBar
+        Dim intAnswerLen As Short = 0
+
+        ' 9 is the reply length passed to MCO_FunboolEnvRecDado.
+        intAnswerLen = 9
+        strASKValue = ""
+        ' The loop makes a single attempt; there is no retry.
+        For i = 1 To 1
+            If Not (MCO_FunboolEnvRecDado(i, pstrBuffer, strASKValue, intAnswerLen, False, pintTimeOut)) Then
+                frmPrgBar.Close()
+                Application.UseWaitCursor = False
+                frmMain.sbStatusBar_Panel3.Visible = False
+                Exit Function
+            End If
+
+            If gbytTipoConexao < 2 Then  'Escoando tempo em condições extremas 27/08/2014
+                Application.DoEvents()
+            End If
+
+            'Processo de envio que passa a mensagem e retorna a mensagem de confirmação
+            Call MCO_Sub_GeraCRC_TCP_Com(strASKValue)
+            If Len(strASKValue) > 2 Then
+                If MCO_funbool_ComparaCRC(strASKValue) Then
+                    ' Mid is 1-based. When the second character of the reply is &HC0, the function
+                    ' returns False without showing a message.
+                    If Asc(Mid(strASKValue, 2, 1)) <> &HC0 Then
+                        ' The four bytes at positions 6 to 9 are stored in reverse, so position 9
+                        ' goes into element 0.
+                        byteCalib(0) = CByte(Asc(Mid(strASKValue, 9, 1)))
+                        byteCalib(1) = CByte(Asc(Mid(strASKValue, 8, 1)))
+                        byteCalib(2) = CByte(Asc(Mid(strASKValue, 7, 1)))
+                        byteCalib(3) = CByte(Asc(Mid(strASKValue, 6, 1)))
+                        blnAnswer = FunBln_Convert_4BytesToFloat(byteCalib, psngValue)
+                        Exit For
+                    ElseIf Asc(Mid(strASKValue, 2, 1)) = &HC0 Then
+                        Application.UseWaitCursor = False
+                        frmPrgBar.Close()
+                        frmMain.sbStatusBar_Panel3.Visible = False
+                        Exit Function
+                    End If
+                Else
+                    MsgBox(GetStrings(106 + gintLanguage), vbInformation)
+                    Application.UseWaitCursor = False
+                    frmPrgBar.Close()
+                    frmMain.sbStatusBar_Panel3.Visible = False
+                    Exit Function
+                End If
+            End If
+            ' This line runs only when no reply was accepted (empty, too short, or with no Exit
+            ' For). It always shows the message and returns False.
+            If i > 0 Then
+                MsgBox(GetStrings(99 + gintLanguage), vbInformation)
+                Application.UseWaitCursor = False
+                frmPrgBar.Close()
+                frmMain.sbStatusBar_Panel3.Visible = False
+                Exit Function
+            End If
+        Next i
+
+        frmPrgBar.Close()
+        frmMain.sbStatusBar_Panel3.Visible = False
+        FunBln_WBT306_CalibrarFloat = True
+        Application.UseWaitCursor = False
+
+        '*** Grava operação de Ajustar Zero e Ajustar Span no arquivo ADLogger 05/08/2010
+        If strADLogDBPath <> "" Then
+            passDataADLogger()
+        End If
+        '******
+        Exit Function
+
+L0:
+        frmPrgBar.Close()
+        frmMain.sbStatusBar_Panel3.Visible = False
+        Application.UseWaitCursor = False
+        Exit Function
+    End Function
+
+End Class

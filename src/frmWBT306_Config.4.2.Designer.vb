@@ -1,0 +1,4 @@
+Partial Class frmWBT306_Config
+    Inherits System.Windows.Forms.Form
+
+End Class

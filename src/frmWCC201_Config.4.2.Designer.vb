@@ -1,0 +1,4 @@
+Partial Class frmWCC201_Config
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmWMP511
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,60 @@
+Partial Class frmWMT305_Chart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents dtpDataInicial As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpTimeInicial As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpTimeFinal As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpDataFinal As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblTimeInicial As System.Windows.Forms.Label
+    Friend WithEvents lblTimeFinal As System.Windows.Forms.Label
+    Friend WithEvents lblDuracao As System.Windows.Forms.Label
+    Friend WithEvents MaskedTextBox1 As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents cmdHistorico As System.Windows.Forms.Button
+    Friend WithEvents cmdParar As System.Windows.Forms.Button
+    Friend WithEvents cmdIniciar As System.Windows.Forms.Button
+    Friend WithEvents optDias As System.Windows.Forms.RadioButton
+    Friend WithEvents optHoras As System.Windows.Forms.RadioButton
+    Friend WithEvents optMinutos As System.Windows.Forms.RadioButton
+    Friend WithEvents nUDMinutos As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nUDDias As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nUDHoras As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkShowScale As System.Windows.Forms.CheckBox
+    Private WithEvents YAxisTextBox As Nevron.UI.WinForm.Controls.NTextBox
+    Private WithEvents XAxisTextBox As Nevron.UI.WinForm.Controls.NTextBox
+    Private WithEvents lblEixoY As System.Windows.Forms.Label
+    Private WithEvents lblEixoX As System.Windows.Forms.Label
+    Friend WithEvents gbTools As System.Windows.Forms.GroupBox
+    Private WithEvents gbSyncMouseEvent As Nevron.UI.WinForm.Controls.NGroupBox
+    Private WithEvents MouseMoveCheckBox As Nevron.UI.WinForm.Controls.NCheckBox
+    Private WithEvents MouseUpCheckBox As Nevron.UI.WinForm.Controls.NCheckBox
+    Private WithEvents MouseDownCheckBox As Nevron.UI.WinForm.Controls.NCheckBox
+    Private WithEvents VerticalAxisSnapModeComboBox As Nevron.UI.WinForm.Controls.NComboBox
+    Private WithEvents lblModoEixoVert As System.Windows.Forms.Label
+    Private WithEvents lblModoEixoHoriz As System.Windows.Forms.Label
+    Private WithEvents HorizontalAxisSnapModeComboBox As Nevron.UI.WinForm.Controls.NComboBox
+    Private WithEvents InteractivityToolComboBox As Nevron.UI.WinForm.Controls.NComboBox
+    Private WithEvents lblInteratividade As System.Windows.Forms.Label
+    Private WithEvents CursorPen As Nevron.UI.WinForm.Controls.NComboBox
+    Private WithEvents lblSelecPen As System.Windows.Forms.Label
+    Friend WithEvents gbPenas As System.Windows.Forms.GroupBox
+    Private WithEvents ResetAxesButton As Nevron.UI.WinForm.Controls.NButton
+    Private WithEvents cmdSaveChart As Nevron.UI.WinForm.Controls.NButton
+    Private WithEvents cmdImprimir As Nevron.UI.WinForm.Controls.NButton
+    Private WithEvents txtAxisX As Nevron.UI.WinForm.Controls.NTextBox
+    Private WithEvents lblEixoXPen As System.Windows.Forms.Label
+    Friend WithEvents chkCanalATEN As System.Windows.Forms.CheckBox
+    Friend WithEvents txtCanalATEN As System.Windows.Forms.TextBox
+    Friend WithEvents chkSaidaAnalog As System.Windows.Forms.CheckBox
+    Friend WithEvents chkTempAmostra As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCanalBRIX As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCanalDEFA As System.Windows.Forms.CheckBox
+    Friend WithEvents txtCanalDEFA As System.Windows.Forms.TextBox
+    Friend WithEvents txtBRIX As System.Windows.Forms.TextBox
+    Friend WithEvents txtSaidaAnalog As System.Windows.Forms.TextBox
+    Friend WithEvents txtTempAmostra As System.Windows.Forms.TextBox
+    Friend WithEvents chartControl As Nevron.Chart.WinForm.NChartControl
+    Friend WithEvents chkMTempInterna As System.Windows.Forms.CheckBox
+    Friend WithEvents txtTempInterna As System.Windows.Forms.TextBox
+    Friend WithEvents cmdPausarTrend As System.Windows.Forms.Button
+
+End Class

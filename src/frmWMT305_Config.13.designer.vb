@@ -1,0 +1,4 @@
+Partial Class frmWMT305_Config
+    Inherits System.Windows.Forms.Form
+
+End Class

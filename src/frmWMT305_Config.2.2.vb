@@ -1,0 +1,5 @@
+Partial Public Class frmWMT305_Config
+
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmWMT305_Config
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tabSelecionaCurvaRF As System.Windows.Forms.TabControl
+    Friend WithEvents tabConfigRF1 As System.Windows.Forms.TabPage
+    Friend WithEvents tabConfigRF2 As System.Windows.Forms.TabPage
+    Friend WithEvents errProvTextoIndicativo As System.Windows.Forms.ErrorProvider
+    Friend WithEvents MnuWMT305_AddLineXS As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MnuAddLineUpXS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuAddLineDownXS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuDelLineXS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuAddValorXS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuOrdenarCrescenteLIN_XS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuOrdenarDecrescenteLIN_XS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuOrdenarCrescenteLINO_XS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuOrdenarDecrescenteLINO_XS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuWMT305_AddLineRS As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MnuAddLineUpRS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuAddLineDownRS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuDelLineRS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuAddValorRS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuOrdenarCrescenteLIN_RS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuOrdenarDecrescenteLIN_RS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuOrdenarCrescenteLINO_RS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuOrdenarDecrescenteLINO_RS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tooltipEntradaDigital As System.Windows.Forms.ToolTip
+    Friend WithEvents tooltipRetrans As System.Windows.Forms.ToolTip
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents bgwThread_Comm_Baixar_DataLogger As System.ComponentModel.BackgroundWorker
+    Friend WithEvents tabLinPrm_RF1 As System.Windows.Forms.TabControl
+    Friend WithEvents tabDefasagem_RF1 As System.Windows.Forms.TabPage
+    Friend WithEvents tabAtenuacao_RF1 As System.Windows.Forms.TabPage
+    Friend WithEvents dgViewLinDefasagem_RF1 As System.Windows.Forms.DataGridView
+    Friend WithEvents dgViewAtenuacao_RF1 As System.Windows.Forms.DataGridView
+    Friend WithEvents colPontoAtenRF1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colAtenRF1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colBrixAtenRF1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents tabLinPrm_RF2 As System.Windows.Forms.TabControl
+    Friend WithEvents tabDefasagem_RF2 As System.Windows.Forms.TabPage
+    Friend WithEvents tabAtenuacao_RF2 As System.Windows.Forms.TabPage
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents dgViewLinDefasagem_RF2 As System.Windows.Forms.DataGridView
+    Friend WithEvents colPontoDefaRF2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colDefaRF2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colBrixDefaRF2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgViewAtenuacao_RF2 As System.Windows.Forms.DataGridView
+    Friend WithEvents colPontoAtenRF2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colAtenRF2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colBrixAtenRF2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents cmdOrdenarDecrescenteLINO_DEF_RF1 As DevExpress.XtraEditors.SimpleButton
+End Class

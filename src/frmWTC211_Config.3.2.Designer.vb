@@ -1,0 +1,4 @@
+Partial Class frmWTC211_Config
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmWUC211_Calibracao
+    Inherits System.Windows.Forms.Form
+
+End Class

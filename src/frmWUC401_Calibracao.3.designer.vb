@@ -1,0 +1,4 @@
+Partial Class frmWUC401_Calibracao
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,5 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class frmWUC711Calibration
+    Inherits System.Windows.Forms.Form
+
+End Class

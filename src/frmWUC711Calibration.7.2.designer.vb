@@ -1,0 +1,4 @@
+Partial Class frmWUC711Calibration
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmWUC711_Chart
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmWUI101_Config
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,3 @@
+Partial Class frmWUI301_Chart
+
+End Class

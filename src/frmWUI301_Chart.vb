@@ -1,0 +1,3 @@
+Partial Friend Class frmWUI301_Chart
+
+End Class

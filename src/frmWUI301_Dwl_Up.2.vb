@@ -1,0 +1,3 @@
+Partial Class frmWUI301_Dwl_Up
+
+End Class

@@ -1,0 +1,6 @@
+''' <summary>
+''' Controls and layout come from InitializeComponent in the designer partial.
+''' </summary>
+Class frmWUI301_MonitoraStatus
+
+End Class
