@@ -6,12 +6,6 @@ Partial Module Mod_Comm
 
 	Private Const READ_BUFFER_SIZE As Integer = 255
 
-	''' <summary>
-	''' 256 is the default byte count when the caller gives no minimum length.
-	''' </summary>
-	Public Const gcstOLWUC401_Meter As Integer = &H100S
-
-	Public Const gcstAsyncOLSendCalibWBT306ZeroAD1 As Integer = &H201S
 
 	Public Sub Sub_IniciaNovaConfiguracao()
 

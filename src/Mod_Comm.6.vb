@@ -7,23 +7,11 @@ Partial Module Mod_Comm
 
     '----------------------------------------------------
     '----------------------------------------------------
-    Public Const gcstOLWUC401_Meter As Integer = &H100          'Tratamento para receber 16 bits e não 8 ....
     '----------------------------------------------------
     'WMS194
-    Public Const gcstOLMonitAllWTC211 As Integer = &H8000       'Utilizada para mostrar se foi recebido um número negativo..
-    ''' <summary>
-    ''' &amp;H10000 (65536) minus a raw value with bit 15 set gives the magnitude of its negative
-    ''' two's-complement value.
-    ''' </summary>
-    Public Const gcstOLMonitAllWMT305 As Integer = &H10000      'e assim deve subtraido da constante WMT305
     '----------------------------------------------------
     '----------------------------------------------------
     '20161007
-    Public Const gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13 As Integer = &H64 'PRO - WLC700 
-    ''' <summary>
-    ''' Compared against the reply's function byte. Modbus answers a failed function 03 with 0x83.
-    ''' </summary>
-    Public Const gcstAsyncOLSendCalibWUI211ZeroPT100_Linha_C12 As Integer = &H83 'PRO - WLC700 
     '##############################################################################################
     '----------------------------------------------------
     '----------------------------------------------------

@@ -2,15 +2,10 @@ Partial Module Mod_Comm
 
 #Region "Constant"
     '------------------------------------------------------------------------
-    Public Const gcstOLWUC401_Meter As Integer = &H100   ' 256 ===> Offline
     '------------------------------------------------------------------------
     '------------------------------ONLINE-----------------------------------
     'Equipamento Master (Refletido para o sistema)
 #End Region
-    Public Const gcstAsyncOLSendWUI211TrocaSerial As Integer = &H55 ' 85
-    Public Const gcstAsyncOLDownloadOnlineWUC711 As Integer = &H56
-    Public Const gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13 As Integer = &H64 '100
-    Public Const gcstAsyncOLSendCalibX210CorrPT100_800_C10 As Integer = &H91 ' 145
   
     'Menu Wmb101
 

@@ -57,6 +57,7 @@ Module Mod_General
         frmMain.Show()
         frmSplash.Show()
         frmSplash.Refresh()
+        Application.Run(frmMain)
     End Sub
 
     Public gintFlagControl As Int16

@@ -234,10 +234,6 @@ Module Mod_WTC211
 
         frmPrgBar.imgRXOff.BringToFront()
 
-        ' This overrides the ID returned above. With 5, the test for 31 below is false, so every
-        ' value flagged with a decimal point is scaled by the single PD0 setting.
-        intIDEquip = 5
-
         '----------------------------------------------------------
         'SetembroMarco 2009 - Melhoria de Performance:
         'intPosGrupo = Download de todos Grupos (Nº total de Grupos)

@@ -112,7 +112,7 @@ Partial Public Class frmCommPrm
         prefixo1 = vbNullString
         ' The request is address, function 3, a start offset sent as high byte 0 and then the low
         ' byte, and a count of 7 words. The offset must fit in one byte.
-        prefixo1 = Chr$(pintAddress) & Chr$(&H3) & Chr$(0) & Chr$(lintReadPointer) & Chr$(0) & Chr$(&H7)
+        prefixo1 = Chr(pintAddress) & Chr(&H3) & Chr(0) & Chr(lintReadPointer) & Chr(0) & Chr(&H7)
 
         '-----------------------------------------------------------------------------
         ' Tenta ler parâmetros de comunicação do controlador

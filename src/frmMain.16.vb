@@ -499,7 +499,7 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
-    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileSave.Click
+    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         cmdFileSave()
     End Sub
 

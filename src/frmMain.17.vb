@@ -25,11 +25,6 @@ Partial Public Class frmMain
     'Required by the Windows Form Designer
 
 
-    ''' <summary>
-    ''' This holds the value of the Win32 edit-control undo message. The S suffix makes the literal
-    ''' a Short, which matches the Int16 type of the constant.
-    ''' </summary>
-    Private Const EM_UNDO As Int16 = &HC7S
 
     '-----------------------------------------------------
     'Extra Stuff

@@ -565,4 +565,51 @@ TratarErro:
 
     End Sub
 
+    ''' <summary>
+    ''' File > Save As, and Save of a file that has no name yet: asks for a .wbs file and writes the
+    ''' working database Trab.mdb to it as a compacted copy, as cmdFileSave does for a named file.
+    ''' The file becomes the open file and heads the recent-file list.
+    ''' </summary>
+    Public Sub CmdFileSaveAs()
+        Dim strFilePath As String
+        Dim strFileName As String
+
+        Try
+            dlgCommonDialogSave.InitialDirectory = gstrAppPath & "Working"
+            dlgCommonDialogSave.Filter = "Files (*.wbs)|*.wbs"
+            dlgCommonDialogSave.DefaultExt = "wbs"
+            dlgCommonDialogSave.RestoreDirectory = True
+            If dlgCommonDialogSave.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then
+                Exit Sub
+            End If
+            strFilePath = dlgCommonDialogSave.FileName
+            strFileName = System.IO.Path.GetFileName(strFilePath)
+
+            Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            If Not rs.EOF Then
+                rs.Edit()
+                rs.Fields("DataFinal").Value = VB6.Format(Date.Now(), "d/M/yy hh:mm:ss")
+                rs.Update()
+            End If
+            rs.Close()
+
+            ' CompactDatabase does not write over an existing file; the dialog has already asked.
+            If Dir(strFilePath) <> "" Then
+                Kill(strFilePath)
+            End If
+            gdbTrab.Close()
+            DAODBEngine_definst.CompactDatabase(gstrAppPathDB & "Trab.mdb", strFilePath)
+            gdbTrab = DAODBEngine_definst.OpenDatabase(gstrAppPathDB & "Trab.mdb")
+
+            gobjFileStatus.FilePath = strFilePath
+            gobjFileStatus.FileSaved = True
+            stBarTitle.Text = strFileName
+            Sub_AddFileHistory(VB.Left(strFilePath, Len(strFilePath) - Len(strFileName)), strFileName)
+            Sub_IndicarMudanca(False)
+
+        Catch ex As Exception
+            Call MsgBox(GetStrings(139 + gintLanguage), MsgBoxStyle.Information)
+        End Try
+    End Sub
+
 End Class

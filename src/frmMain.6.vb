@@ -346,6 +346,54 @@ Err_INISETUP:
         FileClose(i)
         Sub_INISave(True)
     End Sub
+
+    ''' <summary>
+    ''' Writes the INI file that Sub_INISetup reads, one "key = value" line a setting. With
+    ''' pblnDefault (no INI yet, or one that could not be read) the default settings are written;
+    ''' otherwise the current ones, the recent-file list included.
+    ''' </summary>
+    Public Sub Sub_INISave(ByVal pblnDefault As Boolean)
+
+        Dim i As Short
+        Dim intLoop As Integer
+        i = 0
+
+        On Error GoTo Err_INISAVE
+
+        i = FreeFile()
+        FileOpen(i, gstrAppPath & gcstINIAppName & ".INI", OpenMode.Output, OpenAccess.Default)
+
+        If pblnDefault Then
+            PrintLine(i, gcstINIConnecttype & " = 1")
+            PrintLine(i, gcstINIPort & " = 1")
+            PrintLine(i, gcstINITimeOutUser & " = 3000")
+            PrintLine(i, gcstINITimesOfRetry & " = 3")
+            PrintLine(i, gcstINIADLogPath & " = ")
+            PrintLine(i, gcstINIENIP & " = ")
+            PrintLine(i, gcstRTS_CTS_TimeOut & " = 0")
+            PrintLine(i, gcstINIMonitorPeriod & " = 1")
+        Else
+            PrintLine(i, gcstINIConnecttype & " = " & CStr(gbytTipoConexao))
+            PrintLine(i, gcstINIPort & " = " & gstrNumPortaCom)
+            PrintLine(i, gcstINITimeOutUser & " = " & CStr(glngTimeOutUser))
+            PrintLine(i, gcstINITimesOfRetry & " = " & CStr(gbytNumRetrans))
+            PrintLine(i, gcstINIADLogPath & " = " & strADLogDBPath)
+            PrintLine(i, gcstINIENIP & " = " & gstrENIP)
+            PrintLine(i, gcstRTS_CTS_TimeOut & " = " & CStr(glngRTSCTSTimerOut))
+            PrintLine(i, gcstINIMonitorPeriod & " = " & CStr(gsngMonitorPeriod))
+            ' The path of each slot comes before its name, as Sub_INISetup needs.
+            For intLoop = 0 To gcstTotalRecentFile - 1
+                PrintLine(i, gcstINIFileHistoryPath & " " & CStr(intLoop) & " = " & gstrFileHistoryPath(intLoop))
+                PrintLine(i, gcstINIFileHistoryName & " " & CStr(intLoop) & " = " & gstrFileHistoryName(intLoop))
+            Next
+        End If
+
+        FileClose(i)
+        Exit Sub
+
+Err_INISAVE:
+        FileClose(i)
+    End Sub
 #End Region
 
 #End Region

@@ -623,4 +623,87 @@ Partial Public Class frmMain
         End If
     End Sub
 
+    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Leaving the program asks, as File > Close does, to save an opened file with changes; Cancel
+    ''' keeps it running. An online link is taken offline first.
+    ''' </summary>
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If (gobjFileStatus.FileOpened = True And gobjFileStatus.FileSaved = False) Or (gobjFileStatus.FileOpened = True And gobjFileStatus.FileSaved = True And gobjFileStatus.Modified) Then
+            Select Case MsgBox(GetStrings(196 + gintLanguage), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel)
+                Case MsgBoxResult.Yes
+                    Call cmdFileSave()
+                Case MsgBoxResult.Cancel
+                    e.Cancel = True
+                    Exit Sub
+            End Select
+        End If
+        If (gintOnLineStatus And 1) = 1 Then
+            Call sub_GoOffline()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The settings and the recent-file list go back to the INI file, which Sub_INISetup reads at
+    ''' the next start.
+    ''' </summary>
+    Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Call Sub_INISave(False)
+        End
+    End Sub
+
+    Private Sub CascadeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CascadeToolStripMenuItem.Click
+        Me.LayoutMdi(MdiLayout.Cascade)
+    End Sub
+
+    Private Sub TileVerticalToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TileVerticalToolStripMenuItem.Click
+        Me.LayoutMdi(MdiLayout.TileVertical)
+    End Sub
+
+    Private Sub TileHorizontalToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TileHorizontalToolStripMenuItem.Click
+        Me.LayoutMdi(MdiLayout.TileHorizontal)
+    End Sub
+
+    Private Sub CloseAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseAllToolStripMenuItem.Click
+        Call sub_CloseFormsAbertos("")
+    End Sub
+
+    Private Sub ToolBarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBarToolStripMenuItem.Click
+        tbToolBar.Visible = ToolBarToolStripMenuItem.Checked
+    End Sub
+
+    Private Sub StatusBarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StatusBarToolStripMenuItem.Click
+        sbStatusBar.Visible = StatusBarToolStripMenuItem.Checked
+    End Sub
+
+    ''' <summary>
+    ''' The Edit menu acts on the text box that has the focus in the active child window.
+    ''' </summary>
+    Private Function FunTxt_TextoAtivo() As TextBoxBase
+        Dim objAtivo As Control = Me.ActiveMdiChild
+        Do While TypeOf objAtivo Is ContainerControl
+            objAtivo = CType(objAtivo, ContainerControl).ActiveControl
+        Loop
+        Return TryCast(objAtivo, TextBoxBase)
+    End Function
+
+    Private Sub UndoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UndoToolStripMenuItem.Click
+        If FunTxt_TextoAtivo() IsNot Nothing Then FunTxt_TextoAtivo().Undo()
+    End Sub
+
+    Private Sub CutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CutToolStripMenuItem.Click
+        If FunTxt_TextoAtivo() IsNot Nothing Then FunTxt_TextoAtivo().Cut()
+    End Sub
+
+    Private Sub CopyToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
+        If FunTxt_TextoAtivo() IsNot Nothing Then FunTxt_TextoAtivo().Copy()
+    End Sub
+
+    Private Sub PasteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasteToolStripMenuItem.Click
+        If FunTxt_TextoAtivo() IsNot Nothing Then FunTxt_TextoAtivo().Paste()
+    End Sub
+
 End Class

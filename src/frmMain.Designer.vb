@@ -41,7 +41,7 @@ Partial Class frmMain
     Friend WithEvents StatusBarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolsMenu As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents sbStatusBar As System.Windows.Forms.StatusStrip
-    Public WithEvents stBarLblWirebus As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents stBarLblFenbenix As System.Windows.Forms.ToolStripStatusLabel
     Public WithEvents sbStatusBar_Panel3 As System.Windows.Forms.ToolStripProgressBar
     Friend WithEvents stBarTitle As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents stBarLblOnOff As System.Windows.Forms.ToolStripStatusLabel

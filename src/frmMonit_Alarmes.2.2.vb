@@ -359,11 +359,11 @@ Partial Public Class frmMonit_Alarmes
 
         ' Timer returns the seconds since midnight as a Single. The two samples bracket the device
         ' read.
-        my_tempo_1 = Timer
+        my_tempo_1 = DateAndTime.Timer
 
         Call Sub_ReadAlarmesWUI211(my_alarme1, my_alarme2, my_reles)
 
-        my_tempo_2 = Timer
+        my_tempo_2 = DateAndTime.Timer
 
         Call AtualizaLeds(my_alarme1, my_alarme2, my_reles)
 

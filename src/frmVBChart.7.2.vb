@@ -47,7 +47,7 @@ Partial Public Class frmVBChart
                 lintLastIndex = 16
         End Select
 
-        lintFirstIndex = Timer
+        lintFirstIndex = DateAndTime.Timer
 
         ' The database is opened before the checks below, so each early exit from here closes it
         ' first. It stays open for the second query near the end.
@@ -515,7 +515,7 @@ Partial Public Class frmVBChart
 
         lintLastIndex = Channel_1_H.DataPointCount(0)
 
-        lintIndexAtualEnviada = Timer
+        lintIndexAtualEnviada = DateAndTime.Timer
 
         lDataProvider.CloseConnection()
 

@@ -99,7 +99,7 @@ Partial Public Class frmVBChart
             Case 2, 5
                 qtd_canais = 16
         End Select
-        Dim start_time = Timer
+        Dim start_time = DateAndTime.Timer
         Dim mydb As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
 
@@ -592,7 +592,7 @@ Partial Public Class frmVBChart
         Dim countpoints = Channel_1_H.DataPointCount(SeriesComponent.X)
         ' Timer counts seconds since midnight. The printed difference is the reload time in
         ' seconds.
-        Dim end_time = Timer
+        Dim end_time = DateAndTime.Timer
         Debug.Print(end_time - start_time)
         dp.CloseConnection()
         fblnScrollProcessing = False

@@ -553,6 +553,256 @@ Partial Public Class frmWMT305_Config
         End Try
     End Sub
 
+
+    ''' <summary>
+    ''' This is the second-channel copy of Sub_AtualizaCoeficientes_DEF. It reads the TEQ2 row and
+    ''' the rows ending in 2H and 2L, fills the _RF2 controls and then reruns
+    ''' RegressaoDefasagem_RF2. Any change to the row layout or the byte order has to be made in
+    ''' both methods.
+    ''' </summary>
+    Public Sub Sub_AtualizaCoeficientes_DEF_RF2()
+
+        Try
+
+            Dim intID_Equip As Integer
+            Dim strNomeTabelaEquipto As String = ""
+            Call Mod_Comm.Sub_GetIDandNomeEqui(intID_Equip, strNomeTabelaEquipto)
+
+
+            Dim strSql As String = ""
+            Dim sngTipoEquacao1 As Single = 0
+
+            ' A value of -1 selects the first combo entry but loads no coefficients. Any value
+            ' outside 0 to 3 leaves the combo unchanged, as on the first channel.
+            strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'TEQ2' "
+            strSql = strSql & ";"
+            sngTipoEquacao1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+            If (sngTipoEquacao1 <> -1) Then
+                If sngTipoEquacao1 = 0 Then
+                    cmbTipoEqLinear_DEF_RF2.SelectedIndex = 0
+                ElseIf sngTipoEquacao1 = 1 Then
+                    cmbTipoEqLinear_DEF_RF2.SelectedIndex = 1
+                ElseIf sngTipoEquacao1 = 2 Then
+                    cmbTipoEqLinear_DEF_RF2.SelectedIndex = 2
+                ElseIf sngTipoEquacao1 = 3 Then
+                    cmbTipoEqLinear_DEF_RF2.SelectedIndex = 3
+                End If
+
+            Else
+                cmbTipoEqLinear_DEF_RF2.SelectedIndex = 0
+            End If
+
+
+            ' Despite their names, these two variables hold the 2H and 2L rows of the second
+            ' channel.
+            Dim sngCoef_a_1 As Single = 0
+            Dim sngCoef_b_1 As Single = 0
+
+            Dim intValorEquat1 As Single = 0
+
+
+            ' The branches use the same cumulative layout as the first channel. Boxes that a lower
+            ' type does not read keep their old text.
+            If sngTipoEquacao1 = 0 Then
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                ' The same byte order applies as on the first channel, with the L row in the low
+                ' word. A row value that is negative or above 65535 throws on the Byte conversion.
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_b_Def_RF2.Text = intValorEquat1
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_a_Def_RF2.Text = intValorEquat1
+
+            ElseIf sngTipoEquacao1 = 1 Then
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_c_Def_RF2.Text = intValorEquat1
+
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_b_Def_RF2.Text = intValorEquat1
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_a_Def_RF2.Text = intValorEquat1
+
+            ElseIf sngTipoEquacao1 = 2 Then
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COD2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COD2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_d_Def_RF2.Text = intValorEquat1
+
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_c_Def_RF2.Text = intValorEquat1
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_b_Def_RF2.Text = intValorEquat1
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_a_Def_RF2.Text = intValorEquat1
+
+            ElseIf sngTipoEquacao1 = 3 Then
+
+                ' Only type 3 fills txtCoef_e_Def_RF2.
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COE2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COE2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_e_Def_RF2.Text = intValorEquat1
+
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COD2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COD2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_d_Def_RF2.Text = intValorEquat1
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_c_Def_RF2.Text = intValorEquat1
+
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_b_Def_RF2.Text = intValorEquat1
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2H' "
+                strSql = strSql & ";"
+                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2L' "
+                strSql = strSql & ";"
+                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+
+                txtCoef_a_Def_RF2.Text = intValorEquat1
+            End If
+
+            ' This is reached only when every read and conversion above has succeeded. A failure
+            ' skips it and shows the message instead.
+            RegressaoDefasagem_RF2()
+
+        Catch ex As Exception
+
+
+            MsgBox("Erro nos Coeficientes do Polinômio.", MsgBoxStyle.Critical)
+
+        End Try
+
+
+    End Sub
+
+    Private Sub txtCoef_c_Aten_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCoef_c_Aten.TextChanged
+
+    End Sub
 #End Region 'Subrotinas e Funções
 
 

@@ -98,6 +98,11 @@ Partial Public Class frmWMT305_Config
     ''' </summary>
     Private fdgvAuxLin(50) As LinAux
 
+    Public Structure LinAux
+        Public sintLinIn As Single
+        Public sintLinOut As Single
+    End Structure
+
 #End Region
 
     Public Sub New()

@@ -77,18 +77,18 @@ Partial Public Class frmWMT305_Config
         ' Adds the sub-minor part to the same test as the block above, so both threshold groups
         ' need at least 2.3 and sub-minor 16.
         If (gintOnLineStatus And 1) = CByte(1) And pintMajorVersion >= 2 And pintMinorVersion >= 3 And pintSubMinorVersion >= 16 Then
-            frmWMT305_Config.gbdThresholdFiltro.Visible = True
-            frmWMT305_Config.gbdNumPtsBrix.Visible = True
+            Me.gbdThresholdFiltro.Visible = True
+            Me.gbdNumPtsBrix.Visible = True
         Else
-            frmWMT305_Config.gbdThresholdFiltro.Visible = False
-            frmWMT305_Config.gbdNumPtsBrix.Visible = False
+            Me.gbdThresholdFiltro.Visible = False
+            Me.gbdNumPtsBrix.Visible = False
         End If
 
         ' Simulated retransmission output needs sub-minor 17 on top of the 2.3 test.
         If (gintOnLineStatus And 1) = CByte(1) And pintMajorVersion >= 2 And pintMinorVersion >= 3 And pintSubMinorVersion >= 17 Then
-            frmWMT305_Config.gbSimSaidaRetrans1.Visible = True
+            Me.gbSimSaidaRetrans1.Visible = True
         Else
-            frmWMT305_Config.gbSimSaidaRetrans1.Visible = False
+            Me.gbSimSaidaRetrans1.Visible = False
         End If
 
         ' 65536 is bit 16. It is set whenever any status bit is on and cleared otherwise. The

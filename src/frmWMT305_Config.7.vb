@@ -161,7 +161,7 @@ Partial Public Class frmWMT305_Config
     ''' and R², and redraws the measured points and the fitted curve. With fewer than two points or
     ''' no selected order, it leaves everything unchanged without a message.
     ''' </summary>
-    Public Sub RegressaoAtenuacao()
+    Public Sub RegressaoAtenuacao() Handles btnRegressaoAtenuacao.Click
         Dim iSeeCur1 As Integer = -1
 
         Try
@@ -323,7 +323,7 @@ Partial Public Class frmWMT305_Config
     ''' Mirrors RegressaoAtenuacao for the RF2 grid, arrays, combo, boxes and chart. A change to one
     ''' should be made in the other.
     ''' </summary>
-    Public Sub RegressaoAtenuacao_RF2()
+    Public Sub RegressaoAtenuacao_RF2() Handles btnRegressaoAtenuacao_RF2.Click
         Dim iSeeCur1 As Integer = -1
 
         Try

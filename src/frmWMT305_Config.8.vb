@@ -707,4 +707,503 @@ Partial Public Class frmWMT305_Config
         End If
     End Sub
 
+#Region "Tabelas de calibração RF1 e RF2 (Defasagem e Atenuação)"
+    ' Cada tabela tem colunas Ponto, Leitura (defasagem ou atenuação) e Brix. Os pontos estão no
+    ' _Config como <Base>01..<Base>50 (RF1) e <Base>01..<Base>25 (RF2); os dados terminam na
+    ' primeira linha (0, 0).
+    Private Const cintPontosRF1 As Integer = 50
+    Private Const cintPontosRF2 As Integer = 25
+
+    Public Sub Sub_PopulateGridLin()
+        Call Sub_PopulateGrid(dgViewLinDefasagem_RF1, "DEFV", "BRIXDEF", cintPontosRF1)
+        Call Sub_PopulateGrid(dgViewAtenuacao_RF1, "ATENV", "BRIXATEN", cintPontosRF1)
+    End Sub
+
+    Public Sub Sub_PopulateGridLin_RF2()
+        Call Sub_PopulateGrid(dgViewLinDefasagem_RF2, "DEFVRF2_", "BRIXDEFRF2_", cintPontosRF2)
+        Call Sub_PopulateGrid(dgViewAtenuacao_RF2, "ATENVRF2_", "BRIXATENRF2_", cintPontosRF2)
+    End Sub
+
+    Private Sub Sub_PopulateGrid(ByVal pdgvGrid As DataGridView, ByVal pstrBase As String, ByVal pstrBaseBrix As String, ByVal pintPontos As Integer)
+        pdgvGrid.Rows.Clear()
+        For i As Integer = 1 To pintPontos
+            pdgvGrid.Rows.Add(New String() {CStr(i), _
+                                            CStr(FunSng_ValorLin(pstrBase & Format(i, "00"))), _
+                                            CStr(FunSng_ValorLin(pstrBaseBrix & Format(i, "00")))})
+        Next
+    End Sub
+
+    ' Palavras acima de 32768 são lidas como negativas (65535 = -1); -1 da leitura é "sem valor".
+    Private Function FunSng_ValorLin(ByVal pstrMnemonico As String) As Single
+        Dim sngValor As Single = MDBFunSng_GetValorConfigWMT305(pstrMnemonico)
+        If sngValor = -1 Then Return 0
+        If sngValor > 32768 Then sngValor = -1 * (65536 - sngValor)
+        Return sngValor
+    End Function
+
+    Private Function FunBln_SaveDBGridValueLinDEF(ByVal pintPDecimal As Integer) As Boolean
+        Return FunBln_SaveDBGrid(dgViewLinDefasagem_RF1, "DEFV", "BRIXDEF")
+    End Function
+
+    Private Function FunBln_SaveDBGridValueLinDEF_RF2(ByVal pintPDecimal As Integer) As Boolean
+        Return FunBln_SaveDBGrid(dgViewLinDefasagem_RF2, "DEFVRF2_", "BRIXDEFRF2_")
+    End Function
+
+    Private Function FunBln_SaveDBGridValueLinATEN(ByVal pintPDecimal As Integer) As Boolean
+        Return FunBln_SaveDBGrid(dgViewAtenuacao_RF1, "ATENV", "BRIXATEN")
+    End Function
+
+    Private Function FunBln_SaveDBGridValueLinATEN_RF2(ByVal pintPDecimal As Integer) As Boolean
+        Return FunBln_SaveDBGrid(dgViewAtenuacao_RF2, "ATENVRF2_", "BRIXATENRF2_")
+    End Function
+
+    ' A linha i da grade vai para o ponto i + 1; negativos são gravados como palavra de 16 bits.
+    Private Function FunBln_SaveDBGrid(ByVal pdgvGrid As DataGridView, ByVal pstrBase As String, ByVal pstrBaseBrix As String) As Boolean
+        Dim blnSucesso As Boolean = True
+        For i As Integer = 0 To pdgvGrid.Rows.Count - 1
+            For Each col As Integer In New Integer() {1, 2}
+                Dim sngValor As Single = Val(CStr(pdgvGrid.Rows(i).Cells(col).Value))
+                If sngValor < 0 Then sngValor = 65536 - (sngValor * -1)
+                If MDBFunInt_UpdateConfigWMT305(IIf(col = 1, pstrBase, pstrBaseBrix) & Format(i + 1, "00"), sngValor) <= 0 Then
+                    blnSucesso = False
+                End If
+            Next
+        Next
+        Return blnSucesso
+    End Function
+
+    ' A grade de origem de um botão ou de um item dos menus de contexto.
+    Private Function FunDgv_Grid(ByVal sender As Object) As DataGridView
+        If TypeOf sender Is ToolStripMenuItem Then
+            Dim ctl As Control = CType(CType(sender, ToolStripMenuItem).Owner, ContextMenuStrip).SourceControl
+            If TypeOf ctl Is DataGridView Then Return CType(ctl, DataGridView)
+            Return IIf(CType(sender, ToolStripMenuItem).Name.EndsWith("RS"), dgViewAtenuacao_RF1, dgViewLinDefasagem_RF1)
+        End If
+        Dim strNome As String = CType(sender, Control).Name
+        If strNome.Contains("ATEN") Then
+            Return IIf(strNome.EndsWith("RF2"), dgViewAtenuacao_RF2, dgViewAtenuacao_RF1)
+        End If
+        Return IIf(strNome.EndsWith("RF2"), dgViewLinDefasagem_RF2, dgViewLinDefasagem_RF1)
+    End Function
+
+    ' Desloca as linhas a partir da atual (pintPasso 1: para baixo, abrindo uma linha em branco;
+    ' -1: para cima, apagando a linha atual). O número de linhas não muda.
+    Private Sub Sub_DeslocaLinhas(ByVal pdgvGrid As DataGridView, ByVal pintPasso As Integer)
+        Dim yLin As Integer = pdgvGrid.CurrentCellAddress.Y
+        If yLin < 0 Then Exit Sub
+        Dim intUltima As Integer = pdgvGrid.Rows.Count - 1
+        For xC As Integer = 0 To intUltima
+            fdgvAuxLin(xC).sintLinIn = Val(CStr(pdgvGrid.Rows(xC).Cells(1).Value))
+            fdgvAuxLin(xC).sintLinOut = Val(CStr(pdgvGrid.Rows(xC).Cells(2).Value))
+        Next xC
+        For xC As Integer = yLin To intUltima
+            Dim intOrigem As Integer = xC - pintPasso
+            If xC = yLin And pintPasso = 1 Or intOrigem > intUltima Then
+                pdgvGrid.Rows(xC).Cells(1).Value = 0
+                pdgvGrid.Rows(xC).Cells(2).Value = 0
+            Else
+                pdgvGrid.Rows(xC).Cells(1).Value = fdgvAuxLin(intOrigem).sintLinIn
+                pdgvGrid.Rows(xC).Cells(2).Value = fdgvAuxLin(intOrigem).sintLinOut
+            End If
+        Next xC
+    End Sub
+
+    ' Troca a linha atual com a vizinha (pintPasso -1: acima, 1: abaixo) e segue com a seleção.
+    Private Sub Sub_MoveLinha(ByVal pdgvGrid As DataGridView, ByVal pintPasso As Integer)
+        Dim yLin As Integer = pdgvGrid.CurrentCellAddress.Y
+        Dim yDest As Integer = yLin + pintPasso
+        If yLin < 0 Or yDest < 0 Or yDest > pdgvGrid.Rows.Count - 1 Then Exit Sub
+        For Each col As Integer In New Integer() {1, 2}
+            Dim objAux As Object = pdgvGrid.Rows(yLin).Cells(col).Value
+            pdgvGrid.Rows(yLin).Cells(col).Value = pdgvGrid.Rows(yDest).Cells(col).Value
+            pdgvGrid.Rows(yDest).Cells(col).Value = objAux
+        Next
+        pdgvGrid.CurrentCell = pdgvGrid.Rows(yDest).Cells(pdgvGrid.CurrentCellAddress.X)
+    End Sub
+
+    ' Ordena os pontos até a primeira linha (0, 0) pela coluna 1 (leitura) ou 2 (Brix).
+    Private Sub Sub_OrdenaLinhas(ByVal pdgvGrid As DataGridView, ByVal pintColuna As Integer, ByVal pblnCrescente As Boolean)
+        Dim lstPontos As New List(Of LinAux)
+        For Each row As DataGridViewRow In pdgvGrid.Rows
+            Dim ponto As New LinAux
+            ponto.sintLinIn = Val(CStr(row.Cells(1).Value))
+            ponto.sintLinOut = Val(CStr(row.Cells(2).Value))
+            If ponto.sintLinIn = 0 And ponto.sintLinOut = 0 Then Exit For
+            lstPontos.Add(ponto)
+        Next
+        Dim intSinal As Integer = If(pblnCrescente, 1, -1)
+        lstPontos.Sort(Function(a As LinAux, b As LinAux) intSinal * _
+                           If(pintColuna = 1, a.sintLinIn.CompareTo(b.sintLinIn), a.sintLinOut.CompareTo(b.sintLinOut)))
+        For i As Integer = 0 To lstPontos.Count - 1
+            pdgvGrid.Rows(i).Cells(1).Value = lstPontos(i).sintLinIn
+            pdgvGrid.Rows(i).Cells(2).Value = lstPontos(i).sintLinOut
+        Next
+    End Sub
+
+    ' Soma ou subtrai o fator à leitura de cada ponto até a primeira linha (0, 0).
+    Private Sub Sub_AplicaFator(ByVal pdgvGrid As DataGridView, ByVal ptxtFator As TextBox, ByVal pblnSubtrai As Boolean)
+        If Not IsNumeric(ptxtFator.Text) Then
+            MsgBox(GetStrings(530 + gintLanguage), MsgBoxStyle.Exclamation, Nothing)
+            ptxtFator.Text = 0
+            Exit Sub
+        End If
+        Dim sngFator As Single = Val(ptxtFator.Text) * IIf(pblnSubtrai, -1, 1)
+        For Each row As DataGridViewRow In pdgvGrid.Rows
+            Dim sngLeitura As Single = Val(CStr(row.Cells(1).Value))
+            If sngLeitura = 0 And Val(CStr(row.Cells(2).Value)) = 0 Then Exit For
+            row.Cells(1).Value = sngLeitura + sngFator
+        Next
+        pdgvGrid.Update()
+    End Sub
+
+    Private Sub cmdAddLineDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddLineDownDEF_RF1.Click, cmdAddLineDownATEN_RF1.Click, cmdAddLineDownDEF_RF2.Click, cmdAddLineDownATEN_RF2.Click, MnuAddLineDownXS.Click, MnuAddLineDownRS.Click
+        If MsgBox(GetStrings(532 + gintLanguage), MsgBoxStyle.Question Or vbYesNo) = MsgBoxResult.No Then Exit Sub
+        Call Sub_DeslocaLinhas(FunDgv_Grid(sender), 1)
+    End Sub
+
+    Private Sub MnuAddLineUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuAddLineUpXS.Click, MnuAddLineUpRS.Click
+        If MsgBox(GetStrings(531 + gintLanguage), MsgBoxStyle.Question Or vbYesNo) = MsgBoxResult.No Then Exit Sub
+        Dim dgvGrid As DataGridView = FunDgv_Grid(sender)
+        Dim yLin As Integer = dgvGrid.CurrentCellAddress.Y
+        If yLin < 0 Then Exit Sub
+        ' As linhas acima da atual sobem uma posição; a primeira se perde e a atual fica em branco.
+        For xC As Integer = 0 To yLin - 1
+            dgvGrid.Rows(xC).Cells(1).Value = dgvGrid.Rows(xC + 1).Cells(1).Value
+            dgvGrid.Rows(xC).Cells(2).Value = dgvGrid.Rows(xC + 1).Cells(2).Value
+        Next
+        dgvGrid.Rows(yLin).Cells(1).Value = 0
+        dgvGrid.Rows(yLin).Cells(2).Value = 0
+    End Sub
+
+    Private Sub cmdDelLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelLineDEF_RF1.Click, cmdDelLineATEN_RF1.Click, cmdDelLineDEF_RF2.Click, cmdDelLineATEN_RF2.Click, MnuDelLineXS.Click, MnuDelLineRS.Click
+        If MsgBox("Os valores desta linha serão apagados, deseja continuar?", MsgBoxStyle.Question Or vbYesNo) = MsgBoxResult.No Then Exit Sub
+        Call Sub_DeslocaLinhas(FunDgv_Grid(sender), -1)
+    End Sub
+
+    ' Copia a leitura atual do equipamento (DEFA ou ATEN da tabela _Modbus) para a linha atual.
+    Private Sub cmdAddValor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddValorDEF_RF1.Click, cmdAddValorATEN_RF1.Click, cmdAddValorDEF_RF2.Click, cmdAddValorATEN_RF2.Click, MnuAddValorXS.Click, MnuAddValorRS.Click
+        Dim dgvGrid As DataGridView = FunDgv_Grid(sender)
+        Dim yLin As Integer = dgvGrid.CurrentCellAddress.Y
+        If yLin < 0 Then Exit Sub
+        Dim strMnemonico As String = IIf(dgvGrid Is dgViewAtenuacao_RF1 Or dgvGrid Is dgViewAtenuacao_RF2, "ATEN", "DEFA")
+        Dim sngLeitura As Single = 0
+        If Not funbln_GetValorModbusWMT305(strMnemonico, sngLeitura) Then
+            MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        If MsgBox(GetStrings(533 + gintLanguage) & " " & sngLeitura & " " & GetStrings(534 + gintLanguage) & " " & yLin + 1 & " " & _
+                  GetStrings(535 + gintLanguage) & " " & dgvGrid.Columns(1).HeaderText & ". " & GetStrings(536 + gintLanguage), _
+                  MsgBoxStyle.Question Or vbYesNo) = MsgBoxResult.No Then Exit Sub
+        dgvGrid.Rows(yLin).Cells(1).Value = sngLeitura
+    End Sub
+
+    Private Sub cmdMoveUPLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDEF_MoveUPLine_RF1.Click, cmdATEN_MoveUPLine_RF1.Click, cmdDEF_MoveUPLine_RF2.Click, cmdATEN_MoveUPLine_RF2.Click
+        Call Sub_MoveLinha(FunDgv_Grid(sender), -1)
+    End Sub
+
+    Private Sub cmdMoveDownLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDEF_MoveDownLine_RF1.Click, cmdATEN_MoveDownLine_RF1.Click, cmdDEF_MoveDownLine_RF2.Click, cmdATEN_MoveDownLine_RF2.Click
+        Call Sub_MoveLinha(FunDgv_Grid(sender), 1)
+    End Sub
+
+    Private Sub cmdOrdenarCrescenteLIN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOrdenarCrescenteLIN_DEF_RF1.Click, cmdOrdenarCrescenteLIN_ATEN_RF1.Click, cmdOrdenarCrescenteLIN_DEF_RF2.Click, cmdOrdenarCrescenteLIN_ATEN_RF2.Click, MnuOrdenarCrescenteLIN_XS.Click, MnuOrdenarCrescenteLIN_RS.Click
+        Call Sub_OrdenaLinhas(FunDgv_Grid(sender), 1, True)
+    End Sub
+
+    Private Sub cmdOrdenarDecrescenteLIN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOrdenarDecrescenteLIN_DEF_RF1.Click, cmdOrdenarDecrescenteLIN_ATEN_RF1.Click, cmdOrdenarDecrescenteLIN_DEF_RF2.Click, cmdOrdenarDecrescenteLIN_ATEN_RF2.Click, MnuOrdenarDecrescenteLIN_XS.Click, MnuOrdenarDecrescenteLIN_RS.Click
+        Call Sub_OrdenaLinhas(FunDgv_Grid(sender), 1, False)
+    End Sub
+
+    Private Sub cmdOrdenarCrescenteLINO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOrdenarCrescenteLINO_DEF_RF1.Click, cmdOrdenarCrescenteLINO_ATEN_RF1.Click, cmdOrdenarCrescenteLINO_DEF_RF2.Click, cmdOrdenarCrescenteLINO_ATEN_RF2.Click, MnuOrdenarCrescenteLINO_XS.Click, MnuOrdenarCrescenteLINO_RS.Click
+        Call Sub_OrdenaLinhas(FunDgv_Grid(sender), 2, True)
+    End Sub
+
+    Private Sub cmdOrdenarDecrescenteLINO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOrdenarDecrescenteLINO_DEF_RF1.Click, cmdOrdenarDecrescenteLINO_ATEN_RF1.Click, cmdOrdenarDecrescenteLINO_DEF_RF2.Click, cmdOrdenarDecrescenteLINO_ATEN_RF2.Click, MnuOrdenarDecrescenteLINO_XS.Click, MnuOrdenarDecrescenteLINO_RS.Click
+        Call Sub_OrdenaLinhas(FunDgv_Grid(sender), 2, False)
+    End Sub
+
+    Private Sub cmdFatorMulXS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFatorMulXS.Click
+        Call Sub_AplicaFator(dgViewLinDefasagem_RF1, txtFatorMulXS, radioFatorSubXS.Checked)
+    End Sub
+
+    Private Sub cmdFatorMulRS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFatorMulRS.Click
+        Call Sub_AplicaFator(dgViewAtenuacao_RF1, txtFatorMulRS, radioFatorSubRS.Checked)
+    End Sub
+
+    Private Sub cmdDefMul_RF2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDefMul_RF2.Click
+        Call Sub_AplicaFator(dgViewLinDefasagem_RF2, txtDEFA_Mul_RF2, optFatorSUB_DEFA_RF2.Checked)
+    End Sub
+
+    Private Sub cmdATENMul_RF2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdATENMul_RF2.Click
+        Call Sub_AplicaFator(dgViewAtenuacao_RF2, txtATEN_Mul_RF2, optFatorSUB_ATEN_RF2.Checked)
+    End Sub
+
+    ' Botão direito nas grades de RF1 abre o menu de contexto da grade.
+    Private Sub dgViewLinDefasagem_RF1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgViewLinDefasagem_RF1.MouseClick
+        If e.Button = Windows.Forms.MouseButtons.Right Then dgViewLinDefasagem_RF1.ContextMenuStrip = MnuWMT305_AddLineXS
+    End Sub
+
+    Private Sub dgViewAtenuacao_RF1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgViewAtenuacao_RF1.MouseClick
+        If e.Button = Windows.Forms.MouseButtons.Right Then dgViewAtenuacao_RF1.ContextMenuStrip = MnuWMT305_AddLineRS
+    End Sub
+
+    ' Um valor editado na grade redesenha a regressão da curva.
+    Private Sub dgViewLinDefasagem_RF1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgViewLinDefasagem_RF1.CellValueChanged
+        If e.RowIndex >= 0 And Me.Visible Then Call RegressaoDefasagem()
+    End Sub
+
+    Private Sub dgViewAtenuacao_RF1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgViewAtenuacao_RF1.CellValueChanged
+        If e.RowIndex >= 0 And Me.Visible Then Call RegressaoAtenuacao()
+    End Sub
+#End Region
+
+#Region "Curvas: regressão, melhor ajuste, estatística e coeficientes"
+    Private Sub optSinalAtenuacao_RF1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optSinalAtenuacao_RF1.CheckedChanged
+        tabLinPrm_RF1.SelectTab(If(optSinalAtenuacao_RF1.Checked, tabAtenuacao_RF1, tabDefasagem_RF1))
+    End Sub
+
+    Private Sub btnAjusteAtenuacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAjusteAtenuacao.Click
+        Call Funbln_CalcularMelhorCurvaAtenuacao_RF1()
+    End Sub
+
+    Private Sub cmbTipoEqLinear_ATEN_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTipoEqLinear_ATEN.SelectedIndexChanged
+        Call RegressaoAtenuacao()
+    End Sub
+
+    Private Sub cmbTipoEqLinear_ATEN_RF2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTipoEqLinear_ATEN_RF2.SelectedIndexChanged
+        Call RegressaoAtenuacao_RF2()
+    End Sub
+
+    Private Sub cmbTipoEqLinear_DEF_RF2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTipoEqLinear_DEF_RF2.SelectedIndexChanged
+        Call ConfigTipoEquacaoDEF_RF2()
+        Call RegressaoDefasagem_RF2()
+    End Sub
+
+    Private Sub cmdSalvarRegressaoATEN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSalvarRegressaoATEN.Click
+        If optSinalAtenuacao_RF1.Checked = True Then
+            MsgBox("A opção de usar Atenuação está habilitada. Os coeficientes serão aramazenados na curva RF1", MsgBoxStyle.Exclamation)
+            Call Sub_SalvaCoeficientesATEN()
+        Else
+            MsgBox("A opção de usar Defasagem está habilitada. Os coeficientes Não serão aramazenados na curva RF1", MsgBoxStyle.Critical)
+        End If
+        Call FunBln_SaveDBGridValueLinATEN(0)
+    End Sub
+
+    Private Sub cmd_SalvarCurvaATEN_REF2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_SalvarCurvaATEN_REF2.Click
+        If optSinalAtenuacao_RF2.Checked = True Then
+            MsgBox("A opção de usar Atenuação está habilitada. Os coeficientes serão aramazenados na curva RF2", MsgBoxStyle.Exclamation)
+            Call Sub_SalvaCoeficientesATEN_RF2()
+        Else
+            MsgBox("A opção de usar Defasagem está habilitada. Os coeficientes Não serão aramazenados na curva RF2", MsgBoxStyle.Critical)
+        End If
+        Call FunBln_SaveDBGridValueLinATEN_RF2(0)
+    End Sub
+
+    Private Sub cmd_SalvarDEF_RF2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_SalvarDEF_RF2.Click
+        If optSinalDefasagem_RF2.Checked = True Then
+            MsgBox("A opção de usar Defasagem está habilitada. Os coeficientes serão aramazenados na curva RF2", MsgBoxStyle.Exclamation)
+            Call Sub_SalvaCoeficientesDEFA_RF2()
+        Else
+            MsgBox("A opção de usar Atenuação está habilitada. Os coeficientes Não serão aramazenados na curva RF2", MsgBoxStyle.Critical)
+        End If
+        Call FunBln_SaveDBGridValueLinDEF_RF2(0)
+    End Sub
+
+    Private Sub cmdEstatistica_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEstatistica_DEF.Click, cmdEstat_RF1_ATEN.Click, cmdEstat_RF2_ATEN.Click, cmdEstat_RF2_DEFA.Click
+        Dim dgvGrid As DataGridView = dgViewLinDefasagem_RF1
+        Dim cmbOrdem As ComboBox = cmbTipoEqLinear_DEF
+        If sender Is cmdEstat_RF1_ATEN Then
+            dgvGrid = dgViewAtenuacao_RF1 : cmbOrdem = cmbTipoEqLinear_ATEN
+        ElseIf sender Is cmdEstat_RF2_ATEN Then
+            dgvGrid = dgViewAtenuacao_RF2 : cmbOrdem = cmbTipoEqLinear_ATEN_RF2
+        ElseIf sender Is cmdEstat_RF2_DEFA Then
+            dgvGrid = dgViewLinDefasagem_RF2 : cmbOrdem = cmbTipoEqLinear_DEF_RF2
+        End If
+        frmWMT305_Estatistica.Sub_CalculaEstatistica(dgvGrid, cmbOrdem.SelectedIndex + 1)
+        frmWMT305_Estatistica.Show()
+    End Sub
+
+    Private Sub Fechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click, Button3.Click, Button4.Click, Button5.Click, Button6.Click, Button7.Click, Button8.Click, Button12.Click, Button13.Click, Button14.Click, cmdfechar_DEF.Click
+        Me.Close()
+    End Sub
+#End Region
+
+#Region "Alarmes, retransmissão e autolimpante"
+    ' MASRL: bit 0 relé do alarme 1, bit 1 relé do alarme 2, bit 2 limpeza automática.
+    Public Sub Sub_AtualizaGridAlarmeWMT305()
+        Dim sngMASRL As Single = MDBFunSng_GetValorConfigWMT305("MASRL")
+        If sngMASRL = -1 Then Exit Sub
+        Dim intMASRL As Integer = CInt(sngMASRL)
+        If cmbAl1Rele.Items.Count > 1 Then cmbAl1Rele.SelectedIndex = intMASRL And 1
+        If cmbAl2Rele.Items.Count > 1 Then cmbAl2Rele.SelectedIndex = (intMASRL And 2) \ 2
+        optHabAutoLimp.Checked = (intMASRL And 4) = 4
+        optDesabAutoLimp.Checked = Not optHabAutoLimp.Checked
+    End Sub
+
+    ' A faixa 4-20 mA/2-10 V não aceita limites negativos; as alterações marcam o arquivo como modificado.
+    Private Sub Retrans_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTRFaixa1.SelectedIndexChanged, cmbTRReferencia1.SelectedIndexChanged, nUDLowR1.ValueChanged, nUDHighR1.ValueChanged, cmbAl1Rele.SelectedIndexChanged, cmbAl2Rele.SelectedIndexChanged, cmbAlarme1.SelectedIndexChanged, nUpDowSetPoint1.ValueChanged, optHabAutoLimp.CheckedChanged
+        If Me.Visible Then frmMain.Sub_IndicarMudanca(True)
+    End Sub
+
+    ' Simulador da retransmissão (SSCO1): bit 10 habilita, bits 0-9 o valor em décimos de %.
+    Private Sub trbRetValWMT_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trbRetValWMT.ValueChanged, trbRetValWMT.Scroll
+        lblRetValWMT.Text = trbRetValWMT.Value & " %"
+    End Sub
+
+    Private Sub cmdRetVal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRetVal.Click, optSimRetHab.CheckedChanged
+        If sender Is optSimRetHab And Not Me.Visible Then Exit Sub
+        Dim intSSCO1 As Integer = trbRetValWMT.Value * 10
+        If optSimRetHab.Checked Then intSSCO1 = intSSCO1 Or &H400
+        If MDBFunInt_UpdateConfigWMT305("SSCO1", intSSCO1) > 0 Then
+            Call Sub_EnviaRegistroWMT305("SSCO1", intSSCO1, gcstAsyncOLDownloadOnlineWMT305)
+        End If
+    End Sub
+#End Region
+
+#Region "Parâmetros do equipamento (ler/escrever)"
+    ' Valor atual de um registro na tabela _Modbus (atualizada pela monitoração online).
+    Private Function funbln_GetValorModbusWMT305(ByVal pstrMnemonico As String, ByRef psngValor As Single) As Boolean
+        Dim intIDEqui As Integer = 0
+        Dim strNomeEqui As String = ""
+        Call Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
+        psngValor = MDBFunSng_GetValorTabelaWMT305(gdbTrab, strNomeEqui & "_Modbus", pstrMnemonico)
+        Return psngValor <> -1
+    End Function
+
+    ' Escreve um registro no equipamento (Modbus função 6 no Offset do mnemônico) pela fila assíncrona.
+    Private Sub Sub_EnviaRegistroWMT305(ByVal pstrMnemonico As String, ByVal pintValor As Integer, ByVal pintComando As Integer)
+        If (gintOnLineStatus And 1) = 0 Then Exit Sub
+        Dim intIDEqui As Integer = 0
+        Dim strNomeEqui As String = ""
+        Call Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
+        Dim intOffset As Integer = MDBFunInt_GetOffsetWMT305(strNomeEqui & "_Modbus", pstrMnemonico)
+        If intOffset < 0 Then
+            MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        pintValor = pintValor And &HFFFF
+        Dim lngIndice As Long = UBound(gAsyncCmmdSend) + 1
+        ReDim Preserve gAsyncCmmdSend(lngIndice)
+        gAsyncCmmdSend(lngIndice).Buffer = Chr(gbytID) & Chr(6) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) & _
+                                           Chr(pintValor \ 256) & Chr(pintValor Mod 256)
+        gAsyncCmmdSend(lngIndice).TimeOut = 1000
+        gAsyncCmmdSend(lngIndice).CommandIndex = pintComando
+    End Sub
+
+    Private Sub Sub_LerRegistro(ByVal pstrMnemonico As String, ByVal ptxtValor As TextBox, ByVal psngDivisor As Single)
+        Dim sngValor As Single = 0
+        If funbln_GetValorModbusWMT305(pstrMnemonico, sngValor) Then
+            ptxtValor.Text = CStr(sngValor / psngDivisor)
+        Else
+            MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+        End If
+    End Sub
+
+    Private Sub cmdLerCoefTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerCoefTemp.Click
+        Call Sub_LerRegistro("TEMPCOEF", txtCoefTemp, 1000)
+    End Sub
+
+    Private Sub cmdEnviarCoefTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarCoefTemp.Click
+        Call Sub_EnviaRegistroWMT305("TEMPCOEF", CInt(nUDCoefTemp.Value * 1000), gcstAsyncOLSendWriteTempCompen)
+    End Sub
+
+    Private Sub cmdLerTempRef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerTempRef.Click
+        Call Sub_LerRegistro("TEMPREF", txtTempRef, 1)
+    End Sub
+
+    Private Sub cmdEnviarTempRef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarTempRef.Click
+        Call Sub_EnviaRegistroWMT305("TEMPREF", CInt(nUDTempRef.Value), gcstAsyncOLSendWriteTempCompen)
+    End Sub
+
+    Private Sub cmdLerNumPtsFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerNumPtsFiltro.Click
+        Call Sub_LerRegistro("NPTS_FLT", txtNumPtsFiltro, 1)
+    End Sub
+
+    Private Sub cmdEnviarNumPtsFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarNumPtsFiltro.Click
+        Call Sub_EnviaRegistroWMT305("NPTS_FLT", CInt(nDUNumPtsFiltro.Value), gcstAsyncOLDownloadOnlineWMT305)
+    End Sub
+
+    Private Sub cmdLerThresholdFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerThresholdFiltro.Click
+        Call Sub_LerRegistro("THRE_FLT", txtThresholdFiltro, 1)
+    End Sub
+
+    Private Sub cmdEnviarThresholdFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarThresholdFiltro.Click
+        Call Sub_EnviaRegistroWMT305("THRE_FLT", CInt(nDUThresholdFiltro.Value), gcstAsyncOLDownloadOnlineWMT305)
+    End Sub
+
+    Private Sub cmdLerProfibusID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerProfibusID.Click
+        Call Sub_LerRegistro("ID_PA", txtProfibusID, 1)
+    End Sub
+
+    Private Sub cmdEnviarProfibusID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarProfibusID.Click
+        Call Sub_EnviaRegistroWMT305("ID_PA", CInt(nUDProfibusID.Value), gcstAsyncOLSendCmdAlterarID_PA)
+    End Sub
+
+    ' Libera a configuração das frequências RF com a senha de calibração.
+    Private Sub cmdHabilitarConfRF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHabilitarConfRF.Click
+        If Val(txtSenha.Text) = gintSenhaCalibWMT305 And txtSenha.Text.Length > 0 Then
+            gbConfigRF.Enabled = True
+        Else
+            gbConfigRF.Enabled = False
+            MsgBox("Senha incorreta", MsgBoxStyle.Exclamation)
+        End If
+    End Sub
+#End Region
+
+#Region "Data logger"
+    Public Function func_LerDataHora() As Boolean
+        Dim sngData(4) As Single
+        Dim strMnemonicos() As String = {"DIA", "MES", "ANO", "HORA", "MINUTO"}
+        For i As Integer = 0 To 4
+            If Not funbln_GetValorModbusWMT305(strMnemonicos(i), sngData(i)) Then Return False
+        Next
+        lblDataHora.Text = Format(sngData(0), "00") & "/" & Format(sngData(1), "00") & "/" & Format(2000 + sngData(2), "0000") & _
+                           " " & Format(sngData(3), "00") & ":" & Format(sngData(4), "00")
+        Return True
+    End Function
+
+    Public Function func_LerQtdePacotesDataLogger() As Boolean
+        Dim sngPacotes As Single = 0
+        If Not funbln_GetValorModbusWMT305("PLOG", sngPacotes) Then Return False
+        If Not nUD_QtdePacotes.Focused And sngPacotes >= nUD_QtdePacotes.Minimum And sngPacotes <= nUD_QtdePacotes.Maximum Then
+            nUD_QtdePacotes.Value = sngPacotes
+        End If
+        Return True
+    End Function
+
+    Private Sub cmdLerDataHora_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerDataHora.Click
+        If Not func_LerDataHora() Then MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+    End Sub
+
+    Private Sub cmdDataLogger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFIFO_DATALOGGER.Click, cmdDesligarFIFO.Click, cmdAquiR1Iniciar.Click, cmdAquiR1Parar.Click
+        If sender Is cmdFIFO_DATALOGGER Then
+            Call Sub_EnviaRegistroWMT305("CLOG", 3, gcstAsyncOLSendCmdWM305_LIGAR_FIFO)
+        ElseIf sender Is cmdDesligarFIFO Then
+            Call Sub_EnviaRegistroWMT305("CLOG", 1, gcstAsyncOLSendCmdWM305_DESLIGAR_FIFO)
+        ElseIf sender Is cmdAquiR1Iniciar Then
+            Call Sub_EnviaRegistroWMT305("CLOG", 1, gcstAsyncOLSendCmdWM305_LIGAR_DATALOGGER)
+        Else
+            Call Sub_EnviaRegistroWMT305("CLOG", 0, gcstAsyncOLSendCmdWM305_DESLIGAR_DATALOGGER)
+        End If
+    End Sub
+
+    Private Sub cmdEnviarQtdePacotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarQtdePacotes.Click
+        Call Sub_EnviaRegistroWMT305("PLOG", CInt(nUD_QtdePacotes.Value), gcstAsyncOLSendCmdWM305_QtdePacotes)
+    End Sub
+
+    Private Sub cmdIntervaloLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdIntervaloLog.Click
+        Call Sub_EnviaRegistroWMT305("ILOG", CInt(nUDDataLoggerIntervalo.Value), gcstAsyncOLSendCmdWM305_IntervaloLog)
+    End Sub
+
+    Private Sub cmbAbrir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAbrir.Click
+        Using dlg As New SaveFileDialog
+            dlg.Filter = "Log (*.Log)|*.Log"
+            If dlg.ShowDialog() = DialogResult.OK Then txtFileOpened.Text = dlg.FileName
+        End Using
+    End Sub
+
+    Private Sub cmdDataLogAbrirArq_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDataLogAbrirArq.Click
+        frmWMT305_DataLog.Show()
+    End Sub
+#End Region
+
 End Class

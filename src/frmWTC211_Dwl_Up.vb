@@ -2,6 +2,20 @@ Option Explicit On
 
 Public Class frmWTC211_Dwl_Up
 
+    ''' <summary>
+    ''' Bit of gintOnLineStatus that is set while the device is online.
+    ''' </summary>
+    Private Enum eOnLineState
+        OnLine = 1
+    End Enum
+
+    ''' <summary>
+    ''' Command indexes of the download and upload requests queued in gAsyncCmmdSend.
+    ''' </summary>
+    Private Enum eIndexCommand
+        cteDWL_FIRMWARE_CMD = gcstAsyncOLDownloadOnlineWTC211
+        cteDWL_FIRMWARE_POSTT_CMD = gcstAsyncOLSendUploadWTC211
+    End Enum
 
     Private Sub frmWTC211_Dwl_Up_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 

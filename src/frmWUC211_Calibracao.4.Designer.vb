@@ -1,4 +1,3 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmWUC211_Calibracao
     Inherits System.Windows.Forms.Form
 

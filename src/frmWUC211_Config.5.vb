@@ -109,9 +109,9 @@ Partial Public Class frmWUC211_Config
                     If (rs.Fields("ValorMaximo").Value And 32768) = 32768 Then
                         ' A raw 16-bit word with bit 15 set is read as negative. 65535 gives -1,
                         ' and 32768 gives -32768.
-                        nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUC211(j))
+                        nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUC211.GetIndMax(j))
                     Else
-                        nUpDowIndMax.Value = sObjBussinesWUC211(j)
+                        nUpDowIndMax.Value = sObjBussinesWUC211.GetIndMax(j)
                     End If
 
                 End If

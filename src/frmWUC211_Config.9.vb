@@ -5,7 +5,6 @@ Imports DevExpress.XtraPrinting
 Imports Garravel.cls_Business_WUC211
 Imports Garravel.ClsEnum
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmWUC211_Config
     Inherits System.Windows.Forms.Form
 

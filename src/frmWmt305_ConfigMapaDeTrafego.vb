@@ -32,7 +32,7 @@ Partial Public Class frmWMT305_Config
     ''' shows the coefficients, R² and the plot. It needs at least two data rows followed by a row
     ''' whose columns 1 and 2 are both zero; otherwise it returns without touching the screen.
     ''' </summary>
-    Public Sub RegressaoDefasagem()
+    Public Sub RegressaoDefasagem() Handles btnRegressaoDefasagem.Click
         Dim ordemPolinomial As Integer = -1
         Try
 
@@ -222,7 +222,7 @@ Partial Public Class frmWMT305_Config
     ''' Same steps as RegressaoDefasagem, applied to the RF2 phase grid, combo, coefficient boxes
     ''' and chart; the same stop-row and two-point rules hold.
     ''' </summary>
-    Public Sub RegressaoDefasagem_RF2()
+    Public Sub RegressaoDefasagem_RF2() Handles btnRegressaoDefasagem_RF2.Click
         Dim ordemPolinomial As Integer = -1
         Try
 
