@@ -1319,9 +1319,9 @@ Partial Module Mod_Comm
                             ' After the old-firmware block-21 reply, the calling thread busy-waits
                             ' on Timer for just over one second before continuing.
                             Dim gSngposTime As Single
-                            gSngposTime = Timer
+                            gSngposTime = DateAndTime.Timer
                             Do
-                            Loop Until Timer - gSngposTime > 1
+                            Loop Until DateAndTime.Timer - gSngposTime > 1
                             Exit For
                         End If
 

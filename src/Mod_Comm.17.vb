@@ -42,6 +42,11 @@ Partial Module Mod_Comm
         Dim offsetInicial As Integer
         Dim offsetFinal As Integer
     End Structure
+
+    Public Structure typlstRegHREAD
+        Dim Offset As Integer
+        Dim Valor As Single
+    End Structure
 #End Region
 
 #Region "Sub Rotinas"
@@ -171,6 +176,44 @@ trata_erro:
             MCO_FunboolEnviaDado = False
         End If
     End Function
+
+    ''' <summary>
+    ''' Puts a frame that MCO_FunboolEnviaDado has completed on the line: on the serial port
+    ''' (connection types below 2), waiting until the driver has sent every byte, or on the network
+    ''' stream, which MCO_FunBool_AbrirConexao opens again for each exchange. False when the frame
+    ''' could not go out or gblnGetout stopped it.
+    ''' </summary>
+    Public Function MCO_FunBool_BufferSaida(ByRef pstrOutput As String) As Boolean
+        Dim i As Integer
+        Dim byteBufferOut() As Byte
+
+        MCO_FunBool_BufferSaida = False
+        ReDim byteBufferOut(Len(pstrOutput) - 1)
+        For i = 0 To Len(pstrOutput) - 1
+            byteBufferOut(i) = Asc(Mid(pstrOutput, i + 1, 1))
+        Next
+
+        Try
+            If gbytTipoConexao < 2 Then
+                With SerialPort
+                    ' Stale input is dropped so it is not taken for the reply to this command.
+                    .DiscardInBuffer()
+                    .RtsEnable = True
+                    .Write(byteBufferOut, 0, byteBufferOut.Length)
+                    Do While .BytesToWrite <> 0 And .IsOpen
+                        If gblnGetout Then Exit Function
+                    Loop
+                End With
+            Else
+                If Not MCO_FunBool_AbrirConexao(True, True) Or gblnGetout Then Exit Function
+                networkStream.Write(byteBufferOut, 0, byteBufferOut.Length)
+            End If
+        Catch ex As Exception
+            Exit Function
+        End Try
+
+        MCO_FunBool_BufferSaida = True
+    End Function
     'Gerar o CRC de uma cadeia de caracteres
     Public Function MCO_Fun0GeraCRC(ByVal pstrOutBuf As String) As String
         Dim intI As Short
@@ -231,6 +274,32 @@ trata_erro:
 
         End Try
     End Sub
+    ''' <summary>
+    ''' Opens (pblnAbrir True) or closes the link of the connection type chosen. The network link
+    ''' goes to gstrENIP:gintENPort and is closed after each reply, so each exchange opens it again.
+    ''' With pblnMostraErro a link that cannot be opened is reported to the user. True when the link
+    ''' is open, or closed when that was asked.
+    ''' </summary>
+    Public Function MCO_FunBool_AbrirConexao(ByVal pblnAbrir As Boolean, ByVal pblnMostraErro As Boolean) As Boolean
+        Try
+            If Not pblnAbrir Then
+                If SerialPort.IsOpen Then SerialPort.Close()
+                If Not IsNothing(networkStream) Then networkStream.Close()
+                tcpClient.Close()
+            ElseIf gbytTipoConexao < CommConnectType.Enet Then
+                If Not SerialPort.IsOpen Then MCO_AjustaPorta(gstrBaudRate, gstrConfigPorta, CShort(Val(gstrNumPortaCom)))
+                Return SerialPort.IsOpen
+            ElseIf IsNothing(tcpClient.Client) OrElse Not tcpClient.Connected Then
+                tcpClient = New TcpClient
+                tcpClient.Connect(gstrENIP, gintENPort)
+                networkStream = tcpClient.GetStream()
+            End If
+            Return True
+        Catch ex As Exception
+            If pblnMostraErro Then MsgBox(ex.Message, MsgBoxStyle.Critical, gcstPrgExcp)
+            Return False
+        End Try
+    End Function
     Public Sub getPassword(ByRef strSenha As String)
         Dim intID As Integer = 0
         Dim strNomeEquip As String = ""

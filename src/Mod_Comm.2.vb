@@ -231,6 +231,27 @@ SubErrorTmrAjustaComm_Err:
         Resume Next
     End Sub
 
+    ''' <summary>
+    ''' Checks, before a command goes out, that the serial port chosen ("COM" &amp; gstrNumPortaCom)
+    ''' can be used: it is the port already open, or it opens. On a fault pblnErro is True and
+    ''' pstrMsg says why; gblnErrorPortNumber keeps the result for the callers that test it after
+    ''' MCO_AjustaPorta. The network link needs no port and is not checked here.
+    ''' </summary>
+    Public Sub MCO_SubChecaPortaCom(ByRef pblnErro As Boolean, ByRef pstrMsg As String)
+        pblnErro = False
+        If gbytTipoConexao < 2 And Not (SerialPort.IsOpen And SerialPort.PortName = "COM" & gstrNumPortaCom) Then
+            Try
+                Using objPorta As New System.IO.Ports.SerialPort("COM" & gstrNumPortaCom)
+                    objPorta.Open()
+                End Using
+            Catch ex As Exception
+                pblnErro = True
+                pstrMsg = ex.Message
+            End Try
+        End If
+        gblnErrorPortNumber = pblnErro
+    End Sub
+
     '=========================================================================
     '==============================================================================================================
     ' Subrotina    : MCO_Sub_GeraCRC_TCP_Com

@@ -107,7 +107,7 @@ Partial Module Mod_Comm
         Dim ciclo_inicio As Double
         ' Timer counts seconds since midnight, so a cycle that crosses midnight yields a negative
         ' gdblTimeCycle.
-        ciclo_inicio = Timer
+        ciclo_inicio = DateAndTime.Timer
 
 
         '''Carrega tabela com os offsets do menu de config
@@ -624,7 +624,7 @@ Partial Module Mod_Comm
 
 
         ' Compensar o tempo de leitura para compor o próximo pedido antes de ter timeout
-        gdblTimeCycle = Timer - ciclo_inicio
+        gdblTimeCycle = DateAndTime.Timer - ciclo_inicio
 
         Application.UseWaitCursor = False
 
@@ -634,6 +634,15 @@ Partial Module Mod_Comm
 Erro_Rotina:
         pintTipoErro = 1
         Application.UseWaitCursor = False
+    End Function
+
+    ''' <summary>
+    ''' Poll of the device's _Modbus table that tmrOnLineComm_Tick runs on worker 1B (serial link,
+    ''' WUC711/712 and WUI211 from firmware 2.4). The table is filled by the same register reads as
+    ''' Funbln_UpdateTabelaModbusCmd03, with the same codes in pintTipoErro (1: port or time-out).
+    ''' </summary>
+    Public Function Funbln_UpdateTabelaModbusCmd1B(ByRef pintTipoErro As Integer) As Boolean
+        Funbln_UpdateTabelaModbusCmd1B = Funbln_UpdateTabelaModbusCmd03(pintTipoErro)
     End Function
 
 

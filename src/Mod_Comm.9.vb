@@ -30,7 +30,7 @@ Partial Module Mod_Comm
         ' A short reply makes Mid return an empty string, and Asc on that raises, so any reply
         ' shorter than the last byte read ends in Error_Sending with False.
         On Error GoTo Error_Sending
-        sngTime = Timer
+        sngTime = DateAndTime.Timer
 
         '---------------------------------- On Line Send ------------------------
         ''''***A cada envio on line é verificado qual Porta de leitura, o motivo é que o método sem verificação era muito lento e as vezes pane.
@@ -342,7 +342,7 @@ Partial Module Mod_Comm
         System.Windows.Forms.Application.UseWaitCursor = False
         pintTipoErro = 0
         ' Elapsed seconds. Timer counts seconds since midnight.
-        gdblTimeCycle = Timer - sngTime
+        gdblTimeCycle = DateAndTime.Timer - sngTime
         Exit Function
 
 Error_Sending:
@@ -354,7 +354,7 @@ Error_Sending:
         Call Mod_General.Mod_SubRegistraLogError(Chr(Asc("B")) & Chr(Asc("u")) & Chr(Asc("f")) & Chr(Asc("f")) & Chr(Asc("e")) & Chr(Asc("r")) & _
         Chr(Asc("I")) & Chr(Asc("n")) & Chr(Asc(":")) & Chr(Asc(" ")) & DebugBin(strResp))
         pintTipoErro = 1
-        gdblTimeCycle = Timer - sngTime
+        gdblTimeCycle = DateAndTime.Timer - sngTime
         Exit Function
     End Function
 #End Region

@@ -101,6 +101,21 @@ Partial Module Mod_Comm
     Public Const gcstOLMonitAllWMT305 As Integer = 65536
 
     ''' <summary>
+    ''' gintOnLineStatus as the screens test it: CommOpen is the online bit, gcstOnlineState.
+    ''' </summary>
+    Public Enum EnumOnLineStatus
+        CommOpen = gcstOnlineState
+    End Enum
+
+    ''' <summary>
+    ''' Values of gbytTipoConexao: Enet is the network link (Ethernet or WiFi); the values below it
+    ''' use the serial port.
+    ''' </summary>
+    Public Enum CommConnectType
+        Enet = 2
+    End Enum
+
+    ''' <summary>
     ''' One shared field holds the stream. Replacing or closing it affects every caller in the
     ''' program that uses this module's stream.
     ''' </summary>

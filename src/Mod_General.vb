@@ -61,6 +61,14 @@ Module Mod_General
     End Sub
 
     Public gintFlagControl As Int16
+
+    ''' <summary>
+    ''' Values of gintFlagControl: Idle once a configuration file is open (frmSelecEquip then keeps
+    ''' its tables); 0 is a new configuration, whose working tables are built anew.
+    ''' </summary>
+    Public Enum giFlagConfigParam
+        Idle = 1
+    End Enum
     Public gcstINIDeviceID As String
     Public gcstINIBaudRate As String
     Public gcstINIParity As String
@@ -1177,5 +1185,15 @@ ErrorHandler:
     Public Const WMT305ZeroPT100Max As Integer = 6351
     Public Const WMT305SpanPT100Min As Integer = 20792
     Public Const WMT305SpanPT100Max As Integer = 21364
+
+    ''' <summary>
+    ''' Device ids (Equipamento.EqId) of the models that frmMain's status screens tell apart.
+    ''' </summary>
+    Public Enum eConfigTipoEquipamento
+        WMB101_4Ent_2Out = 11
+        WUC401_10Canais_Triac = 13
+        WUC401_6Canais_Rele = 14
+        WUC401_10Canais_Rele = 15
+    End Enum
 
 End Module

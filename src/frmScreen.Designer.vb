@@ -52,7 +52,6 @@ Partial Public Class frmScreen
         'ImageListBoxControl1
         '
         Me.ImageListBoxControl1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ImageListBoxControl1.ImageList = Me.ImageList1
         Me.ImageListBoxControl1.Items.AddRange(New Object() {"Medidor Vazão", "Medidor Corrente", "Termômetro", "Gauge", "Sinaleiro"})
         Me.ImageListBoxControl1.Location = New System.Drawing.Point(0, 0)
         Me.ImageListBoxControl1.Name = "ImageListBoxControl1"

@@ -152,7 +152,7 @@ Partial Public Class frmWTC211_Config
             For intCanal = 0 To 4
                 ' The sensor type comes first and the decimal point next: their handlers set the
                 ' ranges that the values read afterwards must fit.
-                If Not FunBlnAtribuiIndiceWTC211(fcmbTipoSensor(intCanal), FunSngLeConfigWTC211(FunStrMnemonicoWTC211("TS", intCanal)))) Then blnOk = False
+                If Not FunBlnAtribuiIndiceWTC211(fcmbTipoSensor(intCanal), FunSngLeConfigWTC211(FunStrMnemonicoWTC211("TS", intCanal))) Then blnOk = False
                 If Not FunBlnAtribuiIndiceWTC211(fcmbPontoDecimal(intCanal), FunSngLeConfigWTC211("PD" & CStr(intCanal))) Then blnOk = False
                 Sub_AjustaFaixasWTC211(intCanal)
 

@@ -167,7 +167,7 @@ Namespace Global.GraphicsServer.GSNet.SeriesData
                     Next
                     While reader.Read()
                         For i As Integer = 0 To names.Count - 1
-                            mColumns(names(i)).Add(reader.GetValue(i))
+                            mColumns(names(i)).Add(reader(i))
                         Next
                         mRowCount += 1
                     End While

@@ -8,7 +8,6 @@ Namespace Global.Nevron
     Public Enum HorzAlign
         Left
         Center
-        Right
     End Enum
 
     Public Enum NDateTimeUnit
@@ -78,12 +77,10 @@ Namespace Global.Nevron.GraphicsCore
 
     Public Enum NGraphicsUnit
         Pixel
-        Point
     End Enum
 
     Public Enum GradientStyle
         Horizontal
-        Vertical
     End Enum
 
     Public Enum GradientVariant

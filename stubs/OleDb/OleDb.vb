@@ -203,6 +203,10 @@ Namespace Global.System.Data.OleDb
             End Get
         End Property
 
+        Public Function GetValue(ByVal ordinal As Integer) As Object
+            Return Item(ordinal)
+        End Function
+
         Public Sub Close()
             mClosed = True
         End Sub

@@ -4,7 +4,7 @@ Option Explicit On
 Namespace My.Resources
 
     ''' <summary>
-    ''' The program's own resources (My Project\Resources.resx): the images that the screens read
+    ''' The program's own resources (My\Resources.resx): the images that the screens read
     ''' through My.Resources.Resources.
     ''' </summary>
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
