@@ -166,7 +166,7 @@ Partial Module Mod_Comm
                     ' The frame is device ID, function 3, start address high and low, then
                     ' register count high and low. The count is at most 100, so its high byte is
                     ' always 0.
-                    strOL = Chr$(gbytID) & ChrW(3) & Chr$(intSecao) & Chr$(intDiv) & Chr$(intOsfsetIni) & Chr$(intOsfsetFim) 'Forma o pacote baixando 100 registros por vez
+                    strOL = Chr(gbytID) & ChrW(3) & Chr(intSecao) & Chr(intDiv) & Chr(intOsfsetIni) & Chr(intOsfsetFim) 'Forma o pacote baixando 100 registros por vez
                 Else
                     If (intCycle = 1) And (intResto <> 0) Then
                         intSecao = ((intI - 1) * gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13) \ gcstOLWUC401_Meter
@@ -178,7 +178,7 @@ Partial Module Mod_Comm
 
                     intOsfsetIni = 0
                     intOsfsetFim = intResto
-                    strOL = Chr$(gbytID) & ChrW(3) & Chr$(intSecao) & Chr$(intDiv) & Chr$(intOsfsetIni) & Chr$(intOsfsetFim) 'Forma o pacote baixando o resto da divisão 
+                    strOL = Chr(gbytID) & ChrW(3) & Chr(intSecao) & Chr(intDiv) & Chr(intOsfsetIni) & Chr(intOsfsetFim) 'Forma o pacote baixando o resto da divisão 
 
                 End If
 
@@ -472,7 +472,7 @@ Partial Module Mod_Comm
                     intDiv = ((intI - 1) * gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13) Mod gcstOLWUC401_Meter
                     intOsfsetIni = 0
                     intOsfsetFim = gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13
-                    strOL = Chr$(gbytID) & ChrW(3) & Chr$(intSecao) & Chr$(intDiv) & Chr$(intOsfsetIni) & Chr$(intOsfsetFim) 'Forma o pacote baixando 100 registros por vez
+                    strOL = Chr(gbytID) & ChrW(3) & Chr(intSecao) & Chr(intDiv) & Chr(intOsfsetIni) & Chr(intOsfsetFim) 'Forma o pacote baixando 100 registros por vez
                 Else
                     If (intCycle = 1) And (intResto <> 0) Then
                         intSecao = ((intI - 1) * gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13) \ gcstOLWUC401_Meter
@@ -484,7 +484,7 @@ Partial Module Mod_Comm
 
                     intOsfsetIni = 0
                     intOsfsetFim = intResto
-                    strOL = Chr$(gbytID) & ChrW(3) & Chr$(intSecao) & Chr$(intDiv) & Chr$(intOsfsetIni) & Chr$(intOsfsetFim) 'Forma o pacote baixando o resto da divisão 
+                    strOL = Chr(gbytID) & ChrW(3) & Chr(intSecao) & Chr(intDiv) & Chr(intOsfsetIni) & Chr(intOsfsetFim) 'Forma o pacote baixando o resto da divisão 
 
                 End If
 

@@ -1215,18 +1215,21 @@ Local_Error:
     '-1             -> erro...
     Public Function Mod_FunIntCanalDecimalCasas(ByVal pintCanal As Integer) As Integer
 
-        ' Returns the stored PDecimal code for a channel from the first device's _Config table in
+        ' Returns the stored PDecimal code for a channel from the open device's _Config table in
         ' Trab. A missing channel gives -1, and an error shows its message and also gives -1.
         Dim rstResult As DAO.Recordset
         Dim strSQL As String
         Dim Local_Err As String
+        Dim intIdEquip As Integer = 0
+        Dim strNomeEquip As String = ""
 
         Local_Err = GetStrings(386 + gintLanguage)
         strSQL = ""
 
         On Error GoTo Local_Error
 
-        strSQL = "SELECT * FROM [" & gEquipDesc(0).Nome & "_Config] WHERE IndexCanal = " & CStr(pintCanal) & ";"
+        Call Sub_GetIDandNomeEqui(intIdEquip, strNomeEquip)
+        strSQL = "SELECT * FROM [" & strNomeEquip & "_Config] WHERE IndexCanal = " & CStr(pintCanal) & ";"
         rstResult = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
         If rstResult.EOF = False Then
             Mod_FunIntCanalDecimalCasas = rstResult.Fields.Item("PDecimal").Value

@@ -456,6 +456,10 @@ Partial Public Class frmMain
             gblnShowfrmWTC211_Dwl_Up = False
             tmrFormShow.Interval = 43
             tmrFormShow.Enabled = True
+        ElseIf gblnShowfrmConfigWTC211 Then
+            gblnShowfrmConfigWTC211 = False
+            tmrFormShow.Interval = 48
+            tmrFormShow.Enabled = True
 
         ElseIf gblnShowfrmWMT305_Dwl_Up Then
             gblnShowfrmWMT305_Dwl_Up = False

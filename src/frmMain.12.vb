@@ -271,6 +271,11 @@ Partial Public Class frmMain
                 frmWMT305_Explorer.Show()
                 frmWMT305_Explorer.Enabled = True
                 gblnShowfrmConfigWMT305 = False
+            Case 48
+                frmWTC211_Explorer.Show()
+                frmWTC211_Explorer.Enabled = True
+                gblnShowfrmConfigWTC211 = False
+                sub_AjustaMenuToolBar(mnuConfiguracao, Nothing, False, True, _tbToolBar_Configuracao, Nothing, False, True)
 
 
         End Select

@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 

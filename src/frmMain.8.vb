@@ -64,6 +64,8 @@ Partial Public Class frmMain
                             Call frmWUI301_Chart.Show()
                         Case 30 'WCC201
                             Call frmWCC201_Chart.Show()
+                        Case 31 'WTC211
+                            Call frmWTC211_Chart.Show()
                         Case 36, 37, 38, 39, 41, 42  ' WMT305
                             Call frmWMT305_Chart.Show()
                     End Select

@@ -573,7 +573,7 @@ Err_Trap:
     End Sub
 
 
-    Private Sub cmdZero_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdZero_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZeroPT100_C1.Click
         Dim clnUbound As Long = 0
         Dim strBuffer As String = ""
 
@@ -606,7 +606,7 @@ Err_Trap:
         End Select
     End Sub
 
-    Private Sub cmdZeroCorrente_20mA_C1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdZeroCorrente_20mA_C1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCalZeroSaidaAnalog1.Click
         Dim clnUbound As Long = 0
         Dim strBuffer As String = ""
 

@@ -6,7 +6,7 @@ Imports MathNet.Numerics
 Partial Public Class frmWTC211_Calibracao
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmWTC211_Calibracao_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmWTC211_Calibracao_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         '\\\\habilita opção de conexão no mmChart
         frmMain.sub_AjustaMenuToolBar(frmMain.MnuCalibracao, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)

@@ -341,7 +341,7 @@ Partial Public Class frmWTC211_Chart
 
 
         ' Only the first raised flag in this chain is handled per call. That flag is cleared and
-        ' tmrFormShow is started with a distinct Interval (1 to 8, 10 to 12, or 17). Any other
+        ' tmrFormShow is started with a distinct Interval (1 to 8, 12, 17, 42 or 48). Any other
         ' raised flags wait for later calls, so the order of the checks sets the priority.
         If gblnShowFormGrafico = True Then
             gblnShowFormGrafico = False
@@ -385,12 +385,12 @@ Partial Public Class frmWTC211_Chart
                                     Else
                                         If gblnShowfrmMonitoraAlarmeWTC211 = True Then
                                             gblnShowfrmMonitoraAlarmeWTC211 = False
-                                            frmMain.tmrFormShow.Interval = 10
+                                            frmMain.tmrFormShow.Interval = 42
                                             frmMain.tmrFormShow.Enabled = True
                                         Else
                                             If gblnShowfrmConfigWTC211 = True Then
                                                 gblnShowfrmConfigWTC211 = False
-                                                frmMain.tmrFormShow.Interval = 11
+                                                frmMain.tmrFormShow.Interval = 48
                                                 frmMain.tmrFormShow.Enabled = True
                                             Else
                                                 If gblnShowfrmConfigWUC401 = True Then

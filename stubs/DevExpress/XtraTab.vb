@@ -84,7 +84,7 @@ Namespace Global.DevExpress.XtraTab
             mPages = New XtraTabPageCollection(Me)
         End Sub
 
-        Public ReadOnly Property Appearance As New AppearanceObject
+        Public Shadows ReadOnly Property Appearance As New AppearanceObject
 
         Public Shadows ReadOnly Property TabPages As XtraTabPageCollection
             Get

@@ -676,6 +676,20 @@ Namespace Global.GraphicsServer.GSNet.Charting
             Grid.AxisY.SetActiveRange(yMin, yMax)
         End Sub
 
+        ''' <summary>Adds a series for each listed column of a table, its values the column's rows.</summary>
+        Public Sub AutoBindData(ByVal data As DataSet, ByVal tableName As String, ByVal columnList As String())
+            Dim table As DataTable = data.Tables(tableName)
+            For Each name As String In columnList
+                If Not table.Columns.Contains(name) Then Continue For
+                Dim s As New Series With {.SeriesName = name}
+                For i As Integer = 0 To table.Rows.Count - 1
+                    s.SetValue(SeriesComponent.Y, i, table.Rows(i)(name))
+                Next
+                AddSeries(s)
+            Next
+            RecalcLayout()
+        End Sub
+
         Public Sub ReconcileDataAndRecalcForCodeGen()
             RecalcLayout()
         End Sub

@@ -4,6 +4,7 @@
 ' range) and draws itself plainly; a needle or thermometer value is written into the border label it names,
 ' under its format mask. Only what the program calls; the maker's renderer is not rebuilt.
 Imports System.Collections.ObjectModel
+Imports System.Xml.Linq
 Imports GraphicsServer.GSNet.Charting
 
 Namespace Global.GraphicsServer.GSNet.Widgets
@@ -74,6 +75,18 @@ Namespace Global.GraphicsServer.GSNet.Widgets
             MyBase.RemoveItem(index)
             mOwner.Changed()
         End Sub
+    End Class
+
+    Public Class DeviceList
+        Inherits WidgetObjectList(Of DeviceBase)
+
+        Friend Sub New(ByVal owner As WidgetObject)
+            MyBase.New(owner)
+        End Sub
+
+        Public Function GetDevice(ByVal index As Integer) As DeviceBase
+            Return Me(index)
+        End Function
     End Class
 
     Public Class BulbList
@@ -525,10 +538,10 @@ Namespace Global.GraphicsServer.GSNet.Widgets
         Friend SelectedDevice As DeviceBase
 
         Public Sub New()
-            DeviceList = New WidgetObjectList(Of DeviceBase)(Me)
+            DeviceList = New DeviceList(Me)
         End Sub
 
-        Public ReadOnly Property DeviceList As WidgetObjectList(Of DeviceBase)
+        Public ReadOnly Property DeviceList As DeviceList
         Public ReadOnly Property Background As New FillProperties(Color.Transparent)
         Public ReadOnly Property Border As New BorderProperties
         Public Property Size As Size
@@ -559,6 +572,18 @@ Namespace Global.GraphicsServer.GSNet.Widgets
             For Each d As DeviceBase In DeviceList
                 d.IsResizable = value
             Next
+        End Sub
+
+        ''' <summary>Writes each device's name, kind, place and size to an XML file.</summary>
+        Public Sub WriteAllWidgetProperties(ByVal fileName As String)
+            Dim doc As New XElement("Widget", New XAttribute("Width", Size.Width), New XAttribute("Height", Size.Height))
+            For Each d As DeviceBase In DeviceList
+                doc.Add(New XElement("Device", New XAttribute("DeviceName", d.DeviceName), New XAttribute("Type", d.GetType().Name),
+                                     New XAttribute("X", d.Location.X), New XAttribute("Y", d.Location.Y),
+                                     New XAttribute("Width", d.Size.Width), New XAttribute("Height", d.Size.Height),
+                                     New XAttribute("IsVisible", d.IsVisible)))
+            Next
+            doc.Save(fileName)
         End Sub
 
         ''' <summary>The topmost visible, selectable device at a point.</summary>

@@ -285,8 +285,10 @@ Namespace Global.Nevron.Chart.WinForm
         End Function
 
         Private Shared Function Scale(ByVal v As Double, ByVal r As NRange1DD, ByVal p0 As Single, ByVal p1 As Single) As Single
-            If r.End = r.Begin Then Return (p0 + p1) / 2
-            Return CSng(p0 + (v - r.Begin) / (r.End - r.Begin) * (p1 - p0))
+            If r.End = r.Begin OrElse Double.IsNaN(v) Then Return (p0 + p1) / 2
+            ' Kept within a band around the area, since GDI+ fails on far-off coordinates.
+            Dim p As Double = p0 + (v - r.Begin) / (r.End - r.Begin) * (p1 - p0)
+            Return CSng(Math.Max(-100000.0, Math.Min(100000.0, p)))
         End Function
     End Class
 

@@ -214,6 +214,15 @@ Namespace Global.Nevron.GraphicsCore
             Me.Begin = begin
             Me.End = [end]
         End Sub
+
+        Public Function GetBeginValue() As Double
+            Return Begin
+        End Function
+
+        ''' <summary>The value brought inside the range.</summary>
+        Public Function GetValueInRange(ByVal value As Double) As Double
+            Return Math.Max(Math.Min(Begin, [End]), Math.Min(Math.Max(Begin, [End]), value))
+        End Function
     End Class
 
     Public MustInherit Class NFillStyle
