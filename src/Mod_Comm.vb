@@ -116,6 +116,33 @@ Partial Module Mod_Comm
     End Enum
 
     ''' <summary>
+    ''' Device ids of the WiMo line that the WUC711 upload tells apart. Only the WUC711 has a device
+    ''' id in this program (Equipamento.EqId 2); the others get ids that no device here has, so
+    ''' their cases are never taken.
+    ''' </summary>
+    Public Enum enuWiMoWUC711lp
+        WUC711 = 2
+    End Enum
+    Public Enum enuWiMoCLD133lp
+        WIMOCLD133_for_CO2_Disolvido = -1
+    End Enum
+    Public Enum enuWiMoCLD132lp
+        WIMOCLD132 = -2
+    End Enum
+    Public Enum enuWiMoWIPI311lp
+        wimoPHmV_WIPI311 = -3
+    End Enum
+    Public Enum enuWiMoWIMOCOND221lp
+        wimocond221 = -4
+    End Enum
+    Public Enum enuWiMoWPD312lp
+        WIMOWPD312 = -5
+    End Enum
+    Public Enum enuWiMoWPD313lp
+        WIMOWPD313 = -6
+    End Enum
+
+    ''' <summary>
     ''' One shared field holds the stream. Replacing or closing it affects every caller in the
     ''' program that uses this module's stream.
     ''' </summary>

@@ -38,7 +38,7 @@ Module Mod_WMT305
         Dim lqdfQuery As DAO.QueryDef
         Try
             Call Sub_GetIDandNomeEqui(lintIdEqui, lstrNomeEqui)
-            lqdfQuery = gdbTrab.CreateQueryDef("", "PARAMETERS pValor IEEESingle, pMne Text ( 255 ); " & _
+            lqdfQuery = gdbTrab.CreateQueryDef("", "PARAMETERS pValor Single, pMne Text ( 255 ); " & _
                                                "UPDATE [" & lstrNomeEqui & "_Config] SET Valor = pValor WHERE Mnemonico = pMne ;")
             lqdfQuery.Parameters("pValor").Value = psngValue
             lqdfQuery.Parameters("pMne").Value = pstrMnemonico
@@ -213,7 +213,7 @@ Module Mod_WMT305
     Private Sub Sub_SetValorTabela(ByVal pdbDatabase As DAO.Database, ByVal pstrTabela As String, _
                                    ByVal pstrMnemonico As String, ByVal psngValor As Single)
         Dim lqdfQuery As DAO.QueryDef
-        lqdfQuery = pdbDatabase.CreateQueryDef("", "PARAMETERS pValor IEEESingle, pMne Text ( 255 ); " & _
+        lqdfQuery = pdbDatabase.CreateQueryDef("", "PARAMETERS pValor Single, pMne Text ( 255 ); " & _
                                                "UPDATE [" & pstrTabela & "] SET Valor = pValor WHERE Mnemonico = pMne ;")
         lqdfQuery.Parameters("pValor").Value = psngValor
         lqdfQuery.Parameters("pMne").Value = pstrMnemonico

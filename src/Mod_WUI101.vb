@@ -10,6 +10,13 @@ Imports Garravel.Mod_DataBase
 
 Module Mod_WUI101
 
+    ''' <summary>
+    ''' Sensor types (cmbTipoSensor index, TYPIN) that the WUI101 screens name: 8 is the PT100 3-wire input.
+    ''' </summary>
+    Public Enum GIE_TipoSensor
+        TS_Temperatura = 8
+    End Enum
+
 
     ''' <summary>
     ''' Copies each raw word from _Modbus into the _Config row with the same Modbus_End and scales

@@ -158,7 +158,7 @@ ExcpErrosCP:
     ''' 4800, 2400 and below. Returns the fator of pintDelay at baud rate pintBaudRate, or -1 when
     ''' the delay is below that rate's minimum.
     ''' </summary>
-    Public Function FunGetFatorDelay(ByVal pintBaudRate As Integer, ByVal pintDelay As Integer) As Integer
+    Public Shared Function FunGetFatorDelay(ByVal pintBaudRate As Integer, ByVal pintDelay As Integer) As Integer
         Dim intK As Integer
         If pintBaudRate >= 9600 Then
             intK = 1
@@ -177,7 +177,7 @@ ExcpErrosCP:
     ''' Firmware x.1 and later: the delay shown is fator + m, m = 2, 3, 4, 5 for 9600 and up,
     ''' 4800, 2400 and below. Returns the fator, or -1 below the minimum.
     ''' </summary>
-    Public Function FunGetFatorDelayV1(ByVal pintBaudRate As Integer, ByVal pintDelay As Integer) As Integer
+    Public Shared Function FunGetFatorDelayV1(ByVal pintBaudRate As Integer, ByVal pintDelay As Integer) As Integer
         Dim intM As Integer
         If pintBaudRate >= 9600 Then
             intM = 2
@@ -197,7 +197,7 @@ ExcpErrosCP:
     ''' code (0 = 9600 ... 4 = 115200). Returns the delay to write, or -1 for an unknown code or a
     ''' delay below that code's minimum (the minimums of Fun_BlnReadCommPrm).
     ''' </summary>
-    Public Function FunGetFatorDelayWMB101(ByVal pintBaudRate As Integer, ByVal pintDelay As Integer) As Integer
+    Public Shared Function FunGetFatorDelayWMB101(ByVal pintBaudRate As Integer, ByVal pintDelay As Integer) As Integer
         Dim intMinimo As Integer
         Select Case pintBaudRate
             Case 0

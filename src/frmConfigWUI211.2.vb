@@ -11,10 +11,10 @@ Partial Friend Class frmConfigWUI211
 #Region "Cod manipulador de Botões"
 
     ''' <summary>
-    ''' The Handles clause decides which button runs this, not the method name. Close raises
-    ''' FormClosing and FormClosed, so closing logic in those events still runs here.
+    ''' Closes without saving. Close raises FormClosing and FormClosed, so closing logic in
+    ''' those events still runs here.
     ''' </summary>
-    Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
+    Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         Me.Close()
     End Sub
 

@@ -168,7 +168,7 @@ Partial Friend Class frmConfigWUI211
     ''' Saves the form to the arrays and the database, then closes it.
     ''' </summary>
     Private Sub cmdOk_Click(ByVal eventSender As System.Object, _
-            ByVal eventArgs As System.EventArgs)
+            ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
 
         Dim tbConfig, tbAlarm As DAO.Recordset
         Dim intConfig, intAlarm As Short

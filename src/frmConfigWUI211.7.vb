@@ -669,10 +669,6 @@ Err:
             ' a right click has happened.
             Me.ContextMenuStrip = ContextMenuStrip_CopyPaste
 
-            AddHandler CopiarToolStripMenuItem.Click, AddressOf CopiarToolStripMenuItem_Click
-            AddHandler ColarToolStripMenuItem.Click, AddressOf ColarToolStripMenuItem_Click
-            AddHandler ColarTodosToolStripMenuItem.Click, AddressOf ColarTodosToolStripMenuItem_Click
-
         End If
     End Sub
 

@@ -267,6 +267,7 @@ Partial Class frmConfigWUI211
         Me.tabAlarm.Location = New System.Drawing.Point(388, 8)
         Me.tabAlarm.Name = "tabAlarm"
         Me.tabAlarm.OcxState = CType(resources.GetObject("tabAlarm.OcxState"), System.Windows.Forms.AxHost.State)
+        For i As Integer = 1 To 2 : Me.tabAlarm.Tabs.Add(CStr(i)) : Next
         Me.tabAlarm.Size = New System.Drawing.Size(195, 185)
         Me.tabAlarm.TabIndex = 6
         '
@@ -449,6 +450,7 @@ Partial Class frmConfigWUI211
         Me.tabConfig.Location = New System.Drawing.Point(12, 12)
         Me.tabConfig.Name = "tabConfig"
         Me.tabConfig.OcxState = CType(resources.GetObject("tabConfig.OcxState"), System.Windows.Forms.AxHost.State)
+        For i As Integer = 1 To 16 : Me.tabConfig.Tabs.Add(CStr(i)) : Next
         Me.tabConfig.Size = New System.Drawing.Size(605, 240)
         Me.tabConfig.TabIndex = 1
         '

@@ -64,7 +64,7 @@ Partial Public Class frmScreen
         Me.VbWidgetWin1.ContextMenuStrip = Me.MnuScreen_Animation
         Me.VbWidgetWin1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.VbWidgetWin1.Location = New System.Drawing.Point(0, 0)
-        Me.VbWidgetWin1.Name = "VbWidgetWin1"
+        Me.VbWidgetWin1.Name = "VBWidgetWin1"
         Me.VbWidgetWin1.Size = New System.Drawing.Size(648, 566)
         Me.VbWidgetWin1.TabIndex = 0
         Sub_CriaWidgets()

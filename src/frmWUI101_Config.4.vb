@@ -727,9 +727,9 @@ error_1:
                     End If
                 Else
                     If (rsConfig.Fields("ValorMaximo").Value And 32768) = 32768 Then
-                        nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUI101(fintCanal))
+                        nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUI101.GetIndMax(fintCanal))
                     Else
-                        nUpDowIndMax.Value = sObjBussinesWUI101(fintCanal)
+                        nUpDowIndMax.Value = sObjBussinesWUI101.GetIndMax(fintCanal)
                     End If
                 End If
 

@@ -2,7 +2,6 @@ Imports System
 Imports System.String
 Imports System.Windows.Forms
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmWUI101_Config
     Inherits System.Windows.Forms.Form
 

@@ -5,7 +5,6 @@ Imports Nevron.Chart.WinForm
 
 #End Region
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class frmWUI211_Chart
     Inherits System.Windows.Forms.Form
 
