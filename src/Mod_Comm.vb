@@ -143,6 +143,26 @@ Partial Module Mod_Comm
     End Enum
 
     ''' <summary>
+    ''' The WUI211 calibration commands under the names frmWUC711Calibration queues them with; the
+    ''' values are the gcstAsyncOL codes of the same commands.
+    ''' </summary>
+    Public Enum eTabCommand
+        WUI211_senhaCalibrar = gcstAsyncOLSendSenhaCalibWUI211
+        WUI211_calibAD_Zero = gcstAsyncOLSendCalibWUI211Zero
+        WUI211_calibAD_Span_10V = gcstAsyncOLSendCalibWUI211Span10V
+        WUI211_calibAD_Span_176mV = gcstAsyncOLSendCalibWUI211Span176mV
+        WUI211_calibAD_Span_88mV = gcstAsyncOLSendCalibWUI211Span88mV
+        WUI211_calibAD_Span_44mV = gcstAsyncOLSendCalibWUI211Span44mV
+        WUI211_calibAD_Span_5V = gcstAsyncOLSendCalibWUI211Span5V
+        WUI211_calibAD_Zero_PT100_350mV = gcstAsyncOLSendCalibWUI211ZeroPT100_350mV
+        WUI211_calibAD_Span_PT100_350mV = gcstAsyncOLSendCalibWUI211SpanPT100_350mV
+        WUI211_calibAD_Span_Corrente_350mV = gcstAsyncOLSendCalibWUI211SpanCorrente_20mA
+        WUI211_calibDAC_Zero = gcstAsyncOLSendCalibWUI211ZeroSaidaAnalogica
+        WUI211_calibDAC_Span_Corrente = gcstAsyncOLSendCalibWUI211SpanSAnaCorrente
+        WUI211_calibDAC_Span_Tensao = gcstAsyncOLSendCalibWUI211SpanSAnaTensao
+    End Enum
+
+    ''' <summary>
     ''' One shared field holds the stream. Replacing or closing it affects every caller in the
     ''' program that uses this module's stream.
     ''' </summary>

@@ -329,8 +329,7 @@ Partial Public Class frmMain
                             Nothing, Nothing, Nothing, Nothing)
 
         Else   'Se ONLINE
-            ' The online IDs differ from the offline ones: 20 and 23 exist only here, and 19, 34
-            ' are only handled offline.
+            ' The online IDs differ from the offline ones: 10 and 23 exist only here.
             Select Case intID_temp
                 Case 1, 2, 5, 6, 26
                     gblnShowfrmMonitoraAlarme = True
@@ -340,7 +339,7 @@ Partial Public Class frmMain
                     gblnShowfrmMonitoraAlarmeWMB101 = True
                 Case 12, 13, 14, 15
                     gblnShowfrmMonitoraAlarmeWUC401 = True
-                Case 20
+                Case 19, 34
                     gblnShowfrmMonitoraAlarmeWBT306 = True
                 Case 22, 40
                     gblnShowfrmMonitoraAlarmeWUI101 = True

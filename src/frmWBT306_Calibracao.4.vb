@@ -517,4 +517,176 @@ Partial Public Class frmWBT306_Calibracao
         End If
 
     End Sub
+
+    ' *****************************************************
+    ' *** Comandos de calibração (quadro "@") e parâmetros
+    ' *****************************************************
+
+    ''' <summary>
+    ''' Queues one calibration frame: ID, "@", password (high, low), the function code and the value as
+    ''' four bytes, in the same layout as the clicks above. Nothing is queued while offline.
+    ''' </summary>
+    Private Sub SubEnviarCalibWBT306(ByVal pintFuncao As enumWBT300_ComandoExec, ByVal psngValor As Single, ByVal pintComando As enumWBT300_Comando)
+        Dim intQtdeDadosEnviadosAux As Long
+        Dim bytDadoAux() As Byte = Nothing
+        Dim intDadoAux1 As Integer
+        Dim intDadoAux2 As Integer
+
+        If gintOnLineStatus And &H1 Then
+            FunBln_Convert_FloatTo4Bytes(psngValor, bytDadoAux)
+            intDadoAux1 = bytDadoAux(3) * 256 + bytDadoAux(2)
+            intDadoAux2 = bytDadoAux(1) * 256 + bytDadoAux(0)
+
+            intQtdeDadosEnviadosAux = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(intQtdeDadosEnviadosAux)
+            gAsyncCmmdSend(intQtdeDadosEnviadosAux).Buffer = Chr(gbytID) + "@" + Chr(gintSenhaCalibWBT306 \ 256) + Chr(gintSenhaCalibWBT306 Mod 256) + Chr(pintFuncao) & _
+                                                             Chr(intDadoAux1 \ 256) & Chr(intDadoAux1 Mod 256) & Chr(intDadoAux2 \ 256) & Chr(intDadoAux2 Mod 256)
+            gAsyncCmmdSend(intQtdeDadosEnviadosAux).TimeOut = 1000
+            gAsyncCmmdSend(intQtdeDadosEnviadosAux).CommandIndex = pintComando
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Queues a Modbus function 6 write of one parameter at its mnemonic's offset, after saving it in
+    ''' _Config. Negative values go as 16-bit two's complement, as cmdSendCmdDAs does.
+    ''' </summary>
+    Private Sub SubEnviarParametroWBT306(ByVal pstrMnemonico As String, ByVal psngValor As Single, ByVal pintComando As Integer)
+        Dim intQtdeDadosEnviadosAux As Long
+        Dim intOffset As Integer
+
+        If gintOnLineStatus And &H1 Then
+            If psngValor < 0 Then
+                psngValor = 65536 - psngValor * -1
+            End If
+            MDBFunInt_UpdateConfigWBT306(pstrMnemonico, psngValor)
+
+            intOffset = MDBFunInt_GetOffsetWBT306(pstrMnemonico)
+            intQtdeDadosEnviadosAux = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(intQtdeDadosEnviadosAux)
+            gAsyncCmmdSend(intQtdeDadosEnviadosAux).Buffer = Chr(gbytID) & Chr(6) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) & Chr(psngValor \ 256) & Chr(psngValor Mod 256)
+            gAsyncCmmdSend(intQtdeDadosEnviadosAux).TimeOut = 1000
+            gAsyncCmmdSend(intQtdeDadosEnviadosAux).CommandIndex = pintComando
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the last value read of a parameter (the _Modbus row of its mnemonic), as cmdLerDA2 does.
+    ''' </summary>
+    Private Sub SubLerParametroWBT306(ByVal pstrMnemonico As String, ByVal ptxtValor As TextBox)
+        Dim sngValue As Single
+        Dim intID As Integer = 0
+        Dim strNomeEqui As String = ""
+
+        If gintOnLineStatus And &H1 Then
+            Call Sub_GetIDandNomeEqui(intID, strNomeEqui)
+            sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", "SELECT * FROM [" & strNomeEqui & "_Modbus] WHERE Mnemonico = '" & pstrMnemonico & "' ;", "Mnemonico")
+            If sngValue <> -1 Then
+                ptxtValor.Text = CStr(sngValue)
+            Else
+                MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+            End If
+        End If
+    End Sub
+
+    Private Sub cmdZeroEscalaXS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZeroEscalaXS.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.ESCALAXS_ZERO, nUDZeroEscalaXS.Value, enumWBT300_Comando.ESCALAXS_ZERO)
+    End Sub
+
+    Private Sub cmdSpanEscalaXS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpanEscalaXS.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.ESCALAXS_SPAN, nUDSpanEscalaXS.Value, enumWBT300_Comando.ESCALAXS_SPAN)
+    End Sub
+
+    Private Sub cmdZeroEscalaRS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZeroEscalaRS.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.ESCALARS_ZERO, nUDZeroEscalaRS.Value, enumWBT300_Comando.ESCALARS_ZERO)
+    End Sub
+
+    Private Sub cmdSpanEscalaRS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpanEscalaRS.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.ESCALARS_SPAN, nUDSpanEscalaRS.Value, enumWBT300_Comando.ESCALARS_SPAN)
+    End Sub
+
+    Private Sub cmdZeroCorr20mA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZeroCorr20mA.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.DA0_CONSTANTE0MA, 0, enumWBT300_Comando.DA0_CONSTANTE0MA)
+    End Sub
+
+    Private Sub cmdVC1DA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdVC1DA.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.DA1_CANAL1, 0, enumWBT300_Comando.DA1_CANAL1)
+    End Sub
+
+    Private Sub cmdSalvar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSalvar.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.SALVAR, 0, enumWBT300_Comando.SALVAR)
+    End Sub
+
+    Private Sub cmdDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDefault.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.DEFAULT_CALIB, 0, enumWBT300_Comando.DEFAULT_CALIB)
+    End Sub
+
+    Private Sub cmdEnviarSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarSerial.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.SERIAL, nUDSerial.Value, enumWBT300_Comando.SERIAL)
+    End Sub
+
+    Private Sub cmdLerSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerSerial.Click
+        MDC_SubSendCmd11()
+    End Sub
+
+    Private Sub cmdEnviarMetaXs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarMetaXs.Click
+        SubEnviarParametroWBT306("MXS", nDUMetaXs.Value, gcstAsyncOLSendCmdWBT306Meta)
+    End Sub
+
+    Private Sub cmdEnviarCanal1DA1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarCanal1DA1.Click
+        SubEnviarParametroWBT306("DA1", nDUCanal1DA1.Value, gcstAsyncOLSendCmdWBT306Canal1DA1)
+    End Sub
+
+    Private Sub cmdEnviarCanal4DA1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarCanal4DA1.Click
+        SubEnviarParametroWBT306("DA4", nDUCanal4DA1.Value, gcstAsyncOLSendCmdWBT306Canal4DA1)
+    End Sub
+
+    Private Sub cmdEnviarFiltDef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarFiltDef.Click
+        SubEnviarParametroWBT306("FILD", nDUFiltroDefa.Value, gcstAsyncOLSendCmdWBT306FiltDef)
+    End Sub
+
+    Private Sub cmdEnviarErrDef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarErrDef.Click
+        SubEnviarParametroWBT306("ERRD", nDUErroDefa.Value, gcstAsyncOLSendCmdWBT306ErrDef)
+    End Sub
+
+    Private Sub cmdEnviarDA2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarDA2.Click
+        SubEnviarParametroWBT306("DA2", nDU_DA2.Value, gcstAsyncOLSendCmdWBT306DA2)
+    End Sub
+
+    Private Sub cmdLerMetaXs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerMetaXs.Click
+        SubLerParametroWBT306("MXS", txtMetaXS)
+    End Sub
+
+    Private Sub cmdLerCanal1DA1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerCanal1DA1.Click
+        SubLerParametroWBT306("DA1", txtCanal1DA1)
+    End Sub
+
+    Private Sub cmdLerCanal4DA1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerCanal4DA1.Click
+        SubLerParametroWBT306("DA4", txtCanal4DA1)
+    End Sub
+
+    Private Sub cmdLerFiltDef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerFiltDef.Click
+        SubLerParametroWBT306("FILD", txtFiltroDefa)
+    End Sub
+
+    Private Sub cmdLerErrDef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerErrDef.Click
+        SubLerParametroWBT306("ERRD", txtErroDefa)
+    End Sub
+
+    ''' <summary>
+    ''' Clears the calibration results shown (nothing is sent): the ADLogger records a step only once
+    ''' its boxes are filled again.
+    ''' </summary>
+    Private Sub cmdResetCalib_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdResetCalib.Click
+        If MessageBox.Show("Deseja realmente resetar a calibração?", "Garravel", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            For Each txtValor As TextBox In New TextBox() {txtZeroEscalaXS, txtSpanEscalaXS, txtZeroEscalaRS, txtSpanEscalaRS, txtZeroAD1, txtSpanAD1, _
+                                                            txtZeroCurr20mA, txtSpanCurr20mA, txtSaidaCurr1, txtSaidaCurr2, txtVC1DA_Out, txtVC4DA_Out, txtVC3DA_Out}
+                txtValor.Text = String.Empty
+                txtValor.BackColor = System.Drawing.SystemColors.Control
+            Next
+        End If
+    End Sub
+
+    Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
+        Me.Close()
+    End Sub
 End Class

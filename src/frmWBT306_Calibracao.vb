@@ -10,7 +10,7 @@ Partial Public Class frmWBT306_Calibracao
     ' *** e após a ligação do equipamento), pois é alterada a tela de calibração cada vez que é ********
     ' *** ligado o equipamento. **************************************************************************
 
-    Private Sub frmWBT306_Calibracao_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmWBT306_Calibracao_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Passing MnuCalibracao with True re-enables the calibration menu entry once this screen
         ' is gone.
         Call frmMain.sub_AjustaMenuToolBar(frmMain.MnuCalibracao, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
@@ -21,7 +21,7 @@ Partial Public Class frmWBT306_Calibracao
         gintOnLineStatus = gintOnLineStatus And (Not 8)
     End Sub
 
-    Private Sub frmWBT306_Calibracao_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmWBT306_Calibracao_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Try
 
@@ -339,5 +339,118 @@ L0:
         Application.UseWaitCursor = False
         Exit Function
     End Function
+
+    ' *****************************************************
+    ' *** Resposta dos comandos de calibração
+    ' *****************************************************
+
+    ''' <summary>
+    ''' Shows the reply of a calibration command: pintIndex is the function code of the "@" frame
+    ''' (enumWBT300_ComandoExec), psngValor the value the device answered. The password reply unlocks
+    ''' the screen; the default reply marks txtDefaultSent; every other step shows its value in its box.
+    ''' </summary>
+    Public Sub SubAtualizaValorCalib(ByVal pintIndex As Integer, ByVal psngValor As Single, ByVal pintValorAD As Integer)
+        Dim txtValor As TextBox = Nothing
+
+        Select Case pintIndex
+            Case enumWBT300_ComandoExec.SENHA
+                liberarCalibração()
+            Case enumWBT300_ComandoExec.ESCALAXS_ZERO
+                txtValor = txtZeroEscalaXS
+            Case enumWBT300_ComandoExec.ESCALAXS_SPAN
+                txtValor = txtSpanEscalaXS
+            Case enumWBT300_ComandoExec.ESCALARS_ZERO
+                txtValor = txtZeroEscalaRS
+            Case enumWBT300_ComandoExec.ESCALARS_SPAN
+                txtValor = txtSpanEscalaRS
+            Case enumWBT300_ComandoExec.DA0_CONSTANTE0MA
+                txtValor = txtZeroCurr20mA
+            Case enumWBT300_ComandoExec.DA0_CONSTANTE20MA
+                txtValor = txtSpanCurr20mA
+            Case enumWBT300_ComandoExec.AD0_AZERO
+                txtValor = txtZeroAD1
+            Case enumWBT300_ComandoExec.AD0_SPAN
+                txtValor = txtSpanAD1
+            Case enumWBT300_ComandoExec.DA1_CANAL1
+                txtValor = txtVC1DA_Out
+            Case enumWBT300_ComandoExec.DA_CANAL3
+                txtValor = txtVC3DA_Out
+            Case enumWBT300_ComandoExec.DA1_CONSTANTE20MA
+                txtValor = txtVC4DA_Out
+            Case enumWBT300_ComandoExec.DA2_CONSTANTE4MA
+                txtValor = txtSaidaCurr1
+            Case enumWBT300_ComandoExec.DA2_CONSTANTE20MA
+                txtValor = txtSaidaCurr2
+            Case enumWBT300_ComandoExec.DEFAULT_CALIB
+                txtDefaultSent.BackColor = DefColorOK
+            Case enumWBT300_ComandoExec.SERIAL
+                txtSerial.Text = CStr(psngValor)
+        End Select
+
+        If txtValor IsNot Nothing Then
+            txtValor.BackColor = DefColorOK
+            txtValor.Text = CStr(psngValor)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Records the AD values in the ADLogger: step 2 (the XS/RS scales and the rod type) once its four
+    ''' boxes hold a value, else step 1 (AD input, 20 mA scale, analog and DA outputs) once its nine do.
+    ''' Cancel records nothing.
+    ''' </summary>
+    Private Sub passDataADLogger()
+        Dim txtEtapa() As TextBox
+        Dim answer As DialogResult
+        Dim l_Status As Integer = 0
+        Dim l_Status_Str As String = "VERDE"
+
+        If txtZeroEscalaXS.Text <> "" And txtSpanEscalaXS.Text <> "" And txtZeroEscalaRS.Text <> "" And txtSpanEscalaRS.Text <> "" Then
+            txtEtapa = New TextBox() {txtZeroEscalaXS, txtSpanEscalaXS, txtZeroEscalaRS, txtSpanEscalaRS}
+        Else
+            txtEtapa = New TextBox() {txtZeroAD1, txtSpanAD1, txtZeroCurr20mA, txtSpanCurr20mA, txtSaidaCurr1, txtSaidaCurr2, txtVC1DA_Out, txtVC4DA_Out, txtVC3DA_Out}
+        End If
+        For Each txtValor As TextBox In txtEtapa
+            If txtValor.Text = "" Then Exit Sub
+            If txtValor.BackColor <> DefColorOK Then l_Status_Str = "VERMELHO"
+        Next
+
+        answer = MessageBox.Show("A calibração foi concluída com sucesso?" & vbCrLf & vbCrLf & _
+                                 "Sim, os valores de AD estão corretos e o equipamento foi calibrado." & vbCrLf & _
+                                 "Não, os valores de AD estão irregulares, o equipamento apresenta problemas." & vbCrLf & _
+                                 "Cancelar, algo ainda deve ser feito ou o número serial está incorreto," & vbCrLf & _
+                                 "não registrar valores ainda.", _
+                                 "Atenção", _
+                                 MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+        If answer = Windows.Forms.DialogResult.Yes Then
+            l_Status = 1
+        ElseIf answer = Windows.Forms.DialogResult.No Then
+            l_Status = 0
+        Else
+            Exit Sub
+        End If
+
+        Dim lintFirmVerMajor As Integer = 0
+        Dim lintFirmVerMinor As Integer = 0
+        Dim lintFirmVerRev As Integer = 0
+        Dim lstrFirmVer As String = ""
+        If FunGetFirmwareVersion(lintFirmVerMajor, lintFirmVerMinor, lintFirmVerRev) = False Then
+            lstrFirmVer = lintFirmVerMajor & "." & lintFirmVerMinor & "." & lintFirmVerRev
+        End If
+        Dim lstrAppVer As String = My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build & "." & My.Application.Info.Version.Revision
+
+        If txtEtapa.Length = 4 Then
+            frmADLogger.WBT306_ADLogP2(nUDSerial.Value, l_Status, l_Status_Str, cbTipoHaste.Text, _
+                                       CSng(txtZeroEscalaXS.Text), CSng(txtSpanEscalaXS.Text), _
+                                       CSng(txtZeroEscalaRS.Text), CSng(txtSpanEscalaRS.Text), _
+                                       lstrFirmVer, lstrAppVer)
+        Else
+            frmADLogger.WBT306_ADLogP1(nUDSerial.Value, l_Status, l_Status_Str, _
+                                       CSng(txtZeroAD1.Text), CSng(txtSpanAD1.Text), _
+                                       CSng(txtZeroCurr20mA.Text), CSng(txtSpanCurr20mA.Text), _
+                                       CSng(txtSaidaCurr1.Text), CSng(txtSaidaCurr2.Text), _
+                                       CSng(txtVC1DA_Out.Text), CSng(txtVC4DA_Out.Text), CSng(txtVC3DA_Out.Text), _
+                                       lstrFirmVer, lstrAppVer)
+        End If
+    End Sub
 
 End Class

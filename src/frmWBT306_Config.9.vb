@@ -95,4 +95,12 @@ Partial Public Class frmWBT306_Config
         Public sintLinIn As Integer
         Public sintLinOut As Integer
     End Structure
+
+    ' Positions of cmbPontoDecimal: the number of decimal places.
+    Private Enum indexsPointKepFormat
+        Zero = 0
+        Um = 1
+        Dois = 2
+        Tres = 3
+    End Enum
 End Class

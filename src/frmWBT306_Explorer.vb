@@ -533,13 +533,13 @@ Public Class frmWBT306_Explorer
                 For i As Int16 = 0 To gstrucPropTela.Length - 1 Step 1
                     If Not i < indice Then
                         If Not i = gstrucPropTela.Length - 1 Then
-                            gstrucPropTela(i) = .Item(i + 1)
+                            gstrucPropTela(i) = .GetValue(i + 1)
                         End If
                     End If
                 Next
             End With
 
-            ' With keeps a reference to the old array, so .Item(i) still reads the shifted entries
+            ' With keeps a reference to the old array, so .GetValue(i) still reads the shifted entries
             ' after the variable is cleared and redimensioned below.
             With gstrucPropTela
                 ' Upper bound Length - 2 gives one element fewer. A length of 4 becomes 3
@@ -550,7 +550,7 @@ Public Class frmWBT306_Explorer
                 ReDim gstrucPropTela(indiceArray)
 
                 For i As Int16 = 0 To gstrucPropTela.Length - 1 Step 1
-                    gstrucPropTela(i) = .Item(i)
+                    gstrucPropTela(i) = .GetValue(i)
                     ' Open windows are renamed so that Name keeps matching the new index. Edit
                     ' looks screens up by this name.
                     If gstrucPropTela(i).frmTela.Visible() Then

@@ -242,7 +242,7 @@ Partial Public Class frmWUC711Calibration
             path.Filter = "Files (*.dmc)|*.dmc"
             path.FilterIndex = 2
             path.RestoreDirectory = True
-            path.Title = MsgBox(GetStrings(251 + gintLanguage), MsgBoxStyle.OkOnly)
+            path.Title = GetStrings(251 + gintLanguage)
             If path.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 Dim pathArquivoCal As String = path.FileName
                 Dim pathArquivoName_temp As String = ""
@@ -412,8 +412,8 @@ Partial Public Class frmWUC711Calibration
                             If byteFunc = &H41 Then
                                 ' After a 0x41 line is acknowledged, this waits about one second
                                 ' before sending the next line. The wait blocks the UI thread.
-                                Dim timeCheck As Single = Timer
-                                While Not Timer - timeCheck > 1
+                                Dim timeCheck As Single = DateAndTime.Timer
+                                While Not DateAndTime.Timer - timeCheck > 1
                                 End While
                             End If
                             Exit For

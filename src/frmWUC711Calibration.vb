@@ -158,9 +158,4 @@ Partial Class frmWUC711Calibration
     ''' </summary>
     Dim fArraygbBoxCorrente() As System.Windows.Forms.GroupBox
 
-    ''' <summary>
-    ''' Class-level Dim makes this a Private field. It stays Nothing until assigned or ReDim'd, so
-    ''' reading Length or indexing it first throws NullReferenceException.
-    ''' </summary>
-    Dim iL() As Integer
 End Class

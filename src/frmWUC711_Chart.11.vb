@@ -3,7 +3,6 @@ Imports Nevron.Chart.WinForm
 Imports Nevron.UI.WinForm.Controls
 Imports Nevron.UI
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class frmWUC711_Chart
     Inherits System.Windows.Forms.Form
 

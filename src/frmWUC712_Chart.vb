@@ -56,29 +56,6 @@ Partial Public Class frmWUC712_Chart
     Dim m_GreenAxis As NAxis
     Dim m_BlueAxis As NAxis
 
-    ' CRISE
-    Dim m_AxDarkBlue_C2 As NAxis
-    Dim m_AxDarkCyan_C3 As NAxis
-    Dim m_AxDarkGoldenrod_C4 As NAxis
-    Dim m_AxDarkGray_C5 As NAxis
-    Dim m_AxDarkGreen_C6 As NAxis
-    Dim m_AxDarkKhaki_C7 As NAxis
-    Dim m_AxDarkMagenta_C8 As NAxis
-    Dim m_AxDarkOrange_C9 As NAxis
-    Dim m_AxDarkRed_C10 As NAxis
-    Dim m_AxDarkSalmon_C11 As NAxis
-    Dim m_AxDarkSeaGreen_C12 As NAxis
-    Dim m_AxDarkTurquoise_C13 As NAxis
-    Dim m_AxDarkViolet_C14 As NAxis
-    Dim m_AxDeepPink_C15 As NAxis
-    Dim m_AxLightBlue_C16 As NAxis
-
-    ''' <summary>
-    ''' The ambient temperature series NlineTempAmb has an axis of its own, separate from the
-    ''' sixteen channel axes.
-    ''' </summary>
-    Dim m_AxMagenta_TEMP As NAxis
-
     ''' <summary>
     ''' This configurator sets up the date-time scale for the horizontal time axis.
     ''' </summary>

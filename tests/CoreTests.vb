@@ -183,6 +183,92 @@ Public Class CoreTests
         Assert.False(Mod_Comm.gblnErrorPortNumber)
     End Sub
 
+    ''' <summary>
+    ''' A frame queued as it goes on the line (the relay reset of the alarm screen, function 6) is
+    ''' sent by the online executor behind the network header, and the link is free afterwards.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_QueuedFrame_IsSentToTheDevice()
+        Dim strQuadro As String = Chr(1) & Chr(6) & Chr(0) & Chr(44) & Chr(0) & Chr(1)
+        Dim objServidor As TcpListener = NovoServidor()
+        Dim bytRecebido() As Byte = Nothing
+        Dim objTarefa As Task = Task.Run(Sub() bytRecebido = Responder(objServidor, strQuadro))
+        Conectar(objServidor)
+
+        Mod_Comm.MDOSub_OnlineCmdAssincrono(Mod_Comm.gcstAsyncOLSendCmdWUI211ResetRele1, strQuadro, 1000)
+
+        Assert.True(objTarefa.Wait(5000))
+        objServidor.Stop()
+        Assert.Equal(Cabecalho(strQuadro), bytRecebido)
+        Assert.False(Mod_Comm.gblnIsCommPolling.IsCommPoll)
+    End Sub
+
+    ''' <summary>
+    ''' A calibration step queued by its screen (WUC211, span 10 V) goes to the device through the
+    ''' executor, and the value and the converter count of the reply land in the screen's fields.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_CalibrationQueuedByTheScreen_ShowsTheReplyOnTheScreen()
+        Dim objTela As frmWUC211_Calibracao = Garravel.My.MyProject.Forms.frmWUC211_Calibracao
+        objTela.Show()
+        ' The steps show once the calibration password is accepted.
+        objTela.gbCalibracao.Visible = True
+        Mod_General.gintSenhaCalibWUC211 = 0
+        Mod_Comm.gbytID = 1
+        Mod_Comm.gintOnLineStatus = 1
+        ReDim Mod_Comm.gAsyncCmmdSend(0)
+
+        objTela.cmdSpan10V.PerformClick()
+
+        Assert.Equal(1, UBound(Mod_Comm.gAsyncCmmdSend))
+        Dim objEntrada As Mod_Comm.gtypOnLineAsyncStructure = Mod_Comm.gAsyncCmmdSend(1)
+        Dim strResposta As String = Chr(1) & "@" & Chr(0) & Chr(0) & Chr(7) & Chr(3) & Chr(235) & Chr(1) & Chr(188)
+        Dim objServidor As TcpListener = NovoServidor()
+        Dim bytRecebido() As Byte = Nothing
+        Dim objTarefa As Task = Task.Run(Sub() bytRecebido = Responder(objServidor, strResposta))
+        Conectar(objServidor)
+
+        Mod_Comm.MDOSub_OnlineCmdAssincrono(objEntrada.CommandIndex, objEntrada.Buffer, objEntrada.TimeOut)
+
+        Assert.True(objTarefa.Wait(5000))
+        objServidor.Stop()
+        Assert.Equal(Cabecalho(Chr(1) & "@" & Chr(0) & Chr(0) & Chr(7) & Chr(0) & Chr(0)), bytRecebido)
+        Assert.Equal(CStr(1003 / 100), objTela.txtSpan10V.Text)
+        Assert.Equal("444", objTela.txtSpanAD10V.Text)
+    End Sub
+
+    Private Sub Conectar(ByVal objServidor As TcpListener)
+        Mod_Comm.gbytTipoConexao = 2
+        Mod_General.gstrENIP = "127.0.0.1"
+        Mod_Comm.gintENPort = CShort(CType(objServidor.LocalEndpoint, IPEndPoint).Port)
+        Mod_Comm.glngTimeOutUser = 1000
+        Mod_Comm.gbytNumRetrans = 0
+        Mod_Comm.gblnGetout = False
+    End Sub
+
+    ''' <summary>
+    ''' The test device: reads one request and answers pstrResposta with its CRC, behind the
+    ''' network header. Returns the bytes of the request.
+    ''' </summary>
+    Private Function Responder(ByVal objServidor As TcpListener, ByVal pstrResposta As String) As Byte()
+        Using objCliente As TcpClient = objServidor.AcceptTcpClient()
+            Dim objStream As NetworkStream = objCliente.GetStream()
+            Dim bytBuffer(255) As Byte
+            Dim intLidos As Integer = objStream.Read(bytBuffer, 0, bytBuffer.Length)
+            Dim bytResposta() As Byte = Cabecalho(pstrResposta & Mod_Comm.MCO_Fun0GeraCRC(pstrResposta))
+            objStream.Write(bytResposta, 0, bytResposta.Length)
+            Return bytBuffer.Take(intLidos).ToArray()
+        End Using
+    End Function
+
+    Private Function Cabecalho(ByVal pstrQuadro As String) As Byte()
+        Dim bytQuadro As New List(Of Byte) From {0, 0, 0, 0, 0, CByte(Len(pstrQuadro))}
+        For Each chrByte As Char In pstrQuadro
+            bytQuadro.Add(CByte(Asc(chrByte)))
+        Next
+        Return bytQuadro.ToArray()
+    End Function
+
     Private Function NovaPasta() As String
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "core" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(strDir)

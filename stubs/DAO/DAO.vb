@@ -368,7 +368,7 @@ Namespace Global.DAO
             End While
         End Sub
 
-        Public Sub MoveLast()
+        Public Sub MoveLast(Optional ByVal Options As Integer = 0)
             CheckOpen()
             Moved()
             If LiveCount = 0 Then Throw JetEngine.JetError(3021, "No current record.")

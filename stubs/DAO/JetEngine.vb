@@ -15,6 +15,8 @@ Imports System.Runtime.InteropServices
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
+Imports NPOI.HSSF.UserModel
+Imports NPOI.SS.UserModel
 
 Namespace Global.DAO
 
@@ -644,48 +646,54 @@ Namespace Global.DAO
             File.WriteAllText(path, sb.ToString(), Encoding.UTF8)
         End Sub
 
-        ''' <summary>Jet's Excel export, as an XML spreadsheet that Excel opens: one worksheet per export;
-        ''' a second export into the same file adds a worksheet, and an existing sheet name is Jet's 3010.</summary>
+        ''' <summary>Jet's Excel 8.0 export: an Excel 97 workbook (NPOI), one worksheet per export with a header
+        ''' row of the column names; a second export into the same file adds a worksheet, and an existing sheet
+        ''' name is Jet's 3010.</summary>
         Private Sub WriteSpreadsheet(ByVal path As String, ByVal sheet As String, ByVal res As JetResult)
             Dim name As String = Regex.Replace(sheet, "[\[\]:\*\?/\\]", "_")
             If name.Length > 31 Then name = name.Substring(0, 31)
-            Dim sb As New StringBuilder()
-            sb.AppendLine(" <Worksheet ss:Name=""" & Esc(name) & """>").AppendLine("  <Table>")
-            sb.Append("   <Row>")
-            For Each col As String In res.Names
-                sb.Append("<Cell><Data ss:Type=""String"">").Append(Esc(col)).Append("</Data></Cell>")
+            Dim book As HSSFWorkbook
+            If File.Exists(path) Then
+                Try
+                    Using fs As New FileStream(path, FileMode.Open, FileAccess.Read)
+                        book = New HSSFWorkbook(fs)
+                    End Using
+                Catch ex As Exception When Not TypeOf ex Is IOException
+                    Throw JetError(3274, "External table is not in the expected format.")
+                End Try
+                If book.GetSheet(name) IsNot Nothing Then Throw JetError(3010, "Table '" & sheet & "' already exists.")
+            Else
+                book = New HSSFWorkbook()
+            End If
+            Dim ws As ISheet = book.CreateSheet(name)
+            Dim dateStyle As ICellStyle = book.CreateCellStyle()
+            dateStyle.DataFormat = HSSFDataFormat.GetBuiltinFormat("m/d/yy h:mm")
+            Dim header As IRow = ws.CreateRow(0)
+            For c As Integer = 0 To res.Names.Count - 1
+                header.CreateCell(c).SetCellValue(res.Names(c))
             Next
-            sb.AppendLine("</Row>")
-            For Each row As Object() In res.Rows
-                sb.Append("   <Row>")
-                For Each v As Object In row
-                    If v Is Nothing OrElse TypeOf v Is DBNull Then
-                        sb.Append("<Cell/>")
-                    ElseIf TypeOf v Is Boolean Then
-                        sb.Append("<Cell><Data ss:Type=""Boolean"">").Append(If(CBool(v), "1", "0")).Append("</Data></Cell>")
-                    ElseIf TypeOf v Is Date OrElse TypeOf v Is String OrElse TypeOf v Is Byte() Then
-                        sb.Append("<Cell><Data ss:Type=""String"">").Append(Esc(CellText(v))).Append("</Data></Cell>")
+            For r As Integer = 0 To res.Rows.Count - 1
+                Dim row As IRow = ws.CreateRow(r + 1)
+                Dim values As Object() = res.Rows(r)
+                For c As Integer = 0 To values.Length - 1
+                    Dim v As Object = values(c)
+                    If v Is Nothing OrElse TypeOf v Is DBNull OrElse TypeOf v Is Byte() Then Continue For
+                    Dim cell As ICell = row.CreateCell(c)
+                    If TypeOf v Is Boolean Then
+                        cell.SetCellValue(CBool(v))
+                    ElseIf TypeOf v Is Date Then
+                        cell.SetCellValue(CDate(v))
+                        cell.CellStyle = dateStyle
+                    ElseIf TypeOf v Is String Then
+                        cell.SetCellValue(CStr(v))
                     Else
-                        sb.Append("<Cell><Data ss:Type=""Number"">").Append(Convert.ToString(v, InvariantUS)).Append("</Data></Cell>")
+                        cell.SetCellValue(Convert.ToDouble(v, InvariantUS))
                     End If
                 Next
-                sb.AppendLine("</Row>")
             Next
-            sb.AppendLine("  </Table>").AppendLine(" </Worksheet>")
-
-            Dim text As String
-            If File.Exists(path) Then
-                text = File.ReadAllText(path, Encoding.UTF8)
-                If text.IndexOf("ss:Name=""" & Esc(name) & """", StringComparison.OrdinalIgnoreCase) >= 0 Then Throw JetError(3010, "Table '" & sheet & "' already exists.")
-                Dim endAt As Integer = text.LastIndexOf("</Workbook>", StringComparison.Ordinal)
-                If endAt < 0 Then Throw JetError(3274, "External table is not in the expected format.")
-                text = text.Substring(0, endAt) & sb.ToString() & text.Substring(endAt)
-            Else
-                text = "<?xml version=""1.0"" encoding=""utf-8""?>" & vbCrLf & "<?mso-application progid=""Excel.Sheet""?>" & vbCrLf &
-                       "<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">" & vbCrLf &
-                       sb.ToString() & "</Workbook>" & vbCrLf
-            End If
-            File.WriteAllText(path, text, Encoding.UTF8)
+            Using fs As New FileStream(path, FileMode.Create, FileAccess.Write)
+                book.Write(fs)
+            End Using
         End Sub
 
     End Module

@@ -40,7 +40,7 @@ CREATE TABLE TelaControleDef (
   SizeY      LONG DEFAULT 0,
   Habilitado BIT DEFAULT 0,
   NVar       TEXT(50) COLLATE NOCASE,
-  Var1       TEXT(50) COLLATE NOCASE,
-  [Max]      DOUBLE,
-  [Min]      DOUBLE
+  Var1       LONG,
+  [Max]      SINGLE,
+  [Min]      SINGLE
 );

@@ -1,0 +1,15 @@
+-- Branco.mdb: WUC211 working tables (owner: fama). WUC211_Grafico is copied into each new history file.
+CREATE TABLE [WUC211_Grafico] (
+  Sequencia    LONG DEFAULT 0,
+  [Index]      LONG DEFAULT 0,
+  IndexTotal   LONG DEFAULT 0,
+  Varredura    LONG DEFAULT 0,
+  Tipo_Grafico LONG DEFAULT 0,
+  Tipo_Equip   LONG DEFAULT 0,
+  Date_Time    DATETIME,
+  Date_Time_Text TEXT(255) COLLATE NOCASE,
+  Entrada SINGLE DEFAULT 0,
+  Saida1 SINGLE DEFAULT 0,
+  Saida2 SINGLE DEFAULT 0,
+  Temperatura SINGLE DEFAULT 0
+);

@@ -1,0 +1,264 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading.Tasks
+Imports Xunit
+Imports Garravel
+
+''' <summary>
+''' Shared by the WUC211, WTC211 and WCC201 tests: the model opened as frmSelecEquip leaves it, the
+''' values of its tables and a test device on the network link.
+''' </summary>
+Friend Module FamaApoio
+
+    ''' <summary>
+    ''' frmMain up (its Load makes DB_Inst_N with Trab.mdb from the shipped databases), the model's
+    ''' row in Equipamento and its _Config and _Modbus copied from Constante.mdb, offline.
+    ''' </summary>
+    Friend Sub AbreModelo(ByVal pintId As Integer, ByVal pstrNome As String, ByVal pintVersao As Integer)
+        Garravel.My.MyProject.Forms.frmMain.Show()
+        gdbTrab.Execute("DELETE FROM Equipamento")
+        Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        rs.AddNew()
+        rs.Fields("EqIndex").Value = 0
+        rs.Fields("EqId").Value = pintId
+        rs.Fields("Nome").Value = pstrNome
+        rs.Fields("Versao").Value = pintVersao
+        rs.Update()
+        rs.Close()
+        ModSub_CopiaTabela(pstrNome & "_Config", gdbConst, gdbTrab, gstrAppPathDB, "Trab.mdb", pstrNome & "_Config")
+        ModSub_CopiaTabela(pstrNome & "_Modbus", gdbConst, gdbTrab, gstrAppPathDB, "Trab.mdb", pstrNome & "_Modbus")
+        Mod_Comm.gintOnLineStatus = 0
+        Mod_Comm.gbytID = 1
+        ReDim Mod_Comm.gAsyncCmmdSend(0)
+    End Sub
+
+    Private Function Linha(ByVal pstrTabela As String, ByVal pstrMnemonico As String) As DAO.Recordset
+        Dim rs As DAO.Recordset = gdbTrab.OpenRecordset(pstrTabela, DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Do Until rs.EOF
+            If StrComp(rs.Fields("Mnemonico").Value, pstrMnemonico, CompareMethod.Text) = 0 Then Return rs
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Throw New ArgumentException(pstrTabela & ": " & pstrMnemonico)
+    End Function
+
+    Friend Function Valor(ByVal pstrTabela As String, ByVal pstrMnemonico As String) As Single
+        Dim rs As DAO.Recordset = Linha(pstrTabela, pstrMnemonico)
+        Valor = CSng(rs.Fields("Valor").Value)
+        rs.Close()
+    End Function
+
+    Friend Function Offset(ByVal pstrTabela As String, ByVal pstrMnemonico As String) As Integer
+        Dim rs As DAO.Recordset = Linha(pstrTabela, pstrMnemonico)
+        Offset = CInt(rs.Fields("Offset").Value)
+        rs.Close()
+    End Function
+
+    Friend Sub DefineValor(ByVal pstrTabela As String, ByVal pstrMnemonico As String, ByVal psngValor As Single)
+        Dim rs As DAO.Recordset = Linha(pstrTabela, pstrMnemonico)
+        rs.Edit()
+        rs.Fields("Valor").Value = psngValor
+        rs.Update()
+        rs.Close()
+    End Sub
+
+    ''' <summary>The last command a screen queued for the online executor.</summary>
+    Friend Function UltimoComando() As Mod_Comm.gtypOnLineAsyncStructure
+        Return Mod_Comm.gAsyncCmmdSend(UBound(Mod_Comm.gAsyncCmmdSend))
+    End Function
+
+    ''' <summary>Data word n (0 = first register) of a function 16 request.</summary>
+    Friend Function Palavra(ByVal pbytPedido() As Byte, ByVal pintRegistro As Integer) As Integer
+        Return pbytPedido(7 + 2 * pintRegistro) * 256 + pbytPedido(8 + 2 * pintRegistro)
+    End Function
+
+End Module
+
+''' <summary>
+''' A device on the network link, as the program reaches it (six-byte header, frame without CRC):
+''' it keeps each request and answers a write (function 16) with its first six bytes and any other
+''' frame with itself.
+''' </summary>
+Friend Class DispositivoTeste
+
+    Private mobjServidor As TcpListener
+    Private mblnParar As Boolean
+    Public ReadOnly Pedidos As New List(Of Byte())
+
+    Public Sub New()
+        Dim objRandom As New Random()
+        ' The program's link from an earlier test is dropped first.
+        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
+        Do
+            mobjServidor = New TcpListener(IPAddress.Loopback, objRandom.Next(20000, 32000))
+            Try
+                mobjServidor.Start()
+                Exit Do
+            Catch ex As SocketException
+            End Try
+        Loop
+        Mod_Comm.gbytTipoConexao = 2
+        Mod_General.gstrENIP = "127.0.0.1"
+        Mod_Comm.gintENPort = CShort(CType(mobjServidor.LocalEndpoint, IPEndPoint).Port)
+        Mod_Comm.glngTimeOutUser = 1000
+        Mod_Comm.gbytNumRetrans = 0
+        Mod_Comm.gblnGetout = False
+        Task.Run(AddressOf Atende)
+    End Sub
+
+    Private Sub Atende()
+        Try
+            Do Until mblnParar
+                Using objCliente As TcpClient = mobjServidor.AcceptTcpClient()
+                    Dim objStream As NetworkStream = objCliente.GetStream()
+                    Do
+                        Dim bytCabecalho() As Byte = Le(objStream, 6)
+                        If bytCabecalho Is Nothing Then Exit Do
+                        Dim bytPedido() As Byte = Le(objStream, bytCabecalho(5))
+                        If bytPedido Is Nothing Then Exit Do
+                        SyncLock Pedidos
+                            Pedidos.Add(bytPedido)
+                        End SyncLock
+                        Dim bytResposta() As Byte = bytPedido
+                        If bytPedido.Length > 6 AndAlso bytPedido(1) = 16 Then bytResposta = bytPedido.Take(6).ToArray()
+                        Dim bytQuadro As New List(Of Byte) From {0, 0, 0, 0, 0, CByte(bytResposta.Length)}
+                        bytQuadro.AddRange(bytResposta)
+                        objStream.Write(bytQuadro.ToArray(), 0, bytQuadro.Count)
+                    Loop
+                End Using
+            Loop
+        Catch ex As Exception
+            ' The listener was stopped.
+        End Try
+    End Sub
+
+    Private Shared Function Le(ByVal objStream As NetworkStream, ByVal pintTamanho As Integer) As Byte()
+        Dim bytDados(pintTamanho - 1) As Byte
+        Dim intLidos As Integer = 0
+        Do While intLidos < pintTamanho
+            Dim intN As Integer = objStream.Read(bytDados, intLidos, pintTamanho - intLidos)
+            If intN = 0 Then Return Nothing
+            intLidos += intN
+        Loop
+        Return bytDados
+    End Function
+
+    Public Sub Para()
+        mblnParar = True
+        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
+        mobjServidor.Stop()
+    End Sub
+
+End Class
+
+''' <summary>
+''' WUC211 (ids 24 and 25): the configuration screen, the upload and download of Mod_WUC211, the
+''' status screen's relay command and the communication screen.
+''' </summary>
+Public Class WUC211Tests
+
+    Public Sub New()
+        AbreModelo(25, "WUC211", 2)
+    End Sub
+
+    ''' <summary>
+    ''' Config: the screen shows the stored settings, and a value edited on it is saved into
+    ''' WUC211_Config and shown again when the screen reloads.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_EditedRangeIsSavedAndShownAgain()
+        DefineValor("WUC211_Config", "TYPIN", 9)   ' 0-20 mA: the range can be changed
+        DefineValor("WUC211_Config", "ENGHI", 750)
+        Dim objTela As frmWUC211_Config = Garravel.My.MyProject.Forms.frmWUC211_Config
+        objTela.Show()
+        Assert.Equal(750D, objTela.nUpDowIndMax.Value)
+
+        objTela.nUpDowIndMax.Value = 500
+        Assert.True(objTela.FunBlnSalvarConfigDB_WUC211())
+        Assert.Equal(500.0!, Valor("WUC211_Config", "ENGHI"))
+
+        objTela.nUpDowIndMax.Value = 0
+        objTela.FunBlnUpdateControlsWUC211()
+        Assert.Equal(500D, objTela.nUpDowIndMax.Value)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Upload: the words read into WUC211_Modbus go to WUC211_Config; the settings flagged with a
+    ''' decimal point are divided by 10 ^ ENGDP, negative words keep their 16-bit form.
+    ''' </summary>
+    <Fact>
+    Public Sub Upload_WordsAreScaledByTheDecimalPoint()
+        DefineValor("WUC211_Modbus", "ENGHI", 1234)
+        DefineValor("WUC211_Modbus", "ENGLO", 65526)   ' -10
+        DefineValor("WUC211_Modbus", "TYPIN", 5)
+
+        Assert.True(Mod_WUC211.Mod_Funbool_UpdateUploadWUC211(1))
+
+        Assert.Equal(123.4!, Valor("WUC211_Config", "ENGHI"))
+        Assert.Equal(65535.0!, Valor("WUC211_Config", "ENGLO"))   ' -1.0
+        Assert.Equal(5.0!, Valor("WUC211_Config", "TYPIN"))
+    End Sub
+
+    ''' <summary>
+    ''' Download: the writable settings go out as one function 16 write from register 0, scaled
+    ''' back by 10 ^ ENGDP (a stored negative as its 16-bit word), then the configuration name.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_SendsTheSettingsScaledAndThenTheName()
+        DefineValor("WUC211_Config", "ENGDP", 1)
+        DefineValor("WUC211_Config", "ENGHI", 100.5)
+        DefineValor("WUC211_Config", "ENGLO", 65535.5)   ' -0.5
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.0.0"
+        Dim objDispositivo As New DispositivoTeste()
+        Try
+            Assert.True(Mod_WUC211.FunBln_DownConfigWUC211())
+        Finally
+            objDispositivo.Para()
+        End Try
+
+        Dim bytEscrita() As Byte = objDispositivo.Pedidos(0)
+        Assert.Equal(16, CInt(bytEscrita(1)))
+        Assert.Equal(0, bytEscrita(2) * 256 + bytEscrita(3))
+        Assert.Equal(1005, Palavra(bytEscrita, Offset("WUC211_Config", "ENGHI")))
+        Assert.Equal(65531, Palavra(bytEscrita, Offset("WUC211_Config", "ENGLO")))
+        Dim bytNome() As Byte = objDispositivo.Pedidos(objDispositivo.Pedidos.Count - 1)
+        Assert.Equal(New Byte() {1, 16, &HAA, &HAA}, bytNome.Take(4).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Status: Force on relay 1 queues a function 6 write of 4 at LDREL's register, online only.
+    ''' </summary>
+    <Fact>
+    Public Sub Status_ForceRelay1_QueuesTheWriteAtLdrel()
+        Dim objTela As frmWUC211_MonitoraStatus = Garravel.My.MyProject.Forms.frmWUC211_MonitoraStatus
+        objTela.Show()
+        objTela.cmdForceRele1.PerformClick()
+        Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+
+        Mod_Comm.gintOnLineStatus = 1
+        objTela.cmdForceRele1.PerformClick()
+        Dim intOffset As Integer = Offset("WUC211_Modbus", "LDREL")
+        Assert.Equal(Chr(1) & Chr(6) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) & Chr(0) & Chr(4), UltimoComando().Buffer)
+        Assert.Equal(1204, UltimoComando().CommandIndex)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Communication: Download queues the online download command (1201) for the executor.
+    ''' </summary>
+    <Fact>
+    Public Sub DownloadScreen_QueuesTheOnlineDownload()
+        Mod_Comm.gintOnLineStatus = 1
+        Dim objTela As frmWUC211_Dwl_Up = Garravel.My.MyProject.Forms.frmWUC211_Dwl_Up
+        objTela.Show()
+        objTela.cmdDownload.PerformClick()
+
+        Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWUC211, UltimoComando().CommandIndex)
+        objTela.Close()
+    End Sub
+
+End Class
