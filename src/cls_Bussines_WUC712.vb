@@ -121,6 +121,34 @@ Public Class cls_Bussines_WUC712
 
 #End Region
 
+#Region " Ponto Decimal "
+
+    'Ponto decimal do canal: 0 sem linha do canal, -1 se Null
+    Friend ReadOnly Property intPontoDecimal(ByVal pintCanal As Integer) As Integer
+        Get
+            Dim qdfQuery As DAO.QueryDef
+            Dim rRcst As DAO.Recordset
+            Dim nRet As Integer
+
+            Call Sub_GetIDandNomeEqui(m_sintId, m_sstrNome)
+
+            qdfQuery = gdbTrab.CreateQueryDef("", "PARAMETERS pCanal Short; SELECT PDecimal FROM [" & m_sstrNome & "_Config] WHERE IndexCanal = pCanal ;")
+            qdfQuery.Parameters("pCanal").Value = pintCanal
+            rRcst = qdfQuery.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+            If Not rRcst.EOF Then
+                If Not IsDBNull(rRcst.Fields("PDecimal").Value) Then
+                    nRet = CType(rRcst.Fields("PDecimal").Value, Integer)
+                Else
+                    nRet = -1
+                End If
+            End If
+            rRcst.Close()
+            Return nRet
+        End Get
+    End Property
+
+#End Region
+
 #Region " Indicação Máxima/Mínima "
 
     'MaxCorrente

@@ -258,10 +258,10 @@ Partial Public Class frmWTC211_Config
 #Region " Faixas dos canais "
 
     ''' <summary>
-    ''' Reads the limits and the Alterar flag of a channel's sensor type from Equip_Detail in
+    ''' Reads the limits, decimal point and Alterar flag of a channel's sensor type from Equip_Detail in
     ''' Constante.mdb. Returns False when the type has no row there.
     ''' </summary>
-    Private Function FunBlnLeEquipDetailWTC211(ByVal pintCanal As Integer, ByRef psngIndMax As Single, ByRef psngIndMin As Single, ByRef pblnAlterar As Boolean) As Boolean
+    Private Function FunBlnLeEquipDetailWTC211(ByVal pintCanal As Integer, ByRef psngIndMax As Single, ByRef psngIndMin As Single, ByRef pblnAlterar As Boolean, Optional ByRef pintPDecimal As Integer = 0) As Boolean
         Dim intIDEqui As Integer = 0
         Dim strNomeEqui As String = ""
         Dim cnConst As New OleDb.OleDbConnection
@@ -282,6 +282,7 @@ Partial Public Class frmWTC211_Config
                 If Not IsDBNull(drConst.Item("IndMax")) Then psngIndMax = drConst.Item("IndMax")
                 If Not IsDBNull(drConst.Item("IndMin")) Then psngIndMin = drConst.Item("IndMin")
                 pblnAlterar = CBool(drConst.Item("Alterar"))
+                If Not IsDBNull(drConst.Item("PDecimal")) Then pintPDecimal = drConst.Item("PDecimal")
                 FunBlnLeEquipDetailWTC211 = True
             End If
             drConst.Close()
@@ -302,17 +303,18 @@ Partial Public Class frmWTC211_Config
         Dim sngIndMax As Single
         Dim sngIndMin As Single
         Dim blnAlterar As Boolean
+        Dim intPDecimal As Integer
 
-        If FunBlnLeEquipDetailWTC211(pintCanal, sngIndMax, sngIndMin, blnAlterar) Then
+        If FunBlnLeEquipDetailWTC211(pintCanal, sngIndMax, sngIndMin, blnAlterar, intPDecimal) Then
             If blnAlterar Then
                 fnUpDowIndMax(pintCanal).Enabled = True
                 fnUpDowIndMin(pintCanal).Enabled = True
                 fcmbPontoDecimal(pintCanal).Enabled = True
             Else
-                ' A fixed scale keeps its own decimal point: the sensor's resolution.
+                ' A fixed scale takes the sensor's own decimal point.
                 fnUpDowIndMax(pintCanal).Enabled = False
                 fnUpDowIndMin(pintCanal).Enabled = False
-                If Not fblnCarregando And fcmbPontoDecimal(pintCanal).Items.Count > 1 Then fcmbPontoDecimal(pintCanal).SelectedIndex = 1
+                If Not fblnCarregando And intPDecimal < fcmbPontoDecimal(pintCanal).Items.Count Then fcmbPontoDecimal(pintCanal).SelectedIndex = intPDecimal
                 fcmbPontoDecimal(pintCanal).Enabled = False
             End If
         End If

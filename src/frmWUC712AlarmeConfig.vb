@@ -733,9 +733,9 @@ error_trap:
             gbFreqMax.Enabled = False
         End If
 
-        ' Marks the file changed when the selection differs from objBussinesWUC712(fintCanal) and
+        ' Marks the file changed when the selection differs from the channel's stored sensor type and
         ' a file is open or saved.
-        If intIndex = objBussinesWUC712(fintCanal) Then
+        If intIndex = objBussinesWUC712.GetTipoSensor(fintCanal) Then
         Else
             If gobjFileStatus.FileOpened Or gobjFileStatus.FileSaved Then
                 Call frmMain.Sub_IndicarMudanca(True)
@@ -1144,8 +1144,8 @@ error_trap:
         Next intAxis
 
         ' The file is marked changed only when the index differs from
-        ' sObjBussinesWUC712(fintCanal) and a file is open or saved.
-        If cmbPontoDecimal.SelectedIndex = sObjBussinesWUC712(fintCanal) Then
+        ' the channel's stored decimal point and a file is open or saved.
+        If cmbPontoDecimal.SelectedIndex = sObjBussinesWUC712.intPontoDecimal(fintCanal) Then
             'Ponto decimal nao foi alterado
         Else
             If gobjFileStatus.FileOpened Or gobjFileStatus.FileSaved Then

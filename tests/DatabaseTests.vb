@@ -16,8 +16,8 @@ Public Class DatabaseTests
     Private ReadOnly mstrApp As String
 
     ''' <summary>
-    ''' A program folder holding the databases the build ships, with Constante.mdb and Branco.mdb copied
-    ''' into DB_Inst_1 and Trab.mdb made there, as frmMain_Load does.
+    ''' A program folder holding the databases the build ships, started as frmMain_Load does: the language
+    ''' strings loaded, Constante.mdb and Branco.mdb copied into DB_Inst_1 and Trab.mdb made there.
     ''' </summary>
     Public Sub New()
         Dim strOrigem As String = AppDomain.CurrentDomain.BaseDirectory
@@ -26,9 +26,11 @@ Public Class DatabaseTests
         For Each strDb As String In New String() {"Linguagem.mdb", "Constante.mdb", "Branco.mdb"}
             File.Copy(Path.Combine(strOrigem, strDb), mstrApp & strDb)
         Next
+        gstrAppPath = mstrApp
+        Dim blnErro As Boolean
+        Sub_GetDBLinguagemUsingADO(blnErro, "")
         File.Copy(mstrApp & "Constante.mdb", mstrApp & "DB_Inst_1" & Path.DirectorySeparatorChar & "Constante.mdb")
         File.Copy(mstrApp & "Branco.mdb", mstrApp & "DB_Inst_1" & Path.DirectorySeparatorChar & "Branco.mdb")
-        gstrAppPath = mstrApp
         gstrAppPathDB = mstrApp & "DB_Inst_1" & Path.DirectorySeparatorChar
         sub_CriaDBTrab()
         gdbConst = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstrAppPathDB & "Constante.mdb")

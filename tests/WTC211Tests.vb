@@ -43,7 +43,7 @@ Public Class WTC211Tests
     ''' </summary>
     <Fact>
     Public Sub Config_ValueOutOfRange_IsShownAtTheLimitAndReported()
-        DefineValor("WTC211_Config", "TS01", 0)        ' type J: up to 760.0 with one decimal
+        DefineValor("WTC211_Config", "TS01", 0)        ' type J
         DefineValor("WTC211_Config", "PD0", 1)
         DefineValor("WTC211_Config", "IH01", 9999)
         Dim objTela As frmWTC211_Config = Garravel.My.MyProject.Forms.frmWTC211_Config
