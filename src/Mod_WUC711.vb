@@ -28,6 +28,8 @@ Module Mod_WUC711
         Dim strBufferOut As String = ""
         Dim strBufferIn As String = ""
         Dim intVerHigh As Integer = 0, intVerLow As Integer = 0, intBuild As Integer = 0
+        Dim blnArquivo As Boolean = False
+        Dim qdfAlarm As DAO.QueryDef
 
         MCM_FunBool_Download_WUC711 = False
         Try
@@ -85,9 +87,11 @@ Module Mod_WUC711
             If strBloco <> "" Then lstBlocos.Add(MCM_FunStr_BlocoWUC711(strNomeEqui, "FREQ1", strBloco))
 
             '* Alarmes 1 e 2 de cada canal: histerese, condição, espera e setpoint (H1nn, C1nn, T1nn, S1nn, H2nn ...)
+            qdfAlarm = gdbTrab.CreateQueryDef("", "PARAMETERS pAlarme Short; SELECT * FROM [" & strNomeEqui & "_Alarm] WHERE Alarme = pAlarme ORDER BY IndexCanal ASC ;")
             For intCont = 1 To 2
                 Dim strH As String = "", strC As String = "", strT As String = "", strS As String = ""
-                rstConfig = gdbTrab.OpenRecordset("SELECT * FROM [" & strNomeEqui & "_Alarm] WHERE Alarme = " & intCont & " ORDER BY IndexCanal ASC ;", DAO.RecordsetTypeEnum.dbOpenSnapshot)
+                qdfAlarm.Parameters("pAlarme").Value = intCont
+                rstConfig = qdfAlarm.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
                 While Not rstConfig.EOF
                     intCanal = rstConfig.Fields("IndexCanal").Value
                     strH = strH & MCM_FunStr_RegWUC711(rstConfig.Fields("Histerese").Value, intPDecimal(intCanal))
@@ -128,11 +132,12 @@ Module Mod_WUC711
             'Gera arquivo de configuracao UP/Download (o arquivo padrão que a tela de calibração abre e envia)
             If gblnGeraArqCaliDM = True Then
                 FileOpen(1, MCM_FunStr_ArquivoDmcWUC711(), OpenMode.Output)
+                blnArquivo = True
             End If
 
             For intCont = 0 To lstBlocos.Count - 1
                 strBufferOut = Chr(gbytID) & Chr(16) & lstBlocos(intCont)
-                If gblnGeraArqCaliDM = True Then PrintLine(1, ConverteBinarioTexto(strBufferOut))
+                If blnArquivo Then PrintLine(1, ConverteBinarioTexto(strBufferOut))
                 Call sub_RxTxImg(False)
                 sub_UpdatePrgBar(intCont + 1, False)
                 frmMain.sbStatusBar_Panel3.Value = intCont + 1
@@ -149,7 +154,7 @@ Module Mod_WUC711
             Call Mod_SubRegistraLogError("MCM_FunBool_Download_WUC711: " & ex.Message)
         End Try
 
-        If gblnGeraArqCaliDM = True Then FileClose(1)
+        If blnArquivo Then FileClose(1)
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False
@@ -177,10 +182,11 @@ Module Mod_WUC711
                 End If
                 If Asc(Mid(pstrBufferIn, 2, 1)) = 16 Then
                     Return True
+                ElseIf Asc(Mid(pstrBufferIn, 2, 1)) = 144 Then
+                    ' 144 (16 + 128): o equipamento recusou o bloco; o terceiro byte é o código do erro
+                    MsgBox(GetStrings(104 + gintLanguage) & " " & Asc(Mid(pstrBufferIn, 3, 1)) & vbLf & vbCr & GetStrings(105 + gintLanguage), MsgBoxStyle.Critical)
+                    Exit Function
                 End If
-                ' 144 (16 + 128): o equipamento recusou o bloco; o terceiro byte é o código do erro
-                MsgBox(GetStrings(104 + gintLanguage) & " " & Asc(Mid(pstrBufferIn, 3, 1)) & vbLf & vbCr & GetStrings(105 + gintLanguage), MsgBoxStyle.Critical)
-                Exit Function
             End If
         Next intIndex
         MsgBox(GetStrings(99 + gintLanguage), MsgBoxStyle.Information)
@@ -228,9 +234,12 @@ Module Mod_WUC711
     ''' </summary>
     Private Function MCM_FunStr_ArquivoDmcWUC711() As String
         Dim strFilepath As String = gobjFileStatus.FilePath
+        Dim strPartes() As String
 
         If strFilepath <> Nothing Then
-            Return System.IO.Path.Combine(System.IO.Path.GetDirectoryName(strFilepath), System.IO.Path.GetFileName(strFilepath).Split("."c)(0) & ".dmc")
+            strPartes = strFilepath.Split("\"c)
+            strPartes(strPartes.GetUpperBound(0)) = strPartes(strPartes.GetUpperBound(0)).Split("."c)(0)
+            Return String.Join("\", strPartes) & ".dmc"
         End If
         Return gstrAppPath & gcstDNUntitled & ".dmc"
     End Function

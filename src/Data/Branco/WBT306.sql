@@ -1,0 +1,53 @@
+-- Branco.mdb: WBT306 / WBT306A working tables (owner: wbt306). WBT306_Grafico is copied into each new history file
+-- (frmHistorico), WBT306_Log into each new data log file (frmWBT306_DataLog); both start empty.
+CREATE TABLE [WBT306_Grafico] (
+  Sequencia      LONG DEFAULT 0,
+  [Index]        LONG DEFAULT 0,
+  IndexTotal     LONG DEFAULT 0,
+  Varredura      LONG DEFAULT 0,
+  Tipo_Grafico   LONG DEFAULT 0,
+  Tipo_Equip     LONG DEFAULT 0,
+  Date_Time      DATETIME,
+  Date_Time_Text TEXT(255) COLLATE NOCASE,
+  ToOADate       DOUBLE DEFAULT 0,
+  Ano            SHORT DEFAULT 0,
+  Mes            SHORT DEFAULT 0,
+  Dia            SHORT DEFAULT 0,
+  Hora           SHORT DEFAULT 0,
+  Minuto         SHORT DEFAULT 0,
+  Segundo        SHORT DEFAULT 0,
+  CXSV           SINGLE DEFAULT 0,
+  CXSL           SINGLE DEFAULT 0,
+  CRSV           SINGLE DEFAULT 0,
+  CRSL           SINGLE DEFAULT 0,
+  CM             SINGLE DEFAULT 0,
+  CCOR           SINGLE DEFAULT 0,
+  TEMPI          SINGLE DEFAULT 0
+);
+-- One row per recorded reading: the device values (XS, RS ...) and the laboratory values the user types in.
+CREATE TABLE [WBT306_Log] (
+  [Index]        LONG DEFAULT 0,
+  Sequencia      LONG DEFAULT 0,
+  IndexTotal     LONG DEFAULT 0,
+  Varredura      LONG DEFAULT 0,
+  Tipo_Log       LONG DEFAULT 0,
+  Tipo_Equip     LONG DEFAULT 0,
+  Selecionado    BIT DEFAULT -1,
+  Date_Time      DATETIME,
+  Date_Time_Text TEXT(255) COLLATE NOCASE,
+  TAG            TEXT(50) COLLATE NOCASE,
+  Evento         TEXT(255) COLLATE NOCASE,
+  XS             DOUBLE DEFAULT 0,
+  RS             DOUBLE DEFAULT 0,
+  XSLin          DOUBLE DEFAULT 0,
+  RSLin          DOUBLE DEFAULT 0,
+  CanalCorrente  DOUBLE DEFAULT 0,
+  TempInterna    DOUBLE DEFAULT 0,
+  TempHaste      DOUBLE DEFAULT 0,
+  BrixMel        DOUBLE,
+  BrixMassa      DOUBLE,
+  BrixEstimado   DOUBLE,
+  Pol            DOUBLE,
+  Pureza         DOUBLE,
+  Nivel          DOUBLE
+);
