@@ -143,6 +143,7 @@ Partial Module Mod_Comm
                 End If
             Case gcstAsyncOLSendCalibWUC401Span10V To gcstAsyncOLSendCalibWUC401Span35mV, gcstAsyncOLSendCalibWUC401ZeroPT100_C1, _
                  gcstAsyncOLSendCalibWUC401SpanPT100_75mV, gcstAsyncOLSendCalibWUC401SpanPT100_35mV_Linha, gcstAsyncOLSendWUC401CorrPT100mAC1, _
+                 gcstAsyncOLSendCalibWUC401ZeroPT100_35mV_Linha, _
                  gcstAsyncOLSendCalibWUC401Span250Vcc, gcstAsyncOLSendCalibWUC401Span250Vca, gcstAsyncOLSendWUC401CorrPT100_800C, _
                  gcstAsyncOLSendCalibWUC401Span5IAc To gcstAsyncOLSendCalibWUC401SpanS2AnaCorrente
                 If frmWUC401_Calibracao.FunBln_WUC401_Calibrar(pstrBuffer, intValor, intValorAD) Then
@@ -329,7 +330,8 @@ Partial Module Mod_Comm
             Case gcstAsyncOLSendCalibWUC401Span5IAc : Return 10
             Case gcstAsyncOLSendCalibWUC401SpanS1AnaTensao To gcstAsyncOLSendCalibWUC401SpanS2AnaCorrente
                 Return 11 + pintCommandIndex - gcstAsyncOLSendCalibWUC401SpanS1AnaTensao
-            Case gcstAsyncOLSendCalibWUC401ZeroPT100_C1 : Return 30
+            Case gcstAsyncOLSendCalibWUC401ZeroPT100_C1 : Return 50
+            Case gcstAsyncOLSendCalibWUC401ZeroPT100_35mV_Linha : Return 51
             Case gcstAsyncOLSendCalibWUC401SpanPT100_75mV : Return 31
             Case gcstAsyncOLSendCalibWUC401SpanPT100_35mV_Linha : Return 33
         End Select

@@ -116,6 +116,16 @@ Partial Module Mod_Comm
     End Enum
 
     ''' <summary>
+    ''' Messages of a link that could not be used: "not opened" text and its title (strings 102 and 103).
+    ''' </summary>
+    Public Function gc_strMsgCommNotOpened(ByVal pintLanguage As Integer) As String
+        Return GetStrings(102 + pintLanguage)
+    End Function
+    Public Function gc_strMsgCommConfigSoftDevice(ByVal pintLanguage As Integer) As String
+        Return GetStrings(103 + pintLanguage)
+    End Function
+
+    ''' <summary>
     ''' Device ids of the WiMo line that the WUC711 upload tells apart. Only the WUC711 has a device
     ''' id in this program (Equipamento.EqId 2); the others get ids that no device here has, so
     ''' their cases are never taken.

@@ -1196,4 +1196,13 @@ ErrorHandler:
         WUC401_10Canais_Rele = 15
     End Enum
 
+    ''' <summary>
+    ''' Equipment ids whose span nominal frmWUC401_Calibracao tells apart (the ids its other copy tests).
+    ''' </summary>
+    Public Enum enumFrmWUCSAP
+        frmWU_701_SAP_Brasil = 1
+        frmWUC_701_CO_GasSimulator = 5
+        frmWUC_401_GasSimulator = 6
+    End Enum
+
 End Module

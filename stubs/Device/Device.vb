@@ -65,7 +65,7 @@ Module Device
         If isText Then
             sb.Append("  |")
             For i As Integer = 0 To count - 1
-                sb.Append(If(bytes(i) >= 32 AndAlso bytes(i) <> 127, ChrW(bytes(i)), "."c))
+                sb.Append(If(bytes(i) >= 32 AndAlso bytes(i) < 127, ChrW(bytes(i)), "."c))
             Next
             sb.Append("|"c)
         End If
