@@ -20,9 +20,9 @@ Partial Public Class frmWMP511
 
         ' Timer gives seconds since midnight as a Single, so the difference is the read time in
         ' seconds, e.g. 0.25 for a 250 ms read.
-        timerStart = Timer
+        timerStart = Microsoft.VisualBasic.Timer
         Call Sub_MonitoringReadWMP511()
-        timerEnd = Timer
+        timerEnd = Microsoft.VisualBasic.Timer
         ' Debug.Print only writes output in debug builds.
         Debug.Print(timerEnd - timerStart)
 

@@ -85,6 +85,11 @@ Partial Module Mod_Comm
                 Call frmWMP511.FunBln_ChangeAutManual()
             Case gcstAsyncOLSendWMP_Reles
                 Call frmWMP511.FunBln_WMP_Reles()
+            Case gcstAsyncOLSendSPLocal_WMP511
+                Call frmWMP511.FunBln_SendSPLocal_WMP511()
+            ' AD zero and span of both inputs: registers 29 to 32, where frmWMP511 shows them.
+            Case gcstAsyncOLSendCmdCalibrarZeroAD To gcstAsyncOLSendCmdCalibrarSpanAD1
+                Call frmWMP511.FunBln_WMP_Calibrar(29 + pintCommandIndex - gcstAsyncOLSendCmdCalibrarZeroAD)
 
             ' WUI211 and WUC711/WUC712 calibration: frmGeneralCalibration or frmWUC711Calibration,
             ' whichever is open. The password and zero routines take their frame from the queue.

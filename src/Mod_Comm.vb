@@ -108,6 +108,21 @@ Partial Module Mod_Comm
     End Enum
 
     ''' <summary>
+    ''' CommandIndex of the entries that frmWMP511 queues in gAsyncCmmdSend: the gcstAsyncOL codes
+    ''' under the names that screen gives them.
+    ''' </summary>
+    Public Enum EnumAsyncCmmd
+        SPLocalWMP511 = gcstAsyncOLSendAlterarSpWMP511
+        SendSpanAD = gcstAsyncOLSendCmdCalibrarSpanAD
+        SendZeroAD1 = gcstAsyncOLSendCmdCalibrarZeroAD1
+        SendSpanAD1 = gcstAsyncOLSendCmdCalibrarSpanAD1
+        ZEROSAna = gcstAsyncOLSendCmdCalibrarZeroSAna
+        SPANAna = gcstAsyncOLSendCmdCalibrarSpanSAna
+        ReadSerial = gcstAsyncOLSendCmdCalibrarLerSerial
+        WriteSerial = gcstAsyncOLSendCmdCalibrarEscreverSerial
+    End Enum
+
+    ''' <summary>
     ''' Values of gbytTipoConexao: Enet is the network link (Ethernet or WiFi); the values below it
     ''' use the serial port.
     ''' </summary>

@@ -6,7 +6,7 @@ Imports System.Net.Sockets
 Imports System.Management
 Imports System.Data.OleDb
 Imports System.Runtime.InteropServices
-Imports DAO = dao
+Imports DAO
 Imports System.Text.RegularExpressions
 ''' <summary>
 ''' The download reports progress through frmMain.bgwThread_Comm_Upload_WED701. The command

@@ -100,13 +100,13 @@ Public Class Instrument
         End SyncLock
     End Function
 
-    ''' <summary>03h: start and count (1 to 125); the reply holds the byte count and the registers,
+    ''' <summary>03h: start and count (1 to 127, what the byte count holds); the reply holds the byte count and the registers,
     ''' high byte first.</summary>
     Private Function ReadRegisters(ByVal request As Byte()) As Byte()
         If request.Length <> 6 Then Return Exception(request, ExcIllegalValue)
         Dim start As Integer = request(2) * 256 + request(3)
         Dim count As Integer = request(4) * 256 + request(5)
-        If count < 1 OrElse count > 125 OrElse start + count > 65536 Then Return Exception(request, ExcIllegalValue)
+        If count < 1 OrElse count > 127 OrElse start + count > 65536 Then Return Exception(request, ExcIllegalValue)
         Dim reply(3 + 2 * count - 1) As Byte
         reply(0) = request(0) : reply(1) = request(1) : reply(2) = CByte(2 * count)
         For i As Integer = 0 To count - 1
@@ -133,7 +133,7 @@ Public Class Instrument
         If request.Length >= 7 Then
             Dim start As Integer = request(2) * 256 + request(3)
             Dim count As Integer = request(4) * 256 + request(5)
-            If count >= 1 AndAlso count <= 123 AndAlso request(6) = 2 * count AndAlso request.Length = 7 + 2 * count AndAlso start + count <= 65536 Then
+            If count >= 1 AndAlso count <= 127 AndAlso request(6) = 2 * count AndAlso request.Length = 7 + 2 * count AndAlso start + count <= 65536 Then
                 For i As Integer = 0 To count - 1
                     mBank(start + i) = CUShort(request(7 + 2 * i) * 256 + request(8 + 2 * i))
                 Next
