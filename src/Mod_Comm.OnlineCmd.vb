@@ -93,6 +93,10 @@ Partial Module Mod_Comm
 
             ' WUI211 and WUC711/WUC712 calibration: frmGeneralCalibration or frmWUC711Calibration,
             ' whichever is open. The password and zero routines take their frame from the queue.
+            ' The frames of the .dmc file that the calibration screen loaded.
+            Case gcstAsyncOLSendDMFile
+                objCalib = MDOFunObj_TelaCalibWUI211()
+                Call objCalib.FunBln_DwlDefaultFile()
             Case gcstAsyncOLSendSenhaCalibWUI211
                 objCalib = MDOFunObj_TelaCalibWUI211()
                 Call objCalib.FunBln_WUI211_SendSenhaCalibrar()
@@ -173,6 +177,12 @@ Partial Module Mod_Comm
                 Call frmWUC401_Calibracao.FunBln_WUC401_CalibrarZeroCurr5Ac()
             Case gcstAsyncOLSendCalibWBT306SenhaLibReg
                 Call frmWBT306_Calibracao.FunBln_SD300_HabilitaRegs()
+            ' WBT306 "@" frames: the 5th byte is the step (enumWBT300_ComandoExec), the reply a float.
+            Case gcstAsyncOLSendSenhaCalibWBT306 To gcstAsyncOLSendCalibWBT306SaidaCurr2, gcstAsyncOLSendCalibWBT306Default
+                Dim sngValor As Single
+                If frmWBT306_Calibracao.FunBln_WBT306_CalibrarFloat(pstrBuffer, sngValor) Then
+                    Call frmWBT306_Calibracao.SubAtualizaValorCalib(Asc(Mid(pstrBuffer, 5, 1)), sngValor, 0)
+                End If
             Case gcstAsyncOLSendSenhaCalibWCC201
                 Call frmWCC201_Calibracao.FunBln_WCC201_SendSenhaCalibrar()
             Case gcstAsyncOLSendCalibWCC201Zero

@@ -598,6 +598,14 @@ Partial Module Mod_Comm
     Public Const gcstAsyncOLSendCmdApagarArquivo = 617
     Public Const gcstAsyncOLSendCmdBaixarTodosArquivos = 618
 
+    ' The same codes under the names frmWED701_Comm queues them with.
+    Public Const gCmmd611_DL200_Acerta_Relogio = gcstAsyncOLSendCmdSyncRelogio
+    Public Const gCmmd614_DL200_EXPLORADOR_ARQUIVOS = gcstAsyncOLSendCmdLerMemoria
+    Public Const gCmmd615_DL200_FORMATA_MEMORIA = gcstAsyncOLSendCmdFormatarMem
+    Public Const gCmmd616_DL200_BAIXAR_ARQUIVO = gcstAsyncOLSendCmdBaixarArquivo
+    Public Const gCmmd617_DL200_DEL_ARQUIVO = gcstAsyncOLSendCmdApagarArquivo
+    Public Const gCmmd618_DL200_BAIXAR_TODOS_ARQUIVOS = gcstAsyncOLSendCmdBaixarTodosArquivos
+
 
     ' Monitor All Trend - C200
     Public Const gcstAsyncOLDownloadOnlineC200 As Integer = 701

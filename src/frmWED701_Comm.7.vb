@@ -70,7 +70,7 @@ Partial Public Class frmWED701_Comm
                         End If
                     End If
 
-                    Dim sngTimeIni As Double = Timer
+                    Dim sngTimeIni As Double = Microsoft.VisualBasic.Timer
                     If MCO_FunboolEnvRecDado(shtCont, strBufferPort, strBufferEnvio_WED701, shtTimeOut, False, 60) = False Then
                         MsgBox("Erro na transferência de dados do arquivo!", MsgBoxStyle.Critical, GetStrings(103 + gintLanguage))
                         Application.UseWaitCursor = False
@@ -210,7 +210,7 @@ Partial Public Class frmWED701_Comm
 
                                 ' Timer counts seconds since midnight; the time of each frame is
                                 ' added to the total and rounded to milliseconds.
-                                dblTempoCiclo = (Timer - sngTimeIni)
+                                dblTempoCiclo = (Microsoft.VisualBasic.Timer - sngTimeIni)
                                 gdblTimeCycle += dblTempoCiclo
                                 gdblTimeCycle = Math.Round(gdblTimeCycle, 3)
                                 Debug.Print("Tempo transcorrido: " & gdblTimeCycle)

@@ -113,4 +113,9 @@ Partial Public Class frmWED701_Comm
     Private ProportionsArray() As CtrlProportions
 
     Private flngLeftCoord As Integer
+
+    ' Bits of gintOnLineStatus that the rules' download sets, as their upload does: online and
+    ' the status polling of frmMain's WED701 worker.
+    Private Const _ONLINE_STATUS_ON As Integer = gcstOnlineState
+    Private Const _ONLINE_STATUS_WFT As Integer = gcstOLUpdateStatusAlarm
 End Class

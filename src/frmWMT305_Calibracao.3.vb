@@ -584,6 +584,7 @@ Err_Trap:
             strBuffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMT305 \ 256) & Chr(gintSenhaCalibWMT305 Mod 256) & ChrW(1) & vbNullChar & vbNullChar & vbNullChar
             gAsyncCmmdSend(CInt(clnUbound)).Buffer = strBuffer
             gAsyncCmmdSend(CInt(clnUbound)).TimeOut = 1000
+            gAsyncCmmdSend(CInt(clnUbound)).CommandIndex = gcstAsyncOLSendCalibWMT305ZeroPT100
         End If
     End Sub
 
@@ -621,6 +622,7 @@ Err_Trap:
             strBuffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMT305 \ 256) & Chr(gintSenhaCalibWMT305 Mod 256) & ChrW(7) & strData
             gAsyncCmmdSend(CInt(clnUbound)).Buffer = strBuffer
             gAsyncCmmdSend(CInt(clnUbound)).TimeOut = 1000
+            gAsyncCmmdSend(CInt(clnUbound)).CommandIndex = gcstAsyncOLSendCalibWMT305ZeroSaidaAnalog1
         End If
     End Sub
 End Class

@@ -422,45 +422,11 @@ Partial Public Class frmWMT305_Calibracao
     End Sub
 
 
-#Region "Acesso, comandos de calibração e leituras"
-    ' Quadro de calibração: ID, "@", senha (2 bytes), código do comando e dados.
-    Private Function FunStr_QuadroCalib(ByVal pintCodigo As Integer, ByVal pstrDados As String) As String
-        Return Chr(gbytID) & "@" & Chr(gintSenhaCalibWMT305 \ 256) & Chr(gintSenhaCalibWMT305 Mod 256) & Chr(pintCodigo) & pstrDados
-    End Function
-
-    Private Function FunStr_Palavra(ByVal pintValor As Integer) As String
-        pintValor = pintValor And &HFFFF
-        Return Chr(pintValor \ 256) & Chr(pintValor Mod 256)
-    End Function
-
-    ' Põe um comando de calibração na fila assíncrona (somente online).
-    Private Sub Sub_FilaCalib(ByVal pintCodigo As Integer, ByVal pstrDados As String, ByVal pintComando As Integer)
-        If (gintOnLineStatus And enumCommStatus.IsOnline) = 0 Then Exit Sub
-        Dim lLen As Long = UBound(gAsyncCmmdSend) + 1
-        ReDim Preserve gAsyncCmmdSend(lLen)
-        gAsyncCmmdSend(lLen).Buffer = FunStr_QuadroCalib(pintCodigo, pstrDados)
-        gAsyncCmmdSend(lLen).TimeOut = 1000
-        gAsyncCmmdSend(lLen).CommandIndex = pintComando
-    End Sub
-
-    ' Lê um valor do equipamento (resposta com um float) e o mostra em ptxtValor.
-    Private Function FunBln_LeCalib(ByVal pintCodigo As Integer, ByVal ptxtValor As TextBox) As Boolean
-        Dim sngValor As Single = 0
-        If (gintOnLineStatus And enumCommStatus.IsOnline) = 0 Then Return False
-        If Not FunBln_WMT305_CalibrarFloat(FunStr_QuadroCalib(pintCodigo, FunStr_Palavra(0)), sngValor) Then Return False
-        ptxtValor.Text = CStr(sngValor)
-        Return True
-    End Function
-
-    ' Coeficiente em float: palavra alta e palavra baixa, cada uma com o byte alto primeiro.
-    Private Sub Sub_FilaCoefFloat(ByVal pintCodigo As Integer, ByVal psngValor As Single, ByVal pintComando As Integer)
-        Dim Bytes As Byte() = Nothing
-        FunBln_Convert_FloatTo4Bytes(psngValor, Bytes)
-        Call Sub_FilaCalib(pintCodigo, Chr(Bytes(3)) & Chr(Bytes(2)) & Chr(Bytes(1)) & Chr(Bytes(0)), pintComando)
-    End Sub
-
-    ' Envia a senha de calibração (liberação dos registros) e libera a tela conforme o nível do login.
+#Region "Acesso, leituras e arquivos"
+    ' Senha de calibração (liberação dos registros), como no WBT306: ID, "@", a senha em dois bytes e
+    ' cinco bytes nulos. FunBln_WMT305_SendSenhaCalibrar envia da fila e libera a tela.
     Public Sub cmdSendPasswordCal()
+        Dim lngTam As Long = 0
         If (gintOnLineStatus And enumCommStatus.IsOnline) = 0 Then Exit Sub
         Dim passwordString As String = String.Empty
         getPassword(passwordString)
@@ -470,12 +436,16 @@ Partial Public Class frmWMT305_Calibracao
             Exit Sub
         End If
         gintSenhaCalibWMT305 = CInt(passwordString)
-        Call Sub_FilaCalib(0, FunStr_Palavra(0) & FunStr_Palavra(0), enumAsyncCommand.CmndCalibCh0FrequencyWMT305)
-        Call FunBln_WMT305_SendSenhaCalibrar()
+        lngTam = UBound(gAsyncCmmdSend) + 1
+        ReDim Preserve gAsyncCmmdSend(lngTam)
+        gAsyncCmmdSend(lngTam).Buffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMT305 \ 256) & Chr(gintSenhaCalibWMT305 Mod 256) & _
+                                        vbNullChar & vbNullChar & vbNullChar & vbNullChar & vbNullChar
+        gAsyncCmmdSend(lngTam).TimeOut = 1000
+        gAsyncCmmdSend(lngTam).CommandIndex = enumAsyncCommand.CmndCalibCh0FrequencyWMT305
     End Sub
 
     Private Sub liberarCalibração()
-        ' Níveis 1 (interno) e 0 (externo) liberam a calibração; o interno também troca o número serial.
+        ' Níveis 1 (interno) e 0 (externo) liberam a calibração; só o interno troca o número serial.
         If frmADLogger.loggedLevel = 1 Or frmADLogger.loggedLevel = 0 Then
             gbLogin.Visible = False
             gbAcesso.Visible = True
@@ -499,114 +469,28 @@ Partial Public Class frmWMT305_Calibracao
         frmADLogger.ShowDialog()
     End Sub
 
-    ' Ao fechar, registra os valores de AD da calibração no ADLogger.
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
-        Call passDataADLogger()
         Me.Close()
     End Sub
 
-    Private Sub cmdResetCalib_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdResetCalib.Click
-        If MsgBox("Os valores de calibração serão reiniciados. Deseja continuar?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
-        Call Sub_FilaCalib(10, FunStr_Palavra(0), gcstAsyncOLSendCalibWMT305Default)
-    End Sub
-
-    Private Sub cmdDefaultCal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDefaultCal.Click
-        Call Sub_FilaCalib(10, FunStr_Palavra(0), gcstAsyncOLSendCalibWMT305Default)
-        txtDefaultCalSent.Text = Now.ToString()
-    End Sub
-
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Call Sub_FilaCalib(15, FunStr_Palavra(0), gcstAsyncOLSendCalibWMT305DefaultModbus)
-        txtDefaultModSent.Text = Now.ToString()
-    End Sub
-
-    Private Sub cmdEnviarSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarSerial.Click
-        Call Sub_FilaCalib(16, FunStr_Palavra(CInt(nUDSerial.Value)), gcstAsyncOLSendWMT305TrocaSerial)
-    End Sub
-
-    Private Sub cmdLerSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerSerial.Click
-        Call FunBln_LeCalib(54, txtSerial)
-    End Sub
-
-    ' Saídas analógicas: zero e span de cada canal, e a leitura dos valores gravados.
-    Private Sub cmdCalZeroSaidaAnalog2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCalZeroSaidaAnalog2.Click
-        Call Sub_FilaCalib(5, FunStr_Palavra(CInt(nUDZeroSaidaAnalog2.Value)), gcstAsyncOLSendCalibWMT305ZeroSaidaAnalog1)
-    End Sub
-
-    Private Sub cmdSpamSaidaAnalog1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpamSaidaAnalog1.Click
-        Call Sub_FilaCalib(3, FunStr_Palavra(CInt(nUDCalSaidaAnalog1.Value)), gcstAsyncOLSendCalibWMT305SpamSaidaAnalog1)
-    End Sub
-
-    Private Sub cmdSpamSaidaAnalog2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpamSaidaAnalog2.Click
-        Call Sub_FilaCalib(6, FunStr_Palavra(CInt(nUDCalSaidaAnalog2.Value)), gcstAsyncOLSendCalibWMT305SpamSaidaAnalog1)
-    End Sub
-
-    Private Sub cmdLerSaidaAnalogica_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerZeroSaidaAnalogica1.Click, cmdLerSpanSaidaAnalogica1.Click, cmdLerZeroSaidaAnalogica2.Click, cmdLerSpanSaidaAnalogica2.Click
-        If sender Is cmdLerZeroSaidaAnalogica1 Then
-            Call FunBln_LeCalib(50, txtLerZeroSaidaAnalogica1)
-        ElseIf sender Is cmdLerSpanSaidaAnalogica1 Then
-            Call FunBln_LeCalib(51, txtLerSpanSaidaAnalogica1)
-        ElseIf sender Is cmdLerZeroSaidaAnalogica2 Then
-            Call FunBln_LeCalib(52, txtLerZeroSaidaAnalogica2)
-        Else
-            Call FunBln_LeCalib(53, txtLerSpanSaidaAnalogica2)
-        End If
-    End Sub
-
-    ' PT100: span a 700 mV; o valor de AD volta no campo ao lado (zero no cmdZero_Click).
-    Private Sub cmdSpanPT100_620mV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpanPT100_620mV.Click
-        Dim sngAD As Single = 0
-        If (gintOnLineStatus And enumCommStatus.IsOnline) = 0 Then Exit Sub
-        If FunBln_WMT305_CalibrarFloat(FunStr_QuadroCalib(9, FunStr_Palavra(0)), sngAD) Then
-            txtSpanPT100_AD700mV.Text = CStr(sngAD)
-        End If
-    End Sub
-
-    ' Ar: set point e frequência.
-    Private Sub cmdSetPointAr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSetPointAr.Click
-        Call Sub_FilaCalib(17, FunStr_Palavra(CInt(nUDSetPointAr.Value)), gcstAsyncOLSendCalibWMT305SetPointAr)
-    End Sub
-
-    Private Sub cmdLerSetPointAr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerSetPointAr.Click
-        Call FunBln_LeCalib(55, txtLerSetPointAr)
-    End Sub
-
-    Private Sub cmdFreqAr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFreqAr.Click
-        Call Sub_FilaCalib(18, FunStr_Palavra(CInt(nUDFreqAr.Value)), gcstAsyncOLSendCalibWMT305FreqAr)
-    End Sub
-
-    Private Sub cmdLerFreqAr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerFreqAr.Click
-        Call FunBln_LeCalib(56, txtLerFreqAr)
-    End Sub
-
-    ' Compensação de temperatura manual: temperatura de referência e coeficiente.
-    Private Sub cmdSendTempReferencia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSendTempReferencia.Click
-        Call Sub_FilaCoefFloat(29, CSng(nUDSendTempRef.Value), gcstAsyncOLSendWriteTempCompen)
-    End Sub
-
+    ' Compensação manual: a temperatura e o coeficiente lidos com os códigos que a tela do data log
+    ' usa para as mesmas grandezas ("7" e "6").
     Private Sub cmdReadTempRef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReadTempRef.Click
-        Call FunBln_LeCalib(57, txtTempReadRef)
-    End Sub
-
-    Private Sub cmdWriteCoefCompTemp_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWriteCoefCompTemp_1.Click
-        Call Sub_FilaCoefFloat(30, CSng(nUDCoefCompTemp_1.Value), gcstAsyncOLSendWriteCoefCompTemp_1)
+        Call Sub_FilaLeituraCalib("7", gcstAsyncOLSendReadTempCompen)
     End Sub
 
     Private Sub cmdReadCoefCompTemp_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReadCoefCompTemp_1.Click
-        Call FunBln_LeCalib(58, txtCoefCompTemp_1)
+        Call Sub_FilaLeituraCalib("6", gcstAsyncOLSendReadCoefCompTemp_1)
     End Sub
 
-    ' Coeficientes da compensação automática, curva 2 (C, D e média); A e B estão acima.
-    Private Sub cmdWriteCoefCompTemp_F2_C_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWriteCoefCompTemp_F2_C.Click
-        Call Sub_FilaCoefFloat(26, CSng(nUDCoefCompTemp_F2_C.Value), gcstAsyncOLSendWriteCoefCompTemp_F2_C)
-    End Sub
-
-    Private Sub cmdWriteCoefCompTemp_F2_D_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWriteCoefCompTemp_F2_D.Click
-        Call Sub_FilaCoefFloat(27, CSng(nUDCoefCompTemp_F2_D.Value), gcstAsyncOLSendWriteCoefCompTemp_F2_D)
-    End Sub
-
-    Private Sub cmdWriteCoefCompTemp_F2_Media_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWriteCoefCompTemp_F2_Media.Click
-        Call Sub_FilaCoefFloat(28, CSng(nUDCoefCompTemp_F2_Media.Value), gcstAsyncOLSendWriteCoefCompTemp_F2_Media)
+    Private Sub Sub_FilaLeituraCalib(ByVal pstrCodigo As String, ByVal pintComando As Integer)
+        Dim lLen As Long = 0
+        If (gintOnLineStatus And 1) = 0 Then Exit Sub
+        lLen = UBound(gAsyncCmmdSend) + 1
+        ReDim Preserve gAsyncCmmdSend(lLen)
+        gAsyncCmmdSend(lLen).Buffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMT305 \ 256) & Chr(gintSenhaCalibWMT305 Mod 256) & pstrCodigo & Chr(0) & Chr(0)
+        gAsyncCmmdSend(lLen).TimeOut = 1000
+        gAsyncCmmdSend(lLen).CommandIndex = pintComando
     End Sub
 
     ' Todos os coeficientes (curvas 1 e 2): os botões individuais, em sequência.
@@ -620,22 +504,13 @@ Partial Public Class frmWMT305_Calibracao
     Private Sub cmdEscreverTodosCoefTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEscreverTodosCoefTemp.Click
         cmdWriteCoefCompTemp_F1_A.PerformClick() : cmdWriteCoefCompTemp_F1_B.PerformClick() : cmdWriteCoefCompTemp_F1_C.PerformClick()
         cmdWriteCoefCompTemp_F1_D.PerformClick() : cmdWriteCoefCompTemp_F1_Media.PerformClick()
-        cmdWriteCoefCompTemp_F2_A.PerformClick() : cmdWriteCoefCompTemp_F2_B.PerformClick() : cmdWriteCoefCompTemp_F2_C.PerformClick()
-        cmdWriteCoefCompTemp_F2_D.PerformClick() : cmdWriteCoefCompTemp_F2_Media.PerformClick()
+        cmdWriteCoefCompTemp_F2_A.PerformClick() : cmdWriteCoefCompTemp_F2_B.PerformClick()
     End Sub
 
-    ' Relógio: hora do PC nos campos de envio, e leitura do relógio do equipamento.
+    ' Relógio: hora do PC nos campos de envio.
     Private Sub cmdRelogioPC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRelogioPC.Click
         dtpDataRelogioPC.Value = Now
         dtpTimeRelogioPC.Value = Now
-    End Sub
-
-    Private Sub cmdLerDataHora_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerDataHora.Click
-        If MGE_CheckIsFormOpened("frmWMT305_Config") AndAlso frmWMT305_Config.func_LerDataHora() Then
-            lblDataHora.Text = frmWMT305_Config.lblDataHora.Text
-        Else
-            MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
-        End If
     End Sub
 
     ' Arquivos: o de calibração (aba Arquivo) e o de compensação de temperatura.

@@ -1089,76 +1089,21 @@ Partial Public Class frmWMT305_Config
         gAsyncCmmdSend(lngIndice).CommandIndex = pintComando
     End Sub
 
-    Private Sub Sub_LerRegistro(ByVal pstrMnemonico As String, ByVal ptxtValor As TextBox, ByVal psngDivisor As Single)
-        Dim sngValor As Single = 0
-        If funbln_GetValorModbusWMT305(pstrMnemonico, sngValor) Then
-            ptxtValor.Text = CStr(sngValor / psngDivisor)
-        Else
-            MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
-        End If
-    End Sub
-
-    Private Sub cmdLerCoefTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerCoefTemp.Click
-        Call Sub_LerRegistro("TEMPCOEF", txtCoefTemp, 1000)
-    End Sub
-
-    Private Sub cmdEnviarCoefTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarCoefTemp.Click
-        Call Sub_EnviaRegistroWMT305("TEMPCOEF", CInt(nUDCoefTemp.Value * 1000), gcstAsyncOLSendWriteTempCompen)
-    End Sub
-
-    Private Sub cmdLerTempRef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerTempRef.Click
-        Call Sub_LerRegistro("TEMPREF", txtTempRef, 1)
-    End Sub
-
-    Private Sub cmdEnviarTempRef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarTempRef.Click
-        Call Sub_EnviaRegistroWMT305("TEMPREF", CInt(nUDTempRef.Value), gcstAsyncOLSendWriteTempCompen)
-    End Sub
-
-    Private Sub cmdLerNumPtsFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerNumPtsFiltro.Click
-        Call Sub_LerRegistro("NPTS_FLT", txtNumPtsFiltro, 1)
-    End Sub
-
-    Private Sub cmdEnviarNumPtsFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarNumPtsFiltro.Click
-        Call Sub_EnviaRegistroWMT305("NPTS_FLT", CInt(nDUNumPtsFiltro.Value), gcstAsyncOLDownloadOnlineWMT305)
-    End Sub
-
-    Private Sub cmdLerThresholdFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerThresholdFiltro.Click
-        Call Sub_LerRegistro("THRE_FLT", txtThresholdFiltro, 1)
-    End Sub
-
-    Private Sub cmdEnviarThresholdFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarThresholdFiltro.Click
-        Call Sub_EnviaRegistroWMT305("THRE_FLT", CInt(nDUThresholdFiltro.Value), gcstAsyncOLDownloadOnlineWMT305)
-    End Sub
-
-    Private Sub cmdLerProfibusID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerProfibusID.Click
-        Call Sub_LerRegistro("ID_PA", txtProfibusID, 1)
-    End Sub
-
-    Private Sub cmdEnviarProfibusID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarProfibusID.Click
-        Call Sub_EnviaRegistroWMT305("ID_PA", CInt(nUDProfibusID.Value), gcstAsyncOLSendCmdAlterarID_PA)
-    End Sub
-
-    ' Libera a configuração das frequências RF com a senha de calibração.
+    ' Mostra a configuração das frequências RF com a senha da família (a mesma da compensação no data log).
     Private Sub cmdHabilitarConfRF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHabilitarConfRF.Click
-        If Val(txtSenha.Text) = gintSenhaCalibWMT305 And txtSenha.Text.Length > 0 Then
-            gbConfigRF.Enabled = True
+        If txtSenha.Text = "9999" Then
+            gbConfigRF.Visible = True
         Else
-            gbConfigRF.Enabled = False
+            gbConfigRF.Visible = False
             MsgBox("Senha incorreta", MsgBoxStyle.Exclamation)
         End If
     End Sub
 #End Region
 
 #Region "Data logger"
+    ' O relógio do equipamento não está no mapa de registros que o código lê: não há o que mostrar.
     Public Function func_LerDataHora() As Boolean
-        Dim sngData(4) As Single
-        Dim strMnemonicos() As String = {"DIA", "MES", "ANO", "HORA", "MINUTO"}
-        For i As Integer = 0 To 4
-            If Not funbln_GetValorModbusWMT305(strMnemonicos(i), sngData(i)) Then Return False
-        Next
-        lblDataHora.Text = Format(sngData(0), "00") & "/" & Format(sngData(1), "00") & "/" & Format(2000 + sngData(2), "0000") & _
-                           " " & Format(sngData(3), "00") & ":" & Format(sngData(4), "00")
-        Return True
+        Return False
     End Function
 
     Public Function func_LerQtdePacotesDataLogger() As Boolean
@@ -1169,22 +1114,6 @@ Partial Public Class frmWMT305_Config
         End If
         Return True
     End Function
-
-    Private Sub cmdLerDataHora_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerDataHora.Click
-        If Not func_LerDataHora() Then MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
-    End Sub
-
-    Private Sub cmdDataLogger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFIFO_DATALOGGER.Click, cmdDesligarFIFO.Click, cmdAquiR1Iniciar.Click, cmdAquiR1Parar.Click
-        If sender Is cmdFIFO_DATALOGGER Then
-            Call Sub_EnviaRegistroWMT305("CLOG", 3, gcstAsyncOLSendCmdWM305_LIGAR_FIFO)
-        ElseIf sender Is cmdDesligarFIFO Then
-            Call Sub_EnviaRegistroWMT305("CLOG", 1, gcstAsyncOLSendCmdWM305_DESLIGAR_FIFO)
-        ElseIf sender Is cmdAquiR1Iniciar Then
-            Call Sub_EnviaRegistroWMT305("CLOG", 1, gcstAsyncOLSendCmdWM305_LIGAR_DATALOGGER)
-        Else
-            Call Sub_EnviaRegistroWMT305("CLOG", 0, gcstAsyncOLSendCmdWM305_DESLIGAR_DATALOGGER)
-        End If
-    End Sub
 
     Private Sub cmdEnviarQtdePacotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarQtdePacotes.Click
         Call Sub_EnviaRegistroWMT305("PLOG", CInt(nUD_QtdePacotes.Value), gcstAsyncOLSendCmdWM305_QtdePacotes)

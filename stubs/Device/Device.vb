@@ -6,7 +6,7 @@
 '   - Modbus RTU (with CRC) on a TCP port that socat joins to a pseudo-terminal, the program's COM port;
 '   - the WED701's "DL200 ..." text commands, port 6342 (DataLogger.vb);
 '   - the gateways' UDP discovery (" RequestIP") and settings (" ChangeALL"), port 4048 (Gateway.vb).
-' Each frame that crosses the wire is logged on one line, in hex. Usage: see Options.Usage below.
+' Each frame that crosses the wire is logged on one line, in hex. Its command line: Options.vb.
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -83,21 +83,26 @@ Module Device
             Return
         End Try
         Log("start", "listening on tcp " & host.ToString() & ":" & port)
-        Dim t As New Thread(Sub()
-                                Do
-                                    Dim client As TcpClient = listener.AcceptTcpClient()
-                                    Dim worker As New Thread(Sub()
-                                                                 Try
-                                                                     serve(client)
-                                                                 Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is SocketException OrElse TypeOf ex Is ObjectDisposedException
-                                                                 Finally
-                                                                     client.Close()
-                                                                 End Try
-                                                             End Sub) With {.IsBackground = True}
-                                    worker.Start()
-                                Loop
-                            End Sub) With {.IsBackground = True}
+        Dim t As New Thread(Sub() Accept(listener, serve)) With {.IsBackground = True}
         t.Start()
+    End Sub
+
+    ''' <summary>Serves each connection that comes in on its own thread, and closes it when done.</summary>
+    Private Sub Accept(ByVal listener As TcpListener, ByVal serve As Action(Of TcpClient))
+        Do
+            Dim client As TcpClient = listener.AcceptTcpClient()
+            Dim worker As New Thread(Sub()
+                                         Try
+                                             serve(client)
+                                         Catch ex As IOException
+                                         Catch ex As SocketException
+                                         Catch ex As ObjectDisposedException
+                                         Finally
+                                             client.Close()
+                                         End Try
+                                     End Sub) With {.IsBackground = True}
+            worker.Start()
+        Loop
     End Sub
 
     ''' <summary>

@@ -100,8 +100,8 @@ Public Class Instrument
         End SyncLock
     End Function
 
-    ''' <summary>03h: start and count (1 to 127, what the byte count holds); the reply holds the byte count and the registers,
-    ''' high byte first.</summary>
+    ''' <summary>03h: start and count (1 to 127, what the byte count holds); the reply holds the byte
+    ''' count and the registers, high byte first.</summary>
     Private Function ReadRegisters(ByVal request As Byte()) As Byte()
         If request.Length <> 6 Then Return Exception(request, ExcIllegalValue)
         Dim start As Integer = request(2) * 256 + request(3)
