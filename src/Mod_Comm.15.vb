@@ -179,12 +179,11 @@ Partial Module Mod_Comm
                         If Not rsTrab.EOF Then
                             rsTrab.Edit()
 
-                            ' A length of zero leaves TagEquip unchanged. Any other length still
-                            ' takes the full 32-byte field from byte 8 and strips trailing NUL
-                            ' characters.
+                            ' A name starting with NUL (none stored) leaves TagEquip unchanged. Else
+                            ' the 32-byte field from byte 7 is taken, trailing NUL characters stripped.
                             bytNomeLeng = Asc(Mid(strMensagemRx, 7, 1))
                             If bytNomeLeng <> Nothing Then
-                                strNomeDevice = Mid(strMensagemRx, 8, 32)
+                                strNomeDevice = Mid(strMensagemRx, 7, 32)
                                 strNomeDevice = strNomeDevice.TrimEnd(Chr(0))
                                 gstrArquivoConfigAtual = strNomeDevice
                                 rsTrab.Fields("TagEquip").Value = gstrArquivoConfigAtual

@@ -190,6 +190,27 @@ Partial Module Mod_Comm
             Case gcstAsyncOLSendSenhaCalibWTC211
                 Call frmWTC211_Calibracao.FunBln_WTC211_SendSenhaCalibrar()
 
+            ' WMT305 calibration and data log screens: the password frame is taken from the queue
+            ' by the screen's routine; the PT100 zero shows the AD value of the reply; a read shows
+            ' the value sent back; a write, the clock and the save wait for the device's acceptance.
+            Case gcstAsyncOLSendSenhaCalibWMT305
+                Call frmWMT305_Calibracao.FunBln_WMT305_SendSenhaCalibrar()
+            Case gcstAsyncOLSendCalibWMT305ZeroPT100
+                If frmWMT305_Calibracao.FunBln_WMT305_Calibrar(pstrBuffer, intValor, intValorAD) Then
+                    Call frmWMT305_Calibracao.SubAtualizaValorCalib(30, CSng(intValor), CSng(intValorAD))
+                End If
+            Case gcstAsyncOLSendReadFreqDef_RF1, gcstAsyncOLSendReadFreqDef_RF2, gcstAsyncOLSendReadFreqAten_RF1, _
+                 gcstAsyncOLSendReadFreqAten_RF2, gcstAsyncOLSendReadTempCompen, gcstAsyncOLSendReadCoefCompTemp_1, _
+                 gcstAsyncOLSendReadTempCompenDATALOGGER, gcstAsyncOLSendReadCoefCompTempDATALOGGER, _
+                 gcstAsyncOLSendReadCoefCompTemp_F1_A To gcstAsyncOLSendReadCoefCompTemp_F2_Media
+                Call frmWMT305_Calibracao.Sub_MostraLeituraWMT305(pintCommandIndex, pstrBuffer)
+            Case gcstAsyncOLSendCalibWMT305Salvar, gcstAsyncOLSendCalibWMT305ZeroSaidaAnalog1, _
+                 gcstAsyncOLSend_WMT305_MINUTE To gcstAsyncOLSend_WMT305_YEAR, _
+                 gcstAsyncOLSendWriteFreqDef_RF1, gcstAsyncOLSendWriteFreqDef_RF2, gcstAsyncOLSendWriteFreqAten_RF1, _
+                 gcstAsyncOLSendWriteFreqAten_RF2, gcstAsyncOLSendWriteCoefCompTemp_F1_A To gcstAsyncOLSendWriteCoefCompTemp_F1_Media, _
+                 gcstAsyncOLSendWriteCoefCompTemp_F2_A To gcstAsyncOLSendWriteCoefCompTemp_F2_Media
+                Call frmWMT305_Calibracao.FunBln_WMT305_Calibrar(pstrBuffer)
+
             ' WED701 data logger screen (frmWED701_Comm): the rule number is in pstrBuffer, the
             ' file command in pstrBuffer for one file, the file list in gstructBaixarTodosArquivos.
             Case gcstAsyncOLSendCmdIniciarRegra1 To gcstAsyncOLSendCmdIniciarRegra4

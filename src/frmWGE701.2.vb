@@ -1,11 +1,11 @@
 Option Compare Text
-#If Supervisor And Gateway Then
 
 Imports System.Data.SqlClient
 
 
 Partial Friend Class frmWGE701
     Inherits System.Windows.Forms.Form
+#If Supervisor And Gateway Then
 
     Public WithEvents trwGate As System.Windows.Forms.TreeView
     Public WithEvents txtMacAddress As System.Windows.Forms.TextBox
@@ -60,6 +60,7 @@ Partial Friend Class frmWGE701
 
 
     Dim noSelected As TreeNode
+#End If
 
     ''' <summary>
     ''' Checks the address, mask, MAC, serial and timeout fields of the current device. Invalid
@@ -316,4 +317,3 @@ Partial Friend Class frmWGE701
 
 End Class
 
-#End If

@@ -236,7 +236,7 @@ Partial Friend Class frmWGE701
 
     End Sub
 
-    Private Sub txtMask_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtMask_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMask.Validated
         If Not (fblnDataArrivalState) Then
             If Not (Fun_ValidarTodosDados()) Then
                 MsgBox("Wrong data! It is not possible to continue: Mask", MsgBoxStyle.Critical)

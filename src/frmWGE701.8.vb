@@ -15,6 +15,31 @@ Partial Class frmWGE701
         Public LeftProportions As Single
     End Structure
 
+    ' Device type codes of the discovery reply (byt_TipoEq in SckUDP_DataArrival) under the model
+    ' names the node click tests: the four-port 20 and 33, the gateway address of 26, the
+    ' keep-alive of 21 and the command offset of 35.
+    Private Const WGE791_ID As Integer = 20
+    Private Const ECU300_ID As Integer = 33
+    Private Const WGE802_ID As Integer = 26
+    Private Const WGE804_ID As Integer = 21
+    Private Const GE_ECR_ID As Integer = 35
+
+    ''' <summary>
+    ''' Keeps the place and size of each control of the form as a share of its client area.
+    ''' </summary>
+    Private Sub InitResizeArray()
+        Dim i As Integer
+        ReDim ProportionsArray(Controls.Count - 1)
+        For i = 0 To Controls.Count - 1
+            With ProportionsArray(i)
+                .HeightProportions = Controls(i).Height / ClientSize.Height
+                .WidthProportions = Controls(i).Width / ClientSize.Width
+                .TopProportions = Controls(i).Top / ClientSize.Height
+                .LeftProportions = Controls(i).Left / ClientSize.Width
+            End With
+        Next
+    End Sub
+
 
     ''' <summary>
     ''' Raised before the page switch completes, so SelectedTabPage is still the tab being left and

@@ -463,8 +463,7 @@ Sub_AtualizaCampos_Erro:
         If txtAlarme1SP.Text.Length > 0 Then
             SubSetValue(21, txtAlarme1SP.Text)
         End If
-        txtHistereseAlarme1.Text = FunIntGetValue(22)
-        SubSetValue(22, txtHistereseAlarme1.Text)
+        If txtHistereseAlarme1.Text.Length > 0 Then SubSetValue(22, txtHistereseAlarme1.Text)
 
         '*** AL2 >> EVENTO B & A
         If optAlarme2_Off.Checked Then

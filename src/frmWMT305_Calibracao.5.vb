@@ -493,6 +493,66 @@ Partial Public Class frmWMT305_Calibracao
         gAsyncCmmdSend(lLen).CommandIndex = pintComando
     End Sub
 
+    ' Valor lido por um comando da fila (o executor da fila o chama): uma palavra para as frequências
+    ' RF, um float (bytes 6 a 9) para a compensação de temperatura. Lidos a pedido do data log
+    ' (gblnComeFromWMT305DataLogger), os coeficientes A a D vão também para a linha do número de série
+    ' do equipamento na tabela _TEMPCOMPV2, que a compensação do data log usa.
+    Public Sub Sub_MostraLeituraWMT305(ByVal pintCommandIndex As Integer, ByVal pstrBuffer As String)
+        Dim intValor As Integer = 0
+        Dim intValorAD As Integer = 0
+        Dim sngValor As Single = 0
+        Dim txtCoef() As TextBox = {txtCoefCompTemp_F1_A, txtCoefCompTemp_F1_B, txtCoefCompTemp_F1_C, txtCoefCompTemp_F1_D, txtCoefCompTemp_F1_Media, _
+                                    txtCoefCompTemp_F2_A, txtCoefCompTemp_F2_B, txtCoefCompTemp_F2_C, txtCoefCompTemp_F2_D, txtCoefCompTemp_F2_Media}
+        Dim strCoef() As String = {"F1_A", "F1_B", "F1_C", "F1_D", "", "F2_A", "F2_B", "F2_C", "F2_D", ""}
+
+        Select Case pintCommandIndex
+            Case gcstAsyncOLSendReadFreqDef_RF1, gcstAsyncOLSendReadFreqDef_RF2, gcstAsyncOLSendReadFreqAten_RF1, gcstAsyncOLSendReadFreqAten_RF2
+                If Not FunBln_WMT305_Calibrar(pstrBuffer, intValor, intValorAD) Then Exit Sub
+                Select Case pintCommandIndex
+                    Case gcstAsyncOLSendReadFreqDef_RF1 : txt_Ler_Def_RF1.Text = CStr(intValor)
+                    Case gcstAsyncOLSendReadFreqDef_RF2 : txt_Ler_Def_RF2.Text = CStr(intValor)
+                    Case gcstAsyncOLSendReadFreqAten_RF1 : txt_Ler_Aten_RF1.Text = CStr(intValor)
+                    Case Else : txt_Ler_Aten_RF2.Text = CStr(intValor)
+                End Select
+            Case gcstAsyncOLSendReadTempCompen, gcstAsyncOLSendReadCoefCompTemp_1
+                If Not FunBln_WMT305_CalibrarFloat(pstrBuffer, sngValor) Then Exit Sub
+                If pintCommandIndex = gcstAsyncOLSendReadTempCompen Then txtTempReadRef.Text = CStr(sngValor) Else txtCoefCompTemp_1.Text = CStr(sngValor)
+            Case gcstAsyncOLSendReadTempCompenDATALOGGER, gcstAsyncOLSendReadCoefCompTempDATALOGGER
+                ' Pedidas pela tela do data log (cmdLoginCompTemp): temperatura e coeficiente da compensação.
+                If Not FunBln_WMT305_CalibrarFloat(pstrBuffer, sngValor) Then Exit Sub
+                If pintCommandIndex = gcstAsyncOLSendReadTempCompenDATALOGGER Then
+                    frmWMT305_DataLog.txtCompTemp.Text = CStr(sngValor)
+                ElseIf sngValor >= frmWMT305_DataLog.nUDCoefComp.Minimum And sngValor <= frmWMT305_DataLog.nUDCoefComp.Maximum Then
+                    frmWMT305_DataLog.nUDCoefComp.Value = CDec(sngValor)
+                End If
+            Case gcstAsyncOLSendReadCoefCompTemp_F1_A To gcstAsyncOLSendReadCoefCompTemp_F2_Media
+                If Not FunBln_WMT305_CalibrarFloat(pstrBuffer, sngValor) Then Exit Sub
+                Dim intCoef As Integer = pintCommandIndex - gcstAsyncOLSendReadCoefCompTemp_F1_A
+                txtCoef(intCoef).Text = CStr(sngValor)
+                If gblnComeFromWMT305DataLogger And strCoef(intCoef) <> "" Then
+                    Call Sub_GravaCoefTEMPCOMPV2("COEFTEMP_" & strCoef(intCoef), sngValor)
+                End If
+        End Select
+    End Sub
+
+    Private Sub Sub_GravaCoefTEMPCOMPV2(ByVal pstrCampo As String, ByVal psngValor As Single)
+        Dim intIDEqui As Integer = 0
+        Dim strNomeEqui As String = ""
+        Call Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
+        Dim qdfQuery As DAO.QueryDef = gdbTrab.CreateQueryDef("", "PARAMETERS pSerial Long; SELECT * FROM [" & strNomeEqui & "_TEMPCOMPV2] WHERE SERIAL_NUMBER = pSerial ;")
+        qdfQuery.Parameters("pSerial").Value = gtypCmdLook.intSerialNumber
+        Dim rsCoef As DAO.Recordset = qdfQuery.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset)
+        If rsCoef.EOF Then
+            rsCoef.AddNew()
+            rsCoef.Fields("SERIAL_NUMBER").Value = gtypCmdLook.intSerialNumber
+        Else
+            rsCoef.Edit()
+        End If
+        rsCoef.Fields(pstrCampo).Value = psngValor
+        rsCoef.Update()
+        rsCoef.Close()
+    End Sub
+
     ' Todos os coeficientes (curvas 1 e 2): os botões individuais, em sequência.
     Public Sub cmdLerTodosCoefTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerTodosCoefTemp.Click
         cmdReadCoefCompTemp_F1_A.PerformClick() : cmdReadCoefCompTemp_F1_B.PerformClick() : cmdReadCoefCompTemp_F1_C.PerformClick()

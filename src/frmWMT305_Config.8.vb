@@ -1089,6 +1089,32 @@ Partial Public Class frmWMT305_Config
         gAsyncCmmdSend(lngIndice).CommandIndex = pintComando
     End Sub
 
+    ' TEMPCOEF (três casas decimais) e THRE_FLT: o valor lido pela monitoração e a escrita no equipamento.
+    Private Sub Sub_LerRegistro(ByVal pstrMnemonico As String, ByVal ptxtValor As TextBox, ByVal psngDivisor As Single)
+        Dim sngValor As Single = 0
+        If funbln_GetValorModbusWMT305(pstrMnemonico, sngValor) Then
+            ptxtValor.Text = CStr(sngValor / psngDivisor)
+        Else
+            MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+        End If
+    End Sub
+
+    Private Sub cmdLerCoefTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerCoefTemp.Click
+        Call Sub_LerRegistro("TEMPCOEF", txtCoefTemp, 1000)
+    End Sub
+
+    Private Sub cmdEnviarCoefTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarCoefTemp.Click
+        Call Sub_EnviaRegistroWMT305("TEMPCOEF", CInt(nUDCoefTemp.Value * 1000), gcstAsyncOLSendCmdEscritaCoefTemp)
+    End Sub
+
+    Private Sub cmdLerThresholdFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerThresholdFiltro.Click
+        Call Sub_LerRegistro("THRE_FLT", txtThresholdFiltro, 1)
+    End Sub
+
+    Private Sub cmdEnviarThresholdFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarThresholdFiltro.Click
+        Call Sub_EnviaRegistroWMT305("THRE_FLT", CInt(nDUThresholdFiltro.Value), gcstAsyncOLSendCmdEscritaThresholdFiltro)
+    End Sub
+
     ' Mostra a configuração das frequências RF com a senha da família (a mesma da compensação no data log).
     Private Sub cmdHabilitarConfRF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHabilitarConfRF.Click
         If txtSenha.Text = "9999" Then

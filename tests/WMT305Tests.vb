@@ -1,4 +1,12 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Drawing
 Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading.Tasks
+Imports System.Windows.Forms
 Imports Xunit
 Imports Garravel
 
@@ -116,6 +124,199 @@ Public Class WMT305Tests
         Assert.Equal(-1.0F, Valor(db, "WMT305_Config", "VELHO"))
         db.Close()
         gdbConst.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The upload and the online polling give the words read from offset 0 to the _Modbus rows in
+    ''' offset order: the register map of each model runs without gaps and holds what the screens read.
+    ''' The preset of each model opens with the model's own tables.
+    ''' </summary>
+    <Fact>
+    Public Sub Dados_MapaDeRegistrosSemLacunasEPresetsDeCadaModelo()
+        Dim strOrigem As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim dbConst As DAO.Database = New DAO.DBEngine().OpenDatabase(Path.Combine(strOrigem, "Constante.mdb"))
+        For Each strNome As String In New String() {"WMT305", "WMT306"}
+            Dim rs As DAO.Recordset = dbConst.OpenRecordset("SELECT * FROM [" & strNome & "_Modbus] WHERE Pertence = -1 ORDER BY Offset ASC", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            Dim intOffset As Integer = 0
+            While Not rs.EOF
+                Assert.Equal(intOffset, CInt(rs.Fields("Offset").Value))
+                Assert.Equal(40001 + intOffset, CInt(rs.Fields("Modbus_End").Value))
+                intOffset += 1
+                rs.MoveNext()
+            End While
+            rs.Close()
+            For Each strMne As String In New String() {"DEFA", "ATEN", "BRIX", "TAMO", "TINT", "VOUT", "POTE", "FREQ", "MVCOMP", "CRPL", _
+                                                        "CTRL_COMP", "SRF", "SALAR", "SSINT", "SGERA", "CLOG", "SSCO1", "PLOG", "TEMPCOEF", "THRE_FLT"}
+                Assert.NotEqual(-1.0F, Mod_WMT305.MDBFunSng_GetValorTabelaWMT305(dbConst, strNome & "_Modbus", strMne))
+            Next
+            Assert.NotEqual(-1.0F, Mod_WMT305.MDBFunSng_GetValorTabelaWMT305(dbConst, strNome & "_Config", "BRIXATENRF2_25"))
+        Next
+        dbConst.Close()
+
+        For Each objPreset As Object() In New Object()() {New Object() {"V1", "Profibus", 36, "WMT305"}, New Object() {"V1", "Modbus", 37, "WMT306"}, _
+                                                           New Object() {"V2", "Profibus", 38, "WMT305"}, New Object() {"V2", "Modbus", 39, "WMT306"}}
+            Dim db As DAO.Database = New DAO.DBEngine().OpenDatabase(Path.Combine(strOrigem, "WMT305_Processos", objPreset(0), objPreset(1), "Caldo.mdb"))
+            Dim rs As DAO.Recordset = db.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            Assert.Equal(CInt(objPreset(2)), CInt(rs.Fields("EqId").Value))
+            rs.Close()
+            Assert.Equal(4.0F, Mod_WMT305.MDBFunSng_GetValorTabelaWMT305(db, objPreset(3) & "_Config", "ALIN"))
+            db.Close()
+        Next
+    End Sub
+
+End Class
+
+''' <summary>
+''' WMT305/WMT306 screens (id 38, WMT305 V2), opened as frmSelecEquip leaves the model: the
+''' configuration screen, the status screen, the download, and a calibration read run by the online
+''' executor against a device on the network link.
+''' </summary>
+Public Class WMT305TelasTests
+
+    Public Sub New()
+        AbreModelo(38, "WMT305", 2)
+    End Sub
+
+    ''' <summary>A click on a button, as its Handles clause takes it, on a page the test does not show.</summary>
+    Private Shared Sub Clica(ByVal pbtnBotao As Button)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pbtnBotao, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Config: the screen shows the stored alarm set point, and a value edited on it is saved into
+    ''' WMT305_Config.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_SetPointEditadoESalvo()
+        DefineValor("WMT305_Config", "SPAL1", 20)
+        Dim objTela As frmWMT305_Config = Garravel.My.MyProject.Forms.frmWMT305_Config
+        objTela.Show()
+        Assert.Equal(20D, objTela.nUpDowSetPoint1.Value)
+
+        objTela.nUpDowSetPoint1.Value = 15
+        Assert.True(objTela.FunBlnSalvarConfigDB_WMT305())
+        Assert.Equal(15.0!, Valor("WMT305_Config", "SPAL1"))
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Status: SALAR bit 1 lights alarm 2 only, SGERA bit 3 the self-cleaning, CLOG bit 1 the FIFO.
+    ''' </summary>
+    <Fact>
+    Public Sub Status_AcendeAsLuzesPelosBitsDosRegistros()
+        DefineValor("WMT305_Modbus", "SALAR", 2)
+        DefineValor("WMT305_Modbus", "SGERA", 8)
+        DefineValor("WMT305_Modbus", "CLOG", 2)
+        Dim objTela As frmWMT305_MonitoraStatus = Garravel.My.MyProject.Forms.frmWMT305_MonitoraStatus
+        objTela.Show()
+        Assert.True(objTela.funblnUpdateStatusALarm())
+        Assert.Equal(SystemColors.Control, objTela.picAlarme1.BackColor)
+        Assert.Equal(Color.Lime, objTela.picAlarme2.BackColor)
+        Assert.Equal(Color.Lime, objTela.picAutoLimpante.BackColor)
+        Assert.Equal(SystemColors.Control, objTela.picDataLogger.BackColor)
+        Assert.Equal(Color.Lime, objTela.picFifo.BackColor)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Download: the writable registers go out in function 16 blocks from the first one (PDMA), the
+    ''' set point scaled by 10 ^ PDMA; SRF, read-only, splits the blocks.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_EnviaOsRegistrosGravaveisEscalados()
+        DefineValor("WMT305_Config", "PDMA", 1)
+        DefineValor("WMT305_Config", "SPAL1", 12.5)
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.0.0"
+        Dim objDispositivo As New DispositivoTeste()
+        Try
+            Assert.True(Mod_WMT305.MCM_FunBool_Download_WMT305())
+        Finally
+            objDispositivo.Para()
+        End Try
+
+        Dim bytEscrita() As Byte = objDispositivo.Pedidos(0)
+        Dim intInicio As Integer = Offset("WMT305_Config", "PDMA")
+        Assert.Equal(16, CInt(bytEscrita(1)))
+        Assert.Equal(intInicio, bytEscrita(2) * 256 + bytEscrita(3))
+        Assert.Equal(Offset("WMT305_Config", "SRF") - intInicio, bytEscrita(4) * 256 + bytEscrita(5))
+        Assert.Equal(125, Palavra(bytEscrita, Offset("WMT305_Config", "SPAL1") - intInicio))
+        Assert.Equal(Offset("WMT305_Config", "SRF") + 1, objDispositivo.Pedidos(1)(2) * 256 + objDispositivo.Pedidos(1)(3))
+    End Sub
+
+    ''' <summary>
+    ''' Calibration: a coefficient read goes through the queue to the online executor, which shows the
+    ''' float the device sends back; asked by the data log screen, it is kept for the device's serial.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_LeituraDoCoeficientePelaFila()
+        Mod_Comm.gintOnLineStatus = 1
+        Mod_Comm.gtypCmdLook.intSerialNumber = 1234
+        Mod_Comm.gblnComeFromWMT305DataLogger = True
+        Dim objTela As frmWMT305_Calibracao = Garravel.My.MyProject.Forms.frmWMT305_Calibracao
+        objTela.Show()
+        Clica(objTela.cmdReadCoefCompTemp_F1_B)
+        Dim objComando As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
+        Assert.Equal(Mod_Comm.gcstAsyncOLSendReadCoefCompTemp_F1_B, objComando.CommandIndex)
+        Assert.Equal(")", Mid(objComando.Buffer, 5, 1))
+
+        Dim objDispositivo As New DispositivoCalibracao(1.25F)
+        Try
+            Mod_Comm.MDOSub_OnlineCmdAssincrono(objComando.CommandIndex, objComando.Buffer, objComando.TimeOut)
+        Finally
+            objDispositivo.Para()
+            Mod_Comm.gblnComeFromWMT305DataLogger = False
+        End Try
+        Assert.Equal(CStr(1.25F), objTela.txtCoefCompTemp_F1_B.Text)
+        Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("SELECT * FROM [WMT305_TEMPCOMPV2] WHERE SERIAL_NUMBER = 1234", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Assert.Equal(1.25F, CSng(rs.Fields("COEFTEMP_F1_B").Value))
+        rs.Close()
+        objTela.Close()
+    End Sub
+
+End Class
+
+''' <summary>
+''' A WMT305 on the network link that answers each "@" frame with its first five bytes and a float,
+''' high byte first, as the calibration screen reads it.
+''' </summary>
+Friend Class DispositivoCalibracao
+
+    Private ReadOnly mobjServidor As TcpListener
+
+    Public Sub New(ByVal psngValor As Single)
+        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
+        mobjServidor = New TcpListener(IPAddress.Loopback, 0)
+        mobjServidor.Start()
+        Mod_Comm.gbytTipoConexao = 2
+        Mod_General.gstrENIP = "127.0.0.1"
+        Mod_Comm.gintENPort = CShort(CType(mobjServidor.LocalEndpoint, IPEndPoint).Port)
+        Mod_Comm.glngTimeOutUser = 1000
+        Mod_Comm.gbytNumRetrans = 0
+        Mod_Comm.gblnGetout = False
+        Dim bytValor() As Byte = BitConverter.GetBytes(psngValor)
+        Task.Run(Sub()
+                     Try
+                         Using objCliente As TcpClient = mobjServidor.AcceptTcpClient()
+                             Dim objStream As NetworkStream = objCliente.GetStream()
+                             Dim bytCabecalho(5) As Byte
+                             objStream.Read(bytCabecalho, 0, 6)
+                             Dim bytPedido(bytCabecalho(5) - 1) As Byte
+                             objStream.Read(bytPedido, 0, bytPedido.Length)
+                             Dim bytResposta As New List(Of Byte) From {0, 0, 0, 0, 0, 9}
+                             bytResposta.AddRange(bytPedido.Take(5))
+                             bytResposta.AddRange(bytValor.Reverse())
+                             objStream.Write(bytResposta.ToArray(), 0, bytResposta.Count)
+                             objStream.Read(bytCabecalho, 0, 1)
+                         End Using
+                     Catch ex As Exception
+                         ' The listener was stopped.
+                     End Try
+                 End Sub)
+    End Sub
+
+    Public Sub Para()
+        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
+        mobjServidor.Stop()
     End Sub
 
 End Class

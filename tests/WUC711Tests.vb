@@ -108,6 +108,8 @@ Public Class WUC711Tests
                 Ambiente(2, "WUC711")
                 GravaCanal("WUC711_Config", "IndexCanal = 1", "TipoSensor = 11, Ind_Max = 500")
                 GravaCanal("WUC711_Alarm", "IndexCanal = 1 AND Alarme = 1", "SetPoint = 250, Cond_Alarme = 1")
+                ' The channels of an open file: the first-start reset has been done.
+                Mod_General.gintFlagControl = 1
                 Dim objTela As frmWUC711Explorer = Garravel.My.MyProject.Forms.frmWUC711Explorer
                 objTela.Show()
                 Dim objConfig As TreeNode = objTela.trwWUC711Config.Nodes(0).Nodes(0)
@@ -118,12 +120,23 @@ Public Class WUC711Tests
                 objTela.Close()
             End Sub)
 
-        Dim rs As DAO.Recordset = Mod_General.gdbTrab.OpenRecordset("SELECT * FROM [WUC711_Config] WHERE IndexCanal = 2")
-        Assert.Equal(11, CInt(rs.Fields("TipoSensor").Value))
-        Assert.Equal(500.0, CDbl(rs.Fields("Ind_Max").Value), 3)
+        ' Selecting a channel saves the screen into the one it leaves, so channel 2 is compared with
+        ' channel 1 as it stands after the paste.
+        Dim rs As DAO.Recordset = Mod_General.gdbTrab.OpenRecordset("SELECT * FROM [WUC711_Config] WHERE IndexCanal <= 2 ORDER BY IndexCanal")
+        Dim intTipo As Integer = CInt(rs.Fields("TipoSensor").Value)
+        Dim dblIndMax As Double = CDbl(rs.Fields("Ind_Max").Value)
+        rs.MoveNext()
+        Assert.Equal(11, intTipo)
+        Assert.Equal(intTipo, CInt(rs.Fields("TipoSensor").Value))
+        Assert.Equal(dblIndMax, CDbl(rs.Fields("Ind_Max").Value), 3)
         rs.Close()
-        rs = Mod_General.gdbTrab.OpenRecordset("SELECT * FROM [WUC711_Alarm] WHERE IndexCanal = 2 AND Alarme = 1")
-        Assert.Equal(250.0, CDbl(rs.Fields("SetPoint").Value), 3)
+        rs = Mod_General.gdbTrab.OpenRecordset("SELECT * FROM [WUC711_Alarm] WHERE IndexCanal <= 2 AND Alarme = 1 ORDER BY IndexCanal")
+        Dim intCond As Integer = CInt(rs.Fields("Cond_Alarme").Value)
+        Dim dblSetPoint As Double = CDbl(rs.Fields("SetPoint").Value)
+        rs.MoveNext()
+        Assert.Equal(1, intCond)
+        Assert.Equal(intCond, CInt(rs.Fields("Cond_Alarme").Value))
+        Assert.Equal(dblSetPoint, CDbl(rs.Fields("SetPoint").Value), 3)
         rs.Close()
     End Sub
 
@@ -174,7 +187,8 @@ Public Class WUC711Tests
                 Try
                     Dim objTela As frmWUC711Calibration = Garravel.My.MyProject.Forms.frmWUC711Calibration
                     objTela.Show()
-                    objTela.cmdZeroCorrente_20mA_C5.PerformClick()
+                    ' The button's own click handler (PerformClick does nothing while its tab is not shown).
+                    objTela.GetType().GetMethod("cmdZeroCorrente_20mA_C1_Click", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(objTela, New Object() {objTela.cmdZeroCorrente_20mA_C5, EventArgs.Empty})
                     objComando = Mod_Comm.gAsyncCmmdSend(UBound(Mod_Comm.gAsyncCmmdSend))
                     objTela.Close()
                 Finally

@@ -1,0 +1,139 @@
+-- Branco.mdb: WMT305 / WMT306 working tables (owner: wmt305), one set for each table prefix (Equipamento.Nome).
+-- _Grafico is copied into each new history file (frmHistorico), _Log into each new data log file
+-- (frmWMT305_DataLog); _TEMPCOMP keeps the manual temperature compensation (temperature and coefficient),
+-- _TEMPCOMPV2 the compensation coefficients of each device by serial number, _NOMEPROCESSO the process name of
+-- each RF curve (frmConversorConfiguracao).
+CREATE TABLE [WMT305_Grafico] (
+  Sequencia      LONG DEFAULT 0,
+  [Index]        LONG DEFAULT 0,
+  IndexTotal     LONG DEFAULT 0,
+  Varredura      LONG DEFAULT 0,
+  Tipo_Grafico   LONG DEFAULT 0,
+  Tipo_Equip     LONG DEFAULT 0,
+  Date_Time      DATETIME,
+  Date_Time_Text TEXT(255) COLLATE NOCASE,
+  ToOADate       DOUBLE DEFAULT 0,
+  Ano            SHORT DEFAULT 0,
+  Mes            SHORT DEFAULT 0,
+  Dia            SHORT DEFAULT 0,
+  Hora           SHORT DEFAULT 0,
+  Minuto         SHORT DEFAULT 0,
+  Segundo        SHORT DEFAULT 0,
+  DEFA           SINGLE DEFAULT 0,
+  BRIX           SINGLE DEFAULT 0,
+  TAMO           SINGLE DEFAULT 0,
+  TINT           SINGLE DEFAULT 0,
+  VOUT           SINGLE DEFAULT 0,
+  ATEN           SINGLE DEFAULT 0
+);
+CREATE TABLE [WMT305_Log] (
+  [Index]        LONG DEFAULT 0,
+  Selecionado    BIT DEFAULT -1,
+  Date_Time      DATETIME,
+  Date_Time_Text TEXT(255) COLLATE NOCASE,
+  TAG            TEXT(50) COLLATE NOCASE,
+  Evento         TEXT(255) COLLATE NOCASE,
+  DEFA           DOUBLE DEFAULT 0,
+  ATEN           DOUBLE DEFAULT 0,
+  POTE           DOUBLE DEFAULT 0,
+  TAMO           DOUBLE DEFAULT 0,
+  FREQ           DOUBLE DEFAULT 0,
+  BRIX           DOUBLE,
+  BRIX_ON        DOUBLE DEFAULT 0,
+  Pol            DOUBLE,
+  Pureza         DOUBLE,
+  Nivel          DOUBLE,
+  DEFA_COMP      DOUBLE,
+  ATEN_COMP      DOUBLE,
+  TAMO_COMP      DOUBLE,
+  COEF_TEMP      DOUBLE,
+  HabTempComp    BIT DEFAULT 0
+);
+CREATE TABLE [WMT305_TEMPCOMP] (
+  TEMPCOMP    SINGLE DEFAULT 0,
+  COEFCOMP    SINGLE DEFAULT 0,
+  [TIMESTAMP] DATETIME
+);
+CREATE TABLE [WMT305_TEMPCOMPV2] (
+  SERIAL_NUMBER LONG,
+  COEFTEMP_F1_A SINGLE DEFAULT 0,
+  COEFTEMP_F1_B SINGLE DEFAULT 0,
+  COEFTEMP_F1_C SINGLE DEFAULT 0,
+  COEFTEMP_F1_D SINGLE DEFAULT 0,
+  COEFTEMP_F2_A SINGLE DEFAULT 0,
+  COEFTEMP_F2_B SINGLE DEFAULT 0,
+  COEFTEMP_F2_C SINGLE DEFAULT 0,
+  COEFTEMP_F2_D SINGLE DEFAULT 0
+);
+CREATE TABLE [WMT305_NOMEPROCESSO] (
+  CURVA        TEXT(10) COLLATE NOCASE,
+  NOMEPROCESSO TEXT(255) COLLATE NOCASE DEFAULT ''
+);
+INSERT INTO [WMT305_NOMEPROCESSO] (CURVA, NOMEPROCESSO) VALUES ('RF1', ''), ('RF2', '');
+CREATE TABLE [WMT306_Grafico] (
+  Sequencia      LONG DEFAULT 0,
+  [Index]        LONG DEFAULT 0,
+  IndexTotal     LONG DEFAULT 0,
+  Varredura      LONG DEFAULT 0,
+  Tipo_Grafico   LONG DEFAULT 0,
+  Tipo_Equip     LONG DEFAULT 0,
+  Date_Time      DATETIME,
+  Date_Time_Text TEXT(255) COLLATE NOCASE,
+  ToOADate       DOUBLE DEFAULT 0,
+  Ano            SHORT DEFAULT 0,
+  Mes            SHORT DEFAULT 0,
+  Dia            SHORT DEFAULT 0,
+  Hora           SHORT DEFAULT 0,
+  Minuto         SHORT DEFAULT 0,
+  Segundo        SHORT DEFAULT 0,
+  DEFA           SINGLE DEFAULT 0,
+  BRIX           SINGLE DEFAULT 0,
+  TAMO           SINGLE DEFAULT 0,
+  TINT           SINGLE DEFAULT 0,
+  VOUT           SINGLE DEFAULT 0,
+  ATEN           SINGLE DEFAULT 0
+);
+CREATE TABLE [WMT306_Log] (
+  [Index]        LONG DEFAULT 0,
+  Selecionado    BIT DEFAULT -1,
+  Date_Time      DATETIME,
+  Date_Time_Text TEXT(255) COLLATE NOCASE,
+  TAG            TEXT(50) COLLATE NOCASE,
+  Evento         TEXT(255) COLLATE NOCASE,
+  DEFA           DOUBLE DEFAULT 0,
+  ATEN           DOUBLE DEFAULT 0,
+  POTE           DOUBLE DEFAULT 0,
+  TAMO           DOUBLE DEFAULT 0,
+  FREQ           DOUBLE DEFAULT 0,
+  BRIX           DOUBLE,
+  BRIX_ON        DOUBLE DEFAULT 0,
+  Pol            DOUBLE,
+  Pureza         DOUBLE,
+  Nivel          DOUBLE,
+  DEFA_COMP      DOUBLE,
+  ATEN_COMP      DOUBLE,
+  TAMO_COMP      DOUBLE,
+  COEF_TEMP      DOUBLE,
+  HabTempComp    BIT DEFAULT 0
+);
+CREATE TABLE [WMT306_TEMPCOMP] (
+  TEMPCOMP    SINGLE DEFAULT 0,
+  COEFCOMP    SINGLE DEFAULT 0,
+  [TIMESTAMP] DATETIME
+);
+CREATE TABLE [WMT306_TEMPCOMPV2] (
+  SERIAL_NUMBER LONG,
+  COEFTEMP_F1_A SINGLE DEFAULT 0,
+  COEFTEMP_F1_B SINGLE DEFAULT 0,
+  COEFTEMP_F1_C SINGLE DEFAULT 0,
+  COEFTEMP_F1_D SINGLE DEFAULT 0,
+  COEFTEMP_F2_A SINGLE DEFAULT 0,
+  COEFTEMP_F2_B SINGLE DEFAULT 0,
+  COEFTEMP_F2_C SINGLE DEFAULT 0,
+  COEFTEMP_F2_D SINGLE DEFAULT 0
+);
+CREATE TABLE [WMT306_NOMEPROCESSO] (
+  CURVA        TEXT(10) COLLATE NOCASE,
+  NOMEPROCESSO TEXT(255) COLLATE NOCASE DEFAULT ''
+);
+INSERT INTO [WMT306_NOMEPROCESSO] (CURVA, NOMEPROCESSO) VALUES ('RF1', ''), ('RF2', '');

@@ -1,0 +1,310 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading.Tasks
+Imports Xunit
+Imports Garravel
+
+''' <summary>
+''' A device on the network link (six-byte header, frame without CRC) whose answer to each request
+''' the test gives; it keeps the requests. Shared by the WMB101 and WUC401 tests.
+''' </summary>
+Friend Class DispositivoResposta
+
+    Private ReadOnly mobjServidor As TcpListener
+    Private ReadOnly mfunResposta As Func(Of Byte(), Byte())
+    Private mblnParar As Boolean
+    Public ReadOnly Pedidos As New List(Of Byte())
+
+    Public Sub New(ByVal pfunResposta As Func(Of Byte(), Byte()))
+        mfunResposta = pfunResposta
+        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
+        mobjServidor = New TcpListener(IPAddress.Loopback, 0)
+        mobjServidor.Start()
+        Mod_Comm.gbytTipoConexao = 2
+        Mod_General.gstrENIP = "127.0.0.1"
+        Mod_Comm.gintENPort = CShort(CType(mobjServidor.LocalEndpoint, IPEndPoint).Port)
+        Mod_Comm.glngTimeOutUser = 1000
+        Mod_Comm.gbytNumRetrans = 0
+        Mod_Comm.gblnGetout = False
+        Task.Run(AddressOf Atende)
+    End Sub
+
+    Private Sub Atende()
+        Try
+            Do Until mblnParar
+                Using objCliente As TcpClient = mobjServidor.AcceptTcpClient()
+                    Dim objStream As NetworkStream = objCliente.GetStream()
+                    Do
+                        Dim bytCabecalho() As Byte = Le(objStream, 6)
+                        If bytCabecalho Is Nothing Then Exit Do
+                        Dim bytPedido() As Byte = Le(objStream, bytCabecalho(5))
+                        If bytPedido Is Nothing Then Exit Do
+                        SyncLock Pedidos
+                            Pedidos.Add(bytPedido)
+                        End SyncLock
+                        Dim bytResposta() As Byte = mfunResposta(bytPedido)
+                        Dim bytQuadro As New List(Of Byte) From {0, 0, 0, 0, 0, CByte(bytResposta.Length)}
+                        bytQuadro.AddRange(bytResposta)
+                        objStream.Write(bytQuadro.ToArray(), 0, bytQuadro.Count)
+                    Loop
+                End Using
+            Loop
+        Catch ex As Exception
+            ' The listener was stopped.
+        End Try
+    End Sub
+
+    Private Shared Function Le(ByVal objStream As NetworkStream, ByVal pintTamanho As Integer) As Byte()
+        Dim bytDados(pintTamanho - 1) As Byte
+        Dim intLidos As Integer = 0
+        Do While intLidos < pintTamanho
+            Dim intN As Integer = objStream.Read(bytDados, intLidos, pintTamanho - intLidos)
+            If intN = 0 Then Return Nothing
+            intLidos += intN
+        Loop
+        Return bytDados
+    End Function
+
+    ''' <summary>The reply of a calibration ("@") frame: value and converter count at bytes 6 to 9.</summary>
+    Public Shared Function Calibracao(ByVal pbytPedido() As Byte, ByVal pintValor As Integer, ByVal pintAD As Integer) As Byte()
+        Return New Byte() {pbytPedido(0), pbytPedido(1), pbytPedido(2), pbytPedido(3), pbytPedido(4),
+                           CByte(pintValor \ 256), CByte(pintValor Mod 256), CByte(pintAD \ 256), CByte(pintAD Mod 256)}
+    End Function
+
+    Public Sub Para()
+        mblnParar = True
+        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
+        mobjServidor.Stop()
+    End Sub
+
+End Class
+
+''' <summary>
+''' WMB101 (id 11): the configuration screen, the upload and download of Mod_WMB101, the front panel,
+''' the status screen's relay, the calibration screen through the online executor and the chart.
+''' </summary>
+Public Class WMB101Tests
+
+    Public Sub New()
+        AbreModelo(11, "WMB101", 1)
+    End Sub
+
+    ''' <summary>
+    ''' ConfigR: a stored input range is shown, an edited one is saved into WMB101_Config (negative
+    ''' values as their 16-bit word) and shown again when the screen reloads.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigR_EditedRangeIsSavedAndShownAgain()
+        DefineValor("WMB101_Config", "IHCI", 750)
+        Dim objTela As frmWMB101_ConfigR = Garravel.My.MyProject.Forms.frmWMB101_ConfigR
+        objTela.Show()
+        Assert.Equal(750D, objTela.nUpDowEnIndMax.Value)
+
+        objTela.nUpDowEnIndMax.Value = 500
+        objTela.nUpDowEnIndMin.Value = -20
+        Assert.True(objTela.FunBlnSalvarConfigDB_WMB101())
+        Assert.Equal(500.0!, Valor("WMB101_Config", "IHCI"))
+        Assert.Equal(65516.0!, Valor("WMB101_Config", "ILCI"))
+
+        objTela.nUpDowEnIndMax.Value = 0
+        objTela.nUpDowEnIndMin.Value = 0
+        Assert.True(objTela.FunBlnUpdateControlsWMB101())
+        Assert.Equal(500D, objTela.nUpDowEnIndMax.Value)
+        Assert.Equal(-20D, objTela.nUpDowEnIndMin.Value)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' ConfigR: auto/manual and the analog output value go out as function 6 writes at AMR's and
+    ''' VSAR's registers, online only.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigR_ManualModeAndOutputValueAreQueued()
+        Dim objTela As frmWMB101_ConfigR = Garravel.My.MyProject.Forms.frmWMB101_ConfigR
+        objTela.Show()
+        objTela.cmdSendCmdAutoManual.PerformClick()
+        Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+
+        Mod_Comm.gintOnLineStatus = 1
+        objTela.optManual.Checked = True
+        objTela.cmdSendCmdAutoManual.PerformClick()
+        Dim intAMR As Integer = Offset("WMB101_Config", "AMR")
+        Assert.Equal(Chr(1) & Chr(6) & Chr(intAMR \ 256) & Chr(intAMR Mod 256) & Chr(0) & Chr(1), UltimoComando().Buffer)
+        Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdAutoManualWMB101, UltimoComando().CommandIndex)
+
+        objTela.nUDValorSaidaAnalogica.Value = 300
+        objTela.cmdEnviarVSaiAna.PerformClick()
+        Dim intVSAR As Integer = Offset("WMB101_Config", "VSAR")
+        Assert.Equal(Chr(1) & Chr(6) & Chr(intVSAR \ 256) & Chr(intVSAR Mod 256) & Chr(1) & Chr(44), UltimoComando().Buffer)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Upload: the words read into WMB101_Modbus go to WMB101_Config; the input settings are divided
+    ''' by 10 ^ PDCI, the output range by 10 ^ PDCO, SPA by 10 first.
+    ''' </summary>
+    <Fact>
+    Public Sub Upload_WordsAreScaledByTheirDecimalPoint()
+        DefineValor("WMB101_Modbus", "IHCI", 1234)
+        DefineValor("WMB101_Modbus", "IHCO", 1234)
+        DefineValor("WMB101_Modbus", "SPA", 500)
+
+        Assert.True(Mod_Comm.Mod_Funbool_UpdateUploadWMB101(1, 2))
+
+        Assert.Equal(123.4!, Valor("WMB101_Config", "IHCI"))
+        Assert.Equal(12.34!, Valor("WMB101_Config", "IHCO"))
+        Assert.Equal(50.0!, Valor("WMB101_Config", "SPA"))
+    End Sub
+
+    ''' <summary>
+    ''' Download: each writable setting goes out as a function 6 write at its register, scaled by
+    ''' its decimal point (SPA times 10); AMR is skipped while 0; the configuration name comes last.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_WritesEachSettingScaledThenTheName()
+        DefineValor("WMB101_Config", "PDCI", 1)
+        DefineValor("WMB101_Config", "IHCI", 100.5)
+        DefineValor("WMB101_Config", "SPA", 25)
+        DefineValor("WMB101_Config", "AMR", 0)
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.4.0"
+        Dim objDispositivo As New DispositivoResposta(Function(p) If(p(1) = 16, p.Take(6).ToArray(), p))
+        Try
+            Assert.True(Mod_WMB101.FunBln_DownConfigWMB101())
+        Finally
+            objDispositivo.Para()
+        End Try
+
+        Dim objEscritas As New Dictionary(Of Integer, Integer)
+        For Each bytPedido As Byte() In objDispositivo.Pedidos.Where(Function(p) p(1) = 6)
+            objEscritas(bytPedido(2) * 256 + bytPedido(3)) = bytPedido(4) * 256 + bytPedido(5)
+        Next
+        Assert.Equal(1005, objEscritas(Offset("WMB101_Config", "IHCI")))
+        Assert.Equal(250, objEscritas(Offset("WMB101_Config", "SPA")))
+        Assert.False(objEscritas.ContainsKey(Offset("WMB101_Config", "AMR")))
+        Assert.False(objEscritas.ContainsKey(Offset("WMB101_Config", "STA")))
+        Dim bytNome() As Byte = objDispositivo.Pedidos.Last()
+        Assert.Equal(New Byte() {1, 16, &HAA, &HAA}, bytNome.Take(4).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Front panel: the menu index decodes to the reading in tenths, the fixed texts and ENC, and the
+    ''' status refresh lights the lamps from SED, REL and STA of WMB101_Modbus.
+    ''' </summary>
+    <Fact>
+    Public Sub FrontPanel_DisplayAndLampsFollowTheDevice()
+        Dim objTela As frmWMB101_Config = Garravel.My.MyProject.Forms.frmWMB101_Config
+        objTela.Show()
+        Assert.Equal((253 / 10).ToString(), Mod_WMB101.MDBFunStr_GetValueDisplayWMB101(253))
+        Assert.Equal("1500", Mod_WMB101.MDBFunStr_GetValueDisplayWMB101(1500))
+        Assert.Equal("OOR", Mod_WMB101.MDBFunStr_GetValueDisplayWMB101(2000))
+        DefineValor("WMB101_Modbus", "ENC", 0)
+        Assert.Equal("Aut", Mod_WMB101.MDBFunStr_GetValueDisplayWMB101(&H1201))
+
+        DefineValor("WMB101_Modbus", "SED", 1)
+        DefineValor("WMB101_Modbus", "SRA", 0)
+        DefineValor("WMB101_Modbus", "STA", 0)
+        DefineValor("WMB101_Modbus", "REL", 1)
+        Assert.True(Mod_WMB101.funblnUpdateStatusALarm())
+        Assert.True(Lampada(objTela.VbWidgetEnDig))
+        Assert.True(Lampada(objTela.VbWidgetAlarme))
+        Assert.False(Lampada(objTela.VbWidgetAM))
+        objTela.Close()
+    End Sub
+
+    Private Shared Function Lampada(ByVal objWidget As GraphicsServer.GSNet.Widgets.VBWidgetWin) As Boolean
+        Dim objLuz As GraphicsServer.GSNet.Widgets.StopLight = objWidget.Widget.DeviceList(0)
+        Return objLuz.BulbList.GetBulb(0).IsActive
+    End Function
+
+    ''' <summary>
+    ''' Status: Set relay stores REL = 1 and queues a function 6 write of 1 at REL's register, online only.
+    ''' </summary>
+    <Fact>
+    Public Sub Status_SetRelay_QueuesTheWriteAtRel()
+        Dim objTela As frmWMB101_MonitoraStatus = Garravel.My.MyProject.Forms.frmWMB101_MonitoraStatus
+        objTela.Show()
+        objTela.cmdSetRele.PerformClick()
+        Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+
+        Mod_Comm.gintOnLineStatus = 1
+        objTela.cmdSetRele.PerformClick()
+        Dim intREL As Integer = Offset("WMB101_Config", "REL")
+        Assert.Equal(Chr(1) & Chr(6) & Chr(intREL \ 256) & Chr(intREL Mod 256) & Chr(0) & Chr(1), UltimoComando().Buffer)
+        Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdSetResetWMB101, UltimoComando().CommandIndex)
+        Assert.Equal(1.0!, Valor("WMB101_Config", "REL"))
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Calibration: Span 5 V queues its "@" frame; the online executor sends it and shows the value
+    ''' and converter count the device answers, marking them out of range when they are.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibration_Span5V_ShowsTheDeviceAnswer()
+        Mod_Comm.gintOnLineStatus = 1
+        Dim objTela As frmWMB101_Calibracao = Garravel.My.MyProject.Forms.frmWMB101_Calibracao
+        objTela.Show()
+        ' The steps show once the calibration password is accepted.
+        objTela.gbCalibracao.Visible = True
+        objTela.cmdSpan5V.PerformClick()
+        Dim objComando As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
+        Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWMB101Span5V, objComando.CommandIndex)
+        Assert.Equal("@", Mid(objComando.Buffer, 2, 1))
+        Assert.Equal(2, Asc(Mid(objComando.Buffer, 5, 1)))
+
+        Dim objDispositivo As New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 503, 61000))
+        Try
+            Mod_Comm.MDOSub_OnlineCmdAssincrono(objComando.CommandIndex, objComando.Buffer, objComando.TimeOut)
+        Finally
+            objDispositivo.Para()
+        End Try
+        Assert.Equal((503 / 100).ToString(), objTela.txtSpan5V.Text)
+        Assert.Equal("61000", objTela.txtSpan5V_AD.Text)
+        Assert.Equal(Mod_General.DefColorOK, objTela.txtSpan5V.BackColor)
+
+        objDispositivo = New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 506, 61000))
+        Try
+            Mod_Comm.MDOSub_OnlineCmdAssincrono(objComando.CommandIndex, objComando.Buffer, objComando.TimeOut)
+        Finally
+            objDispositivo.Para()
+        End Try
+        Assert.Equal(Mod_General.DefColorError, objTela.txtSpan5V.BackColor)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Chart: a reading adds a row to the history file with the input (EAI) and output (OUT).
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_ReadingAddsAHistoryRow()
+        DefineValor("WMB101_Modbus", "EAI", 250)
+        DefineValor("WMB101_Modbus", "OUT", 12)
+        Dim strArquivo As String = Mod_General.gstrAppPathDB & "TesteWMB101.his"
+        If IO.File.Exists(strArquivo) Then IO.File.Delete(strArquivo)
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
+        Mod_DataBase.ModSub_CopiaTabela("WMB101_Grafico", gdbTrab, objHistorico, Mod_General.gstrAppPathDB, "TesteWMB101.his", "WMB101_Grafico")
+        objHistorico.Close()
+        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
+
+        Dim objTela As frmWMB101_Chart = Garravel.My.MyProject.Forms.frmWMB101_Chart
+        objTela.Show()
+        objTela.FunblnUpdateChartWMB101(False)
+        objTela.Close()
+
+        objHistorico = New DAO.DBEngine().OpenDatabase(strArquivo)
+        Try
+            Dim rs As DAO.Recordset = objHistorico.OpenRecordset("SELECT * FROM [WMB101_Grafico]")
+            Assert.False(rs.EOF)
+            Assert.Equal(250.0, CDbl(rs.Fields("Entrada").Value), 3)
+            Assert.Equal(12.0, CDbl(rs.Fields("Saida").Value), 3)
+            Assert.Equal(11, CInt(rs.Fields("Tipo_Equip").Value))
+            rs.Close()
+        Finally
+            objHistorico.Close()
+        End Try
+    End Sub
+
+End Class

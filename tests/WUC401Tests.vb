@@ -1,0 +1,236 @@
+Option Strict Off
+Option Explicit On
+
+Imports Xunit
+Imports Garravel
+
+''' <summary>
+''' WUC401 (ids 12 to 15, tables WUC401_*): the configuration screen, the upload and download of
+''' Mod_WUC401, the status screen, the multimeter, the calibration screen through the online
+''' executor and the chart.
+''' </summary>
+Public Class WUC401Tests
+
+    Public Sub New()
+        AbreModelo(13, "WUC401", 2)
+    End Sub
+
+    ''' <summary>
+    ''' Config: the stored scale is shown, an edited one is saved into WUC401_Config (negative values
+    ''' as their 16-bit word) and shown again when the screen reloads.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_EditedScaleIsSavedAndShownAgain()
+        DefineValor("WUC401_Config", "TS01", 13)   ' 0-10 V: the scale can be changed
+        DefineValor("WUC401_Config", "IH01", 750)
+        Dim objTela As frmWUC401_Config = Garravel.My.MyProject.Forms.frmWUC401_Config
+        objTela.Show()
+        Assert.Equal(13, objTela.cmbTipoSensor.SelectedIndex)
+        Assert.Equal(750D, objTela.nUpDowIndMax.Value)
+
+        objTela.nUpDowIndMax.Value = 500
+        objTela.nUpDowIndMin.Value = -20
+        Assert.True(objTela.FunBlnSalvarConfigDB_WUC401())
+        Assert.Equal(500.0!, Valor("WUC401_Config", "IH01"))
+        Assert.Equal(65516.0!, Valor("WUC401_Config", "IL01"))
+
+        objTela.nUpDowIndMax.Value = 0
+        objTela.FunBlnUpdateControlsWUC401()
+        Assert.Equal(500D, objTela.nUpDowIndMax.Value)
+        Assert.Equal(-20D, objTela.nUpDowIndMin.Value)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Config: the retransmission outputs are packed into TR01 (S1 in the low nibble, S2 in the next)
+    ''' with their limits, and unpacked again on reload.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_RetransmissionOutputsRoundTripThroughTr01()
+        Dim objTela As frmWUC401_Config = Garravel.My.MyProject.Forms.frmWUC401_Config
+        objTela.Show()
+        objTela.cmbTRFaixaS1.SelectedIndex = 1
+        objTela.cmbTRReferenciaS1.SelectedIndex = 1
+        objTela.cmbTRFaixaS2.SelectedIndex = 1
+        objTela.cmbTRReferenciaS2.SelectedIndex = 0
+        objTela.nUpDwnLLowS2.Value = -5
+        Assert.True(objTela.FunblnSaveDBCtrlRetrans())
+        Assert.Equal(35.0!, Valor("WUC401_Config", "TR01"))
+        Assert.Equal(65531.0!, Valor("WUC401_Config", "RL02"))
+
+        objTela.cmbTRFaixaS1.SelectedIndex = 0
+        objTela.cmbTRReferenciaS1.SelectedIndex = 0
+        objTela.cmbTRFaixaS2.SelectedIndex = 0
+        objTela.nUpDwnLLowS2.Value = 0
+        objTela.SubUpdateCtrlRetrans()
+        Assert.Equal(1, objTela.cmbTRFaixaS1.SelectedIndex)
+        Assert.Equal(1, objTela.cmbTRReferenciaS1.SelectedIndex)
+        Assert.Equal(1, objTela.cmbTRFaixaS2.SelectedIndex)
+        Assert.Equal(0, objTela.cmbTRReferenciaS2.SelectedIndex)
+        Assert.Equal(-5D, objTela.nUpDwnLLowS2.Value)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Upload: the words read into WUC401_Modbus go to WUC401_Config; the settings flagged with a
+    ''' decimal point are divided by 10 ^ PD01, the others kept as they came.
+    ''' </summary>
+    <Fact>
+    Public Sub Upload_WordsAreScaledByTheDecimalPoint()
+        DefineValor("WUC401_Modbus", "IH01", 1234)
+        DefineValor("WUC401_Modbus", "RM01", 1234)
+        DefineValor("WUC401_Modbus", "TS01", 8)
+
+        Assert.True(Mod_WUC401.Mod_Funbool_UpdateUploadWUC401(1, "WUC401"))
+
+        Assert.Equal(123.4!, Valor("WUC401_Config", "IH01"))
+        Assert.Equal(1234.0!, Valor("WUC401_Config", "RM01"))
+        Assert.Equal(8.0!, Valor("WUC401_Config", "TS01"))
+    End Sub
+
+    ''' <summary>
+    ''' Download: each writable setting goes out as a function 6 write at its register, scaled by
+    ''' 10 ^ PD01 where it has a decimal point; the retransmission limits go out unscaled.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_WritesEachSettingScaledByTheDecimalPoint()
+        DefineValor("WUC401_Config", "PD01", 1)
+        DefineValor("WUC401_Config", "IH01", 100.5)
+        DefineValor("WUC401_Config", "RM01", 800)
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.0.0"
+        Dim objDispositivo As New DispositivoResposta(Function(p) If(p(1) = 16, p.Take(6).ToArray(), p))
+        Try
+            Assert.True(Mod_WUC401.FunBln_DownConfigWUC401())
+        Finally
+            objDispositivo.Para()
+        End Try
+
+        Dim objEscritas As New Dictionary(Of Integer, Integer)
+        For Each bytPedido As Byte() In objDispositivo.Pedidos.Where(Function(p) p(1) = 6)
+            objEscritas(bytPedido(2) * 256 + bytPedido(3)) = bytPedido(4) * 256 + bytPedido(5)
+        Next
+        Assert.Equal(1005, objEscritas(Offset("WUC401_Config", "IH01")))
+        Assert.Equal(800, objEscritas(Offset("WUC401_Config", "RM01")))
+        Assert.False(objEscritas.ContainsKey(Offset("WUC401_Config", "R101")))
+    End Sub
+
+    ''' <summary>
+    ''' Status: the alarm and relay indicators follow MSA1 and SR01; Set relay queues a function 6
+    ''' write of 2 at R101's register, online only.
+    ''' </summary>
+    <Fact>
+    Public Sub Status_IndicatorsAndSetRelay()
+        DefineValor("WUC401_Modbus", "MSA1", 2)
+        DefineValor("WUC401_Modbus", "SR01", 1)
+        Dim objTela As frmWUC401_MonitoraStatus = Garravel.My.MyProject.Forms.frmWUC401_MonitoraStatus
+        objTela.Show()
+        Assert.True(objTela.funblnWUC401_UpdateStatusALarm())
+        Assert.Equal("Desativado", objTela.lblStatusAlarme1.Text)
+        Assert.Equal("Ativado", objTela.lblStatusAlarme2.Text)
+        Assert.Equal("Set", objTela.lblSetReset.Text)
+
+        objTela.cmdSetRele.PerformClick()
+        Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+        Mod_Comm.gintOnLineStatus = 1
+        objTela.cmdSetRele.PerformClick()
+        Dim intR101 As Integer = Offset("WUC401_Modbus", "R101")
+        Assert.Equal(Chr(1) & Chr(6) & Chr(intR101 \ 256) & Chr(intR101 Mod 256) & Chr(0) & Chr(2), UltimoComando().Buffer)
+        Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdSetResetWUC401, UltimoComando().CommandIndex)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Multimeter: the current and voltage needles show EAI3 and EAI2; the scale dialog sets the
+    ''' gauge limits.
+    ''' </summary>
+    <Fact>
+    Public Sub Multimeter_NeedlesAndScale()
+        DefineValor("WUC401_Modbus", "EAI3", 2.5)
+        DefineValor("WUC401_Modbus", "EAI2", 220)
+        Dim objTela As frmWUC401_MonitPot = Garravel.My.MyProject.Forms.frmWUC401_MonitPot
+        objTela.Show()
+        Assert.True(objTela.FunBlnWUC401_Meter())
+        Assert.Equal(2.5, CDbl(Medidor(objTela.VbWidgetIac).NeedleList(0).Value), 3)
+        Assert.Equal(220.0, CDbl(Medidor(objTela.VbWidgetVac).NeedleList(0).Value), 3)
+
+        Dim objEscala As frmWUC401_AjustEscalaMeter = Garravel.My.MyProject.Forms.frmWUC401_AjustEscalaMeter
+        objEscala.Show()
+        objEscala.nUDTensaoMax.Value = 300
+        objEscala.cmdAtualizar.PerformClick()
+        Assert.Equal(300.0, Medidor(objTela.VbWidgetVac).ScaleValueMax, 3)
+        objEscala.Close()
+        objTela.Close()
+    End Sub
+
+    Private Shared Function Medidor(ByVal objWidget As GraphicsServer.GSNet.Widgets.VBWidgetWin) As GraphicsServer.GSNet.Widgets.Meter
+        Return CType(objWidget.Widget.DeviceList.GetDevice(0), GraphicsServer.GSNet.Widgets.Meter)
+    End Function
+
+    ''' <summary>
+    ''' Calibration: the PT100 zero frames go through the online executor and show the value and the
+    ''' converter count the device answers in their own group.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibration_Pt100Zeros_ShowTheDeviceAnswer()
+        Mod_Comm.gintOnLineStatus = 1
+        Dim objTela As frmWUC401_Calibracao = Garravel.My.MyProject.Forms.frmWUC401_Calibracao
+        objTela.Show()
+        ' The steps show once the calibration password is accepted.
+        objTela.gbCalibracao.Visible = True
+        objTela.cmdZeroPT100_1_Linha.PerformClick()
+        Dim objLinha As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
+        Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWUC401ZeroPT100_35mV_Linha, objLinha.CommandIndex)
+        objTela.cmdZeroPT100_C1.PerformClick()
+        Dim objC1 As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
+        Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWUC401ZeroPT100_C1, objC1.CommandIndex)
+
+        Dim objDispositivo As New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 498, 31000))
+        Try
+            Mod_Comm.MDOSub_OnlineCmdAssincrono(objLinha.CommandIndex, objLinha.Buffer, objLinha.TimeOut)
+            Mod_Comm.MDOSub_OnlineCmdAssincrono(objC1.CommandIndex, objC1.Buffer, objC1.TimeOut)
+        Finally
+            objDispositivo.Para()
+        End Try
+        Assert.Equal((498 / 100).ToString(), objTela.txtZeroPT100_35mA.Text)
+        Assert.Equal("31000", objTela.txtZeroPT100_AD35mA.Text)
+        Assert.Equal((498 / 100).ToString(), objTela.txtZeroPT100_75mA.Text)
+        Assert.Equal("31000", objTela.txtZeroPT100AD_75mA.Text)
+        Assert.Equal(Mod_General.DefColorError, objTela.txtZeroPT100AD_75mA.BackColor)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Chart: a reading adds a row to the history file with EAI1 to EAI7 and TAMB.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_ReadingAddsAHistoryRow()
+        DefineValor("WUC401_Modbus", "EAI1", 25)
+        DefineValor("WUC401_Modbus", "EAI2", 220)
+        DefineValor("WUC401_Modbus", "TAMB", 31)
+        Dim strArquivo As String = Mod_General.gstrAppPathDB & "TesteWUC401.his"
+        If IO.File.Exists(strArquivo) Then IO.File.Delete(strArquivo)
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
+        Mod_DataBase.ModSub_CopiaTabela("WUC401_Grafico", gdbTrab, objHistorico, Mod_General.gstrAppPathDB, "TesteWUC401.his", "WUC401_Grafico")
+        objHistorico.Close()
+        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
+
+        Dim objTela As frmWUC401_Chart = Garravel.My.MyProject.Forms.frmWUC401_Chart
+        objTela.Show()
+        objTela.FunblnUpdateChartWUC401(False)
+        objTela.Close()
+
+        objHistorico = New DAO.DBEngine().OpenDatabase(strArquivo)
+        Try
+            Dim rs As DAO.Recordset = objHistorico.OpenRecordset("SELECT * FROM [WUC401_Grafico]")
+            Assert.False(rs.EOF)
+            Assert.Equal(25.0, CDbl(rs.Fields("EAI1").Value), 3)
+            Assert.Equal(220.0, CDbl(rs.Fields("EAI2").Value), 3)
+            Assert.Equal(31.0, CDbl(rs.Fields("TAMB").Value), 3)
+            Assert.Equal(13, CInt(rs.Fields("Tipo_Equip").Value))
+            rs.Close()
+        Finally
+            objHistorico.Close()
+        End Try
+    End Sub
+
+End Class
