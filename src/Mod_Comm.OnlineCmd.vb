@@ -23,26 +23,24 @@ Partial Module Mod_Comm
         Dim strDataHora As String = ""
         Dim objCalib As Object
 
+        ' The download, upload and send routines set and clear gblnIsCommPolling themselves (the
+        ' WUI211 download and the upload refuse to start while it is set).
         Call Sub_GetIDandNomeEqui(intIdEqui, strNomeEqui)
-        gblnIsCommPolling.IsCommPoll = True
 
         Select Case pintCommandIndex
 
             ' File > Save ("1") and Save As ("2"), and the online button that takes the link
             ' offline, queued while online.
             Case gcstAsyncOLExeCmdSave
-                gblnIsCommPolling.IsCommPoll = False
                 If pstrBuffer = CStr(2) Then
                     Call frmMain.CmdFileSaveAs()
                 Else
                     Call frmMain.cmdFileSave()
                 End If
             Case gcstAsyncOLExeCmdOnOffLine
-                gblnIsCommPolling.IsCommPoll = False
                 Call frmMain.Sub_GoOnOffLine()
 
             Case gcstAsyncOLSendCmdTestComm
-                gblnIsCommPolling.IsCommPoll = False
                 Call frmTestComm.Sub_SendCmd()
 
             ' Download of the open configuration, as frmOnline does when it goes online. The

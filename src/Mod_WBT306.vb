@@ -1526,54 +1526,33 @@ Module Mod_WBT306
 
     ''' <summary>
     ''' Calibration function codes: the byte after the password in an "@" frame (ID, "@", password high,
-    ''' password low, code, four data bytes). The codes run from the XS/RS scales (1-4) through the 20 mA scale,
-    ''' the AD input and the DA outputs (5-16) to the register unlock (17), save, default and serial.
+    ''' password low, code, four data bytes), as the repeat frmWBT306_Calibracao.2 writes them in figures.
     ''' </summary>
     Public Enum enumWBT300_ComandoExec
-        SENHA = 0
-        ESCALAXS_ZERO = 1
-        ESCALAXS_SPAN = 2
-        ESCALARS_ZERO = 3
-        ESCALARS_SPAN = 4
-        DA0_CONSTANTE0MA = 5
         DA0_CONSTANTE20MA = 6
         AD0_AZERO = 7
         AD0_SPAN = 8
-        DA1_CANAL1 = 9
-        DA_CANAL3 = 10
         DA1_CONSTANTE4MA = 11
         DA1_CONSTANTE20MA = 12
         AD1_AZERO = 13
         AD1_SPAN = 14
         DA2_CONSTANTE4MA = 15
         DA2_CONSTANTE20MA = 16
-        HABILITA_REGS = 17
-        SALVAR = 18
-        DEFAULT_CALIB = 19
-        SERIAL = 20
     End Enum
 
     ''' <summary>
-    ''' CommandIndex of the calibration commands queued in gAsyncCmmdSend (Mod_Comm's gcstAsyncOL*WBT306 values).
+    ''' CommandIndex of the calibration commands queued in gAsyncCmmdSend (Mod_Comm's gcstAsyncOL*WBT306 values, as
+    ''' the repeat frmWBT306_Calibracao.2 writes them in figures).
     ''' </summary>
     Public Enum enumWBT300_Comando
-        ESCALAXS_ZERO = gcstAsyncOLSendCalibWBT306ZeroEscalaXS
-        SERIAL = gcstAsyncOLSendWBT306TrocaSerial
-        SALVAR = gcstAsyncOLSendCalibWBT306Salvar
-        ESCALAXS_SPAN = gcstAsyncOLSendCalibWBT306SpanEscalaXS
-        ESCALARS_ZERO = gcstAsyncOLSendCalibWBT306ZeroEscalaRS
-        ESCALARS_SPAN = gcstAsyncOLSendCalibWBT306SpanEscalaRS
-        DA0_CONSTANTE0MA = gcstAsyncOLSendCalibWBT306ZeroCurr20mA
         DA0_CONSTANTE20MA = gcstAsyncOLSendCalibWBT306SpanCurr20mA
         AD0_AZERO = gcstAsyncOLSendCalibWBT306ZeroAD1
         AD0_SPAN = gcstAsyncOLSendCalibWBT306SpanAD1
-        DA1_CANAL1 = gcstAsyncOLSendCalibWBT306VC1DA
         DA1_CONSTANTE4MA = gcstAsyncOLSendCalibWBT306VC3DA
         DA1_CONSTANTE20MA = gcstAsyncOLSendCalibWBT306VC4DA
         AD1_AZERO = gcstAsyncOLSendCalibWBT306ZeroPT100
         AD1_SPAN = gcstAsyncOLSendCalibWBT306SpanPT100
         DA2_CONSTANTE4MA = gcstAsyncOLSendCalibWBT306SaidaCurr1
         DA2_CONSTANTE20MA = gcstAsyncOLSendCalibWBT306SaidaCurr2
-        DEFAULT_CALIB = gcstAsyncOLSendCalibWBT306Default
     End Enum
 End Module

@@ -519,32 +519,8 @@ Partial Public Class frmWBT306_Calibracao
     End Sub
 
     ' *****************************************************
-    ' *** Comandos de calibração (quadro "@") e parâmetros
+    ' *** Parâmetros (escrita Modbus e última leitura), serial, reset
     ' *****************************************************
-
-    ''' <summary>
-    ''' Queues one calibration frame: ID, "@", password (high, low), the function code and the value as
-    ''' four bytes, in the same layout as the clicks above. Nothing is queued while offline.
-    ''' </summary>
-    Private Sub SubEnviarCalibWBT306(ByVal pintFuncao As enumWBT300_ComandoExec, ByVal psngValor As Single, ByVal pintComando As enumWBT300_Comando)
-        Dim intQtdeDadosEnviadosAux As Long
-        Dim bytDadoAux() As Byte = Nothing
-        Dim intDadoAux1 As Integer
-        Dim intDadoAux2 As Integer
-
-        If gintOnLineStatus And &H1 Then
-            FunBln_Convert_FloatTo4Bytes(psngValor, bytDadoAux)
-            intDadoAux1 = bytDadoAux(3) * 256 + bytDadoAux(2)
-            intDadoAux2 = bytDadoAux(1) * 256 + bytDadoAux(0)
-
-            intQtdeDadosEnviadosAux = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(intQtdeDadosEnviadosAux)
-            gAsyncCmmdSend(intQtdeDadosEnviadosAux).Buffer = Chr(gbytID) + "@" + Chr(gintSenhaCalibWBT306 \ 256) + Chr(gintSenhaCalibWBT306 Mod 256) + Chr(pintFuncao) & _
-                                                             Chr(intDadoAux1 \ 256) & Chr(intDadoAux1 Mod 256) & Chr(intDadoAux2 \ 256) & Chr(intDadoAux2 Mod 256)
-            gAsyncCmmdSend(intQtdeDadosEnviadosAux).TimeOut = 1000
-            gAsyncCmmdSend(intQtdeDadosEnviadosAux).CommandIndex = pintComando
-        End If
-    End Sub
 
     ''' <summary>
     ''' Queues a Modbus function 6 write of one parameter at its mnemonic's offset, after saving it in
@@ -586,42 +562,6 @@ Partial Public Class frmWBT306_Calibracao
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
             End If
         End If
-    End Sub
-
-    Private Sub cmdZeroEscalaXS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZeroEscalaXS.Click
-        SubEnviarCalibWBT306(enumWBT300_ComandoExec.ESCALAXS_ZERO, nUDZeroEscalaXS.Value, enumWBT300_Comando.ESCALAXS_ZERO)
-    End Sub
-
-    Private Sub cmdSpanEscalaXS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpanEscalaXS.Click
-        SubEnviarCalibWBT306(enumWBT300_ComandoExec.ESCALAXS_SPAN, nUDSpanEscalaXS.Value, enumWBT300_Comando.ESCALAXS_SPAN)
-    End Sub
-
-    Private Sub cmdZeroEscalaRS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZeroEscalaRS.Click
-        SubEnviarCalibWBT306(enumWBT300_ComandoExec.ESCALARS_ZERO, nUDZeroEscalaRS.Value, enumWBT300_Comando.ESCALARS_ZERO)
-    End Sub
-
-    Private Sub cmdSpanEscalaRS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpanEscalaRS.Click
-        SubEnviarCalibWBT306(enumWBT300_ComandoExec.ESCALARS_SPAN, nUDSpanEscalaRS.Value, enumWBT300_Comando.ESCALARS_SPAN)
-    End Sub
-
-    Private Sub cmdZeroCorr20mA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZeroCorr20mA.Click
-        SubEnviarCalibWBT306(enumWBT300_ComandoExec.DA0_CONSTANTE0MA, 0, enumWBT300_Comando.DA0_CONSTANTE0MA)
-    End Sub
-
-    Private Sub cmdVC1DA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdVC1DA.Click
-        SubEnviarCalibWBT306(enumWBT300_ComandoExec.DA1_CANAL1, 0, enumWBT300_Comando.DA1_CANAL1)
-    End Sub
-
-    Private Sub cmdSalvar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSalvar.Click
-        SubEnviarCalibWBT306(enumWBT300_ComandoExec.SALVAR, 0, enumWBT300_Comando.SALVAR)
-    End Sub
-
-    Private Sub cmdDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDefault.Click
-        SubEnviarCalibWBT306(enumWBT300_ComandoExec.DEFAULT_CALIB, 0, enumWBT300_Comando.DEFAULT_CALIB)
-    End Sub
-
-    Private Sub cmdEnviarSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarSerial.Click
-        SubEnviarCalibWBT306(enumWBT300_ComandoExec.SERIAL, nUDSerial.Value, enumWBT300_Comando.SERIAL)
     End Sub
 
     Private Sub cmdLerSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerSerial.Click

@@ -346,34 +346,23 @@ L0:
 
     ''' <summary>
     ''' Shows the reply of a calibration command: pintIndex is the function code of the "@" frame
-    ''' (enumWBT300_ComandoExec), psngValor the value the device answered. The password reply unlocks
-    ''' the screen; the default reply marks txtDefaultSent; every other step shows its value in its box.
+    ''' (enumWBT300_ComandoExec), psngValor the value the device answered. The password frame (code 0) unlocks
+    ''' the screen; every other step shows its value in its box. The codes that no copy of the screen sends
+    ''' (the XS/RS scales, 0 mA, channel 1, save, default, serial) have no box here.
     ''' </summary>
     Public Sub SubAtualizaValorCalib(ByVal pintIndex As Integer, ByVal psngValor As Single, ByVal pintValorAD As Integer)
         Dim txtValor As TextBox = Nothing
 
         Select Case pintIndex
-            Case enumWBT300_ComandoExec.SENHA
+            Case 0 ' cmdSendPasswordCal
                 liberarCalibração()
-            Case enumWBT300_ComandoExec.ESCALAXS_ZERO
-                txtValor = txtZeroEscalaXS
-            Case enumWBT300_ComandoExec.ESCALAXS_SPAN
-                txtValor = txtSpanEscalaXS
-            Case enumWBT300_ComandoExec.ESCALARS_ZERO
-                txtValor = txtZeroEscalaRS
-            Case enumWBT300_ComandoExec.ESCALARS_SPAN
-                txtValor = txtSpanEscalaRS
-            Case enumWBT300_ComandoExec.DA0_CONSTANTE0MA
-                txtValor = txtZeroCurr20mA
             Case enumWBT300_ComandoExec.DA0_CONSTANTE20MA
                 txtValor = txtSpanCurr20mA
             Case enumWBT300_ComandoExec.AD0_AZERO
                 txtValor = txtZeroAD1
             Case enumWBT300_ComandoExec.AD0_SPAN
                 txtValor = txtSpanAD1
-            Case enumWBT300_ComandoExec.DA1_CANAL1
-                txtValor = txtVC1DA_Out
-            Case enumWBT300_ComandoExec.DA_CANAL3
+            Case 10 ' Button1, beside txtVC3DA_Out
                 txtValor = txtVC3DA_Out
             Case enumWBT300_ComandoExec.DA1_CONSTANTE20MA
                 txtValor = txtVC4DA_Out
@@ -381,10 +370,6 @@ L0:
                 txtValor = txtSaidaCurr1
             Case enumWBT300_ComandoExec.DA2_CONSTANTE20MA
                 txtValor = txtSaidaCurr2
-            Case enumWBT300_ComandoExec.DEFAULT_CALIB
-                txtDefaultSent.BackColor = DefColorOK
-            Case enumWBT300_ComandoExec.SERIAL
-                txtSerial.Text = CStr(psngValor)
         End Select
 
         If txtValor IsNot Nothing Then

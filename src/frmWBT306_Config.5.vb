@@ -727,7 +727,8 @@ Err_dgViewConfigVarAnalog_CellValueChanged:
                     Exit Sub
                 Else
                     ' The rounded value is written back to the same cell.
-                    dgViewLinXS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Math.Round(valor, pDecimal)
+                    ' Mono raises CellValueChanged for every write, equal or not: write back only a changed value.
+                    If Not Object.Equals(dgViewLinXS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, Math.Round(valor, pDecimal)) Then dgViewLinXS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Math.Round(valor, pDecimal)
                 End If
             End If
         End If

@@ -35,7 +35,8 @@ Partial Public Class frmWBT306_Config
                 ' The decimal-point combo index is used as the number of decimals. With index 2,
                 ' 12.3456 becomes 12.35. Math.Round accepts only 0 to 15 digits, so the combo must
                 ' have a selection.
-                dgViewLinRS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Math.Round(sngValor, intIndexCombo)
+                ' Mono raises CellValueChanged for every write, equal or not: write back only a changed value.
+                If Not Object.Equals(dgViewLinRS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, Math.Round(sngValor, intIndexCombo)) Then dgViewLinRS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Math.Round(sngValor, intIndexCombo)
             End If
         End If
     End Sub

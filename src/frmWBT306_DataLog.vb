@@ -544,7 +544,8 @@ Public Class frmWBT306_DataLog
                     End If
 
                     'update cell
-                    dgLog.Rows(eventArgs.RowIndex).Cells(eventArgs.ColumnIndex).Value = dblCellValue
+                    ' Mono raises CellValueChanged for every write, equal or not: write back only a changed value.
+                    If Not Object.Equals(dgLog.Rows(eventArgs.RowIndex).Cells(eventArgs.ColumnIndex).Value, dblCellValue) Then dgLog.Rows(eventArgs.RowIndex).Cells(eventArgs.ColumnIndex).Value = dblCellValue
 
 
                     'update database

@@ -455,7 +455,8 @@ Public Class frmWBT306_RepGrafLin
                 MsgBox("O Parâmetro da Linearização: " & dgViewLinXS.Rows(e.RowIndex).Cells(0).Value & " não esta dentro da faixa permitida.", MsgBoxStyle.Critical)
                 dgViewLinXS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = 0
             Else
-                dgViewLinXS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = LIN_EP
+                ' Mono raises CellValueChanged for every write, equal or not: write back only a changed value.
+                If Not Object.Equals(dgViewLinXS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, LIN_EP) Then dgViewLinXS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = LIN_EP
             End If
 
             ' The chart is redrawn only after a value has passed, or been reset to 0.
@@ -491,7 +492,8 @@ Public Class frmWBT306_RepGrafLin
                 MsgBox("O Parâmetro da Linearização: " & dgViewLinRS.Rows(e.RowIndex).Cells(0).Value & " não esta dentro da faixa permitida.", MsgBoxStyle.Critical)
                 dgViewLinRS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = 0
             Else
-                dgViewLinRS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = LIN_EP
+                ' Mono raises CellValueChanged for every write, equal or not: write back only a changed value.
+                If Not Object.Equals(dgViewLinRS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, LIN_EP) Then dgViewLinRS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = LIN_EP
             End If
 
             ChangeData_RS()

@@ -625,9 +625,6 @@ Sub_AtualizaCampos_Erro:
         Finally
             If Not rsTrab Is Nothing Then
                 rsTrab.Close()
-                ' Releases the DAO COM recordset at once rather than leaving it to garbage
-                ' collection.
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(rsTrab)
                 rsTrab = Nothing
             End If
         End Try

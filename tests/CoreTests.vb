@@ -9,6 +9,56 @@ Imports Xunit
 Imports Garravel
 
 ''' <summary>
+''' The program up in the test process, as its start leaves it (frmMain shown, its Load run: the language,
+''' the INI, DB_Inst_N with Constante.mdb and Trab.mdb), and its online executor run as frmMain's timer
+''' runs it. Under the test runner the first argument of the command line is the test assembly, which
+''' frmMain_Load opens as a configuration file: the box that tells it is no such file is closed.
+''' </summary>
+Friend Module ProgramaTeste
+
+    Friend Sub Abre()
+        If Garravel.My.MyProject.Forms.frmMain.Visible Then Exit Sub
+        FechaCaixas(Sub() Garravel.My.MyProject.Forms.frmMain.Show())
+    End Sub
+
+    ''' <summary>
+    ''' Runs one queued command through the online executor, as tmrOnLineComm_Tick does. Returns the
+    ''' texts of the message boxes it showed.
+    ''' </summary>
+    Friend Function Executa(ByVal pintCommandIndex As Integer, ByVal pstrBuffer As String) As List(Of String)
+        Return FechaCaixas(Sub() Mod_Comm.MDOSub_OnlineCmdAssincrono(pintCommandIndex, pstrBuffer, 1000))
+    End Function
+
+    ''' <summary>
+    ''' Runs a routine of the program, closing each message box it shows (MsgBox waits for a click);
+    ''' returns their texts.
+    ''' </summary>
+    Private Function FechaCaixas(ByVal objRotina As Action) As List(Of String)
+        Dim lstCaixas As New List(Of String)
+        Dim tmrFecha As New System.Windows.Forms.Timer()
+        tmrFecha.Interval = 100
+        AddHandler tmrFecha.Tick,
+            Sub()
+                For Each objForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+                    If objForm.GetType().Name.Contains("MessageBox") Then
+                        Dim objCampo As Reflection.FieldInfo = objForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                        lstCaixas.Add(If(objCampo Is Nothing, objForm.Text, CStr(objCampo.GetValue(objForm))))
+                        objForm.Close()
+                    End If
+                Next
+            End Sub
+        tmrFecha.Start()
+        Try
+            objRotina()
+        Finally
+            tmrFecha.Dispose()
+        End Try
+        Return lstCaixas
+    End Function
+
+End Module
+
+''' <summary>
 ''' The program's start and its core: Sub Main and frmMain_Load, the INI file, the network send and
 ''' receive path and the port check of Mod_Comm.
 ''' </summary>
@@ -17,16 +67,19 @@ Public Class CoreTests
     ''' <summary>
     ''' The program as it is started: frmMain_Load writes the default INI, copies Constante.mdb and
     ''' Branco.mdb into the first free DB_Inst_N folder, builds Trab.mdb there and logs its command
-    ''' line as its last step; the program then keeps running until its window closes.
+    ''' line as its last step; the program then keeps running until its window closes. It runs in
+    ''' a copy of its folder (its start clears the DB_Inst_N folders that the tests' own use).
     ''' </summary>
     <Fact>
     Public Sub Start_RunsTheLoadSetupToItsEndAndKeepsRunning()
-        Dim strExe As String = GetType(frmMain).Assembly.Location
-        Dim strDir As String = Path.GetDirectoryName(strExe)
+        Dim strDir As String = NovaPasta()
+        For Each strArquivo As String In Directory.GetFiles(Path.GetDirectoryName(GetType(frmMain).Assembly.Location))
+            If Not strArquivo.EndsWith(".INI", StringComparison.OrdinalIgnoreCase) Then File.Copy(strArquivo, Path.Combine(strDir, Path.GetFileName(strArquivo)))
+        Next
+        Dim strExe As String = Path.Combine(strDir, "Garravel.exe")
         Dim strLog As String = Path.Combine(strDir, "GarravelLogError.txt")
         Dim strIni As String = Path.Combine(strDir, "Garravel.INI")
         If File.Exists(strLog) Then File.Delete(strLog)
-        If File.Exists(strIni) Then File.Delete(strIni)
 
         Dim objInfo As New ProcessStartInfo("mono", """" & strExe & """")
         objInfo.UseShellExecute = False
@@ -185,22 +238,48 @@ Public Class CoreTests
 
     ''' <summary>
     ''' A frame queued as it goes on the line (the relay reset of the alarm screen, function 6) is
-    ''' sent by the online executor behind the network header, and the link is free afterwards.
+    ''' sent by the online executor to the device, and the link is free afterwards.
     ''' </summary>
     <Fact>
     Public Sub Online_QueuedFrame_IsSentToTheDevice()
-        Dim strQuadro As String = Chr(1) & Chr(6) & Chr(0) & Chr(44) & Chr(0) & Chr(1)
-        Dim objServidor As TcpListener = NovoServidor()
-        Dim bytRecebido() As Byte = Nothing
-        Dim objTarefa As Task = Task.Run(Sub() bytRecebido = Responder(objServidor, strQuadro))
-        Conectar(objServidor)
+        ProgramaTeste.Abre()
+        Using objDevice As New DispositivoStandIn(1)
+            Dim strQuadro As String = Chr(1) & Chr(6) & Chr(0) & Chr(44) & Chr(0) & Chr(1)
 
-        Mod_Comm.MDOSub_OnlineCmdAssincrono(Mod_Comm.gcstAsyncOLSendCmdWUI211ResetRele1, strQuadro, 1000)
+            Assert.Empty(ProgramaTeste.Executa(Mod_Comm.gcstAsyncOLSendCmdWUI211ResetRele1, strQuadro))
 
-        Assert.True(objTarefa.Wait(5000))
-        objServidor.Stop()
-        Assert.Equal(Cabecalho(strQuadro), bytRecebido)
-        Assert.False(Mod_Comm.gblnIsCommPolling.IsCommPoll)
+            Assert.Contains("RX 00 00 00 00 00 06 01 06 00 2C 00 01", objDevice.Registro())
+            Assert.False(Mod_Comm.gblnIsCommPolling.IsCommPoll)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Download and upload queued by the WUC211 communication screen go through the executor to the
+    ''' device: the download writes the settings into it (function 16 from register 0), the upload
+    ''' reads them back into WUC211_Config, which the configuration screen shows.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_DownloadAndUploadQueuedByTheScreen_ReachTheDeviceAndComeBack()
+        ProgramaTeste.Abre()
+        FamaApoio.AbreModelo(24, "WUC211", 1)
+        DefineValor("WUC211_Config", "ENGHI", 750)
+        Using objDevice As New DispositivoStandIn(24)
+            Mod_Comm.gintOnLineStatus = 1
+            Dim objTela As frmWUC211_Dwl_Up = Garravel.My.MyProject.Forms.frmWUC211_Dwl_Up
+            objTela.Show()
+
+            objTela.cmdDownload.PerformClick()
+            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWUC211, UltimoComando().CommandIndex)
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            Assert.Contains(" 01 10 00 00 ", objDevice.Registro())
+
+            DefineValor("WUC211_Config", "ENGHI", 0)
+            objTela.cmdUpload.PerformClick()
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWUC211, UltimoComando().CommandIndex)
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            objTela.Close()
+        End Using
+        Assert.Equal(750.0!, Valor("WUC211_Config", "ENGHI"))
     End Sub
 
     ''' <summary>
@@ -209,65 +288,32 @@ Public Class CoreTests
     ''' </summary>
     <Fact>
     Public Sub Online_CalibrationQueuedByTheScreen_ShowsTheReplyOnTheScreen()
-        Dim objTela As frmWUC211_Calibracao = Garravel.My.MyProject.Forms.frmWUC211_Calibracao
-        objTela.Show()
-        ' The steps show once the calibration password is accepted.
-        objTela.gbCalibracao.Visible = True
-        Mod_General.gintSenhaCalibWUC211 = 0
-        Mod_Comm.gbytID = 1
-        Mod_Comm.gintOnLineStatus = 1
-        ReDim Mod_Comm.gAsyncCmmdSend(0)
+        ProgramaTeste.Abre()
+        Using objDevice As New DispositivoStandIn(24)
+            Dim objTela As frmWUC211_Calibracao = Garravel.My.MyProject.Forms.frmWUC211_Calibracao
+            objTela.Show()
+            ' The steps show once the calibration password is accepted (liberarCalibração).
+            objTela.gbCalibracao.Visible = True
+            If Not objTela.tabCalibracao.TabPages.Contains(objTela.tabGeral) Then objTela.tabCalibracao.TabPages.Add(objTela.tabGeral)
+            objTela.tabCalibracao.SelectedTab = objTela.tabGeral
+            objTela.txtSpan10V.Text = ""
+            objTela.txtSpanAD10V.Text = ""
+            Mod_General.gintSenhaCalibWUC211 = 0
+            Mod_Comm.gbytID = 1
+            Mod_Comm.gintOnLineStatus = 1
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
 
-        objTela.cmdSpan10V.PerformClick()
+            objTela.cmdSpan10V.PerformClick()
 
-        Assert.Equal(1, UBound(Mod_Comm.gAsyncCmmdSend))
-        Dim objEntrada As Mod_Comm.gtypOnLineAsyncStructure = Mod_Comm.gAsyncCmmdSend(1)
-        Dim strResposta As String = Chr(1) & "@" & Chr(0) & Chr(0) & Chr(7) & Chr(3) & Chr(235) & Chr(1) & Chr(188)
-        Dim objServidor As TcpListener = NovoServidor()
-        Dim bytRecebido() As Byte = Nothing
-        Dim objTarefa As Task = Task.Run(Sub() bytRecebido = Responder(objServidor, strResposta))
-        Conectar(objServidor)
-
-        Mod_Comm.MDOSub_OnlineCmdAssincrono(objEntrada.CommandIndex, objEntrada.Buffer, objEntrada.TimeOut)
-
-        Assert.True(objTarefa.Wait(5000))
-        objServidor.Stop()
-        Assert.Equal(Cabecalho(Chr(1) & "@" & Chr(0) & Chr(0) & Chr(7) & Chr(0) & Chr(0)), bytRecebido)
-        Assert.Equal(CStr(1003 / 100), objTela.txtSpan10V.Text)
-        Assert.Equal("444", objTela.txtSpanAD10V.Text)
-    End Sub
-
-    Private Sub Conectar(ByVal objServidor As TcpListener)
-        Mod_Comm.gbytTipoConexao = 2
-        Mod_General.gstrENIP = "127.0.0.1"
-        Mod_Comm.gintENPort = CShort(CType(objServidor.LocalEndpoint, IPEndPoint).Port)
-        Mod_Comm.glngTimeOutUser = 1000
-        Mod_Comm.gbytNumRetrans = 0
-        Mod_Comm.gblnGetout = False
-    End Sub
-
-    ''' <summary>
-    ''' The test device: reads one request and answers pstrResposta with its CRC, behind the
-    ''' network header. Returns the bytes of the request.
-    ''' </summary>
-    Private Function Responder(ByVal objServidor As TcpListener, ByVal pstrResposta As String) As Byte()
-        Using objCliente As TcpClient = objServidor.AcceptTcpClient()
-            Dim objStream As NetworkStream = objCliente.GetStream()
-            Dim bytBuffer(255) As Byte
-            Dim intLidos As Integer = objStream.Read(bytBuffer, 0, bytBuffer.Length)
-            Dim bytResposta() As Byte = Cabecalho(pstrResposta & Mod_Comm.MCO_Fun0GeraCRC(pstrResposta))
-            objStream.Write(bytResposta, 0, bytResposta.Length)
-            Return bytBuffer.Take(intLidos).ToArray()
+            Assert.Equal(1, UBound(Mod_Comm.gAsyncCmmdSend))
+            Assert.Empty(ProgramaTeste.Executa(Mod_Comm.gAsyncCmmdSend(1).CommandIndex, Mod_Comm.gAsyncCmmdSend(1).Buffer))
+            Assert.Contains("RX 00 00 00 00 00 07 01 40 00 00 07 00 00", objDevice.Registro())
+            ' The stand-in measures nothing: it answers 0 and a count of 0.
+            Assert.Equal("0", objTela.txtSpan10V.Text)
+            Assert.Equal("0", objTela.txtSpanAD10V.Text)
+            objTela.Close()
         End Using
-    End Function
-
-    Private Function Cabecalho(ByVal pstrQuadro As String) As Byte()
-        Dim bytQuadro As New List(Of Byte) From {0, 0, 0, 0, 0, CByte(Len(pstrQuadro))}
-        For Each chrByte As Char In pstrQuadro
-            bytQuadro.Add(CByte(Asc(chrByte)))
-        Next
-        Return bytQuadro.ToArray()
-    End Function
+    End Sub
 
     Private Function NovaPasta() As String
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "core" & Guid.NewGuid().ToString("N"))
@@ -289,5 +335,63 @@ Public Class CoreTests
             End Try
         Loop
     End Function
+
+End Class
+
+''' <summary>
+''' The device stand-in (stubs/Device: Device.exe beside the tests) on the network link, as the program
+''' reaches it; it keeps its wire log (one line a frame, RX from the program, in hex) in a file.
+''' </summary>
+Friend Class DispositivoStandIn
+    Implements IDisposable
+
+    Private ReadOnly mobjProcesso As Process
+    Private ReadOnly mstrRegistro As String = Path.Combine(Path.GetTempPath(), "device" & Guid.NewGuid().ToString("N") & ".log")
+
+    Public Sub New(ByVal pintId As Integer)
+        Dim strDir As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
+        ' gintENPort is a Short: a free port below 32768.
+        Dim intPorta As Integer
+        Do
+            Dim objServidor As New TcpListener(IPAddress.Loopback, New Random().Next(20000, 32000))
+            Try
+                objServidor.Start()
+                intPorta = CType(objServidor.LocalEndpoint, IPEndPoint).Port
+                objServidor.Stop()
+                Exit Do
+            Catch ex As SocketException
+            End Try
+        Loop
+        Dim objInfo As New ProcessStartInfo("mono", """" & Path.Combine(strDir, "Device.exe") & """ --id " & pintId & " --port " & intPorta & _
+                                            " --wed-port 0 --udp-port 0 --log """ & mstrRegistro & """")
+        objInfo.UseShellExecute = False
+        mobjProcesso = Process.Start(objInfo)
+        Dim dtmLimite As Date = Now.AddSeconds(30)
+        Do Until Registro().Contains("listening") Or Now > dtmLimite Or mobjProcesso.HasExited
+            Threading.Thread.Sleep(100)
+        Loop
+        Assert.Contains("listening", Registro())
+
+        ' The program's link from an earlier test is dropped first.
+        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
+        Mod_Comm.gbytTipoConexao = 2
+        Mod_General.gstrENIP = "127.0.0.1"
+        Mod_Comm.gintENPort = CShort(intPorta)
+        Mod_Comm.glngTimeOutUser = 1000
+        Mod_Comm.gbytNumRetrans = 0
+        Mod_Comm.gblnGetout = False
+    End Sub
+
+    Public Function Registro() As String
+        If Not File.Exists(mstrRegistro) Then Return ""
+        Using objLeitor As New StreamReader(New FileStream(mstrRegistro, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return objLeitor.ReadToEnd()
+        End Using
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
+        If Not mobjProcesso.HasExited Then mobjProcesso.Kill()
+    End Sub
 
 End Class

@@ -19,15 +19,17 @@ Friend Class DispositivoWED701
     Public ReadOnly Respostas As New Dictionary(Of String, String)
     Public ReadOnly Comandos As New List(Of String)
 
-    Public Sub New()
+    ''' <summary>On a free port, or on the given one (the rules' download always dials 6342).</summary>
+    Public Sub New(Optional ByVal pintPorta As Integer = 0)
         Dim objRandom As New Random()
         Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
         Do
-            mobjServidor = New TcpListener(IPAddress.Loopback, objRandom.Next(20000, 32000))
+            mobjServidor = New TcpListener(IPAddress.Loopback, If(pintPorta > 0, pintPorta, objRandom.Next(20000, 32000)))
             Try
                 mobjServidor.Start()
                 Exit Do
             Catch ex As SocketException
+                If pintPorta > 0 Then Throw
             End Try
         Loop
         Mod_Comm.gbytTipoConexao = 2
@@ -121,10 +123,12 @@ Public Class WED701Tests
     Public Sub Download_SendsTheCheckedRules()
         Dim objTela As frmWED701_Comm = Garravel.My.MyProject.Forms.frmWED701_Comm
         objTela.Show()
-        Dim objDispositivo As New DispositivoWED701()
+        Dim objDispositivo As New DispositivoWED701(6342)
         Try
             objTela.chkRegra1.Checked = True
+            objTela.chkRegra2.Checked = False
             objTela.chkRegra3.Checked = True
+            objTela.chkRegra4.Checked = False
             objTela.FunBlnDwlConfigRegras()
         Finally
             objDispositivo.Para()
@@ -216,6 +220,45 @@ Public Class WED701Tests
         Assert.Equal("REGRA2.TXT", objTela.ListView1.Items(1).Text)
         Assert.Equal("80", objTela.ListView1.Items(1).SubItems(1).Text)
         objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Gateway: Find broadcasts " RequestIP"; a WED701's answer (type 21) ends the search and becomes a
+    ''' device of the tree, with its address.
+    ''' </summary>
+    <Fact>
+    Public Sub Gateway_FindListsTheWED701BehindIt()
+        Using objGateway As New UdpClient(New IPEndPoint(IPAddress.Loopback, 4048))
+            Task.Run(Sub()
+                         Try
+                             Dim objOrigem As New IPEndPoint(IPAddress.Any, 0)
+                             Dim bytPedido() As Byte = objGateway.Receive(objOrigem)
+                             If Text.Encoding.ASCII.GetString(bytPedido).StartsWith(" RequestIP") Then
+                                 Dim bytResposta As New List(Of Byte)(Text.Encoding.ASCII.GetBytes(" RequestIP"))
+                                 bytResposta.Add(21)
+                                 bytResposta.AddRange(New Byte() {127, 0, 0, 1, 2, 0, 0, 0, 0, 1, 255, 0, 0, 0})
+                                 bytResposta.AddRange(New Byte() {1, 1, 244, 0, 0, 7, 1, 0, 10})
+                                 objGateway.Send(bytResposta.ToArray(), bytResposta.Count, objOrigem)
+                             End If
+                         Catch ex As Exception
+                         End Try
+                     End Sub)
+            Mod_General.gstrIP_InterfaceSel = "127.0.0.1"
+            Dim objTela As frmWGE701 = Garravel.My.MyProject.Forms.frmWGE701
+            objTela.Show()
+            Evento(objTela, "cmdLocalizar_Click")
+            Dim dtmLimite As Date = Now.AddSeconds(10)
+            Do Until objTela.trwGate.Nodes.Find("C1", True).Length > 0 Or Now > dtmLimite
+                System.Windows.Forms.Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+
+            Assert.Equal("WED701: IP: 127.0.0.1", objTela.trwGate.Nodes.Find("C1", True)(0).Text)
+            Assert.Equal(21, CInt(Mod_General.typDataCurrent(0, 1).ID))
+            Assert.Equal("127.0.0.1", Mod_General.typDataCurrent(0, 1).IP)
+            Assert.Equal("Find", objTela.cmdLocalizar.Text)
+            objTela.Close()
+        End Using
     End Sub
 
 End Class

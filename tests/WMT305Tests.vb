@@ -244,6 +244,41 @@ Public Class WMT305TelasTests
     End Sub
 
     ''' <summary>
+    ''' New file: the process chosen on frmWMT305_SelecionarProcesso is opened as frmMain opens a file;
+    ''' the working file then holds the preset's model and values.
+    ''' </summary>
+    <Fact>
+    Public Sub NovoArquivo_AbreOPresetDoProcesso()
+        Dim strArquivo As String = AppDomain.CurrentDomain.BaseDirectory & "WMT305_Processos\V2\Profibus\Caldo.mdb"
+        Garravel.My.MyProject.Forms.frmMain.Sub_OpenFileByUser(strArquivo)
+        Dim intId As Integer = 0
+        Dim strNome As String = ""
+        Mod_Comm.Sub_GetIDandNomeEqui(intId, strNome)
+        Assert.Equal(38, intId)
+        Assert.Equal("WMT305", strNome)
+        Assert.Equal(4.0!, Valor("WMT305_Config", "ALIN"))
+    End Sub
+
+    <Fact>
+    Public Sub TEMP_Smoke()
+        Dim lst As New List(Of String)
+        For Each f As Func(Of Form) In New Func(Of Form)() {Function() Garravel.My.MyProject.Forms.frmWMT305_Explorer, Function() Garravel.My.MyProject.Forms.frmWMT305_DataLog, _
+                                                            Function() Garravel.My.MyProject.Forms.frmWMT305_Chart, Function() Garravel.My.MyProject.Forms.frmWMT305_Dwl_Up, _
+                                                            Function() Garravel.My.MyProject.Forms.frmWMT305_DataLog_Coef, Function() Garravel.My.MyProject.Forms.frmWMT305_Estatistica}
+            Try
+                Dim frm As Form = f()
+                frm.Show()
+                Application.DoEvents()
+                lst.Add(frm.Name & " ok")
+                frm.Close()
+            Catch ex As Exception
+                lst.Add("ERR " & ex.ToString())
+            End Try
+        Next
+        Assert.Equal("", String.Join(vbLf, lst.ToArray()))
+    End Sub
+
+    ''' <summary>
     ''' Calibration: a coefficient read goes through the queue to the online executor, which shows the
     ''' float the device sends back; asked by the data log screen, it is kept for the device's serial.
     ''' </summary>
@@ -261,7 +296,7 @@ Public Class WMT305TelasTests
 
         Dim objDispositivo As New DispositivoCalibracao(1.25F)
         Try
-            Mod_Comm.MDOSub_OnlineCmdAssincrono(objComando.CommandIndex, objComando.Buffer, objComando.TimeOut)
+            Assert.Empty(ProgramaTeste.Executa(objComando.CommandIndex, objComando.Buffer))
         Finally
             objDispositivo.Para()
             Mod_Comm.gblnComeFromWMT305DataLogger = False
@@ -281,12 +316,19 @@ End Class
 ''' </summary>
 Friend Class DispositivoCalibracao
 
-    Private ReadOnly mobjServidor As TcpListener
+    Private mobjServidor As TcpListener
 
     Public Sub New(ByVal psngValor As Single)
         Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
-        mobjServidor = New TcpListener(IPAddress.Loopback, 0)
-        mobjServidor.Start()
+        Dim objRandom As New Random()
+        Do
+            mobjServidor = New TcpListener(IPAddress.Loopback, objRandom.Next(20000, 32000))
+            Try
+                mobjServidor.Start()
+                Exit Do
+            Catch ex As SocketException
+            End Try
+        Loop
         Mod_Comm.gbytTipoConexao = 2
         Mod_General.gstrENIP = "127.0.0.1"
         Mod_Comm.gintENPort = CShort(CType(mobjServidor.LocalEndpoint, IPEndPoint).Port)

@@ -18,7 +18,7 @@ Friend Module FamaApoio
     ''' row in Equipamento and its _Config and _Modbus copied from Constante.mdb, offline.
     ''' </summary>
     Friend Sub AbreModelo(ByVal pintId As Integer, ByVal pstrNome As String, ByVal pintVersao As Integer)
-        Garravel.My.MyProject.Forms.frmMain.Show()
+        ProgramaTeste.Abre()
         gdbTrab.Execute("DELETE FROM Equipamento")
         Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
         rs.AddNew()

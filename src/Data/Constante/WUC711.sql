@@ -8,9 +8,13 @@
 -- Fun_BlnReadCommPrmWUC711 reads them) below offset 256; BURNOUT is last (the upload deletes it for firmware
 -- before 2.6.3). Mnemonics the code names: EAIn, TAMB, BR0, the blocks above, MSA1, MSA2, SR01, R101, BURNOUT; the
 -- other port rows (PAR0, DR0, BR1, PAR1, DR1) only keep the offsets in step.
--- Equip_Detail gets the column IsFrequence (asked of db for 00_shared.sql): the frequency type (16) is offered on
--- channels 1 to 4 only (frmWUC711AlarmeConfig, frmWUC712AlarmeConfig).
+-- Equip_Detail gets the column IsFrequence, which only these two models read: the frequency type (16) is offered on
+-- channels 1 to 4 only (frmWUC711AlarmeConfig, frmWUC712AlarmeConfig), and FreqMaxUnEng, which frmWUC711AlarmeConfig
+-- reads for that type (Null keeps the screen's value). CAlarme gets condition 3: their screens reset every alarm to
+-- it and select it when none is chosen.
 ALTER TABLE Equip_Detail ADD COLUMN IsFrequence BIT DEFAULT 0;
+ALTER TABLE Equip_Detail ADD COLUMN FreqMaxUnEng DOUBLE;
+INSERT INTO CAlarme ([Index], CondAlarme, CondAlarme_POR, CondAlarme_ENG) VALUES (3, 'Dentro da faixa', 'Dentro da faixa', 'Inside band');
 BEGIN;
 CREATE TABLE [WUC711_Modbus] (
   Mnemonico       TEXT(20) COLLATE NOCASE,
@@ -292,11 +296,11 @@ INSERT INTO Equip_Detail ([Index], TipoSensor, NomeSensor, NomeSensor_POR, NomeS
  (2, 6, 'Termopar S', 'Termopar S', 'Thermocouple S', '°C', 1760, 0, 1760, 0, 0, 0, 0),
  (2, 7, 'Termopar B', 'Termopar B', 'Thermocouple B', '°C', 1820, 500, 1820, 500, 0, 0, 0),
  (2, 8, 'Pt100 3 fios', 'Pt100 3 fios', 'Pt100 3-wire', '°C', 530, -200, 530, -200, 1, 0, 0),
- (2, 9, '0 a 50 mV', '0 a 50 mV', '0 to 50 mV', '', 1000, 0, 1000, 0, 0, -1, 0),
- (2, 10, '0 a 5 V', '0 a 5 V', '0 to 5 V', '', 1000, 0, 1000, 0, 0, -1, 0),
- (2, 11, '0 a 10 V', '0 a 10 V', '0 to 10 V', '', 1000, 0, 1000, 0, 0, -1, 0),
- (2, 12, '0 a 20 mA', '0 a 20 mA', '0 to 20 mA', '', 1000, 0, 1000, 0, 0, -1, 0),
- (2, 13, '4 a 20 mA', '4 a 20 mA', '4 to 20 mA', '', 1000, 0, 1000, 0, 0, -1, 0),
+ (2, 9, '0 a 50 mV', '0 a 50 mV', '0 to 50 mV', '', 30000, -30000, 1000, 0, 0, -1, 0),
+ (2, 10, '0 a 5 V', '0 a 5 V', '0 to 5 V', '', 30000, -30000, 1000, 0, 0, -1, 0),
+ (2, 11, '0 a 10 V', '0 a 10 V', '0 to 10 V', '', 30000, -30000, 1000, 0, 0, -1, 0),
+ (2, 12, '0 a 20 mA', '0 a 20 mA', '0 to 20 mA', '', 30000, -30000, 1000, 0, 0, -1, 0),
+ (2, 13, '4 a 20 mA', '4 a 20 mA', '4 to 20 mA', '', 30000, -30000, 1000, 0, 0, -1, 0),
  (2, 14, 'Banda estreita', 'Banda estreita', 'Narrow band', '', 0, 0, 0, 0, 0, 0, 0),
  (2, 15, 'Desligado', 'Desligado', 'Off', '', 0, 0, 0, 0, 0, 0, 0),
  (2, 16, 'Frequência', 'Frequência', 'Frequency', 'Hz', 30000, 0, 30000, 0, 0, -1, -1);
