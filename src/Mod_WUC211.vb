@@ -105,6 +105,7 @@ Module Mod_WUC211
         Dim blnNovoBloco As Boolean = True
         Dim intOffset As Integer = 0
         Dim intValor As Integer
+        Dim sngValor As Single
         Dim sngPontoDecimal As Single
         Dim intQtdeReg As Integer
         Dim intTamResp As Short
@@ -142,9 +143,9 @@ Module Mod_WUC211
             Else
                 ' Stored two's-complement words are turned back into the negative number,
                 ' scaled, and sent again as a 16-bit word.
-                intValor = (65536 - rsConfig.Fields("Valor").Value) * -1
-                If rsConfig.Fields("TemPontoDecimal").Value Then intValor = intValor * 10 ^ sngPontoDecimal
-                intValor = 65536 - (intValor * -1)
+                sngValor = (65536 - rsConfig.Fields("Valor").Value) * -1
+                If rsConfig.Fields("TemPontoDecimal").Value Then sngValor = sngValor * 10 ^ sngPontoDecimal
+                intValor = 65536 + sngValor
             End If
             If intValor < 0 Then intValor = 65536 + intValor
 

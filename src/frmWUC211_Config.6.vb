@@ -106,9 +106,9 @@ Partial Public Class frmWUC211_Config
                     VB.MsgBox("O Parâmetro da Linearização: " & dgViewLin.Rows(e.RowIndex).Cells(0).Value & " não esta dentro da faixa permitida.", MsgBoxStyle.Critical)
                     dgViewLin.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = 0
                 Else
-                    ' Example: with index 2 selected, 12.347 is written back as 12.35. Any further
-                    ' pass caused by this write sees a value that is already rounded and in range.
-                    dgViewLin.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Round(CurrentValue, decimal_place)
+                    ' Example: with index 2 selected, 12.347 is written back as 12.35. A value that
+                    ' is already rounded is not written again (Mono raises this event on every write).
+                    If Not Round(CurrentValue, decimal_place).Equals(dgViewLin.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then dgViewLin.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Round(CurrentValue, decimal_place)
                 End If
             End If
         End If

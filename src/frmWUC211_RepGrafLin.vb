@@ -225,7 +225,8 @@ Partial Public Class frmWUC211_RepGrafLin
             If fLinValue > fMax Or fLinValue < fMin Then
                 MsgBox("O Parâmetro da Linearização: " & Me.dgViewLin.Rows(e.RowIndex).Cells(0).Value & " não esta dentro da faixa permitida.", MsgBoxStyle.Critical)
                 Me.dgViewLin.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = 0
-            Else
+            ElseIf Not fLinValue.Equals(Me.dgViewLin.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
+                ' Written once as a number (Mono raises this event on every write).
                 Me.dgViewLin.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = fLinValue
             End If
 

@@ -193,7 +193,7 @@ Public Class frmWUC401_Explorer
             If e.Node.Name = "nVizualizarStatus" = True Then
 
 
-                If MGE_CheckIsFormOpened("frmWMB101_MonitoraStatus") = False Then
+                If MGE_CheckIsFormOpened("frmWUC401_MonitoraStatus") = False Then
 
                     ' When bit 0 of gintOnLineStatus is set, the window is not opened here.
                     ' Instead a flag is raised for other code to act on.

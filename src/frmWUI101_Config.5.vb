@@ -637,7 +637,8 @@ Partial Public Class frmWUI101_Config
             If sngVal > sngMax Or sngVal < sngMin Then
                 MsgBox("O Parâmetro da Linearização: " & dgViewLin.Rows(e.RowIndex).Cells(0).Value & " não esta dentro da faixa permitida.", vbCritical)
                 dgViewLin.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = 0
-            Else
+            ElseIf Not Equals(dgViewLin.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, Math.Round(sngVal, iDecimalPlaces)) Then
+                ' Written only when it changes: Mono's grid raises CellValueChanged on every write, Windows' only on a change.
                 dgViewLin.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Math.Round(sngVal, iDecimalPlaces)
             End If
 

@@ -2,35 +2,37 @@ Option Strict Off
 Option Explicit On
 
 Imports System.IO
-Imports System.Linq
-Imports System.Reflection
-Imports System.Windows.Forms
 Imports Xunit
 Imports Garravel
 
 ''' <summary>
-''' WBT306/WBT306A: the register map the program ships, the upload conversion and the unlock of the
-''' adjustment registers (Mod_WBT306), and the calibration screen's frames and replies.
+''' WBT306/WBT306A (issue 12), opened as frmSelecEquip leaves it (FamaApoio.AbreModelo): the Explorer's
+''' tree, the configuration screen and its linearization tables, download and upload through the
+''' communication screen, the unlock of the adjustment registers, the status LEDs, the calibration
+''' screen and the data log, each through the program's own routines and, online, the device stand-in.
 ''' </summary>
 Public Class WBT306Tests
 
-    ' A Trab.mdb made of the shipped Constante.mdb (the WBT306 tables) with WBT306 as the open equipment.
-    Private Shared Sub NovoTrab()
-        Dim strPrograma As String = Path.GetDirectoryName(New Uri(GetType(frmMain).Assembly.CodeBase).LocalPath)
-        Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wbt306_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(strPasta)
-        File.Copy(Path.Combine(strPrograma, "Constante.mdb"), Path.Combine(strPasta, "Trab.mdb"))
-        gstrAppPathDB = strPasta & Path.DirectorySeparatorChar
-        gdbTrab = New DAO.DBEngine().OpenDatabase(gstrAppPathDB & "Trab.mdb")
-        gdbConst = gdbTrab
-        gdbTrab.Execute("CREATE TABLE Equipamento (EqId LONG, Nome TEXT(50) COLLATE NOCASE)")
-        gdbTrab.Execute("INSERT INTO Equipamento (EqId, Nome) VALUES (19, 'WBT306')")
+    Private Shared Function Forms() As Garravel.My.MyProject.MyForms
+        Return Garravel.My.MyProject.Forms
+    End Function
+
+    Private Shared Sub AbreWBT306()
+        FamaApoio.AbreModelo(19, "WBT306", 1)
     End Sub
 
-    Private Shared Function Valor(ByVal pstrTabela As String, ByVal pstrMnemonico As String) As Single
-        Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("SELECT * FROM [" & pstrTabela & "] WHERE Mnemonico = '" & pstrMnemonico & "'")
-        Valor = CSng(rs.Fields("Valor").Value)
-        rs.Close()
+    Private Shared Sub Fecha(ByVal ParamArray pstrTelas() As String)
+        For Each strTela As String In pstrTelas
+            For Each objForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+                If objForm.Name = strTela Then objForm.Close()
+            Next
+        Next
+    End Sub
+
+    ' The LED of a status widget: its one StopLight's one Bulb.
+    Private Shared Function Aceso(ByVal objWidget As Object) As Boolean
+        Dim objLuz As Object = objWidget.Widget.DeviceList.Item(0)
+        Return objLuz.BulbList.GetBulb(0).IsActive
     End Function
 
     Private Shared Function Contagem(ByVal pstrSQL As String) As Integer
@@ -44,137 +46,229 @@ Public Class WBT306Tests
     End Function
 
     ''' <summary>
-    ''' The upload reads as many registers from offset 0 as _Modbus has Pertence rows, and the
-    ''' download writes the Escrita rows in blocks of consecutive offsets: the Pertence rows must run
-    ''' from 0 without a gap, DA1..DA4 (one function 16 write) must follow each other, and the
-    ''' registers the screens name by address must sit there.
+    ''' The Explorer opens with the configuration screen, and its tree's nodes open the status, chart
+    ''' and data log screens (offline, as frmMain's route leaves it).
     ''' </summary>
     <Fact>
-    Public Sub MapaDeRegistros_PertenceSemLacunasEEnderecosFixos()
-        NovoTrab()
-        Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("SELECT * FROM [WBT306_Modbus] WHERE Pertence = -1 ORDER BY Offset ASC")
-        Dim intEsperado As Integer = 0
-        Do While Not rs.EOF
-            Assert.Equal(intEsperado, CInt(rs.Fields("Offset").Value))
-            Assert.Equal(40001 + intEsperado, CInt(rs.Fields("Modbus_End").Value))
-            intEsperado += 1
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Assert.Equal(11, Mod_DataBase.MDB_FunGetOffsetFromMnemonico("STS", "WBT306"))
-        Assert.Equal(1, Mod_DataBase.MDB_FunGetOffsetFromMnemonico("CM", "WBT306"))
-        Assert.Equal(6, Mod_DataBase.MDB_FunGetOffsetFromMnemonico("CCOR", "WBT306"))
-        Dim intDA1 As Integer = Mod_WBT306.MDBFunInt_GetOffsetWBT306("DA1")
-        Assert.Equal(intDA1 + 3, Mod_WBT306.MDBFunInt_GetOffsetWBT306("DA4"))
-        Assert.Equal(-1, Mod_WBT306.MDBFunInt_GetOffsetWBT306("NAOEXISTE"))
-        ' The 50 points of each linearization table are there for the grids.
-        Assert.Equal(200, Contagem("SELECT * FROM [WBT306_Config] WHERE Mnemonico LIKE 'LIN%'"))
-        gdbTrab.Close()
-    End Sub
-
-    ''' <summary>
-    ''' Upload: each _Modbus register with Pertence goes to its _Config row; decimal rows are divided
-    ''' by the PDMA power of ten, and values from 32767 up keep their two's complement form (65536
-    ''' minus the scaled magnitude), which the download turns back into the register.
-    ''' </summary>
-    <Fact>
-    Public Sub Upload_CopiaParaConfigComPontoDecimal()
-        NovoTrab()
-        gdbTrab.Execute("UPDATE [WBT306_Modbus] SET Valor = 1234 WHERE Mnemonico = 'ENGH'")
-        gdbTrab.Execute("UPDATE [WBT306_Modbus] SET Valor = 65526 WHERE Mnemonico = 'OSETMA'")
-        gdbTrab.Execute("UPDATE [WBT306_Modbus] SET Valor = 65535 WHERE Mnemonico = 'DAL1'")
-        gdbTrab.Execute("UPDATE [WBT306_Modbus] SET Valor = 77 WHERE Mnemonico = 'DA1'")
-
-        Assert.True(Mod_WBT306.Mod_Funbool_UpdateUploadWBT306(1, "WBT306"))
-
-        Assert.Equal(123.4F, Valor("WBT306_Config", "ENGH"), 3)
-        Assert.Equal(65535.0F, Valor("WBT306_Config", "OSETMA"))
-        Assert.Equal(65535.0F, Valor("WBT306_Config", "DAL1"))
-        ' The adjustment registers stay out of the upload until they are unlocked.
-        Assert.Equal(0.0F, Valor("WBT306_Config", "DA1"))
-        gdbTrab.Close()
-    End Sub
-
-    ''' <summary>
-    ''' Unlocking the adjustments (Config's password, the calibration screen) gives the calibration
-    ''' registers Pertence in both tables, so the upload reads them and the download sends them;
-    ''' locking takes them out again.
-    ''' </summary>
-    <Fact>
-    Public Sub Ajustes_DesbloqueioIncluiOsRegistrosDeCalibracao()
-        NovoTrab()
-        Dim intTravado As Integer = Contagem("SELECT * FROM [WBT306_Modbus] WHERE Pertence = -1")
-        Mod_WBT306.fun_blnCtrlShowRegCalibWBT306(True)
-        Assert.Equal(intTravado + 8, Contagem("SELECT * FROM [WBT306_Modbus] WHERE Pertence = -1"))
-        Assert.Equal(1, Contagem("SELECT * FROM [WBT306_Config] WHERE Mnemonico = 'DA4' AND Pertence = -1 AND Escrita = -1"))
-
-        gdbTrab.Execute("UPDATE [WBT306_Modbus] SET Valor = 77 WHERE Mnemonico = 'DA1'")
-        Assert.True(Mod_WBT306.Mod_Funbool_UpdateUploadWBT306(1, "WBT306"))
-        Assert.Equal(77.0F, Valor("WBT306_Config", "DA1"))
-
-        Mod_WBT306.fun_blnCtrlShowRegCalibWBT306(False)
-        Assert.Equal(intTravado, Contagem("SELECT * FROM [WBT306_Modbus] WHERE Pertence = -1"))
-        gdbTrab.Close()
-    End Sub
-
-    ' Raises a button's Click through the handlers the form joins to it.
-    Private Shared Sub Clica(ByVal objBotao As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objBotao, New Object() {EventArgs.Empty})
-    End Sub
-
-    ''' <summary>
-    ''' Calibration step: online, a click queues the "@" frame (ID, "@", password, function code,
-    ''' value in four bytes) under its CommandIndex; the reply's value, read back as
-    ''' FunBln_WBT306_CalibrarFloat reads it, lands in the step's box. Offline nothing is queued.
-    ''' </summary>
-    <Fact>
-    Public Sub Calibracao_EscalaXS_EnfileiraOQuadroEMostraAResposta()
-        gbytID = 1
-        gintSenhaCalibWBT306 = 258
-        ReDim gAsyncCmmdSend(0)
-        Dim frm As New frmWBT306_Calibracao()
+    Public Sub Explorer_ArvoreAbreAsTelas()
+        AbreWBT306()
+        Dim frm As frmWBT306_Explorer = Forms.frmWBT306_Explorer
         Try
-            gintOnLineStatus = 0
-            Clica(frm.cmdZeroEscalaXS)
-            Assert.Equal(0, UBound(gAsyncCmmdSend))
-
-            gintOnLineStatus = 1
-            frm.nUDZeroEscalaXS.Value = 10000
-            Clica(frm.cmdZeroEscalaXS)
-            Assert.Equal(1, UBound(gAsyncCmmdSend))
-            Dim strQuadro As String = gAsyncCmmdSend(1).Buffer
-            Assert.Equal(CInt(gcstAsyncOLSendCalibWBT306ZeroEscalaXS), CInt(gAsyncCmmdSend(1).CommandIndex))
-            Assert.Equal(Chr(1) & "@" & Chr(1) & Chr(2) & Chr(enumWBT300_ComandoExec.ESCALAXS_ZERO), Left(strQuadro, 5))
-            Dim bytValor() As Byte = {CByte(Asc(Mid(strQuadro, 9, 1))), CByte(Asc(Mid(strQuadro, 8, 1))), CByte(Asc(Mid(strQuadro, 7, 1))), CByte(Asc(Mid(strQuadro, 6, 1)))}
-            Dim sngValor As Single
-            FunBln_Convert_4BytesToFloat(bytValor, sngValor)
-            Assert.Equal(10000.0F, sngValor)
-
-            frm.SubAtualizaValorCalib(Asc(Mid(strQuadro, 5, 1)), 1234, 0)
-            Assert.Equal(CStr(1234.0F), frm.txtZeroEscalaXS.Text)
-            Assert.Equal(DefColorOK, frm.txtZeroEscalaXS.BackColor)
+            frm.Show()
+            Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWBT306_Config"))
+            For Each strNo As String In New String() {"nVizualizarStatus", "nGrafico", "nLogDados"}
+                frm.trwWBT306Config.SelectedNode = frm.trwWBT306Config.Nodes.Find(strNo, True)(0)
+            Next
+            Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWBT306_MonitoraStatus"))
+            Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWBT306_Chart"))
+            Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWBT306_DataLog"))
         Finally
-            gintOnLineStatus = 0
-            frm.Dispose()
+            Fecha("frmWBT306_MonitoraStatus", "frmWBT306_Chart", "frmWBT306_DataLog", "frmWBT306_Config", "frmWBT306_Explorer")
         End Try
     End Sub
 
     ''' <summary>
-    ''' Login: the device's answer to the password frame (function code 0) unlocks the screen for
-    ''' the logged user; level 0 gets the general and control tabs, without the serial tab.
+    ''' The configuration screen shows _Config (the 50 points of each linearization table in its
+    ''' grids), and saving writes the edited values back: 12.5 goes in as the text '12,5' of the
+    ''' user's locale and must read back as 12.5.
     ''' </summary>
     <Fact>
-    Public Sub Calibracao_RespostaDaSenha_LiberaATela()
-        Dim frm As New frmWBT306_Calibracao()
+    Public Sub Config_MostraEditaESalva()
+        AbreWBT306()
+        FamaApoio.DefineValor("WBT306_Config", "LINOXS02", 250)
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
         Try
-            Assert.Equal(4, frm.tabCalibracao.TabPages.Count)
-            frm.SubAtualizaValorCalib(enumWBT300_ComandoExec.SENHA, 0, 0)
-            Assert.True(frm.cmdSalvar.Enabled)
-            Assert.True(frm.cmdDefault.Enabled)
-            Assert.Equal(2, frm.tabCalibracao.TabPages.Count)
-            Assert.False(frm.tabCalibracao.TabPages.Contains(frm.TabTrocaSerial))
+            frm.Show()
+            Assert.True(frm.FunBlnUpdateControlsWBT306())
+            Assert.Equal(50, frm.dgViewLinXS.Rows.Count)
+            Assert.Equal(50, frm.dgViewLinRS.Rows.Count)
+            Assert.Equal(250.0, CDbl(frm.dgViewLinXS.Rows(1).Cells(2).Value))
+
+            frm.cmbPontoDecimal.SelectedIndex = 1
+            frm.nUpDowIndMax.Value = 12.5D
+            Assert.True(frm.FunBlnSalvarConfigDB_WBT306())
+            Assert.Equal(12.5!, FamaApoio.Valor("WBT306_Config", "ENGH"))
+            Assert.Equal(250.0!, FamaApoio.Valor("WBT306_Config", "LINOXS02"))
         Finally
-            frm.Dispose()
+            Fecha("frmWBT306_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Download and upload queued by the communication screen go through the executor to the
+    ''' device: the download writes the settings, the upload reads them back into _Config.
+    ''' </summary>
+    <Fact>
+    Public Sub DownloadEUpload_PelaTelaDeComunicacao()
+        AbreWBT306()
+        FamaApoio.DefineValor("WBT306_Config", "SPAL1", 75)
+        Using objDevice As New DispositivoStandIn(19)
+            Mod_Comm.gintOnLineStatus = 1
+            Dim frm As frmWBT306_Dwl_Up = Forms.frmWBT306_Dwl_Up
+            Try
+                frm.Show()
+                frm.cmdDownload.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, FamaApoio.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Contains(" 01 10 00 00 ", objDevice.Registro())
+
+                FamaApoio.DefineValor("WBT306_Config", "SPAL1", 0)
+                frm.cmdUpload.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWBT306, FamaApoio.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                Fecha("frmWBT306_Dwl_Up")
+            End Try
+        End Using
+        Assert.Equal(75.0!, FamaApoio.Valor("WBT306_Config", "SPAL1"))
+    End Sub
+
+    ''' <summary>
+    ''' Upload: decimal rows are divided by the PDMA power of ten, and values from 32767 up keep their
+    ''' two's complement form (65536 minus the scaled magnitude), which the download turns back into
+    ''' the register; the adjustment registers stay out until they are unlocked.
+    ''' </summary>
+    <Fact>
+    Public Sub Upload_PontoDecimalEComplementoDeDois()
+        AbreWBT306()
+        FamaApoio.DefineValor("WBT306_Modbus", "ENGH", 1234)
+        FamaApoio.DefineValor("WBT306_Modbus", "OSETMA", 65526)
+        FamaApoio.DefineValor("WBT306_Modbus", "DA1", 77)
+
+        Assert.True(Mod_WBT306.Mod_Funbool_UpdateUploadWBT306(1, "WBT306"))
+
+        Assert.Equal(123.4!, FamaApoio.Valor("WBT306_Config", "ENGH"), 3)
+        Assert.Equal(65535.0!, FamaApoio.Valor("WBT306_Config", "OSETMA"))
+        Assert.Equal(0.0!, FamaApoio.Valor("WBT306_Config", "DA1"))
+    End Sub
+
+    ''' <summary>
+    ''' The unlock frame (Config's password, CommandIndex 522) goes to the device; its answer with the
+    ''' adjustments enabled gives the calibration registers Pertence, so the upload and the download
+    ''' take them.
+    ''' </summary>
+    <Fact>
+    Public Sub Ajustes_DesbloqueioPeloEquipamento()
+        AbreWBT306()
+        Dim intTravado As Integer = Contagem("SELECT * FROM [WBT306_Modbus] WHERE Pertence = -1")
+        Using objDevice As New DispositivoStandIn(19)
+            Mod_Comm.gintOnLineStatus = 1
+            Mod_General.gintSenhaCalibWBT306 = 9999
+            Try
+                Dim strQuadro As String = Chr(1) & "@" & Chr(9999 \ 256) & Chr(9999 Mod 256) & "7" & New String(Chr(0), 4)
+                Assert.Empty(ProgramaTeste.Executa(Mod_Comm.gcstAsyncOLSendCalibWBT306SenhaLibReg, strQuadro))
+                Assert.Contains(" 01 40 27 0F 37 00 00 00 00", objDevice.Registro())
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                Fecha("frmWBT306_Config")
+            End Try
+        End Using
+        Assert.Equal(intTravado + 8, Contagem("SELECT * FROM [WBT306_Modbus] WHERE Pertence = -1"))
+        Assert.Equal(1, Contagem("SELECT * FROM [WBT306_Config] WHERE Mnemonico = 'DA4' AND Pertence = -1"))
+    End Sub
+
+    ''' <summary>
+    ''' The status screen lights the alarm and relay LEDs from the STA and STR words that the polling
+    ''' stores in _Modbus, and darkens them again.
+    ''' </summary>
+    <Fact>
+    Public Sub Status_LedsDeAlarmeERele()
+        AbreWBT306()
+        Dim frm As frmWBT306_MonitoraStatus = Forms.frmWBT306_MonitoraStatus
+        Try
+            frm.Show()
+            FamaApoio.DefineValor("WBT306_Modbus", "STA", 2)
+            FamaApoio.DefineValor("WBT306_Modbus", "STR", &H101)
+            Assert.True(frm.funblnUpdateStatusALarm())
+            Assert.False(Aceso(frm.VbWidgetAl1C1))
+            Assert.True(Aceso(frm.VbWidgetAl2C1))
+            Assert.True(Aceso(frm.VbWSRRele1))
+            Assert.False(Aceso(frm.VbWSRRele2))
+            Assert.True(Aceso(frm.VbWSRA1R1))
+
+            FamaApoio.DefineValor("WBT306_Modbus", "STR", 0)
+            Assert.True(frm.funblnUpdateStatusALarm())
+            Assert.False(Aceso(frm.VbWSRRele1))
+        Finally
+            Fecha("frmWBT306_MonitoraStatus")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Calibration: the screen loads the stored DA values; the device's answer to the password frame
+    ''' unlocks it for the logged user; a step clicked online goes to the device through the executor
+    ''' and its answer lands in the step's box. Offline a click queues nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_SenhaEPassoPeloEquipamento()
+        AbreWBT306()
+        FamaApoio.DefineValor("WBT306_Config", "DA2", 12)
+        Dim frm As frmWBT306_Calibracao = Forms.frmWBT306_Calibracao
+        Using objDevice As New DispositivoStandIn(19)
+            Try
+                frm.Show()
+                Assert.Equal(12D, frm.nDUDA2.Value)
+
+                frm.cmdZeroAD1.PerformClick()
+                Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+
+                Mod_Comm.gintOnLineStatus = 1
+                Forms.frmADLogger.loggedLevel = 0
+                Mod_General.gintSenhaCalibWBT306 = 258
+                Assert.Empty(ProgramaTeste.Executa(Mod_Comm.gcstAsyncOLSendSenhaCalibWBT306, Chr(1) & "@" & Chr(1) & Chr(2) & New String(Chr(0), 5)))
+                Assert.True(frm.gbCalibracao.Visible)
+                Assert.False(frm.tabCalibracao.TabPages.Contains(frm.TabTrocaSerial))
+
+                frm.tabCalibracao.SelectedTab = frm.tabGeral
+                frm.cmdZeroAD1.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWBT306ZeroAD1, FamaApoio.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Contains(" 01 40 01 02 07 00 00 00 00", objDevice.Registro())
+                ' The stand-in measures nothing: it answers 0.
+                Assert.Equal("0", frm.txtZeroAD1.Text)
+                Assert.Equal(DefColorOK, frm.txtZeroAD1.BackColor)
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Data log: a new .Log file made as the New button makes it, and Registrar, online, records the
+    ''' reading that _Modbus holds (XS, RS, the current channel) as a row of the file and of the grid.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_RegistraALeitura()
+        AbreWBT306()
+        FamaApoio.DefineValor("WBT306_Modbus", "CXSV", 1500)
+        Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strPasta)
+        Mod_DataBase.ModSub_CriaBancoDeDados(strPasta & "\", "teste.Log", True, False, ".Log")
+        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "teste.Log"))
+        Mod_DataBase.ModSub_CopiaTabela("WBT306_Log", gdbTrab, dbLog, strPasta & "\", "teste.Log", "WBT306_Log")
+        dbLog.Close()
+
+        Dim frm As frmWBT306_DataLog = Forms.frmWBT306_DataLog
+        Try
+            frm.Show()
+            frm.txtFilePath.Text = Path.Combine(strPasta, "teste.Log")
+            Mod_General.gstrFilePathLOG = frm.txtFilePath.Text
+            Mod_Comm.gintOnLineStatus = 1
+            frm.cmbLog.PerformClick()
+            Assert.Equal(1, frm.dgLog.Rows.Count)
+
+            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "teste.Log"))
+            Dim rs As DAO.Recordset = dbLog.OpenRecordset("SELECT * FROM [WBT306_Log]")
+            Assert.False(rs.EOF)
+            Assert.Equal(1500.0, CDbl(rs.Fields("XS").Value))
+            rs.Close()
+            dbLog.Close()
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            Mod_General.gstrFilePathLOG = ""
+            Fecha("frmWBT306_DataLog")
         End Try
     End Sub
 

@@ -13,7 +13,7 @@ Imports Garravel
 ''' </summary>
 Friend Class DispositivoResposta
 
-    Private ReadOnly mobjServidor As TcpListener
+    Private mobjServidor As TcpListener
     Private ReadOnly mfunResposta As Func(Of Byte(), Byte())
     Private mblnParar As Boolean
     Public ReadOnly Pedidos As New List(Of Byte())
@@ -21,8 +21,15 @@ Friend Class DispositivoResposta
     Public Sub New(ByVal pfunResposta As Func(Of Byte(), Byte()))
         mfunResposta = pfunResposta
         Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
-        mobjServidor = New TcpListener(IPAddress.Loopback, 0)
-        mobjServidor.Start()
+        Dim objRandom As New Random()
+        Do
+            mobjServidor = New TcpListener(IPAddress.Loopback, objRandom.Next(20000, 32000))
+            Try
+                mobjServidor.Start()
+                Exit Do
+            Catch ex As SocketException
+            End Try
+        Loop
         Mod_Comm.gbytTipoConexao = 2
         Mod_General.gstrENIP = "127.0.0.1"
         Mod_Comm.gintENPort = CShort(CType(mobjServidor.LocalEndpoint, IPEndPoint).Port)
@@ -123,8 +130,10 @@ Public Class WMB101Tests
     ''' </summary>
     <Fact>
     Public Sub ConfigR_ManualModeAndOutputValueAreQueued()
+        DefineValor("WMB101_Config", "STA", 1)   ' the device is in manual mode: the output can be set
         Dim objTela As frmWMB101_ConfigR = Garravel.My.MyProject.Forms.frmWMB101_ConfigR
         objTela.Show()
+        objTela.TabControl1.SelectedTab = objTela.tabConfigAutoManual
         objTela.cmdSendCmdAutoManual.PerformClick()
         Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
 
@@ -160,7 +169,8 @@ Public Class WMB101Tests
     End Sub
 
     ''' <summary>
-    ''' Download: each writable setting goes out as a function 6 write at its register, scaled by
+    ''' Download (communication screen, then the online executor): each writable setting goes out
+    ''' as a function 6 write at its register, scaled by
     ''' its decimal point (SPA times 10); AMR is skipped while 0; the configuration name comes last.
     ''' </summary>
     <Fact>
@@ -170,9 +180,15 @@ Public Class WMB101Tests
         DefineValor("WMB101_Config", "SPA", 25)
         DefineValor("WMB101_Config", "AMR", 0)
         Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.4.0"
+        Mod_Comm.gintOnLineStatus = 1
+        Dim objTela As frmWMB101_Dwl_Up = Garravel.My.MyProject.Forms.frmWMB101_Dwl_Up
+        objTela.Show()
+        objTela.cmdDownload.PerformClick()
+        objTela.Close()
+        Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWMB101, UltimoComando().CommandIndex)
         Dim objDispositivo As New DispositivoResposta(Function(p) If(p(1) = 16, p.Take(6).ToArray(), p))
         Try
-            Assert.True(Mod_WMB101.FunBln_DownConfigWMB101())
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
         Finally
             objDispositivo.Para()
         End Try
@@ -249,6 +265,7 @@ Public Class WMB101Tests
         objTela.Show()
         ' The steps show once the calibration password is accepted.
         objTela.gbCalibracao.Visible = True
+        objTela.tabCalibracao.SelectedTab = objTela.tabGeral
         objTela.cmdSpan5V.PerformClick()
         Dim objComando As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
         Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWMB101Span5V, objComando.CommandIndex)
@@ -257,7 +274,7 @@ Public Class WMB101Tests
 
         Dim objDispositivo As New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 503, 61000))
         Try
-            Mod_Comm.MDOSub_OnlineCmdAssincrono(objComando.CommandIndex, objComando.Buffer, objComando.TimeOut)
+            ProgramaTeste.Executa(objComando.CommandIndex, objComando.Buffer)
         Finally
             objDispositivo.Para()
         End Try
@@ -267,7 +284,7 @@ Public Class WMB101Tests
 
         objDispositivo = New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 506, 61000))
         Try
-            Mod_Comm.MDOSub_OnlineCmdAssincrono(objComando.CommandIndex, objComando.Buffer, objComando.TimeOut)
+            ProgramaTeste.Executa(objComando.CommandIndex, objComando.Buffer)
         Finally
             objDispositivo.Para()
         End Try

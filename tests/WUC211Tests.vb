@@ -204,8 +204,9 @@ Public Class WUC211Tests
     End Sub
 
     ''' <summary>
-    ''' Download: the writable settings go out as one function 16 write from register 0, scaled
-    ''' back by 10 ^ ENGDP (a stored negative as its 16-bit word), then the configuration name.
+    ''' Download (the online command the communication screen queues, run by the executor): the
+    ''' writable settings go out as one function 16 write from register 0, scaled back by
+    ''' 10 ^ ENGDP (a stored negative as its 16-bit word), then the configuration name.
     ''' </summary>
     <Fact>
     Public Sub Download_SendsTheSettingsScaledAndThenTheName()
@@ -215,7 +216,7 @@ Public Class WUC211Tests
         Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.0.0"
         Dim objDispositivo As New DispositivoTeste()
         Try
-            Assert.True(Mod_WUC211.FunBln_DownConfigWUC211())
+            Assert.Empty(ProgramaTeste.Executa(Mod_Comm.gcstAsyncOLDownloadOnlineWUC211, ""))
         Finally
             objDispositivo.Para()
         End Try
@@ -244,20 +245,6 @@ Public Class WUC211Tests
         Dim intOffset As Integer = Offset("WUC211_Modbus", "LDREL")
         Assert.Equal(Chr(1) & Chr(6) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) & Chr(0) & Chr(4), UltimoComando().Buffer)
         Assert.Equal(1204, UltimoComando().CommandIndex)
-        objTela.Close()
-    End Sub
-
-    ''' <summary>
-    ''' Communication: Download queues the online download command (1201) for the executor.
-    ''' </summary>
-    <Fact>
-    Public Sub DownloadScreen_QueuesTheOnlineDownload()
-        Mod_Comm.gintOnLineStatus = 1
-        Dim objTela As frmWUC211_Dwl_Up = Garravel.My.MyProject.Forms.frmWUC211_Dwl_Up
-        objTela.Show()
-        objTela.cmdDownload.PerformClick()
-
-        Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWUC211, UltimoComando().CommandIndex)
         objTela.Close()
     End Sub
 

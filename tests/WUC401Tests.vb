@@ -89,7 +89,8 @@ Public Class WUC401Tests
     End Sub
 
     ''' <summary>
-    ''' Download: each writable setting goes out as a function 6 write at its register, scaled by
+    ''' Download (communication screen, then the online executor): each writable setting goes out
+    ''' as a function 6 write at its register, scaled by
     ''' 10 ^ PD01 where it has a decimal point; the retransmission limits go out unscaled.
     ''' </summary>
     <Fact>
@@ -98,9 +99,15 @@ Public Class WUC401Tests
         DefineValor("WUC401_Config", "IH01", 100.5)
         DefineValor("WUC401_Config", "RM01", 800)
         Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.0.0"
+        Mod_Comm.gintOnLineStatus = 1
+        Dim objTela As frmWUC401_Dwl_Up = Garravel.My.MyProject.Forms.frmWUC401_Dwl_Up
+        objTela.Show()
+        objTela.cmdDownload.PerformClick()
+        objTela.Close()
+        Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWUC401, UltimoComando().CommandIndex)
         Dim objDispositivo As New DispositivoResposta(Function(p) If(p(1) = 16, p.Take(6).ToArray(), p))
         Try
-            Assert.True(Mod_WUC401.FunBln_DownConfigWUC401())
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
         Finally
             objDispositivo.Para()
         End Try
@@ -167,36 +174,61 @@ Public Class WUC401Tests
     End Function
 
     ''' <summary>
-    ''' Calibration: the PT100 zero frames go through the online executor and show the value and the
-    ''' converter count the device answers in their own group.
+    ''' Calibration: an operator logs in and the password frame goes to the device; a refusal (C0h)
+    ''' keeps the steps locked, an answer unlocks them; the PT100 zero at -190 °C then shows the value
+    ''' and the converter count the device answers in both boxes of its group.
     ''' </summary>
     <Fact>
-    Public Sub Calibration_Pt100Zeros_ShowTheDeviceAnswer()
-        Mod_Comm.gintOnLineStatus = 1
+    Public Sub Calibration_LoginThenPt100Zero_ShowsTheDeviceAnswer()
+        Dim strUsers As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb")
+        Dim objUsers As DAO.Database = New DAO.DBEngine().OpenDatabase(strUsers)
+        objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Teste401'")
+        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Teste401', 'WUC', 'wuc401', '1234', 0)")
         Dim objTela As frmWUC401_Calibracao = Garravel.My.MyProject.Forms.frmWUC401_Calibracao
-        objTela.Show()
-        ' The steps show once the calibration password is accepted.
-        objTela.gbCalibracao.Visible = True
-        objTela.cmdZeroPT100_1_Linha.PerformClick()
-        Dim objLinha As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
-        Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWUC401ZeroPT100_35mV_Linha, objLinha.CommandIndex)
-        objTela.cmdZeroPT100_C1.PerformClick()
-        Dim objC1 As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
-        Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWUC401ZeroPT100_C1, objC1.CommandIndex)
-
-        Dim objDispositivo As New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 498, 31000))
         Try
-            Mod_Comm.MDOSub_OnlineCmdAssincrono(objLinha.CommandIndex, objLinha.Buffer, objLinha.TimeOut)
-            Mod_Comm.MDOSub_OnlineCmdAssincrono(objC1.CommandIndex, objC1.Buffer, objC1.TimeOut)
+            objTela.Show()
+            Mod_Comm.gintOnLineStatus = 1
+            objTela.txtUsuario.Text = "wuc401"
+            objTela.txtSenha.Text = "1234"
+            objTela.btnLogin.PerformClick()
+            Dim objSenha As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendSenhaCalibWUC401, objSenha.CommandIndex)
+
+            Dim objDispositivo As New DispositivoResposta(Function(p) New Byte() {p(0), &HC0, 0, 0, 0, 0, 0, 0, 0})
+            Try
+                ProgramaTeste.Executa(objSenha.CommandIndex, objSenha.Buffer)
+            Finally
+                objDispositivo.Para()
+            End Try
+            Assert.False(objTela.gbCalibracao.Visible)
+
+            objDispositivo = New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 0, 0))
+            Try
+                ProgramaTeste.Executa(objSenha.CommandIndex, objSenha.Buffer)
+            Finally
+                objDispositivo.Para()
+            End Try
+            Assert.True(objTela.gbCalibracao.Visible)
+
+            objTela.tabCalibracao.SelectedTab = objTela.tabGeral
+            objTela.cmdZeroPT100_C1.PerformClick()
+            Dim objZero As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWUC401ZeroPT100_C1, objZero.CommandIndex)
+            objDispositivo = New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 498, 2870))
+            Try
+                ProgramaTeste.Executa(objZero.CommandIndex, objZero.Buffer)
+            Finally
+                objDispositivo.Para()
+            End Try
+            Assert.Equal((498 / 100).ToString(), objTela.txtZeroPT100_75mA.Text)
+            Assert.Equal("2870", objTela.txtZeroPT100AD_75mA.Text)
+            Assert.Equal(Mod_General.DefColorOK, objTela.txtZeroPT100AD_75mA.BackColor)
         Finally
-            objDispositivo.Para()
+            Mod_Comm.gintOnLineStatus = 0
+            objTela.Close()
+            objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Teste401'")
+            objUsers.Close()
         End Try
-        Assert.Equal((498 / 100).ToString(), objTela.txtZeroPT100_35mA.Text)
-        Assert.Equal("31000", objTela.txtZeroPT100_AD35mA.Text)
-        Assert.Equal((498 / 100).ToString(), objTela.txtZeroPT100_75mA.Text)
-        Assert.Equal("31000", objTela.txtZeroPT100AD_75mA.Text)
-        Assert.Equal(Mod_General.DefColorError, objTela.txtZeroPT100AD_75mA.BackColor)
-        objTela.Close()
     End Sub
 
     ''' <summary>

@@ -27,6 +27,7 @@ INSERT INTO Equipamento (Id, Nome, Versao, Descricao, Descricao_POR, Descricao_E
  (13, 'WUC401',    2, 'Controlador universal',                'Controlador universal',                'Universal controller',                  -1,  8,  0, 0),
  (14, 'WUC401',    3, 'Controlador universal',                'Controlador universal',                'Universal controller',                  -1,  9,  0, 0),
  (15, 'WUC401',    4, 'Controlador universal',                'Controlador universal',                'Universal controller',                  -1, 10,  0, 0),
+ (16, 'WGE701',    1, 'Gateway Ethernet',                     'Gateway Ethernet',                     'Ethernet gateway',                      -1, 28,  0, 0),
  (19, 'WBT306',    1, 'Transmissor de Brix',                  'Transmissor de Brix',                  'Brix transmitter',                      -1, 11,  0, 0),
  (21, 'WED701',    1, 'Concentrador Ethernet',                'Concentrador Ethernet',                'Ethernet concentrator',                 -1, 12,  0, 0),
  (22, 'WUI101',    1, 'Indicador universal',                  'Indicador universal',                  'Universal indicator',                   -1, 13,  0, 0),
@@ -67,7 +68,8 @@ CREATE TABLE Ponto_Decimal (
 );
 INSERT INTO Ponto_Decimal ([Index], Formato) VALUES (0, '0'), (1, '0.0'), (2, '0.00'), (3, '0.000'), (4, '0.0000');
 
--- Alarm conditions (Cond_Alarme codes) in both languages.
+-- Alarm conditions (Cond_Alarme codes) in both languages. 3 is the one the WUI211/WUC711/WUC712 screens set
+-- and select when none is chosen.
 CREATE TABLE CAlarme (
   [Index]        SHORT PRIMARY KEY,
   CondAlarme     TEXT(50) COLLATE NOCASE,
@@ -77,9 +79,12 @@ CREATE TABLE CAlarme (
 INSERT INTO CAlarme ([Index], CondAlarme, CondAlarme_POR, CondAlarme_ENG) VALUES
  (0, 'Desligado', 'Desligado', 'Off'),
  (1, 'Alta',      'Alta',      'High'),
- (2, 'Baixa',     'Baixa',     'Low');
+ (2, 'Baixa',     'Baixa',     'Low'),
+ (3, 'Dentro da faixa', 'Dentro da faixa', 'Inside band'),
+ (4, 'Fora da faixa',   'Fora da faixa',   'Outside band');
 
--- Sensor types of each model: Index is the model's Equipamento Id. Rows come with each family.
+-- Sensor types of each model: Index is the model's Equipamento Id. Rows come with each family. IsFrequence marks
+-- the frequency type, which frmWUC711AlarmeConfig/frmWUC712AlarmeConfig offer on channels 1 to 4 only.
 CREATE TABLE Equip_Detail (
   [Index]        LONG,
   TipoSensor     SHORT,
@@ -92,7 +97,8 @@ CREATE TABLE Equip_Detail (
   ValorMaximo    DOUBLE,
   ValorMinimo    DOUBLE,
   PDecimal       BYTE DEFAULT 0,
-  Alterar        BIT DEFAULT 0
+  Alterar        BIT DEFAULT 0,
+  IsFrequence    BIT DEFAULT 0
 );
 
 -- The default user screens copied into Trab.mdb when a model is chosen (frmSelecEquip).

@@ -8,13 +8,9 @@
 -- Fun_BlnReadCommPrmWUC711 reads them) below offset 256; BURNOUT is last (the upload deletes it for firmware
 -- before 2.6.3). Mnemonics the code names: EAIn, TAMB, BR0, the blocks above, MSA1, MSA2, SR01, R101, BURNOUT; the
 -- other port rows (PAR0, DR0, BR1, PAR1, DR1) only keep the offsets in step.
--- Equip_Detail gets the column IsFrequence, which only these two models read: the frequency type (16) is offered on
--- channels 1 to 4 only (frmWUC711AlarmeConfig, frmWUC712AlarmeConfig), and FreqMaxUnEng, which frmWUC711AlarmeConfig
--- reads for that type (Null keeps the screen's value). CAlarme gets condition 3: their screens reset every alarm to
--- it and select it when none is chosen.
-ALTER TABLE Equip_Detail ADD COLUMN IsFrequence BIT DEFAULT 0;
+-- Equip_Detail gets the column FreqMaxUnEng, which frmWUC711AlarmeConfig reads for the frequency type (16) (Null
+-- keeps the screen's value).
 ALTER TABLE Equip_Detail ADD COLUMN FreqMaxUnEng DOUBLE;
-INSERT INTO CAlarme ([Index], CondAlarme, CondAlarme_POR, CondAlarme_ENG) VALUES (3, 'Dentro da faixa', 'Dentro da faixa', 'Inside band');
 BEGIN;
 CREATE TABLE [WUC711_Modbus] (
   Mnemonico       TEXT(20) COLLATE NOCASE,
