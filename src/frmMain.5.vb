@@ -62,7 +62,7 @@ Partial Public Class frmMain
             Case 1, 5, 6
                 'WBT306
                 'Checar se existe o campo. Se não existir, adicionar o campo.
-                lnumFieldsCount = 11
+                lnumFieldsCount = 10
                 ' ReDim takes the upper bound, not the count, so the arrays hold lnumFieldsCount +
                 ' 1 slots. Both loops below run 0 To lnumFieldsCount inclusive.
                 ReDim lstFieldVersionWBT(lnumFieldsCount)

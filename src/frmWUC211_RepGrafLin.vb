@@ -194,8 +194,8 @@ Partial Public Class frmWUC211_RepGrafLin
 
     Private Sub dgViewLin_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgViewLin.CellValueChanged
         ' Column 0 is the read-only point number, so only the LIN_IN and LIN_OUT columns are
-        ' checked.
-        If (e.RowIndex > -1) And e.ColumnIndex > 0 Then
+        ' checked. Rows that the constructor adds (Mono raises this event for them) are not.
+        If m_bInitOk And (e.RowIndex > -1) And e.ColumnIndex > 0 Then
 
             Dim fMax As Single = 0.0
             Dim fMin As Single = 0.0
@@ -236,7 +236,8 @@ Partial Public Class frmWUC211_RepGrafLin
     End Sub
 
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
-        MyBase.Dispose()
+        ' Closed first: FormClosed disposes it (disposed before closing, Mono leaves the other
+        ' windows disabled by ShowDialog).
         Me.Close()
     End Sub
 
@@ -254,7 +255,6 @@ Partial Public Class frmWUC211_RepGrafLin
             Next
         End With
 
-        MyBase.Dispose()
         Me.Close()
     End Sub
 

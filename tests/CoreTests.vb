@@ -33,7 +33,7 @@ Friend Module ProgramaTeste
     ''' Runs a routine of the program, closing each message box it shows (MsgBox waits for a click);
     ''' returns their texts.
     ''' </summary>
-    Private Function FechaCaixas(ByVal objRotina As Action) As List(Of String)
+    Friend Function FechaCaixas(ByVal objRotina As Action) As List(Of String)
         Dim lstCaixas As New List(Of String)
         Dim tmrFecha As New System.Windows.Forms.Timer()
         tmrFecha.Interval = 100

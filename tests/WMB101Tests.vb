@@ -100,6 +100,26 @@ Public Class WMB101Tests
     End Sub
 
     ''' <summary>
+    ''' Explorer: it opens the configuration and the front panel; offline, its tree opens the chart
+    ''' and the status screen.
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_TreeOpensTheScreens()
+        Dim objTela As frmWMB101_Explorer = Garravel.My.MyProject.Forms.frmWMB101_Explorer
+        objTela.Show()
+        Assert.True(MGE_CheckIsFormOpened("frmWMB101_ConfigR"))
+        Assert.True(MGE_CheckIsFormOpened("frmWMB101_Config"))
+        objTela.trwWMB101Config.SelectedNode = objTela.trwWMB101Config.Nodes.Find("nGrafico", True)(0)
+        Assert.True(MGE_CheckIsFormOpened("frmWMB101_Chart"))
+        objTela.trwWMB101Config.SelectedNode = objTela.trwWMB101Config.Nodes.Find("nVizualizarStatus", True)(0)
+        Assert.True(MGE_CheckIsFormOpened("frmWMB101_MonitoraStatus"))
+        For Each strTela As String In New String() {"frmWMB101_Chart", "frmWMB101_MonitoraStatus", "frmWMB101_ConfigR", "frmWMB101_Config"}
+            System.Windows.Forms.Application.OpenForms(strTela).Close()
+        Next
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
     ''' ConfigR: a stored input range is shown, an edited one is saved into WMB101_Config (negative
     ''' values as their 16-bit word) and shown again when the screen reloads.
     ''' </summary>

@@ -16,6 +16,25 @@ Public Class WUC401Tests
     End Sub
 
     ''' <summary>
+    ''' Explorer: it opens the configuration; offline, its tree opens the multimeter and the status
+    ''' screen.
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_TreeOpensTheScreens()
+        Dim objTela As frmWUC401_Explorer = Garravel.My.MyProject.Forms.frmWUC401_Explorer
+        objTela.Show()
+        Assert.True(MGE_CheckIsFormOpened("frmWUC401_Config"))
+        objTela.trwWUC401Config.SelectedNode = objTela.trwWUC401Config.Nodes.Find("nMultimetro", True)(0)
+        Assert.True(MGE_CheckIsFormOpened("frmWUC401_MonitPot"))
+        objTela.trwWUC401Config.SelectedNode = objTela.trwWUC401Config.Nodes.Find("nVizualizarStatus", True)(0)
+        Assert.True(MGE_CheckIsFormOpened("frmWUC401_MonitoraStatus"))
+        For Each strTela As String In New String() {"frmWUC401_MonitPot", "frmWUC401_MonitoraStatus", "frmWUC401_Config"}
+            System.Windows.Forms.Application.OpenForms(strTela).Close()
+        Next
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
     ''' Config: the stored scale is shown, an edited one is saved into WUC401_Config (negative values
     ''' as their 16-bit word) and shown again when the screen reloads.
     ''' </summary>

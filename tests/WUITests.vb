@@ -19,11 +19,15 @@ Public Class WUITests
     <Fact>
     Public Sub Explorer_WUI101_StatusNodeOpensTheStatusScreen()
         Modelo(22, "WUI101")
-        Dim objTela As frmWUI101_Explorer = Garravel.My.MyProject.Forms.frmWUI101_Explorer
-        objTela.Show()
-        objTela.trwWUI101Config.SelectedNode = objTela.trwWUI101Config.Nodes.Find("nVizualizarStatus", True)(0)
-        Dim blnAberta As Boolean = Mod_General.MGE_CheckIsFormOpened("frmWUI101_MonitoraStatus")
-        FechaTelas()
+        Dim blnAberta As Boolean = False
+        Assert.Empty(CaixasFechadas(
+            Sub()
+                Dim objTela As frmWUI101_Explorer = Garravel.My.MyProject.Forms.frmWUI101_Explorer
+                objTela.Show()
+                objTela.trwWUI101Config.SelectedNode = objTela.trwWUI101Config.Nodes.Find("nVizualizarStatus", True)(0)
+                blnAberta = Mod_General.MGE_CheckIsFormOpened("frmWUI101_MonitoraStatus")
+                FechaTelas()
+            End Sub))
         Assert.True(blnAberta)
     End Sub
 
@@ -33,14 +37,18 @@ Public Class WUITests
     <Fact>
     Public Sub Config_WUI101_SaveWritesTheScreenIntoTheConfig()
         Modelo(22, "WUI101")
-        Dim objTela As frmWUI101_Config = Garravel.My.MyProject.Forms.frmWUI101_Config
-        objTela.Show()
-        objTela.cmbTipoSensor.SelectedIndex = 12
-        objTela.cmbPontoDecimal.SelectedIndex = 0
-        objTela.nUpDowIndMax.Value = 500
-        objTela.nUpDowIndMin.Value = 10
-        Dim blnSalvo As Boolean = objTela.FunBlnSalvarConfigDB_WUI101()
-        FechaTelas()
+        Dim blnSalvo As Boolean = False
+        Assert.Empty(CaixasFechadas(
+            Sub()
+                Dim objTela As frmWUI101_Config = Garravel.My.MyProject.Forms.frmWUI101_Config
+                objTela.Show()
+                objTela.cmbTipoSensor.SelectedIndex = 12
+                objTela.cmbPontoDecimal.SelectedIndex = 0
+                objTela.nUpDowIndMax.Value = 500
+                objTela.nUpDowIndMin.Value = 10
+                blnSalvo = objTela.FunBlnSalvarConfigDB_WUI101()
+                FechaTelas()
+            End Sub))
 
         Assert.True(blnSalvo)
         Assert.Equal(12.0!, Valor("WUI101_Config", "TYPIN"))
@@ -62,7 +70,7 @@ Public Class WUITests
         Using objDevice As New DispositivoStandIn(22)
             Mod_Comm.gintOnLineStatus = 1
             Dim objTela As frmWUI101_Dwl_Up = Garravel.My.MyProject.Forms.frmWUI101_Dwl_Up
-            objTela.Show()
+            Assert.Empty(CaixasFechadas(Sub() objTela.Show()))
 
             objTela.cmdDownload.PerformClick()
             Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWUI101, UltimoComando().CommandIndex)
@@ -90,7 +98,7 @@ Public Class WUITests
         Modelo(22, "WUI101")
         Using objDevice As New DispositivoStandIn(22)
             Dim objTela As frmWUI101_MonitoraStatus = Garravel.My.MyProject.Forms.frmWUI101_MonitoraStatus
-            objTela.Show()
+            Assert.Empty(CaixasFechadas(Sub() objTela.Show()))
             Mod_Comm.gintOnLineStatus = 1
             objTela.cmdForceRele1.PerformClick()
             Mod_Comm.gintOnLineStatus = 0
@@ -115,11 +123,14 @@ Public Class WUITests
         Try
             Using objDevice As New DispositivoStandIn(22)
                 Dim objTela As frmWUI101_Calibracao = Garravel.My.MyProject.Forms.frmWUI101_Calibracao
-                objTela.Show()
                 Mod_Comm.gintOnLineStatus = 1
-                objTela.txtUsuario.Text = "wui"
-                objTela.txtSenha.Text = "1234"
-                objTela.btnLogin.PerformClick()
+                Assert.Empty(CaixasFechadas(
+                    Sub()
+                        objTela.Show()
+                        objTela.txtUsuario.Text = "wui"
+                        objTela.txtSenha.Text = "1234"
+                        objTela.btnLogin.PerformClick()
+                    End Sub))
                 Assert.Equal(Mod_Comm.gcstAsyncOLSendSenhaCalibWUI101, UltimoComando().CommandIndex)
                 Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
                 Dim blnLiberada As Boolean = objTela.gbCalibracao.Visible And objTela.cmdSalvar.Enabled
@@ -145,10 +156,13 @@ Public Class WUITests
         DefineValor("WUI101_Modbus", "VOUT", 12)
         DefineValor("WUI101_Modbus", "TAMB", 24)
         Dim strHistorico As String = NovoHistorico("WUI101")
-        Dim objTela As frmWUI101_Chart = Garravel.My.MyProject.Forms.frmWUI101_Chart
-        objTela.Show()
-        objTela.FunblnUpdateChartWUI101(False)
-        FechaTelas()
+        Assert.Empty(CaixasFechadas(
+            Sub()
+                Dim objTela As frmWUI101_Chart = Garravel.My.MyProject.Forms.frmWUI101_Chart
+                objTela.Show()
+                objTela.FunblnUpdateChartWUI101(False)
+                FechaTelas()
+            End Sub))
 
         Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
         Try
@@ -169,13 +183,17 @@ Public Class WUITests
     <Fact>
     Public Sub Config_WUI211_OkSavesTheChannelsAndCloses()
         Modelo(1, "WUI211")
-        Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
-        objTela.Show()
-        objTela.cmbPontoDecimal.SelectedIndex = 0
-        objTela.cmbTipoSensor.SelectedIndex = 11
-        objTela.cmdOk.PerformClick()
-        Dim blnAberta As Boolean = Mod_General.MGE_CheckIsFormOpened("frmConfigWUI211")
-        FechaTelas()
+        Dim blnAberta As Boolean = True
+        Assert.Empty(CaixasFechadas(
+            Sub()
+                Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
+                objTela.Show()
+                objTela.cmbPontoDecimal.SelectedIndex = 0
+                objTela.cmbTipoSensor.SelectedIndex = 11
+                objTela.cmdOk.PerformClick()
+                blnAberta = Mod_General.MGE_CheckIsFormOpened("frmConfigWUI211")
+                FechaTelas()
+            End Sub))
 
         Assert.False(blnAberta)
         Assert.Equal(11, CInt(Campo("SELECT TipoSensor FROM [WUI211_Config] WHERE IndexCanal = 1")))
@@ -188,14 +206,17 @@ Public Class WUITests
     <Fact>
     Public Sub Config_WUI211_CopiedChannelIsPastedIntoAnother()
         Modelo(1, "WUI211")
-        Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
-        objTela.Show()
-        objTela.cmbTipoSensor.SelectedIndex = 11
-        objTela.CopiarToolStripMenuItem.PerformClick()
-        objTela.tabConfig.SelectedIndex = 2
-        objTela.ColarToolStripMenuItem.PerformClick()
-        objTela.cmdOk.PerformClick()
-        FechaTelas()
+        Assert.Empty(CaixasFechadas(
+            Sub()
+                Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
+                objTela.Show()
+                objTela.cmbTipoSensor.SelectedIndex = 11
+                objTela.CopiarToolStripMenuItem.PerformClick()
+                objTela.tabConfig.SelectedIndex = 2
+                objTela.ColarToolStripMenuItem.PerformClick()
+                objTela.cmdOk.PerformClick()
+                FechaTelas()
+            End Sub))
 
         Assert.Equal(11, CInt(Campo("SELECT TipoSensor FROM [WUI211_Config] WHERE IndexCanal = 3")))
     End Sub
@@ -208,13 +229,13 @@ Public Class WUITests
     Public Sub Communication_WUI211_DownloadThenUploadKeepsTheChannels()
         Modelo(1, "WUI211")
         Using objDevice As New DispositivoStandIn(1)
-            Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
-            objTela.Show()
-            objTela.cmbTipoSensor.SelectedIndex = 11
             Mod_Comm.gintOnLineStatus = 1
+            Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
+            Assert.Empty(CaixasFechadas(Sub() objTela.Show()))
+            objTela.cmbTipoSensor.SelectedIndex = 11
 
             ' Its question (download now?) closed is not "No": the download is queued.
-            CaixasFechadas(Sub() objTela.cmdDownload.PerformClick())
+            Assert.Single(CaixasFechadas(Sub() objTela.cmdDownload.PerformClick()))
             Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnline, UltimoComando().CommandIndex)
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
 
@@ -237,11 +258,14 @@ Public Class WUITests
         DefineValor("WUI211_Modbus", "EAI3", 42)
         DefineValor("WUI211_Modbus", "TAMB", 25)
         Dim strHistorico As String = NovoHistorico("WUI211")
-        Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
-        objTela.Show()
-        objTela.FunblnUpdateChartWUI211(False)
-        objTela.FunblnUpdateChartWUI211(False)
-        FechaTelas()
+        Assert.Empty(CaixasFechadas(
+            Sub()
+                Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
+                objTela.Show()
+                objTela.FunblnUpdateChartWUI211(False)
+                objTela.FunblnUpdateChartWUI211(False)
+                FechaTelas()
+            End Sub))
 
         Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
         Try
@@ -263,13 +287,16 @@ Public Class WUITests
     Public Sub Screens_WUI301_Open()
         Modelo(27, "WUI301")
         Dim lstAbertas As New List(Of String)
-        For Each objTela As Form In New Form() {New frmWUI301_Explorer(), New frmWUI301_Config(), New frmWUI301_Chart(),
-                                                 New frmWUI301_Calibracao(), New frmWUI301_Dwl_Up(), New frmWUI301_MonitoraStatus(),
-                                                 New frmWUI301_RepGrafLin()}
-            objTela.Show()
-            If objTela.Visible Then lstAbertas.Add(objTela.Name)
-            objTela.Close()
-        Next
+        Assert.Empty(CaixasFechadas(
+            Sub()
+                For Each objTela As Form In New Form() {New frmWUI301_Explorer(), New frmWUI301_Config(), New frmWUI301_Chart(),
+                                                         New frmWUI301_Calibracao(), New frmWUI301_Dwl_Up(), New frmWUI301_MonitoraStatus(),
+                                                         New frmWUI301_RepGrafLin()}
+                    objTela.Show()
+                    If objTela.Visible Then lstAbertas.Add(objTela.Name)
+                    objTela.Close()
+                Next
+            End Sub))
         Assert.Equal(7, lstAbertas.Count)
     End Sub
 
