@@ -684,9 +684,9 @@ Public Class frmOnline
                                         ' Scrolls to and selects the newest row. The handlers act
                                         ' on CurrentRow, so the last device found is the one used
                                         ' unless the user picks another.
-                                        dgViewScan.FirstDisplayedScrollingRowIndex = dgViewScan.Rows.GetLastRow(DataGridViewElementStates.None)
-                                        dgViewScan.Rows(dgViewScan.Rows.GetLastRow(DataGridViewElementStates.None)).Selected = True 'seleciona a última linha aceita do grid
-                                        dgViewScan.Rows(dgViewScan.Rows.GetLastRow(DataGridViewElementStates.None)).Cells(1).Selected = True
+                                        dgViewScan.FirstDisplayedScrollingRowIndex = dgViewScan.Rows.Count - 1
+                                        dgViewScan.Rows(dgViewScan.Rows.Count - 1).Selected = True 'seleciona a última linha aceita do grid
+                                        dgViewScan.Rows(dgViewScan.Rows.Count - 1).Cells(1).Selected = True
                                         dgViewScan.Refresh()
                                         Exit Select
 

@@ -8,6 +8,9 @@ Imports DAO
 Public Class frmWBT306_DataLog
     Inherits System.Windows.Forms.Form
 
+    ' Mono raises CellValueChanged for the cells of a row being added (the .NET grid does not).
+    Private mblnAddingRow As Boolean
+
     Private Sub frmWBT306_DataLog_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         Sub_ShowDataGridLog()
@@ -216,7 +219,9 @@ Public Class frmWBT306_DataLog
                     ' CanalCorrente and TempInterna are not null-checked.
                     Dim arrData() As String = _
                     {blnSelected, rsDAO_Log.Fields("Index").Value, rsDAO_Log.Fields("Date_Time").Value, strTag, strEvento, rsDAO_Log.Fields("XS").Value, rsDAO_Log.Fields("RS").Value, rsDAO_Log.Fields("CanalCorrente").Value, rsDAO_Log.Fields("TempInterna").Value, dblBrixMel, dblBrixMassa, dblBrixEstimado, dblPol, dblNivel, dblPureza, dblXSLin, dblRSLin}
+                    mblnAddingRow = True
                     Me.dgLog.Rows.Add(arrData)
+                    mblnAddingRow = False
 
                     rsDAO_Log.MoveNext()
                 Loop
@@ -498,7 +503,7 @@ Public Class frmWBT306_DataLog
 
         ' Column 0 (Sel) is excluded here; its changes reach the database only through
         ' SubLogAtualizar.
-        If eventArgs.RowIndex > -1 And eventArgs.ColumnIndex > 0 Then
+        If eventArgs.RowIndex > -1 And eventArgs.ColumnIndex > 0 And Not mblnAddingRow Then
             'row and colum indexes are zero-based
 
             Select Case eventArgs.ColumnIndex

@@ -211,105 +211,105 @@ Partial Class frmWUC712_Chart
         Me.gbSelectChannel.Controls.Add(Me.txtCanal_8)
         Me.gbSelectChannel.Controls.Add(Me.lblUnit_8)
         Me.chkCanal_9.Name = "chkCanal_9"
-        Me.chkCanal_9.SetBounds(148, 20, 72, 17)
+        Me.chkCanal_9.SetBounds(148, 20, 84, 17)
         Me.chkCanal_9.Text = "Canal 9"
         Me.chkCanal_9.Checked = True
         Me.txtCanal_9.Name = "txtCanal_9"
-        Me.txtCanal_9.SetBounds(220, 18, 40, 20)
+        Me.txtCanal_9.SetBounds(232, 18, 36, 20)
         Me.txtCanal_9.ReadOnly = True
         Me.lblUnit_9.Name = "lblUnit_9"
-        Me.lblUnit_9.SetBounds(262, 21, 24, 13)
+        Me.lblUnit_9.SetBounds(270, 21, 16, 13)
         Me.lblUnit_9.Text = ""
         Me.gbSelectChannel.Controls.Add(Me.chkCanal_9)
         Me.gbSelectChannel.Controls.Add(Me.txtCanal_9)
         Me.gbSelectChannel.Controls.Add(Me.lblUnit_9)
         Me.chkCanal_10.Name = "chkCanal_10"
-        Me.chkCanal_10.SetBounds(148, 44, 72, 17)
+        Me.chkCanal_10.SetBounds(148, 44, 84, 17)
         Me.chkCanal_10.Text = "Canal 10"
         Me.chkCanal_10.Checked = True
         Me.txtCanal_10.Name = "txtCanal_10"
-        Me.txtCanal_10.SetBounds(220, 42, 40, 20)
+        Me.txtCanal_10.SetBounds(232, 42, 36, 20)
         Me.txtCanal_10.ReadOnly = True
         Me.lblUnit_10.Name = "lblUnit_10"
-        Me.lblUnit_10.SetBounds(262, 45, 24, 13)
+        Me.lblUnit_10.SetBounds(270, 45, 16, 13)
         Me.lblUnit_10.Text = ""
         Me.gbSelectChannel.Controls.Add(Me.chkCanal_10)
         Me.gbSelectChannel.Controls.Add(Me.txtCanal_10)
         Me.gbSelectChannel.Controls.Add(Me.lblUnit_10)
         Me.chkCanal_11.Name = "chkCanal_11"
-        Me.chkCanal_11.SetBounds(148, 68, 72, 17)
+        Me.chkCanal_11.SetBounds(148, 68, 84, 17)
         Me.chkCanal_11.Text = "Canal 11"
         Me.chkCanal_11.Checked = True
         Me.txtCanal_11.Name = "txtCanal_11"
-        Me.txtCanal_11.SetBounds(220, 66, 40, 20)
+        Me.txtCanal_11.SetBounds(232, 66, 36, 20)
         Me.txtCanal_11.ReadOnly = True
         Me.lblUnit_11.Name = "lblUnit_11"
-        Me.lblUnit_11.SetBounds(262, 69, 24, 13)
+        Me.lblUnit_11.SetBounds(270, 69, 16, 13)
         Me.lblUnit_11.Text = ""
         Me.gbSelectChannel.Controls.Add(Me.chkCanal_11)
         Me.gbSelectChannel.Controls.Add(Me.txtCanal_11)
         Me.gbSelectChannel.Controls.Add(Me.lblUnit_11)
         Me.chkCanal_12.Name = "chkCanal_12"
-        Me.chkCanal_12.SetBounds(148, 92, 72, 17)
+        Me.chkCanal_12.SetBounds(148, 92, 84, 17)
         Me.chkCanal_12.Text = "Canal 12"
         Me.chkCanal_12.Checked = True
         Me.txtCanal_12.Name = "txtCanal_12"
-        Me.txtCanal_12.SetBounds(220, 90, 40, 20)
+        Me.txtCanal_12.SetBounds(232, 90, 36, 20)
         Me.txtCanal_12.ReadOnly = True
         Me.lblUnit_12.Name = "lblUnit_12"
-        Me.lblUnit_12.SetBounds(262, 93, 24, 13)
+        Me.lblUnit_12.SetBounds(270, 93, 16, 13)
         Me.lblUnit_12.Text = ""
         Me.gbSelectChannel.Controls.Add(Me.chkCanal_12)
         Me.gbSelectChannel.Controls.Add(Me.txtCanal_12)
         Me.gbSelectChannel.Controls.Add(Me.lblUnit_12)
         Me.chkCanal_13.Name = "chkCanal_13"
-        Me.chkCanal_13.SetBounds(148, 116, 72, 17)
+        Me.chkCanal_13.SetBounds(148, 116, 84, 17)
         Me.chkCanal_13.Text = "Canal 13"
         Me.chkCanal_13.Checked = True
         Me.txtCanal_13.Name = "txtCanal_13"
-        Me.txtCanal_13.SetBounds(220, 114, 40, 20)
+        Me.txtCanal_13.SetBounds(232, 114, 36, 20)
         Me.txtCanal_13.ReadOnly = True
         Me.lblUnit_13.Name = "lblUnit_13"
-        Me.lblUnit_13.SetBounds(262, 117, 24, 13)
+        Me.lblUnit_13.SetBounds(270, 117, 16, 13)
         Me.lblUnit_13.Text = ""
         Me.gbSelectChannel.Controls.Add(Me.chkCanal_13)
         Me.gbSelectChannel.Controls.Add(Me.txtCanal_13)
         Me.gbSelectChannel.Controls.Add(Me.lblUnit_13)
         Me.chkCanal_14.Name = "chkCanal_14"
-        Me.chkCanal_14.SetBounds(148, 140, 72, 17)
+        Me.chkCanal_14.SetBounds(148, 140, 84, 17)
         Me.chkCanal_14.Text = "Canal 14"
         Me.chkCanal_14.Checked = True
         Me.txtCanal_14.Name = "txtCanal_14"
-        Me.txtCanal_14.SetBounds(220, 138, 40, 20)
+        Me.txtCanal_14.SetBounds(232, 138, 36, 20)
         Me.txtCanal_14.ReadOnly = True
         Me.lblUnit_14.Name = "lblUnit_14"
-        Me.lblUnit_14.SetBounds(262, 141, 24, 13)
+        Me.lblUnit_14.SetBounds(270, 141, 16, 13)
         Me.lblUnit_14.Text = ""
         Me.gbSelectChannel.Controls.Add(Me.chkCanal_14)
         Me.gbSelectChannel.Controls.Add(Me.txtCanal_14)
         Me.gbSelectChannel.Controls.Add(Me.lblUnit_14)
         Me.chkCanal_15.Name = "chkCanal_15"
-        Me.chkCanal_15.SetBounds(148, 164, 72, 17)
+        Me.chkCanal_15.SetBounds(148, 164, 84, 17)
         Me.chkCanal_15.Text = "Canal 15"
         Me.chkCanal_15.Checked = True
         Me.txtCanal_15.Name = "txtCanal_15"
-        Me.txtCanal_15.SetBounds(220, 162, 40, 20)
+        Me.txtCanal_15.SetBounds(232, 162, 36, 20)
         Me.txtCanal_15.ReadOnly = True
         Me.lblUnit_15.Name = "lblUnit_15"
-        Me.lblUnit_15.SetBounds(262, 165, 24, 13)
+        Me.lblUnit_15.SetBounds(270, 165, 16, 13)
         Me.lblUnit_15.Text = ""
         Me.gbSelectChannel.Controls.Add(Me.chkCanal_15)
         Me.gbSelectChannel.Controls.Add(Me.txtCanal_15)
         Me.gbSelectChannel.Controls.Add(Me.lblUnit_15)
         Me.chkCanal_16.Name = "chkCanal_16"
-        Me.chkCanal_16.SetBounds(148, 188, 72, 17)
+        Me.chkCanal_16.SetBounds(148, 188, 84, 17)
         Me.chkCanal_16.Text = "Canal 16"
         Me.chkCanal_16.Checked = True
         Me.txtCanal_16.Name = "txtCanal_16"
-        Me.txtCanal_16.SetBounds(220, 186, 40, 20)
+        Me.txtCanal_16.SetBounds(232, 186, 36, 20)
         Me.txtCanal_16.ReadOnly = True
         Me.lblUnit_16.Name = "lblUnit_16"
-        Me.lblUnit_16.SetBounds(262, 189, 24, 13)
+        Me.lblUnit_16.SetBounds(270, 189, 16, 13)
         Me.lblUnit_16.Text = ""
         Me.gbSelectChannel.Controls.Add(Me.chkCanal_16)
         Me.gbSelectChannel.Controls.Add(Me.txtCanal_16)

@@ -80,6 +80,372 @@ Public Class SharedScreensTests
         Assert.Equal(-1, frmCommPrm.FunGetFatorDelayWMB101(5, 50))
     End Sub
 
+    Private Shared Function Forms() As Garravel.My.MyProject.MyForms
+        Return Garravel.My.MyProject.Forms
+    End Function
+
+    Private Shared Sub Fecha(ByVal ParamArray pstrTelas() As String)
+        For Each strTela As String In pstrTelas
+            For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If StrComp(objForm.Name, strTela, CompareMethod.Text) = 0 Then objForm.Close()
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Communication lists the baud rates and parities of Constante.mdb, and its Close keeps
+    ''' the link chosen on it: Ethernet, the IP typed in four parts, the device id, time-out and retries.
+    ''' </summary>
+    <Fact>
+    Public Sub Comunicacao_KeepsTheChosenLink()
+        ProgramaTeste.Abre()
+        Mod_Comm.gintOnLineStatus = 0
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuComunicacao.PerformClick()))
+        Dim objTela As frmComunicacao = Forms.frmComunicacao
+        Try
+            Assert.True(objTela.Visible)
+            Assert.Contains(19200, objTela.cmbBaudRate.Items.Cast(Of Object)().Select(Function(o) CInt(o)))
+            Assert.Contains("EVEN", objTela.cmbParity.Items.Cast(Of Object)().Select(Function(o) CStr(o).ToUpper()))
+            objTela.optEthernet.Checked = True
+            objTela.txtENIP_1.Text = "127"
+            objTela.txtENIP_2.Text = "0"
+            objTela.txtENIP_3.Text = "0"
+            objTela.txtENIP_4.Text = "1"
+            objTela.cmbID.SelectedIndex = 4
+            objTela.txtTimeOut.Text = "1500"
+            objTela.trbTimesOfRetry.Value = 2
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdClose.PerformClick()))
+        Finally
+            Fecha("frmComunicacao")
+        End Try
+        Assert.Equal(2, CInt(Mod_Comm.gbytTipoConexao))
+        Assert.Equal("127.0.0.1", Mod_General.gstrENIP)
+        Assert.Equal(5, CInt(Mod_Comm.gbytID))
+        Assert.Equal(1500, CInt(Mod_Comm.glngTimeOutUser))
+        Assert.Equal(2, CInt(Mod_Comm.gbytNumRetrans))
+    End Sub
+
+    ''' <summary>
+    ''' File > New: the model chosen on frmSelecEquip is written in Equipamento, its tables are copied
+    ''' into the new working database and its editor opens.
+    ''' </summary>
+    <Fact>
+    Public Sub FileNew_ChosenModelGetsItsTablesAndEditor()
+        ProgramaTeste.Abre()
+        Mod_Comm.gintOnLineStatus = 0
+        gobjFileStatus.FileOpened = False
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuFileNew.PerformClick()))
+        Dim objTela As frmSelecEquip = Forms.frmSelecEquip
+        Try
+            Dim intItem As Integer = -1
+            For i As Integer = 0 To objTela.lUESelectDevice.Items.Count - 1
+                objTela.lUESelectDevice.ItemIndex = i
+                If CStr(objTela.lUESelectDevice.GetColumnValue("Name")) = "WUC211/V1" Then intItem = i : Exit For
+            Next
+            Assert.NotEqual(-1, intItem)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdFechar.PerformClick()))
+            Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWUC211_Explorer"))
+            Dim intId As Integer = 0
+            Dim strNome As String = ""
+            Mod_Comm.Sub_GetIDandNomeEqui(intId, strNome)
+            Assert.Equal(24, intId)
+            Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("SELECT * FROM WUC211_Config")
+            Assert.False(rs.EOF)
+            rs.Close()
+            Assert.True(gobjFileStatus.FileOpened)
+        Finally
+            Fecha("frmWUC211_Explorer", "frmWUC211_Config", "frmSelecEquip")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Online: the scan of one address finds the device by its report id; Download writes the
+    ''' open file into it and goes online; back offline, Upload reads it into a new file and opens the
+    ''' family's editor with the values read.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_ScanDownloadThenUpload()
+        FamaApoio.AbreModelo(24, "WUC211", 1)
+        FamaApoio.DefineValor("WUC211_Config", "ENGHI", 750)
+        gobjFileStatus.FileOpened = True
+        gobjFileStatus.FileSaved = True
+        gobjFileStatus.Modified = False
+        Dim objTela As frmOnline = Forms.frmOnline
+        Using objDevice As New DispositivoStandIn(24)
+            Try
+                objTela.Show()
+                objTela.optEndereco.Checked = True
+                objTela.nUpDownEndereco.Value = 1
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdProcurar_Click(objTela.cmdProcurar, EventArgs.Empty)))
+                Assert.Equal(1, objTela.dgViewScan.Rows.Count)
+                Assert.Equal("WUC211/V1", CStr(objTela.dgViewScan.Rows(0).Cells(1).Value))
+                Assert.True(objTela.cmdDwl.Enabled)
+
+                objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdDwl.PerformClick()))
+                Assert.Contains(" 01 10 00 00 ", objDevice.Registro())
+                Assert.Equal(1, Mod_Comm.gintOnLineStatus And 1)
+
+                Mod_Comm.gintOnLineStatus = 0
+                Forms.frmMain.sub_GoOffline()
+                Fecha("frmWUC211_Explorer", "frmWUC211_Config")
+                FamaApoio.DefineValor("WUC211_Config", "ENGHI", 0)
+                objTela.Show()
+                objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
+                Assert.Equal(1, Responde(Sub() objTela.cmdUpl.PerformClick(), DialogResult.No).Count)
+                Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWUC211_Explorer"))
+                Assert.Equal(750.0!, FamaApoio.Valor("WUC211_Config", "ENGHI"))
+                Assert.True(gobjFileStatus.FileOpened)
+                Assert.False(gobjFileStatus.FileSaved)
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                Forms.frmMain.sub_GoOffline()
+                Fecha("frmWUC211_Explorer", "frmWUC211_Config", "frmOnline")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Online > Com Prm: the device found by the scan shows its own address, baud rate, parity
+    ''' and delay; new ones are written to it, and its report id answers at the new address.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_CommPrm_ReadsAndChangesTheDeviceLink()
+        FamaApoio.AbreModelo(24, "WUC211", 1)
+        Dim objTela As frmOnline = Forms.frmOnline
+        Using objDevice As New DispositivoStandIn(24)
+            Try
+                objTela.Show()
+                objTela.optEndereco.Checked = True
+                objTela.nUpDownEndereco.Value = 1
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdProcurar_Click(objTela.cmdProcurar, EventArgs.Empty)))
+                objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdCommPrm.PerformClick()))
+                Dim objPrm As frmCommPrm = Forms.frmCommPrm
+                Assert.Equal("1", objPrm.txtAtualIDP1.Text)
+                Assert.Equal("9600", objPrm.txtAtualBaudRateP1.Text)
+                Assert.True(objPrm.cmdEnviar.Enabled)
+
+                objPrm.cmbNovoIDP1.SelectedIndex = 4
+                objPrm.cmbNovoBaudRateP1.SelectedIndex = objPrm.cmbNovoBaudRateP1.Items.IndexOf(19200)
+                objPrm.cmbNovoParidadeP1.SelectedIndex = 0
+                objPrm.nUDDelayRespostaP1.Value = 20
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objPrm.cmdEnviar.PerformClick()))
+
+                Assert.Contains("RX 00 00 00 00 00 0A 01 10 00 05 00 01 00 00 00 14", objDevice.Registro())
+                Assert.Equal("5", objPrm.txtAtualIDP1.Text)
+                Assert.Equal("19200", objPrm.txtAtualBaudRateP1.Text)
+                Assert.Contains("RX 00 00 00 00 00 02 05 11", objDevice.Registro())
+            Finally
+                Fecha("frmCommPrm", "frmOnline")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Communication Test, offline: the hex frame typed is sent to the device and its reply is
+    ''' shown in hex with its CRC; a Profibus preset gets its checksum and end byte.
+    ''' </summary>
+    <Fact>
+    Public Sub TestComm_SendsTheTypedFrameAndShowsTheReply()
+        FamaApoio.AbreModelo(24, "WUC211", 1)
+        Using objDevice As New DispositivoStandIn(24)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuTestComm.PerformClick()))
+            Dim objTela As frmTestComm = Forms.frmTestComm
+            Try
+                objTela.txtSend.Text = "01 11"
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdSend.PerformClick()))
+                Assert.Contains("RX 00 00 00 00 00 02 01 11", objDevice.Registro())
+                Assert.StartsWith("01  11  0A  DE", objTela.txtRec.Text)
+
+                objTela.chkProfibus.Checked = True
+                objTela.cb.SelectedIndex = 2
+                Assert.Equal("10 07 02 49 52 16", objTela.txtSend.Text)
+            Finally
+                Fecha("frmTestComm")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Preferência shows the calibration-file flag and the WED701 TCP adjustment, and keeps
+    ''' what is changed on it.
+    ''' </summary>
+    <Fact>
+    Public Sub Preferencia_KeepsTheChangedPreferences()
+        ProgramaTeste.Abre()
+        Mod_General.gblnGeraArqCaliDM = False
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuPreferencia.PerformClick()))
+        Dim objTela As frmPreferencia = Forms.frmPreferencia
+        Try
+            Assert.False(objTela.chkGeraArquivo.Checked)
+            objTela.chkGeraArquivo.Checked = True
+            objTela.nUDAjusteTCPWED701.Value = 50
+            objTela.cmdSair.PerformClick()
+        Finally
+            Fecha("frmPreferencia")
+        End Try
+        Assert.True(Mod_General.gblnGeraArqCaliDM)
+        Assert.Equal(50, CInt(Mod_WED701.gintAjusteTCPWED701))
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Gerenciador, past its password: an operator account is registered in Users.mdb and
+    ''' listed, its login is accepted with its name, and it is removed again.
+    ''' </summary>
+    <Fact>
+    Public Sub Gerenciador_RegistersLogsInAndRemovesAnOperator()
+        ProgramaTeste.Abre()
+        Dim strUsuario As String = "op" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim objTela As frmADLogger = Forms.frmADLogger
+        Try
+            objTela.Show()
+            objTela.gbSenhaADLogger.Visible = False
+            objTela.gbADLogger.Visible = True
+            objTela.txtNome.Text = "Ana"
+            objTela.txtSobrenome.Text = "Lima"
+            objTela.txtUser.Text = strUsuario
+            objTela.txtSenha.Text = "s1"
+            Assert.Single(ProgramaTeste.FechaCaixas(Sub() objTela.btnCadastrar.PerformClick()))
+            Dim strItem As String = "Ana Lima (" & strUsuario & ")"
+            Assert.Contains(strItem, objTela.lbUsers.Items.Cast(Of Object)().Select(Function(o) CStr(o)))
+
+            Assert.True(objTela.verificarCadastro(strUsuario, "s1"))
+            Assert.Equal("Ana", objTela.loggedNome)
+            Assert.Single(ProgramaTeste.FechaCaixas(Sub() Assert.False(objTela.verificarCadastro(strUsuario, "s2"))))
+
+            objTela.lbUsers.SelectedItem = strItem
+            Responde(Sub() objTela.btnRemover.PerformClick(), DialogResult.Yes)
+            Assert.DoesNotContain(strItem, objTela.lbUsers.Items.Cast(Of Object)().Select(Function(o) CStr(o)))
+        Finally
+            Fecha("frmADLogger")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' frmHistorico, opened by a chart's History button: New makes a history file with the model's
+    ''' chart table; an existing file lists its recorded sequences, and OK shows the chosen one on the
+    ''' chart.
+    ''' </summary>
+    <Fact>
+    Public Sub Historico_NewFileThenItsSequencesAreListedAndShown()
+        FamaApoio.AbreModelo(24, "WUC211", 1)
+        Dim strArquivo As String = Path.Combine(NovaPasta(), "linha.his")
+        Try
+            Forms.frmWUC211_Chart.Show()
+            Forms.frmWUC211_Chart.cmdHistorico.PerformClick()
+            Dim objTela As frmHistorico = Forms.frmHistorico
+            Assert.True(objTela.Visible)
+            Assert.Empty(Responde(Sub() objTela.cmdNovo.PerformClick(), DialogResult.None, strArquivo))
+            Assert.Equal(strArquivo, Mod_General.gstructDadosTrend.strPathFileHistoricoTrend)
+            GravaSequencia(strArquivo, "WUC211", 24, 1, 3)
+
+            Assert.Empty(Responde(Sub() objTela.cmdExistente.PerformClick(), DialogResult.None, strArquivo))
+            Assert.Equal(1, objTela.dgridHistorico.Rows.Count)
+            Assert.Equal("3", CStr(objTela.dgridHistorico.Rows(0).Cells(3).Value))
+            objTela.dgridHistorico.CurrentCell = objTela.dgridHistorico.Rows(0).Cells(0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdOk.PerformClick()))
+            Assert.Equal(1, CInt(Mod_General.gstructDadosTrend.sintHistoricoSequencia))
+            Assert.False(Mod_General.MGE_CheckIsFormOpened("frmHistorico"))
+        Finally
+            Fecha("frmHistorico", "frmWUC211_Chart")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Export: each sequence of the history file chosen goes to its own sheet of the
+    ''' spreadsheet file chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub Export_HistorySequencesGoToASpreadsheet()
+        FamaApoio.AbreModelo(24, "WUC211", 1)
+        Dim strPasta As String = NovaPasta()
+        Dim strHistorico As String = Path.Combine(strPasta, "linha.his")
+        Dim strPlanilha As String = Path.Combine(strPasta, "linha.xls")
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strHistorico, "")
+        Mod_DataBase.ModSub_CopiaTabela("WUC211_Grafico", gdbTrab, objHistorico, strPasta & Path.DirectorySeparatorChar, "linha.his", "WUC211_Grafico")
+        objHistorico.Close()
+        GravaSequencia(strHistorico, "WUC211", 24, 1, 2)
+        GravaSequencia(strHistorico, "WUC211", 24, 2, 2)
+
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuExport.PerformClick()))
+        Dim objTela As frmExportToExcel = Forms.frmExportToExcel
+        Try
+            Assert.Empty(Responde(Sub() objTela.cmbAbrir.PerformClick(), DialogResult.None, strHistorico))
+            Assert.Equal(strHistorico, objTela.txtFileOpened.Text)
+            Assert.Empty(Responde(Sub() objTela.cmdExport.PerformClick(), DialogResult.None, strPlanilha))
+            Assert.Equal(strPlanilha, objTela.txtFileExported.Text)
+        Finally
+            Fecha("frmExportToExcel")
+        End Try
+        Dim objPlanilha As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(strPlanilha))
+        Assert.Equal(2, objPlanilha.NumberOfSheets)
+        Assert.Equal("Sequencia_2", objPlanilha.GetSheetName(1))
+        Assert.Equal(2, objPlanilha.GetSheetAt(1).LastRowNum)
+    End Sub
+
+    ''' <summary>
+    ''' A sequence of pnPontos points recorded in a history file, as a chart's recording writes it.
+    ''' </summary>
+    Private Shared Sub GravaSequencia(ByVal pstrArquivo As String, ByVal pstrNome As String, ByVal pintId As Integer, ByVal pintSequencia As Integer, ByVal pintPontos As Integer)
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(pstrArquivo)
+        Try
+            Dim rs As DAO.Recordset = objBanco.OpenRecordset(pstrNome & "_Grafico", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            For i As Integer = 1 To pintPontos
+                rs.AddNew()
+                rs.Fields("Sequencia").Value = pintSequencia
+                rs.Fields("Index").Value = i
+                rs.Fields("Tipo_Equip").Value = pintId
+                rs.Fields("Date_Time").Value = Now.AddSeconds(i)
+                rs.Fields("Entrada").Value = 10 * i
+                rs.Update()
+            Next
+            rs.Close()
+        Finally
+            objBanco.Close()
+        End Try
+    End Sub
+
+    Private Shared Function NovaPasta() As String
+        Dim strPasta As String = Path.Combine(Path.GetTempPath(), "shared" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strPasta)
+        Return strPasta
+    End Function
+
+    ''' <summary>
+    ''' Runs a routine of the program answering the modal boxes it shows, as the user would: each
+    ''' message box with presposta (closed when None), each file dialog with the file pstrArquivo.
+    ''' Returns the texts of the message boxes.
+    ''' </summary>
+    Private Shared Function Responde(ByVal objRotina As Action, ByVal presposta As DialogResult, Optional ByVal pstrArquivo As String = Nothing) As List(Of String)
+        Dim lstCaixas As New List(Of String)
+        Dim tmrResponde As New System.Windows.Forms.Timer()
+        Dim enmCampos As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        tmrResponde.Interval = 100
+        AddHandler tmrResponde.Tick,
+            Sub()
+                For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If objForm.GetType().Name.Contains("MessageBox") Then
+                        Dim objCampo As Reflection.FieldInfo = objForm.GetType().GetField("msgbox_text", enmCampos)
+                        lstCaixas.Add(If(objCampo Is Nothing, objForm.Text, CStr(objCampo.GetValue(objForm))))
+                        If presposta = DialogResult.None Then objForm.Close() Else objForm.DialogResult = presposta
+                    ElseIf objForm.GetType().Name = "DialogForm" AndAlso pstrArquivo IsNot Nothing Then
+                        ' Mono's file dialog: its name box and its Open/Save button.
+                        Dim objDialogo As Object = objForm.GetType().GetField("owner", enmCampos).GetValue(objForm)
+                        CType(GetType(FileDialog).GetField("fileNameComboBox", enmCampos).GetValue(objDialogo), ComboBox).Text = pstrArquivo
+                        CType(GetType(FileDialog).GetField("openSaveButton", enmCampos).GetValue(objDialogo), Button).PerformClick()
+                    End If
+                Next
+            End Sub
+        tmrResponde.Start()
+        Try
+            objRotina()
+        Finally
+            tmrResponde.Dispose()
+        End Try
+        Return lstCaixas
+    End Function
+
     ''' <summary>
     ''' A copy of one of the databases the build ships next to the program.
     ''' </summary>

@@ -54,10 +54,10 @@ Public Class WBT306Tests
         AbreWBT306()
         Dim frm As frmWBT306_Explorer = Forms.frmWBT306_Explorer
         Try
-            frm.Show()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
             Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWBT306_Config"))
             For Each strNo As String In New String() {"nVizualizarStatus", "nGrafico", "nLogDados"}
-                frm.trwWBT306Config.SelectedNode = frm.trwWBT306Config.Nodes.Find(strNo, True)(0)
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.trwWBT306Config.SelectedNode = frm.trwWBT306Config.Nodes.Find(strNo, True)(0)))
             Next
             Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWBT306_MonitoraStatus"))
             Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWBT306_Chart"))
@@ -78,7 +78,7 @@ Public Class WBT306Tests
         FamaApoio.DefineValor("WBT306_Config", "LINOXS02", 250)
         Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
         Try
-            frm.Show()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
             Assert.True(frm.FunBlnUpdateControlsWBT306())
             Assert.Equal(50, frm.dgViewLinXS.Rows.Count)
             Assert.Equal(50, frm.dgViewLinRS.Rows.Count)
@@ -106,11 +106,12 @@ Public Class WBT306Tests
             Mod_Comm.gintOnLineStatus = 1
             Dim frm As frmWBT306_Dwl_Up = Forms.frmWBT306_Dwl_Up
             Try
-                frm.Show()
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
                 frm.cmdDownload.PerformClick()
                 Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, FamaApoio.UltimoComando().CommandIndex)
                 Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
-                Assert.Contains(" 01 10 00 00 ", objDevice.Registro())
+                ' The writable block starts at the decimal point register (PDMA).
+                Assert.Contains(String.Format(" 01 10 00 {0:X2} ", FamaApoio.Offset("WBT306_Config", "PDMA")), objDevice.Registro())
 
                 FamaApoio.DefineValor("WBT306_Config", "SPAL1", 0)
                 frm.cmdUpload.PerformClick()
@@ -177,7 +178,7 @@ Public Class WBT306Tests
         AbreWBT306()
         Dim frm As frmWBT306_MonitoraStatus = Forms.frmWBT306_MonitoraStatus
         Try
-            frm.Show()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
             FamaApoio.DefineValor("WBT306_Modbus", "STA", 2)
             FamaApoio.DefineValor("WBT306_Modbus", "STR", &H101)
             Assert.True(frm.funblnUpdateStatusALarm())
@@ -207,7 +208,7 @@ Public Class WBT306Tests
         Dim frm As frmWBT306_Calibracao = Forms.frmWBT306_Calibracao
         Using objDevice As New DispositivoStandIn(19)
             Try
-                frm.Show()
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
                 Assert.Equal(12D, frm.nDUDA2.Value)
 
                 frm.cmdZeroAD1.PerformClick()
@@ -252,11 +253,11 @@ Public Class WBT306Tests
 
         Dim frm As frmWBT306_DataLog = Forms.frmWBT306_DataLog
         Try
-            frm.Show()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
             frm.txtFilePath.Text = Path.Combine(strPasta, "teste.Log")
             Mod_General.gstrFilePathLOG = frm.txtFilePath.Text
             Mod_Comm.gintOnLineStatus = 1
-            frm.cmbLog.PerformClick()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmbLog.PerformClick()))
             Assert.Equal(1, frm.dgLog.Rows.Count)
 
             dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "teste.Log"))

@@ -249,7 +249,8 @@ Public Class WMT305TelasTests
     ''' </summary>
     <Fact>
     Public Sub NovoArquivo_AbreOPresetDoProcesso()
-        Dim strArquivo As String = AppDomain.CurrentDomain.BaseDirectory & "WMT305_Processos\V2\Profibus\Caldo.mdb"
+        ' The path as frmWMT305_SelecionarProcesso builds it for a WMT305 V2 (Profibus).
+        Dim strArquivo As String = Mod_General.gstrAppPath & "WMT305_Processos\V2\Profibus\Caldo.mdb"
         Garravel.My.MyProject.Forms.frmMain.Sub_OpenFileByUser(strArquivo)
         Dim intId As Integer = 0
         Dim strNome As String = ""

@@ -26,22 +26,15 @@ Public Class WUC711Tests
     ''' </summary>
     <Fact>
     Public Sub Download_WUC711_WritesTheChannelsAndAlarmsToTheDevice()
-        Dim objQuadros As New List(Of String)
         Dim blnOk As Boolean = False
+        Dim objQuadros As List(Of String) = Nothing
         NaThreadDeTela(
             Sub()
                 Ambiente(2, "WUC711")
                 GravaCanal("WUC711_Config", "IndexCanal = 3", "Offset = 1.5, PDecimal = 1, Alarme_1 = 2")
                 GravaCanal("WUC711_Config", "IndexCanal = 5", "Ind_Min = 65533.5, PDecimal = 1")
                 GravaCanal("WUC711_Alarm", "IndexCanal = 2 AND Alarme = 2", "SetPoint = 12")
-                Dim objServidor As TcpListener = NovoServidor()
-                Dim objDispositivo As Task = Task.Run(Sub() Dispositivo(objServidor, objQuadros))
-                Conectar(objServidor)
-                Try
-                    blnOk = Mod_WUC711.MCM_FunBool_Download_WUC711()
-                Finally
-                    objServidor.Stop()
-                End Try
+                objQuadros = ComDispositivo(AddressOf EcoDaEscrita, Sub() blnOk = Mod_WUC711.MCM_FunBool_Download_WUC711())
             End Sub)
 
         Assert.True(blnOk)
@@ -50,6 +43,23 @@ Public Class WUC711Tests
         Assert.Equal(65536 - 25, RegistroEscrito(objQuadros, "IL05"))
         Assert.Equal(12, RegistroEscrito(objQuadros, "S202"))
         Assert.Equal(4, RegistroEscrito(objQuadros, "MA12"))
+    End Sub
+
+    ''' <summary>
+    ''' Download: a block the device refuses (function 16 + 128) ends the download there, False.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_WUC711_StopsAtTheBlockTheDeviceRefuses()
+        Dim blnOk As Boolean = True
+        Dim objQuadros As List(Of String) = Nothing
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
+                objQuadros = ComDispositivo(Function(q) Left(q, 1) & ChrW(&H90) & ChrW(2), Sub() blnOk = Mod_WUC711.MCM_FunBool_Download_WUC711())
+            End Sub)
+
+        Assert.False(blnOk)
+        Assert.Single(objQuadros)
     End Sub
 
     ''' <summary>
@@ -76,25 +86,53 @@ Public Class WUC711Tests
     End Sub
 
     ''' <summary>
-    ''' Channel configuration: the first start resets every channel and alarm, and the screen reads
-    ''' the channel back (a channel without a row reads 0).
+    ''' Channel configuration, each model's screen: a new file resets every channel and alarm when
+    ''' the screen opens; a channel's settings are saved and read back, a negative value stored as
+    ''' 65536 less its size; the frequency type is offered on channels 1 to 4 only.
     ''' </summary>
-    <Fact>
-    Public Sub Config_WUC711_ResetThenReadsTheChannel()
-        Dim objNegocio As cls_Bussines_WUC711 = Nothing
+    <Theory>
+    <InlineData(2, "WUC711")>
+    <InlineData(26, "WUC712")>
+    Public Sub AlarmeConfig_ResetsANewFileThenSavesAndReloadsAChannel(ByVal pintId As Integer, ByVal pstrNome As String)
+        Dim intTiposCanal3 As Integer = 0, intTiposCanal5 As Integer = 0
+        Dim intTipo As Integer = 0, intCondicao As Integer = 0
+        Dim decIndMax As Decimal = 0, decHisterese As Decimal = 0
         NaThreadDeTela(
             Sub()
-                Ambiente(2, "WUC711")
-                objNegocio = New cls_Bussines_WUC711()
-                objNegocio.Sub_InicializaPrms()
+                Ambiente(pintId, pstrNome)
+                Mod_General.gintFlagControl = 0
+                Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "AlarmeConfig", CallType.Get)
+                objTela.Show()
+                objTela.FunBlnGetBDDadosCanal(5)
+                intTiposCanal5 = Controle(objTela, "cmbTipoSensor").Items.Count
+                objTela.FunBlnGetBDDadosCanal(3)
+                intTiposCanal3 = Controle(objTela, "cmbTipoSensor").Items.Count
+                Controle(objTela, "cmbTipoSensor").SelectedIndex = 11
+                Controle(objTela, "nUpDowIndMax").Value = 250
+                Controle(objTela, "cmbAlarme1").SelectedIndex = 1
+                Controle(objTela, "nUpDowHisterese2").Value = -5
+                objTela.FunBlnSalvarBDDadosCanal(3)
+                objTela.FunBlnGetBDDadosCanal(4)
+                objTela.FunBlnGetBDDadosCanal(3)
+                intTipo = Controle(objTela, "cmbTipoSensor").SelectedIndex
+                decIndMax = Controle(objTela, "nUpDowIndMax").Value
+                intCondicao = Controle(objTela, "cmbAlarme1").SelectedIndex
+                decHisterese = Controle(objTela, "nUpDowHisterese2").Value
+                objTela.Close()
             End Sub)
 
-        Assert.Equal(13, objNegocio.intTipoSensor(16))
-        Assert.Equal(2, objNegocio.intPontoDecimal(16))
-        Assert.Equal(10, objNegocio.GetIndMax(16))
-        Assert.Equal(0, objNegocio.intTipoSensor(17))
-        Dim rs As DAO.Recordset = Mod_General.gdbTrab.OpenRecordset("SELECT * FROM [WUC711_Alarm] WHERE IndexCanal = 16 AND Alarme = 2")
+        Assert.Equal(intTiposCanal3 - 1, intTiposCanal5)
+        Assert.Equal(11, intTipo)
+        Assert.Equal(250D, decIndMax)
+        Assert.Equal(1, intCondicao)
+        Assert.Equal(-5D, decHisterese)
+        Dim rs As DAO.Recordset = Mod_General.gdbTrab.OpenRecordset("SELECT * FROM [" & pstrNome & "_Alarm] WHERE Alarme = 2 AND IndexCanal IN (3, 16) ORDER BY IndexCanal")
+        Assert.Equal(65531.0, CDbl(rs.Fields("Histerese").Value), 3)
+        rs.MoveNext()
         Assert.Equal(3, CInt(rs.Fields("Cond_Alarme").Value))
+        rs.Close()
+        rs = Mod_General.gdbTrab.OpenRecordset("SELECT * FROM [" & pstrNome & "_Config] WHERE IndexCanal = 16")
+        Assert.Equal(13, CInt(rs.Fields("TipoSensor").Value))
         rs.Close()
     End Sub
 
@@ -108,16 +146,7 @@ Public Class WUC711Tests
                 Ambiente(2, "WUC711")
                 GravaCanal("WUC711_Config", "IndexCanal = 1", "TipoSensor = 11, Ind_Max = 500")
                 GravaCanal("WUC711_Alarm", "IndexCanal = 1 AND Alarme = 1", "SetPoint = 250, Cond_Alarme = 1")
-                ' The channels of an open file: the first-start reset has been done.
-                Mod_General.gintFlagControl = 1
-                Dim objTela As frmWUC711Explorer = Garravel.My.MyProject.Forms.frmWUC711Explorer
-                objTela.Show()
-                Dim objConfig As TreeNode = objTela.trwWUC711Config.Nodes(0).Nodes(0)
-                objTela.trwWUC711Config.SelectedNode = objConfig.Nodes(0)
-                objTela.MnuCopiar.PerformClick()
-                objTela.trwWUC711Config.SelectedNode = objConfig.Nodes(1)
-                objTela.MnuColar.PerformClick()
-                objTela.Close()
+                ColarCanal(1, 2)
             End Sub)
 
         ' Selecting a channel saves the screen into the one it leaves, so channel 2 is compared with
@@ -141,26 +170,46 @@ Public Class WUC711Tests
     End Sub
 
     ''' <summary>
-    ''' WUC712 chart: a reading adds a row with each channel's value to the history file.
+    ''' Explorer: a frequency channel is not pasted on a channel above 4, which keeps its settings.
     ''' </summary>
     <Fact>
-    Public Sub Chart_WUC712_ReadingAddsAHistoryRow()
+    Public Sub Explorer_WUC711_FrequencyChannelIsNotPastedAboveChannel4()
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
+                GravaCanal("WUC711_Config", "IndexCanal = 2", "TipoSensor = 16")
+                GravaCanal("WUC711_Config", "IndexCanal = 6", "TipoSensor = 11")
+                ColarCanal(2, 6)
+            End Sub)
+
+        Dim rs As DAO.Recordset = Mod_General.gdbTrab.OpenRecordset("SELECT * FROM [WUC711_Config] WHERE IndexCanal = 6")
+        Assert.Equal(11, CInt(rs.Fields("TipoSensor").Value))
+        rs.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Chart, each model's screen: a reading adds a row with each channel's value to the history file.
+    ''' </summary>
+    <Theory>
+    <InlineData(2, "WUC711")>
+    <InlineData(26, "WUC712")>
+    Public Sub Chart_ReadingAddsAHistoryRow(ByVal pintId As Integer, ByVal pstrNome As String)
         Dim strHistorico As String = ""
         NaThreadDeTela(
             Sub()
-                Ambiente(26, "WUC712")
-                GravaValor("WUC712_Modbus", "EAI16", 42)
-                GravaValor("WUC712_Modbus", "TAMB", 25)
-                strHistorico = NovoHistorico("WUC712")
-                Dim objTela As frmWUC712_Chart = Garravel.My.MyProject.Forms.frmWUC712_Chart
+                Ambiente(pintId, pstrNome)
+                GravaValor(pstrNome & "_Modbus", "EAI16", 42)
+                GravaValor(pstrNome & "_Modbus", "TAMB", 25)
+                strHistorico = NovoHistorico(pstrNome)
+                Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "_Chart", CallType.Get)
                 objTela.Show()
-                objTela.FunblnUpdateChartWUC712(False)
+                CallByName(objTela, "FunblnUpdateChart" & pstrNome, CallType.Method, False)
                 objTela.Close()
             End Sub)
 
         Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
         Try
-            Dim rs As DAO.Recordset = objBanco.OpenRecordset("SELECT * FROM [WUC712_Grafico]")
+            Dim rs As DAO.Recordset = objBanco.OpenRecordset("SELECT * FROM [" & pstrNome & "_Grafico]")
             Assert.False(rs.EOF)
             Assert.Equal(42.0, CDbl(rs.Fields("Canal_16").Value), 3)
             Assert.Equal(25.0, CDbl(rs.Fields("TempAmbiente").Value), 3)
@@ -171,33 +220,70 @@ Public Class WUC711Tests
     End Sub
 
     ''' <summary>
-    ''' Calibration: the zero button of a 20 mA channel queues that channel's calibration frame.
+    ''' Communication screen: the port parameters read from the device (baud rate and parity codes
+    ''' of the Constante tables) are shown.
     ''' </summary>
     <Fact>
-    Public Sub Calibration_WUC711_ZeroOfAChannelQueuesItsFrame()
-        Dim objComando As Mod_Comm.gtypOnLineAsyncStructure = Nothing
+    Public Sub DwlUp_WUC711_ShowsThePortParametersReadFromTheDevice()
+        Dim strBaud As String = "", strParidade As String = ""
         NaThreadDeTela(
             Sub()
                 Ambiente(2, "WUC711")
-                Mod_Comm.gbytID = 7
+                ' BR0, PAR0, DR0, BR1, PAR1, DR1: 9600 (3), even (1), 5; 19200 (4), odd (2), 10.
+                Dim strRegistros As String = ChrW(0) & ChrW(3) & ChrW(0) & ChrW(1) & ChrW(0) & ChrW(5) & ChrW(0) & ChrW(4) & ChrW(0) & ChrW(2) & ChrW(0) & ChrW(10)
+                Dim objTela As frmWUC711_Dwl_Up = Garravel.My.MyProject.Forms.frmWUC711_Dwl_Up
+                ComDispositivo(Function(q) Left(q, 2) & ChrW(12) & strRegistros,
+                    Sub()
+                        objTela.Fun_BlnReadCommPrmWUC711("WUC711")
+                        strBaud = objTela.txtAtualBaudRateP1.Text
+                        strParidade = objTela.txtAtualParidadeP1.Text
+                    End Sub)
+            End Sub)
+
+        Assert.Equal("9600", strBaud)
+        Assert.Equal("EVEN", strParidade)
+    End Sub
+
+    ''' <summary>
+    ''' Calibration: the 20 mA span button of a channel queues its frame, and the value and AD count
+    ''' the device answers are shown in that channel's boxes once the queue is sent.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibration_WUC711_SpanOfAChannelShowsTheValueReadBack()
+        Dim objComando As Mod_Comm.gtypOnLineAsyncStructure = Nothing
+        Dim objQuadros As List(Of String) = Nothing
+        Dim strValor As String = "", strAD As String = ""
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
                 Mod_General.gintSenhaCalibWUI211 = 1000
                 Mod_Comm.gblnIsCommPolling.IsCommPoll = False
                 ReDim Mod_Comm.gAsyncCmmdSend(0)
                 Mod_Comm.gintOnLineStatus = 1
                 Try
-                    Dim objTela As frmWUC711Calibration = Garravel.My.MyProject.Forms.frmWUC711Calibration
-                    objTela.Show()
-                    ' The button's own click handler (PerformClick does nothing while its tab is not shown).
-                    objTela.GetType().GetMethod("cmdZeroCorrente_20mA_C1_Click", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(objTela, New Object() {objTela.cmdZeroCorrente_20mA_C5, EventArgs.Empty})
-                    objComando = Mod_Comm.gAsyncCmmdSend(UBound(Mod_Comm.gAsyncCmmdSend))
-                    objTela.Close()
+                    ' 20.01 mA (2001) at AD 31700.
+                    objQuadros = ComDispositivo(Function(q) Left(q, 5) & ChrW(7) & ChrW(&HD1) & ChrW(&H7B) & ChrW(&HD4),
+                        Sub()
+                            Dim objTela As frmWUC711Calibration = Garravel.My.MyProject.Forms.frmWUC711Calibration
+                            objTela.Show()
+                            ' The button's own click handler (PerformClick does nothing while its tab is not shown).
+                            objTela.GetType().GetMethod("cmdSpanCorrente_20mA_C1_Click", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(objTela, New Object() {objTela.cmdSpanCorrente_20mA_C3, EventArgs.Empty})
+                            objComando = Mod_Comm.gAsyncCmmdSend(UBound(Mod_Comm.gAsyncCmmdSend))
+                            ' As tmrOnLineComm hands the queue over.
+                            Mod_Comm.MDOSub_OnlineCmdAssincrono(objComando.CommandIndex, objComando.Buffer, objComando.TimeOut)
+                            strValor = objTela.txtSpanCorrente_20mA_C3.Text
+                            strAD = objTela.txtSpanCorrenteAD_20mA_C3.Text
+                            objTela.Close()
+                        End Sub)
                 Finally
                     Mod_Comm.gintOnLineStatus = 0
                 End Try
             End Sub)
 
-        Assert.Equal(92, objComando.CommandIndex)
-        Assert.Equal(ChrW(7) & "@" & ChrW(3) & ChrW(232) & ChrW(6) & ChrW(4) & ChrW(0) & ChrW(0), objComando.Buffer)
+        Assert.Equal(63, objComando.CommandIndex)
+        Assert.Equal(ChrW(1) & "@" & ChrW(3) & ChrW(232) & ChrW(18) & ChrW(2) & ChrW(0) & ChrW(0), Assert.Single(objQuadros))
+        Assert.Equal(20.01, CDbl(strValor), 3)
+        Assert.Equal("31700", strAD)
     End Sub
 
     ' ---------------------------------------------------------------------------------------------
@@ -208,8 +294,7 @@ Public Class WUC711Tests
     ''' _Modbus table and one _Config row per channel with its two _Alarm rows.
     ''' </summary>
     Private Sub Ambiente(ByVal pintId As Integer, ByVal pstrNome As String)
-        Dim objMain As Form = Garravel.My.MyProject.Forms.frmMain
-        If Not objMain.Visible Then objMain.Show()
+        ProgramaTeste.Abre()
 
         Dim strPrograma As String = Path.GetDirectoryName(New Uri(GetType(frmMain).Assembly.CodeBase).LocalPath)
         Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wuc" & Guid.NewGuid().ToString("N"))
@@ -260,6 +345,28 @@ Public Class WUC711Tests
         Return strArquivo
     End Function
 
+    ''' <summary>
+    ''' The WUC711 Explorer of an open file: Copiar on one channel, Colar on another.
+    ''' </summary>
+    Private Sub ColarCanal(ByVal pintDe As Integer, ByVal pintPara As Integer)
+        Mod_General.gintFlagControl = 1
+        Dim objTela As frmWUC711Explorer = Garravel.My.MyProject.Forms.frmWUC711Explorer
+        objTela.Show()
+        Dim objConfig As TreeNode = objTela.trwWUC711Config.Nodes(0).Nodes(0)
+        objTela.trwWUC711Config.SelectedNode = objConfig.Nodes(pintDe - 1)
+        objTela.MnuCopiar.PerformClick()
+        objTela.trwWUC711Config.SelectedNode = objConfig.Nodes(pintPara - 1)
+        objTela.MnuColar.PerformClick()
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A control of a screen that the test picks by model (the designers declare them Friend).
+    ''' </summary>
+    Private Shared Function Controle(ByVal objTela As Object, ByVal pstrNome As String) As Object
+        Return objTela.GetType().GetProperty(pstrNome, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic).GetValue(objTela)
+    End Function
+
     Private Sub GravaCanal(ByVal pstrTabela As String, ByVal pstrOnde As String, ByVal pstrValores As String)
         Mod_General.gdbTrab.Execute("UPDATE [" & pstrTabela & "] SET " & pstrValores & " WHERE " & pstrOnde & " ;")
     End Sub
@@ -280,10 +387,40 @@ Public Class WUC711Tests
     End Function
 
     ''' <summary>
-    ''' The test device: answers every frame behind the network header until the link closes; a
-    ''' write (function 16) gets its echo. Keeps the frames it received, without their header.
+    ''' The device's answer to a write (function 16): its first six bytes.
     ''' </summary>
-    Private Sub Dispositivo(ByVal objServidor As TcpListener, ByVal objQuadros As List(Of String))
+    Private Shared Function EcoDaEscrita(ByVal pstrQuadro As String) As String
+        Return Left(pstrQuadro, 6)
+    End Function
+
+    ''' <summary>
+    ''' Runs a routine with the program's network link pointed at a test device on this machine,
+    ''' which answers every frame (behind the six-byte network header) with pfnResposta. Returns the
+    ''' frames it received, without their header.
+    ''' </summary>
+    Private Function ComDispositivo(ByVal pfnResposta As Func(Of String, String), ByVal objRotina As Action) As List(Of String)
+        Dim objQuadros As New List(Of String)
+        Dim objServidor As TcpListener = NovoServidor()
+        Dim objDispositivo As Task = Task.Run(Sub() Dispositivo(objServidor, objQuadros, pfnResposta))
+        Mod_Comm.gbytID = 1
+        Mod_Comm.gbytTipoConexao = 2
+        Mod_General.gstrENIP = "127.0.0.1"
+        Mod_Comm.gintENPort = CShort(CType(objServidor.LocalEndpoint, IPEndPoint).Port)
+        Mod_Comm.glngTimeOutUser = 1000
+        Mod_Comm.gbytNumRetrans = 0
+        Mod_Comm.gblnGetout = False
+        Try
+            objRotina()
+        Finally
+            objServidor.Stop()
+        End Try
+        objDispositivo.Wait(5000)
+        SyncLock objQuadros
+            Return objQuadros.ToList()
+        End SyncLock
+    End Function
+
+    Private Sub Dispositivo(ByVal objServidor As TcpListener, ByVal objQuadros As List(Of String), ByVal pfnResposta As Func(Of String, String))
         Try
             Do
                 Using objCliente As TcpClient = objServidor.AcceptTcpClient()
@@ -296,8 +433,7 @@ Public Class WUC711Tests
                         SyncLock objQuadros
                             objQuadros.Add(strQuadro)
                         End SyncLock
-                        Dim strResposta As String = Left(strQuadro, 6)
-                        strResposta &= Mod_Comm.MCO_Fun0GeraCRC(strResposta)
+                        Dim strResposta As String = pfnResposta(strQuadro)
                         Dim bytResposta As New List(Of Byte) From {0, 0, 0, 0, 0, CByte(Len(strResposta))}
                         For Each chrByte As Char In strResposta
                             bytResposta.Add(CByte(AscW(chrByte)))
@@ -309,6 +445,7 @@ Public Class WUC711Tests
         Catch ex As SocketException
         Catch ex As IOException
         Catch ex As InvalidOperationException
+        Catch ex As ObjectDisposedException
         End Try
     End Sub
 
@@ -318,16 +455,6 @@ Public Class WUC711Tests
     Private Shared Function Registro(ByVal pstrQuadro As String, ByVal pintPos As Integer) As Integer
         Return AscW(pstrQuadro(pintPos)) * 256 + AscW(pstrQuadro(pintPos + 1))
     End Function
-
-    Private Sub Conectar(ByVal objServidor As TcpListener)
-        Mod_Comm.gbytID = 1
-        Mod_Comm.gbytTipoConexao = 2
-        Mod_General.gstrENIP = "127.0.0.1"
-        Mod_Comm.gintENPort = CShort(CType(objServidor.LocalEndpoint, IPEndPoint).Port)
-        Mod_Comm.glngTimeOutUser = 1000
-        Mod_Comm.gbytNumRetrans = 0
-        Mod_Comm.gblnGetout = False
-    End Sub
 
     ''' <summary>
     ''' gintENPort is a Short, so the test device listens on a port below 32768.
@@ -345,7 +472,8 @@ Public Class WUC711Tests
     End Function
 
     ''' <summary>
-    ''' Runs a routine that opens screens on its own STA thread, closing any message box it shows.
+    ''' Runs a routine that opens screens on its own STA thread; any message box it shows is answered
+    ''' with its first button (OK or Yes), as a user pressing Enter does.
     ''' </summary>
     Private Sub NaThreadDeTela(ByVal objRotina As Action)
         Dim objErro As Exception = Nothing
@@ -356,7 +484,10 @@ Public Class WUC711Tests
                 AddHandler tmrFecha.Tick,
                     Sub()
                         For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                            If objForm.GetType().Name.Contains("MessageBox") Then objForm.Close()
+                            If objForm.GetType().Name.Contains("MessageBox") Then
+                                Dim objBotao As Button = objForm.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK" OrElse b.Text.Replace("&", "") = "Yes")
+                                If objBotao IsNot Nothing Then objBotao.PerformClick() Else objForm.Close()
+                            End If
                         Next
                     End Sub
                 tmrFecha.Start()

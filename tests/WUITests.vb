@@ -68,6 +68,8 @@ Public Class WUITests
         DefineValor("WUI101_Config", "ENGHI", 123.4)
         DefineValor("WUI101_Config", "OFSIN", 65535)   ' -0.1
         Using objDevice As New DispositivoStandIn(22)
+            ' Going online reads the device's identification (its firmware picks the frames).
+            Assert.True(Mod_Comm.MolFunbln_OnLineSendingNetwork(0))
             Mod_Comm.gintOnLineStatus = 1
             Dim objTela As frmWUI101_Dwl_Up = Garravel.My.MyProject.Forms.frmWUI101_Dwl_Up
             Assert.Empty(CaixasFechadas(Sub() objTela.Show()))
@@ -88,6 +90,63 @@ Public Class WUITests
         End Using
         Assert.Equal(123.4!, Valor("WUI101_Config", "ENGHI"))
         Assert.Equal(65535.0!, Valor("WUI101_Config", "OFSIN"))
+    End Sub
+
+    ''' <summary>
+    ''' WUI101 download to a device with firmware below 1.2.26: the alarm types it lacks (7 to 9)
+    ''' fall back to 0 in the configuration before it goes out.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_WUI101_OldFirmwareTakesTheNewAlarmTypesBackTo0()
+        Modelo(22, "WUI101")
+        DefineValor("WUI101_Config", "TPAL1", 8)
+        Dim blnEnviado As Boolean = False
+        Using objDevice As New DispositivoStandIn(22)
+            Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.2.0"
+            Assert.Empty(CaixasFechadas(Sub() blnEnviado = Mod_WUI101.FunBln_DownConfigWUI101()))
+            Garravel.My.MyProject.Forms.frmWUI101_Config = Nothing
+        End Using
+        Assert.True(blnEnviado)
+        Assert.Equal(0.0!, Valor("WUI101_Config", "TPAL1"))
+    End Sub
+
+    ''' <summary>
+    ''' WUI101 download with no device on the link: it ends, reported as failed.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_WUI101_NoDevice_IsReportedAsFailed()
+        Modelo(22, "WUI101")
+        Using objDevice As New DispositivoStandIn(22)
+        End Using
+        Dim blnEnviado As Boolean = True
+        Dim lstCaixas As List(Of String) = CaixasFechadas(Sub() blnEnviado = Mod_WUI101.FunBln_DownConfigWUI101())
+        Assert.False(blnEnviado)
+        Throw New Exception("boxes: " & String.Join(" | ", lstCaixas))
+    End Sub
+
+    ''' <summary>
+    ''' WUI101 linearization table: a point out of the ±30000 range is reset to 0 with a message, a
+    ''' point in range is rounded to the decimal places chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_LinearizationPointOutOfRangeIsResetAndOthersRounded()
+        Modelo(22, "WUI101")
+        Dim objFora As Object = Nothing
+        Dim objDentro As Object = Nothing
+        Dim lstCaixas As List(Of String) = CaixasFechadas(
+            Sub()
+                Dim objTela As frmWUI101_Config = Garravel.My.MyProject.Forms.frmWUI101_Config
+                objTela.Show()
+                objTela.cmbPontoDecimal.SelectedIndex = 2
+                objTela.dgViewLin.Rows(0).Cells(1).Value = 40000
+                objTela.dgViewLin.Rows(1).Cells(2).Value = 12.347
+                objFora = objTela.dgViewLin.Rows(0).Cells(1).Value
+                objDentro = objTela.dgViewLin.Rows(1).Cells(2).Value
+                FechaTelas()
+            End Sub)
+        Assert.Single(lstCaixas)
+        Assert.Equal(0.0, CDbl(objFora))
+        Assert.Equal(12.35, CDbl(objDentro), 3)
     End Sub
 
     ''' <summary>
@@ -300,7 +359,10 @@ Public Class WUITests
         Assert.Equal(7, lstAbertas.Count)
     End Sub
 
+
     ' ---------------------------------------------------------------------------------------------
+
+    Private Shared mblnDescarte As Boolean
 
     ''' <summary>
     ''' The program up, then the model chosen as frmSelecEquip leaves the working database: the
@@ -310,6 +372,12 @@ Public Class WUITests
     ''' </summary>
     Private Sub Modelo(ByVal pintId As Integer, ByVal pstrNome As String)
         ProgramaTeste.Abre()
+        ' frmMain disposed as the test domain unloads, while the display is there (else the finalizer of
+        ' its status-bar progress bar fails at the end of the run). Asked of ProgramaTeste.Abre.
+        If Not mblnDescarte Then
+            mblnDescarte = True
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Garravel.My.MyProject.Forms.frmMain.Dispose()
+        End If
         FechaTelas()
         Mod_General.gdbTrab.Execute("DELETE FROM Equipamento")
         Dim rs As DAO.Recordset = Mod_General.gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -345,10 +413,10 @@ Public Class WUITests
         ReDim Mod_Comm.gAsyncCmmdSend(0)
     End Sub
 
-    ''' <summary>The screens that a test opened (frmMain's children) are closed.</summary>
+    ''' <summary>The screens that a test opened (all but frmMain) are closed.</summary>
     Private Sub FechaTelas()
-        For Each objTela As Form In Garravel.My.MyProject.Forms.frmMain.MdiChildren
-            objTela.Close()
+        For Each objTela As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If objTela IsNot Garravel.My.MyProject.Forms.frmMain Then objTela.Close()
         Next
     End Sub
 
