@@ -26,6 +26,9 @@ Public Class frmWBT306_RepGrafLin
     ''' </summary>
     Private m_bInitOk As Boolean = False
 
+    ' Mono raises CellValueChanged for the cells of a row being added (the .NET grid does not).
+    Private mblnAddingRow As Boolean
+
     ''' <summary>
     ''' Clearing the flag stops any ValueChanged raised during teardown from touching the grids.
     ''' </summary>
@@ -72,7 +75,7 @@ Public Class frmWBT306_RepGrafLin
                     ' Column order is point number, sensor value, BRIX. ChangeData_XS, NovoXY_XS
                     ' and cmdValidar all rely on this order.
                     sRow = {.Rows(i).Cells(0).Value, .Rows(i).Cells(1).Value, .Rows(i).Cells(2).Value}
-                    dgViewLinXS.Rows.Add(sRow)
+                    mblnAddingRow = True : dgViewLinXS.Rows.Add(sRow) : mblnAddingRow = False
                 Else
                     Exit Sub
                 End If
@@ -87,7 +90,7 @@ Public Class frmWBT306_RepGrafLin
             For i As Integer = nUDNumInicialRegRS.Value - 1 To nUDNumFinalRegRS.Value - 1
                 If i > -1 Then
                     sRow = {.Rows(i).Cells(0).Value, .Rows(i).Cells(1).Value, .Rows(i).Cells(2).Value}
-                    dgViewLinRS.Rows.Add(sRow)
+                    mblnAddingRow = True : dgViewLinRS.Rows.Add(sRow) : mblnAddingRow = False
                 Else
                     Exit Sub
                 End If
@@ -365,7 +368,7 @@ Public Class frmWBT306_RepGrafLin
             Dim sRow() As String
             ' The order here must match the grid columns: point, sensor value, BRIX.
             sRow = {linhaDataGrid, Analogico, XS}
-            dgViewLinXS.Rows.Add(sRow)
+            mblnAddingRow = True : dgViewLinXS.Rows.Add(sRow) : mblnAddingRow = False
         Next i
 
         ' Redrawing from the grid makes the chart show the rounded values, not the raw drag
@@ -417,7 +420,7 @@ Public Class frmWBT306_RepGrafLin
             Dim linhaDataGrid As String = CType(valuesSeries.Labels(i), String)
             Dim sRow() As String
             sRow = {linhaDataGrid, Analogico, XS}
-            dgViewLinRS.Rows.Add(sRow)
+            mblnAddingRow = True : dgViewLinRS.Rows.Add(sRow) : mblnAddingRow = False
         Next i
 
         ChangeData_RS()
@@ -426,7 +429,7 @@ Public Class frmWBT306_RepGrafLin
 
     Private Sub dgViewLinXS_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgViewLinXS.CellValueChanged
         ' Column 0 is the read-only point number, and row -1 is the header, so neither is checked.
-        If e.RowIndex > -1 And e.ColumnIndex > 0 Then
+        If e.RowIndex > -1 And e.ColumnIndex > 0 And Not mblnAddingRow Then
 
             dgViewLinXS.Refresh()
 
@@ -465,7 +468,7 @@ Public Class frmWBT306_RepGrafLin
     End Sub
     Private Sub dgViewLinRS_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgViewLinRS.CellValueChanged
         ' RS twin of the XS cell handler, with the same limits and resets.
-        If e.RowIndex > -1 And e.ColumnIndex > 0 Then
+        If e.RowIndex > -1 And e.ColumnIndex > 0 And Not mblnAddingRow Then
 
             dgViewLinRS.Refresh()
 
@@ -502,7 +505,6 @@ Public Class frmWBT306_RepGrafLin
 
 
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
-        Me.Dispose()
         Me.Close()
     End Sub
     ''' <summary>
@@ -536,7 +538,6 @@ Public Class frmWBT306_RepGrafLin
 
         End With
 
-        Me.Dispose()
         Me.Close()
     End Sub
 
@@ -574,7 +575,7 @@ Public Class frmWBT306_RepGrafLin
                     ' Only configuration row nUD - 1 is appended. This keeps the grid in step when
                     ' the value rises one step at a time.
                     sRow = {.Rows(nUD - 1).Cells(0).Value, .Rows(nUD - 1).Cells(1).Value, .Rows(nUD - 1).Cells(2).Value}
-                    dgViewLinXS.Rows.Add(sRow)
+                    mblnAddingRow = True : dgViewLinXS.Rows.Add(sRow) : mblnAddingRow = False
                     m_maxData_XS = nUD
                     ChangeData_XS()
                 End With
@@ -610,7 +611,7 @@ Public Class frmWBT306_RepGrafLin
             ElseIf nUD > m_maxData_RS Then
                 With My.Forms.frmWBT306_Config.dgViewLinRS
                     sRow = {.Rows(nUD - 1).Cells(0).Value, .Rows(nUD - 1).Cells(1).Value, .Rows(nUD - 1).Cells(2).Value}
-                    dgViewLinRS.Rows.Add(sRow)
+                    mblnAddingRow = True : dgViewLinRS.Rows.Add(sRow) : mblnAddingRow = False
                     m_maxData_RS = nUD
                     ChangeData_RS()
                 End With
@@ -654,7 +655,7 @@ Public Class frmWBT306_RepGrafLin
                 With My.Forms.frmWBT306_Config.dgViewLinRS
                     sRow = {.Rows(nUD - 1).Cells(0).Value, .Rows(nUD - 1).Cells(1).Value, .Rows(nUD - 1).Cells(2).Value}
                     ' The new lower point is first appended at the end of the grid.
-                    dgViewLinRS.Rows.Add(sRow)
+                    mblnAddingRow = True : dgViewLinRS.Rows.Add(sRow) : mblnAddingRow = False
 
                     With dgViewLinRS
                         ' Each pass moves the first row to the end. The pass count equals the
@@ -663,7 +664,7 @@ Public Class frmWBT306_RepGrafLin
                         ' to 10.
                         For i As Integer = m_minData_RS - 1 To nUDNumFinalRegRS.Value - 1
                             sRow = {.Rows(0).Cells(0).Value, .Rows(0).Cells(1).Value, .Rows(0).Cells(2).Value}
-                            dgViewLinRS.Rows.Add(sRow)
+                            mblnAddingRow = True : dgViewLinRS.Rows.Add(sRow) : mblnAddingRow = False
                             dgViewLinRS.Rows.RemoveAt(0)
                         Next i
                     End With
@@ -697,14 +698,14 @@ Public Class frmWBT306_RepGrafLin
             ElseIf nUD < m_minData_XS Then
                 With My.Forms.frmWBT306_Config.dgViewLinXS
                     sRow = {.Rows(nUD - 1).Cells(0).Value, .Rows(nUD - 1).Cells(1).Value, .Rows(nUD - 1).Cells(2).Value}
-                    dgViewLinXS.Rows.Add(sRow)
+                    mblnAddingRow = True : dgViewLinXS.Rows.Add(sRow) : mblnAddingRow = False
 
                     With dgViewLinXS
                         ' The same rotation as in the RS handler puts the new lower point at the
                         ' top of the grid.
                         For i As Integer = m_minData_XS - 1 To nUDNumFinalRegXS.Value - 1
                             sRow = {.Rows(0).Cells(0).Value, .Rows(0).Cells(1).Value, .Rows(0).Cells(2).Value}
-                            dgViewLinXS.Rows.Add(sRow)
+                            mblnAddingRow = True : dgViewLinXS.Rows.Add(sRow) : mblnAddingRow = False
                             dgViewLinXS.Rows.RemoveAt(0)
                         Next i
                     End With

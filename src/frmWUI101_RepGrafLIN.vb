@@ -215,12 +215,13 @@ Public Class frmWUI101_RepGrafLin
     End Sub
 
     ''' <summary>
-    ''' Only LIN_IN and LIN_OUT are checked, because column 0 is the read-only point number.
+    ''' Only LIN_IN and LIN_OUT are checked, because column 0 is the read-only point number. Rows
+    ''' that the constructor adds (Mono raises this event for them) are not.
     ''' </summary>
     Private Sub dgViewLin_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgViewLin.CellValueChanged
         Dim valueMin, valueMax, value As Single
 
-        If e.RowIndex > -1 And e.ColumnIndex > 0 Then
+        If m_bInitOk And e.RowIndex > -1 And e.ColumnIndex > 0 Then
 
             Me.dgViewLin.Refresh()
 
@@ -261,7 +262,8 @@ Public Class frmWUI101_RepGrafLin
     End Sub
 
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
-        Me.Dispose()
+        ' Closed, not disposed first: FormClosed disposes it (disposed before closing, Mono leaves the
+        ' windows that ShowDialog disabled disabled).
         Me.Close()
     End Sub
 
@@ -287,7 +289,6 @@ Public Class frmWUI101_RepGrafLin
 
         dgView = Nothing
 
-        Me.Dispose()
         Me.Close()
     End Sub
 

@@ -16,9 +16,37 @@ Imports Garravel
 ''' </summary>
 Friend Module ProgramaTeste
 
+    Private mobjMain As frmMain
+
     Friend Sub Abre()
         If Garravel.My.MyProject.Forms.frmMain.Visible Then Exit Sub
+        ' frmMain_Load takes its data folder from My.Application.Info: under xunit's -noappdomain that is
+        ' the runner's folder, with shadow copying a copy of the assemblies alone; the load then fails and
+        ' its End ends the run with no results.
+        If Not File.Exists(Path.Combine(Garravel.My.MyProject.Application.Info.DirectoryPath, "Linguagem.mdb")) Then
+            Throw New InvalidOperationException("No Linguagem.mdb in " & Garravel.My.MyProject.Application.Info.DirectoryPath & ": run the tests with -noshadow, in an AppDomain (no -noappdomain).")
+        End If
         FechaCaixas(Sub() Garravel.My.MyProject.Forms.frmMain.Show())
+        If mobjMain Is Nothing Then
+            mobjMain = Garravel.My.MyProject.Forms.frmMain
+            AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf Fecha
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Before the test domain unloads. Under Mono a ToolStripControlHost (frmMain's status-bar progress
+    ''' bar, once a download has shown it) disposes its hosted control from its own finalizer, and that
+    ''' control's back buffer has a finalizer too: at the unload both run, the second fails in
+    ''' DestroyOffscreenDrawable and the unload times out. The forms are disposed first, while the
+    ''' display is still up.
+    ''' </summary>
+    Private Sub Fecha(ByVal sender As Object, ByVal e As EventArgs)
+        For Each objForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+            objForm.Dispose()
+        Next
+        mobjMain.Dispose()
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
     ''' <summary>

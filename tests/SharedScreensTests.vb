@@ -93,6 +93,26 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' The model opened as File > New leaves it (FamaApoio.AbreModelo), with the menus that frmSelecEquip
+    ''' enables.
+    ''' </summary>
+    Private Shared Sub AbreModelo(ByVal pintId As Integer, ByVal pstrNome As String, ByVal pintVersao As Integer)
+        FamaApoio.AbreModelo(pintId, pstrNome, pintVersao)
+        Forms.frmMain.Sub_EnableMenusStart(True)
+        gobjFileStatus.FileOpened = True
+    End Sub
+
+    ''' <summary>
+    ''' Online with the device at address 1, as frmOnline leaves the program once it found it (its
+    ''' firmware in gtypCmdLook) and went online.
+    ''' </summary>
+    Private Shared Sub VaiOnline(ByVal pstrFirmware As String)
+        Mod_Comm.gtypCmdLook.intID = 1
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = pstrFirmware
+        Forms.frmMain.Sub_GoOnline()
+    End Sub
+
+    ''' <summary>
     ''' Tools > Communication lists the baud rates and parities of Constante.mdb, and its Close keeps
     ''' the link chosen on it: Ethernet, the IP typed in four parts, the device id, time-out and retries.
     ''' </summary>
@@ -131,19 +151,8 @@ Public Class SharedScreensTests
     ''' </summary>
     <Fact>
     Public Sub FileNew_ChosenModelGetsItsTablesAndEditor()
-        ProgramaTeste.Abre()
-        Mod_Comm.gintOnLineStatus = 0
-        gobjFileStatus.FileOpened = False
-        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuFileNew.PerformClick()))
-        Dim objTela As frmSelecEquip = Forms.frmSelecEquip
         Try
-            Dim intItem As Integer = -1
-            For i As Integer = 0 To objTela.lUESelectDevice.Items.Count - 1
-                objTela.lUESelectDevice.ItemIndex = i
-                If CStr(objTela.lUESelectDevice.GetColumnValue("Name")) = "WUC211/V1" Then intItem = i : Exit For
-            Next
-            Assert.NotEqual(-1, intItem)
-            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdFechar.PerformClick()))
+            NovoArquivo("WUC211/V1")
             Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWUC211_Explorer"))
             Dim intId As Integer = 0
             Dim strNome As String = ""
@@ -159,13 +168,33 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' File > New with the model pstrModelo ("Name/Vn") chosen on frmSelecEquip, as the user does it.
+    ''' </summary>
+    Private Shared Sub NovoArquivo(ByVal pstrModelo As String)
+        ProgramaTeste.Abre()
+        Mod_Comm.gintOnLineStatus = 0
+        gobjFileStatus.FileOpened = False
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuFileNew.PerformClick()))
+        Dim objTela As frmSelecEquip = Forms.frmSelecEquip
+        Dim intItem As Integer = -1
+        For i As Integer = 0 To objTela.lUESelectDevice.Items.Count - 1
+            objTela.lUESelectDevice.ItemIndex = i
+            If CStr(objTela.lUESelectDevice.GetColumnValue("Name")) = pstrModelo Then intItem = i : Exit For
+        Next
+        Assert.NotEqual(-1, intItem)
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdFechar.PerformClick()))
+        Mod_Comm.gbytID = 1
+        ReDim Mod_Comm.gAsyncCmmdSend(0)
+    End Sub
+
+    ''' <summary>
     ''' Tools > Online: the scan of one address finds the device by its report id; Download writes the
     ''' open file into it and goes online; back offline, Upload reads it into a new file and opens the
     ''' family's editor with the values read.
     ''' </summary>
     <Fact>
     Public Sub Online_ScanDownloadThenUpload()
-        FamaApoio.AbreModelo(24, "WUC211", 1)
+        AbreModelo(24, "WUC211", 1)
         FamaApoio.DefineValor("WUC211_Config", "ENGHI", 750)
         gobjFileStatus.FileOpened = True
         gobjFileStatus.FileSaved = True
@@ -211,7 +240,7 @@ Public Class SharedScreensTests
     ''' </summary>
     <Fact>
     Public Sub Online_CommPrm_ReadsAndChangesTheDeviceLink()
-        FamaApoio.AbreModelo(24, "WUC211", 1)
+        AbreModelo(24, "WUC211", 1)
         Dim objTela As frmOnline = Forms.frmOnline
         Using objDevice As New DispositivoStandIn(24)
             Try
@@ -248,7 +277,7 @@ Public Class SharedScreensTests
     ''' </summary>
     <Fact>
     Public Sub TestComm_SendsTheTypedFrameAndShowsTheReply()
-        FamaApoio.AbreModelo(24, "WUC211", 1)
+        AbreModelo(24, "WUC211", 1)
         Using objDevice As New DispositivoStandIn(24)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuTestComm.PerformClick()))
             Dim objTela As frmTestComm = Forms.frmTestComm
@@ -329,7 +358,7 @@ Public Class SharedScreensTests
     ''' </summary>
     <Fact>
     Public Sub Historico_NewFileThenItsSequencesAreListedAndShown()
-        FamaApoio.AbreModelo(24, "WUC211", 1)
+        AbreModelo(24, "WUC211", 1)
         Dim strArquivo As String = Path.Combine(NovaPasta(), "linha.his")
         Try
             Forms.frmWUC211_Chart.Show()
@@ -346,7 +375,7 @@ Public Class SharedScreensTests
             objTela.dgridHistorico.CurrentCell = objTela.dgridHistorico.Rows(0).Cells(0)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdOk.PerformClick()))
             Assert.Equal(1, CInt(Mod_General.gstructDadosTrend.sintHistoricoSequencia))
-            Assert.False(Mod_General.MGE_CheckIsFormOpened("frmHistorico"))
+            Assert.Equal(strArquivo, Forms.frmWUC211_Chart.Text)
         Finally
             Fecha("frmHistorico", "frmWUC211_Chart")
         End Try
@@ -358,7 +387,7 @@ Public Class SharedScreensTests
     ''' </summary>
     <Fact>
     Public Sub Export_HistorySequencesGoToASpreadsheet()
-        FamaApoio.AbreModelo(24, "WUC211", 1)
+        AbreModelo(24, "WUC211", 1)
         Dim strPasta As String = NovaPasta()
         Dim strHistorico As String = Path.Combine(strPasta, "linha.his")
         Dim strPlanilha As String = Path.Combine(strPasta, "linha.xls")
@@ -382,6 +411,132 @@ Public Class SharedScreensTests
         Assert.Equal(2, objPlanilha.NumberOfSheets)
         Assert.Equal("Sequencia_2", objPlanilha.GetSheetName(1))
         Assert.Equal(2, objPlanilha.GetSheetAt(1).LastRowNum)
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Conversor Configuração: a WMT305 V1 file, saved as the program saves it, is opened and
+    ''' converted to WMT305 V2: its Equipamento row and tables become the V2 model's, and the screen
+    ''' shows the converted file.
+    ''' </summary>
+    <Fact>
+    Public Sub Conversor_ConvertsAWMT305FileToVersion2()
+        AbreModelo(36, "WMT305", 1)
+        Dim strArquivo As String = Path.Combine(NovaPasta(), "sonda.wbs")
+        gobjFileStatus.FileSaved = False
+        Assert.Empty(Responde(Sub() Forms.frmMain.cmdFileSave(), DialogResult.None, strArquivo))
+        Assert.True(File.Exists(strArquivo))
+
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuConversorConfiguracao.PerformClick()))
+        Dim objTela As frmConversorConfiguracao = Forms.frmConversorConfiguracao
+        Try
+            Assert.Single(Responde(Sub() objTela.cmbAbrir.PerformClick(), DialogResult.OK, strArquivo))
+            Assert.Equal("WMT305", objTela.lblEquip.Text)
+            Assert.Equal("1", objTela.lblVersao.Text)
+            Assert.Equal({"Arquivo convertido com sucesso!"}, Responde(Sub() objTela.cmdConverterToWMT305_V2.PerformClick(), DialogResult.OK))
+            Assert.Equal("2", objTela.lblVersao.Text)
+        Finally
+            Fecha("frmConversorConfiguracao")
+        End Try
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strArquivo)
+        Try
+            Dim rs As DAO.Recordset = objBanco.OpenRecordset("Equipamento")
+            Assert.Equal(38, CInt(rs.Fields("EqId").Value))
+            rs.Close()
+        Finally
+            objBanco.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Monitoring, online: the screen lists the device's Modbus table; its cyclic read has
+    ''' frmMain's poll bring the device's registers into it, and the table is exported to a
+    ''' spreadsheet file.
+    ''' </summary>
+    <Fact>
+    Public Sub Monitoracao_CyclicReadShowsTheDeviceRegistersAndExports()
+        AbreModelo(24, "WUC211", 1)
+        Dim strPlanilha As String = Path.Combine(NovaPasta(), "monit.xls")
+        Using objDevice As New DispositivoStandIn(24)
+            ' The device's input type register (TYPIN, 40001) holds 7.
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(0) & Chr(0) & Chr(7)))
+            VaiOnline("02.08.16")
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuMonitoracao.PerformClick()))
+                Espera(Function() Mod_General.MGE_CheckIsFormOpened("frmmonitoracao"))
+                Dim objTela As frmmonitoracao = Forms.frmmonitoracao
+                Assert.Equal(83, objTela.DataGridView1.Rows.Count)
+                Assert.Equal("TYPIN", CStr(objTela.DataGridView1.Rows(0).Cells("colMnemonico").Value))
+
+                objTela.cmdCyclic.PerformClick()
+                Espera(Function() CStr(objTela.DataGridView1.Rows(0).Cells("colValor").Value) = "7")
+                objTela.cmdCyclic.PerformClick()
+                Assert.Equal(0, Mod_Comm.gintOnLineStatus And 2)
+
+                Assert.Single(Responde(Sub() objTela.cmbExportToExcel.PerformClick(), DialogResult.None, strPlanilha))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                Forms.frmMain.sub_GoOffline()
+                Espera(Function() Not Forms.frmMain.bgwThread_Comm_03.IsBusy)
+                Fecha("frmmonitoracao")
+            End Try
+        End Using
+        Dim objPlanilha As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(strPlanilha))
+        Assert.Equal(83, objPlanilha.GetSheetAt(0).LastRowNum)
+        Assert.Equal(7.0, objPlanilha.GetSheetAt(0).GetRow(1).GetCell(2).NumericCellValue)
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Monitoring Alarms, online with a WUC711: its read has frmMain's poll bring the alarm
+    ''' states into the LEDs (bit n of MSA1 is channel n + 1), and the relay buttons send the reset
+    ''' and force words to the relay register R101.
+    ''' </summary>
+    <Fact>
+    Public Sub MonitAlarmes_ShowsTheAlarmStatesAndResetsAndForcesTheRelays()
+        NovoArquivo("WUC711/V1")
+        Using objDevice As New DispositivoStandIn(2)
+            ' Alarm 1 on in channels 1 and 3 (MSA1, register 239).
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(239) & Chr(0) & Chr(5)))
+            VaiOnline("02.06.03")
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.MnuMonitAlarms.PerformClick()))
+                Espera(Function() Mod_General.MGE_CheckIsFormOpened("frmMonit_Alarmes"))
+                Dim objTela As frmMonit_Alarmes = Forms.frmMonit_Alarmes
+                Assert.True(objTela.cmdForceRele1.Visible)
+
+                objTela.cmdLeitura.PerformClick()
+                Espera(Function() Aceso(objTela.VbWidgetAl1C1) And Aceso(objTela.VbWidgetAl1C3))
+                Assert.False(Aceso(objTela.VbWidgetAl1C2))
+                objTela.cmdLeitura.PerformClick()
+                Assert.Equal(0, Mod_Comm.gintOnLineStatus And 32)
+
+                objTela.cmdResetRele1.PerformClick()
+                Espera(Function() objDevice.Registro().Contains("RX 00 00 00 00 00 06 01 06 00 F2 00 01"))
+                objTela.cmdForceRele2.PerformClick()
+                Espera(Function() objDevice.Registro().Contains("RX 00 00 00 00 00 06 01 06 00 F2 00 08"))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                Forms.frmMain.sub_GoOffline()
+                Espera(Function() Not Forms.frmMain.bgwThread_Comm_03.IsBusy)
+                Fecha("frmMonit_Alarmes", "frmWUC711Explorer")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>The LED of a status widget: its one StopLight's one Bulb.</summary>
+    Private Shared Function Aceso(ByVal objWidget As GraphicsServer.GSNet.Widgets.VBWidgetWin) As Boolean
+        Return CType(objWidget.Widget.DeviceList.Item(0), GraphicsServer.GSNet.Widgets.StopLight).BulbList.GetBulb(0).IsActive
+    End Function
+
+    ''' <summary>
+    ''' Lets the program's timers and workers run until the condition holds (8 s at most).
+    ''' </summary>
+    Private Shared Sub Espera(ByVal objCondicao As Func(Of Boolean))
+        Dim dtmLimite As Date = Now.AddSeconds(8)
+        Do Until objCondicao() Or Now > dtmLimite
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.True(objCondicao(), "the program did not get there in time")
     End Sub
 
     ''' <summary>

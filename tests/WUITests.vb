@@ -111,7 +111,7 @@ Public Class WUITests
     End Sub
 
     ''' <summary>
-    ''' WUI101 download with no device on the link: it ends, reported as failed.
+    ''' WUI101 download with no device on the link: it ends with the communication failure.
     ''' </summary>
     <Fact>
     Public Sub Download_WUI101_NoDevice_IsReportedAsFailed()
@@ -121,7 +121,7 @@ Public Class WUITests
         Dim blnEnviado As Boolean = True
         Dim lstCaixas As List(Of String) = CaixasFechadas(Sub() blnEnviado = Mod_WUI101.FunBln_DownConfigWUI101())
         Assert.False(blnEnviado)
-        Throw New Exception("boxes: " & String.Join(" | ", lstCaixas))
+        Assert.Equal(Mod_General.GetStrings(99 + Mod_General.gintLanguage), lstCaixas.Last())
     End Sub
 
     ''' <summary>
@@ -147,6 +147,33 @@ Public Class WUITests
         Assert.Single(lstCaixas)
         Assert.Equal(0.0, CDbl(objFora))
         Assert.Equal(12.35, CDbl(objDentro), 3)
+    End Sub
+
+    ''' <summary>
+    ''' WUI101 linearization graph: it opens on the table of the configuration screen, and the point
+    ''' edited on it goes back to that table when validated; the program is usable again.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_GraphEditsTheLinearizationTable()
+        Modelo(22, "WUI101")
+        Dim objSaida As Object = Nothing
+        Dim objTela As frmWUI101_Config = Garravel.My.MyProject.Forms.frmWUI101_Config
+        Assert.Empty(CaixasFechadas(
+            Sub()
+                objTela.Show()
+                objTela.tabWUI101.SelectedTab = objTela.tabLin
+                ComDialogo("frmWUI101_RepGrafLin",
+                    Sub(objGrafico As frmWUI101_RepGrafLin)
+                        objGrafico.dgViewLin.Rows(0).Cells(2).Value = 123
+                        objGrafico.cmdValidar.PerformClick()
+                    End Sub,
+                    Sub() objTela.cmdLinAnaGrafico.PerformClick())
+                objSaida = objTela.dgViewLin.Rows(0).Cells(2).Value
+            End Sub))
+        Dim blnUsavel As Boolean = Garravel.My.MyProject.Forms.frmMain.Enabled And objTela.Enabled
+        FechaTelas()
+        Assert.Equal(123.0, CDbl(objSaida))
+        Assert.True(blnUsavel)
     End Sub
 
     ''' <summary>
@@ -465,6 +492,28 @@ Public Class WUITests
         End Try
         Return lstCaixas
     End Function
+
+    ''' <summary>
+    ''' Runs a routine that opens a modal dialog, and acts on the dialog once it is open.
+    ''' </summary>
+    Private Sub ComDialogo(Of T As Form)(ByVal pstrDialogo As String, ByVal objAcao As Action(Of T), ByVal objRotina As Action)
+        Dim tmrDialogo As New Timer()
+        tmrDialogo.Interval = 100
+        AddHandler tmrDialogo.Tick,
+            Sub()
+                Dim objDialogo As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Name = pstrDialogo AndAlso f.Visible)
+                If objDialogo IsNot Nothing Then
+                    tmrDialogo.Stop()
+                    objAcao(CType(objDialogo, T))
+                End If
+            End Sub
+        tmrDialogo.Start()
+        Try
+            objRotina()
+        Finally
+            tmrDialogo.Dispose()
+        End Try
+    End Sub
 
     ''' <summary>A register address as the device stand-in's wire log writes it ("00 2C").</summary>
     Private Shared Function Hex4(ByVal pintValor As Integer) As String
