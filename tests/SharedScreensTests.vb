@@ -104,9 +104,10 @@ Public Class SharedScreensTests
 
     ''' <summary>
     ''' Online with the device at address 1, as frmOnline leaves the program once it found it (its
-    ''' firmware in gtypCmdLook) and went online.
+    ''' firmware in gtypCmdLook) and went online; the scan period (Tools > Communication) is 0.2 s.
     ''' </summary>
     Private Shared Sub VaiOnline(ByVal pstrFirmware As String)
+        Mod_Comm.gsngMonitorPeriod = 0.2
         Mod_Comm.gtypCmdLook.intID = 1
         Mod_Comm.gtypCmdLook.strFirmwareVersion = pstrFirmware
         Forms.frmMain.Sub_GoOnline()
@@ -525,6 +526,79 @@ Public Class SharedScreensTests
     ''' <summary>The LED of a status widget: its one StopLight's one Bulb.</summary>
     Private Shared Function Aceso(ByVal objWidget As GraphicsServer.GSNet.Widgets.VBWidgetWin) As Boolean
         Return CType(objWidget.Widget.DeviceList.Item(0), GraphicsServer.GSNet.Widgets.StopLight).BulbList.GetBulb(0).IsActive
+    End Function
+
+    ''' <summary>
+    ''' Tools > Calibração, online with a WUI211/V2: a registered operator logs in (the device takes the
+    ''' calibration password), then zero, the 10 V span and channel 1's 20 mA span go to the device
+    ''' with the reply shown in their fields, the serial number is written and the calibration saved.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_LoginZeroSpansSerialAndSave()
+        AbreModelo(6, "WUI211", 2)
+        Dim strUsuario As String = NovoOperador(1)
+        Using objDevice As New DispositivoStandIn(6)
+            VaiOnline("02.09.00")
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.MnuCalibracao.PerformClick()))
+                Dim objTela As frmGeneralCalibration = Forms.frmGeneralCalibration
+                Assert.True(objTela.Visible)
+                Assert.False(objTela.gbCalibracao.Visible)
+                objTela.txtUsuario.Text = strUsuario
+                objTela.txtSenha.Text = "s1"
+                objTela.btnLogin.PerformClick()
+                Espera(Function() objTela.gbCalibracao.Visible)
+                Assert.Equal("Ana Lima", objTela.lblnomeCompleto.Text)
+                Assert.Contains("RX 00 00 00 00 00 07 01 40 27 0F 00 00 00", objDevice.Registro())
+
+                objTela.tabCalibracao.SelectedTab = objTela.tabGeral
+                objTela.cmdZero.PerformClick()
+                Espera(Function() objDevice.Registro().Contains("RX 00 00 00 00 00 08 01 40 27 0F 01 00 00 00"))
+                objTela.txtSpan10V.Text = ""
+                objTela.cmdSpan10V.PerformClick()
+                Espera(Function() objTela.txtSpan10V.Text = "0")
+
+                objTela.tabCalibracao.SelectedTab = objTela.tabCorrente
+                objTela.txtSpanCorrente_20mA_C1.Text = ""
+                objTela.cmdSpanCorrente_20mA_C1.PerformClick()
+                Espera(Function() objTela.txtSpanCorrente_20mA_C1.Text = "0")
+
+                objTela.tabCalibracao.SelectedTab = objTela.TabTrocaSerial
+                objTela.nUDSerial.Value = 4711
+                objTela.cmdEnviarSerial.PerformClick()
+                Espera(Function() objDevice.Registro().Contains("RX 00 00 00 00 00 08 01 40 27 0F 18 00 12 67"))
+
+                objTela.cmdSalvar.PerformClick()
+                Espera(Function() objDevice.Registro().Contains("RX 00 00 00 00 00 07 01 40 27 0F 14 00 00"))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                Forms.frmMain.sub_GoOffline()
+                Fecha("frmGeneralCalibration")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An operator account (Ana Lima, password s1) of the level given in the program's Users.mdb, as
+    ''' Tools > Gerenciador registers it; returns its user name.
+    ''' </summary>
+    Private Shared Function NovoOperador(ByVal pintNivel As Integer) As String
+        Dim strUsuario As String = "op" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb"))
+        Try
+            Dim rs As DAO.Recordset = objBanco.OpenRecordset("Cadastros", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rs.AddNew()
+            rs.Fields("Nome").Value = "Ana"
+            rs.Fields("Sobrenome").Value = "Lima"
+            rs.Fields("Usuário").Value = strUsuario
+            rs.Fields("Senha").Value = "s1"
+            rs.Fields("Level").Value = pintNivel
+            rs.Update()
+            rs.Close()
+        Finally
+            objBanco.Close()
+        End Try
+        Return strUsuario
     End Function
 
     ''' <summary>

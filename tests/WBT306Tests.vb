@@ -273,4 +273,102 @@ Public Class WBT306Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Linearization table: the factor multiplies the BRIX column of every point; addition only
+    ''' touches the points whose input is above zero.
+    ''' </summary>
+    <Fact>
+    Public Sub Linearizacao_FatorNaColunaBrix()
+        AbreWBT306()
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            frm.tabWBT306.SelectedTab = frm.tabLin
+            frm.dgViewLinXS.Rows(0).Cells(1).Value = 0
+            frm.dgViewLinXS.Rows(0).Cells(2).Value = 150
+            frm.dgViewLinXS.Rows(1).Cells(1).Value = 10
+            frm.dgViewLinXS.Rows(1).Cells(2).Value = 20
+            frm.radioFatorMulXS.Checked = True
+            frm.txtFatorMulXS.Text = "2"
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdFatorMulXS.PerformClick()))
+            Assert.Equal(300.0, CDbl(frm.dgViewLinXS.Rows(0).Cells(2).Value))
+            Assert.Equal(40.0, CDbl(frm.dgViewLinXS.Rows(1).Cells(2).Value))
+            Assert.Equal("1", frm.txtFatorMulXS.Text)
+
+            frm.radioFatorAdiXS.Checked = True
+            frm.txtFatorMulXS.Text = "5"
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdFatorMulXS.PerformClick()))
+            Assert.Equal(300.0, CDbl(frm.dgViewLinXS.Rows(0).Cells(2).Value))
+            Assert.Equal(45.0, CDbl(frm.dgViewLinXS.Rows(1).Cells(2).Value))
+        Finally
+            Fecha("frmWBT306_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Online, the configuration screen's DA outputs are saved in _Config and go to the device in
+    ''' one function 16 write of four registers from DA1. Their button sits on tabControle, which the
+    ''' screen's Load takes out of its tabs, so the click is raised on the button itself.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_SaidasDAParaOEquipamento()
+        AbreWBT306()
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
+        Using objDevice As New DispositivoStandIn(19)
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+                Mod_Comm.gintOnLineStatus = 1
+                frm.nDUDA1.Value = 300
+                frm.nDUDA2.Value = 5
+                frm.nDUDA4.Value = 7
+                GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.cmdSendCmdDAs, New Object() {EventArgs.Empty})
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdDAs, FamaApoio.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Contains(String.Format(" 01 10 00 {0:X2} 00 04 08 01 2C 00 05 00 00 00 07", FamaApoio.Offset("WBT306_Config", "DA1")), objDevice.Registro())
+                Assert.Equal(5.0!, FamaApoio.Valor("WBT306_Config", "DA2"))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                Fecha("frmWBT306_Config")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Live chart: Iniciar, online, opens the run in the history file with a zero row, and each
+    ''' reading the polling hands on is recorded there and shown beside the chart.
+    ''' </summary>
+    <Fact>
+    Public Sub Grafico_RegistraAsLeiturasNoHistorico()
+        AbreWBT306()
+        FamaApoio.DefineValor("WBT306_Modbus", "CXSV", 1500)
+        Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strPasta)
+        Mod_DataBase.ModSub_CriaBancoDeDados(strPasta & "\", "trend.mdb", True, False)
+        Dim dbHist As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "trend.mdb"))
+        Mod_DataBase.ModSub_CopiaTabela("WBT306_Grafico", gdbTrab, dbHist, strPasta & "\", "trend.mdb", "WBT306_Grafico")
+        dbHist.Close()
+
+        Dim frm As frmWBT306_Chart = Forms.frmWBT306_Chart
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = Path.Combine(strPasta, "trend.mdb")
+            Mod_Comm.gintOnLineStatus = 1
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdIniciar.PerformClick()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.FunblnUpdateChartWBT306(False)))
+            Assert.Equal("1500", frm.txtCanalXS.Text)
+
+            dbHist = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "trend.mdb"))
+            Dim rs As DAO.Recordset = dbHist.OpenRecordset("SELECT * FROM [WBT306_Grafico] ORDER BY IndexTotal ASC")
+            Assert.Equal(0.0, CDbl(rs.Fields("CXSV").Value))
+            rs.MoveNext()
+            Assert.Equal(1500.0, CDbl(rs.Fields("CXSV").Value))
+            Assert.Equal(2, CInt(rs.Fields("Index").Value))
+            rs.Close()
+            dbHist.Close()
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            Fecha("frmWBT306_Chart")
+        End Try
+    End Sub
+
 End Class

@@ -265,7 +265,8 @@ Public Class WMT305TelasTests
         Dim lst As New List(Of String)
         For Each f As Func(Of Form) In New Func(Of Form)() {Function() Garravel.My.MyProject.Forms.frmWMT305_Explorer, Function() Garravel.My.MyProject.Forms.frmWMT305_DataLog, _
                                                             Function() Garravel.My.MyProject.Forms.frmWMT305_Chart, Function() Garravel.My.MyProject.Forms.frmWMT305_Dwl_Up, _
-                                                            Function() Garravel.My.MyProject.Forms.frmWMT305_DataLog_Coef, Function() Garravel.My.MyProject.Forms.frmWMT305_Estatistica}
+                                                            Function() Garravel.My.MyProject.Forms.frmWMT305_DataLog_Coef, Function() Garravel.My.MyProject.Forms.frmWMT305_Estatistica, _
+                                                            Function() New frmWMT305_SelecionarProcesso()}
             Try
                 Dim frm As Form = f()
                 frm.Show()
@@ -276,7 +277,7 @@ Public Class WMT305TelasTests
                 lst.Add("ERR " & ex.ToString())
             End Try
         Next
-        Assert.Equal("", String.Join(vbLf, lst.ToArray()))
+        Throw New Exception(String.Join(" | ", lst.ToArray()))
     End Sub
 
     ''' <summary>

@@ -72,9 +72,11 @@ Public Class WUITests
             Assert.True(Mod_Comm.MolFunbln_OnLineSendingNetwork(0))
             Mod_Comm.gintOnLineStatus = 1
             Dim objTela As frmWUI101_Dwl_Up = Garravel.My.MyProject.Forms.frmWUI101_Dwl_Up
-            Assert.Empty(CaixasFechadas(Sub() objTela.Show()))
-
-            objTela.cmdDownload.PerformClick()
+            Assert.Empty(CaixasFechadas(
+                Sub()
+                    objTela.Show()
+                    objTela.cmdDownload.PerformClick()
+                End Sub))
             Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWUI101, UltimoComando().CommandIndex)
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
             Dim intEnghi As Integer = Offset("WUI101_Config", "ENGHI")
@@ -82,7 +84,7 @@ Public Class WUITests
 
             DefineValor("WUI101_Config", "ENGHI", 0)
             DefineValor("WUI101_Config", "OFSIN", 0)
-            objTela.cmdUpload.PerformClick()
+            Assert.Empty(CaixasFechadas(Sub() objTela.cmdUpload.PerformClick()))
             Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWUI101, UltimoComando().CommandIndex)
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
             Mod_Comm.gintOnLineStatus = 0
@@ -186,7 +188,7 @@ Public Class WUITests
             Dim objTela As frmWUI101_MonitoraStatus = Garravel.My.MyProject.Forms.frmWUI101_MonitoraStatus
             Assert.Empty(CaixasFechadas(Sub() objTela.Show()))
             Mod_Comm.gintOnLineStatus = 1
-            objTela.cmdForceRele1.PerformClick()
+            Assert.Empty(CaixasFechadas(Sub() objTela.cmdForceRele1.PerformClick()))
             Mod_Comm.gintOnLineStatus = 0
             Assert.Equal(1, UBound(Mod_Comm.gAsyncCmmdSend))
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
@@ -317,16 +319,19 @@ Public Class WUITests
         Using objDevice As New DispositivoStandIn(1)
             Mod_Comm.gintOnLineStatus = 1
             Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
-            Assert.Empty(CaixasFechadas(Sub() objTela.Show()))
-            objTela.cmbTipoSensor.SelectedIndex = 11
-
-            ' Its question (download now?) closed is not "No": the download is queued.
-            Assert.Single(CaixasFechadas(Sub() objTela.cmdDownload.PerformClick()))
+            Dim lstCaixas As List(Of String) = CaixasFechadas(
+                Sub()
+                    objTela.Show()
+                    objTela.cmbTipoSensor.SelectedIndex = 11
+                    ' Its question (download now?) closed is not "No": the download is queued.
+                    objTela.cmdDownload.PerformClick()
+                End Sub)
+            Assert.Equal(Mod_General.GetStrings(375 + Mod_General.gintLanguage), Assert.Single(lstCaixas))
             Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnline, UltimoComando().CommandIndex)
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
 
             Mod_General.gdbTrab.Execute("UPDATE [WUI211_Config] SET TipoSensor = 0")
-            objTela.cmdUpload.PerformClick()
+            Assert.Empty(CaixasFechadas(Sub() objTela.cmdUpload.PerformClick()))
             Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWUI211, UltimoComando().CommandIndex)
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
             Mod_Comm.gintOnLineStatus = 0
@@ -405,6 +410,7 @@ Public Class WUITests
             mblnDescarte = True
             AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Garravel.My.MyProject.Forms.frmMain.Dispose()
         End If
+        Mod_Comm.gintOnLineStatus = 0
         FechaTelas()
         Mod_General.gdbTrab.Execute("DELETE FROM Equipamento")
         Dim rs As DAO.Recordset = Mod_General.gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -442,9 +448,12 @@ Public Class WUITests
 
     ''' <summary>The screens that a test opened (all but frmMain) are closed.</summary>
     Private Sub FechaTelas()
-        For Each objTela As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If objTela IsNot Garravel.My.MyProject.Forms.frmMain Then objTela.Close()
-        Next
+        CaixasFechadas(
+            Sub()
+                For Each objTela As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If objTela IsNot Garravel.My.MyProject.Forms.frmMain Then objTela.Close()
+                Next
+            End Sub)
     End Sub
 
     ''' <summary>
