@@ -43,6 +43,10 @@ Partial Module Mod_Comm
             Case gcstAsyncOLSendCmdTestComm
                 Call frmTestComm.Sub_SendCmd()
 
+            ' The Read button of the monitoring screen: its table, read page by page.
+            Case gcstAsyncOLSendMonitoring
+                Call frmmonitoracao.FunBln_MonitoringRead()
+
             ' Download of the open configuration, as frmOnline does when it goes online. The
             ' download screens queue it with a read frame; a register write (function 6) queued
             ' under the same code goes out as it is.

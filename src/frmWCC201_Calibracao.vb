@@ -1011,7 +1011,7 @@ deu_erro:
         bytCmd9or10 = 0
         Dim strBufferString As String = ""
 
-        strBufferString = Chr(gbytID) & "@" & Chr(gintSenhaCalibWUC211 \ 256) & Chr(gintSenhaCalibWUC211 Mod 256) & Chr(1) & Chr(0) & Chr(0)
+        strBufferString = Chr(gbytID) & "@" & Chr(gintSenhaCalibWCC201 \ 256) & Chr(gintSenhaCalibWCC201 Mod 256) & Chr(1) & Chr(0) & Chr(0)
 
         Dim dSABuffer As Single = 0.0
         Dim boolFuncao As Boolean = False

@@ -251,33 +251,26 @@ Public Class WMT305TelasTests
     Public Sub NovoArquivo_AbreOPresetDoProcesso()
         ' The path as frmWMT305_SelecionarProcesso builds it for a WMT305 V2 (Profibus).
         Dim strArquivo As String = Mod_General.gstrAppPath & "WMT305_Processos\V2\Profibus\Caldo.mdb"
-        Garravel.My.MyProject.Forms.frmMain.Sub_OpenFileByUser(strArquivo)
+        ' frmMain shows frmSelecEquip with the file's model, whose handler asks for the process again (a
+        ' dialog and its message boxes that the test closes).
+        Dim tmrFecha As New System.Windows.Forms.Timer() With {.Interval = 200}
+        AddHandler tmrFecha.Tick, Sub()
+                                      For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                          If objForm.Modal Then objForm.Close()
+                                      Next
+                                  End Sub
+        tmrFecha.Start()
+        Try
+            Garravel.My.MyProject.Forms.frmMain.Sub_OpenFileByUser(strArquivo)
+        Finally
+            tmrFecha.Dispose()
+        End Try
         Dim intId As Integer = 0
         Dim strNome As String = ""
         Mod_Comm.Sub_GetIDandNomeEqui(intId, strNome)
         Assert.Equal(38, intId)
         Assert.Equal("WMT305", strNome)
         Assert.Equal(4.0!, Valor("WMT305_Config", "ALIN"))
-    End Sub
-
-    <Fact>
-    Public Sub TEMP_Smoke()
-        Dim lst As New List(Of String)
-        For Each f As Func(Of Form) In New Func(Of Form)() {Function() Garravel.My.MyProject.Forms.frmWMT305_Explorer, Function() Garravel.My.MyProject.Forms.frmWMT305_DataLog, _
-                                                            Function() Garravel.My.MyProject.Forms.frmWMT305_Chart, Function() Garravel.My.MyProject.Forms.frmWMT305_Dwl_Up, _
-                                                            Function() Garravel.My.MyProject.Forms.frmWMT305_DataLog_Coef, Function() Garravel.My.MyProject.Forms.frmWMT305_Estatistica, _
-                                                            Function() New frmWMT305_SelecionarProcesso()}
-            Try
-                Dim frm As Form = f()
-                frm.Show()
-                Application.DoEvents()
-                lst.Add(frm.Name & " ok")
-                frm.Close()
-            Catch ex As Exception
-                lst.Add("ERR " & ex.ToString())
-            End Try
-        Next
-        Throw New Exception(String.Join(" | ", lst.ToArray()))
     End Sub
 
     ''' <summary>

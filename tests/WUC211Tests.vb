@@ -1,6 +1,7 @@
 Option Strict Off
 Option Explicit On
 
+Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading.Tasks
@@ -14,11 +15,13 @@ Imports Garravel
 Friend Module FamaApoio
 
     ''' <summary>
-    ''' frmMain up (its Load makes DB_Inst_N with Trab.mdb from the shipped databases), the model's
-    ''' row in Equipamento and its _Config and _Modbus copied from Constante.mdb, offline.
+    ''' frmMain up (its Load makes DB_Inst_N with Trab.mdb from the shipped databases), the screens
+    ''' of an earlier test closed, as File > New closes them, the model's row in Equipamento and its
+    ''' _Config and _Modbus copied from Constante.mdb, offline.
     ''' </summary>
     Friend Sub AbreModelo(ByVal pintId As Integer, ByVal pstrNome As String, ByVal pintVersao As Integer)
         ProgramaTeste.Abre()
+        FechaTelas()
         gdbTrab.Execute("DELETE FROM Equipamento")
         Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
         rs.AddNew()
@@ -73,6 +76,77 @@ Friend Module FamaApoio
     ''' <summary>Data word n (0 = first register) of a function 16 request.</summary>
     Friend Function Palavra(ByVal pbytPedido() As Byte, ByVal pintRegistro As Integer) As Integer
         Return pbytPedido(7 + 2 * pintRegistro) * 256 + pbytPedido(8 + 2 * pintRegistro)
+    End Function
+
+    ''' <summary>The screens a test opened (all but frmMain) closed.</summary>
+    Friend Sub FechaTelas()
+        ProgramaTeste.FechaCaixas(
+            Sub()
+                For Each objTela As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+                    If objTela IsNot Garravel.My.MyProject.Forms.frmMain Then objTela.Close()
+                Next
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The Explorer of the model shown (it opens the Config screen) and its tree's node chosen, as
+    ''' a click chooses it; True when the screen the node stands for is open.
+    ''' </summary>
+    Friend Function NoAbreTela(ByVal objExplorer As System.Windows.Forms.Form, ByVal objArvore As System.Windows.Forms.TreeView, ByVal pstrNo As String, ByVal pstrTela As String) As Boolean
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                objExplorer.Show()
+                objArvore.SelectedNode = objArvore.Nodes.Find(pstrNo, True)(0)
+            End Sub))
+        Return Mod_General.MGE_CheckIsFormOpened(pstrTela)
+    End Function
+
+    ''' <summary>
+    ''' A history file as frmHistorico's New makes it (the model's _Grafico table copied from the
+    ''' working database), chosen as the trend file.
+    ''' </summary>
+    Friend Function NovoHistorico(ByVal pstrNome As String) As String
+        Dim strArquivo As String = gstrAppPathDB & pstrNome & Guid.NewGuid().ToString("N") & ".his"
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
+        ModSub_CopiaTabela(pstrNome & "_Grafico", gdbTrab, objHistorico, gstrAppPathDB, Path.GetFileName(strArquivo), pstrNome & "_Grafico")
+        objHistorico.Close()
+        gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
+        Return strArquivo
+    End Function
+
+    ''' <summary>The last row of the model's _Grafico table in a history file.</summary>
+    Friend Function UltimaLeitura(ByVal pstrArquivo As String, ByVal pstrNome As String, ByVal pstrCampo As String) As Single
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().OpenDatabase(pstrArquivo)
+        Try
+            Dim rs As DAO.Recordset = objHistorico.OpenRecordset("SELECT * FROM [" & pstrNome & "_Grafico] ORDER BY IndexTotal ASC", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            Assert.False(rs.EOF, "no reading in the history file")
+            rs.MoveLast()
+            UltimaLeitura = CSng(rs.Fields(pstrCampo).Value)
+            rs.Close()
+        Finally
+            objHistorico.Close()
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' An operator of Users.mdb (the calibration screens' login) for the length of a test.
+    ''' </summary>
+    Friend Function NovoOperador() As DAO.Database
+        Dim strUsers As String = Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb")
+        Dim objUsers As DAO.Database = New DAO.DBEngine().OpenDatabase(strUsers)
+        objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Fama'")
+        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Fama', 'Teste', 'fama', '1234', 0)")
+        Return objUsers
+    End Function
+
+    Friend Sub RemoveOperador(ByVal objUsers As DAO.Database)
+        objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Fama'")
+        objUsers.Close()
+    End Sub
+
+    ''' <summary>A register address as the device stand-in's wire log writes it ("00 2C").</summary>
+    Friend Function Hex4(ByVal pintValor As Integer) As String
+        Return (pintValor \ 256).ToString("X2") & " " & (pintValor Mod 256).ToString("X2")
     End Function
 
 End Module
@@ -155,13 +229,26 @@ Friend Class DispositivoTeste
 End Class
 
 ''' <summary>
-''' WUC211 (ids 24 and 25): the configuration screen, the upload and download of Mod_WUC211, the
-''' status screen's relay command and the communication screen.
+''' WUC211 (ids 24 and 25): the Explorer, the configuration screen with its linearization graph, the
+''' status screen's relay command, the chart, and the scaling rules of Mod_WUC211's upload and
+''' download. The download and upload through the communication screen and a calibration step are
+''' in CoreTests (they run through the online executor).
 ''' </summary>
 Public Class WUC211Tests
 
     Public Sub New()
         AbreModelo(25, "WUC211", 2)
+    End Sub
+
+    ''' <summary>
+    ''' Explorer: the status node of the tree opens the status screen (offline).
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_StatusNodeOpensTheStatusScreen()
+        Dim objExplorer As frmWUC211_Explorer = Garravel.My.MyProject.Forms.frmWUC211_Explorer
+        Dim blnAberta As Boolean = NoAbreTela(objExplorer, objExplorer.trwWUC211Config, "nVizualizarStatus", "frmWUC211_MonitoraStatus")
+        FechaTelas()
+        Assert.True(blnAberta)
     End Sub
 
     ''' <summary>
@@ -183,24 +270,67 @@ Public Class WUC211Tests
         objTela.nUpDowIndMax.Value = 0
         objTela.FunBlnUpdateControlsWUC211()
         Assert.Equal(500D, objTela.nUpDowIndMax.Value)
-        objTela.Close()
+        FechaTelas()
     End Sub
 
     ''' <summary>
-    ''' Upload: the words read into WUC211_Modbus go to WUC211_Config; the settings flagged with a
-    ''' decimal point are divided by 10 ^ ENGDP, negative words keep their 16-bit form.
+    ''' Linearization: a point edited on the graph screen goes back into the Config screen's table
+    ''' with Validar, and the Config screen saves it as that point's LIN_IN row.
     ''' </summary>
     <Fact>
-    Public Sub Upload_WordsAreScaledByTheDecimalPoint()
-        DefineValor("WUC211_Modbus", "ENGHI", 1234)
-        DefineValor("WUC211_Modbus", "ENGLO", 65526)   ' -10
-        DefineValor("WUC211_Modbus", "TYPIN", 5)
+    Public Sub Config_LinearizationGraphWritesThePointsBack()
+        Dim objConfig As frmWUC211_Config = Garravel.My.MyProject.Forms.frmWUC211_Config
+        objConfig.Show()
+        Dim objGrafico As frmWUC211_RepGrafLin = Garravel.My.MyProject.Forms.frmWUC211_RepGrafLin
+        objGrafico.Show()
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                objGrafico.dgViewLin.Rows(1).Cells(1).Value = "50"
+                objGrafico.cmdValidar.PerformClick()
+            End Sub))
 
-        Assert.True(Mod_WUC211.Mod_Funbool_UpdateUploadWUC211(1))
+        Assert.Equal(50.0!, CSng(objConfig.dgViewLin.Rows(1).Cells(1).Value))
+        Assert.True(objConfig.FunBlnSalvarConfigDB_WUC211())
+        FechaTelas()
+        Assert.Equal(50.0!, Valor("WUC211_Config", "LIN_IN_02"))
+    End Sub
 
-        Assert.Equal(123.4!, Valor("WUC211_Config", "ENGHI"))
-        Assert.Equal(65535.0!, Valor("WUC211_Config", "ENGLO"))   ' -1.0
-        Assert.Equal(5.0!, Valor("WUC211_Config", "TYPIN"))
+    ''' <summary>
+    ''' Status: Force on relay 1 (online) writes 4 into LDREL's register of the device.
+    ''' </summary>
+    <Fact>
+    Public Sub Status_ForceRelay1_WritesTheRelayCommand()
+        Using objDevice As New DispositivoStandIn(25)
+            Dim objTela As frmWUC211_MonitoraStatus = Garravel.My.MyProject.Forms.frmWUC211_MonitoraStatus
+            objTela.Show()
+            objTela.cmdForceRele1.PerformClick()
+            Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+
+            Mod_Comm.gintOnLineStatus = 1
+            objTela.cmdForceRele1.PerformClick()
+            Mod_Comm.gintOnLineStatus = 0
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            FechaTelas()
+            Assert.Contains(" 01 06 " & Hex4(Offset("WUC211_Modbus", "LDREL")) & " 00 04", objDevice.Registro())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Chart: a reading adds a row with the input, the outputs and the temperature read into
+    ''' WUC211_Modbus to the history file.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_ReadingAddsAHistoryRow()
+        DefineValor("WUC211_Modbus", "EAI1", 250)
+        DefineValor("WUC211_Modbus", "VOUT2", 12)
+        Dim strHistorico As String = NovoHistorico("WUC211")
+        Dim objTela As frmWUC211_Chart = Garravel.My.MyProject.Forms.frmWUC211_Chart
+        objTela.Show()
+        Assert.True(objTela.FunblnUpdateChartWUC211(False))
+        FechaTelas()
+
+        Assert.Equal(250.0!, UltimaLeitura(strHistorico, "WUC211", "Entrada"))
+        Assert.Equal(12.0!, UltimaLeitura(strHistorico, "WUC211", "Saida2"))
     End Sub
 
     ''' <summary>
@@ -231,21 +361,20 @@ Public Class WUC211Tests
     End Sub
 
     ''' <summary>
-    ''' Status: Force on relay 1 queues a function 6 write of 4 at LDREL's register, online only.
+    ''' Upload: the words read into WUC211_Modbus go to WUC211_Config; the settings flagged with a
+    ''' decimal point are divided by 10 ^ ENGDP, negative words keep their 16-bit form.
     ''' </summary>
     <Fact>
-    Public Sub Status_ForceRelay1_QueuesTheWriteAtLdrel()
-        Dim objTela As frmWUC211_MonitoraStatus = Garravel.My.MyProject.Forms.frmWUC211_MonitoraStatus
-        objTela.Show()
-        objTela.cmdForceRele1.PerformClick()
-        Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+    Public Sub Upload_WordsAreScaledByTheDecimalPoint()
+        DefineValor("WUC211_Modbus", "ENGHI", 1234)
+        DefineValor("WUC211_Modbus", "ENGLO", 65526)   ' -10
+        DefineValor("WUC211_Modbus", "TYPIN", 5)
 
-        Mod_Comm.gintOnLineStatus = 1
-        objTela.cmdForceRele1.PerformClick()
-        Dim intOffset As Integer = Offset("WUC211_Modbus", "LDREL")
-        Assert.Equal(Chr(1) & Chr(6) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) & Chr(0) & Chr(4), UltimoComando().Buffer)
-        Assert.Equal(1204, UltimoComando().CommandIndex)
-        objTela.Close()
+        Assert.True(Mod_WUC211.Mod_Funbool_UpdateUploadWUC211(1))
+
+        Assert.Equal(123.4!, Valor("WUC211_Config", "ENGHI"))
+        Assert.Equal(65535.0!, Valor("WUC211_Config", "ENGLO"))   ' -1.0
+        Assert.Equal(5.0!, Valor("WUC211_Config", "TYPIN"))
     End Sub
 
 End Class

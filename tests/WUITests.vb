@@ -71,7 +71,7 @@ Public Class WUITests
             ' Going online reads the device's identification (its firmware picks the frames).
             Assert.True(Mod_Comm.MolFunbln_OnLineSendingNetwork(0))
             Mod_Comm.gintOnLineStatus = 1
-            Dim objTela As frmWUI101_Dwl_Up = Garravel.My.MyProject.Forms.frmWUI101_Dwl_Up
+            Dim objTela As frmWUI101_Dwl_Up = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Dwl_Up)
             Assert.Empty(CaixasFechadas(
                 Sub()
                     objTela.Show()
@@ -159,7 +159,7 @@ Public Class WUITests
     Public Sub Config_WUI101_GraphEditsTheLinearizationTable()
         Modelo(22, "WUI101")
         Dim objSaida As Object = Nothing
-        Dim objTela As frmWUI101_Config = Garravel.My.MyProject.Forms.frmWUI101_Config
+        Dim objTela As frmWUI101_Config = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Config)
         Assert.Empty(CaixasFechadas(
             Sub()
                 objTela.Show()
@@ -185,7 +185,7 @@ Public Class WUITests
     Public Sub Status_WUI101_ForceRelay1WritesTheRelayCommand()
         Modelo(22, "WUI101")
         Using objDevice As New DispositivoStandIn(22)
-            Dim objTela As frmWUI101_MonitoraStatus = Garravel.My.MyProject.Forms.frmWUI101_MonitoraStatus
+            Dim objTela As frmWUI101_MonitoraStatus = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_MonitoraStatus)
             Assert.Empty(CaixasFechadas(Sub() objTela.Show()))
             Mod_Comm.gintOnLineStatus = 1
             Assert.Empty(CaixasFechadas(Sub() objTela.cmdForceRele1.PerformClick()))
@@ -210,7 +210,7 @@ Public Class WUITests
         objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Teste', 'WUI', 'wui', '1234', 0)")
         Try
             Using objDevice As New DispositivoStandIn(22)
-                Dim objTela As frmWUI101_Calibracao = Garravel.My.MyProject.Forms.frmWUI101_Calibracao
+                Dim objTela As frmWUI101_Calibracao = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Calibracao)
                 Mod_Comm.gintOnLineStatus = 1
                 Assert.Empty(CaixasFechadas(
                     Sub()
@@ -318,7 +318,7 @@ Public Class WUITests
         Modelo(1, "WUI211")
         Using objDevice As New DispositivoStandIn(1)
             Mod_Comm.gintOnLineStatus = 1
-            Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
+            Dim objTela As frmConfigWUI211 = Tela(Function() Garravel.My.MyProject.Forms.frmConfigWUI211)
             Dim lstCaixas As List(Of String) = CaixasFechadas(
                 Sub()
                     objTela.Show()
@@ -500,6 +500,13 @@ Public Class WUITests
             tmrFecha.Dispose()
         End Try
         Return lstCaixas
+    End Function
+
+    ''' <summary>A screen of the program (its default instance), made with no message box.</summary>
+    Private Function Tela(Of T As Form)(ByVal objTela As Func(Of T)) As T
+        Dim objFeita As T = Nothing
+        Assert.Empty(CaixasFechadas(Sub() objFeita = objTela()))
+        Return objFeita
     End Function
 
     ''' <summary>
