@@ -19,6 +19,7 @@ Friend Module ProgramaTeste
     Private mobjMain As frmMain
 
     Friend Sub Abre()
+        Console.Error.WriteLine("DBG Abre frm=" & Runtime.CompilerServices.RuntimeHelpers.GetHashCode(Garravel.My.MyProject.Forms.frmMain) & " vis=" & Garravel.My.MyProject.Forms.frmMain.Visible & " path=" & Mod_General.gstrAppPath)
         If Garravel.My.MyProject.Forms.frmMain.Visible Then Exit Sub
         ' frmMain_Load takes its data folder from My.Application.Info: under xunit's -noappdomain that is
         ' the runner's folder, with shadow copying a copy of the assemblies alone; the load then fails and

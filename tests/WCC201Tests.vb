@@ -5,13 +5,25 @@ Imports Xunit
 Imports Garravel
 
 ''' <summary>
-''' WCC201 (id 30, load cell): the configuration screen with its tare command, the upload of
-''' Mod_WCC201 and the status screen's relay command.
+''' WCC201 (id 30, load cell): the Explorer, the configuration screen with its tare command, the
+''' download and upload through the communication screen, the status screen's relay command, the
+''' calibration login and zero, and the chart.
 ''' </summary>
 Public Class WCC201Tests
 
     Public Sub New()
         AbreModelo(30, "WCC201", 1)
+    End Sub
+
+    ''' <summary>
+    ''' Explorer: the status node of the tree opens the status screen (offline).
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_StatusNodeOpensTheStatusScreen()
+        Dim objExplorer As frmWCC201_Explorer = Garravel.My.MyProject.Forms.frmWCC201_Explorer
+        Dim blnAberta As Boolean = NoAbreTela(objExplorer, objExplorer.trwWCC201Config, "nVizualizarStatus", "frmWCC201_MonitoraStatus")
+        FechaTelas()
+        Assert.True(blnAberta)
     End Sub
 
     ''' <summary>
@@ -30,7 +42,7 @@ Public Class WCC201Tests
         objTela.nUDFiltroEntrada.Value = 10
         objTela.FunBlnUpdateControlsWCC201()
         Assert.Equal(40D, objTela.nUDFiltroEntrada.Value)
-        objTela.Close()
+        FechaTelas()
     End Sub
 
     ''' <summary>
@@ -47,40 +59,106 @@ Public Class WCC201Tests
 
         Mod_Comm.gintOnLineStatus = 1
         objTela.cmdEnviarTara.PerformClick()
+        Mod_Comm.gintOnLineStatus = 0
         Dim intOffset As Integer = Offset("WCC201_Modbus", "TARA")
         Assert.Equal(Chr(1) & Chr(6) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) & Chr(0) & Chr(1), UltimoComando().Buffer)
-        Assert.Equal(1526, UltimoComando().CommandIndex)
-        objTela.Close()
+        Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdWCC201Tara, UltimoComando().CommandIndex)
+        FechaTelas()
     End Sub
 
     ''' <summary>
-    ''' Upload: the words read into WCC201_Modbus go to WCC201_Config, the weights divided by
-    ''' 10 ^ the decimal point, the other settings as read.
+    ''' Communication screen: the download it queues writes the configuration into the device, and
+    ''' the upload reads it back into WCC201_Config.
     ''' </summary>
     <Fact>
-    Public Sub Upload_WordsAreScaledByTheDecimalPoint()
-        DefineValor("WCC201_Modbus", "SPAL1", 2500)
-        DefineValor("WCC201_Modbus", "TPAL1", 2)
+    Public Sub Communication_DownloadThenUploadKeepsTheConfig()
+        DefineValor("WCC201_Config", "FLTIN", 40)
+        Using objDevice As New DispositivoStandIn(30)
+            Mod_Comm.gintOnLineStatus = 1
+            Dim objTela As frmWCC201_Dwl_Up = Garravel.My.MyProject.Forms.frmWCC201_Dwl_Up
+            objTela.Show()
 
-        Assert.True(Mod_WCC201.Mod_Funbool_UpdateUploadWCC201(2))
+            objTela.cmdDownload.PerformClick()
+            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWCC201, UltimoComando().CommandIndex)
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            Assert.Contains(" 01 10 ", objDevice.Registro())
 
-        Assert.Equal(25.0!, Valor("WCC201_Config", "SPAL1"))
-        Assert.Equal(2.0!, Valor("WCC201_Config", "TPAL1"))
+            DefineValor("WCC201_Config", "FLTIN", 0)
+            objTela.cmdUpload.PerformClick()
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWCC201, UltimoComando().CommandIndex)
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            Mod_Comm.gintOnLineStatus = 0
+            FechaTelas()
+        End Using
+        Assert.Equal(40.0!, Valor("WCC201_Config", "FLTIN"))
     End Sub
 
     ''' <summary>
-    ''' Status: Force on relay 1 queues a function 6 write of 4 at LDREL's register.
+    ''' Status: Force on relay 1 (online) writes 4 into LDREL's register of the device.
     ''' </summary>
     <Fact>
-    Public Sub Status_ForceRelay1_QueuesTheWriteAtLdrel()
-        Mod_Comm.gintOnLineStatus = 1
-        Dim objTela As frmWCC201_MonitoraStatus = Garravel.My.MyProject.Forms.frmWCC201_MonitoraStatus
+    Public Sub Status_ForceRelay1_WritesTheRelayCommand()
+        Using objDevice As New DispositivoStandIn(30)
+            Dim objTela As frmWCC201_MonitoraStatus = Garravel.My.MyProject.Forms.frmWCC201_MonitoraStatus
+            objTela.Show()
+            Mod_Comm.gintOnLineStatus = 1
+            objTela.cmdForceRele1.PerformClick()
+            Mod_Comm.gintOnLineStatus = 0
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            FechaTelas()
+            Assert.Contains(" 01 06 " & Hex4(Offset("WCC201_Modbus", "LDREL")) & " 00 04", objDevice.Registro())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Calibration: an operator of Users.mdb logs in, the password frame goes to the device and
+    ''' its reply unlocks the calibration; the sensor zero then carries the WCC201 password.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_LoginThenZeroCarriesThePassword()
+        Dim objUsers As DAO.Database = NovoOperador()
+        Try
+            Using objDevice As New DispositivoStandIn(30)
+                Dim objTela As frmWCC201_Calibracao = Garravel.My.MyProject.Forms.frmWCC201_Calibracao
+                objTela.Show()
+                Mod_General.gintSenhaCalibWUC211 = 0
+                Mod_Comm.gintOnLineStatus = 1
+                objTela.txtUsuario.Text = "fama"
+                objTela.txtSenha.Text = "1234"
+                objTela.btnLogin.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendSenhaCalibWCC201, UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                Dim blnLiberada As Boolean = objTela.gbCalibracao.Visible
+
+                objTela.cmdZeroSensor.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWCC201Zero, UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                Mod_Comm.gintOnLineStatus = 0
+                FechaTelas()
+                Assert.True(blnLiberada)
+                Assert.Contains(" 01 40 27 0F 01 00 00", objDevice.Registro())
+            End Using
+        Finally
+            RemoveOperador(objUsers)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Chart: a reading adds a row with the gross and net weights and the temperature read into
+    ''' WCC201_Modbus to the history file.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_ReadingAddsAHistoryRow()
+        DefineValor("WCC201_Modbus", "PBRU", 1500)
+        DefineValor("WCC201_Modbus", "PLIQU", 1200)
+        Dim strHistorico As String = NovoHistorico("WCC201")
+        Dim objTela As frmWCC201_Chart = Garravel.My.MyProject.Forms.frmWCC201_Chart
         objTela.Show()
-        objTela.cmdForceRele1.PerformClick()
+        objTela.FunblnUpdateChartWCC201(False)
+        FechaTelas()
 
-        Dim intOffset As Integer = Offset("WCC201_Modbus", "LDREL")
-        Assert.Equal(Chr(1) & Chr(6) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) & Chr(0) & Chr(4), UltimoComando().Buffer)
-        objTela.Close()
+        Assert.Equal(1500.0!, UltimaLeitura(strHistorico, "WCC201", "PesoBruto"))
+        Assert.Equal(1200.0!, UltimaLeitura(strHistorico, "WCC201", "PesoLiquido"))
     End Sub
 
 End Class

@@ -5,13 +5,25 @@ Imports Xunit
 Imports Garravel
 
 ''' <summary>
-''' WTC211 (id 31): the five-channel configuration screen with its relay grid, the download and
-''' upload of Mod_WTC211 and the status screen's relay command.
+''' WTC211 (id 31): the Explorer, the five-channel configuration screen with its relay grid, the
+''' download and upload through the communication screen, the status screen's relay command, the
+''' calibration login and the chart.
 ''' </summary>
 Public Class WTC211Tests
 
     Public Sub New()
         AbreModelo(31, "WTC211", 1)
+    End Sub
+
+    ''' <summary>
+    ''' Explorer: the status node of the tree opens the status screen (offline).
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_StatusNodeOpensTheStatusScreen()
+        Dim objExplorer As frmWTC211_Explorer = Garravel.My.MyProject.Forms.frmWTC211_Explorer
+        Dim blnAberta As Boolean = NoAbreTela(objExplorer, objExplorer.trwWTC211Config, "nVizualizarStatus", "frmWTC211_MonitoraStatus")
+        FechaTelas()
+        Assert.True(blnAberta)
     End Sub
 
     ''' <summary>
@@ -34,7 +46,7 @@ Public Class WTC211Tests
         Assert.Equal(250D, objTela.nUpDowIndMax_C3.Value)
         Assert.Equal(GetStrings(90 + gintLanguage), objTela.dgViewSaida.Rows(2).Cells(1).Value)
         Assert.Equal(GetStrings(89 + gintLanguage), objTela.dgViewSaida.Rows(1).Cells(1).Value)
-        objTela.Close()
+        FechaTelas()
     End Sub
 
     ''' <summary>
@@ -52,7 +64,34 @@ Public Class WTC211Tests
         Assert.False(objTela.FunBlnUpdateControlsWTC211())
         Assert.Equal(objTela.nUpDowIndMax_C1.Maximum, objTela.nUpDowIndMax_C1.Value)
         Assert.Equal(1, objTela.nUpDowIndMax_C1.DecimalPlaces)
-        objTela.Close()
+        FechaTelas()
+    End Sub
+
+    ''' <summary>
+    ''' Communication screen: the download it queues writes the configuration into the device, and
+    ''' the upload reads it back into WTC211_Config.
+    ''' </summary>
+    <Fact>
+    Public Sub Communication_DownloadThenUploadKeepsTheConfig()
+        DefineValor("WTC211_Config", "IH01", 250)
+        Using objDevice As New DispositivoStandIn(31)
+            Mod_Comm.gintOnLineStatus = 1
+            Dim objTela As frmWTC211_Dwl_Up = Garravel.My.MyProject.Forms.frmWTC211_Dwl_Up
+            objTela.Show()
+
+            objTela.cmdDownload.PerformClick()
+            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWTC211, UltimoComando().CommandIndex)
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            Assert.Contains(" 01 10 00 00 ", objDevice.Registro())
+
+            DefineValor("WTC211_Config", "IH01", 0)
+            objTela.cmdUpload.PerformClick()
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWTC211, UltimoComando().CommandIndex)
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            Mod_Comm.gintOnLineStatus = 0
+            FechaTelas()
+        End Using
+        Assert.Equal(250.0!, Valor("WTC211_Config", "IH01"))
     End Sub
 
     ''' <summary>
@@ -68,7 +107,7 @@ Public Class WTC211Tests
         Mod_Comm.gtypCmdLook.strFirmwareVersion = "2.1.0"
         Dim objDispositivo As New DispositivoTeste()
         Try
-            Assert.True(Mod_WTC211.FunBln_DownConfigWTC211())
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Assert.True(Mod_WTC211.FunBln_DownConfigWTC211())))
         Finally
             objDispositivo.Para()
         End Try
@@ -80,34 +119,70 @@ Public Class WTC211Tests
     End Sub
 
     ''' <summary>
-    ''' Upload: the words read into WTC211_Modbus go to WTC211_Config, the settings with a decimal
-    ''' point divided by 10 ^ PD0.
+    ''' Status: Force on relay 1 (online) writes the relay command into SRRL's register of the
+    ''' device.
     ''' </summary>
     <Fact>
-    Public Sub Upload_WordsAreScaledByTheDecimalPoint()
-        DefineValor("WTC211_Modbus", "IH01", 1500)
-        DefineValor("WTC211_Modbus", "TS01", 8)
-
-        Assert.True(Mod_WTC211.Mod_Funbool_UpdateUploadWTC211(1))
-
-        Assert.Equal(150.0!, Valor("WTC211_Config", "IH01"))
-        Assert.Equal(8.0!, Valor("WTC211_Config", "TS01"))
+    Public Sub Status_ForceRelay1_WritesTheRelayCommand()
+        Using objDevice As New DispositivoStandIn(31)
+            Dim objTela As frmWTC211_MonitoraStatus = Garravel.My.MyProject.Forms.frmWTC211_MonitoraStatus
+            objTela.Show()
+            Mod_Comm.gintOnLineStatus = 1
+            objTela.cmdForceRele1.PerformClick()
+            Mod_Comm.gintOnLineStatus = 0
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            FechaTelas()
+            Assert.Contains(" 01 06 " & Hex4(Offset("WTC211_Modbus", "SRRL")) & " ", objDevice.Registro())
+        End Using
     End Sub
 
     ''' <summary>
-    ''' Status: Force on relay 1 queues a function 6 write at SRRL's register, online only.
+    ''' Calibration: an operator of Users.mdb logs in, the password frame goes to the device and
+    ''' its reply unlocks the calibration steps; a zero step then carries that password.
     ''' </summary>
     <Fact>
-    Public Sub Status_ForceRelay1_QueuesTheWriteAtSrrl()
-        Mod_Comm.gintOnLineStatus = 1
-        Dim objTela As frmWTC211_MonitoraStatus = Garravel.My.MyProject.Forms.frmWTC211_MonitoraStatus
-        objTela.Show()
-        objTela.cmdForceRele1.PerformClick()
+    Public Sub Calibracao_LoginUnlocksTheCalibration()
+        Dim objUsers As DAO.Database = NovoOperador()
+        Try
+            Using objDevice As New DispositivoStandIn(31)
+                Dim objTela As frmWTC211_Calibracao = Garravel.My.MyProject.Forms.frmWTC211_Calibracao
+                objTela.Show()
+                Mod_Comm.gintOnLineStatus = 1
+                objTela.txtUsuario.Text = "fama"
+                objTela.txtSenha.Text = "1234"
+                objTela.btnLogin.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendSenhaCalibWTC211, UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                Dim blnLiberada As Boolean = objTela.gbCalibracao.Visible
 
-        Dim intOffset As Integer = Offset("WTC211_Modbus", "SRRL")
-        Dim strBuffer As String = UltimoComando().Buffer
-        Assert.Equal(Chr(1) & Chr(6) & Chr(intOffset \ 256) & Chr(intOffset Mod 256), Left(strBuffer, 4))
-        objTela.Close()
+                objTela.cmdZeroC0.PerformClick()
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                Mod_Comm.gintOnLineStatus = 0
+                FechaTelas()
+                Assert.True(blnLiberada)
+                Assert.Contains(" 01 40 27 0F 01 ", objDevice.Registro())
+            End Using
+        Finally
+            RemoveOperador(objUsers)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Chart: a reading adds a row with the five channels and the temperature read into
+    ''' WTC211_Modbus to the history file.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_ReadingAddsAHistoryRow()
+        DefineValor("WTC211_Modbus", "EAI2", 125)
+        DefineValor("WTC211_Modbus", "TAMB", 24)
+        Dim strHistorico As String = NovoHistorico("WTC211")
+        Dim objTela As frmWTC211_Chart = Garravel.My.MyProject.Forms.frmWTC211_Chart
+        objTela.Show()
+        objTela.FunblnUpdateChartWTC211(False)
+        FechaTelas()
+
+        Assert.Equal(125.0!, UltimaLeitura(strHistorico, "WTC211", "EAI2"))
+        Assert.Equal(24.0!, UltimaLeitura(strHistorico, "WTC211", "TAMB"))
     End Sub
 
 End Class

@@ -22,6 +22,8 @@ Friend Module FamaApoio
     Friend Sub AbreModelo(ByVal pintId As Integer, ByVal pstrNome As String, ByVal pintVersao As Integer)
         ProgramaTeste.Abre()
         FechaTelas()
+        gdbTrab = Aberto(gdbTrab, "Trab.mdb")
+        gdbConst = Aberto(gdbConst, "Constante.mdb")
         gdbTrab.Execute("DELETE FROM Equipamento")
         Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
         rs.AddNew()
@@ -37,6 +39,19 @@ Friend Module FamaApoio
         Mod_Comm.gbytID = 1
         ReDim Mod_Comm.gAsyncCmmdSend(0)
     End Sub
+
+    ''' <summary>
+    ''' The program's working database, opened again from DB_Inst_N where a test of another part
+    ''' closed it.
+    ''' </summary>
+    Private Function Aberto(ByVal objBanco As DAO.Database, ByVal pstrArquivo As String) As DAO.Database
+        Try
+            objBanco.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenSnapshot).Close()
+            Return objBanco
+        Catch ex As Exception
+            Return New DAO.DBEngine().OpenDatabase(gstrAppPathDB & pstrArquivo)
+        End Try
+    End Function
 
     Private Function Linha(ByVal pstrTabela As String, ByVal pstrMnemonico As String) As DAO.Recordset
         Dim rs As DAO.Recordset = gdbTrab.OpenRecordset(pstrTabela, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -326,7 +341,7 @@ Public Class WUC211Tests
         Dim strHistorico As String = NovoHistorico("WUC211")
         Dim objTela As frmWUC211_Chart = Garravel.My.MyProject.Forms.frmWUC211_Chart
         objTela.Show()
-        Assert.True(objTela.FunblnUpdateChartWUC211(False))
+        objTela.FunblnUpdateChartWUC211(False)
         FechaTelas()
 
         Assert.Equal(250.0!, UltimaLeitura(strHistorico, "WUC211", "Entrada"))

@@ -20,7 +20,7 @@ Public Class WUITests
     Public Sub Explorer_WUI101_StatusNodeOpensTheStatusScreen()
         Modelo(22, "WUI101")
         Dim blnAberta As Boolean = False
-        Assert.Empty(CaixasFechadas(
+        Assert.Empty(ProgramaTeste.FechaCaixas(
             Sub()
                 Dim objTela As frmWUI101_Explorer = Garravel.My.MyProject.Forms.frmWUI101_Explorer
                 objTela.Show()
@@ -38,7 +38,7 @@ Public Class WUITests
     Public Sub Config_WUI101_SaveWritesTheScreenIntoTheConfig()
         Modelo(22, "WUI101")
         Dim blnSalvo As Boolean = False
-        Assert.Empty(CaixasFechadas(
+        Assert.Empty(ProgramaTeste.FechaCaixas(
             Sub()
                 Dim objTela As frmWUI101_Config = Garravel.My.MyProject.Forms.frmWUI101_Config
                 objTela.Show()
@@ -72,7 +72,7 @@ Public Class WUITests
             Assert.True(Mod_Comm.MolFunbln_OnLineSendingNetwork(0))
             Mod_Comm.gintOnLineStatus = 1
             Dim objTela As frmWUI101_Dwl_Up = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Dwl_Up)
-            Assert.Empty(CaixasFechadas(
+            Assert.Empty(ProgramaTeste.FechaCaixas(
                 Sub()
                     objTela.Show()
                     objTela.cmdDownload.PerformClick()
@@ -84,7 +84,7 @@ Public Class WUITests
 
             DefineValor("WUI101_Config", "ENGHI", 0)
             DefineValor("WUI101_Config", "OFSIN", 0)
-            Assert.Empty(CaixasFechadas(Sub() objTela.cmdUpload.PerformClick()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdUpload.PerformClick()))
             Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWUI101, UltimoComando().CommandIndex)
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
             Mod_Comm.gintOnLineStatus = 0
@@ -105,7 +105,7 @@ Public Class WUITests
         Dim blnEnviado As Boolean = False
         Using objDevice As New DispositivoStandIn(22)
             Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.2.0"
-            Assert.Empty(CaixasFechadas(Sub() blnEnviado = Mod_WUI101.FunBln_DownConfigWUI101()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() blnEnviado = Mod_WUI101.FunBln_DownConfigWUI101()))
             Garravel.My.MyProject.Forms.frmWUI101_Config = Nothing
         End Using
         Assert.True(blnEnviado)
@@ -121,7 +121,7 @@ Public Class WUITests
         Using objDevice As New DispositivoStandIn(22)
         End Using
         Dim blnEnviado As Boolean = True
-        Dim lstCaixas As List(Of String) = CaixasFechadas(Sub() blnEnviado = Mod_WUI101.FunBln_DownConfigWUI101())
+        Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(Sub() blnEnviado = Mod_WUI101.FunBln_DownConfigWUI101())
         Assert.False(blnEnviado)
         Assert.Equal(Mod_General.GetStrings(99 + Mod_General.gintLanguage), lstCaixas.Last())
     End Sub
@@ -135,7 +135,7 @@ Public Class WUITests
         Modelo(22, "WUI101")
         Dim objFora As Object = Nothing
         Dim objDentro As Object = Nothing
-        Dim lstCaixas As List(Of String) = CaixasFechadas(
+        Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(
             Sub()
                 Dim objTela As frmWUI101_Config = Garravel.My.MyProject.Forms.frmWUI101_Config
                 objTela.Show()
@@ -160,7 +160,7 @@ Public Class WUITests
         Modelo(22, "WUI101")
         Dim objSaida As Object = Nothing
         Dim objTela As frmWUI101_Config = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Config)
-        Assert.Empty(CaixasFechadas(
+        Assert.Empty(ProgramaTeste.FechaCaixas(
             Sub()
                 objTela.Show()
                 objTela.tabWUI101.SelectedTab = objTela.tabLin
@@ -186,9 +186,9 @@ Public Class WUITests
         Modelo(22, "WUI101")
         Using objDevice As New DispositivoStandIn(22)
             Dim objTela As frmWUI101_MonitoraStatus = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_MonitoraStatus)
-            Assert.Empty(CaixasFechadas(Sub() objTela.Show()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
             Mod_Comm.gintOnLineStatus = 1
-            Assert.Empty(CaixasFechadas(Sub() objTela.cmdForceRele1.PerformClick()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdForceRele1.PerformClick()))
             Mod_Comm.gintOnLineStatus = 0
             Assert.Equal(1, UBound(Mod_Comm.gAsyncCmmdSend))
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
@@ -212,7 +212,7 @@ Public Class WUITests
             Using objDevice As New DispositivoStandIn(22)
                 Dim objTela As frmWUI101_Calibracao = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Calibracao)
                 Mod_Comm.gintOnLineStatus = 1
-                Assert.Empty(CaixasFechadas(
+                Assert.Empty(ProgramaTeste.FechaCaixas(
                     Sub()
                         objTela.Show()
                         objTela.txtUsuario.Text = "wui"
@@ -244,7 +244,7 @@ Public Class WUITests
         DefineValor("WUI101_Modbus", "VOUT", 12)
         DefineValor("WUI101_Modbus", "TAMB", 24)
         Dim strHistorico As String = NovoHistorico("WUI101")
-        Assert.Empty(CaixasFechadas(
+        Assert.Empty(ProgramaTeste.FechaCaixas(
             Sub()
                 Dim objTela As frmWUI101_Chart = Garravel.My.MyProject.Forms.frmWUI101_Chart
                 objTela.Show()
@@ -272,7 +272,7 @@ Public Class WUITests
     Public Sub Config_WUI211_OkSavesTheChannelsAndCloses()
         Modelo(1, "WUI211")
         Dim blnAberta As Boolean = True
-        Assert.Empty(CaixasFechadas(
+        Assert.Empty(ProgramaTeste.FechaCaixas(
             Sub()
                 Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
                 objTela.Show()
@@ -294,7 +294,7 @@ Public Class WUITests
     <Fact>
     Public Sub Config_WUI211_CopiedChannelIsPastedIntoAnother()
         Modelo(1, "WUI211")
-        Assert.Empty(CaixasFechadas(
+        Assert.Empty(ProgramaTeste.FechaCaixas(
             Sub()
                 Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
                 objTela.Show()
@@ -319,7 +319,7 @@ Public Class WUITests
         Using objDevice As New DispositivoStandIn(1)
             Mod_Comm.gintOnLineStatus = 1
             Dim objTela As frmConfigWUI211 = Tela(Function() Garravel.My.MyProject.Forms.frmConfigWUI211)
-            Dim lstCaixas As List(Of String) = CaixasFechadas(
+            Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(
                 Sub()
                     objTela.Show()
                     objTela.cmbTipoSensor.SelectedIndex = 11
@@ -331,7 +331,7 @@ Public Class WUITests
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
 
             Mod_General.gdbTrab.Execute("UPDATE [WUI211_Config] SET TipoSensor = 0")
-            Assert.Empty(CaixasFechadas(Sub() objTela.cmdUpload.PerformClick()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdUpload.PerformClick()))
             Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWUI211, UltimoComando().CommandIndex)
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
             Mod_Comm.gintOnLineStatus = 0
@@ -349,7 +349,7 @@ Public Class WUITests
         DefineValor("WUI211_Modbus", "EAI3", 42)
         DefineValor("WUI211_Modbus", "TAMB", 25)
         Dim strHistorico As String = NovoHistorico("WUI211")
-        Assert.Empty(CaixasFechadas(
+        Assert.Empty(ProgramaTeste.FechaCaixas(
             Sub()
                 Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
                 objTela.Show()
@@ -378,7 +378,7 @@ Public Class WUITests
     Public Sub Screens_WUI301_Open()
         Modelo(27, "WUI301")
         Dim lstAbertas As New List(Of String)
-        Assert.Empty(CaixasFechadas(
+        Assert.Empty(ProgramaTeste.FechaCaixas(
             Sub()
                 For Each objTela As Form In New Form() {New frmWUI301_Explorer(), New frmWUI301_Config(), New frmWUI301_Chart(),
                                                          New frmWUI301_Calibracao(), New frmWUI301_Dwl_Up(), New frmWUI301_MonitoraStatus(),
@@ -394,8 +394,6 @@ Public Class WUITests
 
     ' ---------------------------------------------------------------------------------------------
 
-    Private Shared mblnDescarte As Boolean
-
     ''' <summary>
     ''' The program up, then the model chosen as frmSelecEquip leaves the working database: the
     ''' Equipamento row, the model's _Modbus (and _Config) from Constante.mdb, and for the WUI211
@@ -404,12 +402,6 @@ Public Class WUITests
     ''' </summary>
     Private Sub Modelo(ByVal pintId As Integer, ByVal pstrNome As String)
         ProgramaTeste.Abre()
-        ' frmMain disposed as the test domain unloads, while the display is there (else the finalizer of
-        ' its status-bar progress bar fails at the end of the run). Asked of ProgramaTeste.Abre.
-        If Not mblnDescarte Then
-            mblnDescarte = True
-            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Garravel.My.MyProject.Forms.frmMain.Dispose()
-        End If
         Mod_Comm.gintOnLineStatus = 0
         FechaTelas()
         Mod_General.gdbTrab.Execute("DELETE FROM Equipamento")
@@ -448,7 +440,7 @@ Public Class WUITests
 
     ''' <summary>The screens that a test opened (all but frmMain) are closed.</summary>
     Private Sub FechaTelas()
-        CaixasFechadas(
+        ProgramaTeste.FechaCaixas(
             Sub()
                 For Each objTela As Form In Application.OpenForms.Cast(Of Form)().ToList()
                     If objTela IsNot Garravel.My.MyProject.Forms.frmMain Then objTela.Close()
@@ -475,37 +467,10 @@ Public Class WUITests
         rs.Close()
     End Function
 
-    ''' <summary>
-    ''' Runs a routine of the program, closing each message box it shows; returns their texts.
-    ''' (A copy of ProgramaTeste's private one, until that one is Friend.)
-    ''' </summary>
-    Private Function CaixasFechadas(ByVal objRotina As Action) As List(Of String)
-        Dim lstCaixas As New List(Of String)
-        Dim tmrFecha As New Timer()
-        tmrFecha.Interval = 100
-        AddHandler tmrFecha.Tick,
-            Sub()
-                For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If objForm.GetType().Name.Contains("MessageBox") Then
-                        Dim objCampo As Reflection.FieldInfo = objForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                        lstCaixas.Add(If(objCampo Is Nothing, objForm.Text, CStr(objCampo.GetValue(objForm))))
-                        objForm.Close()
-                    End If
-                Next
-            End Sub
-        tmrFecha.Start()
-        Try
-            objRotina()
-        Finally
-            tmrFecha.Dispose()
-        End Try
-        Return lstCaixas
-    End Function
-
     ''' <summary>A screen of the program (its default instance), made with no message box.</summary>
     Private Function Tela(Of T As Form)(ByVal objTela As Func(Of T)) As T
         Dim objFeita As T = Nothing
-        Assert.Empty(CaixasFechadas(Sub() objFeita = objTela()))
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objFeita = objTela()))
         Return objFeita
     End Function
 

@@ -183,7 +183,8 @@ Namespace Global.Nevron.Chart
         Inherits NChart
     End Class
 
-    ''' <summary>The standard axes of a chart and the custom axes the code adds.</summary>
+    ''' <summary>The standard axes of a chart and the custom axes the code adds; every axis is an
+    ''' NCustomAxis, as frmWMT305_Chart keeps the standard ones in NCustomAxis fields.</summary>
     Public Class NAxisCollection
         Inherits List(Of NAxis)
         Private ReadOnly m_Chart As NChart
@@ -191,11 +192,11 @@ Namespace Global.Nevron.Chart
 
         Public Sub New(ByVal chart As NChart)
             m_Chart = chart
-            Add(New NAxis(chart, StandardAxis.PrimaryY, AxisOrientation.Vertical, AxisDockZone.FrontLeft))
-            Add(New NAxis(chart, StandardAxis.PrimaryX, AxisOrientation.Horizontal, AxisDockZone.FrontBottom))
-            Add(New NAxis(chart, StandardAxis.SecondaryY, AxisOrientation.Vertical, AxisDockZone.FrontRight) With {.Visible = False})
-            Add(New NAxis(chart, StandardAxis.SecondaryX, AxisOrientation.Horizontal, AxisDockZone.FrontBottom) With {.Visible = False})
-            Add(New NAxis(chart, StandardAxis.Depth, AxisOrientation.Horizontal, AxisDockZone.FrontBottom) With {.Visible = False})
+            Add(New NCustomAxis(chart, StandardAxis.PrimaryY, AxisOrientation.Vertical, AxisDockZone.FrontLeft))
+            Add(New NCustomAxis(chart, StandardAxis.PrimaryX, AxisOrientation.Horizontal, AxisDockZone.FrontBottom))
+            Add(New NCustomAxis(chart, StandardAxis.SecondaryY, AxisOrientation.Vertical, AxisDockZone.FrontRight) With {.Visible = False})
+            Add(New NCustomAxis(chart, StandardAxis.SecondaryX, AxisOrientation.Horizontal, AxisDockZone.FrontBottom) With {.Visible = False})
+            Add(New NCustomAxis(chart, StandardAxis.Depth, AxisOrientation.Horizontal, AxisDockZone.FrontBottom) With {.Visible = False})
         End Sub
 
         Public Function GetById(ByVal axisId As Integer) As NAxis

@@ -3,6 +3,7 @@
 -- each per-channel block (TSnn ... S2nn) holds one register per channel in channel order, as the download
 -- (Mod_Comm MCM_FunBool_Download) and the upload (Mod_Funbool_UpdateUpload) walk them from the block's first
 -- mnemonic (TS01, OF01, PD01, IL01, IH01, TR01, RM01, RL01, H101, H201, C101, C201, T101, T201, S101, S201).
+-- MSA1, MSA2, SR01 follow each other (frmMonit_Alarmes reads 3 registers from MSA1); R101 is the relay command.
 BEGIN;
 CREATE TABLE [WUI211_Modbus] (
   Mnemonico       TEXT(20) COLLATE NOCASE,
@@ -198,7 +199,11 @@ INSERT INTO [WUI211_Modbus] (Mnemonico, Descricao, Descricao_POR, Descricao_ENG,
  ('S207', 'Alarme 2: setpoint - canal 7', 'Alarme 2: setpoint - canal 7', 'Alarm 2: setpoint - channel 7', 40176, 175, 0, 0, 0, -1, -1, 7),
  ('S208', 'Alarme 2: setpoint - canal 8', 'Alarme 2: setpoint - canal 8', 'Alarm 2: setpoint - channel 8', 40177, 176, 0, 0, 0, -1, -1, 8),
  ('S209', 'Alarme 2: setpoint - canal 9', 'Alarme 2: setpoint - canal 9', 'Alarm 2: setpoint - channel 9', 40178, 177, 0, 0, 0, -1, -1, 9),
- ('S210', 'Alarme 2: setpoint - canal 10', 'Alarme 2: setpoint - canal 10', 'Alarm 2: setpoint - channel 10', 40179, 178, 0, 0, 0, -1, -1, 10);
+ ('S210', 'Alarme 2: setpoint - canal 10', 'Alarme 2: setpoint - canal 10', 'Alarm 2: setpoint - channel 10', 40179, 178, 0, 0, 0, -1, -1, 10),
+ ('MSA1', 'Estado do alarme 1 (bit 0 = canal 1)', 'Estado do alarme 1 (bit 0 = canal 1)', 'Alarm 1 status (bit 0 = channel 1)', 40180, 179, 0, 0, 0, -1, -1, 0),
+ ('MSA2', 'Estado do alarme 2 (bit 0 = canal 1)', 'Estado do alarme 2 (bit 0 = canal 1)', 'Alarm 2 status (bit 0 = channel 1)', 40181, 180, 0, 0, 0, -1, -1, 0),
+ ('SR01', 'Estado dos relés', 'Estado dos relés', 'Relay status', 40182, 181, 0, 0, 0, -1, -1, 0),
+ ('R101', 'Comando dos relés (1, 2: reset; 4, 8: forçar)', 'Comando dos relés (1, 2: reset; 4, 8: forçar)', 'Relay command (1, 2: reset; 4, 8: force)', 40183, 182, 0, 0, 0, -1, -1, 0);
 CREATE TABLE [WUI211-16_Modbus] (
   Mnemonico       TEXT(20) COLLATE NOCASE,
   Descricao       TEXT(255) COLLATE NOCASE,
@@ -495,7 +500,11 @@ INSERT INTO [WUI211-16_Modbus] (Mnemonico, Descricao, Descricao_POR, Descricao_E
  ('S213', 'Alarme 2: setpoint - canal 13', 'Alarme 2: setpoint - canal 13', 'Alarm 2: setpoint - channel 13', 40278, 277, 0, 0, 0, -1, -1, 13),
  ('S214', 'Alarme 2: setpoint - canal 14', 'Alarme 2: setpoint - canal 14', 'Alarm 2: setpoint - channel 14', 40279, 278, 0, 0, 0, -1, -1, 14),
  ('S215', 'Alarme 2: setpoint - canal 15', 'Alarme 2: setpoint - canal 15', 'Alarm 2: setpoint - channel 15', 40280, 279, 0, 0, 0, -1, -1, 15),
- ('S216', 'Alarme 2: setpoint - canal 16', 'Alarme 2: setpoint - canal 16', 'Alarm 2: setpoint - channel 16', 40281, 280, 0, 0, 0, -1, -1, 16);
+ ('S216', 'Alarme 2: setpoint - canal 16', 'Alarme 2: setpoint - canal 16', 'Alarm 2: setpoint - channel 16', 40281, 280, 0, 0, 0, -1, -1, 16),
+ ('MSA1', 'Estado do alarme 1 (bit 0 = canal 1)', 'Estado do alarme 1 (bit 0 = canal 1)', 'Alarm 1 status (bit 0 = channel 1)', 40282, 281, 0, 0, 0, -1, -1, 0),
+ ('MSA2', 'Estado do alarme 2 (bit 0 = canal 1)', 'Estado do alarme 2 (bit 0 = canal 1)', 'Alarm 2 status (bit 0 = channel 1)', 40283, 282, 0, 0, 0, -1, -1, 0),
+ ('SR01', 'Estado dos relés', 'Estado dos relés', 'Relay status', 40284, 283, 0, 0, 0, -1, -1, 0),
+ ('R101', 'Comando dos relés (1, 2: reset; 4, 8: forçar)', 'Comando dos relés (1, 2: reset; 4, 8: forçar)', 'Relay command (1, 2: reset; 4, 8: force)', 40285, 284, 0, 0, 0, -1, -1, 0);
 -- Sensor types (TipoSensor = cmbTipoSensor index): 0-7 thermocouples, 8 Pt100, 9-13 linear, 14 outputs, 15 off, 16 hour meter.
 INSERT INTO Equip_Detail ([Index], TipoSensor, NomeSensor, NomeSensor_POR, NomeSensor_ENG, Unidade, IndMax, IndMin, ValorMaximo, ValorMinimo, PDecimal, Alterar) VALUES
  (1, 0, 'Termopar J', 'Termopar J', 'Thermocouple J', '°C', 760, -50, 760, -50, 0, 0),
