@@ -58,9 +58,8 @@ Partial Public Class frmWUC211_Calibracao
 
         intPrgBarMax = 9
         strBufferRx = ""
-        ' The loop runs once. Inside it, the reply goes to MCO_Sub_GeraCRC_TCP_Com in extra
-        ' parentheses, so that call gets a copy and cannot change strBufferRx before
-        ' MCO_funbool_ComparaCRC checks it.
+        ' The loop runs once. On the network link MCO_Sub_GeraCRC_TCP_Com appends the reply's CRC
+        ' before MCO_funbool_ComparaCRC checks it.
         For intLoop = 1 To 1
             'retorno montado - strBufferRx
             If Not MCO_FunboolEnvRecDado(intLoop, pstrBuffer, strBufferRx, intPrgBarMax, False, pintTimeOut) Then
@@ -72,7 +71,7 @@ Partial Public Class frmWUC211_Calibracao
             End If
 
             'Gera primeiro checksum e guarda no buffer
-            Call MCO_Sub_GeraCRC_TCP_Com((strBufferRx))
+            Call MCO_Sub_GeraCRC_TCP_Com(strBufferRx)
 
             'Verifica o tamanho do buffer.  Se muito pequeno, possivel erro
             If Len(strBufferRx) > 2 Then

@@ -17,21 +17,42 @@ Imports Garravel
 Friend Module ProgramaTeste
 
     Private mobjMain As frmMain
+    Private mobjForms As Garravel.My.MyProject.MyForms
+    Private mstrAppPath As String
+    Private mstrAppPathDB As String
 
     Friend Sub Abre()
-        Console.Error.WriteLine("DBG Abre frm=" & Runtime.CompilerServices.RuntimeHelpers.GetHashCode(Garravel.My.MyProject.Forms.frmMain) & " vis=" & Garravel.My.MyProject.Forms.frmMain.Visible & " path=" & Mod_General.gstrAppPath)
-        If Garravel.My.MyProject.Forms.frmMain.Visible Then Exit Sub
+        ' My.Forms is one object a thread ([ThreadStatic]) and the program has one: the tests run on
+        ' more than one thread (xunit's workers, the STA threads of some classes), so every thread gets
+        ' the first one's default forms, and with them its frmMain.
+        If mobjForms Is Nothing Then
+            mobjForms = Garravel.My.MyProject.Forms
+        ElseIf Garravel.My.MyProject.Forms IsNot mobjForms Then
+            GetType(Garravel.My.MyProject.ThreadSafeObjectProvider(Of Garravel.My.MyProject.MyForms)).GetField("m_ThreadStaticValue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, mobjForms)
+        End If
+        If mobjMain IsNot Nothing AndAlso Not mobjMain.IsDisposed Then
+            ' A test class that moved the databases to a folder of its own: back to the folder that
+            ' frmMain_Load made.
+            If Mod_General.gstrAppPathDB <> mstrAppPathDB Then
+                Mod_General.gstrAppPath = mstrAppPath
+                Mod_General.gstrAppPathDB = mstrAppPathDB
+                Mod_General.gdbConst = DAODBEngine_definst.OpenDatabase(mstrAppPathDB & "Constante.mdb")
+                Mod_General.gdbTrab = DAODBEngine_definst.OpenDatabase(mstrAppPathDB & "Trab.mdb")
+            End If
+            If Not mobjMain.Visible Then FechaCaixas(Sub() mobjMain.Show())
+            Exit Sub
+        End If
         ' frmMain_Load takes its data folder from My.Application.Info: under xunit's -noappdomain that is
         ' the runner's folder, with shadow copying a copy of the assemblies alone; the load then fails and
         ' its End ends the run with no results.
         If Not File.Exists(Path.Combine(Garravel.My.MyProject.Application.Info.DirectoryPath, "Linguagem.mdb")) Then
             Throw New InvalidOperationException("No Linguagem.mdb in " & Garravel.My.MyProject.Application.Info.DirectoryPath & ": run the tests with -noshadow, in an AppDomain (no -noappdomain).")
         End If
-        FechaCaixas(Sub() Garravel.My.MyProject.Forms.frmMain.Show())
-        If mobjMain Is Nothing Then
-            mobjMain = Garravel.My.MyProject.Forms.frmMain
-            AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf Fecha
-        End If
+        If mobjMain Is Nothing Then AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf Fecha
+        mobjMain = Garravel.My.MyProject.Forms.frmMain
+        FechaCaixas(Sub() mobjMain.Show())
+        mstrAppPath = Mod_General.gstrAppPath
+        mstrAppPathDB = Mod_General.gstrAppPathDB
     End Sub
 
     ''' <summary>
@@ -92,6 +113,39 @@ End Module
 ''' receive path and the port check of Mod_Comm.
 ''' </summary>
 Public Class CoreTests
+    Implements IDisposable
+
+    ' The settings that these tests change go back as they were for the tests that follow: the
+    ' program stays up in the test process.
+    Private ReadOnly mobjRestaura As Action = GuardaConfiguracao()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mobjRestaura()
+    End Sub
+
+    Private Shared Function GuardaConfiguracao() As Action
+        Dim strAppPath As String = Mod_General.gstrAppPath
+        Dim strHistNome() As String = If(Mod_General.gstrFileHistoryName Is Nothing, Nothing, CType(Mod_General.gstrFileHistoryName.Clone(), String()))
+        Dim strHistPasta() As String = If(Mod_General.gstrFileHistoryPath Is Nothing, Nothing, CType(Mod_General.gstrFileHistoryPath.Clone(), String()))
+        Dim bytTipo As Byte = Mod_Comm.gbytTipoConexao
+        Dim strPorta As String = Mod_Comm.gstrNumPortaCom
+        Dim lngTimeOut As Integer = Mod_Comm.glngTimeOutUser
+        Dim intRetrans As Integer = Mod_Comm.gbytNumRetrans
+        Dim strIP As String = Mod_General.gstrENIP
+        Dim intPorta As Short = Mod_Comm.gintENPort
+        Return Sub()
+                   Mod_General.gstrAppPath = strAppPath
+                   Mod_General.gstrFileHistoryName = strHistNome
+                   Mod_General.gstrFileHistoryPath = strHistPasta
+                   Mod_Comm.gbytTipoConexao = bytTipo
+                   Mod_Comm.gstrNumPortaCom = strPorta
+                   Mod_Comm.glngTimeOutUser = lngTimeOut
+                   Mod_Comm.gbytNumRetrans = intRetrans
+                   Mod_General.gstrENIP = strIP
+                   Mod_Comm.gintENPort = intPorta
+               End Sub
+    End Function
+
 
     ''' <summary>
     ''' The program as it is started: frmMain_Load writes the default INI, copies Constante.mdb and

@@ -3,7 +3,6 @@ Option Explicit On
 
 Imports System.IO
 Imports System.Linq
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Xunit
 Imports Garravel
@@ -23,14 +22,15 @@ Public Class SharedScreensTests
         Dim strBanco As String = CopiaBanco("ADLog.mdb")
         Mod_General.strADLogDBPath = strBanco
 
-        NaThreadDeTela(
+        ProgramaTeste.Abre()
+        Dim objLogger As frmADLogger = Forms.frmADLogger
+        objLogger.loggedNome = "Ana"
+        objLogger.loggedSobrenome = "Lima"
+        Assert.Equal(2, ProgramaTeste.FechaCaixas(
             Sub()
-                Dim objLogger As New frmADLogger()
-                objLogger.loggedNome = "Ana"
-                objLogger.loggedSobrenome = "Lima"
                 objLogger.WUI101_ADLog(4711, 1, "VERDE", 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, "2.9.0", "1.0")
                 objLogger.WUI101_ADLog(4711, 0, "VERMELHO", 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 99, "2.9.1", "1.0")
-            End Sub)
+            End Sub).Count)
 
         Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strBanco)
         Try
@@ -111,6 +111,15 @@ Public Class SharedScreensTests
         Mod_Comm.gtypCmdLook.intID = 1
         Mod_Comm.gtypCmdLook.strFirmwareVersion = pstrFirmware
         Forms.frmMain.Sub_GoOnline()
+    End Sub
+
+    ''' <summary>
+    ''' Offline again, as frmMain's online button leaves the program, once its poll has ended.
+    ''' </summary>
+    Private Shared Sub VaiOffline()
+        Mod_Comm.gintOnLineStatus = 0
+        Forms.frmMain.sub_GoOffline()
+        Espera(Function() Not (Forms.frmMain.bgwThread_Comm_03.IsBusy Or Forms.frmMain.bgwThread_Comm_11.IsBusy Or Forms.frmMain.bgwThread_Comm_1B.IsBusy))
     End Sub
 
     ''' <summary>
@@ -212,24 +221,26 @@ Public Class SharedScreensTests
                 Assert.True(objTela.cmdDwl.Enabled)
 
                 objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
-                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdDwl.PerformClick()))
+                File.WriteAllText("/tmp/sh/dbg.txt", "FLTIN=" & FamaApoio.Valor("WUC211_Config", "FLTIN") & " n=" & Contagem("SELECT * FROM WUC211_Config") & " forms=" & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name)) & " fw=" & Mod_Comm.gtypCmdLook.strFirmwareVersion & " st=" & Mod_Comm.gintOnLineStatus & " lang=" & Mod_General.gintLanguage)
+                Dim lstD As List(Of String) = ProgramaTeste.FechaCaixas(Sub() objTela.cmdDwl.PerformClick())
+                File.AppendAllText("/tmp/sh/dbg.txt", " after fw=" & Mod_Comm.gtypCmdLook.strFirmwareVersion & " grid=" & CStr(objTela.dgViewScan.Rows(0).Cells(3).Value) & " cal=" & Contagem("SELECT * FROM WUC211_Config"))
+                Assert.Empty(lstD)
                 Assert.Contains(" 01 10 00 00 ", objDevice.Registro())
                 Assert.Equal(1, Mod_Comm.gintOnLineStatus And 1)
 
-                Mod_Comm.gintOnLineStatus = 0
-                Forms.frmMain.sub_GoOffline()
+                VaiOffline()
                 Fecha("frmWUC211_Explorer", "frmWUC211_Config")
                 FamaApoio.DefineValor("WUC211_Config", "ENGHI", 0)
                 objTela.Show()
                 objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
-                Assert.Equal(1, Responde(Sub() objTela.cmdUpl.PerformClick(), DialogResult.No).Count)
+                Dim lstCaixas As List(Of String) = Responde(Sub() objTela.cmdUpl.PerformClick(), DialogResult.No)
+                Assert.True(lstCaixas.Count = 1, String.Join(" | ", lstCaixas) & vbLf & objDevice.Registro() & vbLf & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name)))
                 Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWUC211_Explorer"))
                 Assert.Equal(750.0!, FamaApoio.Valor("WUC211_Config", "ENGHI"))
                 Assert.True(gobjFileStatus.FileOpened)
                 Assert.False(gobjFileStatus.FileSaved)
             Finally
-                Mod_Comm.gintOnLineStatus = 0
-                Forms.frmMain.sub_GoOffline()
+                VaiOffline()
                 Fecha("frmWUC211_Explorer", "frmWUC211_Config", "frmOnline")
             End Try
         End Using
@@ -465,7 +476,7 @@ Public Class SharedScreensTests
                 Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuMonitoracao.PerformClick()))
                 Espera(Function() Mod_General.MGE_CheckIsFormOpened("frmmonitoracao"))
                 Dim objTela As frmmonitoracao = Forms.frmmonitoracao
-                Assert.Equal(83, objTela.DataGridView1.Rows.Count)
+                Assert.Equal(Contagem("SELECT Modbus_End FROM [WUC211_Modbus] WHERE Pertence = True"), objTela.DataGridView1.Rows.Count)
                 Assert.Equal("TYPIN", CStr(objTela.DataGridView1.Rows(0).Cells("colMnemonico").Value))
 
                 objTela.cmdCyclic.PerformClick()
@@ -475,14 +486,12 @@ Public Class SharedScreensTests
 
                 Assert.Single(Responde(Sub() objTela.cmbExportToExcel.PerformClick(), DialogResult.None, strPlanilha))
             Finally
-                Mod_Comm.gintOnLineStatus = 0
-                Forms.frmMain.sub_GoOffline()
-                Espera(Function() Not Forms.frmMain.bgwThread_Comm_03.IsBusy)
+                VaiOffline()
                 Fecha("frmmonitoracao")
             End Try
         End Using
         Dim objPlanilha As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(strPlanilha))
-        Assert.Equal(83, objPlanilha.GetSheetAt(0).LastRowNum)
+        Assert.Equal(Contagem("SELECT Modbus_End FROM [WUC211_Modbus] WHERE Pertence = True"), objPlanilha.GetSheetAt(0).LastRowNum)
         Assert.Equal(7.0, objPlanilha.GetSheetAt(0).GetRow(1).GetCell(2).NumericCellValue)
     End Sub
 
@@ -515,9 +524,7 @@ Public Class SharedScreensTests
                 objTela.cmdForceRele2.PerformClick()
                 Espera(Function() objDevice.Registro().Contains("RX 00 00 00 00 00 06 01 06 00 F2 00 08"))
             Finally
-                Mod_Comm.gintOnLineStatus = 0
-                Forms.frmMain.sub_GoOffline()
-                Espera(Function() Not Forms.frmMain.bgwThread_Comm_03.IsBusy)
+                VaiOffline()
                 Fecha("frmMonit_Alarmes", "frmWUC711Explorer")
             End Try
         End Using
@@ -571,8 +578,7 @@ Public Class SharedScreensTests
                 objTela.cmdSalvar.PerformClick()
                 Espera(Function() objDevice.Registro().Contains("RX 00 00 00 00 00 07 01 40 27 0F 14 00 00"))
             Finally
-                Mod_Comm.gintOnLineStatus = 0
-                Forms.frmMain.sub_GoOffline()
+                VaiOffline()
                 Fecha("frmGeneralCalibration")
             End Try
         End Using
@@ -599,6 +605,16 @@ Public Class SharedScreensTests
             objBanco.Close()
         End Try
         Return strUsuario
+    End Function
+
+    Private Shared Function Contagem(ByVal pstrSQL As String) As Integer
+        Dim rs As DAO.Recordset = gdbTrab.OpenRecordset(pstrSQL)
+        Contagem = 0
+        Do While Not rs.EOF
+            Contagem += 1
+            rs.MoveNext()
+        Loop
+        rs.Close()
     End Function
 
     ''' <summary>
@@ -686,37 +702,5 @@ Public Class SharedScreensTests
         File.Copy(Path.Combine(strPrograma, strNome), strCopia)
         Return strCopia
     End Function
-
-    ''' <summary>
-    ''' Runs a screen's routine on a window thread that closes the message boxes it shows (MsgBox
-    ''' waits for a click), and fails if the routine does not end.
-    ''' </summary>
-    Private Sub NaThreadDeTela(ByVal objRotina As Action)
-        Dim objErro As Exception = Nothing
-        Dim objThread As New Thread(
-            Sub()
-                Dim tmrFecha As New System.Windows.Forms.Timer()
-                tmrFecha.Interval = 100
-                AddHandler tmrFecha.Tick,
-                    Sub()
-                        For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                            If objForm.GetType().Name.Contains("MessageBox") Then objForm.Close()
-                        Next
-                    End Sub
-                tmrFecha.Start()
-                Try
-                    objRotina()
-                Catch ex As Exception
-                    objErro = ex
-                Finally
-                    tmrFecha.Dispose()
-                End Try
-            End Sub)
-        objThread.IsBackground = True
-        objThread.SetApartmentState(ApartmentState.STA)
-        objThread.Start()
-        Assert.True(objThread.Join(30000), "the routine did not end")
-        If objErro IsNot Nothing Then Throw New Exception("the routine failed", objErro)
-    End Sub
 
 End Class

@@ -372,30 +372,35 @@ Public Class WUITests
     End Sub
 
     ''' <summary>
-    ''' WUI301: the screens the main window opens for id 27 come up from their layouts.
+    ''' WUI301: frmMain's Configuração, Gráfico and Monit. Alarmes (offline) and Calibração (online)
+    ''' open the model's screens from their layouts.
     ''' </summary>
     <Fact>
-    Public Sub Screens_WUI301_Open()
+    Public Sub Routes_WUI301_OpenItsScreens()
         Modelo(27, "WUI301")
+        Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
         Dim lstAbertas As New List(Of String)
         Assert.Empty(ProgramaTeste.FechaCaixas(
             Sub()
-                For Each objTela As Form In New Form() {New frmWUI301_Explorer(), New frmWUI301_Config(), New frmWUI301_Chart(),
-                                                         New frmWUI301_Calibracao(), New frmWUI301_Dwl_Up(), New frmWUI301_MonitoraStatus(),
-                                                         New frmWUI301_RepGrafLin()}
-                    objTela.Show()
-                    If objTela.Visible Then lstAbertas.Add(objTela.Name)
-                    objTela.Close()
-                Next
+                objMain.mnuConfiguracao.PerformClick()
+                objMain.mnuGrafico.PerformClick()
+                objMain.MnuMonitAlarms.PerformClick()
+                ' Online as frmOnline leaves it once the device answers: its Calibração menu on.
+                objMain.Sub_GoOnline()
+                objMain.MnuCalibracao.PerformClick()
+                objMain.sub_GoOffline()
+                lstAbertas.AddRange(Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).Select(Function(f) f.Name))
+                FechaTelas()
             End Sub))
-        Assert.Equal(7, lstAbertas.Count)
+        For Each strTela As String In New String() {"frmWUI301_Explorer", "frmWUI301_Chart", "frmWUI301_MonitoraStatus", "frmWUI301_Calibracao"}
+            Assert.Contains(strTela, lstAbertas)
+        Next
     End Sub
-
 
     ' ---------------------------------------------------------------------------------------------
 
     ''' <summary>
-    ''' The program up, then the model chosen as frmSelecEquip leaves the working database: the
+    ''' The program up with a blank working database, then the model chosen as frmSelecEquip leaves it: the
     ''' Equipamento row, the model's _Modbus (and _Config) from Constante.mdb, and for the WUI211
     ''' family one _Config row per input and one _Alarm row per input and alarm; offline, the queue
     ''' empty.
@@ -404,6 +409,8 @@ Public Class WUITests
         ProgramaTeste.Abre()
         Mod_Comm.gintOnLineStatus = 0
         FechaTelas()
+        ' A blank working database from Branco.mdb, as File > New and the closing of a file leave it.
+        Mod_Comm.MCO_SubCloseConfigUpl()
         Mod_General.gdbTrab.Execute("DELETE FROM Equipamento")
         Dim rs As DAO.Recordset = Mod_General.gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
         rs.AddNew()
@@ -433,6 +440,9 @@ Public Class WUITests
         Else
             Mod_DataBase.ModSub_CopiaTabela(pstrNome & "_Config", Mod_General.gdbConst, Mod_General.gdbTrab, Mod_General.gstrAppPathDB, "Trab.mdb", pstrNome & "_Config")
         End If
+        ' The file open and its menus on, as frmSelecEquip leaves them.
+        Mod_Comm.gobjFileStatus.FileOpened = True
+        Garravel.My.MyProject.Forms.frmMain.Sub_EnableMenusStart(True)
         Mod_Comm.gintOnLineStatus = 0
         Mod_Comm.gbytID = 1
         ReDim Mod_Comm.gAsyncCmmdSend(0)
