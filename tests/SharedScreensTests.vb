@@ -119,7 +119,7 @@ Public Class SharedScreensTests
     Private Shared Sub VaiOffline()
         Mod_Comm.gintOnLineStatus = 0
         Forms.frmMain.sub_GoOffline()
-        Espera(Function() Not (Forms.frmMain.bgwThread_Comm_03.IsBusy Or Forms.frmMain.bgwThread_Comm_11.IsBusy Or Forms.frmMain.bgwThread_Comm_1B.IsBusy))
+        Espera(Function() Not (Forms.frmMain.tmrOnLineComm.Enabled Or Forms.frmMain.bgwThread_Comm_03.IsBusy Or Forms.frmMain.bgwThread_Comm_11.IsBusy Or Forms.frmMain.bgwThread_Comm_1B.IsBusy))
     End Sub
 
     ''' <summary>
@@ -221,10 +221,7 @@ Public Class SharedScreensTests
                 Assert.True(objTela.cmdDwl.Enabled)
 
                 objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
-                File.WriteAllText("/tmp/sh/dbg.txt", "FLTIN=" & FamaApoio.Valor("WUC211_Config", "FLTIN") & " n=" & Contagem("SELECT * FROM WUC211_Config") & " forms=" & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name)) & " fw=" & Mod_Comm.gtypCmdLook.strFirmwareVersion & " st=" & Mod_Comm.gintOnLineStatus & " lang=" & Mod_General.gintLanguage)
-                Dim lstD As List(Of String) = ProgramaTeste.FechaCaixas(Sub() objTela.cmdDwl.PerformClick())
-                File.AppendAllText("/tmp/sh/dbg.txt", " after fw=" & Mod_Comm.gtypCmdLook.strFirmwareVersion & " grid=" & CStr(objTela.dgViewScan.Rows(0).Cells(3).Value) & " cal=" & Contagem("SELECT * FROM WUC211_Config"))
-                Assert.Empty(lstD)
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdDwl.PerformClick()))
                 Assert.Contains(" 01 10 00 00 ", objDevice.Registro())
                 Assert.Equal(1, Mod_Comm.gintOnLineStatus And 1)
 
@@ -234,7 +231,7 @@ Public Class SharedScreensTests
                 objTela.Show()
                 objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
                 Dim lstCaixas As List(Of String) = Responde(Sub() objTela.cmdUpl.PerformClick(), DialogResult.No)
-                Assert.True(lstCaixas.Count = 1, String.Join(" | ", lstCaixas) & vbLf & objDevice.Registro() & vbLf & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name)))
+                Assert.True(lstCaixas.Count = 1, String.Join(" | ", lstCaixas))
                 Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWUC211_Explorer"))
                 Assert.Equal(750.0!, FamaApoio.Valor("WUC211_Config", "ENGHI"))
                 Assert.True(gobjFileStatus.FileOpened)
@@ -606,6 +603,160 @@ Public Class SharedScreensTests
         End Try
         Return strUsuario
     End Function
+
+    ''' <summary>
+    ''' User screens, from the WUC211 Explorer's Animação menu: a new screen is named and opened, a
+    ''' gauge is placed on it and bound to a register (TYPIN, 40001), and once the screen runs online
+    ''' frmMain's poll moves the gauge to the device's value; stopped, then deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub TelaUsuario_WidgetBoundToARegisterMovesOnline()
+        NovoArquivo("WUC211/V1")
+        Dim objExplorer As frmWUC211_Explorer = Forms.frmWUC211_Explorer
+        Dim objArvore As TreeView = objExplorer.trwWUC211Config
+        Dim objAnimacao As TreeNode = objArvore.Nodes.Find("nAnimation", True)(0)
+        Using objDevice As New DispositivoStandIn(24)
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(0) & Chr(0) & Chr(37)))
+            Try
+                CliqueDireito(objArvore, objAnimacao)
+                RespondeTela(Of frmScreenPropriedade)(Sub() objExplorer.MnuNovo.PerformClick(),
+                    Sub(objPropriedade)
+                        objPropriedade.txtName.Text = "Linha"
+                        objPropriedade.txtComentario.Text = "Tanque"
+                        objPropriedade.cmdOk.PerformClick()
+                    End Sub)
+                Assert.Equal("Linha", objAnimacao.Nodes(0).Text)
+                Assert.Equal(1, Contagem("SELECT * FROM TelasDef WHERE Indice = 0 AND Nome = 'Linha'"))
+                Dim objTela As frmScreen = CType(Mod_General.MGE_GetFormOpened("Tela_0"), frmScreen)
+
+                ' The gauge (4th kind) placed, then clicked and bound to TYPIN.
+                objTela.ImageListBoxControl1.SelectedIndex = 3
+                Dim objGauge As Object = Nothing
+                For Each objItem As Object In objTela.VbWidgetWin1.Widget.DeviceList
+                    If objItem.DeviceName = "Gauge_V_1" Then objGauge = objItem
+                Next
+                Assert.True(objGauge.IsVisible)
+                GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(objTela.VbWidgetWin1,
+                    {New MouseEventArgs(MouseButtons.Left, 1, objGauge.Location.X + 20, objGauge.Location.Y + 20, 0)})
+                RespondeTela(Of frmScreenMenu)(Sub() objTela.MnuObjectPropriety.PerformClick(),
+                    Sub(objMenu)
+                        objMenu.chkAnimate.Checked = True
+                        For i As Integer = 0 To objMenu.cmbGetVariable.Items.Count - 1
+                            objMenu.cmbGetVariable.SelectedIndex = i
+                            If objMenu.cmbGetVariable.SelectedItem.Col1() = "40001" Then Exit For
+                        Next
+                        objMenu.txtLimMax.Text = "50"
+                        objMenu.cmdOk.PerformClick()
+                    End Sub)
+                Assert.Equal(1, Contagem("SELECT * FROM TelaControleDef WHERE IndiceTela = 0 AND Tipo = 4 AND Instancia = 1 AND Habilitado = -1 AND Var1 = 40001 AND [Max] = 50"))
+
+                VaiOnline("02.08.16")
+                CliqueDireito(objArvore, objAnimacao.Nodes(0))
+                objExplorer.MnuRun.PerformClick()
+                Espera(Function() objGauge.NeedleList.Item(0).Value = 37)
+                CliqueDireito(objArvore, objAnimacao.Nodes(0))
+                objExplorer.mnuParar.PerformClick()
+                Assert.Equal(0, Mod_Comm.gintOnLineStatus And &H200)
+
+                CliqueDireito(objArvore, objAnimacao.Nodes(0))
+                objExplorer.MnuDeletar.PerformClick()
+                Assert.Equal(0, objAnimacao.Nodes.Count)
+                Assert.Equal(0, Contagem("SELECT * FROM TelaControleDef WHERE IndiceTela = 0"))
+            Finally
+                VaiOffline()
+                Fecha("Tela_0", "frmWUC211_Explorer", "frmWUC211_Config")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' frmVBChart, the generic trend: its History button makes the history file, Start records each
+    ''' poll of the channels chosen into it while online, Stop ends the recording; the user scale
+    ''' (frmEscalaUsuarioTrend) is kept for the chart, and Zoom Out goes back to the automatic scale.
+    ''' </summary>
+    <Fact>
+    Public Sub VBChart_RecordsToTheHistoryFileWithUserScaleAndZoomOut()
+        AbreModelo(1, "WUI211", 1)
+        FamaApoio.DefineValor("WUI211_Modbus", "EAI1", 42)
+        Dim strArquivo As String = Path.Combine(NovaPasta(), "trend.his")
+        Dim objTela As frmVBChart = Forms.frmVBChart
+        Try
+            objTela.Show()
+            objTela.cmdHistorico.PerformClick()
+            Assert.Empty(Responde(Sub() Forms.frmHistorico.cmdNovo.PerformClick(), DialogResult.None, strArquivo))
+            Fecha("frmHistorico")
+
+            VaiOnline("02.09.00")
+            objTela.chkCanal_1.Checked = True
+            objTela.cmdStart.PerformClick()
+            Assert.Equal(4, Mod_Comm.gintOnLineStatus And 4)
+            ' Two polls as frmMain hands them to the chart.
+            objTela.FunblnUpdateChartWUI211(True)
+            objTela.FunblnUpdateChartWUI211(True)
+            objTela.cmdStop.PerformClick()
+            Assert.Equal(0, Mod_Comm.gintOnLineStatus And 4)
+            Dim objHistorico As DAO.Database = New DAO.DBEngine().OpenDatabase(strArquivo)
+            Try
+                Dim rs As DAO.Recordset = objHistorico.OpenRecordset("SELECT * FROM [WUI211_Grafico]")
+                Dim intLinhas As Integer = 0
+                Do Until rs.EOF
+                    intLinhas += 1
+                    rs.MoveNext()
+                Loop
+                rs.Close()
+                Assert.Equal(2, intLinhas)
+            Finally
+                objHistorico.Close()
+            End Try
+
+            objTela.cmdEscUser.PerformClick()
+            Dim objEscala As frmEscalaUsuarioTrend = Forms.frmEscalaUsuarioTrend
+            objEscala.optEscUser.Checked = True
+            objEscala.ndVMaxX.Value = 80
+            objEscala.ndVMinX.Value = -10
+            objEscala.cmdOk.PerformClick()
+            Assert.Equal(1, CInt(Mod_General.gstrucChart.TipoEscala))
+            Assert.Equal(80.0, CDbl(Mod_General.gstrucChart.EsUsVMaxY))
+            objTela.cmdZoomOut.PerformClick()
+            Assert.Equal(0, CInt(Mod_General.gstrucChart.TipoEscala))
+        Finally
+            VaiOffline()
+            Fecha("frmEscalaUsuarioTrend", "frmVBChart")
+        End Try
+    End Sub
+
+    ''' <summary>A right click on a tree node, as the user gives it (it selects the node first).</summary>
+    Private Shared Sub CliqueDireito(ByVal objArvore As TreeView, ByVal objNo As TreeNode)
+        objArvore.SelectedNode = objNo
+        GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(objArvore,
+            {New TreeNodeMouseClickEventArgs(objNo, MouseButtons.Right, 1, 0, 0)})
+    End Sub
+
+    ''' <summary>
+    ''' Runs a routine of the program that shows the dialog T modally, and fills that dialog in with
+    ''' objResposta as the user would.
+    ''' </summary>
+    Private Shared Sub RespondeTela(Of T As Form)(ByVal objRotina As Action, ByVal objResposta As Action(Of T))
+        Dim blnRespondida As Boolean = False
+        Dim tmrResponde As New System.Windows.Forms.Timer()
+        tmrResponde.Interval = 100
+        AddHandler tmrResponde.Tick,
+            Sub()
+                For Each objForm As T In Application.OpenForms.OfType(Of T)().ToList()
+                    If objForm.Visible And Not blnRespondida Then
+                        blnRespondida = True
+                        objResposta(objForm)
+                    End If
+                Next
+            End Sub
+        tmrResponde.Start()
+        Try
+            objRotina()
+        Finally
+            tmrResponde.Dispose()
+        End Try
+        Assert.True(blnRespondida, GetType(T).Name & " was not shown")
+    End Sub
 
     Private Shared Function Contagem(ByVal pstrSQL As String) As Integer
         Dim rs As DAO.Recordset = gdbTrab.OpenRecordset(pstrSQL)

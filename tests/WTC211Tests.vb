@@ -96,7 +96,7 @@ Public Class WTC211Tests
 
     ''' <summary>
     ''' Download: each channel's scaled settings go out multiplied by 10 ^ its own decimal point
-    ''' (PD0..PD4), in one function 16 write from register 0.
+    ''' (PD0..PD4).
     ''' </summary>
     <Fact>
     Public Sub Download_ScalesEachChannelByItsOwnDecimalPoint()
@@ -112,10 +112,8 @@ Public Class WTC211Tests
             objDispositivo.Para()
         End Try
 
-        Dim bytEscrita() As Byte = objDispositivo.Pedidos(0)
-        Assert.Equal(16, CInt(bytEscrita(1)))
-        Assert.Equal(25, Palavra(bytEscrita, Offset("WTC211_Config", "IH01")))
-        Assert.Equal(255, Palavra(bytEscrita, Offset("WTC211_Config", "IH03")))
+        Assert.Equal(25, PalavraEscrita(objDispositivo, Offset("WTC211_Config", "IH01")))
+        Assert.Equal(255, PalavraEscrita(objDispositivo, Offset("WTC211_Config", "IH03")))
     End Sub
 
     ''' <summary>

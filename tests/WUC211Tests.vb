@@ -93,6 +93,19 @@ Friend Module FamaApoio
         Return pbytPedido(7 + 2 * pintRegistro) * 256 + pbytPedido(8 + 2 * pintRegistro)
     End Function
 
+    ''' <summary>
+    ''' The word written into a register by the function 16 requests a test device received (each
+    ''' run of consecutive registers goes as one request).
+    ''' </summary>
+    Friend Function PalavraEscrita(ByVal objDispositivo As DispositivoTeste, ByVal pintRegistro As Integer) As Integer
+        For Each bytPedido As Byte() In objDispositivo.Pedidos
+            If bytPedido(1) <> 16 Then Continue For
+            Dim intInicio As Integer = bytPedido(2) * 256 + bytPedido(3)
+            If pintRegistro >= intInicio And pintRegistro < intInicio + bytPedido(4) * 256 + bytPedido(5) Then Return Palavra(bytPedido, pintRegistro - intInicio)
+        Next
+        Throw New Xunit.Sdk.XunitException("register " & pintRegistro & " was not written")
+    End Function
+
     ''' <summary>The screens a test opened (all but frmMain) closed.</summary>
     Friend Sub FechaTelas()
         ProgramaTeste.FechaCaixas(
@@ -350,8 +363,8 @@ Public Class WUC211Tests
 
     ''' <summary>
     ''' Download (the online command the communication screen queues, run by the executor): the
-    ''' writable settings go out as one function 16 write from register 0, scaled back by
-    ''' 10 ^ ENGDP (a stored negative as its 16-bit word), then the configuration name.
+    ''' writable settings go out as function 16 writes, scaled back by 10 ^ ENGDP (a stored
+    ''' negative as its 16-bit word), then the configuration name.
     ''' </summary>
     <Fact>
     Public Sub Download_SendsTheSettingsScaledAndThenTheName()
@@ -366,11 +379,8 @@ Public Class WUC211Tests
             objDispositivo.Para()
         End Try
 
-        Dim bytEscrita() As Byte = objDispositivo.Pedidos(0)
-        Assert.Equal(16, CInt(bytEscrita(1)))
-        Assert.Equal(0, bytEscrita(2) * 256 + bytEscrita(3))
-        Assert.Equal(1005, Palavra(bytEscrita, Offset("WUC211_Config", "ENGHI")))
-        Assert.Equal(65531, Palavra(bytEscrita, Offset("WUC211_Config", "ENGLO")))
+        Assert.Equal(1005, PalavraEscrita(objDispositivo, Offset("WUC211_Config", "ENGHI")))
+        Assert.Equal(65531, PalavraEscrita(objDispositivo, Offset("WUC211_Config", "ENGLO")))
         Dim bytNome() As Byte = objDispositivo.Pedidos(objDispositivo.Pedidos.Count - 1)
         Assert.Equal(New Byte() {1, 16, &HAA, &HAA}, bytNome.Take(4).ToArray())
     End Sub
