@@ -21,6 +21,7 @@ Partial Module Mod_Comm
         Dim intValor As Integer = 0
         Dim intValorAD As Integer = 0
         Dim strDataHora As String = ""
+        Dim strResposta As String = ""
         Dim objCalib As Object
 
         ' The download, upload and send routines set and clear gblnIsCommPolling themselves (the
@@ -89,6 +90,12 @@ Partial Module Mod_Comm
                 Call frmWMP511.FunBln_WMP_Reles()
             Case gcstAsyncOLSendSPLocal_WMP511
                 Call frmWMP511.FunBln_SendSPLocal_WMP511()
+            ' The serial number read (register 22222): the reply (id, 3, byte count, high, low) goes to
+            ' the read-only box beside Ler.
+            Case EnumAsyncCmmd.ReadSerial
+                If MCO_FunboolEnvRecDado(1, pstrBuffer, strResposta, 7) AndAlso Len(strResposta) >= 5 Then
+                    frmWMP511.txtSerial.Text = CStr(Asc(Mid(strResposta, 4, 1)) * 256 + Asc(Mid(strResposta, 5, 1)))
+                End If
             ' AD zero and span of both inputs: registers 29 to 32, where frmWMP511 shows them.
             Case gcstAsyncOLSendCmdCalibrarZeroAD To gcstAsyncOLSendCmdCalibrarSpanAD1
                 Call frmWMP511.FunBln_WMP_Calibrar(29 + pintCommandIndex - gcstAsyncOLSendCmdCalibrarZeroAD)

@@ -375,9 +375,10 @@ Partial Public Class frmWED701_Comm
     ''' </summary>
     Private Function FunBln_CaminhoDentroPasta(ByVal pstrPasta As String, ByVal pstrCaminho As String) As Boolean
         ' The trailing separator is trimmed and one backslash added, so C:\Dados and C:\Dados\
-        ' compare alike and C:\DadosX\f does not match C:\Dados. GetFullPath throws on paths with
-        ' invalid characters.
-        Dim strPasta As String = IO.Path.GetFullPath(pstrPasta).TrimEnd("\"c, "/"c) & "\"
+        ' compare alike and C:\DadosX\f does not match C:\Dados. The folder passes through
+        ' GetFullPath with its separator, as the path does (under Mono's MONO_IOMAP both become
+        ' "/"). GetFullPath throws on paths with invalid characters.
+        Dim strPasta As String = IO.Path.GetFullPath(pstrPasta.TrimEnd("\"c, "/"c) & "\")
         Dim strCaminho As String = IO.Path.GetFullPath(pstrCaminho)
         Return strCaminho.Length > strPasta.Length AndAlso strCaminho.StartsWith(strPasta, StringComparison.OrdinalIgnoreCase)
     End Function

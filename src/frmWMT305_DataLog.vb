@@ -18,6 +18,8 @@ Public Class frmWMT305_DataLog
     ''' shown.
     ''' </summary>
     Public fstrSenhaTempComp As String = ""
+    ' Mono raises CellValueChanged for the cells of a row being added (the .NET grid does not).
+    Private mblnAddingRow As Boolean
     ''' <summary>
     ''' Read after frmWMT305_PopUp_RF closes. 1 selects the RF1 entry names with 50 slots, 2 selects
     ''' the RF2 names with 25 slots.
@@ -229,7 +231,9 @@ Public Class frmWMT305_DataLog
                                           strPotenciaSinal, strFrequencia, strBrix, _
                                           strBrix_ON, strPol, strNivel, strPureza}
                         With dgLog
+                            mblnAddingRow = True
                             dgLog.Rows.Add(row)
+                            mblnAddingRow = False
                         End With
                         rsCmd.MoveNext()
                     End While
@@ -619,7 +623,7 @@ Public Class frmWMT305_DataLog
     ''' </summary>
     Private Sub dgLog_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgLog.CellValueChanged
 
-        If e.RowIndex > -1 And e.ColumnIndex > 0 Then
+        If e.RowIndex > -1 And e.ColumnIndex > 0 And Not mblnAddingRow Then
 
             If e.ColumnIndex = 1 Then
                 Exit Sub
@@ -649,7 +653,8 @@ Public Class frmWMT305_DataLog
                         Exit Sub
                     Else
 
-                        dgLog.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = sngNumber
+                        ' Mono raises CellValueChanged for every write, equal or not: write back only a changed value.
+                        If Not Object.Equals(dgLog.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, sngNumber) Then dgLog.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = sngNumber
                         SubLogAtualizarValorIndex(e.RowIndex, e.ColumnIndex)
 
 
@@ -1851,16 +1856,14 @@ Public Class frmWMT305_DataLog
             MsgBox("Ocorreu um erro durante a compensação de temperatura: " & vbCrLf & ex.Message, MsgBoxStyle.Critical)
         Finally
 
-            ' The recordset and database are closed and their COM references released even after
-            ' an error. Without this the .Log file would stay open for the next routine.
+            ' The recordset and database are closed even after an error. Without this the .Log
+            ' file would stay open for the next routine.
             If rs IsNot Nothing Then
                 rs.Close()
-                Runtime.InteropServices.Marshal.ReleaseComObject(rs)
                 rs = Nothing
             End If
             If db IsNot Nothing Then
                 db.Close()
-                Runtime.InteropServices.Marshal.ReleaseComObject(db)
                 db = Nothing
             End If
         End Try

@@ -17,20 +17,14 @@ Imports Garravel
 Friend Module ProgramaTeste
 
     Private mobjMain As frmMain
-    Private mobjForms As Garravel.My.MyProject.MyForms
     Private mstrAppPath As String
     Private mstrAppPathDB As String
 
     Friend Sub Abre()
-        ' My.Forms is one object a thread ([ThreadStatic]) and the program has one: the tests run on
-        ' more than one thread (xunit's workers, the STA threads of some classes), so every thread gets
-        ' the first one's default forms, and with them its frmMain.
-        If mobjForms Is Nothing Then
-            mobjForms = Garravel.My.MyProject.Forms
-        ElseIf Garravel.My.MyProject.Forms IsNot mobjForms Then
-            GetType(Garravel.My.MyProject.ThreadSafeObjectProvider(Of Garravel.My.MyProject.MyForms)).GetField("m_ThreadStaticValue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, mobjForms)
-        End If
+        ' My.Forms is one object a thread ([ThreadStatic]), and the tests run on more than one thread
+        ' (xunit's workers, the STA threads of some classes): every thread gets the one frmMain.
         If mobjMain IsNot Nothing AndAlso Not mobjMain.IsDisposed Then
+            Garravel.My.MyProject.Forms.m_frmMain = mobjMain
             ' A test class that moved the databases to a folder of its own: back to the folder that
             ' frmMain_Load made.
             If Mod_General.gstrAppPathDB <> mstrAppPathDB Then
@@ -423,7 +417,8 @@ End Class
 
 ''' <summary>
 ''' The device stand-in (stubs/Device: Device.exe beside the tests) on the network link, as the program
-''' reaches it; it keeps its wire log (one line a frame, RX from the program, in hex) in a file.
+''' reaches it; it keeps its wire log (one line a frame, RX from the program, in hex) in a file. Options in
+''' pstrOpcoes come last on its command line, so they override the ones before.
 ''' </summary>
 Friend Class DispositivoStandIn
     Implements IDisposable
@@ -431,7 +426,7 @@ Friend Class DispositivoStandIn
     Private ReadOnly mobjProcesso As Process
     Private ReadOnly mstrRegistro As String = Path.Combine(Path.GetTempPath(), "device" & Guid.NewGuid().ToString("N") & ".log")
 
-    Public Sub New(ByVal pintId As Integer)
+    Public Sub New(ByVal pintId As Integer, Optional ByVal pstrOpcoes As String = "")
         Dim strDir As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
         ' gintENPort is a Short: a free port below 32768.
         Dim intPorta As Integer
@@ -446,7 +441,7 @@ Friend Class DispositivoStandIn
             End Try
         Loop
         Dim objInfo As New ProcessStartInfo("mono", """" & Path.Combine(strDir, "Device.exe") & """ --id " & pintId & " --port " & intPorta & _
-                                            " --wed-port 0 --udp-port 0 --log """ & mstrRegistro & """")
+                                            " --wed-port 0 --udp-port 0 --log """ & mstrRegistro & """ " & pstrOpcoes)
         objInfo.UseShellExecute = False
         mobjProcesso = Process.Start(objInfo)
         Dim dtmLimite As Date = Now.AddSeconds(30)

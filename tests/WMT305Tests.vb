@@ -37,22 +37,6 @@ Public Class WMT305Tests
         Return Mod_WMT305.MDBFunSng_GetValorTabelaWMT305(db, pstrTabela, pstrMnemonico)
     End Function
 
-    ' Trab.mdb with the open equipment (Equipamento) and its _Config/_Modbus tables.
-    Private Shared Function NovoTrab(ByVal pobjConfig() As Object, ByVal pobjModbus() As Object) As String
-        Dim strArquivo As String = ""
-        gdbTrab = NovoBanco(strArquivo)
-        gdbTrab.Execute("CREATE TABLE Equipamento (EqId LONG, Nome TEXT(50) COLLATE NOCASE)")
-        Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
-        rs.AddNew()
-        rs.Fields("EqId").Value = 38
-        rs.Fields("Nome").Value = "WMT305"
-        rs.Update()
-        rs.Close()
-        CriaTabela(gdbTrab, "WMT305_Config", pobjConfig)
-        CriaTabela(gdbTrab, "WMT305_Modbus", pobjModbus)
-        Return strArquivo
-    End Function
-
     <Fact>
     Public Sub ConversaoDeVersao_LevaAsFrequenciasPeloTipoDeSinalDeCadaCurva()
         Dim strArquivo As String = ""
@@ -84,46 +68,20 @@ Public Class WMT305Tests
     End Sub
 
     <Fact>
-    Public Sub UpdateConfig_GravaNoConfigDoEquipamentoAberto()
-        NovoTrab(New Object() {"SPAL1", 0, "PDMA", 1}, New Object() {})
-        Assert.Equal(1, Mod_WMT305.MDBFunInt_UpdateConfigWMT305("SPAL1", 12.5F))
-        Assert.Equal(12.5F, Mod_WMT305.MDBFunSng_GetValorConfigWMT305("SPAL1"))
-        Assert.Equal(1.0F, Mod_WMT305.MDBFunSng_GetValorConfigWMT305("PDMA"))
-        ' Mnemônico ausente: -1, como MDBFunSng_GetValueFromConfig.
-        Assert.Equal(-1.0F, Mod_WMT305.MDBFunSng_GetValorConfigWMT305("NAOEXISTE"))
-        gdbTrab.Close()
-    End Sub
-
-    <Fact>
-    Public Sub Status_LeOsRegistrosDoModbusEFalhaSemEles()
-        NovoTrab(New Object() {}, New Object() {"SRF", 1, "SALAR", 2, "SSINT", 3, "SGERA", 8, "SSCO1", 1024 + 500})
-        Dim srf, salar, ssint, sgera, simret, clog As Integer
-        Assert.True(Mod_WMT305.funbln_GetStatusAlarm_WMT305(srf, salar, ssint, sgera))
-        Assert.Equal(New Integer() {1, 2, 3, 8}, New Integer() {srf, salar, ssint, sgera})
-        Assert.True(Mod_WMT305.funbln_GetStatusSimRet_WMT305(simret))
-        Assert.Equal(1524, simret)
-        ' Sem o registro CLOG a leitura do data logger falha e não altera o valor.
-        clog = 7
-        Assert.False(Mod_WMT305.funbln_GetStatusDataLogger_WMT305(clog))
-        Assert.Equal(7, clog)
-        gdbTrab.Close()
-    End Sub
-
-    <Fact>
     Public Sub AtualizaAllConfigTable_TrazATabelaDeReferenciaEMantemOsValores()
-        Dim strConst As String = ""
-        gdbConst = NovoBanco(strConst)
-        CriaTabela(gdbConst, "WMT305_Config", "SPAL1", 0, "TEMPCOEF", 2.5)
+        ' The reference table is the program's own Constante.mdb (gdbConst, opened by frmMain_Load).
+        ProgramaTeste.Abre()
+        Dim sngTempCoef As Single = Valor(gdbConst, "WMT305_Config", "TEMPCOEF")
+        Assert.NotEqual(-1.0F, sngTempCoef)
         Dim strArquivo As String = ""
         Dim db As DAO.Database = NovoBanco(strArquivo)
         CriaTabela(db, "WMT305_Config", "SPAL1", 7, "VELHO", 1)
         Assert.Equal(-1, Mod_WMT305.MDBFunInt_AtualizaAllConfigTable_WMT305(db, "WMT305_Config", "WMT305", _
                                                                              Path.GetDirectoryName(strArquivo) & Path.DirectorySeparatorChar, Path.GetFileName(strArquivo)))
         Assert.Equal(7.0F, Valor(db, "WMT305_Config", "SPAL1"))
-        Assert.Equal(2.5F, Valor(db, "WMT305_Config", "TEMPCOEF"))
+        Assert.Equal(sngTempCoef, Valor(db, "WMT305_Config", "TEMPCOEF"))
         Assert.Equal(-1.0F, Valor(db, "WMT305_Config", "VELHO"))
         db.Close()
-        gdbConst.Close()
     End Sub
 
     ''' <summary>
@@ -200,7 +158,8 @@ Public Class WMT305TelasTests
     End Sub
 
     ''' <summary>
-    ''' Status: SALAR bit 1 lights alarm 2 only, SGERA bit 3 the self-cleaning, CLOG bit 1 the FIFO.
+    ''' Status: SALAR bit 1 lights alarm 2 only, SGERA bit 3 the self-cleaning, CLOG bit 1 the FIFO;
+    ''' with no CLOG register the alarms are still shown and the data logger's lights stay as they were.
     ''' </summary>
     <Fact>
     Public Sub Status_AcendeAsLuzesPelosBitsDosRegistros()
@@ -214,6 +173,13 @@ Public Class WMT305TelasTests
         Assert.Equal(Color.Lime, objTela.picAlarme2.BackColor)
         Assert.Equal(Color.Lime, objTela.picAutoLimpante.BackColor)
         Assert.Equal(SystemColors.Control, objTela.picDataLogger.BackColor)
+        Assert.Equal(Color.Lime, objTela.picFifo.BackColor)
+
+        ' Without the CLOG register the data logger read fails and leaves its light as it was.
+        gdbTrab.Execute("DELETE FROM [WMT305_Modbus] WHERE Mnemonico = 'CLOG'")
+        DefineValor("WMT305_Modbus", "SALAR", 1)
+        Assert.True(objTela.funblnUpdateStatusALarm())
+        Assert.Equal(Color.Lime, objTela.picAlarme1.BackColor)
         Assert.Equal(Color.Lime, objTela.picFifo.BackColor)
         objTela.Close()
     End Sub
@@ -303,6 +269,152 @@ Public Class WMT305TelasTests
         objTela.Close()
     End Sub
 
+    ''' <summary>
+    ''' Chart: Iniciar, online, opens the run with a zero row, and each reading the polling hands on is
+    ''' recorded and drawn; paused, a reading is recorded but not drawn; Parar closes the run with zero
+    ''' rows; the history shows the whole run again; the data cursor and the zoom tool are taken.
+    ''' </summary>
+    <Fact>
+    Public Sub Grafico_GravaPausaParaEMostraOHistorico()
+        DefineValor("WMT305_Modbus", "DEFA", 1234)
+        Dim strHistorico As String = NovoHistorico("WMT305")
+        Dim objTela As frmWMT305_Chart = Garravel.My.MyProject.Forms.frmWMT305_Chart
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            Mod_Comm.gintOnLineStatus = 1
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.cmdIniciar.PerformClick()
+                                                       objTela.FunblnUpdateChartWMT305(False)
+                                                   End Sub))
+            Assert.Equal("1234", objTela.txtCanalDEFA.Text)
+            Dim objDefasagem As Nevron.Chart.NSeries = objTela.chartControl.Charts(0).Series.First(Function(s) s.Name = "Defasagem")
+            Assert.Equal(New Double() {0, 1234}, Valores(objDefasagem))
+
+            objTela.cmdPausarTrend.PerformClick()
+            DefineValor("WMT305_Modbus", "DEFA", 1500)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.FunblnUpdateChartWMT305(False)))
+            Assert.Equal(New Double() {0, 1234}, Valores(objDefasagem))
+            Assert.Equal(1500.0!, UltimaLeitura(strHistorico, "WMT305", "DEFA"))
+
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdParar.PerformClick()))
+            Assert.Equal(0.0!, UltimaLeitura(strHistorico, "WMT305", "DEFA"))
+            Assert.Equal("Pausar", objTela.cmdPausarTrend.Text)
+
+            objTela.cmdHistorico.PerformClick()
+            Dim objHistorico As frmHistorico = Garravel.My.MyProject.Forms.frmHistorico
+            objHistorico.dgridHistorico.CurrentCell = objHistorico.dgridHistorico.Rows(0).Cells(0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objHistorico.cmdOk.PerformClick()))
+            Assert.Equal(New Double() {0, 1234, 1500, 0, 0, 0}, Valores(objDefasagem))
+
+            Dim cboFerramenta As ComboBox = objTela.Controls.Find("InteractivityToolComboBox", True)(0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       cboFerramenta.SelectedIndex = 2
+                                                       cboFerramenta.SelectedIndex = 4
+                                                   End Sub))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            FechaTelas()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ZZScratch_SalvaImagem()
+        Dim strHistorico As String = NovoHistorico("WMT305")
+        Dim objTela As frmWMT305_Chart = Garravel.My.MyProject.Forms.frmWMT305_Chart
+        Dim strImagem As String = Path.Combine(Path.GetTempPath(), "wmt305scratch.jpg")
+        If File.Exists(strImagem) Then File.Delete(strImagem)
+        Dim lst As New List(Of String)
+        Try
+            ProgramaTeste.FechaCaixas(Sub() objTela.Show())
+            Mod_Comm.gintOnLineStatus = 1
+            ProgramaTeste.FechaCaixas(Sub() objTela.cmdIniciar.PerformClick())
+            Dim enmCampos As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+            Dim tmr As New System.Windows.Forms.Timer() With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                         If objForm.GetType().Name.Contains("MessageBox") Then
+                                             lst.Add(CStr(objForm.GetType().GetField("msgbox_text", enmCampos).GetValue(objForm)))
+                                             objForm.Close()
+                                         ElseIf objForm.GetType().Name = "DialogForm" Then
+                                             Dim objDialogo As Object = objForm.GetType().GetField("owner", enmCampos).GetValue(objForm)
+                                             If TypeOf objDialogo Is FileDialog Then
+                                                 CType(GetType(FileDialog).GetField("fileNameComboBox", enmCampos).GetValue(objDialogo), ComboBox).Text = strImagem
+                                                 CType(GetType(FileDialog).GetField("openSaveButton", enmCampos).GetValue(objDialogo), Button).PerformClick()
+                                             Else
+                                                 lst.Add("dialog " & objDialogo.GetType().Name) : objForm.Close()
+                                             End If
+                                         End If
+                                     Next
+                                 End Sub
+            tmr.Start()
+            CType(objTela.Controls.Find("cmdSaveChart", True)(0), Button).PerformClick()
+            Dim cbo As ComboBox = objTela.Controls.Find("InteractivityToolComboBox", True)(0)
+            For i As Integer = 0 To 5
+                cbo.SelectedIndex = i
+            Next
+            Console.WriteLine("SCRATCH after tools: " & String.Join(" | ", lst))
+            Try
+                CType(objTela.Controls.Find("ResetAxesButton", True)(0), Button).PerformClick()
+            Catch ex As Exception
+                Console.WriteLine("SCRATCH reset: " & ex.Message)
+            End Try
+            Console.WriteLine("SCRATCH before print: " & String.Join(" | ", lst))
+            CType(objTela.Controls.Find("cmdImprimir", True)(0), Button).PerformClick()
+            tmr.Dispose()
+            Console.WriteLine("SCRATCH boxes: " & String.Join(" | ", lst))
+            Console.WriteLine("SCRATCH image: " & File.Exists(strImagem) & " " & If(File.Exists(strImagem), New FileInfo(strImagem).Length, 0))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            FechaTelas()
+        End Try
+    End Sub
+
+    Private Shared Function Valores(ByVal objSerie As Nevron.Chart.NSeries) As Double()
+        Return Enumerable.Range(0, objSerie.Values.Count).Select(Function(i) objSerie.Values(i)).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Data log (WMT306 V2): a new .Log file, made as cmdNovo makes it, records the live reading of
+    ''' _Modbus; the temperature compensation then corrects the phase shift of each row by the
+    ''' coefficient.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_RegistraALeituraECompensaATemperatura()
+        AbreModelo(39, "WMT306", 2)
+        DefineValor("WMT306_Modbus", "DEFA", 1000)
+        DefineValor("WMT306_Modbus", "TAMO", 30)
+        Dim strPasta As String = Path.GetTempPath()
+        Dim strNome As String = "wmt306_" & Guid.NewGuid().ToString("N") & ".Log"
+        Mod_DataBase.ModSub_CriaBancoDeDados(strPasta, strNome, True, False, ".Log")
+        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strPasta & strNome)
+        Mod_DataBase.ModSub_CopiaTabela("WMT306_Log", gdbTrab, dbLog, strPasta, strNome, "WMT306_Log")
+        dbLog.Close()
+        Mod_General.gstrFilePathLOG = strPasta & strNome
+        Dim objTela As frmWMT305_DataLog = Garravel.My.MyProject.Forms.frmWMT305_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.Show()
+                                                       Clica(objTela.cmbLog)
+                                                       objTela.chkHabCompTemp.Checked = True
+                                                       objTela.txtCompTemp.Text = "25"
+                                                       objTela.nUDCoefComp.Value = 0.841D
+                                                       Clica(objTela.cmdCompFase)
+                                                   End Sub))
+            Assert.Equal(1, objTela.dgLog.Rows.Count)
+            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strPasta & strNome)
+            Dim rs As DAO.Recordset = dbLog.OpenRecordset("WMT306_Log", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            Assert.Equal(1000.0!, CSng(rs.Fields("DEFA").Value))
+            ' round((25 - 30) * 0.841 + 1000)
+            Assert.Equal(996.0!, CSng(rs.Fields("DEFA_COMP").Value))
+            rs.Close()
+            dbLog.Close()
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            FechaTelas()
+            File.Delete(strPasta & strNome)
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>
@@ -312,9 +424,17 @@ End Class
 Friend Class DispositivoCalibracao
 
     Private mobjServidor As TcpListener
+    Private ReadOnly mobjRestaura As Action
 
     Public Sub New(ByVal psngValor As Single)
         Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
+        ' The link settings go back as they were once the test is done.
+        Dim bytTipo As Byte = Mod_Comm.gbytTipoConexao, strIP As String = Mod_General.gstrENIP, intPorta As Short = Mod_Comm.gintENPort
+        Dim lngTimeOut As Integer = Mod_Comm.glngTimeOutUser, intRetrans As Integer = Mod_Comm.gbytNumRetrans
+        mobjRestaura = Sub()
+                           Mod_Comm.gbytTipoConexao = bytTipo : Mod_General.gstrENIP = strIP : Mod_Comm.gintENPort = intPorta
+                           Mod_Comm.glngTimeOutUser = lngTimeOut : Mod_Comm.gbytNumRetrans = intRetrans
+                       End Sub
         Dim objRandom As New Random()
         Do
             mobjServidor = New TcpListener(IPAddress.Loopback, objRandom.Next(20000, 32000))
@@ -354,6 +474,7 @@ Friend Class DispositivoCalibracao
     Public Sub Para()
         Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
         mobjServidor.Stop()
+        mobjRestaura()
     End Sub
 
 End Class

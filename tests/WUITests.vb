@@ -59,7 +59,8 @@ Public Class WUITests
     ''' <summary>
     ''' WUI101 communication screen: the download it queues writes the configuration into the
     ''' device (a setting with a decimal point multiplied back by it, a negative one in its 16-bit
-    ''' form), and the upload reads it back into WUI101_Config scaled again.
+    ''' form), and the upload reads it back into WUI101_Config scaled again; the link registers
+    ''' (address 1 at register 7) are left alone and come back in the read-only ID row.
     ''' </summary>
     <Fact>
     Public Sub Communication_WUI101_DownloadThenUploadKeepsTheConfig()
@@ -92,6 +93,7 @@ Public Class WUITests
         End Using
         Assert.Equal(123.4!, Valor("WUI101_Config", "ENGHI"))
         Assert.Equal(65535.0!, Valor("WUI101_Config", "OFSIN"))
+        Assert.Equal(1.0!, Valor("WUI101_Modbus", "ID"))
     End Sub
 
     ''' <summary>
@@ -311,7 +313,7 @@ Public Class WUITests
 
     ''' <summary>
     ''' WUI211 configuration: the download it queues writes the channels into the device, and the
-    ''' upload reads them back into the working tables.
+    ''' upload reads them back into the working tables; the device's address (register 23) stays.
     ''' </summary>
     <Fact>
     Public Sub Communication_WUI211_DownloadThenUploadKeepsTheChannels()
@@ -338,6 +340,7 @@ Public Class WUITests
             FechaTelas()
         End Using
         Assert.Equal(11, CInt(Campo("SELECT TipoSensor FROM [WUI211_Config] WHERE IndexCanal = 1")))
+        Assert.Equal(1.0!, Valor("WUI211_Modbus", "ID"))
     End Sub
 
     ''' <summary>
