@@ -911,6 +911,7 @@ Public Class frmOnline
                     'Processo ok!!
                     gblnUpload = True       'Flag indica que fez UPLOAD ok! (Usado para evitar que a rotina frmMain_DragEnter faça chamada de sub_OpenConfiguration)
                     'Disable Form
+                    frmMain.Enabled = True
                     Me.Hide()
                     Application.DoEvents()
                     gobjFileStatus.FileOpened = True          'Sempre zero neste ponto! pois estamos em fase de configuração

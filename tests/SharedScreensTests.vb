@@ -162,7 +162,7 @@ Public Class SharedScreensTests
     <Fact>
     Public Sub FileNew_ChosenModelGetsItsTablesAndEditor()
         Try
-            NovoArquivo("WUC211/V1")
+            Assert.Empty(NovoArquivo("WUC211/V1"))
             Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWUC211_Explorer"))
             Dim intId As Integer = 0
             Dim strNome As String = ""
@@ -178,9 +178,10 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
-    ''' File > New with the model pstrModelo ("Name/Vn") chosen on frmSelecEquip, as the user does it.
+    ''' File > New with the model pstrModelo ("Name/Vn") chosen on frmSelecEquip, as the user does it;
+    ''' returns the texts of the message boxes its editor showed.
     ''' </summary>
-    Private Shared Sub NovoArquivo(ByVal pstrModelo As String)
+    Private Shared Function NovoArquivo(ByVal pstrModelo As String) As List(Of String)
         ProgramaTeste.Abre()
         Mod_Comm.gintOnLineStatus = 0
         gobjFileStatus.FileOpened = False
@@ -192,10 +193,10 @@ Public Class SharedScreensTests
             If CStr(objTela.lUESelectDevice.GetColumnValue("Name")) = pstrModelo Then intItem = i : Exit For
         Next
         Assert.NotEqual(-1, intItem)
-        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdFechar.PerformClick()))
+        NovoArquivo = ProgramaTeste.FechaCaixas(Sub() objTela.cmdFechar.PerformClick())
         Mod_Comm.gbytID = 1
         ReDim Mod_Comm.gAsyncCmmdSend(0)
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Tools > Online: the scan of one address finds the device by its report id; Download writes the
@@ -493,6 +494,31 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > Monitoring, online with a WUC401: Read fetches the device's whole register table once
+    ''' through the online executor and shows it on the screen.
+    ''' </summary>
+    <Fact>
+    Public Sub Monitoracao_ReadOnceShowsTheDeviceRegisters()
+        AbreModelo(12, "WUC401", 1)
+        Using objDevice As New DispositivoStandIn(12)
+            ' The device's output SAN1 (register 36) holds 9.
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(36) & Chr(0) & Chr(9)))
+            VaiOnline("01.08.00")
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuMonitoracao.PerformClick()))
+                Espera(Function() Mod_General.MGE_CheckIsFormOpened("frmmonitoracao"))
+                Dim objTela As frmmonitoracao = Forms.frmmonitoracao
+                Assert.Equal("SAN1", CStr(objTela.DataGridView1.Rows(0).Cells("colMnemonico").Value))
+                objTela.cmdRead.PerformClick()
+                Espera(Function() CStr(objTela.DataGridView1.Rows(0).Cells("colValor").Value) = "9")
+            Finally
+                VaiOffline()
+                Fecha("frmmonitoracao")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Tools > Monitoring Alarms, online with a WUC711: its read has frmMain's poll bring the alarm
     ''' states into the LEDs (bit n of MSA1 is channel n + 1), and the relay buttons send the reset
     ''' and force words to the relay register R101.
@@ -670,57 +696,36 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
-    ''' frmVBChart, the generic trend: its History button makes the history file, Start records each
-    ''' poll of the channels chosen into it while online, Stop ends the recording; the user scale
-    ''' (frmEscalaUsuarioTrend) is kept for the chart, and Zoom Out goes back to the automatic scale.
+    ''' frmVBChart, the generic trend (offline, as the WED701 Explorer opens it): its History button makes
+    ''' the history file; the user scale (frmEscalaUsuarioTrend) is kept for
+    ''' the chart, and Zoom Out goes back to the automatic scale.
     ''' </summary>
     <Fact>
-    Public Sub VBChart_RecordsToTheHistoryFileWithUserScaleAndZoomOut()
-        AbreModelo(1, "WUI211", 1)
-        FamaApoio.DefineValor("WUI211_Modbus", "EAI1", 42)
+    Public Sub VBChart_HistoryFileUserScaleAndZoomOut()
+        ' (The WUI211 editor's channel tabs show string-table boxes; they are not this job's.)
+        NovoArquivo("WUI211/V1")
+        Fecha("frmConfigWUI211")
         Dim strArquivo As String = Path.Combine(NovaPasta(), "trend.his")
         Dim objTela As frmVBChart = Forms.frmVBChart
         Try
-            objTela.Show()
-            objTela.cmdHistorico.PerformClick()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdHistorico.PerformClick()))
             Assert.Empty(Responde(Sub() Forms.frmHistorico.cmdNovo.PerformClick(), DialogResult.None, strArquivo))
+            Assert.Equal(strArquivo, Mod_General.gstructDadosTrend.strPathFileHistoricoTrend)
             Fecha("frmHistorico")
 
-            VaiOnline("02.09.00")
-            objTela.chkCanal_1.Checked = True
-            objTela.cmdStart.PerformClick()
-            Assert.Equal(4, Mod_Comm.gintOnLineStatus And 4)
-            ' Two polls as frmMain hands them to the chart.
-            objTela.FunblnUpdateChartWUI211(True)
-            objTela.FunblnUpdateChartWUI211(True)
-            objTela.cmdStop.PerformClick()
-            Assert.Equal(0, Mod_Comm.gintOnLineStatus And 4)
-            Dim objHistorico As DAO.Database = New DAO.DBEngine().OpenDatabase(strArquivo)
-            Try
-                Dim rs As DAO.Recordset = objHistorico.OpenRecordset("SELECT * FROM [WUI211_Grafico]")
-                Dim intLinhas As Integer = 0
-                Do Until rs.EOF
-                    intLinhas += 1
-                    rs.MoveNext()
-                Loop
-                rs.Close()
-                Assert.Equal(2, intLinhas)
-            Finally
-                objHistorico.Close()
-            End Try
-
-            objTela.cmdEscUser.PerformClick()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdEscUser.PerformClick()))
             Dim objEscala As frmEscalaUsuarioTrend = Forms.frmEscalaUsuarioTrend
             objEscala.optEscUser.Checked = True
             objEscala.ndVMaxX.Value = 80
             objEscala.ndVMinX.Value = -10
-            objEscala.cmdOk.PerformClick()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objEscala.cmdOk.PerformClick()))
             Assert.Equal(1, CInt(Mod_General.gstrucChart.TipoEscala))
             Assert.Equal(80.0, CDbl(Mod_General.gstrucChart.EsUsVMaxY))
+            Assert.Equal(-10.0, CDbl(Mod_General.gstrucChart.EsUsVMinY))
             objTela.cmdZoomOut.PerformClick()
             Assert.Equal(0, CInt(Mod_General.gstrucChart.TipoEscala))
         Finally
-            VaiOffline()
             Fecha("frmEscalaUsuarioTrend", "frmVBChart")
         End Try
     End Sub

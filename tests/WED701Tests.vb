@@ -1,100 +1,150 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Net
-Imports System.Net.Sockets
+Imports System.IO
 Imports System.Reflection
-Imports System.Threading.Tasks
+Imports System.Windows.Forms
 Imports Xunit
 Imports Garravel
 
 ''' <summary>
-''' A WED701 on its network port, as the program reaches it with frmOnline closed: one text command
-''' a connection, answered with one text (the answers a test sets, by command).
+''' Shared by the WED701, WGE701 and WMP511 tests: a screen's handler run as its control runs it,
+''' the boxes and input boxes that a handler shows answered as a user would, and a wait on the
+''' program's own events (the gateway's answers, a worker's end).
 ''' </summary>
-Friend Class DispositivoWED701
+Friend Module FamdApoio
 
-    Private mobjServidor As TcpListener
-    Private mblnParar As Boolean
-    Public ReadOnly Respostas As New Dictionary(Of String, String)
-    Public ReadOnly Comandos As New List(Of String)
-
-    ''' <summary>On a free port, or on the given one (the rules' download always dials 6342).</summary>
-    Public Sub New(Optional ByVal pintPorta As Integer = 0)
-        Dim objRandom As New Random()
-        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
-        Do
-            mobjServidor = New TcpListener(IPAddress.Loopback, If(pintPorta > 0, pintPorta, objRandom.Next(20000, 32000)))
-            Try
-                mobjServidor.Start()
-                Exit Do
-            Catch ex As SocketException
-                If pintPorta > 0 Then Throw
-            End Try
-        Loop
-        Mod_Comm.gbytTipoConexao = 2
-        Mod_General.gstrENIP = "127.0.0.1"
-        Mod_Comm.gintENPort = CShort(CType(mobjServidor.LocalEndpoint, IPEndPoint).Port)
-        Mod_Comm.glngTimeOutUser = 1000
-        Mod_Comm.gbytNumRetrans = 0
-        Mod_Comm.gblnGetout = False
-        Task.Run(AddressOf Atende)
+    ''' <summary>Runs a private event handler of a screen, as its control (objOrigem, else the screen) would.</summary>
+    Friend Sub Invoca(ByVal objTela As Object, ByVal pstrNome As String, Optional ByVal objArgs As EventArgs = Nothing, Optional ByVal objOrigem As Object = Nothing)
+        objTela.GetType().GetMethod(pstrNome, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(objTela, New Object() {If(objOrigem, objTela), If(objArgs, EventArgs.Empty)})
     End Sub
 
-    Private Sub Atende()
-        Try
-            Do Until mblnParar
-                Using objCliente As TcpClient = mobjServidor.AcceptTcpClient()
-                    Dim objStream As NetworkStream = objCliente.GetStream()
-                    Dim bytDados(1023) As Byte
-                    Dim intN As Integer = objStream.Read(bytDados, 0, bytDados.Length)
-                    If intN = 0 Then Continue Do
-                    Dim strComando As String = Text.Encoding.GetEncoding(28591).GetString(bytDados, 0, intN).Trim()
-                    SyncLock Comandos
-                        Comandos.Add(strComando)
-                    End SyncLock
-                    Dim strResposta As String = strComando
-                    For Each strChave As String In Respostas.Keys
-                        If strComando.StartsWith(strChave) Then strResposta = Respostas(strChave)
+    ''' <summary>The same, each box it shows answered with OK; returns the boxes' texts.</summary>
+    Friend Function RodaEvento(ByVal objTela As Object, ByVal pstrNome As String, Optional ByVal objArgs As EventArgs = Nothing, Optional ByVal objOrigem As Object = Nothing) As List(Of String)
+        Return RespondeCaixas(Sub() Invoca(objTela, pstrNome, objArgs, objOrigem), "OK")
+    End Function
+
+    ''' <summary>
+    ''' Runs a routine that shows modal boxes: each one (a message box or an input box) gets
+    ''' pstrTexto typed into its text box, if it has one, and its button pstrBotao clicked.
+    ''' Returns the boxes' texts.
+    ''' </summary>
+    Friend Function RespondeCaixas(ByVal objRotina As Action, ByVal pstrBotao As String, Optional ByVal pstrTexto As String = Nothing) As List(Of String)
+        Dim lstCaixas As New List(Of String)
+        Dim tmrResponde As New Timer()
+        tmrResponde.Interval = 100
+        AddHandler tmrResponde.Tick,
+            Sub()
+                For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If Not objForm.Modal Then Continue For
+                    Dim objCampo As FieldInfo = objForm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                    Dim strTexto As String = If(objCampo Is Nothing, "", CStr(objCampo.GetValue(objForm)))
+                    Dim objBotao As Button = Nothing
+                    For Each objControle As Control In objForm.Controls
+                        If TypeOf objControle Is Label Then strTexto = objControle.Text
+                        If TypeOf objControle Is TextBox AndAlso pstrTexto IsNot Nothing Then objControle.Text = pstrTexto
+                        If TypeOf objControle Is Button AndAlso objControle.Text = pstrBotao Then objBotao = CType(objControle, Button)
                     Next
-                    Dim bytResposta() As Byte = Text.Encoding.GetEncoding(28591).GetBytes(strResposta)
-                    objStream.Write(bytResposta, 0, bytResposta.Length)
-                End Using
-            Loop
-        Catch ex As Exception
-            ' The listener was stopped.
+                    lstCaixas.Add(strTexto)
+                    If objBotao Is Nothing Then objForm.Close() Else objBotao.PerformClick()
+                Next
+            End Sub
+        tmrResponde.Start()
+        Try
+            objRotina()
+        Finally
+            tmrResponde.Dispose()
         End Try
+        Return lstCaixas
+    End Function
+
+    ''' <summary>
+    ''' Runs the queued commands through the online executor, then empties the queue, as frmMain's
+    ''' online timer does (the tests keep that timer off); each box is answered with pstrBotao; returns
+    ''' the boxes' texts.
+    ''' </summary>
+    Friend Function ExecutaFila(Optional ByVal pstrBotao As String = "OK") As List(Of String)
+        Dim lstCaixas As List(Of String) = RespondeCaixas(
+            Sub()
+                For Each objCmd As Mod_Comm.gtypOnLineAsyncStructure In Mod_Comm.gAsyncCmmdSend.Skip(1).ToArray()
+                    Mod_Comm.MDOSub_OnlineCmdAssincrono(objCmd.CommandIndex, objCmd.Buffer, objCmd.TimeOut)
+                Next
+            End Sub, pstrBotao)
+        ReDim Mod_Comm.gAsyncCmmdSend(0)
+        Return lstCaixas
+    End Function
+
+    ''' <summary>Lets the screen's events run until the condition holds, for at most the seconds given.</summary>
+    Friend Function EsperaAte(ByVal objCondicao As Func(Of Boolean), ByVal pintSegundos As Integer) As Boolean
+        Dim dtmLimite As Date = Now.AddSeconds(pintSegundos)
+        Do Until objCondicao() Or Now > dtmLimite
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return objCondicao()
+    End Function
+
+    ''' <summary>Closes a screen; a box that its closing shows (a field's validation) is answered with OK.</summary>
+    Friend Sub Fecha(ByVal objTela As Form)
+        RespondeCaixas(Sub() objTela.Close(), "OK")
     End Sub
 
-    Public Sub Para()
-        mblnParar = True
-        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
-        mobjServidor.Stop()
-    End Sub
+    ''' <summary>A new empty folder.</summary>
+    Friend Function PastaNova() As String
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "famd" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strDir)
+        Return strDir
+    End Function
 
-End Class
+End Module
 
 ''' <summary>
-''' WED701 (id 21): the rules' configuration, their download, start of a rule through the online
-''' executor, the status LEDs, battery and clock, the memory's file list; WGE701: the upload of a
-''' WED701 found behind the gateway.
+''' WED701 data logger (id 21), against the device stand-in's "DL200" text port 6342 (the screens
+''' always dial it): the rules' configuration, the device address, the connection test, the rules'
+''' download and upload, acquisition start and stop, the status LEDs of frmMain's worker, battery,
+''' clock, and the memory card (list, download, delete, format).
 ''' </summary>
 Public Class WED701Tests
 
     Public Sub New()
         AbreModelo(21, "WED701", 1)
         ModSub_CopiaTabela("WED701_Comm", gdbConst, gdbTrab, gstrAppPathDB, "Trab.mdb", "WED701_Comm")
+        gblnBaixarArquivoWED701 = False
     End Sub
 
-    Private Shared Sub Evento(ByVal objTela As Object, ByVal pstrNome As String)
-        objTela.GetType().GetMethod(pstrNome, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objTela, New Object() {Nothing, EventArgs.Empty})
-    End Sub
+    ''' <summary>The stand-in as a WED701 on port 6342, its memory card the given folder.</summary>
+    Private Shared Function Logger(ByVal pstrCartao As String) As DispositivoStandIn
+        Dim objDevice As New DispositivoStandIn(21, "--port 0 --wed-port 6342 --files """ & pstrCartao & """")
+        Mod_Comm.gintENPort = 6342
+        Return objDevice
+    End Function
+
+    ''' <summary>The Comm screen, online as its commands require.</summary>
+    Private Shared Function Tela() As frmWED701_Comm
+        Dim objTela As frmWED701_Comm = Garravel.My.MyProject.Forms.frmWED701_Comm
+        objTela.Show()
+        Mod_Comm.gintOnLineStatus = 1
+        ReDim Mod_Comm.gAsyncCmmdSend(0)
+        ' frmMain's online timer, left running by a test that went online, would run the queue itself.
+        Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False
+        Return objTela
+    End Function
+
+
 
     Private Shared Function Regra(ByVal pintRegra As Integer, ByVal pstrCampo As String) As Object
         Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("SELECT * FROM WED701_Config WHERE Regra = " & pintRegra, DAO.RecordsetTypeEnum.dbOpenDynaset)
         Regra = rs.Fields(pstrCampo).Value
         rs.Close()
     End Function
+
+    Private Shared Sub DefineRegra(ByVal pintRegra As Integer, ByVal pstrCampo As String, ByVal objValor As Object)
+        Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("SELECT * FROM WED701_Config WHERE Regra = " & pintRegra, DAO.RecordsetTypeEnum.dbOpenDynaset)
+        rs.Edit()
+        rs.Fields(pstrCampo).Value = objValor
+        rs.Update()
+        rs.Close()
+    End Sub
 
     ''' <summary>
     ''' Config: a rule edited on the screen is saved into its WED701_Config row and shown again.
@@ -117,68 +167,100 @@ Public Class WED701Tests
     End Sub
 
     ''' <summary>
-    ''' Download: each checked rule goes to the device as its "DL200 CONFn" command.
+    ''' Device address: Apply keeps the IP and mask in WED701_Comm, the link dials the new IP, and
+    ''' the screen opened again shows them.
     ''' </summary>
     <Fact>
-    Public Sub Download_SendsTheCheckedRules()
-        Dim objTela As frmWED701_Comm = Garravel.My.MyProject.Forms.frmWED701_Comm
-        objTela.Show()
-        Dim objDispositivo As New DispositivoWED701(6342)
-        Try
+    Public Sub Address_IsKeptAndDialled()
+        Dim objTela As frmWED701_Comm = Tela()
+        objTela.txtIPAddress.Text = "127.0.0.2"
+        objTela.txtMask.Text = "255.255.0.0"
+        RodaEvento(objTela, "cmdComSettApply_Click")
+        Assert.Equal("127.0.0.2", Mod_General.gstrENIP)
+        Assert.Equal("127.0.0.2", objTela.txtIPAtual.Text)
+        objTela.Close()
+
+        objTela = Tela()
+        Assert.Equal("127.0.0.2", objTela.txtIPAddress.Text)
+        Assert.Equal("255.255.0.0", objTela.txtMask.Text)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>Test connection, offline: the device's status answer is reported as a good connection.</summary>
+    <Fact>
+    Public Sub TestConnection_ReportsTheDevice()
+        Dim objTela As frmWED701_Comm = Tela()
+        Mod_Comm.gintOnLineStatus = 0
+        Using objDevice As DispositivoStandIn = Logger(PastaNova())
+            Assert.Equal({"Conexão OK!"}, RespondeCaixas(Sub() Invoca(objTela, "cmdTesteConexao_Click"), "OK"))
+            Assert.Contains("|DL200 STATUS|", objDevice.Registro())
+        End Using
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Rules: the download sends each checked rule ("DL200 CONFn"); the upload reads all four back
+    ''' ("DL200 UPLOADn") into WED701_Config.
+    ''' </summary>
+    <Fact>
+    Public Sub Rules_DownloadThenUpload_ComeBackFromTheDevice()
+        DefineRegra(2, "EndFinal", 20)
+        Dim objTela As frmWED701_Comm = Tela()
+        Using objDevice As DispositivoStandIn = Logger(PastaNova())
             objTela.chkRegra1.Checked = True
-            objTela.chkRegra2.Checked = False
-            objTela.chkRegra3.Checked = True
+            objTela.chkRegra2.Checked = True
+            objTela.chkRegra3.Checked = False
             objTela.chkRegra4.Checked = False
-            objTela.FunBlnDwlConfigRegras()
-        Finally
-            objDispositivo.Para()
-            Mod_Comm.gintOnLineStatus = 0
-        End Try
-        Assert.Equal(2, objDispositivo.Comandos.Where(Function(c) c.StartsWith("DL200 CONF")).Count())
-        Assert.Contains(objDispositivo.Comandos, Function(c) c.StartsWith("DL200 CONF3 "))
+            Assert.Empty(RespondeCaixas(Sub() objTela.FunBlnDwlConfigRegras(), "OK"))
+            Assert.Contains("|DL200 CONF2 ", objDevice.Registro())
+            Assert.DoesNotContain("|DL200 CONF3 ", objDevice.Registro())
+
+            DefineRegra(2, "EndFinal", 5)
+            Assert.Empty(RespondeCaixas(Sub() objTela.FunBlnUplConfigRegras(), "OK"))
+            Assert.Contains("|DL200 UPLOAD4|", objDevice.Registro())
+        End Using
+        Assert.Equal(20, CInt(Regra(2, "EndFinal")))
         objTela.Close()
     End Sub
 
     ''' <summary>
-    ''' Acquisition: rule 4's Start queues rule 4's command, and the executor sends "DL200 CAPTURE4".
+    ''' Acquisition: rule 4's Start and Stop queue rule 4's commands, and the executor sends
+    ''' "DL200 CAPTURE4" and "DL200 STOP4".
     ''' </summary>
     <Fact>
-    Public Sub Rule4Start_SendsCapture4()
-        Dim objTela As frmWED701_Comm = Garravel.My.MyProject.Forms.frmWED701_Comm
-        objTela.Show()
-        Mod_Comm.gintOnLineStatus = 1
-        Evento(objTela, "cmdAquiR4Iniciar_Click")
-        Dim objCmd As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
-        Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdIniciarRegra4, objCmd.CommandIndex)
-
-        Dim objDispositivo As New DispositivoWED701()
-        objDispositivo.Respostas("DL200 CAPTURE4") = "Start Log4 Append OK."
-        Try
-            Mod_Comm.MDOSub_OnlineCmdAssincrono(objCmd.CommandIndex, objCmd.Buffer, objCmd.TimeOut)
-        Finally
-            objDispositivo.Para()
-            Mod_Comm.gintOnLineStatus = 0
-        End Try
-        Assert.Equal("DL200 CAPTURE4", objDispositivo.Comandos.Last())
+    Public Sub Acquisition_Rule4StartsAndStops()
+        Dim objTela As frmWED701_Comm = Tela()
+        Using objDevice As DispositivoStandIn = Logger(PastaNova())
+            RodaEvento(objTela, "cmdAquiR4Iniciar_Click")
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdIniciarRegra4, UltimoComando().CommandIndex)
+            Assert.Empty(ExecutaFila())
+            RodaEvento(objTela, "cmdAquiR4Parar_Click")
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdPararRegra4, UltimoComando().CommandIndex)
+            Assert.Empty(ExecutaFila())
+            Dim strRegistro As String = objDevice.Registro()
+            Assert.Contains("|Start Log4 Append OK.|", strRegistro)
+            Assert.Contains("|Stop Log4 OK.|", strRegistro)
+        End Using
         objTela.Close()
     End Sub
 
     ''' <summary>
-    ''' Status: the rules' states read with "DL200 STATUS" light the status screen's LEDs.
+    ''' Status: frmMain's WED701 worker reads "DL200 STATUS" and lights the status screen's LED of
+    ''' each rule that logs.
     ''' </summary>
     <Fact>
-    Public Sub Status_LedsShowTheLoggingRules()
-        Dim objDispositivo As New DispositivoWED701()
-        objDispositivo.Respostas("DL200 STATUS") = "DL200 STATUS,OK,1,0,0,1"
-        Try
-            Assert.True(Mod_WED701.FunBln_WED701_MonitStatus())
-        Finally
-            objDispositivo.Para()
-        End Try
-
+    Public Sub Status_WorkerLightsTheLoggingRules()
         Dim objTela As frmWED701_MonitoraStatus = Garravel.My.MyProject.Forms.frmWED701_MonitoraStatus
         objTela.Show()
-        objTela.WED701_AtualizaLeds()
+        Using objDevice As DispositivoStandIn = Logger(PastaNova())
+            Assert.True(Mod_WED701.FunBlnSendCmdIniciarRegra(1))
+            Assert.True(Mod_WED701.FunBlnSendCmdIniciarRegra(4))
+            Mod_Comm.gintOnLineStatus = 1 Or 32
+            Dim objWorker As System.ComponentModel.BackgroundWorker = Garravel.My.MyProject.Forms.frmMain.bgwThread_Comm_Status_WED701
+            objWorker.RunWorkerAsync()
+            Assert.True(EsperaAte(Function() Not objWorker.IsBusy And objTela.lblStatusRegra1.Text <> "", 10))
+            Mod_Comm.gintOnLineStatus = 0
+        End Using
         Assert.Equal("Logando", objTela.lblStatusRegra1.Text)
         Assert.Equal("Não Logando", objTela.lblStatusRegra2.Text)
         Dim objLuz As GraphicsServer.GSNet.Widgets.StopLight = objTela.VbWidgetSRegra4.Widget.DeviceList.Item(0)
@@ -186,36 +268,48 @@ Public Class WED701Tests
         objTela.Close()
     End Sub
 
-    ''' <summary>Battery and clock: the device's answers are read into volts and the clock's text.</summary>
+    ''' <summary>Battery: the voltage read is shown in volts.</summary>
     <Fact>
-    Public Sub BatteryAndClock_AreRead()
-        Dim objDispositivo As New DispositivoWED701()
-        objDispositivo.Respostas("DL200 BAT") = "DL200 BAT=3.60"
-        objDispositivo.Respostas("DL200 GET TIME") = "DL200 TIME=05/03/2024=14:07:00"
-        Dim strHora As String = ""
-        Dim sngVolts As Single
-        Try
-            sngVolts = Mod_WED701.FunsngSendCmdLerVoltsBateria()
-            Assert.True(Mod_WED701.FunblnSendCmdLerRelogio(strHora))
-        Finally
-            objDispositivo.Para()
-        End Try
-        Assert.Equal(3.6, CDbl(sngVolts), 3)
-        Assert.Equal("Time: 05/03/2024 14:07:00", strHora)
+    Public Sub Battery_IsShownInVolts()
+        Dim objTela As frmWED701_Comm = Tela()
+        Using objDevice As DispositivoStandIn = Logger(PastaNova())
+            RodaEvento(objTela, "cmdLerVoltBat_Click")
+            Assert.Empty(ExecutaFila())
+        End Using
+        Assert.Equal(CStr(3.6!) & " V", objTela.lblVoltsBat.Text)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>Clock: the date and time set on the screen go to the device, and a read shows them back.</summary>
+    <Fact>
+    Public Sub Clock_IsSetAndReadBack()
+        Dim objTela As frmWED701_Comm = Tela()
+        Using objDevice As DispositivoStandIn = Logger(PastaNova())
+            objTela.dtpDataRelogioPC.Value = New Date(2024, 3, 5)
+            objTela.dtpTimeRelogioPC.Value = New Date(2024, 3, 5, 14, 7, 0)
+            RodaEvento(objTela, "cmdEnviarRelogio_Click")
+            Assert.Empty(ExecutaFila())
+            Assert.Contains("|DL200 TIME SET 14:07:00, 05/03/2024.|", objDevice.Registro())
+            objTela.lblDataHora.Text = ""
+
+            RodaEvento(objTela, "cmdLerDataHora_Click")
+            Assert.Empty(ExecutaFila())
+        End Using
+        Assert.StartsWith("Time: 05/03/2024 14:07:0", objTela.lblDataHora.Text)
+        objTela.Close()
     End Sub
 
     ''' <summary>Memory: "DL200 DIR" fills the list with each file's name and size.</summary>
     <Fact>
     Public Sub Memory_FileListIsShown()
-        Dim objTela As frmWED701_Comm = Garravel.My.MyProject.Forms.frmWED701_Comm
-        objTela.Show()
-        Dim objDispositivo As New DispositivoWED701()
-        objDispositivo.Respostas("DL200 DIR") = "#REGRA1.TXT,1200,05-03-2024,140700,2000000#REGRA2.TXT,80,05-03-2024,140800,2000000"
-        Try
-            objTela.FunBlnSendCmdExplorarMem()
-        Finally
-            objDispositivo.Para()
-        End Try
+        Dim strCartao As String = PastaNova()
+        File.WriteAllText(Path.Combine(strCartao, "REGRA1.TXT"), New String("a"c, 1200))
+        File.WriteAllText(Path.Combine(strCartao, "REGRA2.TXT"), New String("b"c, 80))
+        Dim objTela As frmWED701_Comm = Tela()
+        Using objDevice As DispositivoStandIn = Logger(strCartao)
+            RodaEvento(objTela, "cmdExplorarMem_Click")
+            Assert.Empty(ExecutaFila())
+        End Using
         Assert.Equal(2, objTela.ListView1.Items.Count)
         Assert.Equal("REGRA2.TXT", objTela.ListView1.Items(1).Text)
         Assert.Equal("80", objTela.ListView1.Items(1).SubItems(1).Text)
@@ -223,42 +317,252 @@ Public Class WED701Tests
     End Sub
 
     ''' <summary>
-    ''' Gateway: Find broadcasts " RequestIP"; a WED701's answer (type 21) ends the search and becomes a
-    ''' device of the tree, with its address.
+    ''' Memory: Download all brings each listed file, frame by frame, into the chosen folder.
     ''' </summary>
     <Fact>
-    Public Sub Gateway_FindListsTheWED701BehindIt()
-        Using objGateway As New UdpClient(New IPEndPoint(IPAddress.Loopback, 4048))
-            Task.Run(Sub()
-                         Try
-                             Dim objOrigem As New IPEndPoint(IPAddress.Any, 0)
-                             Dim bytPedido() As Byte = objGateway.Receive(objOrigem)
-                             If Text.Encoding.ASCII.GetString(bytPedido).StartsWith(" RequestIP") Then
-                                 Dim bytResposta As New List(Of Byte)(Text.Encoding.ASCII.GetBytes(" RequestIP"))
-                                 bytResposta.Add(21)
-                                 bytResposta.AddRange(New Byte() {127, 0, 0, 1, 2, 0, 0, 0, 0, 1, 255, 0, 0, 0})
-                                 bytResposta.AddRange(New Byte() {1, 1, 244, 0, 0, 7, 1, 0, 10})
-                                 objGateway.Send(bytResposta.ToArray(), bytResposta.Count, objOrigem)
-                             End If
-                         Catch ex As Exception
-                         End Try
-                     End Sub)
-            Mod_General.gstrIP_InterfaceSel = "127.0.0.1"
-            Dim objTela As frmWGE701 = Garravel.My.MyProject.Forms.frmWGE701
-            objTela.Show()
-            Evento(objTela, "cmdLocalizar_Click")
-            Dim dtmLimite As Date = Now.AddSeconds(10)
-            Do Until objTela.trwGate.Nodes.Find("C1", True).Length > 0 Or Now > dtmLimite
-                System.Windows.Forms.Application.DoEvents()
-                Threading.Thread.Sleep(20)
-            Loop
+    Public Sub Memory_DownloadAllBringsTheFiles()
+        Dim strCartao As String = PastaNova()
+        Dim strDados As String = "FORMAT: N" & vbCrLf & String.Join(vbCrLf, Enumerable.Range(1, 120).Select(Function(i) "10:00:" & i & ";" & (i * 7)))
+        File.WriteAllText(Path.Combine(strCartao, "REGRA1.TXT"), strDados)
+        Dim strPasta As String = PastaNova()
+        Dim objTela As frmWED701_Comm = Tela()
+        Using objDevice As DispositivoStandIn = Logger(strCartao)
+            RodaEvento(objTela, "cmdExplorarMem_Click")
+            ExecutaFila()
+            objTela.txtFileOpened.Text = strPasta
+            RodaEvento(objTela, "MnuBaixarTodos_Click")
+            Assert.Equal(Mod_Comm.gCmmd618_DL200_BAIXAR_TODOS_ARQUIVOS, UltimoComando().CommandIndex)
+            Assert.Empty(ExecutaFila())
+        End Using
+        Assert.StartsWith(strDados, File.ReadAllText(Path.Combine(strPasta, "REGRA1.TXT")))
+        objTela.Close()
+    End Sub
 
+    ''' <summary>
+    ''' Memory: Download file brings the selected file, frame by frame, into the chosen folder,
+    ''' through the screen's own download worker.
+    ''' </summary>
+    <Fact>
+    Public Sub Memory_DownloadTheSelectedFile()
+        Dim strCartao As String = PastaNova()
+        Dim strDados As String = "FORMAT: N" & vbCrLf & String.Join(vbCrLf, Enumerable.Range(1, 120).Select(Function(i) "10:00:" & i & ";" & (i * 7)))
+        File.WriteAllText(Path.Combine(strCartao, "REGRA1.TXT"), "FORMAT: N")
+        File.WriteAllText(Path.Combine(strCartao, "REGRA2.TXT"), strDados)
+        Dim strPasta As String = PastaNova()
+        Dim objTela As frmWED701_Comm = Tela()
+        Using objDevice As DispositivoStandIn = Logger(strCartao)
+            RodaEvento(objTela, "cmdExplorarMem_Click")
+            ExecutaFila()
+            objTela.txtFileOpened.Text = strPasta
+            objTela.ListView1.Items(1).Selected = True
+            Dim lstCaixas As List(Of String) = RespondeCaixas(
+                Sub()
+                    Invoca(objTela, "MnuBaixarFile_Click")
+                    Assert.True(EsperaAte(Function() Not objTela.bgwThread_Comm_Baixar_WED701.IsBusy, 10))
+                End Sub, "OK")
+            Assert.Contains("Arquivo recebido com sucesso!", lstCaixas)
+            Assert.Contains("|DL200 DWL REGRA2.TXT|", objDevice.Registro())
+        End Using
+        Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False
+        Assert.StartsWith(strDados, File.ReadAllText(Path.Combine(strPasta, "REGRA2.TXT")))
+        Assert.Equal(1, objTela.ListView1.Items(1).ImageIndex)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>Memory: the selected file is deleted from the card; Format empties it.</summary>
+    <Fact>
+    Public Sub Memory_DeleteAFileThenFormat()
+        Dim strCartao As String = PastaNova()
+        File.WriteAllText(Path.Combine(strCartao, "REGRA1.TXT"), "FORMAT: N")
+        File.WriteAllText(Path.Combine(strCartao, "REGRA2.TXT"), "FORMAT: N")
+        Dim objTela As frmWED701_Comm = Tela()
+        Using objDevice As DispositivoStandIn = Logger(strCartao)
+            RodaEvento(objTela, "cmdExplorarMem_Click")
+            ExecutaFila()
+            objTela.ListView1.Items(1).Selected = True
+            RodaEvento(objTela, "MnuDeletar_Click")
+            Assert.Equal({"Arquivo apagado com sucesso."}, ExecutaFila())
+            Assert.Equal({"REGRA1.TXT"}, Directory.GetFiles(strCartao).Select(Function(f) Path.GetFileName(f)))
+
+            RespondeCaixas(Sub() Invoca(objTela, "cmdFormatarMem_Click"), "Yes")
+            Assert.Equal(Mod_Comm.gCmmd615_DL200_FORMATA_MEMORIA, UltimoComando().CommandIndex)
+            ExecutaFila()
+        End Using
+        Assert.Empty(Directory.GetFiles(strCartao))
+        objTela.Close()
+    End Sub
+
+End Class
+
+''' <summary>
+''' WGE701 gateway (Tools > Gateway), against the device stand-in's discovery on UDP 4048: find the
+''' devices, view a device's port, send changed parameters, unlock the MAC and serial, choose the
+''' PC's network card, and upload the configuration of a WED701 found behind it.
+''' </summary>
+Public Class WGE701Tests
+
+    Public Sub New()
+        ProgramaTeste.Abre()
+        Mod_Comm.gintOnLineStatus = 0
+        Mod_General.gstrIP_InterfaceSel = "127.0.0.1"
+    End Sub
+
+    ''' <summary>The stand-in answering the discovery as the model given, with its options.</summary>
+    Private Shared Function Gateway(ByVal pintId As Integer, Optional ByVal pstrOpcoes As String = "") As DispositivoStandIn
+        Return New DispositivoStandIn(pintId, "--port 0 --udp-port 4048 " & pstrOpcoes)
+    End Function
+
+    ''' <summary>The gateway screen after Find (its broadcast sent at once, as its timer does) has listed the device.</summary>
+    Private Shared Function Localiza() As frmWGE701
+        Dim objTela As frmWGE701 = Garravel.My.MyProject.Forms.frmWGE701
+        objTela.Show()
+        RodaEvento(objTela, "cmdLocalizar_Click")
+        RodaEvento(objTela, "tmrSendCmd_Tick")
+        Assert.True(EsperaAte(Function() objTela.trwGate.Nodes.Find("C1", True).Length > 0, 8))
+        Return objTela
+    End Function
+
+    ''' <summary>Clicks a device's node in the tree.</summary>
+    Private Shared Sub Seleciona(ByVal objTela As frmWGE701, ByVal pstrNo As String)
+        Dim objNo As TreeNode = objTela.trwGate.Nodes.Find(pstrNo, True)(0)
+        RodaEvento(objTela, "trwGate_NodeClick", New TreeNodeMouseClickEventArgs(objNo, MouseButtons.Left, 1, 0, 0))
+    End Sub
+
+    ''' <summary>Find broadcasts " RequestIP"; the WED701's answer ends the search and becomes a node with its address.</summary>
+    <Fact>
+    Public Sub Find_ListsTheDevice()
+        Using objDevice As DispositivoStandIn = Gateway(21)
+            Dim objTela As frmWGE701 = Localiza()
             Assert.Equal("WED701: IP: 127.0.0.1", objTela.trwGate.Nodes.Find("C1", True)(0).Text)
             Assert.Equal(21, CInt(Mod_General.typDataCurrent(0, 1).ID))
-            Assert.Equal("127.0.0.1", Mod_General.typDataCurrent(0, 1).IP)
             Assert.Equal("Find", objTela.cmdLocalizar.Text)
-            objTela.Close()
+            Assert.Contains("| RequestIP from ", objDevice.Registro())
+            Fecha(objTela)
         End Using
+    End Sub
+
+    ''' <summary>A device's node shows its network settings, serial number, firmware and its port's settings.</summary>
+    <Fact>
+    Public Sub Node_ShowsTheDeviceAndItsPort()
+        Using objDevice As DispositivoStandIn = Gateway(16, "--baud 19200 --parity EVEN --serial 321")
+            Dim objTela As frmWGE701 = Localiza()
+            Seleciona(objTela, "C1")
+            Assert.Equal("127.0.0.1", objTela.txtIPAddress.Text)
+            Assert.Equal("02.00.00.00.00.01", objTela.txtMacAddress.Text)
+            Assert.Equal({255, 0, 0, 0}, objTela.txtMask.Text.Split("."c).Select(Function(p) CInt(p)))
+            Assert.Equal("321", objTela.txtSerialShow.Text)
+            Assert.Equal("V2.8.16", objTela.lblFirmVersionShow.Text)
+            Assert.Equal("19200", objTela.cmbBR_C1.Text)
+            Assert.Equal("EVEN", objTela.cmbParidade_C1.Text)
+            Assert.Equal("500", objTela.txtTimeOut_C1.Text)
+            Fecha(objTela)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Send: the changed port settings go out in " ChangeALL"; the gateway takes them, and the new
+    ''' search that its answer starts shows them.
+    ''' </summary>
+    <Fact>
+    Public Sub Send_ChangesThePortSettings()
+        Using objDevice As DispositivoStandIn = Gateway(16)
+            Dim objTela As frmWGE701 = Localiza()
+            Seleciona(objTela, "C1")
+            objTela.cmbBR_C1.SelectedIndex = 3
+            objTela.txtTimeOut_C1.Text = "800"
+            RodaEvento(objTela, "cmdEnviar_Click")
+            Assert.Equal("Stop", objTela.cmdEnviar.Text)
+            RodaEvento(objTela, "tmrCmdChangePrm_Tick")
+            Assert.True(EsperaAte(Function() Mod_General.typDataCurrent.GetLength(1) > 1 AndAlso Mod_General.typDataCurrent(0, 1).TimeOut = 800, 8))
+            Assert.Equal(3, CInt(Mod_General.typDataCurrent(0, 1).BR))
+            Assert.Contains("| ChangeALL", objDevice.Registro())
+            Fecha(objTela)
+        End Using
+    End Sub
+
+    ''' <summary>The MAC and the serial number open for editing with the password only.</summary>
+    <Fact>
+    Public Sub Password_UnlocksMacAndSerial()
+        Dim objTela As frmWGE701 = Garravel.My.MyProject.Forms.frmWGE701
+        objTela.Show()
+        Assert.True(objTela.txtMacAddress.ReadOnly)
+        Assert.Empty(RespondeCaixas(Sub() Invoca(objTela, "cmdPasswordNet_Click"), "OK", "002eml").Where(Function(s) s.Contains("Wrong")))
+        Assert.False(objTela.txtMacAddress.ReadOnly)
+        Assert.False(objTela.cmdPasswordNet.Enabled)
+
+        Assert.Contains("Wrong password!", RespondeCaixas(Sub() Invoca(objTela, "cmdPwSerial_Click"), "OK", "1234"))
+        Assert.True(objTela.txtSerialShow.ReadOnly)
+        Assert.True(objTela.cmdPwSerial.Enabled)
+        Fecha(objTela)
+    End Sub
+
+    ''' <summary>Interfaces: the PC's network cards are listed; the one chosen is where the search goes out.</summary>
+    <Fact>
+    Public Sub Interfaces_TheChosenCardIsKept()
+        Dim objGateway As frmWGE701 = Garravel.My.MyProject.Forms.frmWGE701
+        objGateway.Show()
+        Mod_General.gstrIP_InterfaceSel = ""
+        Dim objTela As frmWGE701_Interfaces = Garravel.My.MyProject.Forms.frmWGE701_Interfaces
+        objTela.Show()
+        Dim objLinha As DataGridViewRow = objTela.dgViewInterfaces.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "127.0.0.1")
+        objTela.dgViewInterfaces.ClearSelection()
+        objLinha.Selected = True
+        RodaEvento(objTela, "dgViewInterfaces_Click")
+        RodaEvento(objTela, "cmdCancel_Click")
+        Assert.Equal("127.0.0.1", Mod_General.gstrIP_InterfaceSel)
+        Assert.Equal("Interface Card Selected: 127.0.0.1", objGateway.TSL_InterfaceCard.Text)
+        Fecha(objGateway)
+    End Sub
+
+    ''' <summary>
+    ''' Upload Config of a WED701 found behind the gateway: it becomes the open configuration, its
+    ''' rules read from the device.
+    ''' </summary>
+    <Fact>
+    Public Sub UploadConfig_OpensTheWED701WithItsRules()
+        Using objDevice As DispositivoStandIn = Gateway(21, "--wed-port 6342")
+            Dim objTela As frmWGE701 = Localiza()
+            Seleciona(objTela, "C1")
+            Assert.True(objTela.cmdUploadConfig.Visible)
+            RespondeCaixas(Sub() Invoca(objTela, "cmdUploadConfig_Click"), "No")
+            Assert.Contains("|DL200 UPLOAD4|", objDevice.Registro())
+        End Using
+        Dim intId As Integer = 0
+        Dim strNome As String = ""
+        Mod_Comm.Sub_GetIDandNomeEqui(intId, strNome)
+        Assert.Equal(21, intId)
+        Assert.True(MGE_CheckIsFormOpened("frmWED701_Explorer"))
+        ' The stand-in's rules were never configured: it gives zeros.
+        Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("SELECT * FROM WED701_Config WHERE Regra = 1", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Assert.Equal(0, CInt(rs.Fields("EndFinal").Value))
+        rs.Close()
+        Garravel.My.MyProject.Forms.frmWED701_Comm.Close()
+        Garravel.My.MyProject.Forms.frmWED701_Explorer.Close()
+        Mod_Comm.gintOnLineStatus = 0
+    End Sub
+
+    ''' <summary>
+    ''' Upload Config of a WUC712 found behind the gateway: its configuration is read from the
+    ''' address the gateway gave (on port 502, where this path always dials) and opens online.
+    ''' </summary>
+    <Fact>
+    Public Sub UploadConfig_OpensTheWUC712Online()
+        Using objDevice As DispositivoStandIn = Gateway(26, "--port 502")
+            Dim objTela As frmWGE701 = Localiza()
+            Assert.Equal("WUC712: IP: 127.0.0.1", objTela.trwGate.Nodes.Find("C1", True)(0).Text)
+            Seleciona(objTela, "C1")
+            Assert.True(objTela.cmdUploadConfig.Visible)
+            RespondeCaixas(Sub() Invoca(objTela, "cmdUploadConfig_Click"), "No")
+            Assert.Contains("tcp:502 RX ", objDevice.Registro())
+        End Using
+        Dim intId As Integer = 0
+        Dim strNome As String = ""
+        Mod_Comm.Sub_GetIDandNomeEqui(intId, strNome)
+        Assert.Equal(26, intId)
+        Assert.Equal(1, Mod_Comm.gintOnLineStatus And 1)
+        Assert.True(MGE_CheckIsFormOpened("frmWUC712Explorer"))
+        Garravel.My.MyProject.Forms.frmWUC712Explorer.Close()
+        Mod_Comm.gintOnLineStatus = 0
     End Sub
 
 End Class

@@ -1,111 +1,15 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Reflection
-Imports System.Threading.Tasks
+Imports System.Windows.Forms
 Imports Xunit
 Imports Garravel
 
 ''' <summary>
-''' A WMP511 on the network link, as the program reaches it (six-byte header, frame without CRC): a
-''' bank of registers that function 3 reads and function 6 writes; any other frame is echoed.
-''' </summary>
-Friend Class DispositivoWMP511
-
-    Private mobjServidor As TcpListener
-    Private mblnParar As Boolean
-    Public ReadOnly Registros(65535) As Integer
-    Public ReadOnly Pedidos As New List(Of Byte())
-
-    Public Sub New()
-        Dim objRandom As New Random()
-        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
-        Do
-            mobjServidor = New TcpListener(IPAddress.Loopback, objRandom.Next(20000, 32000))
-            Try
-                mobjServidor.Start()
-                Exit Do
-            Catch ex As SocketException
-            End Try
-        Loop
-        Mod_Comm.gbytTipoConexao = 2
-        Mod_General.gstrENIP = "127.0.0.1"
-        Mod_Comm.gintENPort = CShort(CType(mobjServidor.LocalEndpoint, IPEndPoint).Port)
-        Mod_Comm.glngTimeOutUser = 1000
-        Mod_Comm.gbytNumRetrans = 0
-        Mod_Comm.gblnGetout = False
-        Task.Run(AddressOf Atende)
-    End Sub
-
-    Private Sub Atende()
-        Try
-            Do Until mblnParar
-                Using objCliente As TcpClient = mobjServidor.AcceptTcpClient()
-                    Dim objStream As NetworkStream = objCliente.GetStream()
-                    Do
-                        Dim bytCabecalho() As Byte = Le(objStream, 6)
-                        If bytCabecalho Is Nothing Then Exit Do
-                        Dim bytPedido() As Byte = Le(objStream, bytCabecalho(5))
-                        If bytPedido Is Nothing Then Exit Do
-                        SyncLock Pedidos
-                            Pedidos.Add(bytPedido)
-                        End SyncLock
-                        Dim bytResposta As New List(Of Byte)
-                        Dim intRegistro As Integer = If(bytPedido.Length >= 6, bytPedido(2) * 256 + bytPedido(3), 0)
-                        If bytPedido(1) = 3 Then
-                            Dim intQtde As Integer = bytPedido(4) * 256 + bytPedido(5)
-                            bytResposta.AddRange(New Byte() {bytPedido(0), 3, CByte(2 * intQtde)})
-                            For i As Integer = 0 To intQtde - 1
-                                bytResposta.Add(CByte(Registros(intRegistro + i) \ 256))
-                                bytResposta.Add(CByte(Registros(intRegistro + i) Mod 256))
-                            Next
-                        Else
-                            If bytPedido(1) = 6 Then Registros(intRegistro) = bytPedido(4) * 256 + bytPedido(5)
-                            bytResposta.AddRange(bytPedido)
-                        End If
-                        Dim bytQuadro As New List(Of Byte) From {0, 0, 0, 0, 0, CByte(bytResposta.Count)}
-                        bytQuadro.AddRange(bytResposta)
-                        objStream.Write(bytQuadro.ToArray(), 0, bytQuadro.Count)
-                    Loop
-                End Using
-            Loop
-        Catch ex As Exception
-            ' The listener was stopped.
-        End Try
-    End Sub
-
-    Private Shared Function Le(ByVal objStream As NetworkStream, ByVal pintTamanho As Integer) As Byte()
-        Dim bytDados(pintTamanho - 1) As Byte
-        Dim intLidos As Integer = 0
-        Do While intLidos < pintTamanho
-            Dim intN As Integer = objStream.Read(bytDados, intLidos, pintTamanho - intLidos)
-            If intN = 0 Then Return Nothing
-            intLidos += intN
-        Loop
-        Return bytDados
-    End Function
-
-    ''' <summary>The single-register writes (function 6) received, in order.</summary>
-    Public Function Escritas() As List(Of Byte())
-        SyncLock Pedidos
-            Return Pedidos.Where(Function(p) p.Length = 6 AndAlso p(1) = 6).ToList()
-        End SyncLock
-    End Function
-
-    Public Sub Para()
-        mblnParar = True
-        Mod_Comm.MCO_FunBool_AbrirConexao(False, False)
-        mobjServidor.Stop()
-    End Sub
-
-End Class
-
-''' <summary>
-''' WMP511 (id 4): the screen's configuration, the live reading by frmMain's worker, download and
-''' upload, the set point, mode and relay commands and the calibration, each through the online
-''' executor as the timer hands them on, and the chart's recording.
+''' WMP511 (id 4), against the device stand-in: the screen's configuration, the live reading by
+''' frmMain's worker, download and upload, the set point, mode and relay commands and the
+''' calibration, each through the online executor as the timer hands them on, and the chart's
+''' recording.
 ''' </summary>
 Public Class WMP511Tests
 
@@ -113,6 +17,8 @@ Public Class WMP511Tests
         AbreModelo(4, "WMP511", 1)
         Mod_General.strADLogDBPath = ""
         Mod_Comm.gblnSenhaOk = False
+        ' frmMain's online timer, left running by a test that went online, would run the queue itself.
+        Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False
     End Sub
 
     Private Shared Function Tela() As frmWMP511
@@ -121,16 +27,18 @@ Public Class WMP511Tests
         Return objTela
     End Function
 
-    ''' <summary>Runs a private event handler of the screen, as its control would.</summary>
-    Private Shared Sub Evento(ByVal objTela As Object, ByVal pstrNome As String, Optional ByVal objOrigem As Object = Nothing)
-        objTela.GetType().GetMethod(pstrNome, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objTela, New Object() {objOrigem, EventArgs.Empty})
+    ''' <summary>Writes one of the device's registers (function 6 on the link).</summary>
+    Private Shared Sub Escreve(ByVal pintRegistro As Integer, ByVal pintValor As Integer)
+        Dim strResposta As String = Nothing
+        Assert.True(Mod_Comm.MCO_FunboolEnvRecDado(1, Chr(1) & Chr(6) & Chr(pintRegistro \ 256) & Chr(pintRegistro Mod 256) & Chr(pintValor \ 256) & Chr(pintValor Mod 256), strResposta, 8))
     End Sub
 
-    ''' <summary>Hands the last queued command to the executor, as frmMain's online timer does.</summary>
-    Private Shared Sub Executa()
-        Dim objCmd As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
-        Mod_Comm.MDOSub_OnlineCmdAssincrono(objCmd.CommandIndex, objCmd.Buffer, objCmd.TimeOut)
-    End Sub
+    ''' <summary>Reads one of the device's registers (function 3 on the link).</summary>
+    Private Shared Function Le(ByVal pintRegistro As Integer) As Integer
+        Dim strResposta As String = Nothing
+        Assert.True(Mod_Comm.MCO_FunboolEnvRecDado(1, Chr(1) & Chr(3) & Chr(pintRegistro \ 256) & Chr(pintRegistro Mod 256) & Chr(0) & Chr(1), strResposta, 7))
+        Return Asc(Mid(strResposta, 4, 1)) * 256 + Asc(Mid(strResposta, 5, 1))
+    End Function
 
     ''' <summary>
     ''' Config: a value edited on the screen is stored in WMP511_Config and shown again by a new
@@ -161,24 +69,27 @@ Public Class WMP511Tests
     End Sub
 
     ''' <summary>
-    ''' Live reading: the worker's read fills WMP511_Modbus from register 0, and the screen's update
-    ''' puts the process value on the gauge and the relay state on its lamp.
+    ''' Live reading: frmMain's WMP511 worker reads the device into WMP511_Modbus, and on its end
+    ''' the screen puts the process value and set point on the gauge and the relay on its lamp.
     ''' </summary>
     <Fact>
-    Public Sub LiveReading_ReadValuesReachTheGaugeAndLamps()
-        Dim objDispositivo As New DispositivoWMP511()
-        objDispositivo.Registros(0) = 321
-        objDispositivo.Registros(2) = 450
-        objDispositivo.Registros(3) = &H100
-        objDispositivo.Registros(5) = 1
+    Public Sub LiveReading_WorkerFillsTheGaugeAndLamps()
         Dim objTela As frmWMP511 = Tela()
-        Try
-            Dim intErro As Integer = 0
-            Assert.True(Mod_Comm.FunBln_UpdateModbusTableWMP511(intErro))
-            Assert.True(objTela.funBlnUpdateFormWMP511())
-        Finally
-            objDispositivo.Para()
-        End Try
+        Using objDevice As New DispositivoStandIn(4)
+            Escreve(0, 321)
+            Escreve(2, 450)
+            Escreve(3, &H100)
+            Escreve(5, 1)
+            Mod_Comm.gintOnLineStatus = 1 Or 16
+            Dim objWorker As System.ComponentModel.BackgroundWorker = Garravel.My.MyProject.Forms.frmMain.bgwThread_Comm_03_WMP511
+            Dim blnFim As Boolean = False
+            Dim objFim As System.ComponentModel.RunWorkerCompletedEventHandler = Sub() blnFim = True
+            AddHandler objWorker.RunWorkerCompleted, objFim
+            objWorker.RunWorkerAsync()
+            Assert.True(EsperaAte(Function() blnFim, 10))
+            RemoveHandler objWorker.RunWorkerCompleted, objFim
+            Mod_Comm.gintOnLineStatus = 0
+        End Using
 
         Assert.Equal(321.0!, Valor("WMP511_Modbus", "PV"))
         Dim objMedidor As GraphicsServer.GSNet.Widgets.Meter = objTela.VbWidgetPVSP.Widget.DeviceList.GetDevice(0)
@@ -195,22 +106,20 @@ Public Class WMP511Tests
     <Fact>
     Public Sub Download_WritesEachConfigurationRegister()
         DefineValor("WMP511_Config", "RotMax", 1234)
-        Dim objDispositivo As New DispositivoWMP511()
-        Try
+        Using objDevice As New DispositivoStandIn(4)
             Assert.True(Mod_Comm.FunBln_DownConfigWMP511())
-        Finally
-            objDispositivo.Para()
-        End Try
-
-        Assert.Equal(1234, objDispositivo.Registros(8))
-        Assert.Equal(25, objDispositivo.Escritas().Count)
+            Assert.Equal(1234, Le(8))
+            Assert.Equal(25, objDevice.Registro().Split(CChar(vbLf)).Count(Function(l) l.Contains(" RX 00 00 00 00 00 06 01 06 ")))
+        End Using
     End Sub
 
-    ''' <summary>Upload: the values read into WMP511_Modbus go to WMP511_Config.</summary>
+    ''' <summary>Upload: the device's registers are read into WMP511_Modbus and go to WMP511_Config.</summary>
     <Fact>
-    Public Sub Upload_ReadValuesGoToTheConfiguration()
-        DefineValor("WMP511_Modbus", "ZonaMorta", 33)
-        Assert.True(Mod_Comm.Mod_Funbool_UpdateUploadWMP511())
+    Public Sub Upload_DeviceValuesGoToTheConfiguration()
+        Using objDevice As New DispositivoStandIn(4)
+            Escreve(Offset("WMP511_Config", "ZonaMorta"), 33)
+            Assert.Empty(RespondeCaixas(Sub() Assert.False(Mod_Comm.MCO_FunBoolUpload()), "OK"))
+        End Using
         Assert.Equal(33.0!, Valor("WMP511_Config", "ZonaMorta"))
     End Sub
 
@@ -222,16 +131,12 @@ Public Class WMP511Tests
         Mod_Comm.gintOnLineStatus = 1
         Dim objTela As frmWMP511 = Tela()
         objTela.txtAterarParaSPLocal.Text = "600"
-        Evento(objTela, "cmdAlterarSp_Click")
+        RodaEvento(objTela, "cmdAlterarSp_Click")
         Assert.Equal(Mod_Comm.gcstAsyncOLSendSPLocal_WMP511, UltimoComando().CommandIndex)
-
-        Dim objDispositivo As New DispositivoWMP511()
-        Try
-            Executa()
-        Finally
-            objDispositivo.Para()
-        End Try
-        Assert.Equal(600, objDispositivo.Registros(2))
+        Using objDevice As New DispositivoStandIn(4)
+            ExecutaFila()
+            Assert.Equal(600, Le(2))
+        End Using
         Mod_Comm.gintOnLineStatus = 0
         objTela.Close()
     End Sub
@@ -244,56 +149,92 @@ Public Class WMP511Tests
     Public Sub ManualAndUp_AreWrittenToTheStatusRegister()
         Mod_Comm.gintOnLineStatus = 1
         Dim objTela As frmWMP511 = Tela()
-        Dim objDispositivo As New DispositivoWMP511()
-        Try
+        Using objDevice As New DispositivoStandIn(4)
             objTela.optManual.Checked = True
-            Evento(objTela, "optAutomatico_Click", objTela.optManual)
+            RodaEvento(objTela, "optAutomatico_Click", Nothing, objTela.optManual)
             Assert.Equal(Mod_Comm.gcstAsyncOLSendChangeAutManual, UltimoComando().CommandIndex)
-            Executa()
-            Assert.Equal(1, objDispositivo.Registros(3) And 1)
+            ExecutaFila()
+            Assert.Equal(1, Le(3) And 1)
 
             objTela.optUp.Checked = True
-            Evento(objTela, "optDown_Click", objTela.optUp)
+            RodaEvento(objTela, "optDown_Click", Nothing, objTela.optUp)
             Assert.Equal(Mod_Comm.gcstAsyncOLSendWMP_Reles, UltimoComando().CommandIndex)
-            Executa()
-            Assert.Equal(16, objDispositivo.Registros(3) And 16)
-        Finally
-            objDispositivo.Para()
-        End Try
+            ExecutaFila()
+            Assert.Equal(16, Le(3) And 16)
+        End Using
         Mod_Comm.gintOnLineStatus = 0
         objTela.Close()
     End Sub
 
     ''' <summary>
     ''' Calibration: the password is written at register 28 and opens the calibration; the AD zero
-    ''' button then writes the calibration command at register 29, and the serial number goes to
-    ''' its register.
+    ''' button then writes the calibration command at register 29; the serial number goes to its
+    ''' register, and Ler reads it back into the box beside it.
     ''' </summary>
     <Fact>
-    Public Sub Calibration_PasswordThenAdZeroAndSerial()
+    Public Sub Calibration_PasswordAdZeroAndSerial()
         Mod_Comm.gintOnLineStatus = 1
         Dim objTela As frmWMP511 = Tela()
-        Dim objDispositivo As New DispositivoWMP511()
-        Try
+        Using objDevice As New DispositivoStandIn(4)
             objTela.txtSenha.Text = "1234"
-            Evento(objTela, "cmdConfSenha_Click")
-            Executa()
-            Assert.Equal(1234, objDispositivo.Registros(28))
+            RodaEvento(objTela, "cmdConfSenha_Click")
+            ExecutaFila()
+            Assert.Equal(1234, Le(28))
             Assert.True(Mod_Comm.gblnSenhaOk)
 
-            Evento(objTela, "cmdSendZeroAD_Click")
-            Executa()
-            Assert.Equal(5 * 256 + 220, objDispositivo.Registros(29))
+            RodaEvento(objTela, "cmdSendZeroAD_Click")
+            ExecutaFila()
+            Assert.Equal(5 * 256 + 220, Le(29))
 
             objTela.nUDSerial.Value = 4321
-            Evento(objTela, "cmdEnviarSerial_Click")
-            Executa()
-            Assert.Equal(4321, objDispositivo.Registros(Mod_General.gcstOffSetSerialWMP511))
-        Finally
-            objDispositivo.Para()
-        End Try
+            RodaEvento(objTela, "cmdEnviarSerial_Click")
+            ExecutaFila()
+            Assert.Equal(4321, Le(Mod_General.gcstOffSetSerialWMP511))
+
+            objTela.txtSerial.Text = ""
+            RodaEvento(objTela, "cmdLerSerial_Click")
+            ExecutaFila()
+            Assert.Equal("4321", objTela.txtSerial.Text)
+        End Using
         Mod_Comm.gintOnLineStatus = 0
         objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' AD log: with a log database chosen, a calibration step asks whether it succeeded and records
+    ''' the six AD and PWM values under the serial number in WMP511Log.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibration_AdLogRecordsTheValuesOfTheSerial()
+        Dim strLog As String = IO.Path.Combine(PastaNova(), "ADLog.mdb")
+        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "ADLog.mdb"), strLog)
+        Mod_Comm.gintOnLineStatus = 1
+        Dim objTela As frmWMP511 = Tela()
+        Using objDevice As New DispositivoStandIn(4)
+            objTela.txtSenha.Text = "1234"
+            RodaEvento(objTela, "cmdConfSenha_Click")
+            ExecutaFila()
+            Dim objCampos() As TextBox = {objTela.txtZero_do_AD, objTela.txtSpan_do_AD, objTela.txtZero_do_AD1, objTela.txtSpan_do_AD1, objTela.txtZero_pwm, objTela.txtSpan_pwm}
+            For i As Integer = 0 To 5
+                objCampos(i).Text = CStr(100 + i)
+            Next
+            objTela.nUDSerial.Value = 777
+            Mod_General.strADLogDBPath = strLog
+            RodaEvento(objTela, "cmdSendZeroAD_Click")
+            Assert.Contains("Os valores de AD foram registrados com sucesso!", ExecutaFila("Yes"))
+        End Using
+        Mod_General.strADLogDBPath = ""
+        Mod_Comm.gintOnLineStatus = 0
+        objTela.Close()
+
+        Dim objLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strLog)
+        Dim rs As DAO.Recordset = objLog.OpenRecordset("SELECT * FROM WMP511Log WHERE Serial = 777", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Assert.False(rs.EOF)
+        Assert.Equal(1, CInt(rs.Fields("Aprovado").Value))
+        Assert.Equal(100, CInt(rs.Fields("Zero SP AD").Value))
+        Assert.Equal(105, CInt(rs.Fields("Span pwm").Value))
+        rs.Close()
+        objLog.Close()
     End Sub
 
     ''' <summary>
@@ -302,8 +243,7 @@ Public Class WMP511Tests
     ''' </summary>
     <Fact>
     Public Sub Chart_RecordingWritesThePVToTheHistoryFile()
-        Dim strArquivo As String = IO.Path.Combine(IO.Path.GetTempPath(), "famd_wmp511.his")
-        If IO.File.Exists(strArquivo) Then IO.File.Delete(strArquivo)
+        Dim strArquivo As String = IO.Path.Combine(PastaNova(), "famd_wmp511.his")
         Dim objHist As DAO.Database = UpgradeSupport.DAODBEngine_definst.CreateDatabase(strArquivo, "")
         objHist.Execute("CREATE TABLE WMP511_Grafico (Sequencia LONG, [Index] LONG, IndexTotal LONG, Varredura LONG, Tipo_Grafico LONG, Tipo_Equip LONG, Date_Time DATETIME, PV SINGLE, Set_Point SINGLE)")
         objHist.Close()
@@ -315,7 +255,7 @@ Public Class WMP511Tests
         objTela.Show()
         Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
         objTela.chkPV.Checked = True
-        Evento(objTela, "cmdStart_Click")
+        RodaEvento(objTela, "cmdStart_Click")
         objTela.FunblnUpdateChartWMP511(False)
         Mod_Comm.gintOnLineStatus = 0
         objTela.Close()

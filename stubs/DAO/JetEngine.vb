@@ -273,7 +273,8 @@ Namespace Global.DAO
                         Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
                     Case DataTypeEnum.dbDate
                         If TypeOf value Is Double Then Return Date.FromOADate(CDbl(value)).ToString(DateFormat, InvariantUS)
-                        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDate(value).ToString(DateFormat, InvariantUS)
+                        ' Through the OLE value, as Jet stores it: a time alone (TimeSerial) lies on 1899-12-30.
+                        Return Date.FromOADate(Microsoft.VisualBasic.CompilerServices.Conversions.ToDate(value).ToOADate()).ToString(DateFormat, InvariantUS)
                     Case Else
                         Return ToParameter(value)
                 End Select
