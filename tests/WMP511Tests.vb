@@ -1,6 +1,7 @@
 Option Strict Off
 Option Explicit On
 
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 Imports Garravel
@@ -238,34 +239,88 @@ Public Class WMP511Tests
     End Sub
 
     ''' <summary>
-    ''' Chart: once started, each reading writes the process value into the history file's
-    ''' WMP511_Grafico.
+    ''' Chart: once started, each reading goes into the history file's WMP511_Grafico; after Stop,
+    ''' History shows the recorded sequence again on the chart, and the scroll bar spans it.
     ''' </summary>
     <Fact>
-    Public Sub Chart_RecordingWritesThePVToTheHistoryFile()
-        Dim strArquivo As String = IO.Path.Combine(PastaNova(), "famd_wmp511.his")
-        Dim objHist As DAO.Database = UpgradeSupport.DAODBEngine_definst.CreateDatabase(strArquivo, "")
-        objHist.Execute("CREATE TABLE WMP511_Grafico (Sequencia LONG, [Index] LONG, IndexTotal LONG, Varredura LONG, Tipo_Grafico LONG, Tipo_Equip LONG, Date_Time DATETIME, PV SINGLE, Set_Point SINGLE)")
-        objHist.Close()
-        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
-        DefineValor("WMP511_Modbus", "PV", 77)
-
+    Public Sub Chart_RecordsThenReplaysTheSequence()
+        Dim strArquivo As String = NovoHistorico("WMP511")
         Mod_Comm.gintOnLineStatus = 1
         Dim objTela As frmVBChartWMP511 = Garravel.My.MyProject.Forms.frmVBChartWMP511
         objTela.Show()
         Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
         objTela.chkPV.Checked = True
-        RodaEvento(objTela, "cmdStart_Click")
-        objTela.FunblnUpdateChartWMP511(False)
+        Assert.Empty(RodaEvento(objTela, "cmdStart_Click"))
+        For Each sngPV As Single In {10, 20, 30}
+            DefineValor("WMP511_Modbus", "PV", sngPV)
+            objTela.FunblnUpdateChartWMP511(False)
+        Next
+        Assert.Empty(RodaEvento(objTela, "cmdStop_Click"))
+        Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False
         Mod_Comm.gintOnLineStatus = 0
-        objTela.Close()
+        Assert.Equal(30.0!, UltimaLeitura(strArquivo, "WMP511", "PV"))
 
-        objHist = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
-        Dim rs As DAO.Recordset = objHist.OpenRecordset("SELECT * FROM WMP511_Grafico", DAO.RecordsetTypeEnum.dbOpenDynaset)
-        Assert.False(rs.EOF)
-        Assert.Equal(77.0!, CSng(rs.Fields("PV").Value))
-        rs.Close()
-        objHist.Close()
+        objTela.VbChartWin1.Chart.RemoveAllSeries()
+        Assert.Empty(RodaEvento(objTela, "cmdHistorico_Click"))
+        Dim objHistorico As frmHistorico = Garravel.My.MyProject.Forms.frmHistorico
+        objHistorico.dgridHistorico.CurrentCell = objHistorico.dgridHistorico.Rows(0).Cells(0)
+        Assert.Empty(RespondeCaixas(Sub() objHistorico.cmdOk.PerformClick(), "OK"))
+        Dim objPV As GraphicsServer.GSNet.SeriesData.Series = objTela.VbChartWin1.Chart.SeriesDrawingList.Cast(Of GraphicsServer.GSNet.Charting.SeriesDrawing)().Select(Function(d) d.GetSeries()).First(Function(s) s.SeriesName = "PV")
+        Assert.Equal({10.0, 20.0, 30.0}, Enumerable.Range(0, 3).Select(Function(i) CDbl(objPV.GetValue(GraphicsServer.GSNet.SeriesData.SeriesComponent.YArray, i))))
+        Assert.True(objTela.HScrollBar1.Enabled)
+        Fecha(objHistorico)
+        Fecha(objTela)
+    End Sub
+
+    ''' <summary>
+    ''' Chart: the user scale chosen in Prm fixes the Y axis of the next readings; a box dragged on
+    ''' the plot zooms the Y axis to it, until Zoom out.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_UserScaleAndZoomFixTheYAxis()
+        NovoHistorico("WMP511")
+        Mod_Comm.gintOnLineStatus = 1
+        Dim objTela As frmVBChartWMP511 = Garravel.My.MyProject.Forms.frmVBChartWMP511
+        objTela.Show()
+        objTela.chkPV.Checked = True
+        Assert.Empty(RodaEvento(objTela, "cmdStart_Click"))
+        For Each sngPV As Single In {10, 50, 30}
+            DefineValor("WMP511_Modbus", "PV", sngPV)
+            objTela.FunblnUpdateChartWMP511(False)
+        Next
+
+        Assert.Empty(RodaEvento(objTela, "cmdEscUser_Click"))
+        Dim objEscala As frmEscalaUsuarioTrend = Garravel.My.MyProject.Forms.frmEscalaUsuarioTrend
+        objEscala.optEscUser.Checked = True
+        objEscala.ndVMinX.Value = 5
+        objEscala.ndVMaxX.Value = 100
+        Assert.Empty(RespondeCaixas(Sub() objEscala.cmdOk.PerformClick(), "OK"))
+        DefineValor("WMP511_Modbus", "PV", 40)
+        objTela.FunblnUpdateChartWMP511(False)
+        Assert.Equal(5.0, objTela.VbChartWin1.Chart.Grid.AxisY.GetActiveMinValue(), 2)
+        Assert.Equal(100.0, objTela.VbChartWin1.Chart.Grid.AxisY.GetActiveMaxValue(), 2)
+
+        Dim objGrafico As Control = objTela.VbChartWin1
+        Dim objMouse As Action(Of String, Integer, Integer) =
+            Sub(pstrEvento, x, y) GetType(Control).GetMethod(pstrEvento, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(objGrafico, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+        Dim intLargura As Integer = objGrafico.ClientSize.Width, intAltura As Integer = objGrafico.ClientSize.Height
+        objMouse("OnMouseDown", intLargura \ 3, intAltura \ 3)
+        objMouse("OnMouseMove", intLargura \ 2, intAltura \ 2)
+        objMouse("OnMouseUp", intLargura \ 2, intAltura \ 2)
+        Assert.Equal(1, CInt(Mod_General.gstrucChart.TipoEscala))
+        Assert.InRange(CDbl(Mod_General.gstrucChart.EsUsVMinY), 5.0, 100.0)
+        Assert.InRange(CDbl(Mod_General.gstrucChart.EsUsVMaxY), CDbl(Mod_General.gstrucChart.EsUsVMinY) + 0.01, 100.0)
+        Assert.Equal(CDbl(Mod_General.gstrucChart.EsUsVMaxY), objTela.VbChartWin1.Chart.Grid.AxisY.GetActiveMaxValue(), 2)
+
+        Assert.Empty(RodaEvento(objTela, "cmdZoomOut_Click"))
+        Assert.Equal(0, CInt(Mod_General.gstrucChart.TipoEscala))
+        Assert.Equal(60, CInt(Mod_General.gstrucChart.PontosJanela))
+
+        Assert.Empty(RodaEvento(objTela, "cmdStop_Click"))
+        Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False
+        Mod_Comm.gintOnLineStatus = 0
+        Fecha(objEscala)
+        Fecha(objTela)
     End Sub
 
 End Class
