@@ -494,26 +494,26 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
-    ''' Tools > Monitoring, online with a WUC401: Read fetches the device's whole register table once
+    ''' Tools > Monitoring, online with a WUC711: Read fetches the device's whole register table once
     ''' through the online executor and shows it on the screen.
     ''' </summary>
     <Fact>
     Public Sub Monitoracao_ReadOnceShowsTheDeviceRegisters()
-        AbreModelo(12, "WUC401", 1)
-        Using objDevice As New DispositivoStandIn(12)
-            ' The device's output SAN1 (register 36) holds 9.
-            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(36) & Chr(0) & Chr(9)))
-            VaiOnline("01.08.00")
+        NovoArquivo("WUC711/V1")
+        Using objDevice As New DispositivoStandIn(2)
+            ' The device's channel 1 input (EAI1, register 0) holds 9.
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(0) & Chr(0) & Chr(9)))
+            VaiOnline("02.06.03")
             Try
                 Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuMonitoracao.PerformClick()))
                 Espera(Function() Mod_General.MGE_CheckIsFormOpened("frmmonitoracao"))
                 Dim objTela As frmmonitoracao = Forms.frmmonitoracao
-                Assert.Equal("SAN1", CStr(objTela.DataGridView1.Rows(0).Cells("colMnemonico").Value))
+                Assert.Equal("EAI1", CStr(objTela.DataGridView1.Rows(0).Cells("colMnemonico").Value))
                 objTela.cmdRead.PerformClick()
                 Espera(Function() CStr(objTela.DataGridView1.Rows(0).Cells("colValor").Value) = "9")
             Finally
                 VaiOffline()
-                Fecha("frmmonitoracao")
+                Fecha("frmmonitoracao", "frmWUC711Explorer")
             End Try
         End Using
     End Sub
@@ -777,12 +777,16 @@ Public Class SharedScreensTests
     ''' Lets the program's timers and workers run until the condition holds (8 s at most).
     ''' </summary>
     Private Shared Sub Espera(ByVal objCondicao As Func(Of Boolean))
-        Dim dtmLimite As Date = Now.AddSeconds(8)
-        Do Until objCondicao() Or Now > dtmLimite
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Assert.True(objCondicao(), "the program did not get there in time")
+        ' A message box the program shows meanwhile is closed (MsgBox waits for a click) and told.
+        Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim dtmLimite As Date = Now.AddSeconds(8)
+                Do Until objCondicao() Or Now > dtmLimite
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(20)
+                Loop
+            End Sub)
+        Assert.True(objCondicao(), "the program did not get there in time " & String.Join(" | ", lstCaixas))
     End Sub
 
     ''' <summary>

@@ -317,58 +317,6 @@ Public Class WMT305TelasTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub ZZScratch_SalvaImagem()
-        Dim strHistorico As String = NovoHistorico("WMT305")
-        Dim objTela As frmWMT305_Chart = Garravel.My.MyProject.Forms.frmWMT305_Chart
-        Dim strImagem As String = Path.Combine(Path.GetTempPath(), "wmt305scratch.jpg")
-        If File.Exists(strImagem) Then File.Delete(strImagem)
-        Dim lst As New List(Of String)
-        Try
-            ProgramaTeste.FechaCaixas(Sub() objTela.Show())
-            Mod_Comm.gintOnLineStatus = 1
-            ProgramaTeste.FechaCaixas(Sub() objTela.cmdIniciar.PerformClick())
-            Dim enmCampos As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-            Dim tmr As New System.Windows.Forms.Timer() With {.Interval = 100}
-            AddHandler tmr.Tick, Sub()
-                                     For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                         If objForm.GetType().Name.Contains("MessageBox") Then
-                                             lst.Add(CStr(objForm.GetType().GetField("msgbox_text", enmCampos).GetValue(objForm)))
-                                             objForm.Close()
-                                         ElseIf objForm.GetType().Name = "DialogForm" Then
-                                             Dim objDialogo As Object = objForm.GetType().GetField("owner", enmCampos).GetValue(objForm)
-                                             If TypeOf objDialogo Is FileDialog Then
-                                                 CType(GetType(FileDialog).GetField("fileNameComboBox", enmCampos).GetValue(objDialogo), ComboBox).Text = strImagem
-                                                 CType(GetType(FileDialog).GetField("openSaveButton", enmCampos).GetValue(objDialogo), Button).PerformClick()
-                                             Else
-                                                 lst.Add("dialog " & objDialogo.GetType().Name) : objForm.Close()
-                                             End If
-                                         End If
-                                     Next
-                                 End Sub
-            tmr.Start()
-            CType(objTela.Controls.Find("cmdSaveChart", True)(0), Button).PerformClick()
-            Dim cbo As ComboBox = objTela.Controls.Find("InteractivityToolComboBox", True)(0)
-            For i As Integer = 0 To 5
-                cbo.SelectedIndex = i
-            Next
-            Console.WriteLine("SCRATCH after tools: " & String.Join(" | ", lst))
-            Try
-                CType(objTela.Controls.Find("ResetAxesButton", True)(0), Button).PerformClick()
-            Catch ex As Exception
-                Console.WriteLine("SCRATCH reset: " & ex.Message)
-            End Try
-            Console.WriteLine("SCRATCH before print: " & String.Join(" | ", lst))
-            CType(objTela.Controls.Find("cmdImprimir", True)(0), Button).PerformClick()
-            tmr.Dispose()
-            Console.WriteLine("SCRATCH boxes: " & String.Join(" | ", lst))
-            Console.WriteLine("SCRATCH image: " & File.Exists(strImagem) & " " & If(File.Exists(strImagem), New FileInfo(strImagem).Length, 0))
-        Finally
-            Mod_Comm.gintOnLineStatus = 0
-            FechaTelas()
-        End Try
-    End Sub
-
     Private Shared Function Valores(ByVal objSerie As Nevron.Chart.NSeries) As Double()
         Return Enumerable.Range(0, objSerie.Values.Count).Select(Function(i) objSerie.Values(i)).ToArray()
     End Function
