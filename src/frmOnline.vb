@@ -912,6 +912,7 @@ Public Class frmOnline
                     gblnUpload = True       'Flag indica que fez UPLOAD ok! (Usado para evitar que a rotina frmMain_DragEnter faça chamada de sub_OpenConfiguration)
                     'Disable Form
                     frmMain.Enabled = True
+                    For Each objFilho As Form In frmMain.MdiChildren : objFilho.Enabled = True : Next 'Mono leaves them disabled when the dialog ends by Hide
                     Me.Hide()
                     Application.DoEvents()
                     gobjFileStatus.FileOpened = True          'Sempre zero neste ponto! pois estamos em fase de configuração
@@ -1381,6 +1382,7 @@ Public Class frmOnline
             End Select
 
             frmMain.Enabled = True
+            For Each objFilho As Form In frmMain.MdiChildren : objFilho.Enabled = True : Next
             Me.Hide()
 
             gintOnLineStatus = gintOnLineStatus Or 1 'gintOnLineStatus é usada para sincronizar a thread de COM de maneira concorrente, uma vez que há callBacks e eventos, ele centraliza as coisas.

@@ -42,11 +42,24 @@ Friend Module ProgramaTeste
         If Not File.Exists(Path.Combine(Garravel.My.MyProject.Application.Info.DirectoryPath, "Linguagem.mdb")) Then
             Throw New InvalidOperationException("No Linguagem.mdb in " & Garravel.My.MyProject.Application.Info.DirectoryPath & ": run the tests with -noshadow, in an AppDomain (no -noappdomain).")
         End If
-        If mobjMain Is Nothing Then AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf Fecha
+        If mobjMain Is Nothing Then
+            AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf Fecha
+            AddHandler System.Windows.Forms.Application.ThreadException, AddressOf Falha
+        End If
         mobjMain = Garravel.My.MyProject.Forms.frmMain
         FechaCaixas(Sub() mobjMain.Show())
         mstrAppPath = Mod_General.gstrAppPath
         mstrAppPathDB = Mod_General.gstrAppPathDB
+    End Sub
+
+    ''' <summary>
+    ''' An exception that an event of the program's forms lets out (a Load, a timer's Tick, a click
+    ''' that came as a message) is handed here by Windows Forms. With no handler Mono prints it and
+    ''' runs Application.Exit, which closes frmMain in the middle of the run (its FormClosing then
+    ''' waits on the save box): it goes on to the test instead.
+    ''' </summary>
+    Private Sub Falha(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        Throw New InvalidOperationException("A form's event failed: " & e.Exception.Message, e.Exception)
     End Sub
 
     ''' <summary>

@@ -14,6 +14,11 @@ Public Class DatabaseTests
     Implements IDisposable
 
     Private ReadOnly mstrApp As String
+    ' The program's own folder and databases, put back at the end for the classes that run after this one.
+    Private ReadOnly mstrAppAntes As String = gstrAppPath
+    Private ReadOnly mstrAppDBAntes As String = gstrAppPathDB
+    Private ReadOnly mdbTrabAntes As DAO.Database = gdbTrab
+    Private ReadOnly mdbConstAntes As DAO.Database = gdbConst
 
     ''' <summary>
     ''' A program folder holding the databases the build ships, started as frmMain_Load does: the language
@@ -40,6 +45,10 @@ Public Class DatabaseTests
         gdbTrab.Close()
         gdbConst.Close()
         Directory.Delete(mstrApp, True)
+        gstrAppPath = mstrAppAntes
+        gstrAppPathDB = mstrAppDBAntes
+        gdbTrab = mdbTrabAntes
+        gdbConst = mdbConstAntes
     End Sub
 
     <Fact>

@@ -22,7 +22,9 @@ Friend Module FamaApoio
     Friend Sub AbreModelo(ByVal pintId As Integer, ByVal pstrNome As String, ByVal pintVersao As Integer)
         ProgramaTeste.Abre()
         FechaTelas()
-        gdbTrab = Aberto(gdbTrab, "Trab.mdb")
+        ' A new Trab.mdb from Branco.mdb, as File > New makes it: a test before may have opened a file into it.
+        Try : gdbTrab.Close() : Catch : End Try
+        sub_CriaDBTrab()
         gdbConst = Aberto(gdbConst, "Constante.mdb")
         gdbTrab.Execute("DELETE FROM Equipamento")
         Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)

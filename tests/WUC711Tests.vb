@@ -357,7 +357,7 @@ Public Class WUC711Tests
         objTela.MnuCopiar.PerformClick()
         objTela.trwWUC711Config.SelectedNode = objConfig.Nodes(pintPara - 1)
         objTela.MnuColar.PerformClick()
-        objTela.Close()
+        FechaTelas()   ' the Explorer and the channel screen it opened, while the file's tables stand
     End Sub
 
     ''' <summary>

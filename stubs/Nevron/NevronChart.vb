@@ -226,7 +226,7 @@ Namespace Global.Nevron.Chart
         Public ReadOnly Property Orientation As AxisOrientation
         Public Property Visible As Boolean = True
         Public Property ScaleConfigurator As NScaleConfigurator
-        Public Property PagingView As NAxisPagingView
+        Public Property PagingView As NAxisPagingView = New NNumericAxisPagingView()
         Public Property View As NAxisView
         Public Property Anchor As NAxisAnchor
         Public ReadOnly Property ScrollBar As New NAxisScrollBar()
