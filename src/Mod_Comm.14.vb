@@ -321,7 +321,7 @@ Partial Module Mod_Comm
                                         If StrComp(rsUpload.Fields("Mnemonico").Value, "PDCO", CompareMethod.Text) = 0 Then
                                             bytPDCO = (Asc(Mid(strResposta, bytNumByteLin, 1)) * gcstOLWUC401_Meter) + Asc(Mid(strResposta, bytNumByteLin + 1, 1))
                                         End If
-                                    ElseIf Type_Equip = 19 Or Type_Equip = gcstAsyncOLSendCalibWUI211SpanSAnaTensao Then
+                                    ElseIf Type_Equip = 19 Or Type_Equip = gcstAsyncOLSendCalibWUI211SpanSAnaTensao Or (Type_Equip >= 36 And Type_Equip <= 42 And Type_Equip <> 40) Then
                                         If StrComp(rsUpload.Fields("Mnemonico").Value, "PDMA", CompareMethod.Text) = 0 Then
                                             bytPDCO = (Asc(Mid(strResposta, bytNumByteLin, 1)) * gcstOLWUC401_Meter) + Asc(Mid(strResposta, bytNumByteLin + 1, 1))
                                         End If

@@ -417,20 +417,27 @@ error_handler:
         Select Case intEquiIdAux
             Case 1, 6
                 intQuantItemsPD = 10
-            Case 2
+            Case 2, 26
                 intQuantItemsPD = 16
             Case 5
                 intQuantItemsPD = 16
+            Case 10 To 15, 22, 24, 25, 27, 30
+                intQuantItemsPD = 1
         End Select
 
         ' arrayPD has indices 0 to intQuantItemsPD. The loop below fills it from index 1, so
-        ' arrayPD(k) is the k-th register read and arrayPD(0) stays 0. Ids other than 1, 2, 5 and
-        ' 6 read no items and get only index 0.
+        ' arrayPD(k) is the k-th register read and arrayPD(0) stays 0. Ids not listed (3, 4, 19, 31,
+        ' 34, 36 to 42) read no items and get only index 0.
         ReDim arrayPD(intQuantItemsPD)
         strCmdAuxPD = String.Empty
         ' The Offset of PD01 is where the decimal-point registers start. If there is no such
         ' record, the read starts at offset 0.
         strSQLString = "SELECT * FROM [" & strNomeEquiAux & "_Modbus] WHERE Mnemonico =  'PD01'  ; "
+        ' Models with one decimal point keep it under their own mnemonic, as the cyclic read takes it.
+        Select Case intEquiIdAux
+            Case 22, 24, 25, 27, 30
+                strSQLString = "SELECT * FROM [" & strNomeEquiAux & "_Modbus] WHERE Mnemonico =  'ENGDP'  ; "
+        End Select
 
         rsTrabPD = gdbTrab.OpenRecordset(strSQLString, DAO.RecordsetTypeEnum.dbOpenDynaset)
         intOffsetInitialPD = 0
@@ -458,7 +465,7 @@ error_handler:
         Select Case intEquiIdAux
             Case 1, 5, 6
                 strSQLString = "SELECT * FROM [" & strNomeEquiAux & "_Modbus] ; "
-            Case 2
+            Case 2, 26
                 strSQLString = "SELECT * FROM [" & strNomeEquiAux & "_Modbus] ; "
             Case 3
             Case 4
@@ -469,6 +476,8 @@ error_handler:
                 strSQLString = "SELECT * FROM [" & strNomeEquiAux & "_Modbus] ; "
             Case 12, 13, 14, 15
                 strSQLString = "SELECT * FROM [" & strNomeEquiAux & "_Modbus] ; "
+            Case 19, 22, 24, 25, 27, 30, 31, 34, 36 To 42
+                strSQLString = "SELECT * FROM [" & strNomeEquiAux & "_Modbus] WHERE Pertence = -1 ; "
 
         End Select
         rsTrab = gdbTrab.OpenRecordset(strSQLString, DAO.RecordsetTypeEnum.dbOpenDynaset)

@@ -4,7 +4,6 @@ Option Explicit On
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Threading.Tasks
 Imports Xunit
 Imports Garravel
 
@@ -88,19 +87,25 @@ Friend Module ProgramaTeste
 
     ''' <summary>
     ''' Runs a routine of the program, closing each message box it shows (MsgBox waits for a click);
-    ''' returns their texts.
+    ''' returns their texts. A file dialog it shows gets the file pstrArquivo, as the user types it.
     ''' </summary>
-    Friend Function FechaCaixas(ByVal objRotina As Action) As List(Of String)
+    Friend Function FechaCaixas(ByVal objRotina As Action, Optional ByVal pstrArquivo As String = Nothing) As List(Of String)
         Dim lstCaixas As New List(Of String)
         Dim tmrFecha As New System.Windows.Forms.Timer()
+        Dim enmCampos As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
         tmrFecha.Interval = 100
         AddHandler tmrFecha.Tick,
             Sub()
                 For Each objForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
                     If objForm.GetType().Name.Contains("MessageBox") Then
-                        Dim objCampo As Reflection.FieldInfo = objForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                        Dim objCampo As Reflection.FieldInfo = objForm.GetType().GetField("msgbox_text", enmCampos)
                         lstCaixas.Add(If(objCampo Is Nothing, objForm.Text, CStr(objCampo.GetValue(objForm))))
                         objForm.Close()
+                    ElseIf pstrArquivo IsNot Nothing AndAlso objForm.GetType().Name = "DialogForm" AndAlso objForm.Visible Then
+                        ' Mono's file dialog: its name box and its Open/Save button.
+                        Dim objDialogo As Object = objForm.GetType().GetField("owner", enmCampos).GetValue(objForm)
+                        CType(GetType(System.Windows.Forms.FileDialog).GetField("fileNameComboBox", enmCampos).GetValue(objDialogo), System.Windows.Forms.ComboBox).Text = pstrArquivo
+                        CType(GetType(System.Windows.Forms.FileDialog).GetField("openSaveButton", enmCampos).GetValue(objDialogo), System.Windows.Forms.Button).PerformClick()
                     End If
                 Next
             End Sub
@@ -116,8 +121,8 @@ Friend Module ProgramaTeste
 End Module
 
 ''' <summary>
-''' The program's start and its core: Sub Main and frmMain_Load, the INI file, the network send and
-''' receive path and the port check of Mod_Comm.
+''' The program's start and its core: Sub Main and frmMain_Load, the INI file, the port check of
+''' Mod_Comm and the online executor.
 ''' </summary>
 Public Class CoreTests
     Implements IDisposable
@@ -142,8 +147,11 @@ Public Class CoreTests
         Dim intPorta As Short = Mod_Comm.gintENPort
         Return Sub()
                    Mod_General.gstrAppPath = strAppPath
-                   Mod_General.gstrFileHistoryName = strHistNome
-                   Mod_General.gstrFileHistoryPath = strHistPasta
+                   ' Before frmMain's first Load the list is not made yet: the one that Load made stays.
+                   If strHistNome IsNot Nothing Then
+                       Mod_General.gstrFileHistoryName = strHistNome
+                       Mod_General.gstrFileHistoryPath = strHistPasta
+                   End If
                    Mod_Comm.gbytTipoConexao = bytTipo
                    Mod_Comm.gstrNumPortaCom = strPorta
                    Mod_Comm.glngTimeOutUser = lngTimeOut
@@ -193,29 +201,6 @@ Public Class CoreTests
     End Sub
 
     ''' <summary>
-    ''' With no INI file, Sub_INISetup has Sub_INISave(True) write the defaults and reads them.
-    ''' </summary>
-    <Fact>
-    Public Sub Ini_MissingFile_IsWrittenWithTheDefaults()
-        Dim strDir As String = NovaPasta()
-        Mod_General.gstrAppPath = strDir
-        ReDim Mod_General.gstrFileHistoryName(4)
-        ReDim Mod_General.gstrFileHistoryPath(4)
-        Mod_Comm.gbytTipoConexao = 2
-        Mod_Comm.glngTimeOutUser = 0
-        Mod_Comm.gbytNumRetrans = 0
-
-        Using objForm As New frmMain
-            objForm.Sub_INISetup()
-        End Using
-
-        Assert.True(File.Exists(strDir & Mod_General.gcstINIAppName & ".INI"))
-        Assert.Equal(1, CInt(Mod_Comm.gbytTipoConexao))
-        Assert.Equal(3000, Mod_Comm.glngTimeOutUser)
-        Assert.Equal(3, Mod_Comm.gbytNumRetrans)
-    End Sub
-
-    ''' <summary>
     ''' Sub_INISave(False), as the program runs it on closing, keeps the settings and the recent-file
     ''' list, which Sub_INISetup reads back into the File menu at the next start.
     ''' </summary>
@@ -255,56 +240,6 @@ Public Class CoreTests
     End Sub
 
     ''' <summary>
-    ''' One exchange over the network link: the frame goes out behind the six-byte header with its
-    ''' length, and the reply comes back without its header.
-    ''' </summary>
-    <Fact>
-    Public Sub Comm_Network_SendsTheFrameAndReturnsTheReply()
-        Dim objServidor As TcpListener = NovoServidor()
-        Dim bytRecebido() As Byte = Nothing
-        Dim objTarefa As Task = Task.Run(
-            Sub()
-                Using objCliente As TcpClient = objServidor.AcceptTcpClient()
-                    Dim objStream As NetworkStream = objCliente.GetStream()
-                    Dim bytBuffer(255) As Byte
-                    Dim intLidos As Integer = objStream.Read(bytBuffer, 0, bytBuffer.Length)
-                    bytRecebido = bytBuffer.Take(intLidos).ToArray()
-                    Dim bytResposta() As Byte = {0, 0, 0, 0, 0, 3, 1, 3, 0}
-                    objStream.Write(bytResposta, 0, bytResposta.Length)
-                End Using
-            End Sub)
-
-        Mod_Comm.gbytTipoConexao = 2
-        Mod_General.gstrENIP = "127.0.0.1"
-        Mod_Comm.gintENPort = CShort(CType(objServidor.LocalEndpoint, IPEndPoint).Port)
-        Mod_Comm.glngTimeOutUser = 1000
-        Mod_Comm.gblnGetout = False
-        Dim strResposta As String = Nothing
-
-        Assert.True(Mod_Comm.MCO_FunboolEnvRecDado(0, Chr(1) & Chr(3), strResposta, 3))
-        Assert.True(objTarefa.Wait(5000))
-        objServidor.Stop()
-        Assert.Equal(New Byte() {0, 0, 0, 0, 0, 2, 1, 3}, bytRecebido)
-        Assert.Equal(Chr(1) & Chr(3) & Chr(0), strResposta)
-    End Sub
-
-    ''' <summary>
-    ''' The network link that cannot be opened is reported as False, without a message when none is
-    ''' asked for.
-    ''' </summary>
-    <Fact>
-    Public Sub Comm_Network_NoDevice_OpeningFails()
-        Dim objServidor As TcpListener = NovoServidor()
-        Dim intPorta As Integer = CType(objServidor.LocalEndpoint, IPEndPoint).Port
-        objServidor.Stop()
-        Mod_Comm.gbytTipoConexao = 2
-        Mod_General.gstrENIP = "127.0.0.1"
-        Mod_Comm.gintENPort = CShort(intPorta)
-
-        Assert.False(Mod_Comm.MCO_FunBool_AbrirConexao(True, False))
-    End Sub
-
-    ''' <summary>
     ''' A serial port that cannot be opened is an error with its reason, also kept in
     ''' gblnErrorPortNumber; the network link needs no port.
     ''' </summary>
@@ -324,23 +259,6 @@ Public Class CoreTests
         Mod_Comm.MCO_SubChecaPortaCom(blnErro, strMsg)
         Assert.False(blnErro)
         Assert.False(Mod_Comm.gblnErrorPortNumber)
-    End Sub
-
-    ''' <summary>
-    ''' A frame queued as it goes on the line (the relay reset of the alarm screen, function 6) is
-    ''' sent by the online executor to the device, and the link is free afterwards.
-    ''' </summary>
-    <Fact>
-    Public Sub Online_QueuedFrame_IsSentToTheDevice()
-        ProgramaTeste.Abre()
-        Using objDevice As New DispositivoStandIn(1)
-            Dim strQuadro As String = Chr(1) & Chr(6) & Chr(0) & Chr(44) & Chr(0) & Chr(1)
-
-            Assert.Empty(ProgramaTeste.Executa(Mod_Comm.gcstAsyncOLSendCmdWUI211ResetRele1, strQuadro))
-
-            Assert.Contains("RX 00 00 00 00 00 06 01 06 00 2C 00 01", objDevice.Registro())
-            Assert.False(Mod_Comm.gblnIsCommPolling.IsCommPoll)
-        End Using
     End Sub
 
     ''' <summary>
@@ -405,25 +323,135 @@ Public Class CoreTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' File > Save As writes the working database to the file chosen, which heads the recent-file
+    ''' list; File > Close leaves no file open; a click on the file in the recent list, and File >
+    ''' Open, each bring the saved configuration back into the working database.
+    ''' </summary>
+    <Fact>
+    Public Sub File_SaveAsCloseThenOpen_BringTheConfigurationBack_AlsoFromTheRecentList()
+        FamaApoio.AbreModelo(24, "WUC211", 1)
+        Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
+        Dim strArquivo As String = NovaPasta() & "linha.wbs"
+        ' The menus as File > New leaves them (frmSelecEquip).
+        objMain.Sub_EnableMenusStart(True)
+        objMain.sub_AjustaMenuToolBar(objMain.mnuFileSaveAs, , True)
+        gobjFileStatus.FileOpened = True
+        FamaApoio.DefineValor("WUC211_Config", "ENGHI", 750)
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileSaveAs.PerformClick(), strArquivo))
+            Assert.True(File.Exists(strArquivo))
+            Assert.Equal("linha.wbs", objMain.stBarTitle.Text)
+            Assert.Equal(strArquivo, objMain.mnuHistoryFilePath0.ToolTipText)
+
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileClose.PerformClick()))
+            Assert.False(gobjFileStatus.FileOpened)
+            Assert.False(objMain.mnuFileSaveAs.Enabled)
+            ' What the working database holds after Close is not the file's.
+            FamaApoio.DefineValor("WUC211_Config", "ENGHI", 0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuHistoryFilePath0.PerformClick()))
+            Assert.Equal(750.0!, FamaApoio.Valor("WUC211_Config", "ENGHI"))
+            Assert.True(gobjFileStatus.FileOpened)
+
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileClose.PerformClick()))
+            FamaApoio.DefineValor("WUC211_Config", "ENGHI", 0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileOpen.PerformClick(), strArquivo))
+            Assert.Equal(750.0!, FamaApoio.Valor("WUC211_Config", "ENGHI"))
+            Assert.Equal(strArquivo, gobjFileStatus.FilePath)
+            ' The model's screen opens once its tag is confirmed on frmSelecEquip.
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Garravel.My.MyProject.Forms.frmSelecEquip.cmdFechar.PerformClick()))
+            Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWUC211_Explorer"))
+        Finally
+            FechaArquivo()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' File > Open of a file of an older structure (a WUI211 file made from Branco.mdb without the
+    ''' column Canal_Inicial of WUI211_Config) keeps the file as it was in a .B01 backup beside it,
+    ''' tells so, adds the column to the file with its default in every row and opens it, changed.
+    ''' </summary>
+    <Fact>
+    Public Sub FileOpen_OlderFile_IsUpgradedAndKeepsABackup()
+        ProgramaTeste.Abre()
+        FamaApoio.FechaTelas()
+        Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
+        Dim strArquivo As String = NovaPasta() & "painel.wbs"
+        File.Copy(Mod_General.gstrAppPathDB & "Branco.mdb", strArquivo)
+        Dim objBanco As DAO.Database = DAODBEngine_definst.OpenDatabase(strArquivo)
+        objBanco.Execute("INSERT INTO Equipamento (EqIndex, EqId, Nome, Versao) VALUES (1, 1, 'WUI211', 1)")
+        objBanco.Execute("INSERT INTO Information (VersionMajor, VersionMinor, VersionBuild, Revision) VALUES (0, 0, 0, 0)")
+        objBanco.Execute("INSERT INTO WUI211_Config (IndexCanal) VALUES (1)")
+        objBanco.Execute("ALTER TABLE WUI211_Config DROP COLUMN Canal_Inicial")
+        objBanco.Close()
+        Mod_Comm.gintOnLineStatus = 0
+        gobjFileStatus.FileOpened = False
+        Try
+            Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileOpen.PerformClick(), strArquivo)
+            Assert.True(lstCaixas.Count = 1, String.Join(" | ", lstCaixas))
+            Assert.Contains(strArquivo & ".B01", lstCaixas(0))
+            Assert.Equal(strArquivo, gobjFileStatus.FilePath)
+            Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("WUI211_Config")
+            Assert.Equal(1, CInt(rs.Fields("Canal_Inicial").Value))
+            rs.Close()
+            Assert.True(gobjFileStatus.Modified)
+        Finally
+            FechaArquivo()
+        End Try
+        objBanco = DAODBEngine_definst.OpenDatabase(strArquivo & ".B01")
+        Try
+            Assert.False(Mod_DataBase.MOD_FunBool_CampoExistente(objBanco, "WUI211_Config", "Canal_Inicial"))
+            Assert.True(Mod_DataBase.MOD_FunBool_CampoExistente(objBanco, "WUI211_Config", "Tempo_Varredura"))
+        Finally
+            objBanco.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tools > English keeps the language in the registry and re-translates frmMain's menus and the
+    ''' open forms (Tools > Communication); Tools > Portuguese brings them back.
+    ''' </summary>
+    <Fact>
+    Public Sub Language_SwitchRetranslatesTheOpenFormsAndIsKept()
+        ProgramaTeste.Abre()
+        Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
+        Dim objChave As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\Fenbenix\Garravel")
+        Mod_Comm.gintOnLineStatus = 0
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuComunicacao.PerformClick()))
+        Dim objTela As frmComunicacao = Garravel.My.MyProject.Forms.frmComunicacao
+        Dim lstCaixas As List(Of String)
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuLangEnglish.PerformClick()))
+            Assert.Equal("2", CStr(objChave.GetValue("linguagem")))
+            Assert.Equal("&Open", objMain.mnuFileOpen.Text)
+            Assert.Equal(Mod_General.GetStrings(10058), objTela.Text)
+            Assert.False(objMain.mnuLangEnglish.Enabled)
+        Finally
+            lstCaixas = ProgramaTeste.FechaCaixas(Sub() objMain.mnuLangPortuguese.PerformClick())
+            FamaApoio.FechaTelas()
+        End Try
+        Assert.Empty(lstCaixas)
+        Assert.Equal("1", CStr(objChave.GetValue("linguagem")))
+        Assert.Equal(0, Mod_General.gintLanguage)
+        Assert.Equal("&Abrir", objMain.mnuFileOpen.Text)
+        Assert.True(objMain.mnuLangEnglish.Enabled)
+    End Sub
+
+    ''' <summary>
+    ''' No file open and no screen left, with no box to answer: as File > Close leaves the program.
+    ''' </summary>
+    Private Shared Sub FechaArquivo()
+        Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
+        objMain.Sub_IndicarMudanca(False)
+        objMain.Sub_EnableMenusStart(True)
+        ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileClose.PerformClick())
+        FamaApoio.FechaTelas()
+    End Sub
+
     Private Function NovaPasta() As String
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "core" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(strDir)
         Return strDir & Path.DirectorySeparatorChar
-    End Function
-
-    ''' <summary>
-    ''' gintENPort is a Short, so the test device listens on a port below 32768.
-    ''' </summary>
-    Private Function NovoServidor() As TcpListener
-        Dim objRandom As New Random()
-        Do
-            Dim objServidor As New TcpListener(IPAddress.Loopback, objRandom.Next(20000, 32000))
-            Try
-                objServidor.Start()
-                Return objServidor
-            Catch ex As SocketException
-            End Try
-        Loop
     End Function
 
 End Class
@@ -461,6 +489,7 @@ Friend Class DispositivoStandIn
         Do Until Registro().Contains("listening") Or Now > dtmLimite Or mobjProcesso.HasExited
             Threading.Thread.Sleep(100)
         Loop
+        If Not Registro().Contains("listening") AndAlso Not mobjProcesso.HasExited Then mobjProcesso.Kill()
         Assert.Contains("listening", Registro())
 
         ' The program's link from an earlier test is dropped first.

@@ -51,14 +51,14 @@ Public Class SharedScreensTests
     ''' <summary>
     ''' The delay a device keeps is a factor over its baud rate's minimum: older firmware shows
     ''' (k + factor) * 3, newer firmware factor + m, so a new baud rate proposes the same factor
-    ''' over its own minimum (frmCommPrm's baud-rate change and the write of both ports).
+    ''' over its own minimum (frmCommPrm's baud-rate change and the write of both ports). A delay
+    ''' below the baud rate's minimum, or an unknown baud code, is refused with -1, which makes the
+    ''' change end in its error message instead of writing a bad delay.
     ''' </summary>
     <Fact>
     Public Sub CommPrm_DelayFactor_KeepsTheDeviceFactorAcrossBaudRates()
-        ' Older firmware: 9600 shows (1 + 2) * 3 = 9, the same factor at 2400 is (3 + 2) * 3.
-        Dim intFator As Integer = frmCommPrm.FunGetFatorDelay(9600, 9)
-        Assert.Equal(2, intFator)
-        Assert.Equal(15, (3 + intFator) * 3)
+        ' Older firmware: 9600 shows (1 + 2) * 3 = 9.
+        Assert.Equal(2, frmCommPrm.FunGetFatorDelay(9600, 9))
         Assert.Equal(0, frmCommPrm.FunGetFatorDelay(1200, 15))
         ' Newer firmware: 19200 shows factor + 2, 4800 factor + 3.
         Assert.Equal(5, frmCommPrm.FunGetFatorDelayV1(19200, 7))
@@ -66,14 +66,7 @@ Public Class SharedScreensTests
         ' WMB101 family: the delay itself is written, for the device's baud code.
         Assert.Equal(12, frmCommPrm.FunGetFatorDelayWMB101(0, 12))
         Assert.Equal(0, frmCommPrm.FunGetFatorDelayWMB101(4, 0))
-    End Sub
-
-    ''' <summary>
-    ''' A delay below the baud rate's minimum, or an unknown baud code, is refused with -1, which
-    ''' makes the change end in its error message instead of writing a bad delay.
-    ''' </summary>
-    <Fact>
-    Public Sub CommPrm_DelayBelowTheMinimum_IsRefused()
+        ' Below the minimum, or an unknown baud code: -1.
         Assert.Equal(-1, frmCommPrm.FunGetFatorDelay(2400, 6))
         Assert.Equal(-1, frmCommPrm.FunGetFatorDelayV1(1200, 4))
         Assert.Equal(-1, frmCommPrm.FunGetFatorDelayWMB101(1, 4))
@@ -275,6 +268,39 @@ Public Class SharedScreensTests
                 Assert.Equal("5", objPrm.txtAtualIDP1.Text)
                 Assert.Equal("19200", objPrm.txtAtualBaudRateP1.Text)
                 Assert.Contains("RX 00 00 00 00 00 02 05 11", objDevice.Registro())
+            Finally
+                Fecha("frmCommPrm", "frmOnline")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Online > Com Prm with a WMT305: its own change (6.Set_CommPrm_Addr) writes the new
+    ''' address, baud code (from 9600) and parity, and the device answers at the new address.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_CommPrm_ChangesAWMT305sLink()
+        AbreModelo(36, "WMT305", 1)
+        Dim objTela As frmOnline = Forms.frmOnline
+        Using objDevice As New DispositivoStandIn(36)
+            Try
+                objTela.Show()
+                objTela.optEndereco.Checked = True
+                objTela.nUpDownEndereco.Value = 1
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdProcurar_Click(objTela.cmdProcurar, EventArgs.Empty)))
+                objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdCommPrm.PerformClick()))
+                Dim objPrm As frmCommPrm = Forms.frmCommPrm
+                Assert.Equal("9600", objPrm.txtAtualBaudRateP1.Text)
+
+                objPrm.cmbNovoIDP1.SelectedIndex = 6
+                objPrm.cmbNovoBaudRateP1.SelectedIndex = objPrm.cmbNovoBaudRateP1.Items.IndexOf(38400)
+                objPrm.cmbNovoParidadeP1.SelectedIndex = 1
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objPrm.cmdEnviar.PerformClick()))
+
+                Assert.Contains("RX 00 00 00 00 00 08 01 10 00 07 00 02 00 01", objDevice.Registro())
+                Assert.Equal("38400", objPrm.txtAtualBaudRateP1.Text)
+                Assert.Contains("RX 00 00 00 00 00 02 07 11", objDevice.Registro())
             Finally
                 Fecha("frmCommPrm", "frmOnline")
             End Try
@@ -494,26 +520,31 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
-    ''' Tools > Monitoring, online with a WUC711: Read fetches the device's whole register table once
-    ''' through the online executor and shows it on the screen.
+    ''' Tools > Monitoring, online with a WUC211: Read fetches the device's register table once
+    ''' through the online executor and shows it on the screen; its one decimal point (ENGDP,
+    ''' register 40002) scales the rows marked TemPontoDecimal, as the cyclic read does.
     ''' </summary>
     <Fact>
     Public Sub Monitoracao_ReadOnceShowsTheDeviceRegisters()
-        NovoArquivo("WUC711/V1")
-        Using objDevice As New DispositivoStandIn(2)
-            ' The device's channel 1 input (EAI1, register 0) holds 9.
-            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(0) & Chr(0) & Chr(9)))
-            VaiOnline("02.06.03")
+        AbreModelo(24, "WUC211", 1)
+        Using objDevice As New DispositivoStandIn(24)
+            ' TYPIN (register 0) holds 7, ENGDP (register 1) 1, the input offset OFSIN (register 2) 1234.
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(0) & Chr(0) & Chr(7)))
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(1) & Chr(0) & Chr(1)))
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(2) & Chr(4) & Chr(210)))
+            VaiOnline("02.08.16")
             Try
                 Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuMonitoracao.PerformClick()))
                 Espera(Function() Mod_General.MGE_CheckIsFormOpened("frmmonitoracao"))
                 Dim objTela As frmmonitoracao = Forms.frmmonitoracao
-                Assert.Equal("EAI1", CStr(objTela.DataGridView1.Rows(0).Cells("colMnemonico").Value))
+                Dim objLinha As DataGridViewRow = objTela.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("colMnemonico").Value) = "OFSIN")
                 objTela.cmdRead.PerformClick()
-                Espera(Function() CStr(objTela.DataGridView1.Rows(0).Cells("colValor").Value) = "9")
+                Espera(Function() CStr(objLinha.Cells("colValor").Value) = CStr(123.4))
+                Assert.Equal("TYPIN", CStr(objTela.DataGridView1.Rows(0).Cells("colMnemonico").Value))
+                Assert.Equal("7", CStr(objTela.DataGridView1.Rows(0).Cells("colValor").Value))
             Finally
                 VaiOffline()
-                Fecha("frmmonitoracao", "frmWUC711Explorer")
+                Fecha("frmmonitoracao")
             End Try
         End Using
     End Sub

@@ -299,23 +299,6 @@ Public Class WED701Tests
         objTela.Close()
     End Sub
 
-    ''' <summary>Memory: "DL200 DIR" fills the list with each file's name and size.</summary>
-    <Fact>
-    Public Sub Memory_FileListIsShown()
-        Dim strCartao As String = PastaNova()
-        File.WriteAllText(Path.Combine(strCartao, "REGRA1.TXT"), New String("a"c, 1200))
-        File.WriteAllText(Path.Combine(strCartao, "REGRA2.TXT"), New String("b"c, 80))
-        Dim objTela As frmWED701_Comm = Tela()
-        Using objDevice As DispositivoStandIn = Logger(strCartao)
-            RodaEvento(objTela, "cmdExplorarMem_Click")
-            Assert.Empty(ExecutaFila())
-        End Using
-        Assert.Equal(2, objTela.ListView1.Items.Count)
-        Assert.Equal("REGRA2.TXT", objTela.ListView1.Items(1).Text)
-        Assert.Equal("80", objTela.ListView1.Items(1).SubItems(1).Text)
-        objTela.Close()
-    End Sub
-
     ''' <summary>
     ''' Memory: Download all brings each listed file, frame by frame, into the chosen folder.
     ''' </summary>
@@ -369,16 +352,22 @@ Public Class WED701Tests
         objTela.Close()
     End Sub
 
-    ''' <summary>Memory: the selected file is deleted from the card; Format empties it.</summary>
+    ''' <summary>
+    ''' Memory: "DL200 DIR" fills the list with each file's name and size; the selected file is
+    ''' deleted from the card; Format empties it.
+    ''' </summary>
     <Fact>
     Public Sub Memory_DeleteAFileThenFormat()
         Dim strCartao As String = PastaNova()
         File.WriteAllText(Path.Combine(strCartao, "REGRA1.TXT"), "FORMAT: N")
-        File.WriteAllText(Path.Combine(strCartao, "REGRA2.TXT"), "FORMAT: N")
+        File.WriteAllText(Path.Combine(strCartao, "REGRA2.TXT"), New String("b"c, 80))
         Dim objTela As frmWED701_Comm = Tela()
         Using objDevice As DispositivoStandIn = Logger(strCartao)
             RodaEvento(objTela, "cmdExplorarMem_Click")
-            ExecutaFila()
+            Assert.Empty(ExecutaFila())
+            Assert.Equal(2, objTela.ListView1.Items.Count)
+            Assert.Equal("REGRA2.TXT", objTela.ListView1.Items(1).Text)
+            Assert.Equal("80", objTela.ListView1.Items(1).SubItems(1).Text)
             objTela.ListView1.Items(1).Selected = True
             RodaEvento(objTela, "MnuDeletar_Click")
             Assert.Equal({"Arquivo apagado com sucesso."}, ExecutaFila())
@@ -426,19 +415,6 @@ Public Class WGE701Tests
     Private Shared Sub Seleciona(ByVal objTela As frmWGE701, ByVal pstrNo As String)
         Dim objNo As TreeNode = objTela.trwGate.Nodes.Find(pstrNo, True)(0)
         RodaEvento(objTela, "trwGate_NodeClick", New TreeNodeMouseClickEventArgs(objNo, MouseButtons.Left, 1, 0, 0))
-    End Sub
-
-    ''' <summary>Find broadcasts " RequestIP"; the WED701's answer ends the search and becomes a node with its address.</summary>
-    <Fact>
-    Public Sub Find_ListsTheDevice()
-        Using objDevice As DispositivoStandIn = Gateway(21)
-            Dim objTela As frmWGE701 = Localiza()
-            Assert.Equal("WED701: IP: 127.0.0.1", objTela.trwGate.Nodes.Find("C1", True)(0).Text)
-            Assert.Equal(21, CInt(Mod_General.typDataCurrent(0, 1).ID))
-            Assert.Equal("Find", objTela.cmdLocalizar.Text)
-            Assert.Contains("| RequestIP from ", objDevice.Registro())
-            Fecha(objTela)
-        End Using
     End Sub
 
     ''' <summary>A device's node shows its network settings, serial number, firmware and its port's settings.</summary>
@@ -515,13 +491,18 @@ Public Class WGE701Tests
     End Sub
 
     ''' <summary>
-    ''' Upload Config of a WED701 found behind the gateway: it becomes the open configuration, its
-    ''' rules read from the device.
+    ''' Find broadcasts " RequestIP"; the WED701's answer ends the search and becomes a node with its
+    ''' address. Upload Config of that WED701: it becomes the open configuration, its rules read from
+    ''' the device.
     ''' </summary>
     <Fact>
     Public Sub UploadConfig_OpensTheWED701WithItsRules()
         Using objDevice As DispositivoStandIn = Gateway(21, "--wed-port 6342")
             Dim objTela As frmWGE701 = Localiza()
+            Assert.Equal("WED701: IP: 127.0.0.1", objTela.trwGate.Nodes.Find("C1", True)(0).Text)
+            Assert.Equal(21, CInt(Mod_General.typDataCurrent(0, 1).ID))
+            Assert.Equal("Find", objTela.cmdLocalizar.Text)
+            Assert.Contains("| RequestIP from ", objDevice.Registro())
             Seleciona(objTela, "C1")
             Assert.True(objTela.cmdUploadConfig.Visible)
             RespondeCaixas(Sub() Invoca(objTela, "cmdUploadConfig_Click"), "No")

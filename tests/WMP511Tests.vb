@@ -43,29 +43,21 @@ Public Class WMP511Tests
 
     ''' <summary>
     ''' Config: a value edited on the screen is stored in WMP511_Config and shown again by a new
-    ''' screen.
+    ''' screen; the hysteresis of alarm 1 is kept too, like alarm 2's.
     ''' </summary>
     <Fact>
     Public Sub Config_EditedValueIsSavedAndShownAgain()
         Dim objTela As frmWMP511 = Tela()
         Assert.Equal("1000", objTela.txtRotMax.Text)
         objTela.txtRotMax.Text = "1500"
+        objTela.txtHistereseAlarme1.Text = "7"
         objTela.Sub_UpdTableWMP511()
         Assert.Equal(1500.0!, Valor("WMP511_Config", "RotMax"))
+        Assert.Equal(7.0!, Valor("WMP511_Config", "HistAlarme1"))
         objTela.Close()
 
         objTela = Tela()
         Assert.Equal("1500", objTela.txtRotMax.Text)
-        objTela.Close()
-    End Sub
-
-    ''' <summary>Config: the hysteresis of alarm 1 typed on the screen is kept, like alarm 2's.</summary>
-    <Fact>
-    Public Sub Config_Alarm1HysteresisIsSaved()
-        Dim objTela As frmWMP511 = Tela()
-        objTela.txtHistereseAlarme1.Text = "7"
-        objTela.Sub_UpdTableWMP511()
-        Assert.Equal(7.0!, Valor("WMP511_Config", "HistAlarme1"))
         objTela.Close()
     End Sub
 

@@ -363,6 +363,202 @@ Public Class WMT305TelasTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Explorer (offline): it opens with the configuration screen; its nodes open the status, data
+    ''' log, monitoring and chart screens, and the communication node asks for the link (frmOnline).
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_ArvoreAbreAsTelas()
+        Dim objExplorer As frmWMT305_Explorer = Garravel.My.MyProject.Forms.frmWMT305_Explorer
+        Dim lstModais As New List(Of String)
+        Dim tmrFecha As New System.Windows.Forms.Timer() With {.Interval = 200}
+        AddHandler tmrFecha.Tick, Sub()
+                                      For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                          If objForm.Modal Then lstModais.Add(objForm.Name) : objForm.Close()
+                                      Next
+                                  End Sub
+        Try
+            Assert.True(NoAbreTela(objExplorer, objExplorer.trwWMT305Config, "nVizualizarStatus", "frmWMT305_MonitoraStatus"))
+            Assert.True(MGE_CheckIsFormOpened("frmWMT305_Config"))
+            For Each objNo As String() In New String()() {New String() {"nLogDados", "frmWMT305_DataLog"}, New String() {"nMonitoringModbus", "frmmonitoracao"}, _
+                                                          New String() {"nGrafico", "frmWMT305_Chart"}}
+                Assert.True(NoAbreTela(objExplorer, objExplorer.trwWMT305Config, objNo(0), objNo(1)), objNo(1))
+            Next
+            tmrFecha.Start()
+            objExplorer.trwWMT305Config.SelectedNode = objExplorer.trwWMT305Config.Nodes.Find("nCommunication", True)(0)
+            Assert.Contains("frmOnline", lstModais)
+        Finally
+            tmrFecha.Dispose()
+            FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Communication screen (online): the download it queues writes the configuration into the
+    ''' device, and the upload it queues reads it back into WMT305_Config, scaled by the decimal point.
+    ''' </summary>
+    <Fact>
+    Public Sub Comunicacao_DownloadEUploadPeloExecutor()
+        DefineValor("WMT305_Config", "PDMA", 1)
+        DefineValor("WMT305_Config", "SPAL1", 12.5)
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.0.0"
+        Using objDevice As New DispositivoStandIn(38)
+            Dim objTela As frmWMT305_Dwl_Up = Garravel.My.MyProject.Forms.frmWMT305_Dwl_Up
+            Try
+                Mod_Comm.gintOnLineStatus = 1
+                objTela.Show()
+                objTela.cmdDownload.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWMT305, UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                Assert.Contains(" 01 10 " & Hex4(Offset("WMT305_Config", "PDMA")) & " ", objDevice.Registro())
+
+                DefineValor("WMT305_Config", "SPAL1", 0)
+                objTela.cmdUpload.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWMT305, UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                FechaTelas()
+            End Try
+        End Using
+        Assert.Equal(12.5!, Valor("WMT305_Config", "SPAL1"))
+    End Sub
+
+    ''' <summary>(reading, Brix) of the first rows of a calibration grid, as "100/10 300/30".</summary>
+    Private Shared Function Pontos(ByVal dgvGrade As DataGridView, ByVal pintLinhas As Integer) As String
+        Return String.Join(" ", Enumerable.Range(0, pintLinhas).Select(Function(i) Val(CStr(dgvGrade.Rows(i).Cells(1).Value)) & "/" & Val(CStr(dgvGrade.Rows(i).Cells(2).Value))))
+    End Function
+
+    ''' <summary>
+    ''' Config, RF1 phase-shift grid: the stored points are shown; a blank line is opened, the live
+    ''' reading (DEFA of WMT305_Modbus) is put in it, the points are sorted by reading, a line is moved down and one
+    ''' deleted, the context menu sorts by Brix, a factor is subtracted; saving writes the points.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_GradeDeCalibracaoEditadaESalva()
+        For Each objPonto As Single() In New Single()() {New Single() {1, 100, 10}, New Single() {2, 300, 30}, New Single() {3, 200, 20}}
+            DefineValor("WMT305_Config", "DEFV0" & objPonto(0), objPonto(1))
+            DefineValor("WMT305_Config", "BRIXDEF0" & objPonto(0), objPonto(2))
+        Next
+        Dim objTela As frmWMT305_Config = Garravel.My.MyProject.Forms.frmWMT305_Config
+        Dim dgvGrade As DataGridView = objTela.dgViewLinDefasagem_RF1
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            Assert.Equal("100/10 300/30 200/20 0/0", Pontos(dgvGrade, 4))
+
+            dgvGrade.CurrentCell = dgvGrade.Rows(1).Cells(1)
+            Assert.Single(FamdApoio.RespondeCaixas(Sub() Clica(objTela.cmdAddLineDownDEF_RF1), "Yes"))
+            Assert.Equal("100/10 0/0 300/30 200/20 0/0", Pontos(dgvGrade, 5))
+            ' The live reading, as the online polling leaves it in WMT305_Modbus.
+            DefineValor("WMT305_Modbus", "DEFA", 250)
+            Assert.Single(FamdApoio.RespondeCaixas(Sub() Clica(objTela.cmdAddValorDEF_RF1), "Yes"))
+            dgvGrade.Rows(1).Cells(2).Value = 25
+            Assert.Equal("100/10 250/25 300/30 200/20 0/0", Pontos(dgvGrade, 5))
+
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdOrdenarDecrescenteLIN_DEF_RF1)))
+            Assert.Equal("300/30 250/25 200/20 100/10 0/0", Pontos(dgvGrade, 5))
+            dgvGrade.CurrentCell = dgvGrade.Rows(0).Cells(1)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdDEF_MoveDownLine_RF1)))
+            Assert.Equal("250/25 300/30 200/20 100/10 0/0", Pontos(dgvGrade, 5))
+            Assert.Single(FamdApoio.RespondeCaixas(Sub() Clica(objTela.cmdDelLineDEF_RF1), "Yes"))
+            Assert.Equal("250/25 200/20 100/10 0/0", Pontos(dgvGrade, 4))
+
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.MnuOrdenarCrescenteLINO_XS.PerformClick()))
+            Assert.Equal("100/10 200/20 250/25 0/0", Pontos(dgvGrade, 4))
+            objTela.txtFatorMulXS.Text = "5"
+            objTela.radioFatorSubXS.Checked = True
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdFatorMulXS)))
+            Assert.Equal("95/10 195/20 245/25 0/0", Pontos(dgvGrade, 4))
+
+            Assert.True(objTela.FunBlnSalvarConfigDB_WMT305())
+            Assert.Equal(95.0!, Valor("WMT305_Config", "DEFV01"))
+            Assert.Equal(245.0!, Valor("WMT305_Config", "DEFV03"))
+            Assert.Equal(25.0!, Valor("WMT305_Config", "BRIXDEF03"))
+            Assert.Equal(0.0!, Valor("WMT305_Config", "DEFV04"))
+        Finally
+            FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Config, RF1 attenuation curve: the best fit of Brix = reading² picks order 2 over order 1
+    ''' (order 3 fits no better); saving stores that order (TEQ1), the coefficient a = 1 as the two
+    ''' words of its float, and the points; the statistics show each point's estimate.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_MelhorCurvaSalvaOsCoeficientesEEstatistica()
+        For i As Integer = 1 To 4
+            DefineValor("WMT305_Config", "ATENV0" & i, i)
+            DefineValor("WMT305_Config", "BRIXATEN0" & i, i * i)
+        Next
+        DefineValor("WMT305_Config", "COA1H", 0)
+        Dim objTela As frmWMT305_Config = Garravel.My.MyProject.Forms.frmWMT305_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            objTela.optSinalAtenuacao_RF1.Checked = True
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.btnAjusteAtenuacao)))
+            Assert.Equal(1, objTela.cmbTipoEqLinear_ATEN.SelectedIndex)
+            Assert.Equal(1.0, CDbl(objTela.txtCoef_a_Aten.Text), 6)
+            Assert.Equal(1.0, CDbl(objTela.txtCoefR2_Aten.Text), 3)
+
+            Assert.Single(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdSalvarRegressaoATEN)))
+            Assert.Equal(1.0!, Valor("WMT305_Config", "TEQ1"))
+            ' 1.0F is 3F800000h: high word 16256, low word 0.
+            Assert.Equal(16256.0!, Valor("WMT305_Config", "COA1H"))
+            Assert.Equal(0.0!, Valor("WMT305_Config", "COA1L"))
+            Assert.Equal(16.0!, Valor("WMT305_Config", "BRIXATEN04"))
+
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdEstat_RF1_ATEN)))
+            Dim objEstatistica As frmWMT305_Estatistica = Garravel.My.MyProject.Forms.frmWMT305_Estatistica
+            Assert.Equal(4, objEstatistica.dgViewEstatistica.Rows.Count)
+            Assert.Equal(9.0, CDbl(objEstatistica.dgViewEstatistica.Rows(2).Cells(3).Value), 3)
+            Assert.Equal("R²: 1", objEstatistica.lblR2.Text)
+        Finally
+            FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Calibration: an operator of Users.mdb logs in, the password frame goes to the device through
+    ''' the executor and its reply unlocks the calibration; a temperature coefficient (code 19, the
+    ''' float high byte first) and the save (code 4) then go to the device with the password.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_LoginLiberaEEscreveOCoeficiente()
+        Dim objUsers As DAO.Database = NovoOperador()
+        Dim blnTimer As Boolean = Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled
+        Try
+            Using objDevice As New DispositivoStandIn(38)
+                Dim objTela As frmWMT305_Calibracao = Garravel.My.MyProject.Forms.frmWMT305_Calibracao
+                Try
+                    Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+                    Mod_Comm.gintOnLineStatus = 1
+                    objTela.txtUsuario.Text = "fama"
+                    objTela.txtSenha.Text = "1234"
+                    Clica(objTela.btnLogin)
+                    Assert.Equal(Mod_Comm.gcstAsyncOLSendSenhaCalibWMT305, UltimoComando().CommandIndex)
+                    Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                    Assert.True(objTela.gbCalibracao.Visible)
+
+                    objTela.nUDCoefCompTemp_F1_A.Value = 1.5D
+                    Clica(objTela.cmdWriteCoefCompTemp_F1_A)
+                    Assert.Equal(Mod_Comm.gcstAsyncOLSendWriteCoefCompTemp_F1_A, UltimoComando().CommandIndex)
+                    Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                    Clica(objTela.cmdSalvar)
+                    Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                Finally
+                    Mod_Comm.gintOnLineStatus = 0
+                    Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = blnTimer
+                    FechaTelas()
+                End Try
+                Assert.Contains(" 01 40 27 0F 13 3F C0 00 00", objDevice.Registro())
+                Assert.Contains(" 01 40 27 0F 04 00 00 00 00", objDevice.Registro())
+            End Using
+        Finally
+            RemoveOperador(objUsers)
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>

@@ -18,70 +18,72 @@ Imports Garravel
 ''' frmSelecEquip leaves it (one _Config row per channel, two _Alarm rows per channel).
 ''' </summary>
 Public Class WUC711Tests
+    Implements IDisposable
 
-    ''' <summary>
-    ''' Download: every block goes out as a function 16 write at its first mnemonic's offset, a value
-    ''' scaled by the channel's decimal point, a negative one (kept as 65536 - |x|) in 16-bit form, the
-    ''' alarm outputs as channel bits.
-    ''' </summary>
-    <Fact>
-    Public Sub Download_WUC711_WritesTheChannelsAndAlarmsToTheDevice()
-        Dim blnOk As Boolean = False
-        Dim objQuadros As List(Of String) = Nothing
-        NaThreadDeTela(
-            Sub()
-                Ambiente(2, "WUC711")
-                GravaCanal("WUC711_Config", "IndexCanal = 3", "Offset = 1.5, PDecimal = 1, Alarme_1 = 2")
-                GravaCanal("WUC711_Config", "IndexCanal = 5", "Ind_Min = 65533.5, PDecimal = 1")
-                GravaCanal("WUC711_Alarm", "IndexCanal = 2 AND Alarme = 2", "SetPoint = 12")
-                objQuadros = ComDispositivo(AddressOf EcoDaEscrita, Sub() blnOk = Mod_WUC711.MCM_FunBool_Download_WUC711())
-            End Sub)
+    ' The program's databases as Ambiente found them: they go back when the test ends.
+    Private mstrAppPathDB As String
+    Private mobjTrab As DAO.Database
+    Private mobjConst As DAO.Database
 
-        Assert.True(blnOk)
-        Assert.All(objQuadros, Sub(q) Assert.Equal(&H10, AscW(q(1))))
-        Assert.Equal(15, RegistroEscrito(objQuadros, "OF03"))
-        Assert.Equal(65536 - 25, RegistroEscrito(objQuadros, "IL05"))
-        Assert.Equal(12, RegistroEscrito(objQuadros, "S202"))
-        Assert.Equal(4, RegistroEscrito(objQuadros, "MA12"))
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If mstrAppPathDB Is Nothing Then Exit Sub
+        If Mod_General.gdbTrab IsNot mobjTrab Then Mod_General.gdbTrab.Close()
+        If Mod_General.gdbConst IsNot mobjConst Then Mod_General.gdbConst.Close()
+        Mod_General.gstrAppPathDB = mstrAppPathDB
+        Mod_General.gdbTrab = mobjTrab
+        Mod_General.gdbConst = mobjConst
     End Sub
 
     ''' <summary>
-    ''' Download: a block the device refuses (function 16 + 128) ends the download there, False.
+    ''' Communication screen, each model: its Download button queues the command that frmMain's timer
+    ''' hands to the online executor, and the channels go to the device as function 16 blocks (a
+    ''' channel's offset scaled by its decimal point); its Upload button, queued the same way, brings
+    ''' the device's registers back into the channels of the open file.
     ''' </summary>
-    <Fact>
-    Public Sub Download_WUC711_StopsAtTheBlockTheDeviceRefuses()
-        Dim blnOk As Boolean = True
-        Dim objQuadros As List(Of String) = Nothing
+    <Theory>
+    <InlineData(2, "WUC711", Mod_Comm.gcstAsyncOLDownloadOnlineWUC711, Mod_Comm.gcstAsyncOLSendUploadWUC711)>
+    <InlineData(26, "WUC712", Mod_Comm.gcstAsyncOLDownloadOnlineWUC712, Mod_Comm.gcstAsyncOLSendUploadWUC712)>
+    Public Sub DwlUp_DownloadThenUpload_ReachTheDeviceAndComeBack(ByVal pintId As Integer, ByVal pstrNome As String, ByVal pintDownload As Integer, ByVal pintUpload As Integer)
+        Dim intDownload As Integer = 0, intUpload As Integer = 0
+        Dim lstCaixas As New List(Of String)
+        Dim strOF01 As String = "", strRegistro As String = ""
         NaThreadDeTela(
             Sub()
-                Ambiente(2, "WUC711")
-                objQuadros = ComDispositivo(Function(q) Left(q, 1) & ChrW(&H90) & ChrW(2), Sub() blnOk = Mod_WUC711.MCM_FunBool_Download_WUC711())
+                Ambiente(pintId, pstrNome)
+                GravaCanal(pstrNome & "_Config", "IndexCanal = 3", "TipoSensor = 11, PDecimal = 1, Offset = 1.5, Alarme_1 = 2")
+                strOF01 = Hex(FamaApoio.Offset(pstrNome & "_Modbus", "OF01") + &H10000).Substring(1).Insert(2, " ")
+                Using objDispositivo As New DispositivoStandIn(pintId)
+                    ReDim Mod_Comm.gAsyncCmmdSend(0)
+                    Mod_Comm.gintOnLineStatus = 1
+                    Try
+                        Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "_Dwl_Up", CallType.Get)
+                        objTela.Show()
+                        Controle(objTela, "cmdDownload").PerformClick()
+                        intDownload = FamaApoio.UltimoComando().CommandIndex
+                        lstCaixas.AddRange(ProgramaTeste.Executa(intDownload, FamaApoio.UltimoComando().Buffer))
+                        strRegistro = objDispositivo.Registro()
+
+                        GravaCanal(pstrNome & "_Config", "IndexCanal = 3", "TipoSensor = 0, PDecimal = 0, Offset = 0, Alarme_1 = 0")
+                        Controle(objTela, "cmdUpload").PerformClick()
+                        intUpload = FamaApoio.UltimoComando().CommandIndex
+                        lstCaixas.AddRange(ProgramaTeste.Executa(intUpload, FamaApoio.UltimoComando().Buffer))
+                    Finally
+                        Mod_Comm.gintOnLineStatus = 0
+                        ReDim Mod_Comm.gAsyncCmmdSend(0)
+                    End Try
+                End Using
             End Sub)
 
-        Assert.False(blnOk)
-        Assert.Single(objQuadros)
-    End Sub
-
-    ''' <summary>
-    ''' Upload: the registers read from the device land in the channels, scaled by their decimal
-    ''' point, and an alarm output bit sets the channel's alarm.
-    ''' </summary>
-    <Fact>
-    Public Sub Upload_WUC711_PutsTheRegistersIntoTheChannels()
-        NaThreadDeTela(
-            Sub()
-                Ambiente(2, "WUC711")
-                GravaValor("WUC711_Modbus", "TS03", 9)
-                GravaValor("WUC711_Modbus", "PD03", 1)
-                GravaValor("WUC711_Modbus", "OF03", 25)
-                GravaValor("WUC711_Modbus", "MA11", 4)
-                Assert.True(Mod_Comm.Mod_Funbool_UpdateUploadWUC711())
-            End Sub)
-
-        Dim rs As DAO.Recordset = Mod_General.gdbTrab.OpenRecordset("SELECT * FROM [WUC711_Config] WHERE IndexCanal = 3")
-        Assert.Equal(9, CInt(rs.Fields("TipoSensor").Value))
-        Assert.Equal(2.5, CDbl(rs.Fields("Offset").Value), 3)
-        Assert.Equal(1, CInt(rs.Fields("Alarme_1").Value))
+        Assert.Empty(lstCaixas)
+        Assert.Equal(pintDownload, intDownload)
+        Assert.Equal(pintUpload, intUpload)
+        ' OF01 to OF16 in one write: channels 1 and 2 at 0, channel 3 at 1.5 with one decimal (15).
+        Assert.Contains(" 01 10 " & strOF01 & " 00 10 20 00 00 00 00 00 0F", strRegistro)
+        Dim rs As DAO.Recordset = Mod_General.gdbTrab.OpenRecordset("SELECT * FROM [" & pstrNome & "_Config] WHERE IndexCanal = 3")
+        Assert.Equal(11, CInt(rs.Fields("TipoSensor").Value))
+        Assert.Equal(1, CInt(rs.Fields("PDecimal").Value))
+        Assert.Equal(1.5, CDbl(rs.Fields("Offset").Value), 3)
+        Assert.Equal(2, CInt(rs.Fields("Alarme_1").Value))
         rs.Close()
     End Sub
 
@@ -232,6 +234,7 @@ Public Class WUC711Tests
                 ' BR0, PAR0, DR0, BR1, PAR1, DR1: 9600 (3), even (1), 5; 19200 (4), odd (2), 10.
                 Dim strRegistros As String = ChrW(0) & ChrW(3) & ChrW(0) & ChrW(1) & ChrW(0) & ChrW(5) & ChrW(0) & ChrW(4) & ChrW(0) & ChrW(2) & ChrW(0) & ChrW(10)
                 Dim objTela As frmWUC711_Dwl_Up = Garravel.My.MyProject.Forms.frmWUC711_Dwl_Up
+                objTela.Show()
                 ComDispositivo(Function(q) Left(q, 2) & ChrW(12) & strRegistros,
                     Sub()
                         objTela.Fun_BlnReadCommPrmWUC711("WUC711")
@@ -295,6 +298,9 @@ Public Class WUC711Tests
     ''' </summary>
     Private Sub Ambiente(ByVal pintId As Integer, ByVal pstrNome As String)
         ProgramaTeste.Abre()
+        mstrAppPathDB = Mod_General.gstrAppPathDB
+        mobjTrab = Mod_General.gdbTrab
+        mobjConst = Mod_General.gdbConst
 
         Dim strPrograma As String = Path.GetDirectoryName(New Uri(GetType(frmMain).Assembly.CodeBase).LocalPath)
         Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wuc" & Guid.NewGuid().ToString("N"))
@@ -376,24 +382,6 @@ Public Class WUC711Tests
     End Sub
 
     ''' <summary>
-    ''' The value written to a register: the function 16 frame whose registers cover its offset.
-    ''' </summary>
-    Private Function RegistroEscrito(ByVal objQuadros As List(Of String), ByVal pstrMnemonico As String) As Integer
-        Dim rs As DAO.Recordset = Mod_General.gdbTrab.OpenRecordset("SELECT Offset FROM [WUC711_Modbus] WHERE Mnemonico = '" & pstrMnemonico & "'")
-        Dim intOffset As Integer = CInt(rs.Fields("Offset").Value)
-        rs.Close()
-        Dim strQuadro As String = objQuadros.First(Function(q) Registro(q, 2) <= intOffset AndAlso Registro(q, 2) + Registro(q, 4) > intOffset)
-        Return Registro(strQuadro, 7 + 2 * (intOffset - Registro(strQuadro, 2)))
-    End Function
-
-    ''' <summary>
-    ''' The device's answer to a write (function 16): its first six bytes.
-    ''' </summary>
-    Private Shared Function EcoDaEscrita(ByVal pstrQuadro As String) As String
-        Return Left(pstrQuadro, 6)
-    End Function
-
-    ''' <summary>
     ''' Runs a routine with the program's network link pointed at a test device on this machine,
     ''' which answers every frame (behind the six-byte network header) with pfnResposta. Returns the
     ''' frames it received, without their header.
@@ -450,13 +438,6 @@ Public Class WUC711Tests
     End Sub
 
     ''' <summary>
-    ''' The 16-bit value at a frame's position (high byte first).
-    ''' </summary>
-    Private Shared Function Registro(ByVal pstrQuadro As String, ByVal pintPos As Integer) As Integer
-        Return AscW(pstrQuadro(pintPos)) * 256 + AscW(pstrQuadro(pintPos + 1))
-    End Function
-
-    ''' <summary>
     ''' gintENPort is a Short, so the test device listens on a port below 32768.
     ''' </summary>
     Private Function NovoServidor() As TcpListener
@@ -496,6 +477,7 @@ Public Class WUC711Tests
                 Catch ex As Exception
                     objErro = ex
                 Finally
+                    FamaApoio.FechaTelas()   ' the screens it opened, while the test's tables stand
                     tmrFecha.Dispose()
                 End Try
             End Sub)

@@ -268,34 +268,13 @@ Public Class WUITests
     End Sub
 
     ''' <summary>
-    ''' WUI211 configuration: OK saves each channel's settings into the working tables and closes.
-    ''' </summary>
-    <Fact>
-    Public Sub Config_WUI211_OkSavesTheChannelsAndCloses()
-        Modelo(1, "WUI211")
-        Dim blnAberta As Boolean = True
-        Assert.Empty(ProgramaTeste.FechaCaixas(
-            Sub()
-                Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
-                objTela.Show()
-                objTela.cmbPontoDecimal.SelectedIndex = 0
-                objTela.cmbTipoSensor.SelectedIndex = 11
-                objTela.cmdOk.PerformClick()
-                blnAberta = Mod_General.MGE_CheckIsFormOpened("frmConfigWUI211")
-                FechaTelas()
-            End Sub))
-
-        Assert.False(blnAberta)
-        Assert.Equal(11, CInt(Campo("SELECT TipoSensor FROM [WUI211_Config] WHERE IndexCanal = 1")))
-    End Sub
-
-    ''' <summary>
     ''' WUI211 configuration: a channel copied from the tab strip's menu is pasted into another
-    ''' channel's tab, and OK keeps it for that channel.
+    ''' channel's tab, and OK saves each channel's settings into the working tables and closes.
     ''' </summary>
     <Fact>
     Public Sub Config_WUI211_CopiedChannelIsPastedIntoAnother()
         Modelo(1, "WUI211")
+        Dim blnAberta As Boolean = True
         Assert.Empty(ProgramaTeste.FechaCaixas(
             Sub()
                 Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
@@ -305,9 +284,12 @@ Public Class WUITests
                 objTela.tabConfig.SelectedIndex = 2
                 objTela.ColarToolStripMenuItem.PerformClick()
                 objTela.cmdOk.PerformClick()
+                blnAberta = Mod_General.MGE_CheckIsFormOpened("frmConfigWUI211")
                 FechaTelas()
             End Sub))
 
+        Assert.False(blnAberta)
+        Assert.Equal(11, CInt(Campo("SELECT TipoSensor FROM [WUI211_Config] WHERE IndexCanal = 1")))
         Assert.Equal(11, CInt(Campo("SELECT TipoSensor FROM [WUI211_Config] WHERE IndexCanal = 3")))
     End Sub
 
