@@ -35,6 +35,53 @@ Public Class WBT306Tests
         Return objLuz.BulbList.GetBulb(0).IsActive
     End Function
 
+    ''' <summary>
+    ''' Runs a routine of the program answering its modal boxes as the user would: each message box
+    ''' with Yes, each input box with pstrEntrada and OK. Returns the texts of the message boxes.
+    ''' </summary>
+    Private Shared Function Responde(ByVal objRotina As Action, Optional ByVal pstrEntrada As String = Nothing) As List(Of String)
+        Dim lstCaixas As New List(Of String)
+        Dim tmrResponde As New System.Windows.Forms.Timer()
+        tmrResponde.Interval = 100
+        AddHandler tmrResponde.Tick,
+            Sub()
+                For Each objForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+                    If objForm.GetType().Name.Contains("MessageBox") Then
+                        Dim objCampo As Reflection.FieldInfo = objForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                        lstCaixas.Add(If(objCampo Is Nothing, objForm.Text, CStr(objCampo.GetValue(objForm))))
+                        objForm.DialogResult = System.Windows.Forms.DialogResult.Yes
+                    ElseIf objForm.GetType() Is GetType(System.Windows.Forms.Form) AndAlso objForm.Visible AndAlso pstrEntrada IsNot Nothing Then
+                        ' Mono's InputBox: a plain form with its text box and OK.
+                        objForm.Controls.OfType(Of System.Windows.Forms.TextBox)().First().Text = pstrEntrada
+                        objForm.DialogResult = System.Windows.Forms.DialogResult.OK
+                    End If
+                Next
+            End Sub
+        tmrResponde.Start()
+        Try
+            objRotina()
+        Finally
+            tmrResponde.Dispose()
+        End Try
+        Return lstCaixas
+    End Function
+
+    Private Shared Sub Espera(ByVal objCondicao As Func(Of Boolean))
+        Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim dtmLimite As Date = Now.AddSeconds(8)
+                Do Until objCondicao() Or Now > dtmLimite
+                    System.Windows.Forms.Application.DoEvents()
+                    Threading.Thread.Sleep(20)
+                Loop
+            End Sub)
+        Assert.True(objCondicao(), "the program did not get there in time " & String.Join(" | ", lstCaixas))
+    End Sub
+
+    Private Shared Function Celula(ByVal objGrid As System.Windows.Forms.DataGridView, ByVal pintLinha As Integer) As String
+        Return CDbl(objGrid.Rows(pintLinha).Cells(1).Value) & "/" & CDbl(objGrid.Rows(pintLinha).Cells(2).Value)
+    End Function
+
     Private Shared Function Contagem(ByVal pstrSQL As String) As Integer
         Dim rs As DAO.Recordset = gdbTrab.OpenRecordset(pstrSQL)
         Contagem = 0
@@ -369,6 +416,133 @@ Public Class WBT306Tests
             Mod_Comm.gintOnLineStatus = 0
             Fecha("frmWBT306_Chart")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Linearization tables, through the tabs' own buttons and menu, each answered Yes: XS insert a
+    ''' point below and above, delete, move up, sort the first points by input, add the XS reading;
+    ''' RS move down, sort by output descending, delete, insert, add the RS reading.
+    ''' </summary>
+    <Fact>
+    Public Sub Linearizacao_InsereApagaMoveOrdenaEAdicionaValor()
+        AbreWBT306()
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            frm.tabWBT306.SelectedTab = frm.tabLin
+            frm.tabLinPrm.SelectedTab = frm.tabXS
+            Dim objXS As System.Windows.Forms.DataGridView = frm.dgViewLinXS
+            For i As Integer = 0 To 4
+                objXS.Rows(i).Cells(1).Value = 10 * (i + 1)
+                objXS.Rows(i).Cells(2).Value = i + 1
+            Next
+            objXS.CurrentCell = objXS.Rows(1).Cells(1)
+            Responde(Sub() frm.cmdAddLineDownXS.PerformClick())
+            Assert.Equal({"10/1", "0/0", "20/2", "30/3"}, {Celula(objXS, 0), Celula(objXS, 1), Celula(objXS, 2), Celula(objXS, 3)})
+            Responde(Sub() frm.cmdDelLineXS.PerformClick())
+            Assert.Equal({"10/1", "20/2", "30/3"}, {Celula(objXS, 0), Celula(objXS, 1), Celula(objXS, 2)})
+            objXS.CurrentCell = objXS.Rows(3).Cells(1)
+            frm.cmdXS_MoveUPLine.PerformClick()
+            Assert.Equal({"40/4", "30/3"}, {Celula(objXS, 2), Celula(objXS, 3)})
+            Assert.Equal(2, objXS.CurrentCellAddress.Y)
+            objXS.Rows(4).Cells(1).Value = 5
+            Responde(Sub() frm.cmdOrdenarCrescenteLIN_XS.PerformClick(), "4")
+            Assert.Equal({"10/1", "20/2", "30/3", "40/4", "5/5"}, {Celula(objXS, 0), Celula(objXS, 1), Celula(objXS, 2), Celula(objXS, 3), Celula(objXS, 4)})
+            objXS.CurrentCell = objXS.Rows(2).Cells(1)
+            Responde(Sub() frm.MnuAddLineUpXS.PerformClick())
+            Assert.Equal({"20/2", "30/3", "0/0", "40/4"}, {Celula(objXS, 0), Celula(objXS, 1), Celula(objXS, 2), Celula(objXS, 3)})
+            frm.txtCalReg40003XS.Text = "1234"
+            Responde(Sub() frm.cmdAddValorXS.PerformClick())
+            Assert.Equal("1234/0", Celula(objXS, 2))
+
+            frm.tabLinPrm.SelectedTab = frm.tabRS
+            Dim objRS As System.Windows.Forms.DataGridView = frm.dgViewLinRS
+            For i As Integer = 0 To 3
+                objRS.Rows(i).Cells(1).Value = 10 * (i + 1)
+                objRS.Rows(i).Cells(2).Value = 7 + i
+            Next
+            objRS.CurrentCell = objRS.Rows(0).Cells(1)
+            frm.cmdRS_MoveDownLine.PerformClick()
+            Assert.Equal({"20/8", "10/7"}, {Celula(objRS, 0), Celula(objRS, 1)})
+            Responde(Sub() frm.cmdOrdenarDecrescenteLINO_RS.PerformClick(), "3")
+            Assert.Equal({"30/9", "20/8", "10/7", "40/10"}, {Celula(objRS, 0), Celula(objRS, 1), Celula(objRS, 2), Celula(objRS, 3)})
+            objRS.CurrentCell = objRS.Rows(1).Cells(1)
+            Responde(Sub() frm.cmdDelLineRS.PerformClick())
+            Assert.Equal({"30/9", "10/7", "40/10"}, {Celula(objRS, 0), Celula(objRS, 1), Celula(objRS, 2)})
+            objRS.CurrentCell = objRS.Rows(0).Cells(1)
+            Responde(Sub() frm.cmdAddLineDownRS.PerformClick())
+            Assert.Equal({"0/0", "30/9", "10/7"}, {Celula(objRS, 0), Celula(objRS, 1), Celula(objRS, 2)})
+            frm.txtCalReg40004RS.Text = "77"
+            Responde(Sub() frm.cmdAddValorRS.PerformClick())
+            Assert.Equal("77/0", Celula(objRS, 0))
+        Finally
+            FamaApoio.FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' WBT306A (id 34) configuration, online: in manual mode the cleaning relay's on and off write 8
+    ''' and 2 into RSA, and with "Sensores" retransmitted the simulated value goes into SRET, each by
+    ''' function 6 through the executor to the device. Offline a click queues nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_ReleDeLimpezaERetransmissaoSimulada()
+        FamaApoio.AbreModelo(34, "WBT306", 1)
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
+        Using objDevice As New DispositivoStandIn(34)
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+                frm.tabWBT306.SelectedTab = frm.tabAlarmSaida
+                frm.cmbAutoManual.SelectedIndex = 2
+                frm.btnLiga.PerformClick()
+                Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+
+                Mod_Comm.gintOnLineStatus = 1
+                frm.btnLiga.PerformClick()
+                frm.btnDesliga.PerformClick()
+                frm.tabWBT306.SelectedTab = frm.tabRetrans
+                frm.cmbVarRetr1.SelectedIndex = 6
+                frm.trbRetVal.Value = 40
+                frm.dwlSRET.PerformClick()
+                Assert.Equal(3, UBound(Mod_Comm.gAsyncCmmdSend))
+                For i As Integer = 1 To 3
+                    Assert.Empty(ProgramaTeste.Executa(Mod_Comm.gAsyncCmmdSend(i).CommandIndex, Mod_Comm.gAsyncCmmdSend(i).Buffer))
+                Next
+                Dim strRSA As String = FamaApoio.Hex4(FamaApoio.Offset("WBT306_Modbus", "RSA"))
+                Assert.Contains(" 01 06 " & strRSA & " 00 08", objDevice.Registro())
+                Assert.Contains(" 01 06 " & strRSA & " 00 02", objDevice.Registro())
+                Assert.Contains(" 01 06 " & FamaApoio.Hex4(FamaApoio.Offset("WBT306_Modbus", "SRET")) & " 00 28", objDevice.Registro())
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                ReDim Mod_Comm.gAsyncCmmdSend(0)
+                FamaApoio.FechaTelas()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Monitoring Alarms online: frmMain raises the WBT306 flag for the open model's id, and
+    ''' its online timer opens the status screen from it.
+    ''' </summary>
+    <Fact>
+    Public Sub MonitAlarmes_OnlineAbreOStatusPeloFlagDoModelo()
+        AbreWBT306()
+        Dim sngPeriodo As Single = Mod_Comm.gsngMonitorPeriod
+        Using objDevice As New DispositivoStandIn(19)
+            Try
+                Mod_Comm.gsngMonitorPeriod = 0.2
+                Forms.frmMain.Sub_GoOnline()
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.MnuMonitAlarms.PerformClick()))
+                Espera(Function() Mod_General.MGE_CheckIsFormOpened("frmWBT306_MonitoraStatus"))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                Forms.frmMain.sub_GoOffline()
+                Espera(Function() Not (Forms.frmMain.tmrOnLineComm.Enabled Or Forms.frmMain.bgwThread_Comm_03.IsBusy Or Forms.frmMain.bgwThread_Comm_11.IsBusy Or Forms.frmMain.bgwThread_Comm_1B.IsBusy))
+                Mod_Comm.gsngMonitorPeriod = sngPeriodo
+                ReDim Mod_Comm.gAsyncCmmdSend(0)
+                FamaApoio.FechaTelas()
+            End Try
+        End Using
     End Sub
 
 End Class

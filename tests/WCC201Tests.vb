@@ -16,14 +16,19 @@ Public Class WCC201Tests
     End Sub
 
     ''' <summary>
-    ''' Explorer: the status node of the tree opens the status screen (offline).
+    ''' Explorer: the status node of the tree opens the status screen (offline), and choosing it
+    ''' saves what was edited on the Config screen the Explorer opened.
     ''' </summary>
     <Fact>
-    Public Sub Explorer_StatusNodeOpensTheStatusScreen()
+    Public Sub Explorer_StatusNodeOpensTheStatusScreenAndSavesTheConfig()
         Dim objExplorer As frmWCC201_Explorer = Garravel.My.MyProject.Forms.frmWCC201_Explorer
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objExplorer.Show()))
+        Garravel.My.MyProject.Forms.frmWCC201_Config.nUDFiltroEntrada.Value = 40
         Dim blnAberta As Boolean = NoAbreTela(objExplorer, objExplorer.trwWCC201Config, "nVizualizarStatus", "frmWCC201_MonitoraStatus")
+        Dim sngSalvo As Single = Valor("WCC201_Config", "FLTIN")
         FechaTelas()
         Assert.True(blnAberta)
+        Assert.Equal(40.0!, sngSalvo)
     End Sub
 
     ''' <summary>
@@ -64,6 +69,31 @@ Public Class WCC201Tests
         Assert.Equal(Chr(1) & Chr(6) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) & Chr(0) & Chr(1), UltimoComando().Buffer)
         Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdWCC201Tara, UltimoComando().CommandIndex)
         FechaTelas()
+    End Sub
+
+    ''' <summary>
+    ''' Reset of the max/min weight: the choice goes to the device as a function 6 write at
+    ''' RMAMI's register, online only.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_ResetPeso_WritesTheChoiceAtRmami()
+        Using objDevice As New DispositivoStandIn(30)
+            Dim objTela As frmWCC201_Config = Garravel.My.MyProject.Forms.frmWCC201_Config
+            objTela.Show()
+            objTela.tabWCC201.SelectedTab = objTela.tabTara
+            objTela.cmbResetPeso.SelectedIndex = 3
+            objTela.cmdEnviarResetPeso.PerformClick()
+            Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+
+            Mod_Comm.gintOnLineStatus = 1
+            objTela.cmdEnviarResetPeso.PerformClick()
+            Mod_Comm.gintOnLineStatus = 0
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdWCC201ResetPeso, UltimoComando().CommandIndex)
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
+            FechaTelas()
+            Assert.Contains(" 01 06 " & Hex4(Offset("WCC201_Modbus", "RMAMI")) & " 00 03", objDevice.Registro())
+        End Using
     End Sub
 
     ''' <summary>

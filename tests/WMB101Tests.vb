@@ -172,58 +172,65 @@ Public Class WMB101Tests
     End Sub
 
     ''' <summary>
-    ''' Upload: the words read into WMB101_Modbus go to WMB101_Config; the input settings are divided
-    ''' by 10 ^ PDCI, the output range by 10 ^ PDCO, SPA by 10 first.
+    ''' Communication screen: Download queues the command that frmMain's timer hands to the online
+    ''' executor, and each writable setting goes to the device as a function 6 write at its register,
+    ''' the input settings scaled by 10 ^ PDCI, the output range by 10 ^ PDCO, SPA times 10, AMR skipped
+    ''' while 0, the configuration name last (function 16 at AAAAh); Upload, queued the same way, reads
+    ''' the device back into WMB101_Config, where ConfigR reads it, scaled back.
     ''' </summary>
     <Fact>
-    Public Sub Upload_WordsAreScaledByTheirDecimalPoint()
-        DefineValor("WMB101_Modbus", "IHCI", 1234)
-        DefineValor("WMB101_Modbus", "IHCO", 1234)
-        DefineValor("WMB101_Modbus", "SPA", 500)
-
-        Assert.True(Mod_Comm.Mod_Funbool_UpdateUploadWMB101(1, 2))
-
-        Assert.Equal(123.4!, Valor("WMB101_Config", "IHCI"))
-        Assert.Equal(12.34!, Valor("WMB101_Config", "IHCO"))
-        Assert.Equal(50.0!, Valor("WMB101_Config", "SPA"))
-    End Sub
-
-    ''' <summary>
-    ''' Download (communication screen, then the online executor): each writable setting goes out
-    ''' as a function 6 write at its register, scaled by
-    ''' its decimal point (SPA times 10); AMR is skipped while 0; the configuration name comes last.
-    ''' </summary>
-    <Fact>
-    Public Sub Download_WritesEachSettingScaledThenTheName()
+    Public Sub DwlUp_DownloadThenUpload_ReachTheDeviceAndComeBack()
         DefineValor("WMB101_Config", "PDCI", 1)
+        DefineValor("WMB101_Config", "PDCO", 2)
         DefineValor("WMB101_Config", "IHCI", 100.5)
+        DefineValor("WMB101_Config", "IHCO", 12.34)
         DefineValor("WMB101_Config", "SPA", 25)
         DefineValor("WMB101_Config", "AMR", 0)
         Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.4.0"
-        Mod_Comm.gintOnLineStatus = 1
+        Dim strRegistro As String
         Dim objTela As frmWMB101_Dwl_Up = Garravel.My.MyProject.Forms.frmWMB101_Dwl_Up
-        objTela.Show()
-        objTela.cmdDownload.PerformClick()
-        objTela.Close()
-        Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWMB101, UltimoComando().CommandIndex)
-        Dim objDispositivo As New DispositivoResposta(Function(p) If(p(1) = 16, p.Take(6).ToArray(), p))
-        Try
-            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
-        Finally
-            objDispositivo.Para()
-        End Try
+        Using objDevice As New DispositivoStandIn(11)
+            Mod_Comm.gintOnLineStatus = 1
+            Try
+                objTela.Show()
+                objTela.cmdDownload.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWMB101, UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                strRegistro = objDevice.Registro()
 
-        Dim objEscritas As New Dictionary(Of Integer, Integer)
-        For Each bytPedido As Byte() In objDispositivo.Pedidos.Where(Function(p) p(1) = 6)
-            objEscritas(bytPedido(2) * 256 + bytPedido(3)) = bytPedido(4) * 256 + bytPedido(5)
-        Next
-        Assert.Equal(1005, objEscritas(Offset("WMB101_Config", "IHCI")))
-        Assert.Equal(250, objEscritas(Offset("WMB101_Config", "SPA")))
-        Assert.False(objEscritas.ContainsKey(Offset("WMB101_Config", "AMR")))
-        Assert.False(objEscritas.ContainsKey(Offset("WMB101_Config", "STA")))
-        Dim bytNome() As Byte = objDispositivo.Pedidos.Last()
-        Assert.Equal(New Byte() {1, 16, &HAA, &HAA}, bytNome.Take(4).ToArray())
+                For Each strMnemonico As String In {"IHCI", "IHCO", "SPA"}
+                    DefineValor("WMB101_Config", strMnemonico, 0)
+                Next
+                objTela.cmdUpload.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWMB101, UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                ReDim Mod_Comm.gAsyncCmmdSend(0)
+                objTela.Close()
+            End Try
+        End Using
+
+        Dim strLinhas() As String = strRegistro.Split(CChar(vbLf)).Where(Function(l) l.Contains(" RX ")).ToArray()
+        Assert.Contains(Escrita(Offset("WMB101_Config", "IHCI"), 1005), strRegistro)
+        Assert.Contains(Escrita(Offset("WMB101_Config", "IHCO"), 1234), strRegistro)
+        Assert.Contains(Escrita(Offset("WMB101_Config", "SPA"), 250), strRegistro)
+        Assert.DoesNotContain(Escrita(Offset("WMB101_Config", "AMR"), -1), strRegistro)
+        Assert.DoesNotContain(Escrita(Offset("WMB101_Config", "STA"), -1), strRegistro)
+        Assert.Contains(" 01 10 AA AA ", strLinhas.Last(Function(l) l.Contains(" 01 06 ") Or l.Contains(" 01 10 ")))
+        Assert.Equal(100.5!, Valor("WMB101_Config", "IHCI"))
+        Assert.Equal(12.34!, Valor("WMB101_Config", "IHCO"))
+        Assert.Equal(25.0!, Valor("WMB101_Config", "SPA"))
     End Sub
+
+    ''' <summary>
+    ''' A function 6 write at the register, as the device stand-in logs it; with a value below 0,
+    ''' its start alone (any value).
+    ''' </summary>
+    Private Shared Function Escrita(ByVal pintRegistro As Integer, ByVal pintValor As Integer) As String
+        Escrita = "RX 00 00 00 00 00 06 01 06 " & Hex(pintRegistro + &H10000).Substring(1).Insert(2, " ")
+        If pintValor >= 0 Then Escrita &= " " & Hex(pintValor + &H10000).Substring(1).Insert(2, " ")
+    End Function
 
     ''' <summary>
     ''' Front panel: the menu index decodes to the reading in tenths, the fixed texts and ENC, and the

@@ -94,26 +94,51 @@ Public Class WMP511Tests
     End Sub
 
     ''' <summary>
-    ''' Download: each configuration register is written to the device with function 6.
+    ''' Download and upload, as the program joins them: frmMain's Download (answered Yes) queues the
+    ''' command that its timer hands to the online executor, and each configuration register goes to
+    ''' the device with function 6; Tools > Online then finds the device at address 1, and its Upload
+    ''' reads the device into a new file and opens the screen with the values read.
     ''' </summary>
     <Fact>
-    Public Sub Download_WritesEachConfigurationRegister()
+    Public Sub DownloadThenUpload_FromTheMenuAndTheOnlineScreen_ReachTheDeviceAndComeBack()
         DefineValor("WMP511_Config", "RotMax", 1234)
+        Dim strRotMax As String = " RX 00 00 00 00 00 06 01 06 " & Hex(Offset("WMP511_Config", "RotMax") + &H10000).Substring(1).Insert(2, " ") & " 04 D2"
+        Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
+        Dim objOnline As frmOnline = Garravel.My.MyProject.Forms.frmOnline
         Using objDevice As New DispositivoStandIn(4)
-            Assert.True(Mod_Comm.FunBln_DownConfigWMP511())
-            Assert.Equal(1234, Le(8))
-            Assert.Equal(25, objDevice.Registro().Split(CChar(vbLf)).Count(Function(l) l.Contains(" RX 00 00 00 00 00 06 01 06 ")))
-        End Using
-    End Sub
+            Try
+                ' Online, the Download menu on, as Sub_GoOnline leaves them (its timer stays off).
+                Mod_Comm.gintOnLineStatus = 1
+                objMain.sub_AjustaMenuToolBar(objMain.MnuDownload, , True)
+                Assert.Single(RespondeCaixas(Sub() objMain.MnuDownload.PerformClick(), "Yes"))
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendDownladWMP511, UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                Mod_Comm.gintOnLineStatus = 0
+                ReDim Mod_Comm.gAsyncCmmdSend(0)
+                Dim strRegistro As String = objDevice.Registro()
+                Assert.Equal(25, strRegistro.Split(CChar(vbLf)).Count(Function(l) l.Contains(" RX 00 00 00 00 00 06 01 06 ")))
+                Assert.Contains(strRotMax, strRegistro)
 
-    ''' <summary>Upload: the device's registers are read into WMP511_Modbus and go to WMP511_Config.</summary>
-    <Fact>
-    Public Sub Upload_DeviceValuesGoToTheConfiguration()
-        Using objDevice As New DispositivoStandIn(4)
-            Escreve(Offset("WMP511_Config", "ZonaMorta"), 33)
-            Assert.Empty(RespondeCaixas(Sub() Assert.False(Mod_Comm.MCO_FunBoolUpload()), "OK"))
+                ' The open file saved, so that the upload asks nothing before it replaces it.
+                gobjFileStatus.FileSaved = True
+                gobjFileStatus.Modified = False
+                objOnline.Show()
+                objOnline.optEndereco.Checked = True
+                objOnline.nUpDownEndereco.Value = 1
+                Assert.Empty(RespondeCaixas(Sub() objOnline.cmdProcurar_Click(objOnline.cmdProcurar, EventArgs.Empty), "OK"))
+                objOnline.dgViewScan.CurrentCell = objOnline.dgViewScan.Rows(0).Cells(0)
+                Assert.Empty(RespondeCaixas(Sub() objOnline.cmdUpl.PerformClick(), "No"))
+                Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWMP511"))
+                Assert.Equal("1234", Garravel.My.MyProject.Forms.frmWMP511.txtRotMax.Text)
+                Assert.Equal(1234.0!, Valor("WMP511_Config", "RotMax"))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                objMain.sub_GoOffline()
+                EsperaAte(Function() Not (objMain.tmrOnLineComm.Enabled Or objMain.bgwThread_Comm_03.IsBusy Or objMain.bgwThread_Comm_03_WMP511.IsBusy), 10)
+                ReDim Mod_Comm.gAsyncCmmdSend(0)
+                FamaApoio.FechaTelas()
+            End Try
         End Using
-        Assert.Equal(33.0!, Valor("WMP511_Config", "ZonaMorta"))
     End Sub
 
     ''' <summary>

@@ -91,54 +91,56 @@ Public Class WUC401Tests
     End Sub
 
     ''' <summary>
-    ''' Upload: the words read into WUC401_Modbus go to WUC401_Config; the settings flagged with a
-    ''' decimal point are divided by 10 ^ PD01, the others kept as they came.
+    ''' Communication screen: Download queues the command that frmMain's timer hands to the online
+    ''' executor, and each writable setting goes to the device as a function 6 write at its register,
+    ''' scaled by 10 ^ PD01 where it has a decimal point, the retransmission limits unscaled, the relay
+    ''' R101 not at all; Upload, queued the same way, reads the device back into WUC401_Config, where
+    ''' the Config screen reads it, divided by 10 ^ PD01 again.
     ''' </summary>
     <Fact>
-    Public Sub Upload_WordsAreScaledByTheDecimalPoint()
-        DefineValor("WUC401_Modbus", "IH01", 1234)
-        DefineValor("WUC401_Modbus", "RM01", 1234)
-        DefineValor("WUC401_Modbus", "TS01", 8)
-
-        Assert.True(Mod_WUC401.Mod_Funbool_UpdateUploadWUC401(1, "WUC401"))
-
-        Assert.Equal(123.4!, Valor("WUC401_Config", "IH01"))
-        Assert.Equal(1234.0!, Valor("WUC401_Config", "RM01"))
-        Assert.Equal(8.0!, Valor("WUC401_Config", "TS01"))
-    End Sub
-
-    ''' <summary>
-    ''' Download (communication screen, then the online executor): each writable setting goes out
-    ''' as a function 6 write at its register, scaled by
-    ''' 10 ^ PD01 where it has a decimal point; the retransmission limits go out unscaled.
-    ''' </summary>
-    <Fact>
-    Public Sub Download_WritesEachSettingScaledByTheDecimalPoint()
+    Public Sub DwlUp_DownloadThenUpload_ReachTheDeviceAndComeBack()
         DefineValor("WUC401_Config", "PD01", 1)
         DefineValor("WUC401_Config", "IH01", 100.5)
         DefineValor("WUC401_Config", "RM01", 800)
         Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.0.0"
-        Mod_Comm.gintOnLineStatus = 1
+        Dim strRegistro As String
         Dim objTela As frmWUC401_Dwl_Up = Garravel.My.MyProject.Forms.frmWUC401_Dwl_Up
-        objTela.Show()
-        objTela.cmdDownload.PerformClick()
-        objTela.Close()
-        Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWUC401, UltimoComando().CommandIndex)
-        Dim objDispositivo As New DispositivoResposta(Function(p) If(p(1) = 16, p.Take(6).ToArray(), p))
-        Try
-            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
-        Finally
-            objDispositivo.Para()
-        End Try
+        Using objDevice As New DispositivoStandIn(13)
+            Mod_Comm.gintOnLineStatus = 1
+            Try
+                objTela.Show()
+                objTela.cmdDownload.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWUC401, UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                strRegistro = objDevice.Registro()
 
-        Dim objEscritas As New Dictionary(Of Integer, Integer)
-        For Each bytPedido As Byte() In objDispositivo.Pedidos.Where(Function(p) p(1) = 6)
-            objEscritas(bytPedido(2) * 256 + bytPedido(3)) = bytPedido(4) * 256 + bytPedido(5)
-        Next
-        Assert.Equal(1005, objEscritas(Offset("WUC401_Config", "IH01")))
-        Assert.Equal(800, objEscritas(Offset("WUC401_Config", "RM01")))
-        Assert.False(objEscritas.ContainsKey(Offset("WUC401_Config", "R101")))
+                DefineValor("WUC401_Config", "IH01", 0)
+                DefineValor("WUC401_Config", "RM01", 0)
+                objTela.cmdUpload.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWUC401, UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                ReDim Mod_Comm.gAsyncCmmdSend(0)
+                objTela.Close()
+            End Try
+        End Using
+
+        Assert.Contains(Escrita(Offset("WUC401_Config", "IH01"), 1005), strRegistro)
+        Assert.Contains(Escrita(Offset("WUC401_Config", "RM01"), 800), strRegistro)
+        Assert.DoesNotContain(Escrita(Offset("WUC401_Config", "R101"), -1), strRegistro)
+        Assert.Equal(100.5!, Valor("WUC401_Config", "IH01"))
+        Assert.Equal(800.0!, Valor("WUC401_Config", "RM01"))
     End Sub
+
+    ''' <summary>
+    ''' A function 6 write at the register, as the device stand-in logs it; with a value below 0,
+    ''' its start alone (any value).
+    ''' </summary>
+    Private Shared Function Escrita(ByVal pintRegistro As Integer, ByVal pintValor As Integer) As String
+        Escrita = "RX 00 00 00 00 00 06 01 06 " & Hex(pintRegistro + &H10000).Substring(1).Insert(2, " ")
+        If pintValor >= 0 Then Escrita &= " " & Hex(pintValor + &H10000).Substring(1).Insert(2, " ")
+    End Function
 
     ''' <summary>
     ''' Status: the alarm and relay indicators follow MSA1 and SR01; Set relay queues a function 6
