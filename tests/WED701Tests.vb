@@ -280,7 +280,10 @@ Public Class WED701Tests
         objTela.Close()
     End Sub
 
-    ''' <summary>Clock: the date and time set on the screen go to the device, and a read shows them back.</summary>
+    ''' <summary>
+    ''' Clock: the date and time set on the screen go to the device, and a read shows them back;
+    ''' "Relógio PC" puts the PC's date and time on the screen, and Send sends those.
+    ''' </summary>
     <Fact>
     Public Sub Clock_IsSetAndReadBack()
         Dim objTela As frmWED701_Comm = Tela()
@@ -294,8 +297,17 @@ Public Class WED701Tests
 
             RodaEvento(objTela, "cmdLerDataHora_Click")
             Assert.Empty(ExecutaFila())
+            Assert.StartsWith("Time: 05/03/2024 14:07:0", objTela.lblDataHora.Text)
+
+            Dim dtmAntes As Date = Now
+            RodaEvento(objTela, "cmdRelogioPC_Click")
+            Dim dtmDepois As Date = Now
+            RodaEvento(objTela, "cmdEnviarRelogio_Click")
+            Assert.Empty(ExecutaFila())
+            Dim strRegistro As String = objDevice.Registro()
+            Assert.Contains({dtmAntes, dtmDepois}.Select(Function(d) d.ToString("'|DL200 TIME SET 'HH':'mm':'ss', 'dd'/'MM'/'yyyy'.|'")),
+                            Function(strCmd) strRegistro.Contains(strCmd))
         End Using
-        Assert.StartsWith("Time: 05/03/2024 14:07:0", objTela.lblDataHora.Text)
         objTela.Close()
     End Sub
 

@@ -326,6 +326,115 @@ Public Class WUC211Tests
     End Sub
 
     ''' <summary>
+    ''' Config: the alarm (condition and relay packed in TPAL1, a negative set point as its 16-bit
+    ''' word) and both retransmission outputs (range and reference packed in RTTYP1/RTTYP2) are
+    ''' shown from WUC211_Config, saved by Fechar and shown again when the screen opens anew.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_AlarmAndRetransmissionsAreSavedAndShownAgain()
+        DefineValor("WUC211_Config", "TPAL1", &H13)   ' inside the band, relay on
+        DefineValor("WUC211_Config", "RTTYP2", 2)     ' 4-20 mA, temperature
+        Dim objTela As frmWUC211_Config = Garravel.My.MyProject.Forms.frmWUC211_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            Assert.Equal({3, 1, 1, 0}, {objTela.cmbAlarme1.SelectedIndex, CInt(objTela.configRele.CheckState), objTela.cmbTRFaixa2.SelectedIndex, objTela.cmbTRReferencia2.SelectedIndex})
+
+            objTela.cmbAlarme1.SelectedIndex = 4
+            objTela.configRele.Checked = False
+            objTela.nUpDowSetPoint1.Value = -25
+            objTela.cmbTRFaixa1.SelectedIndex = 1
+            objTela.cmbTRReferencia1.SelectedIndex = 1
+            objTela.nUpDwnLHigh1.Value = 500
+            objTela.cmbTRReferencia2.SelectedIndex = 1
+            objTela.nUpDwnVSeg2Low.Value = -12
+            objTela.chkHabVS2.Checked = True
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdfechar.PerformClick()))
+            Assert.Equal({4.0!, 65511.0!, 3.0!, 500.0!, 3.0!, 65524.0!, 1.0!},
+                         {Valor("WUC211_Config", "TPAL1"), Valor("WUC211_Config", "SPAL1"), Valor("WUC211_Config", "RTTYP1"), Valor("WUC211_Config", "RTMAX1"),
+                          Valor("WUC211_Config", "RTTYP2"), Valor("WUC211_Config", "BUR2V_LO"), Valor("WUC211_Config", "BUR2SEL")})
+
+            objTela = Garravel.My.MyProject.Forms.frmWUC211_Config
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            Dim decMostrados() As Decimal = {objTela.cmbAlarme1.SelectedIndex, objTela.configRele.CheckState, objTela.nUpDowSetPoint1.Value, objTela.cmbTRFaixa1.SelectedIndex,
+                                             objTela.cmbTRReferencia1.SelectedIndex, objTela.nUpDwnLHigh1.Value, objTela.cmbTRReferencia2.SelectedIndex, objTela.nUpDwnVSeg2Low.Value, CDec(objTela.chkHabVS2.Checked)}
+            Assert.Equal({4D, 0D, -25D, 1D, 1D, 500D, 1D, -12D, -1D}, decMostrados)
+        Finally
+            FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Config, linearization table: insert a point (the rows below move down), delete it, move a
+    ''' point up, sort the first points by their input (the end point asked in a box) and multiply
+    ''' the inputs by a factor, each through the screen's buttons and their boxes.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_LinearizationInsertDeleteMoveSortAndFactor()
+        Dim objTela As frmWUC211_Config = Garravel.My.MyProject.Forms.frmWUC211_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            objTela.tabWUI101.SelectedTab = objTela.tabLin
+            Dim objLin As System.Windows.Forms.DataGridView = objTela.dgViewLin
+            For i As Integer = 0 To 4
+                objLin.Rows(i).Cells(1).Value = 10 * (i + 1)
+                objLin.Rows(i).Cells(2).Value = i + 1
+            Next
+            objLin.CurrentCell = objLin.Rows(1).Cells(1)
+            Assert.Single(Responde(Sub() objTela.cmdAddLineDown.PerformClick()))
+            Assert.Equal({"10/1", "0/0", "20/2", "30/3"}, Celulas(objLin, 4))
+            Assert.Single(Responde(Sub() objTela.cmdDelLine.PerformClick()))
+            Assert.Equal({"10/1", "20/2", "30/3", "40/4"}, Celulas(objLin, 4))
+            objLin.CurrentCell = objLin.Rows(3).Cells(1)
+            objTela.cmd_MoveUPLine.PerformClick()
+            Assert.Equal({"10/1", "20/2", "40/4", "30/3"}, Celulas(objLin, 4))
+            Assert.Equal(2, objLin.CurrentCellAddress.Y)
+            objLin.Rows(4).Cells(1).Value = 5
+            Assert.Empty(Responde(Sub() objTela.cmdOrdenarCrescenteLININ.PerformClick(), "4"))
+            Assert.Equal({"10/1", "20/2", "30/3", "40/4", "5/5"}, Celulas(objLin, 5))
+            objTela.txtFatorMulLINI.Text = "2"
+            Assert.Empty(Responde(Sub() objTela.cmdFatorMulLINI.PerformClick()))
+            Assert.Equal({"20/1", "40/2", "60/3", "80/4", "10/5"}, Celulas(objLin, 5))
+            Assert.Equal("1", objTela.txtFatorMulLINI.Text)
+        Finally
+            FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs a click of the screen, answering each message box it shows with Yes and each input box
+    ''' with pstrEntrada and OK; returns the texts of the message boxes.
+    ''' </summary>
+    Private Shared Function Responde(ByVal objRotina As Action, Optional ByVal pstrEntrada As String = Nothing) As List(Of String)
+        Dim lstCaixas As New List(Of String)
+        Dim tmrResponde As New System.Windows.Forms.Timer() With {.Interval = 100}
+        AddHandler tmrResponde.Tick,
+            Sub()
+                For Each objForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+                    If objForm.GetType().Name.Contains("MessageBox") Then
+                        lstCaixas.Add(objForm.Text)
+                        objForm.DialogResult = System.Windows.Forms.DialogResult.Yes
+                    ElseIf objForm.GetType() Is GetType(System.Windows.Forms.Form) AndAlso objForm.Visible AndAlso pstrEntrada IsNot Nothing Then
+                        ' Mono's InputBox: a plain form with its text box and OK.
+                        objForm.Controls.OfType(Of System.Windows.Forms.TextBox)().First().Text = pstrEntrada
+                        objForm.DialogResult = System.Windows.Forms.DialogResult.OK
+                    End If
+                Next
+            End Sub
+        tmrResponde.Start()
+        Try
+            objRotina()
+        Finally
+            tmrResponde.Dispose()
+        End Try
+        Return lstCaixas
+    End Function
+
+    ''' <summary>The first rows of the linearization table as "in/out".</summary>
+    Private Shared Function Celulas(ByVal objGrid As System.Windows.Forms.DataGridView, ByVal pintLinhas As Integer) As String()
+        Return Enumerable.Range(0, pintLinhas).Select(Function(i) CDbl(objGrid.Rows(i).Cells(1).Value) & "/" & CDbl(objGrid.Rows(i).Cells(2).Value)).ToArray()
+    End Function
+
+    ''' <summary>
     ''' Status: Force on relay 1 (online) writes 4 into LDREL's register of the device.
     ''' </summary>
     <Fact>

@@ -268,26 +268,49 @@ Public Class WUITests
     End Sub
 
     ''' <summary>
-    ''' WUI211 configuration: a channel copied from the tab strip's menu is pasted into another
-    ''' channel's tab, and OK saves each channel's settings into the working tables and closes.
+    ''' WUI211 configuration: a channel copied from the menu that a right-click on its tab builds is
+    ''' pasted, from the menu of another right-click, into another channel's tab once (not once per
+    ''' right-click), and OK saves each channel's settings into the working tables and closes.
     ''' </summary>
     <Fact>
     Public Sub Config_WUI211_CopiedChannelIsPastedIntoAnother()
         Modelo(1, "WUI211")
         Dim blnAberta As Boolean = True
+        Dim blnColar As Boolean = False
+        Dim intColagens As Integer = 0
         Assert.Empty(ProgramaTeste.FechaCaixas(
             Sub()
                 Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
+                ' A right-click on the tab of the channel shown, as the mouse raises it.
+                Dim objClique As Action =
+                    Sub() GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(objTela.tabConfig,
+                        New Object() {New MouseEventArgs(MouseButtons.Right, 1, objTela.tabConfig.GetTabRect(objTela.tabConfig.SelectedIndex).X + 5, 5, 0)})
                 objTela.Show()
                 objTela.cmbTipoSensor.SelectedIndex = 11
+                objClique()
                 objTela.CopiarToolStripMenuItem.PerformClick()
                 objTela.tabConfig.SelectedIndex = 2
+                objClique()
+                blnColar = objTela.ColarToolStripMenuItem.Enabled And objTela.ContextMenuStrip Is objTela.ContextMenuStrip_CopyPaste
+                ' Each run of the paste puts the channel into the title: counted, and the title cleared again.
+                objTela.Text = ""
+                Dim objTitulo As EventHandler =
+                    Sub()
+                        If objTela.Text <> "" Then
+                            intColagens += 1
+                            objTela.Text = ""
+                        End If
+                    End Sub
+                AddHandler objTela.TextChanged, objTitulo
                 objTela.ColarToolStripMenuItem.PerformClick()
+                RemoveHandler objTela.TextChanged, objTitulo
                 objTela.cmdOk.PerformClick()
                 blnAberta = Mod_General.MGE_CheckIsFormOpened("frmConfigWUI211")
                 FechaTelas()
             End Sub))
 
+        Assert.True(blnColar)
+        Assert.Equal(1, intColagens)
         Assert.False(blnAberta)
         Assert.Equal(11, CInt(Campo("SELECT TipoSensor FROM [WUI211_Config] WHERE IndexCanal = 1")))
         Assert.Equal(11, CInt(Campo("SELECT TipoSensor FROM [WUI211_Config] WHERE IndexCanal = 3")))

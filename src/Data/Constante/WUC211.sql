@@ -143,7 +143,7 @@ INSERT INTO [WUC211_Config] (Mnemonico, Descricao, Modbus_End, Offset, Valor, Es
  ('BUR1V_LO', 'Retransmissão 1: valor burn-out baixo', 40068, 67, 0, -1, 0, -1),
  ('BUR1V_HI', 'Retransmissão 1: valor burn-out alto', 40069, 68, 0, -1, 0, -1),
  ('OUTZRADJ1', 'Retransmissão 1: ajuste de zero', 40070, 69, 0, -1, 0, -1),
- ('OUTSPADJ1', 'Retransmissão 1: ajuste de span', 40071, 70, 0, -1, 0, -1),
+ ('OUTSPADJ1', 'Retransmissão 1: ajuste de span', 40071, 70, 10000, -1, 0, -1),
  ('RTTYP2', 'Retransmissão 2: faixa e referência', 40072, 71, 0, -1, 0, -1),
  ('RTMAX2', 'Retransmissão 2: máximo', 40073, 72, 1000, -1, -1, -1),
  ('RTMIN2', 'Retransmissão 2: mínimo', 40074, 73, 0, -1, -1, -1),
@@ -151,7 +151,7 @@ INSERT INTO [WUC211_Config] (Mnemonico, Descricao, Modbus_End, Offset, Valor, Es
  ('BUR2V_LO', 'Retransmissão 2: valor burn-out baixo', 40076, 75, 0, -1, 0, -1),
  ('BUR2V_HI', 'Retransmissão 2: valor burn-out alto', 40077, 76, 0, -1, 0, -1),
  ('OUTZRADJ2', 'Retransmissão 2: ajuste de zero', 40078, 77, 0, -1, 0, -1),
- ('OUTSPADJ2', 'Retransmissão 2: ajuste de span', 40079, 78, 0, -1, 0, -1);
+ ('OUTSPADJ2', 'Retransmissão 2: ajuste de span', 40079, 78, 10000, -1, 0, -1);
 INSERT INTO [WUC211_Modbus] (Mnemonico, Descricao, Descricao_POR, Descricao_ENG, Modbus_End, Offset, Valor, TemPontoDecimal, Pertence, Mostrar, Canal) VALUES
  ('TYPIN', 'Tipo de sensor', 'Tipo de sensor', 'Sensor type', 40001, 0, 9, 0, -1, -1, 1),
  ('ENGDP', 'Ponto decimal', 'Ponto decimal', 'Decimal point', 40002, 1, 0, 0, -1, -1, 1),
