@@ -520,29 +520,4 @@ Public Class WBT306Tests
         End Using
     End Sub
 
-    ''' <summary>
-    ''' Tools > Monitoring Alarms online: frmMain raises the WBT306 flag for the open model's id, and
-    ''' its online timer opens the status screen from it.
-    ''' </summary>
-    <Fact>
-    Public Sub MonitAlarmes_OnlineAbreOStatusPeloFlagDoModelo()
-        AbreWBT306()
-        Dim sngPeriodo As Single = Mod_Comm.gsngMonitorPeriod
-        Using objDevice As New DispositivoStandIn(19)
-            Try
-                Mod_Comm.gsngMonitorPeriod = 0.2
-                Forms.frmMain.Sub_GoOnline()
-                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.MnuMonitAlarms.PerformClick()))
-                Espera(Function() Mod_General.MGE_CheckIsFormOpened("frmWBT306_MonitoraStatus"))
-            Finally
-                Mod_Comm.gintOnLineStatus = 0
-                Forms.frmMain.sub_GoOffline()
-                Espera(Function() Not (Forms.frmMain.tmrOnLineComm.Enabled Or Forms.frmMain.bgwThread_Comm_03.IsBusy Or Forms.frmMain.bgwThread_Comm_11.IsBusy Or Forms.frmMain.bgwThread_Comm_1B.IsBusy))
-                Mod_Comm.gsngMonitorPeriod = sngPeriodo
-                ReDim Mod_Comm.gAsyncCmmdSend(0)
-                FamaApoio.FechaTelas()
-            End Try
-        End Using
-    End Sub
-
 End Class

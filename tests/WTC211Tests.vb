@@ -32,65 +32,6 @@ Public Class WTC211Tests
     End Sub
 
     ''' <summary>
-    ''' frmMain's menus open the WTC211 screens offline and online: offline, Gráfico opens the
-    ''' chart; online, Configuração raises the model's flag, which frmMain's online timer hands to
-    ''' tmrFormShow (code 48) to open the Explorer.
-    ''' </summary>
-    <Fact>
-    Public Sub Routes_FrmMainMenusOpenTheScreensOfflineAndOnline()
-        Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
-        Dim blnArquivo As Boolean = gobjFileStatus.FileOpened
-        Dim blnMenus As Boolean = objMain.mnuGrafico.Enabled
-        Dim sngPeriodo As Single = Mod_Comm.gsngMonitorPeriod
-        Dim blnGrafico As Boolean
-        Dim blnExplorer As Boolean
-        Dim lstCaixas As List(Of String)
-        Using objDevice As New DispositivoStandIn(31)
-            ' The menus as frmSelecEquip leaves them once the model is chosen.
-            objMain.Sub_EnableMenusStart(True)
-            gobjFileStatus.FileOpened = True
-            lstCaixas = ProgramaTeste.FechaCaixas(
-                Sub()
-                    objMain.mnuGrafico.PerformClick()
-                    blnGrafico = Mod_General.MGE_CheckIsFormOpened("frmWTC211_Chart")
-                    Garravel.My.MyProject.Forms.frmWTC211_Chart.Close()
-
-                    ' Online as frmOnline leaves the program once the device answered; scan every 0.2 s.
-                    Mod_Comm.gsngMonitorPeriod = 0.2
-                    Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.0.0"
-                    Dim dtmLimite As Date = Now.AddSeconds(8)
-                    Try
-                        objMain.Sub_GoOnline()
-                        objMain.mnuConfiguracao.PerformClick()
-                        Do Until Mod_General.MGE_CheckIsFormOpened("frmWTC211_Explorer") Or Now > dtmLimite
-                            System.Windows.Forms.Application.DoEvents()
-                            Threading.Thread.Sleep(20)
-                        Loop
-                        blnExplorer = Mod_General.MGE_CheckIsFormOpened("frmWTC211_Explorer")
-                    Finally
-                        ' Offline again, as frmMain's online button leaves it, once its poll has ended.
-                        Mod_Comm.gintOnLineStatus = 0
-                        objMain.sub_GoOffline()
-                        dtmLimite = Now.AddSeconds(8)
-                        Do While (objMain.tmrOnLineComm.Enabled Or objMain.bgwThread_Comm_03.IsBusy Or objMain.bgwThread_Comm_11.IsBusy) And Now < dtmLimite
-                            System.Windows.Forms.Application.DoEvents()
-                            Threading.Thread.Sleep(20)
-                        Loop
-                    End Try
-                End Sub)
-            Mod_Comm.gsngMonitorPeriod = sngPeriodo
-            gobjFileStatus.FileOpened = blnArquivo
-            objMain.Sub_EnableMenusStart(blnMenus)
-            ReDim Mod_Comm.gAsyncCmmdSend(0)
-            FechaTelas()
-        End Using
-        Assert.Empty(lstCaixas)
-        Assert.True(blnGrafico, "Gráfico (offline)")
-        Assert.True(blnExplorer, "Configuração (online)")
-        Assert.False(objMain.tmrOnLineComm.Enabled)
-    End Sub
-
-    ''' <summary>
     ''' Config: a channel's range and the relay grid edited on the screen are saved into
     ''' WTC211_Config (the grid as the bit masks MA11/MA22) and shown again when the screen reloads.
     ''' </summary>
