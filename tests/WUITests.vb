@@ -69,6 +69,8 @@ Public Class WUITests
         DefineValor("WUI101_Config", "ENGHI", 123.4)
         DefineValor("WUI101_Config", "OFSIN", 65535)   ' -0.1
         Using objDevice As New DispositivoStandIn(22)
+            ' No polling of an earlier test's online timer between the two commands: the executor alone.
+            Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False
             ' Going online reads the device's identification (its firmware picks the frames).
             Assert.True(Mod_Comm.MolFunbln_OnLineSendingNetwork(0))
             Mod_Comm.gintOnLineStatus = 1
