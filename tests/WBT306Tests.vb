@@ -35,49 +35,6 @@ Public Class WBT306Tests
         Return objLuz.BulbList.GetBulb(0).IsActive
     End Function
 
-    ''' <summary>
-    ''' Runs a routine of the program answering its modal boxes as the user would: each message box
-    ''' with Yes, each input box with pstrEntrada and OK. Returns the texts of the message boxes.
-    ''' </summary>
-    Private Shared Function Responde(ByVal objRotina As Action, Optional ByVal pstrEntrada As String = Nothing) As List(Of String)
-        Dim lstCaixas As New List(Of String)
-        Dim tmrResponde As New System.Windows.Forms.Timer()
-        tmrResponde.Interval = 100
-        AddHandler tmrResponde.Tick,
-            Sub()
-                For Each objForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
-                    If objForm.GetType().Name.Contains("MessageBox") Then
-                        Dim objCampo As Reflection.FieldInfo = objForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                        lstCaixas.Add(If(objCampo Is Nothing, objForm.Text, CStr(objCampo.GetValue(objForm))))
-                        objForm.DialogResult = System.Windows.Forms.DialogResult.Yes
-                    ElseIf objForm.GetType() Is GetType(System.Windows.Forms.Form) AndAlso objForm.Visible AndAlso pstrEntrada IsNot Nothing Then
-                        ' Mono's InputBox: a plain form with its text box and OK.
-                        objForm.Controls.OfType(Of System.Windows.Forms.TextBox)().First().Text = pstrEntrada
-                        objForm.DialogResult = System.Windows.Forms.DialogResult.OK
-                    End If
-                Next
-            End Sub
-        tmrResponde.Start()
-        Try
-            objRotina()
-        Finally
-            tmrResponde.Dispose()
-        End Try
-        Return lstCaixas
-    End Function
-
-    Private Shared Sub Espera(ByVal objCondicao As Func(Of Boolean))
-        Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(
-            Sub()
-                Dim dtmLimite As Date = Now.AddSeconds(8)
-                Do Until objCondicao() Or Now > dtmLimite
-                    System.Windows.Forms.Application.DoEvents()
-                    Threading.Thread.Sleep(20)
-                Loop
-            End Sub)
-        Assert.True(objCondicao(), "the program did not get there in time " & String.Join(" | ", lstCaixas))
-    End Sub
-
     Private Shared Function Celula(ByVal objGrid As System.Windows.Forms.DataGridView, ByVal pintLinha As Integer) As String
         Return CDbl(objGrid.Rows(pintLinha).Cells(1).Value) & "/" & CDbl(objGrid.Rows(pintLinha).Cells(2).Value)
     End Function

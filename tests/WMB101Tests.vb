@@ -224,15 +224,6 @@ Public Class WMB101Tests
     End Sub
 
     ''' <summary>
-    ''' A function 6 write at the register, as the device stand-in logs it; with a value below 0,
-    ''' its start alone (any value).
-    ''' </summary>
-    Private Shared Function Escrita(ByVal pintRegistro As Integer, ByVal pintValor As Integer) As String
-        Escrita = "RX 00 00 00 00 00 06 01 06 " & Hex(pintRegistro + &H10000).Substring(1).Insert(2, " ")
-        If pintValor >= 0 Then Escrita &= " " & Hex(pintValor + &H10000).Substring(1).Insert(2, " ")
-    End Function
-
-    ''' <summary>
     ''' Front panel: the menu index decodes to the reading in tenths, the fixed texts and ENC, and the
     ''' status refresh lights the lamps from SED, REL and STA of WMB101_Modbus.
     ''' </summary>

@@ -179,6 +179,46 @@ Friend Module FamaApoio
         Return (pintValor \ 256).ToString("X2") & " " & (pintValor Mod 256).ToString("X2")
     End Function
 
+    ''' <summary>
+    ''' Runs a routine of the program answering its modal boxes as the user would: each message box
+    ''' with Yes, each input box with pstrEntrada and OK. Returns the texts of the message boxes.
+    ''' </summary>
+    Friend Function Responde(ByVal objRotina As Action, Optional ByVal pstrEntrada As String = Nothing) As List(Of String)
+        Dim lstCaixas As New List(Of String)
+        Dim tmrResponde As New System.Windows.Forms.Timer()
+        tmrResponde.Interval = 100
+        AddHandler tmrResponde.Tick,
+            Sub()
+                For Each objForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+                    If objForm.GetType().Name.Contains("MessageBox") Then
+                        Dim objCampo As Reflection.FieldInfo = objForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                        lstCaixas.Add(If(objCampo Is Nothing, objForm.Text, CStr(objCampo.GetValue(objForm))))
+                        objForm.DialogResult = System.Windows.Forms.DialogResult.Yes
+                    ElseIf objForm.GetType() Is GetType(System.Windows.Forms.Form) AndAlso objForm.Visible AndAlso pstrEntrada IsNot Nothing Then
+                        ' Mono's InputBox: a plain form with its text box and OK.
+                        objForm.Controls.OfType(Of System.Windows.Forms.TextBox)().First().Text = pstrEntrada
+                        objForm.DialogResult = System.Windows.Forms.DialogResult.OK
+                    End If
+                Next
+            End Sub
+        tmrResponde.Start()
+        Try
+            objRotina()
+        Finally
+            tmrResponde.Dispose()
+        End Try
+        Return lstCaixas
+    End Function
+
+    ''' <summary>
+    ''' A function 6 write at the register, as the device stand-in logs it; with a value below 0,
+    ''' its start alone (any value).
+    ''' </summary>
+    Friend Function Escrita(ByVal pintRegistro As Integer, ByVal pintValor As Integer) As String
+        Escrita = "RX 00 00 00 00 00 06 01 06 " & Hex4(pintRegistro)
+        If pintValor >= 0 Then Escrita &= " " & Hex4(pintValor)
+    End Function
+
 End Module
 
 ''' <summary>
@@ -399,35 +439,6 @@ Public Class WUC211Tests
             FechaTelas()
         End Try
     End Sub
-
-    ''' <summary>
-    ''' Runs a click of the screen, answering each message box it shows with Yes and each input box
-    ''' with pstrEntrada and OK; returns the texts of the message boxes.
-    ''' </summary>
-    Private Shared Function Responde(ByVal objRotina As Action, Optional ByVal pstrEntrada As String = Nothing) As List(Of String)
-        Dim lstCaixas As New List(Of String)
-        Dim tmrResponde As New System.Windows.Forms.Timer() With {.Interval = 100}
-        AddHandler tmrResponde.Tick,
-            Sub()
-                For Each objForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
-                    If objForm.GetType().Name.Contains("MessageBox") Then
-                        lstCaixas.Add(objForm.Text)
-                        objForm.DialogResult = System.Windows.Forms.DialogResult.Yes
-                    ElseIf objForm.GetType() Is GetType(System.Windows.Forms.Form) AndAlso objForm.Visible AndAlso pstrEntrada IsNot Nothing Then
-                        ' Mono's InputBox: a plain form with its text box and OK.
-                        objForm.Controls.OfType(Of System.Windows.Forms.TextBox)().First().Text = pstrEntrada
-                        objForm.DialogResult = System.Windows.Forms.DialogResult.OK
-                    End If
-                Next
-            End Sub
-        tmrResponde.Start()
-        Try
-            objRotina()
-        Finally
-            tmrResponde.Dispose()
-        End Try
-        Return lstCaixas
-    End Function
 
     ''' <summary>The first rows of the linearization table as "in/out".</summary>
     Private Shared Function Celulas(ByVal objGrid As System.Windows.Forms.DataGridView, ByVal pintLinhas As Integer) As String()

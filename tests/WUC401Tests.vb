@@ -134,15 +134,6 @@ Public Class WUC401Tests
     End Sub
 
     ''' <summary>
-    ''' A function 6 write at the register, as the device stand-in logs it; with a value below 0,
-    ''' its start alone (any value).
-    ''' </summary>
-    Private Shared Function Escrita(ByVal pintRegistro As Integer, ByVal pintValor As Integer) As String
-        Escrita = "RX 00 00 00 00 00 06 01 06 " & Hex(pintRegistro + &H10000).Substring(1).Insert(2, " ")
-        If pintValor >= 0 Then Escrita &= " " & Hex(pintValor + &H10000).Substring(1).Insert(2, " ")
-    End Function
-
-    ''' <summary>
     ''' Status: the alarm and relay indicators follow MSA1 and SR01; Set relay queues a function 6
     ''' write of 2 at R101's register, online only.
     ''' </summary>
