@@ -423,10 +423,12 @@ error_handler:
                 intQuantItemsPD = 16
             Case 10 To 15, 22, 24, 25, 27, 30
                 intQuantItemsPD = 1
+            Case 31
+                intQuantItemsPD = 5
         End Select
 
         ' arrayPD has indices 0 to intQuantItemsPD. The loop below fills it from index 1, so
-        ' arrayPD(k) is the k-th register read and arrayPD(0) stays 0. Ids not listed (3, 4, 19, 31,
+        ' arrayPD(k) is the k-th register read and arrayPD(0) stays 0. Ids not listed (3, 4, 19,
         ' 34, 36 to 42) read no items and get only index 0.
         ReDim arrayPD(intQuantItemsPD)
         strCmdAuxPD = String.Empty
@@ -446,7 +448,17 @@ error_handler:
         End If
         rsTrabPD.Close()
         ' If this read fails, arrayPD stays all zero and no value gets decimal-point scaling.
-        If FunBlnSendGenericCmd03(intOffsetInitialPD, intQuantItemsPD, strCmdAuxPD) Then
+        If intEquiIdAux = 31 Then
+            ' The WTC211's decimal points PD0 to PD4 sit apart: each is read alone into
+            ' arrayPD(1) to arrayPD(5), channel 1 to 5, as the cyclic read takes them.
+            For i = 1 To intQuantItemsPD
+                rsTrabPD = gdbTrab.OpenRecordset("SELECT * FROM [" & strNomeEquiAux & "_Modbus] WHERE Mnemonico = 'PD" & (i - 1) & "' ;", DAO.RecordsetTypeEnum.dbOpenDynaset)
+                If rsTrabPD.EOF = False AndAlso FunBlnSendGenericCmd03(rsTrabPD.Fields("Offset").Value, 1, strCmdAuxPD) Then
+                    arrayPD(i) = (Asc(Mid$(strCmdAuxPD, 4, 1)) * 256) + Asc(Mid$(strCmdAuxPD, 5, 1))
+                End If
+                rsTrabPD.Close()
+            Next i
+        ElseIf FunBlnSendGenericCmd03(intOffsetInitialPD, intQuantItemsPD, strCmdAuxPD) Then
 
             ' Reply layout: byte 3 holds the data byte count, data starts at byte 4 and the last
             ' two bytes are CRC. Each pair is decoded as high byte * 256 + low byte.

@@ -550,6 +550,36 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > Monitoring, online with a WTC211: Read scales each channel's rows by that channel's
+    ''' own decimal point (PD0 to PD4, registers 40090 to 40099, not side by side).
+    ''' </summary>
+    <Fact>
+    Public Sub Monitoracao_ReadOnceScalesEachWTC211Channel()
+        AbreModelo(31, "WTC211", 1)
+        Using objDevice As New DispositivoStandIn(31)
+            ' Offsets of channels 1 and 3 (OF01, OF03) hold 1234; PD0 holds 1, PD2 (offset 96) 2.
+            For Each intRegistro As Integer In {0, 2}
+                Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(intRegistro) & Chr(4) & Chr(210)))
+            Next
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(89) & Chr(0) & Chr(1)))
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(96) & Chr(0) & Chr(2)))
+            VaiOnline("02.08.16")
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuMonitoracao.PerformClick()))
+                Espera(Function() Mod_General.MGE_CheckIsFormOpened("frmmonitoracao"))
+                Dim objTela As frmmonitoracao = Forms.frmmonitoracao
+                Dim objLinhas As Dictionary(Of String, DataGridViewRow) = objTela.DataGridView1.Rows.Cast(Of DataGridViewRow)().ToDictionary(Function(r) CStr(r.Cells("colMnemonico").Value))
+                objTela.cmdRead.PerformClick()
+                Espera(Function() CStr(objLinhas("OF01").Cells("colValor").Value) = CStr(123.4))
+                Assert.Equal(CStr(12.34), CStr(objLinhas("OF03").Cells("colValor").Value))
+            Finally
+                VaiOffline()
+                Fecha("frmmonitoracao")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Tools > Monitoring Alarms, online with a WUC711: its read has frmMain's poll bring the alarm
     ''' states into the LEDs (bit n of MSA1 is channel n + 1), and the relay buttons send the reset
     ''' and force words to the relay register R101.
