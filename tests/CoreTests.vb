@@ -24,8 +24,13 @@ Friend Module ProgramaTeste
         ' (xunit's workers, the STA threads of some classes): every thread gets the one frmMain.
         If mobjMain IsNot Nothing AndAlso Not mobjMain.IsDisposed Then
             Garravel.My.MyProject.Forms.m_frmMain = mobjMain
-            ' A test before went online and back: offline, the link is free again for this one.
-            If (Mod_Comm.gintOnLineStatus And 1) = 0 Then Mod_Comm.gblnIsCommPolling.IsCommPoll = False
+            ' A test before went online and back: offline, the link is free again for this one, and
+            ' no tick of the online timer is left to come (offline, a tick takes the link down and
+            ' empties the command queue).
+            If (Mod_Comm.gintOnLineStatus And 1) = 0 Then
+                Mod_Comm.gblnIsCommPolling.IsCommPoll = False
+                mobjMain.tmrOnLineComm.Enabled = False
+            End If
             ' A test class that moved the databases to a folder of its own: back to the folder that
             ' frmMain_Load made.
             If Mod_General.gstrAppPathDB <> mstrAppPathDB Then
