@@ -457,6 +457,10 @@ Public Class WUC711Tests
     ''' with its first button (OK or Yes), as a user pressing Enter does.
     ''' </summary>
     Private Sub NaThreadDeTela(ByVal objRotina As Action)
+        ' frmMain is made here, on the runner's thread, when this class runs first: made on the STA
+        ' thread, which ends, its workers' completions would go to that thread and the polling of a
+        ' later class would never end.
+        ProgramaTeste.Abre()
         Dim objErro As Exception = Nothing
         Dim objThread As New Thread(
             Sub()
