@@ -20,17 +20,7 @@ Friend Module ProgramaTeste
     Private mstrAppPathDB As String
 
     Friend Sub Abre()
-        ' Under Mono a font that nothing holds any more is freed on the finalizer thread, and libgdiplus
-        ' frees it (GdipDeleteFont) while this thread makes the fonts of a new screen: the two meet in
-        ' fontconfig and corrupt the heap (the suite's native crashes, each as a test began). The screens
-        ' that earlier tests closed are let go here, and their fonts freed while nothing else draws.
-        Dim objTelas As Object = Garravel.My.MyProject.Forms
-        For Each objCampo As Reflection.FieldInfo In objTelas.GetType().GetFields()
-            Dim objTela As System.Windows.Forms.Form = TryCast(objCampo.GetValue(objTelas), System.Windows.Forms.Form)
-            If objTela IsNot Nothing AndAlso objTela.IsDisposed Then objCampo.SetValue(objTelas, Nothing)
-        Next
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
+        LiberaTelas()
         ' My.Forms is one object a thread ([ThreadStatic]), and the tests run on more than one thread
         ' (xunit's workers, the STA threads of some classes): every thread gets the one frmMain.
         If mobjMain IsNot Nothing AndAlso Not mobjMain.IsDisposed Then
@@ -67,6 +57,22 @@ Friend Module ProgramaTeste
         FechaCaixas(Sub() mobjMain.Show())
         mstrAppPath = Mod_General.gstrAppPath
         mstrAppPathDB = Mod_General.gstrAppPathDB
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono a font that nothing holds any more is freed on the finalizer thread, and libgdiplus
+    ''' frees it (GdipDeleteFont) while this thread makes the fonts of a new screen: the two meet in
+    ''' fontconfig and corrupt the heap (the suite's native crashes, each as a test began). The screens
+    ''' closed so far are let go here, and their fonts freed while nothing else draws.
+    ''' </summary>
+    Friend Sub LiberaTelas()
+        Dim objTelas As Object = Garravel.My.MyProject.Forms
+        For Each objCampo As Reflection.FieldInfo In objTelas.GetType().GetFields()
+            Dim objTela As System.Windows.Forms.Form = TryCast(objCampo.GetValue(objTelas), System.Windows.Forms.Form)
+            If objTela IsNot Nothing AndAlso objTela.IsDisposed Then objCampo.SetValue(objTelas, Nothing)
+        Next
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
     ''' <summary>

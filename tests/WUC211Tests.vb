@@ -116,6 +116,7 @@ Friend Module FamaApoio
                     If objTela IsNot Garravel.My.MyProject.Forms.frmMain Then objTela.Close()
                 Next
             End Sub)
+        ProgramaTeste.LiberaTelas()
     End Sub
 
     ''' <summary>

@@ -466,6 +466,7 @@ Public Class WUITests
                     If objTela IsNot Garravel.My.MyProject.Forms.frmMain Then objTela.Close()
                 Next
             End Sub)
+        ProgramaTeste.LiberaTelas()
     End Sub
 
     ''' <summary>
