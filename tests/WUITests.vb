@@ -26,7 +26,7 @@ Public Class WUITests
                 objTela.Show()
                 objTela.trwWUI101Config.SelectedNode = objTela.trwWUI101Config.Nodes.Find("nVizualizarStatus", True)(0)
                 blnAberta = Mod_General.MGE_CheckIsFormOpened("frmWUI101_MonitoraStatus")
-                FechaTelas()
+                FamaApoio.FechaTelas()
             End Sub))
         Assert.True(blnAberta)
     End Sub
@@ -47,7 +47,7 @@ Public Class WUITests
                 objTela.nUpDowIndMax.Value = 500
                 objTela.nUpDowIndMin.Value = 10
                 blnSalvo = objTela.FunBlnSalvarConfigDB_WUI101()
-                FechaTelas()
+                FamaApoio.FechaTelas()
             End Sub))
 
         Assert.True(blnSalvo)
@@ -91,7 +91,7 @@ Public Class WUITests
             Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWUI101, UltimoComando().CommandIndex)
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
             Mod_Comm.gintOnLineStatus = 0
-            FechaTelas()
+            FamaApoio.FechaTelas()
         End Using
         Assert.Equal(123.4!, Valor("WUI101_Config", "ENGHI"))
         Assert.Equal(65535.0!, Valor("WUI101_Config", "OFSIN"))
@@ -148,7 +148,7 @@ Public Class WUITests
                 objTela.dgViewLin.Rows(1).Cells(2).Value = 12.347
                 objFora = objTela.dgViewLin.Rows(0).Cells(1).Value
                 objDentro = objTela.dgViewLin.Rows(1).Cells(2).Value
-                FechaTelas()
+                FamaApoio.FechaTelas()
             End Sub)
         Assert.Single(lstCaixas)
         Assert.Equal(0.0, CDbl(objFora))
@@ -177,7 +177,7 @@ Public Class WUITests
                 objSaida = objTela.dgViewLin.Rows(0).Cells(2).Value
             End Sub))
         Dim blnUsavel As Boolean = Garravel.My.MyProject.Forms.frmMain.Enabled And objTela.Enabled
-        FechaTelas()
+        FamaApoio.FechaTelas()
         Assert.Equal(123.0, CDbl(objSaida))
         Assert.True(blnUsavel)
     End Sub
@@ -196,7 +196,7 @@ Public Class WUITests
             Mod_Comm.gintOnLineStatus = 0
             Assert.Equal(1, UBound(Mod_Comm.gAsyncCmmdSend))
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
-            FechaTelas()
+            FamaApoio.FechaTelas()
             Assert.Contains(" 01 06 " & Hex4(Offset("WUI101_Modbus", "LDREL")) & " ", objDevice.Registro())
         End Using
     End Sub
@@ -227,7 +227,7 @@ Public Class WUITests
                 Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
                 Dim blnLiberada As Boolean = objTela.gbCalibracao.Visible And objTela.cmdSalvar.Enabled
                 Mod_Comm.gintOnLineStatus = 0
-                FechaTelas()
+                FamaApoio.FechaTelas()
                 Assert.True(blnLiberada)
                 Assert.Contains(" 01 40 ", objDevice.Registro())
             End Using
@@ -253,7 +253,7 @@ Public Class WUITests
                 Dim objTela As frmWUI101_Chart = Garravel.My.MyProject.Forms.frmWUI101_Chart
                 objTela.Show()
                 objTela.FunblnUpdateChartWUI101(False)
-                FechaTelas()
+                FamaApoio.FechaTelas()
             End Sub))
 
         Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
@@ -308,7 +308,7 @@ Public Class WUITests
                 RemoveHandler objTela.TextChanged, objTitulo
                 objTela.cmdOk.PerformClick()
                 blnAberta = Mod_General.MGE_CheckIsFormOpened("frmConfigWUI211")
-                FechaTelas()
+                FamaApoio.FechaTelas()
             End Sub))
 
         Assert.True(blnColar)
@@ -344,7 +344,7 @@ Public Class WUITests
             Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWUI211, UltimoComando().CommandIndex)
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
             Mod_Comm.gintOnLineStatus = 0
-            FechaTelas()
+            FamaApoio.FechaTelas()
         End Using
         Assert.Equal(11, CInt(Campo("SELECT TipoSensor FROM [WUI211_Config] WHERE IndexCanal = 1")))
         Assert.Equal(1.0!, Valor("WUI211_Modbus", "ID"))
@@ -365,7 +365,7 @@ Public Class WUITests
                 objTela.Show()
                 objTela.FunblnUpdateChartWUI211(False)
                 objTela.FunblnUpdateChartWUI211(False)
-                FechaTelas()
+                FamaApoio.FechaTelas()
             End Sub))
 
         Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
@@ -400,7 +400,7 @@ Public Class WUITests
                 objMain.MnuCalibracao.PerformClick()
                 objMain.sub_GoOffline()
                 lstAbertas.AddRange(Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).Select(Function(f) f.Name))
-                FechaTelas()
+                FamaApoio.FechaTelas()
             End Sub))
         For Each strTela As String In New String() {"frmWUI301_Explorer", "frmWUI301_Chart", "frmWUI301_MonitoraStatus", "frmWUI301_Calibracao"}
             Assert.Contains(strTela, lstAbertas)
@@ -418,7 +418,7 @@ Public Class WUITests
     Private Sub Modelo(ByVal pintId As Integer, ByVal pstrNome As String)
         ProgramaTeste.Abre()
         Mod_Comm.gintOnLineStatus = 0
-        FechaTelas()
+        FamaApoio.FechaTelas()
         ' A blank working database from Branco.mdb, as File > New and the closing of a file leave it.
         Mod_Comm.MCO_SubCloseConfigUpl()
         Mod_General.gdbTrab.Execute("DELETE FROM Equipamento")
@@ -456,17 +456,6 @@ Public Class WUITests
         Mod_Comm.gintOnLineStatus = 0
         Mod_Comm.gbytID = 1
         ReDim Mod_Comm.gAsyncCmmdSend(0)
-    End Sub
-
-    ''' <summary>The screens that a test opened (all but frmMain) are closed.</summary>
-    Private Sub FechaTelas()
-        ProgramaTeste.FechaCaixas(
-            Sub()
-                For Each objTela As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If objTela IsNot Garravel.My.MyProject.Forms.frmMain Then objTela.Close()
-                Next
-            End Sub)
-        ProgramaTeste.LiberaTelas()
     End Sub
 
     ''' <summary>
