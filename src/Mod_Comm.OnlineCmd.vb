@@ -219,6 +219,14 @@ Partial Module Mod_Comm
                  gcstAsyncOLSendWriteFreqAten_RF2, gcstAsyncOLSendWriteCoefCompTemp_F1_A To gcstAsyncOLSendWriteCoefCompTemp_F1_Media, _
                  gcstAsyncOLSendWriteCoefCompTemp_F2_A To gcstAsyncOLSendWriteCoefCompTemp_F2_Media
                 Call frmWMT305_Calibracao.FunBln_WMT305_Calibrar(pstrBuffer)
+            ' WMT305 configuration screen: a register read shows the value read back; the data logger
+            ' and FIFO switches keep the status written; the memory download runs in the screen's worker.
+            Case gcstAsyncOLSendCmdLerID_PA, gcstAsyncOLSendCmdLerTempRef, gcstAsyncOLSendCmdLerNumPtsFiltro, gcstAsyncOLSendCmdWM305_LerDataHora
+                Call frmWMT305_Config.Sub_MostraLeituraWMT305(pintCommandIndex, pstrBuffer)
+            Case gcstAsyncOLSendCmdWM305_LIGAR_FIFO To gcstAsyncOLSendCmdWM305_DESLIGAR_FIFO
+                Call frmWMT305_Config.Sub_MostraEscritaWMT305(pstrBuffer)
+            Case gcstAsyncOLSendUploadWMT305DataLogger
+                Call frmWMT305_Config.FunBln_BaixarDataLogger(pstrBuffer)
 
             ' WED701 data logger screen (frmWED701_Comm): the rule number is in pstrBuffer, the
             ' file command in pstrBuffer for one file, the file list in gstructBaixarTodosArquivos.

@@ -875,5 +875,7 @@ Partial Module Mod_Comm
     Public Const gcstAsyncOLSendCmdEscritaThresholdFiltro As Integer = 1981
     Public Const gcstAsyncOLSendCmdLerNumPtsFiltro As Integer = 1982
     Public Const gcstAsyncOLSendCmdEscritaNumPtsFiltro As Integer = 1983
+    ' The clock read of frmWMT305_Config (MINUTE .. YEAR in one read), after the screen's read/write pairs.
+    Public Const gcstAsyncOLSendCmdWM305_LerDataHora As Integer = 1984
 
 End Module

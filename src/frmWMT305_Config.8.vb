@@ -946,6 +946,48 @@ Partial Public Class frmWMT305_Config
         If e.Button = Windows.Forms.MouseButtons.Right Then dgViewAtenuacao_RF1.ContextMenuStrip = MnuWMT305_AddLineRS
     End Sub
 
+    ' Como os gêmeos na tela do WBT306 (dgViewLinRS/dgViewLinXS, MnuWBT306_AddLineXS, tabRetrans) e nas outras telas:
+    ' só a mudança de seleção da grade escreve a célula atual no console.
+    Private Sub dgViewAtenuacao_RF1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgViewAtenuacao_RF1.Click
+    End Sub
+
+    Private Sub dgViewLinDefasagem_RF1_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgViewLinDefasagem_RF1.CellMouseDown
+    End Sub
+
+    Private Sub dgViewLinDefasagem_RF1_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles dgViewLinDefasagem_RF1.DragOver
+    End Sub
+
+    Private Sub dgViewLinDefasagem_RF1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgViewLinDefasagem_RF1.MouseLeave
+    End Sub
+
+    Private Sub dgViewLinDefasagem_RF1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgViewLinDefasagem_RF1.SelectionChanged
+        Console.WriteLine(dgViewLinDefasagem_RF1.CurrentCellAddress.Y.ToString + " " + dgViewLinDefasagem_RF1.CurrentCellAddress.X.ToString)
+    End Sub
+
+    Private Sub MnuWMT305_AddLineXS_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MnuWMT305_AddLineXS.Opening
+    End Sub
+
+    Private Sub ChartControl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChartControl_Atenuacao_RF2.Click, ChartControl_Defasagem.Click, ChartControl_Defasagem_RF2.Click
+    End Sub
+
+    Private Sub tab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabCalibration.Click, tabFrequencia.Click, tabRetrans.Click
+    End Sub
+
+    Private Sub frmWMT305_Config_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.LostFocus
+    End Sub
+
+    Private Sub cmbAl1Rele_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmbAl1Rele.MouseClick
+    End Sub
+
+    Private Sub cmbAl1Rele_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmbAl1Rele.Validating
+    End Sub
+
+    Private Sub optHabAutoLimp_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles optHabAutoLimp.MouseClick
+    End Sub
+
+    Private Sub txtCoef_Aten_RF2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCoefR2_Aten_RF2.TextChanged, txtCoef_a_Aten_RF2.TextChanged, txtCoef_b_Aten_RF2.TextChanged, txtCoef_c_Aten_RF2.TextChanged, txtCoef_e_Aten_RF2.TextChanged
+    End Sub
+
     ' Um valor editado na grade redesenha a regressão da curva.
     Private Sub dgViewLinDefasagem_RF1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgViewLinDefasagem_RF1.CellValueChanged
         If e.RowIndex >= 0 And Me.Visible Then Call RegressaoDefasagem()
@@ -1069,8 +1111,9 @@ Partial Public Class frmWMT305_Config
         Return psngValor <> -1
     End Function
 
-    ' Escreve um registro no equipamento (Modbus função 6 no Offset do mnemônico) pela fila assíncrona.
-    Private Sub Sub_EnviaRegistroWMT305(ByVal pstrMnemonico As String, ByVal pintValor As Integer, ByVal pintComando As Integer)
+    ' Escreve um registro no equipamento (Modbus função 6 no Offset do mnemônico) pela fila assíncrona; com a função 3,
+    ' lê pintValor registros a partir dele (o executor entrega a resposta a Sub_MostraLeituraWMT305).
+    Private Sub Sub_EnviaRegistroWMT305(ByVal pstrMnemonico As String, ByVal pintValor As Integer, ByVal pintComando As Integer, Optional ByVal pintFuncao As Integer = 6)
         If (gintOnLineStatus And 1) = 0 Then Exit Sub
         Dim intIDEqui As Integer = 0
         Dim strNomeEqui As String = ""
@@ -1083,7 +1126,7 @@ Partial Public Class frmWMT305_Config
         pintValor = pintValor And &HFFFF
         Dim lngIndice As Long = UBound(gAsyncCmmdSend) + 1
         ReDim Preserve gAsyncCmmdSend(lngIndice)
-        gAsyncCmmdSend(lngIndice).Buffer = Chr(gbytID) & Chr(6) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) & _
+        gAsyncCmmdSend(lngIndice).Buffer = Chr(gbytID) & Chr(pintFuncao) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) & _
                                            Chr(pintValor \ 256) & Chr(pintValor Mod 256)
         gAsyncCmmdSend(lngIndice).TimeOut = 1000
         gAsyncCmmdSend(lngIndice).CommandIndex = pintComando
@@ -1115,6 +1158,65 @@ Partial Public Class frmWMT305_Config
         Call Sub_EnviaRegistroWMT305("THRE_FLT", CInt(nDUThresholdFiltro.Value), gcstAsyncOLSendCmdEscritaThresholdFiltro)
     End Sub
 
+    ' Leitura pedida por esta tela (o executor a chama): cada registro lido vai para a sua linha na tabela _Modbus,
+    ' como a monitoração online os guarda, e é mostrado na caixa do botão.
+    Public Sub Sub_MostraLeituraWMT305(ByVal pintCommandIndex As Integer, ByVal pstrBuffer As String)
+        Dim strResposta As String = ""
+        Dim intQtde As Integer = Asc(Mid(pstrBuffer, 6, 1))
+        Dim intOffset As Integer = Asc(Mid(pstrBuffer, 3, 1)) * 256 + Asc(Mid(pstrBuffer, 4, 1))
+        If Not MCO_FunboolEnvRecDado(1, pstrBuffer, strResposta, 5 + 2 * intQtde) OrElse Len(strResposta) < 3 + 2 * intQtde Then Exit Sub
+        For i As Integer = 0 To intQtde - 1
+            Call Sub_GravaModbusWMT305(intOffset + i, Asc(Mid(strResposta, 4 + 2 * i, 1)) * 256 + Asc(Mid(strResposta, 5 + 2 * i, 1)))
+        Next
+        Select Case pintCommandIndex
+            Case gcstAsyncOLSendCmdLerID_PA : Call Sub_LerRegistro("ID_PA", txtProfibusID, 1)
+            Case gcstAsyncOLSendCmdLerTempRef : Call Sub_LerRegistro("TEMP_REF", txtTempRef, 1)
+            Case gcstAsyncOLSendCmdLerNumPtsFiltro : Call Sub_LerRegistro("NPTS_FLT", txtNumPtsFiltro, 1)
+            Case gcstAsyncOLSendCmdWM305_LerDataHora : Call func_LerDataHora()
+        End Select
+    End Sub
+
+    ' Escrita pedida por esta tela que o executor envia e cuja resposta guarda (o data logger e a FIFO, em CLOG).
+    Public Sub Sub_MostraEscritaWMT305(ByVal pstrBuffer As String)
+        If Not FunBlnSendGenericCmd06(pstrBuffer) Then Exit Sub
+        Call Sub_GravaModbusWMT305(Asc(Mid(pstrBuffer, 3, 1)) * 256 + Asc(Mid(pstrBuffer, 4, 1)), Asc(Mid(pstrBuffer, 5, 1)) * 256 + Asc(Mid(pstrBuffer, 6, 1)))
+        Call funblnUpdateDataLogger()
+    End Sub
+
+    Private Sub Sub_GravaModbusWMT305(ByVal pintOffset As Integer, ByVal pintValor As Integer)
+        Dim intIDEqui As Integer = 0
+        Dim strNomeEqui As String = ""
+        Call Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
+        Dim qdfQuery As DAO.QueryDef = gdbTrab.CreateQueryDef("", "PARAMETERS pValor Single, pOffset Short; UPDATE [" & strNomeEqui & "_Modbus] SET Valor = pValor WHERE Offset = pOffset ;")
+        qdfQuery.Parameters("pValor").Value = pintValor
+        qdfQuery.Parameters("pOffset").Value = pintOffset
+        qdfQuery.Execute()
+    End Sub
+
+    Private Sub cmdLerProfibusID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerProfibusID.Click
+        Call Sub_EnviaRegistroWMT305("ID_PA", 1, gcstAsyncOLSendCmdLerID_PA, 3)
+    End Sub
+
+    Private Sub cmdEnviarProfibusID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarProfibusID.Click
+        Call Sub_EnviaRegistroWMT305("ID_PA", CInt(nUDProfibusID.Value), gcstAsyncOLSendCmdAlterarID_PA)
+    End Sub
+
+    Private Sub cmdLerNumPtsFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerNumPtsFiltro.Click
+        Call Sub_EnviaRegistroWMT305("NPTS_FLT", 1, gcstAsyncOLSendCmdLerNumPtsFiltro, 3)
+    End Sub
+
+    Private Sub cmdEnviarNumPtsFiltro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarNumPtsFiltro.Click
+        Call Sub_EnviaRegistroWMT305("NPTS_FLT", CInt(nDUNumPtsFiltro.Value), gcstAsyncOLSendCmdEscritaNumPtsFiltro)
+    End Sub
+
+    Private Sub cmdLerTempRef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerTempRef.Click
+        Call Sub_EnviaRegistroWMT305("TEMP_REF", 1, gcstAsyncOLSendCmdLerTempRef, 3)
+    End Sub
+
+    Private Sub cmdEnviarTempRef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarTempRef.Click
+        Call Sub_EnviaRegistroWMT305("TEMP_REF", CInt(nUDTempRef.Value), gcstAsyncOLSendCmdenviarTempRef)
+    End Sub
+
     ' Mostra a configuração das frequências RF com a senha da família (a mesma da compensação no data log).
     Private Sub cmdHabilitarConfRF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHabilitarConfRF.Click
         If txtSenha.Text = "9999" Then
@@ -1127,10 +1229,44 @@ Partial Public Class frmWMT305_Config
 #End Region
 
 #Region "Data logger"
-    ' O relógio do equipamento não está no mapa de registros que o código lê: não há o que mostrar.
+    ' O relógio do equipamento (MINUTE .. YEAR, os campos que a calibração escreve), como a monitoração o leu.
     Public Function func_LerDataHora() As Boolean
-        Return False
+        Dim strCampo() As String = {"MINUTE", "HOUR", "DAY", "MONTH", "YEAR"}
+        Dim sngCampo(4) As Single
+        For i As Integer = 0 To 4
+            If Not funbln_GetValorModbusWMT305(strCampo(i), sngCampo(i)) Then Return False
+        Next
+        lblDataHora.Text = Format(sngCampo(2), "00") & "/" & Format(sngCampo(3), "00") & "/" & Format(sngCampo(4), "00") & " " & _
+                           Format(sngCampo(1), "00") & ":" & Format(sngCampo(0), "00")
+        Return True
     End Function
+
+    Private Sub cmdLerDataHora_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerDataHora.Click
+        Call Sub_EnviaRegistroWMT305("MINUTE", 5, gcstAsyncOLSendCmdWM305_LerDataHora, 3)
+    End Sub
+
+    ' CLOG: bit 0 liga o data logger, bit 1 a FIFO; os outros bits ficam como a monitoração os leu.
+    Private Sub Sub_EnviaCLOG(ByVal pintBit As Integer, ByVal pblnLiga As Boolean, ByVal pintComando As Integer)
+        Dim sngCLOG As Single = 0
+        Dim intCLOG As Integer = If(funbln_GetValorModbusWMT305("CLOG", sngCLOG), CInt(sngCLOG), 0)
+        Call Sub_EnviaRegistroWMT305("CLOG", If(pblnLiga, intCLOG Or pintBit, intCLOG And Not pintBit), pintComando)
+    End Sub
+
+    Private Sub cmdAquiR1Iniciar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAquiR1Iniciar.Click
+        Call Sub_EnviaCLOG(1, True, gcstAsyncOLSendCmdWM305_LIGAR_DATALOGGER)
+    End Sub
+
+    Private Sub cmdAquiR1Parar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAquiR1Parar.Click
+        Call Sub_EnviaCLOG(1, False, gcstAsyncOLSendCmdWM305_DESLIGAR_DATALOGGER)
+    End Sub
+
+    Private Sub cmdFIFO_DATALOGGER_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFIFO_DATALOGGER.Click
+        Call Sub_EnviaCLOG(2, True, gcstAsyncOLSendCmdWM305_LIGAR_FIFO)
+    End Sub
+
+    Private Sub cmdDesligarFIFO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDesligarFIFO.Click
+        Call Sub_EnviaCLOG(2, False, gcstAsyncOLSendCmdWM305_DESLIGAR_FIFO)
+    End Sub
 
     Public Function func_LerQtdePacotesDataLogger() As Boolean
         Dim sngPacotes As Single = 0
@@ -1158,6 +1294,121 @@ Partial Public Class frmWMT305_Config
 
     Private Sub cmdDataLogAbrirArq_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDataLogAbrirArq.Click
         frmWMT305_DataLog.Show()
+    End Sub
+
+    ' Memória do data logger: os pacotes que o equipamento conta em PLOG, cada um de 13 registros a partir de MLOG
+    ' (o relógio MINUTE .. YEAR e DEFA .. FREQ), baixados pelo worker para o arquivo .Log escolhido em cmbAbrir.
+    Private mintPacotesDataLogger As Integer
+    Private mintMemoriaDataLogger As Integer
+    Private mintPontoDecimalDataLogger As Integer
+    Private mstrNomeEquiDataLogger As String = ""
+
+    Private Sub cmdExplorarMem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExplorarMem.Click
+        If txtFileOpened.Text.Trim = "" Then
+            MsgBox("É necessário selecionar um caminho para download do arquivo!", vbExclamation)
+            Exit Sub
+        End If
+        Call Sub_EnviaRegistroWMT305("PLOG", 1, gcstAsyncOLSendUploadWMT305DataLogger, 3)
+    End Sub
+
+    ''' <summary>
+    ''' Run by the executor: PLOG read from the device, the .Log file made as frmWMT305_DataLog's
+    ''' cmdNovo makes it (the equipment's _Log table copied from Trab.mdb), and the download worker
+    ''' started with the online polling stopped, as frmWED701_Comm does for its card.
+    ''' </summary>
+    Public Function FunBln_BaixarDataLogger(ByVal pstrBuffer As String) As Boolean
+        Dim strResposta As String = ""
+        Dim intIDEqui As Integer = 0
+        Call Sub_GetIDandNomeEqui(intIDEqui, mstrNomeEquiDataLogger)
+        If bgwThread_Comm_Baixar_DataLogger.IsBusy Then Return False
+        If Not MCO_FunboolEnvRecDado(1, pstrBuffer, strResposta, 7) OrElse Len(strResposta) < 5 Then Return False
+        mintPacotesDataLogger = Asc(Mid(strResposta, 4, 1)) * 256 + Asc(Mid(strResposta, 5, 1))
+        mintMemoriaDataLogger = MDBFunInt_GetOffsetWMT305(mstrNomeEquiDataLogger & "_Modbus", "MLOG")
+        mintPontoDecimalDataLogger = CInt(Math.Max(0, MDBFunSng_GetValorConfigWMT305("PDMA")))
+        If mintMemoriaDataLogger < 0 Then
+            MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+            Return False
+        End If
+
+        Dim fi As IO.FileInfo = My.Computer.FileSystem.GetFileInfo(txtFileOpened.Text.Trim)
+        If fi.Exists Then Kill(fi.FullName)
+        Call Mod_DataBase.ModSub_CriaBancoDeDados(fi.DirectoryName & "\", fi.Name, True, False, ".Log")
+        Dim dbLog As DAO.Database = DAODBEngine_definst.OpenDatabase(fi.FullName)
+        Call Mod_DataBase.ModSub_CopiaTabela(mstrNomeEquiDataLogger & "_Log", gdbTrab, dbLog, fi.DirectoryName & "\", fi.Name, mstrNomeEquiDataLogger & "_Log")
+        dbLog.Close()
+
+        frmMain.tmrOnLineComm.Enabled = False
+        bgwThread_Comm_Baixar_DataLogger.RunWorkerAsync(fi.FullName)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Runs on the worker thread: each packet read (function 3, 13 registers) becomes one row of
+    ''' the _Log table, Index and TAG counted from 0 as frmWMT305_DataLog counts them; the live
+    ''' Brix of the packet goes to BRIX_ON, scaled by the decimal point as the polling scales it.
+    ''' Result is the number of packets written.
+    ''' </summary>
+    Private Sub bgwThread_Comm_Baixar_DataLogger_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwThread_Comm_Baixar_DataLogger.DoWork
+        Dim strResposta As String = ""
+        Dim intPalavra(12) As Integer
+        e.Result = 0
+        bgwThread_Comm_Baixar_DataLogger.ReportProgress(0)
+        Dim dbLog As DAO.Database = DAODBEngine_definst.OpenDatabase(CStr(e.Argument))
+        Dim rsLog As DAO.Recordset = dbLog.OpenRecordset(mstrNomeEquiDataLogger & "_Log", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Try
+            For intPacote As Integer = 1 To mintPacotesDataLogger
+                Dim intEndereco As Integer = mintMemoriaDataLogger + 13 * (intPacote - 1)
+                Dim strPedido As String = Chr(gbytID) & Chr(3) & Chr(intEndereco \ 256) & Chr(intEndereco Mod 256) & Chr(0) & Chr(13)
+                If Not MCO_FunboolEnvRecDado(1, strPedido, strResposta, 31) OrElse Len(strResposta) < 29 Then Exit For
+                For i As Integer = 0 To 12
+                    intPalavra(i) = Asc(Mid(strResposta, 4 + 2 * i, 1)) * 256 + Asc(Mid(strResposta, 5 + 2 * i, 1))
+                Next
+                Dim dtmPacote As Date = DateSerial(2000 + intPalavra(4), intPalavra(3), intPalavra(2)).Add(New TimeSpan(intPalavra(1), intPalavra(0), 0))
+                rsLog.AddNew()
+                rsLog.Fields("Selecionado").Value = True
+                rsLog.Fields("Index").Value = intPacote - 1
+                rsLog.Fields("Date_Time").Value = dtmPacote
+                rsLog.Fields("Date_Time_Text").Value = dtmPacote.ToString()
+                rsLog.Fields("TAG").Value = "P" & CStr(intPacote - 1)
+                rsLog.Fields("DEFA").Value = intPalavra(5)
+                rsLog.Fields("ATEN").Value = intPalavra(6)
+                rsLog.Fields("BRIX_ON").Value = intPalavra(7) / 10 ^ mintPontoDecimalDataLogger
+                rsLog.Fields("TAMO").Value = intPalavra(8)
+                rsLog.Fields("POTE").Value = intPalavra(11)
+                rsLog.Fields("FREQ").Value = intPalavra(12)
+                rsLog.Update()
+                e.Result = intPacote
+                bgwThread_Comm_Baixar_DataLogger.ReportProgress(intPacote)
+            Next
+        Finally
+            rsLog.Close()
+            dbLog.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs on the UI thread. Progress 0 opens the status bar's progress, the others are the
+    ''' packets written so far. The polling stays stopped while the worker holds the link (the
+    ''' executor's timer tick turns it on again as it ends).
+    ''' </summary>
+    Private Sub bgwThread_Comm_Baixar_DataLogger_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bgwThread_Comm_Baixar_DataLogger.ProgressChanged
+        If e.ProgressPercentage = 0 Then
+            frmMain.tmrOnLineComm.Enabled = False
+            frmMain.sbStatusBar_Panel3.Minimum = 0
+            frmMain.sbStatusBar_Panel3.Maximum = Math.Max(1, mintPacotesDataLogger)
+            frmMain.sbStatusBar_Panel3.Value = 0
+            frmMain.sbStatusBar_Panel3.Visible = True
+        Else
+            frmMain.sbStatusBar_Panel3.Value = Math.Min(e.ProgressPercentage, frmMain.sbStatusBar_Panel3.Maximum)
+        End If
+    End Sub
+
+    Private Sub bgwThread_Comm_Baixar_DataLogger_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwThread_Comm_Baixar_DataLogger.RunWorkerCompleted
+        frmMain.sbStatusBar_Panel3.Visible = False
+        frmMain.tmrOnLineComm.Enabled = True
+        If e.Error IsNot Nothing OrElse CInt(e.Result) < mintPacotesDataLogger Then
+            MsgBox("Erro na transferência de dados do arquivo!", MsgBoxStyle.Critical, GetStrings(103 + gintLanguage))
+        End If
     End Sub
 #End Region
 

@@ -104,6 +104,17 @@ INSERT INTO [WMT305_Modbus] (Mnemonico, Descricao, Descricao_POR, Descricao_ENG,
  ('COD2L', 'Curva RF2: coeficiente d (palavra baixa)', 'Curva RF2: coeficiente d (palavra baixa)', 'RF2 curve: coefficient d (low word)', 40071, 70, 0, -1, -1, 0),
  ('COE2H', 'Curva RF2: coeficiente e (palavra alta)', 'Curva RF2: coeficiente e (palavra alta)', 'RF2 curve: coefficient e (high word)', 40072, 71, 0, -1, -1, 0),
  ('COE2L', 'Curva RF2: coeficiente e (palavra baixa)', 'Curva RF2: coeficiente e (palavra baixa)', 'RF2 curve: coefficient e (low word)', 40073, 72, 0, -1, -1, 0);
+-- Read and written by their own buttons on frmWMT305_Config (Escrita 0: not in the download); MLOG is where packet k of the data logger's memory starts: MLOG + 13 * (k - 1), the clock (MINUTE .. YEAR) then DEFA .. FREQ.
+INSERT INTO [WMT305_Modbus] (Mnemonico, Descricao, Descricao_POR, Descricao_ENG, Modbus_End, Offset, Valor, Escrita, Pertence, TemPontoDecimal) VALUES
+ ('ID_PA', 'Profibus PA: ID', 'Profibus PA: ID', 'Profibus PA: ID', 40074, 73, 126, 0, -1, 0),
+ ('NPTS_FLT', 'Filtro: número de pontos', 'Filtro: número de pontos', 'Filter: number of points', 40075, 74, 20, 0, -1, 0),
+ ('TEMP_REF', 'Temperatura de referência', 'Temperatura de referência', 'Reference temperature', 40076, 75, 250, 0, -1, 0),
+ ('MINUTE', 'Relógio: minuto', 'Relógio: minuto', 'Clock: minute', 40077, 76, 0, 0, -1, 0),
+ ('HOUR', 'Relógio: hora', 'Relógio: hora', 'Clock: hour', 40078, 77, 0, 0, -1, 0),
+ ('DAY', 'Relógio: dia', 'Relógio: dia', 'Clock: day', 40079, 78, 0, 0, -1, 0),
+ ('MONTH', 'Relógio: mês', 'Relógio: mês', 'Clock: month', 40080, 79, 0, 0, -1, 0),
+ ('YEAR', 'Relógio: ano (dois dígitos)', 'Relógio: ano (dois dígitos)', 'Clock: year (two digits)', 40081, 80, 0, 0, -1, 0),
+ ('MLOG', 'Data logger: memória (primeiro pacote)', 'Data logger: memória (primeiro pacote)', 'Data logger: memory (first packet)', 44097, 4096, 0, 0, 0, 0);
 INSERT INTO [WMT305_Config] (Mnemonico, Descricao, Descricao_POR, Descricao_ENG, Modbus_End, Offset, Valor, Escrita, Pertence, TemPontoDecimal)
  SELECT Mnemonico, Descricao, Descricao_POR, Descricao_ENG, Modbus_End, Offset, Valor, Escrita, Pertence, TemPontoDecimal FROM [WMT305_Modbus];
 INSERT INTO [WMT305_Config] (Mnemonico, Descricao, Descricao_POR, Descricao_ENG) VALUES
