@@ -22,6 +22,24 @@ Public Class Instrument
     Private ReadOnly mSerial As Integer
     Private ReadOnly mPortRegisters As Integer()
 
+    ''' <summary>
+    ''' The WMT305 family (ids 36 to 42), at the offsets of Constante's WMT305_Modbus: CLOG (bit 0 the data
+    ''' logger on, bit 1 FIFO), PLOG (packets held), ILOG (interval, taken as seconds), the clock (MINUTE,
+    ''' HOUR, DAY, MONTH, two-digit YEAR), and the memory from MLOG: packet k at MLOG + 13 * (k - 1), the
+    ''' clock then DEFA .. FREQ as the registers held them when it was taken; up to 400 packets (the
+    ''' screen's maximum), then the oldest goes with FIFO on, or no more are taken with it off.
+    ''' </summary>
+    Private Const Wmt305Clog As Integer = 3
+    Private Const Wmt305Plog As Integer = 40
+    Private Const Wmt305Ilog As Integer = 41
+    Private Const Wmt305Clock As Integer = 76
+    Private Const Wmt305Memory As Integer = 4096
+    Private Const Wmt305PacketWords As Integer = 13
+    Private Const Wmt305Packets As Integer = 400
+    Private ReadOnly mWmt305 As Boolean
+    Private mClockOffset As TimeSpan = TimeSpan.Zero
+    Private mNextSample As DateTime = DateTime.MaxValue
+
     Public Property Address As Integer
 
     Public Sub New(ByVal opts As Options)
@@ -30,6 +48,7 @@ Public Class Instrument
         mSerial = opts.Serial
         Address = opts.Address
         mPortRegisters = PortRegisters(mModelId)
+        mWmt305 = mModelId >= 36 AndAlso mModelId <= 42 AndAlso mModelId <> 40
         If mPortRegisters IsNot Nothing Then
             ' Address, baud code, parity code and answer delay, as Fun_BlnReadCommPrm reads them.
             Dim rates As Integer() = {1200, 2400, 4800, 9600, 19200, 38400, 57600, 115200}
@@ -71,6 +90,53 @@ Public Class Instrument
         Return 0
     End Function
 
+    ''' <summary>The WMT305's clock registers, as its clock runs.</summary>
+    Private Sub ShowClock()
+        Dim now As DateTime = DateTime.Now + mClockOffset
+        Dim fields As Integer() = {now.Minute, now.Hour, now.Day, now.Month, now.Year Mod 100}
+        For i As Integer = 0 To 4
+            mBank(Wmt305Clock + i) = CUShort(fields(i))
+        Next
+    End Sub
+
+    ''' <summary>A 06h or 10h write that reaches the clock registers.</summary>
+    Private Shared Function WritesClock(ByVal request As Byte()) As Boolean
+        If request.Length < 6 OrElse (request(1) <> &H6 AndAlso request(1) <> &H10) Then Return False
+        Dim start As Integer = request(2) * 256 + request(3)
+        Dim count As Integer = If(request(1) = &H6, 1, request(4) * 256 + request(5))
+        Return start < Wmt305Clock + 5 AndAlso start + count > Wmt305Clock
+    End Function
+
+    ''' <summary>After a write, the clock runs from what its registers hold (left as it was when they
+    ''' hold no date).</summary>
+    Private Sub SetClock()
+        Try
+            Dim time As New DateTime(2000 + mBank(Wmt305Clock + 4), mBank(Wmt305Clock + 3), mBank(Wmt305Clock + 2), mBank(Wmt305Clock + 1), mBank(Wmt305Clock), 0)
+            mClockOffset = time - DateTime.Now
+        Catch ex As ArgumentOutOfRangeException
+        End Try
+    End Sub
+
+    ''' <summary>The WMT305's data logger: while it is on, a packet at once and then one each interval.</summary>
+    Private Sub SampleWmt305()
+        If (mBank(Wmt305Clog) And 1) = 0 Then
+            mNextSample = DateTime.MaxValue
+            Return
+        End If
+        If mNextSample <> DateTime.MaxValue AndAlso DateTime.Now < mNextSample Then Return
+        mNextSample = DateTime.Now.AddSeconds(Math.Max(1, CInt(mBank(Wmt305Ilog))))
+        Dim count As Integer = Math.Min(CInt(mBank(Wmt305Plog)), Wmt305Packets)
+        If count = Wmt305Packets Then
+            If (mBank(Wmt305Clog) And 2) = 0 Then Return
+            Array.Copy(mBank, Wmt305Memory + Wmt305PacketWords, mBank, Wmt305Memory, (Wmt305Packets - 1) * Wmt305PacketWords)
+            count -= 1
+        End If
+        Dim start As Integer = Wmt305Memory + count * Wmt305PacketWords
+        Array.Copy(mBank, Wmt305Clock, mBank, start, 5)
+        Array.Copy(mBank, 4, mBank, start + 5, 8)
+        mBank(Wmt305Plog) = CUShort(count + 1)
+    End Sub
+
     ''' <summary>The exception reply: the function code with its high bit set, then the code.</summary>
     Public Shared Function Exception(ByVal request As Byte(), ByVal code As Byte) As Byte()
         Return New Byte() {request(0), CByte(request(1) Or &H80), code}
@@ -82,6 +148,7 @@ Public Class Instrument
     Public Function Answer(ByVal request As Byte()) As Byte()
         SyncLock mBank
             Dim reply As Byte()
+            If mWmt305 Then ShowClock()
             Select Case request(1)
                 Case &H3 : reply = ReadRegisters(request)
                 Case &H6 : reply = WriteRegister(request)
@@ -92,6 +159,10 @@ Public Class Instrument
                 Case &H51 : reply = ReadConfigName(request)
                 Case Else : reply = Exception(request, ExcIllegalFunction)
             End Select
+            If mWmt305 Then
+                If WritesClock(request) Then SetClock()
+                SampleWmt305()
+            End If
             ' A write to the address register moves the device to its new address after the reply.
             If mPortRegisters IsNot Nothing AndAlso mBank(mPortRegisters(0)) >= 1 AndAlso mBank(mPortRegisters(0)) <= 247 Then
                 Address = mBank(mPortRegisters(0))
