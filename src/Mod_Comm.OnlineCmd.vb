@@ -192,6 +192,12 @@ Partial Module Mod_Comm
                 If frmWBT306_Calibracao.FunBln_WBT306_CalibrarFloat(pstrBuffer, sngValor) Then
                     Call frmWBT306_Calibracao.SubAtualizaValorCalib(Asc(Mid(pstrBuffer, 5, 1)), sngValor, 0)
                 End If
+            ' The report slave id (11h) that the calibration screens' Ler serial queues (MDC_SubSendCmd11):
+            ' the serial, reply bytes 10 and 11, goes to the WBT306 screen's box beside Ler.
+            Case gcstAsyncOLSendcmd11
+                If MCO_FunboolEnvRecDado(1, pstrBuffer, strResposta, 15) AndAlso Len(strResposta) >= 11 AndAlso MGE_CheckIsFormOpened("frmWBT306_Calibracao") Then
+                    frmWBT306_Calibracao.txtSerial.Text = CStr(Asc(Mid(strResposta, 10, 1)) * 256 + Asc(Mid(strResposta, 11, 1)))
+                End If
             Case gcstAsyncOLSendSenhaCalibWCC201
                 Call frmWCC201_Calibracao.FunBln_WCC201_SendSenhaCalibrar()
             Case gcstAsyncOLSendCalibWCC201Zero

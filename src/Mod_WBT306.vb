@@ -1529,15 +1529,27 @@ Module Mod_WBT306
     ''' password low, code, four data bytes), as the repeat frmWBT306_Calibracao.2 writes them in figures.
     ''' </summary>
     Public Enum enumWBT300_ComandoExec
+        ' The codes no copy of the screen writes are placed where this numbering leaves room: 1 to 5 before
+        ' the 20 mA span (the XS/RS scales as Mod_Comm orders them, the 4 mA twin), 9 between the AD1 span
+        ' and Button1's 10, the serial, save and default after 16, in Mod_Comm's order.
+        XS_AZERO = 1
+        XS_SPAN = 2
+        RS_AZERO = 3
+        RS_SPAN = 4
+        DA0_CONSTANTE4MA = 5
         DA0_CONSTANTE20MA = 6
         AD0_AZERO = 7
         AD0_SPAN = 8
+        DA1_CANAL1 = 9
         DA1_CONSTANTE4MA = 11
         DA1_CONSTANTE20MA = 12
         AD1_AZERO = 13
         AD1_SPAN = 14
         DA2_CONSTANTE4MA = 15
         DA2_CONSTANTE20MA = 16
+        TROCA_SERIAL = 17
+        SALVAR = 18
+        DEFAULT_CALIB = 19
     End Enum
 
     ''' <summary>

@@ -111,6 +111,70 @@ Partial Public Class frmWBT306_Calibracao
         End If
     End Sub
 
+    ''' <summary>
+    ''' Queues one "@" calibration step as cmdZeroAD1_Click does: the calibration password, the step's
+    ''' code (enumWBT300_ComandoExec) and its four data bytes; the executor shows the device's answer.
+    ''' </summary>
+    Private Sub SubEnviarCalibWBT306(ByVal pintPasso As Integer, ByVal pstrOutrosDados As String, ByVal pintComando As Integer)
+        Dim intQtdeDadosEnviadosAux As Long
+
+        If gintOnLineStatus And &H1 Then
+            intQtdeDadosEnviadosAux = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(intQtdeDadosEnviadosAux)
+            gAsyncCmmdSend(intQtdeDadosEnviadosAux).Buffer = Chr(gbytID) + "@" + Chr(gintSenhaCalibWBT306 \ 256) + Chr(gintSenhaCalibWBT306 Mod 256) + Chr(pintPasso) & pstrOutrosDados
+            gAsyncCmmdSend(intQtdeDadosEnviadosAux).TimeOut = 1000
+            gAsyncCmmdSend(intQtdeDadosEnviadosAux).CommandIndex = pintComando
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The four data bytes of a value, packed as cmdSpanAD1_Click packs its 10000: the float's bytes
+    ''' 3, 2, 1, 0.
+    ''' </summary>
+    Private Function FunStr_ValorCalibWBT306(ByVal psngValor As Single) As String
+        Dim bytDadoAux() As Byte = Nothing
+
+        FunBln_Convert_FloatTo4Bytes(psngValor, bytDadoAux)
+        Return Chr(bytDadoAux(3)) & Chr(bytDadoAux(2)) & Chr(bytDadoAux(1)) & Chr(bytDadoAux(0))
+    End Function
+
+    Private Sub cmdZeroEscalaXS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZeroEscalaXS.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.XS_AZERO, FunStr_ValorCalibWBT306(nUDZeroEscalaXS.Value), gcstAsyncOLSendCalibWBT306ZeroEscalaXS)
+    End Sub
+
+    Private Sub cmdSpanEscalaXS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpanEscalaXS.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.XS_SPAN, FunStr_ValorCalibWBT306(nUDSpanEscalaXS.Value), gcstAsyncOLSendCalibWBT306SpanEscalaXS)
+    End Sub
+
+    Private Sub cmdZeroEscalaRS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZeroEscalaRS.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.RS_AZERO, FunStr_ValorCalibWBT306(nUDZeroEscalaRS.Value), gcstAsyncOLSendCalibWBT306ZeroEscalaRS)
+    End Sub
+
+    Private Sub cmdSpanEscalaRS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpanEscalaRS.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.RS_SPAN, FunStr_ValorCalibWBT306(nUDSpanEscalaRS.Value), gcstAsyncOLSendCalibWBT306SpanEscalaRS)
+    End Sub
+
+    Private Sub cmdZeroCorr20mA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZeroCorr20mA.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.DA0_CONSTANTE4MA, FunStr_ValorCalibWBT306(0), gcstAsyncOLSendCalibWBT306ZeroCurr20mA)
+    End Sub
+
+    Private Sub cmdVC1DA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdVC1DA.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.DA1_CANAL1, FunStr_ValorCalibWBT306(0), gcstAsyncOLSendCalibWBT306VC1DA)
+    End Sub
+
+    Private Sub cmdSalvar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSalvar.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.SALVAR, Chr(0) & Chr(0) & Chr(0) & Chr(0), gcstAsyncOLSendCalibWBT306Salvar)
+    End Sub
+
+    ''' <summary>
+    ''' Asks first, as Reset here and the other calibration screens' Default Calibração do.
+    ''' </summary>
+    Private Sub cmdDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDefault.Click
+        If MessageBox.Show("Deseja realmente enviar o comando Default Calibração?", "Garravel", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            SubEnviarCalibWBT306(enumWBT300_ComandoExec.DEFAULT_CALIB, Chr(0) & Chr(0) & Chr(0) & Chr(0), gcstAsyncOLSendCalibWBT306Default)
+        End If
+    End Sub
+
 
     Private Sub cmdVC2DA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim intQtdeDadosEnviadosAux As Long
@@ -566,6 +630,14 @@ Partial Public Class frmWBT306_Calibracao
 
     Private Sub cmdLerSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerSerial.Click
         MDC_SubSendCmd11()
+    End Sub
+
+    ''' <summary>
+    ''' The serial goes as the other families' cmdEnviarSerial send it, high byte then low, in the four
+    ''' data bytes of this screen's frames.
+    ''' </summary>
+    Private Sub cmdEnviarSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarSerial.Click
+        SubEnviarCalibWBT306(enumWBT300_ComandoExec.TROCA_SERIAL, Chr(nUDSerial.Value \ 256) & Chr(nUDSerial.Value Mod 256) & Chr(0) & Chr(0), gcstAsyncOLSendWBT306TrocaSerial)
     End Sub
 
     Private Sub cmdEnviarMetaXs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarMetaXs.Click

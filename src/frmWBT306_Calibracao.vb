@@ -347,8 +347,7 @@ L0:
     ''' <summary>
     ''' Shows the reply of a calibration command: pintIndex is the function code of the "@" frame
     ''' (enumWBT300_ComandoExec), psngValor the value the device answered. The password frame (code 0) unlocks
-    ''' the screen; every other step shows its value in its box. The codes that no copy of the screen sends
-    ''' (the XS/RS scales, 0 mA, channel 1, save, default, serial) have no box here.
+    ''' the screen; every other step shows its value in its box. Save, default and the serial have no box.
     ''' </summary>
     Public Sub SubAtualizaValorCalib(ByVal pintIndex As Integer, ByVal psngValor As Single, ByVal pintValorAD As Integer)
         Dim txtValor As TextBox = Nothing
@@ -356,12 +355,24 @@ L0:
         Select Case pintIndex
             Case 0 ' cmdSendPasswordCal
                 liberarCalibração()
+            Case enumWBT300_ComandoExec.XS_AZERO
+                txtValor = txtZeroEscalaXS
+            Case enumWBT300_ComandoExec.XS_SPAN
+                txtValor = txtSpanEscalaXS
+            Case enumWBT300_ComandoExec.RS_AZERO
+                txtValor = txtZeroEscalaRS
+            Case enumWBT300_ComandoExec.RS_SPAN
+                txtValor = txtSpanEscalaRS
+            Case enumWBT300_ComandoExec.DA0_CONSTANTE4MA
+                txtValor = txtZeroCurr20mA
             Case enumWBT300_ComandoExec.DA0_CONSTANTE20MA
                 txtValor = txtSpanCurr20mA
             Case enumWBT300_ComandoExec.AD0_AZERO
                 txtValor = txtZeroAD1
             Case enumWBT300_ComandoExec.AD0_SPAN
                 txtValor = txtSpanAD1
+            Case enumWBT300_ComandoExec.DA1_CANAL1
+                txtValor = txtVC1DA_Out
             Case 10 ' Button1, beside txtVC3DA_Out
                 txtValor = txtVC3DA_Out
             Case enumWBT300_ComandoExec.DA1_CONSTANTE20MA

@@ -241,6 +241,71 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' Calibration's new buttons, logged in as an internal user: the XS/RS scale steps send their values
+    ''' and show the device's answers in their boxes; Save then goes out and the ADLogger records step 2;
+    ''' Default, answered Yes, goes out with no box; the serial is written, and read back by 11h into its box.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_EscalasSalvarDefaultESerial()
+        AbreWBT306()
+        Dim strADLog As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N") & ".mdb")
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "ADLog.mdb"), strADLog)
+        Dim strADLogAntes As String = Mod_General.strADLogDBPath
+        Dim bytNivelAntes As Byte = Forms.frmADLogger.loggedLevel
+        Dim frm As frmWBT306_Calibracao = Forms.frmWBT306_Calibracao
+        Using objDevice As New DispositivoStandIn(19, "--serial 4711")
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+                Mod_Comm.gintOnLineStatus = 1
+                Forms.frmADLogger.loggedLevel = 1
+                Mod_General.gintSenhaCalibWBT306 = 258
+                Assert.Empty(ProgramaTeste.Executa(Mod_Comm.gcstAsyncOLSendSenhaCalibWBT306, Chr(1) & "@" & Chr(1) & Chr(2) & New String(Chr(0), 5)))
+                Mod_General.strADLogDBPath = strADLog
+
+                frm.tabCalibracao.SelectedTab = frm.TabTrocaSerial
+                frm.nUDSerial.Value = 1234
+                frm.cmdEnviarSerial.PerformClick()
+                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Contains(" 01 40 01 02 11 04 D2 00 00", objDevice.Registro())
+                frm.cmdLerSerial.PerformClick()
+                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Equal("4711", frm.txtSerial.Text)
+
+                frm.tabCalibracao.SelectedTab = frm.tabGeral
+                Responde(Sub() frm.cmdDefault.PerformClick())
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWBT306Default, FamaApoio.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Contains(" 01 40 01 02 13 00 00 00 00", objDevice.Registro())
+
+                frm.nUDZeroEscalaXS.Value = 100
+                For Each objBotao As System.Windows.Forms.Button In New System.Windows.Forms.Button() {frm.cmdZeroEscalaXS, frm.cmdSpanEscalaXS, frm.cmdZeroEscalaRS, frm.cmdSpanEscalaRS}
+                    objBotao.PerformClick()
+                    Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Next
+                ' 100 as the float 42C80000, after the password and the step code 1.
+                Assert.Contains(" 01 40 01 02 01 42 C8 00 00", objDevice.Registro())
+                Assert.Equal({"0", "0", "0", "0"}, {frm.txtZeroEscalaXS.Text, frm.txtSpanEscalaXS.Text, frm.txtZeroEscalaRS.Text, frm.txtSpanEscalaRS.Text})
+
+                ' With the four boxes filled, Save's exchange asks and records step 2.
+                frm.cmdSalvar.PerformClick()
+                Assert.Equal(2, Responde(Sub() Mod_Comm.MDOSub_OnlineCmdAssincrono(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer, 1000)).Count)
+                Assert.Contains(" 01 40 01 02 12 00 00 00 00", objDevice.Registro())
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                Mod_General.strADLogDBPath = strADLogAntes
+                Forms.frmADLogger.loggedLevel = bytNivelAntes
+                frm.Close()
+            End Try
+        End Using
+        Dim objLog As DAO.Database = New DAO.DBEngine().OpenDatabase(strADLog)
+        Dim rs As DAO.Recordset = objLog.OpenRecordset("SELECT * FROM WBT306Log WHERE Serial = 1234")
+        Assert.False(rs.EOF)
+        Assert.Equal(0, CInt(rs.Fields("Zero Escala XS").Value))
+        rs.Close()
+        objLog.Close()
+    End Sub
+
+    ''' <summary>
     ''' Data log: a new .Log file made as the New button makes it, and Registrar, online, records the
     ''' reading that _Modbus holds (XS, RS, the current channel) as a row of the file and of the grid.
     ''' </summary>
