@@ -7,6 +7,7 @@ Partial Class frmWMT305_Config
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponentPart5()
 
+        Me.cmdEnviarQtdePacotes.Visible = False
         '
         'Label65
         '
@@ -38,6 +39,7 @@ Partial Class frmWMT305_Config
         '
         'nUD_QtdePacotes
         '
+        Me.nUD_QtdePacotes.Enabled = False
         Me.nUD_QtdePacotes.Location = New System.Drawing.Point(82, 28)
         Me.nUD_QtdePacotes.Maximum = New Decimal(New Integer() {400, 0, 0, 0})
         Me.nUD_QtdePacotes.Name = "nUD_QtdePacotes"
