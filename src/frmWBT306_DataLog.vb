@@ -351,6 +351,7 @@ Public Class frmWBT306_DataLog
 
             dbDAO_IN = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstrFilePathLOG)
 
+            intIndex = dgLog.Rows(pintIndexRow).Cells("colIndex").Value
             strSQL = "SELECT * FROM [" + strEquidt_Mnemonico + "_Log] WHERE [Index] = " & intIndex & " " & " ; "
             rsDAO_IN = dbDAO_IN.OpenRecordset(strSQL, RecordsetTypeEnum.dbOpenDynaset)
 

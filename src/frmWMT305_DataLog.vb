@@ -477,6 +477,7 @@ Public Class frmWMT305_DataLog
         If gstrFilePathLOG.Length > 0 Then
             dbLog = DAODBEngine_definst.OpenDatabase(gstrFilePathLOG)
 
+            intIndex = CInt(dgLog.Rows(pintIndexRow).Cells("colIndex").Value)
             strQuery = "SELECT * FROM [" & strNomeEqui & "_Log] WHERE [Index] = " & CStr(intIndex) & "  ; "
 
             rsCmd = dbLog.OpenRecordset(strQuery, DAO.RecordsetTypeEnum.dbOpenDynaset)

@@ -242,7 +242,8 @@ Public Class WBT306Tests
 
     ''' <summary>
     ''' Data log: a new .Log file made as the New button makes it, and Registrar, online, records the
-    ''' reading that _Modbus holds (XS, RS, the current channel) as a row of the file and of the grid.
+    ''' reading that _Modbus holds (XS, RS, the current channel) as a row of the file and of the grid;
+    ''' a value typed in the second row is saved to that row's record.
     ''' </summary>
     <Fact>
     Public Sub DataLog_RegistraALeitura()
@@ -268,6 +269,19 @@ Public Class WBT306Tests
             Dim rs As DAO.Recordset = dbLog.OpenRecordset("SELECT * FROM [WBT306_Log]")
             Assert.False(rs.EOF)
             Assert.Equal(1500.0, CDbl(rs.Fields("XS").Value))
+            rs.Close()
+            dbLog.Close()
+
+            ' A value typed in the second row goes to that row's record, not the first's (issue 28).
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       frm.cmbLog.PerformClick()
+                                                       frm.dgLog.Rows(1).Cells(9).Value = 5
+                                                   End Sub))
+            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "teste.Log"))
+            rs = dbLog.OpenRecordset("SELECT * FROM [WBT306_Log] ORDER BY [Index] ASC")
+            Assert.True(IsDBNull(rs.Fields("BrixMassa").Value))
+            rs.MoveNext()
+            Assert.Equal(5.0, CDbl(rs.Fields("BrixMassa").Value))
             rs.Close()
             dbLog.Close()
         Finally

@@ -324,7 +324,7 @@ Public Class WMT305TelasTests
     ''' <summary>
     ''' Data log (WMT306 V2): a new .Log file, made as cmdNovo makes it, records the live reading of
     ''' _Modbus; the temperature compensation then corrects the phase shift of each row by the
-    ''' coefficient.
+    ''' coefficient; a temperature typed in the second row is saved to that row's record.
     ''' </summary>
     <Fact>
     Public Sub DataLog_RegistraALeituraECompensaATemperatura()
@@ -354,6 +354,19 @@ Public Class WMT305TelasTests
             Assert.Equal(1000.0!, CSng(rs.Fields("DEFA").Value))
             ' round((25 - 30) * 0.841 + 1000)
             Assert.Equal(996.0!, CSng(rs.Fields("DEFA_COMP").Value))
+            rs.Close()
+            dbLog.Close()
+
+            ' A temperature typed in the second row goes to that row's record, not the first's (issue 28).
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       Clica(objTela.cmbLog)
+                                                       objTela.dgLog.Rows(1).Cells(9).Value = 28
+                                                   End Sub))
+            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strPasta & strNome)
+            rs = dbLog.OpenRecordset("SELECT * FROM [WMT306_Log] ORDER BY [Index] ASC", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            Assert.True(IsDBNull(rs.Fields("BRIX").Value))
+            rs.MoveNext()
+            Assert.Equal(28.0, CDbl(rs.Fields("BRIX").Value))
             rs.Close()
             dbLog.Close()
         Finally
