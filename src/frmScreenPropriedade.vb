@@ -39,6 +39,10 @@ Public Class frmScreenPropriedade
             lstrTreeview = frmWUI301_Explorer.trwWUI301Config
         ElseIf aintEquiID = 26 Then
             lstrTreeview = frmWUC712Explorer.trwWUC712Config
+        ElseIf aintEquiID = 30 Then
+            lstrTreeview = frmWCC201_Explorer.trwWCC201Config
+        ElseIf aintEquiID = 31 Then
+            lstrTreeview = frmWTC211_Explorer.trwWTC211Config
         ElseIf aintEquiID = 36 Or aintEquiID = 37 Or aintEquiID = 38 Or aintEquiID = 39 Or aintEquiID = 41 Or aintEquiID = 42 Then
             lstrTreeview = frmWMT305_Explorer.trwWMT305Config
         End If

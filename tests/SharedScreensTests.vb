@@ -757,6 +757,33 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' User screens of the WTC211 and the WCC201 (issue 28): Animação > Novo, named in frmScreenPropriedade,
+    ''' gives the new screen its node in the Explorer's tree; then deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub TelaUsuario_NovaNoWTC211ENoWCC201()
+        For Each strModelo As String In {"WTC211", "WCC201"}
+            NovoArquivo(strModelo & "/V1")
+            Dim objExplorer As Form = Mod_General.MGE_GetFormOpened("frm" & strModelo & "_Explorer")
+            Dim objArvore As TreeView = objExplorer.Controls.Find("trw" & strModelo & "Config", True)(0)
+            Dim objAnimacao As TreeNode = objArvore.Nodes.Find("nAnimation", True)(0)
+            Try
+                CliqueDireito(objArvore, objAnimacao)
+                RespondeTela(Of frmScreenPropriedade)(Sub() objExplorer.ContextMenuStrip.Items("MnuNovo").PerformClick(),
+                    Sub(objPropriedade)
+                        objPropriedade.txtName.Text = "Linha"
+                        objPropriedade.cmdOk.PerformClick()
+                    End Sub)
+                Assert.Equal("Linha", objAnimacao.Nodes(0).Text)
+                CliqueDireito(objArvore, objAnimacao.Nodes(0))
+                objExplorer.ContextMenuStrip.Items("MnuDeletar").PerformClick()
+            Finally
+                Fecha("Tela_0", "frm" & strModelo & "_Explorer", "frm" & strModelo & "_Config")
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>
     ''' frmVBChart, the generic trend (offline, as the WED701 Explorer opens it): its History button makes
     ''' the history file; the user scale (frmEscalaUsuarioTrend) is kept for
     ''' the chart, and Zoom Out goes back to the automatic scale.
