@@ -408,7 +408,8 @@ Public Class WBT306Tests
                 objXS.Rows(i).Cells(2).Value = i + 1
             Next
             objXS.CurrentCell = objXS.Rows(1).Cells(1)
-            Responde(Sub() frm.cmdAddLineDownXS.PerformClick())
+            ' It asks to insert, as the insert-above prompt (string 531) does (issue 28).
+            Assert.Equal({"Deseja inserir uma linha?"}, Responde(Sub() frm.cmdAddLineDownXS.PerformClick()))
             Assert.Equal({"10/1", "0/0", "20/2", "30/3"}, {Celula(objXS, 0), Celula(objXS, 1), Celula(objXS, 2), Celula(objXS, 3)})
             Responde(Sub() frm.cmdDelLineXS.PerformClick())
             Assert.Equal({"10/1", "20/2", "30/3"}, {Celula(objXS, 0), Celula(objXS, 1), Celula(objXS, 2)})

@@ -471,7 +471,7 @@ INSERT INTO Linguagem (ID, [String]) VALUES (528, 'Erro ao exportar para HTML!')
 INSERT INTO Linguagem (ID, [String]) VALUES (529, 'Escolher o arquivo');
 INSERT INTO Linguagem (ID, [String]) VALUES (530, 'Valor inválido.');
 INSERT INTO Linguagem (ID, [String]) VALUES (531, 'Deseja inserir uma linha?');
-INSERT INTO Linguagem (ID, [String]) VALUES (532, 'Deseja excluir a linha?');
+INSERT INTO Linguagem (ID, [String]) VALUES (532, 'Deseja inserir uma linha?');
 INSERT INTO Linguagem (ID, [String]) VALUES (533, 'Deseja gravar o valor');
 INSERT INTO Linguagem (ID, [String]) VALUES (534, 'na linha');
 INSERT INTO Linguagem (ID, [String]) VALUES (535, 'da coluna');
@@ -1053,7 +1053,7 @@ INSERT INTO Linguagem (ID, [String]) VALUES (10528, 'Error exporting to HTML!');
 INSERT INTO Linguagem (ID, [String]) VALUES (10529, 'Choose the file');
 INSERT INTO Linguagem (ID, [String]) VALUES (10530, 'Invalid value.');
 INSERT INTO Linguagem (ID, [String]) VALUES (10531, 'Do you want to insert a row?');
-INSERT INTO Linguagem (ID, [String]) VALUES (10532, 'Do you want to delete the row?');
+INSERT INTO Linguagem (ID, [String]) VALUES (10532, 'Do you want to insert a row?');
 INSERT INTO Linguagem (ID, [String]) VALUES (10533, 'Do you want to write the value');
 INSERT INTO Linguagem (ID, [String]) VALUES (10534, 'in row');
 INSERT INTO Linguagem (ID, [String]) VALUES (10535, 'of column');
