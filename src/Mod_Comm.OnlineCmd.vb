@@ -204,16 +204,30 @@ Partial Module Mod_Comm
             ' the value sent back; a write, the clock and the save wait for the device's acceptance.
             Case gcstAsyncOLSendSenhaCalibWMT305
                 Call frmWMT305_Calibracao.FunBln_WMT305_SendSenhaCalibrar()
-            Case gcstAsyncOLSendCalibWMT305ZeroPT100
+            Case gcstAsyncOLSendCalibWMT305ZeroPT100, gcstAsyncOLSendCalibWMT305SpanPT100
                 If frmWMT305_Calibracao.FunBln_WMT305_Calibrar(pstrBuffer, intValor, intValorAD) Then
-                    Call frmWMT305_Calibracao.SubAtualizaValorCalib(30, CSng(intValor), CSng(intValorAD))
+                    Call frmWMT305_Calibracao.SubAtualizaValorCalib(30 + pintCommandIndex - gcstAsyncOLSendCalibWMT305ZeroPT100, CSng(intValor), CSng(intValorAD))
                 End If
             Case gcstAsyncOLSendReadFreqDef_RF1, gcstAsyncOLSendReadFreqDef_RF2, gcstAsyncOLSendReadFreqAten_RF1, _
                  gcstAsyncOLSendReadFreqAten_RF2, gcstAsyncOLSendReadTempCompen, gcstAsyncOLSendReadCoefCompTemp_1, _
                  gcstAsyncOLSendReadTempCompenDATALOGGER, gcstAsyncOLSendReadCoefCompTempDATALOGGER, _
-                 gcstAsyncOLSendReadCoefCompTemp_F1_A To gcstAsyncOLSendReadCoefCompTemp_F2_Media
+                 gcstAsyncOLSendReadCoefCompTemp_F1_A To gcstAsyncOLSendReadCoefCompTemp_F2_Media, _
+                 gcstAsyncOLSendLerZeroSaidaAnalogica1, gcstAsyncOLSendLerSpanSaidaAnalogica1, gcstAsyncOLSendLerZeroSaidaAnalogica2, _
+                 gcstAsyncOLSendLerSpanSaidaAnalogica2, gcstAsyncOLSendCalibWMT305LerSetPointAr, gcstAsyncOLSendCalibWMT305LerFreqAr, _
+                 gcstAsyncOLSendCalibWMT305Default, gcstAsyncOLSendCalibWMT305DefaultModbus
                 Call frmWMT305_Calibracao.Sub_MostraLeituraWMT305(pintCommandIndex, pstrBuffer)
+            ' The 11h read (the serial) and a register read (the clock) of the open WMT305 calibration
+            ' screen show their reply there; elsewhere they go out as any other frame.
+            Case gcstAsyncOLSendcmd11, gcstAsyncOLSendCmdModbus03
+                If MGE_CheckIsFormOpened("frmWMT305_Calibracao") Then
+                    Call frmWMT305_Calibracao.Sub_MostraLeituraWMT305(pintCommandIndex, pstrBuffer)
+                Else
+                    Call FunBlnSendGenericCmd06(pstrBuffer)
+                End If
             Case gcstAsyncOLSendCalibWMT305Salvar, gcstAsyncOLSendCalibWMT305ZeroSaidaAnalog1, _
+                 gcstAsyncOLSendCalibWMT305SpamSaidaAnalog1, gcstAsyncOLSendCalibWMT305ZeroSaidaAnalog2, gcstAsyncOLSendCalibWMT305SpamSaidaAnalog2, _
+                 gcstAsyncOLSendCalibWMT305SetPointAr, gcstAsyncOLSendCalibWMT305FreqAr, gcstAsyncOLSendWriteTempCompen, _
+                 gcstAsyncOLSendWriteCoefCompTemp_1, gcstAsyncOLSendWMT305TrocaSerial, _
                  gcstAsyncOLSend_WMT305_MINUTE To gcstAsyncOLSend_WMT305_YEAR, _
                  gcstAsyncOLSendWriteFreqDef_RF1, gcstAsyncOLSendWriteFreqDef_RF2, gcstAsyncOLSendWriteFreqAten_RF1, _
                  gcstAsyncOLSendWriteFreqAten_RF2, gcstAsyncOLSendWriteCoefCompTemp_F1_A To gcstAsyncOLSendWriteCoefCompTemp_F1_Media, _

@@ -501,6 +501,7 @@ Partial Public Class frmWMT305_Calibracao
         Dim intValor As Integer = 0
         Dim intValorAD As Integer = 0
         Dim sngValor As Single = 0
+        Dim strResposta As String = ""
         Dim txtCoef() As TextBox = {txtCoefCompTemp_F1_A, txtCoefCompTemp_F1_B, txtCoefCompTemp_F1_C, txtCoefCompTemp_F1_D, txtCoefCompTemp_F1_Media, _
                                     txtCoefCompTemp_F2_A, txtCoefCompTemp_F2_B, txtCoefCompTemp_F2_C, txtCoefCompTemp_F2_D, txtCoefCompTemp_F2_Media}
         Dim strCoef() As String = {"F1_A", "F1_B", "F1_C", "F1_D", "", "F2_A", "F2_B", "F2_C", "F2_D", ""}
@@ -514,6 +515,37 @@ Partial Public Class frmWMT305_Calibracao
                     Case gcstAsyncOLSendReadFreqAten_RF1 : txt_Ler_Aten_RF1.Text = CStr(intValor)
                     Case Else : txt_Ler_Aten_RF2.Text = CStr(intValor)
                 End Select
+            Case gcstAsyncOLSendLerZeroSaidaAnalogica1, gcstAsyncOLSendLerSpanSaidaAnalogica1, gcstAsyncOLSendLerZeroSaidaAnalogica2, _
+                 gcstAsyncOLSendLerSpanSaidaAnalogica2, gcstAsyncOLSendCalibWMT305LerSetPointAr, gcstAsyncOLSendCalibWMT305LerFreqAr
+                ' A word, as the RF reads: the analog outputs' zero and span, the air set point and frequency.
+                If Not FunBln_WMT305_Calibrar(pstrBuffer, intValor, intValorAD) Then Exit Sub
+                Select Case pintCommandIndex
+                    Case gcstAsyncOLSendLerZeroSaidaAnalogica1 : txtLerZeroSaidaAnalogica1.Text = CStr(intValor)
+                    Case gcstAsyncOLSendLerSpanSaidaAnalogica1 : txtLerSpanSaidaAnalogica1.Text = CStr(intValor)
+                    Case gcstAsyncOLSendLerZeroSaidaAnalogica2 : txtLerZeroSaidaAnalogica2.Text = CStr(intValor)
+                    Case gcstAsyncOLSendLerSpanSaidaAnalogica2 : txtLerSpanSaidaAnalogica2.Text = CStr(intValor)
+                    Case gcstAsyncOLSendCalibWMT305LerSetPointAr : txtLerSetPointAr.Text = CStr(intValor)
+                    Case Else : txtLerFreqAr.Text = CStr(intValor)
+                End Select
+            Case gcstAsyncOLSendCalibWMT305Default, gcstAsyncOLSendCalibWMT305DefaultModbus
+                ' The device took the default: its box turns to the colour of a step done.
+                If Not FunBln_WMT305_Calibrar(pstrBuffer) Then Exit Sub
+                If pintCommandIndex = gcstAsyncOLSendCalibWMT305Default Then txtDefaultCalSent.BackColor = DefColorOK Else txtDefaultModSent.BackColor = DefColorOK
+            Case gcstAsyncOLSendcmd11
+                ' The 11h reply (report slave id) holds the serial number at bytes 10 and 11, high byte first.
+                If MCO_FunboolEnvRecDado(1, pstrBuffer, strResposta, 11) AndAlso Len(strResposta) >= 11 Then
+                    txtSerial.Text = CStr(Asc(Mid(strResposta, 10, 1)) * 256 + Asc(Mid(strResposta, 11, 1)))
+                End If
+            Case gcstAsyncOLSendCmdModbus03
+                ' The clock's registers from byte 4: minute, hour, day, month and year (two digits, as sent).
+                If MCO_FunboolEnvRecDado(1, pstrBuffer, strResposta, 13) AndAlso Len(strResposta) >= 13 Then
+                    Dim intCampo(4) As Integer
+                    For i As Integer = 0 To 4
+                        intCampo(i) = Asc(Mid(strResposta, 4 + 2 * i, 1)) * 256 + Asc(Mid(strResposta, 5 + 2 * i, 1))
+                    Next
+                    lblDataHora.Text = Format(intCampo(2), "00") & "/" & Format(intCampo(3), "00") & "/" & Format(intCampo(4), "00") & " " & _
+                                       Format(intCampo(1), "00") & ":" & Format(intCampo(0), "00")
+                End If
             Case gcstAsyncOLSendReadTempCompen, gcstAsyncOLSendReadCoefCompTemp_1
                 If Not FunBln_WMT305_CalibrarFloat(pstrBuffer, sngValor) Then Exit Sub
                 If pintCommandIndex = gcstAsyncOLSendReadTempCompen Then txtTempReadRef.Text = CStr(sngValor) Else txtCoefCompTemp_1.Text = CStr(sngValor)
@@ -594,6 +626,161 @@ Partial Public Class frmWMT305_Calibracao
             lblArqDataCompTemp.Text = System.IO.File.GetLastWriteTime(dlg.FileName).ToShortDateString()
             lblArqHorarioCompTemp.Text = System.IO.File.GetLastWriteTime(dlg.FileName).ToShortTimeString()
         End Using
+    End Sub
+#End Region
+
+#Region "Calibration steps, reads and writes"
+    ' The "@" codes below are data the device's calibration takes: the code shows none for these buttons, so
+    ' each sits where the screen's numbering leaves room (span PT100 2 after zero 1; outputs 8 to 10 after
+    ' zero 1 at 7; coefficient writes 26 to 30 after 19 to 25; reads "2" to "5" and "8", "9" beside "6", "7";
+    ' defaults 16 and 17 as on the WUC211 screen; serial 3; air set point and frequency 5 and 6).
+    Private Sub Sub_FilaComandoCalib(ByVal pintCodigo As Integer, ByVal pstrDados As String, ByVal pintComando As Integer)
+        Dim lLen As Long = 0
+        If (gintOnLineStatus And 1) = 0 Then Exit Sub
+        lLen = UBound(gAsyncCmmdSend) + 1
+        ReDim Preserve gAsyncCmmdSend(lLen)
+        gAsyncCmmdSend(lLen).Buffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMT305 \ 256) & Chr(gintSenhaCalibWMT305 Mod 256) & Chr(pintCodigo) & pstrDados
+        gAsyncCmmdSend(lLen).TimeOut = 1000
+        gAsyncCmmdSend(lLen).CommandIndex = pintComando
+    End Sub
+
+    ''' <summary>
+    ''' The four bytes of a float, high byte first, as the coefficient writes send them.
+    ''' </summary>
+    Private Function FunStr_FloatCalib(ByVal psngValor As Single) As String
+        Dim Bytes As Byte() = Nothing
+        FunBln_Convert_FloatTo4Bytes(psngValor, Bytes)
+        Return Chr(Bytes(3)) & Chr(Bytes(2)) & Chr(Bytes(1)) & Chr(Bytes(0))
+    End Function
+
+    Private Sub cmdSpanPT100_620mV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpanPT100_620mV.Click
+        Call Sub_FilaComandoCalib(2, vbNullChar & vbNullChar & vbNullChar, gcstAsyncOLSendCalibWMT305SpanPT100)
+    End Sub
+
+    ' Analog outputs: span of output 1, zero and span of output 2, with two zero bytes as the zero of output 1.
+    Private Sub cmdSpamSaidaAnalog1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpamSaidaAnalog1.Click
+        Call Sub_FilaComandoCalib(8, Chr(0) & Chr(0), gcstAsyncOLSendCalibWMT305SpamSaidaAnalog1)
+    End Sub
+
+    Private Sub cmdCalZeroSaidaAnalog2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCalZeroSaidaAnalog2.Click
+        Call Sub_FilaComandoCalib(9, Chr(0) & Chr(0), gcstAsyncOLSendCalibWMT305ZeroSaidaAnalog2)
+    End Sub
+
+    Private Sub cmdSpamSaidaAnalog2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpamSaidaAnalog2.Click
+        Call Sub_FilaComandoCalib(10, Chr(0) & Chr(0), gcstAsyncOLSendCalibWMT305SpamSaidaAnalog2)
+    End Sub
+
+    Private Sub cmdLerZeroSaidaAnalogica1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerZeroSaidaAnalogica1.Click
+        Call Sub_FilaLeituraCalib("2", gcstAsyncOLSendLerZeroSaidaAnalogica1)
+    End Sub
+
+    Private Sub cmdLerSpanSaidaAnalogica1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerSpanSaidaAnalogica1.Click
+        Call Sub_FilaLeituraCalib("3", gcstAsyncOLSendLerSpanSaidaAnalogica1)
+    End Sub
+
+    Private Sub cmdLerZeroSaidaAnalogica2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerZeroSaidaAnalogica2.Click
+        Call Sub_FilaLeituraCalib("4", gcstAsyncOLSendLerZeroSaidaAnalogica2)
+    End Sub
+
+    Private Sub cmdLerSpanSaidaAnalogica2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerSpanSaidaAnalogica2.Click
+        Call Sub_FilaLeituraCalib("5", gcstAsyncOLSendLerSpanSaidaAnalogica2)
+    End Sub
+
+    ' Air set point and frequency: a word, high byte first, as the RF writes send it.
+    Private Sub cmdSetPointAr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSetPointAr.Click
+        Dim intValor As Integer = CInt(nUDSetPointAr.Value)
+        Call Sub_FilaComandoCalib(5, Chr(intValor \ 256) & Chr(intValor Mod 256), gcstAsyncOLSendCalibWMT305SetPointAr)
+    End Sub
+
+    Private Sub cmdFreqAr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFreqAr.Click
+        Dim intValor As Integer = CInt(nUDFreqAr.Value)
+        Call Sub_FilaComandoCalib(6, Chr(intValor \ 256) & Chr(intValor Mod 256), gcstAsyncOLSendCalibWMT305FreqAr)
+    End Sub
+
+    Private Sub cmdLerSetPointAr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerSetPointAr.Click
+        Call Sub_FilaLeituraCalib("8", gcstAsyncOLSendCalibWMT305LerSetPointAr)
+    End Sub
+
+    Private Sub cmdLerFreqAr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerFreqAr.Click
+        Call Sub_FilaLeituraCalib("9", gcstAsyncOLSendCalibWMT305LerFreqAr)
+    End Sub
+
+    ' Float writes, twins of the reads "7" (reference temperature) and "6" (coefficient) and of the curve 2 writes.
+    Private Sub cmdSendTempReferencia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSendTempReferencia.Click
+        Call Sub_FilaComandoCalib(30, FunStr_FloatCalib(CSng(nUDSendTempRef.Value)), gcstAsyncOLSendWriteTempCompen)
+    End Sub
+
+    Private Sub cmdWriteCoefCompTemp_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWriteCoefCompTemp_1.Click
+        Call Sub_FilaComandoCalib(29, FunStr_FloatCalib(CSng(nUDCoefCompTemp_1.Value)), gcstAsyncOLSendWriteCoefCompTemp_1)
+    End Sub
+
+    Private Sub cmdWriteCoefCompTemp_F2_C_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWriteCoefCompTemp_F2_C.Click
+        Call Sub_FilaComandoCalib(26, FunStr_FloatCalib(CSng(nUDCoefCompTemp_F2_C.Value)), gcstAsyncOLSendWriteCoefCompTemp_F2_C)
+    End Sub
+
+    Private Sub cmdWriteCoefCompTemp_F2_D_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWriteCoefCompTemp_F2_D.Click
+        Call Sub_FilaComandoCalib(27, FunStr_FloatCalib(CSng(nUDCoefCompTemp_F2_D.Value)), gcstAsyncOLSendWriteCoefCompTemp_F2_D)
+    End Sub
+
+    Private Sub cmdWriteCoefCompTemp_F2_Media_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWriteCoefCompTemp_F2_Media.Click
+        Call Sub_FilaComandoCalib(28, FunStr_FloatCalib(CSng(nUDCoefCompTemp_F2_Media.Value)), gcstAsyncOLSendWriteCoefCompTemp_F2_Media)
+    End Sub
+
+    ' Defaults, each after a Yes, as on the other calibration screens.
+    Private Sub cmdDefaultCal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDefaultCal.Click
+        If MessageBox.Show("Deseja realmente enviar o comando Default Calibração?", "Garravel", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+            Call Sub_FilaComandoCalib(16, Chr(0) & Chr(0) & Chr(0) & Chr(0), gcstAsyncOLSendCalibWMT305Default)
+        End If
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If MessageBox.Show("Deseja realmente enviar o comando Default Modbus?", "Garravel", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+            Call Sub_FilaComandoCalib(17, Chr(0) & Chr(0), gcstAsyncOLSendCalibWMT305DefaultModbus)
+        End If
+    End Sub
+
+    ' Serial number: read with the 11h frame (MDC_SubSendCmd11), written high byte first.
+    Private Sub cmdLerSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerSerial.Click
+        Call MDC_SubSendCmd11()
+    End Sub
+
+    Private Sub cmdEnviarSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnviarSerial.Click
+        Call Sub_FilaComandoCalib(3, Chr(nUDSerial.Value \ 256) & Chr(nUDSerial.Value Mod 256), gcstAsyncOLSendWMT305TrocaSerial)
+    End Sub
+
+    ''' <summary>
+    ''' The device clock: its five registers (minute to year, the order of the "@" writes 31 to 35) read
+    ''' with function 3 from the offset of MINUTO in the _Modbus table.
+    ''' </summary>
+    Private Sub cmdLerDataHora_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLerDataHora.Click
+        Dim lLen As Long = 0
+        Dim intID As Integer = 0
+        Dim strNomeEqui As String = ""
+        If (gintOnLineStatus And 1) = 0 Then Exit Sub
+        Call Sub_GetIDandNomeEqui(intID, strNomeEqui)
+        Dim intOffset As Integer = MDBFunInt_GetOffsetWMT305(strNomeEqui & "_Modbus", "MINUTO")
+        If intOffset < 0 Then Exit Sub
+        lLen = UBound(gAsyncCmmdSend) + 1
+        ReDim Preserve gAsyncCmmdSend(lLen)
+        gAsyncCmmdSend(lLen).Buffer = Chr(gbytID) & Chr(3) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) & Chr(0) & Chr(5)
+        gAsyncCmmdSend(lLen).TimeOut = 1000
+        gAsyncCmmdSend(lLen).CommandIndex = gcstAsyncOLSendCmdModbus03
+    End Sub
+
+    ''' <summary>
+    ''' Clears the calibration results shown (nothing is sent), after a Yes.
+    ''' </summary>
+    Private Sub cmdResetCalib_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdResetCalib.Click
+        If MessageBox.Show("Deseja realmente resetar a calibração?", "Garravel", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+            For Each txtValor As TextBox In New TextBox() {txtZeroPT100AD_C1, txtZeroPT100AD_C1_Linha, txtSpanPT100_700mV, txtSpanPT100_AD700mV, _
+                                                            txtLerZeroSaidaAnalogica1, txtLerSpanSaidaAnalogica1, txtLerZeroSaidaAnalogica2, txtLerSpanSaidaAnalogica2}
+                txtValor.Text = String.Empty
+                txtValor.BackColor = SystemColors.Control
+            Next
+        End If
+    End Sub
+
+    Private Sub tabCalSensor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabCalSensor.Click
     End Sub
 #End Region
 

@@ -559,6 +559,130 @@ Public Class WMT305TelasTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The calibration screen opened from frmMain (Calibração), online, an operator of the level given
+    ''' logged in through the device; the routine runs on it, then the screen closes.
+    ''' </summary>
+    Private Shared Sub NaCalibracao(ByVal pintNivel As Integer, ByVal objRotina As Action(Of frmWMT305_Calibracao))
+        Dim objUsers As DAO.Database = NovoOperador()
+        objUsers.Execute("UPDATE Cadastros SET [Level] = " & pintNivel & " WHERE Nome = 'Fama'")
+        Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
+        Dim blnTimer As Boolean = objMain.tmrOnLineComm.Enabled
+        Try
+            ' Online as frmOnline leaves it once the device answers: its Calibração menu on.
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objMain.Sub_GoOnline()
+                                                       objMain.MnuCalibracao.PerformClick()
+                                                   End Sub))
+            Dim objTela As frmWMT305_Calibracao = Garravel.My.MyProject.Forms.frmWMT305_Calibracao
+            Assert.True(objTela.Visible)
+            objTela.txtUsuario.Text = "fama"
+            objTela.txtSenha.Text = "1234"
+            Clica(objTela.btnLogin)
+            ExecutaUltimo()
+            Assert.True(objTela.gbCalibracao.Visible)
+            objRotina(objTela)
+        Finally
+            objMain.sub_GoOffline()
+            Mod_Comm.gintOnLineStatus = 0
+            objMain.tmrOnLineComm.Enabled = blnTimer
+            FechaTelas()
+            RemoveOperador(objUsers)
+        End Try
+    End Sub
+
+    ''' <summary>The command a button queued, run by the online executor; no message box.</summary>
+    Private Shared Sub ExecutaUltimo()
+        Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+    End Sub
+
+    ''' <summary>
+    ''' Calibration, a value the device keeps: the air set point goes with its code (5) and the word,
+    ''' and its read ("8") shows the word the device sends back in the box beside Ler.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_SetPointArEnviadoELidoNaCaixa()
+        Using objDevice As New DispositivoStandIn(38)
+            NaCalibracao(0, Sub(objTela)
+                                objTela.nUDSetPointAr.Value = 1234
+                                Clica(objTela.cmdSetPointAr)
+                                ExecutaUltimo()
+                                Clica(objTela.cmdLerSetPointAr)
+                                ExecutaUltimo()
+                                Assert.Equal("0", objTela.txtLerSetPointAr.Text)
+                            End Sub)
+            Assert.Contains(" 01 40 27 0F 05 04 D2", objDevice.Registro())
+            Assert.Contains(" 01 40 27 0F 38 00 00", objDevice.Registro())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Calibration step: the PT100 span (code 2, twin of the zero's 1) shows the AD count of the reply
+    ''' in its box, red outside the band.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_SpanPT100MostraOADNaCaixa()
+        Using objDevice As New DispositivoStandIn(38)
+            NaCalibracao(0, Sub(objTela)
+                                Clica(objTela.cmdSpanPT100_620mV)
+                                ExecutaUltimo()
+                                Assert.Equal("0", objTela.txtSpanPT100_AD700mV.Text)
+                                Assert.Equal(DefColorError, objTela.txtSpanPT100_AD700mV.BackColor)
+                            End Sub)
+            Assert.Contains(" 01 40 27 0F 02 00 00 00", objDevice.Registro())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Default calibration, after a Yes: code 16 goes to the device and its box turns to the colour of
+    ''' a step done once the device takes it.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_DefaultAceitoMarcaACaixa()
+        Using objDevice As New DispositivoStandIn(38)
+            NaCalibracao(0, Sub(objTela)
+                                Assert.NotEmpty(Responde(Sub() Clica(objTela.cmdDefaultCal)))
+                                ExecutaUltimo()
+                                Assert.Equal(DefColorOK, objTela.txtDefaultCalSent.BackColor)
+                            End Sub)
+            Assert.Contains(" 01 40 27 0F 10 00 00 00 00", objDevice.Registro())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Serial number, for the internal level: Ler shows the serial of the device's 11h reply, Enviar
+    ''' sends the new one (code 3, high byte first).
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_SerialLidoEEnviado()
+        Using objDevice As New DispositivoStandIn(38, "--serial 4321")
+            NaCalibracao(1, Sub(objTela)
+                                Clica(objTela.cmdLerSerial)
+                                ExecutaUltimo()
+                                Assert.Equal("4321", objTela.txtSerial.Text)
+                                objTela.nUDSerial.Value = 1000
+                                Clica(objTela.cmdEnviarSerial)
+                                ExecutaUltimo()
+                            End Sub)
+            Assert.Contains(" 01 40 27 0F 03 03 E8", objDevice.Registro())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The device clock: one function 3 read of its five registers (MINUTO to ANO), shown day first.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_RelogioLido()
+        Using objDevice As New DispositivoStandIn(38)
+            NaCalibracao(0, Sub(objTela)
+                                Clica(objTela.cmdLerDataHora)
+                                ExecutaUltimo()
+                                Assert.Equal("00/00/00 00:00", objTela.lblDataHora.Text)
+                            End Sub)
+            Assert.Contains(" 01 03 " & Hex4(Offset("WMT305_Modbus", "MINUTO")) & " 00 05", objDevice.Registro())
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>

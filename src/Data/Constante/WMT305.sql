@@ -103,7 +103,13 @@ INSERT INTO [WMT305_Modbus] (Mnemonico, Descricao, Descricao_POR, Descricao_ENG,
  ('COD2H', 'Curva RF2: coeficiente d (palavra alta)', 'Curva RF2: coeficiente d (palavra alta)', 'RF2 curve: coefficient d (high word)', 40070, 69, 0, -1, -1, 0),
  ('COD2L', 'Curva RF2: coeficiente d (palavra baixa)', 'Curva RF2: coeficiente d (palavra baixa)', 'RF2 curve: coefficient d (low word)', 40071, 70, 0, -1, -1, 0),
  ('COE2H', 'Curva RF2: coeficiente e (palavra alta)', 'Curva RF2: coeficiente e (palavra alta)', 'RF2 curve: coefficient e (high word)', 40072, 71, 0, -1, -1, 0),
- ('COE2L', 'Curva RF2: coeficiente e (palavra baixa)', 'Curva RF2: coeficiente e (palavra baixa)', 'RF2 curve: coefficient e (low word)', 40073, 72, 0, -1, -1, 0);
+ ('COE2L', 'Curva RF2: coeficiente e (palavra baixa)', 'Curva RF2: coeficiente e (palavra baixa)', 'RF2 curve: coefficient e (low word)', 40073, 72, 0, -1, -1, 0),
+-- The device clock, which the calibration screen reads with function 3 (cmdLerDataHora): data the code shows no register for, placed after the map in the order of its "@" writes 31 to 35, outside the polled block.
+ ('MINUTO', 'Relógio: minuto', 'Relógio: minuto', 'Clock: minute', 40074, 73, 0, 0, 0, 0),
+ ('HORA', 'Relógio: hora', 'Relógio: hora', 'Clock: hour', 40075, 74, 0, 0, 0, 0),
+ ('DIA', 'Relógio: dia', 'Relógio: dia', 'Clock: day', 40076, 75, 0, 0, 0, 0),
+ ('MES', 'Relógio: mês', 'Relógio: mês', 'Clock: month', 40077, 76, 0, 0, 0, 0),
+ ('ANO', 'Relógio: ano (dois dígitos)', 'Relógio: ano (dois dígitos)', 'Clock: year (two digits)', 40078, 77, 0, 0, 0, 0);
 INSERT INTO [WMT305_Config] (Mnemonico, Descricao, Descricao_POR, Descricao_ENG, Modbus_End, Offset, Valor, Escrita, Pertence, TemPontoDecimal)
  SELECT Mnemonico, Descricao, Descricao_POR, Descricao_ENG, Modbus_End, Offset, Valor, Escrita, Pertence, TemPontoDecimal FROM [WMT305_Modbus];
 INSERT INTO [WMT305_Config] (Mnemonico, Descricao, Descricao_POR, Descricao_ENG) VALUES
