@@ -550,6 +550,33 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > Monitoring, online with a WUI101: Read scales its rows by its decimal point (ENGDP,
+    ''' register 40002), as with the WUC211.
+    ''' </summary>
+    <Fact>
+    Public Sub Monitoracao_ReadOnceScalesTheWUI101()
+        AbreModelo(22, "WUI101", 1)
+        Using objDevice As New DispositivoStandIn(22)
+            ' ENGDP (register 1) holds 1, ENGHI (register 2) 1234.
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(1) & Chr(0) & Chr(1)))
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(2) & Chr(4) & Chr(210)))
+            VaiOnline("02.08.16")
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuMonitoracao.PerformClick()))
+                Espera(Function() Mod_General.MGE_CheckIsFormOpened("frmmonitoracao"))
+                Dim objTela As frmmonitoracao = Forms.frmmonitoracao
+                Dim objLinha As DataGridViewRow = objTela.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("colMnemonico").Value) = "ENGHI")
+                objTela.cmdRead.PerformClick()
+                Espera(Function() {"1234", CStr(123.4)}.Contains(CStr(objLinha.Cells("colValor").Value)))
+                Assert.Equal(CStr(123.4), CStr(objLinha.Cells("colValor").Value))
+            Finally
+                VaiOffline()
+                Fecha("frmmonitoracao")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Tools > Monitoring, online with a WTC211: Read scales each channel's rows by that channel's
     ''' own decimal point (PD0 to PD4, registers 40090 to 40099, not side by side).
     ''' </summary>
