@@ -320,7 +320,8 @@ Public Class WUITests
 
     ''' <summary>
     ''' WUI211 configuration: the download it queues writes the channels into the device, and the
-    ''' upload reads them back into the working tables; the device's address (register 23) stays.
+    ''' upload reads them back into the working tables and the screen; the device's address
+    ''' (register 23) stays.
     ''' </summary>
     <Fact>
     Public Sub Communication_WUI211_DownloadThenUploadKeepsTheChannels()
@@ -348,6 +349,15 @@ Public Class WUITests
         End Using
         Assert.Equal(11, CInt(Campo("SELECT TipoSensor FROM [WUI211_Config] WHERE IndexCanal = 1")))
         Assert.Equal(1.0!, Valor("WUI211_Modbus", "ID"))
+        ' The screen opened again shows channel 1, the tab it opens on, as uploaded.
+        Dim intTipo As Integer = -1
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Garravel.My.MyProject.Forms.frmConfigWUI211.Show()
+                intTipo = Garravel.My.MyProject.Forms.frmConfigWUI211.cmbTipoSensor.SelectedIndex
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal(11, intTipo)
     End Sub
 
     ''' <summary>

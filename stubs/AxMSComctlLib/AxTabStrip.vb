@@ -54,6 +54,8 @@ Namespace Global.AxMSComctlLib
                 Return CType(Parent, TabControl).SelectedTab Is Me
             End Get
             Set(ByVal value As Boolean)
+                ' As the ActiveX strip: a tab set Selected raises the click events, the tab already selected too.
+                If value AndAlso Selected Then CType(Parent, AxTabStrip).Reclica()
                 If value Then CType(Parent, TabControl).SelectedTab = Me
             End Set
         End Property
@@ -125,6 +127,13 @@ Namespace Global.AxMSComctlLib
         Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
             If Not Quiet Then RaiseEvent ClickEvent(Me, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>BeforeClick and ClickEvent for the tab already selected, set Selected again.</summary>
+        Friend Sub Reclica()
+            If Quiet Then Return
+            RaiseEvent BeforeClick(Me, New ITabStripEvents_BeforeClickEvent)
+            RaiseEvent ClickEvent(Me, EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
