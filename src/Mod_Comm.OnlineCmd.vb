@@ -152,8 +152,15 @@ Partial Module Mod_Comm
             ' WMB101, WTC211 and WUC401 calibration screens: the same exchange, each with its own
             ' fields.
             Case gcstAsyncOLSendCalibWMB101EntZeroV To gcstAsyncOLSendCalibWMB101SaidaA, gcstAsyncOLSendCalibWMB101PrmDefault
-                If frmWMB101_Calibracao.FunBln_WMB101_Calibrar(pstrBuffer, intValor, intValorAD) Then
+                ' The screen's AD-log check reads the eight result boxes: it runs once this step's
+                ' box is filled, not at the end of the exchange.
+                Dim strADLog As String = strADLogDBPath
+                strADLogDBPath = ""
+                Dim blnCalibrado As Boolean = frmWMB101_Calibracao.FunBln_WMB101_Calibrar(pstrBuffer, intValor, intValorAD)
+                strADLogDBPath = strADLog
+                If blnCalibrado Then
                     Call frmWMB101_Calibracao.SubAtualizaValorCalib(MDOFunInt_IndiceCalibWMB101(pintCommandIndex), intValor, intValorAD)
+                    If strADLogDBPath <> "" Then Call frmWMB101_Calibracao.passDataADLogger()
                 End If
             Case gcstAsyncOLSendCalibWTC211Zero_C0 To gcstAsyncOLSendCalibWTC211SpanMV_C4
                 If frmWTC211_Calibracao.FunBln_WTC211_Calibrar(pstrBuffer, intValor, intValorAD) Then

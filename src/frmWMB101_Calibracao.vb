@@ -313,7 +313,7 @@ eFunBln_WMB101_Calibrar_Error:
 
     End Function
 
-    Private Sub passDataADLogger()
+    Friend Sub passDataADLogger()
         Dim zadual, satu_mA_adual, scataV_adual As Integer
         Dim span4mA_AD, span20mA_AD As Integer
         Dim span5V_AD, span10V_AD As Integer

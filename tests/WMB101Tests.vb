@@ -311,6 +311,37 @@ Public Class WMB101Tests
     End Sub
 
     ''' <summary>
+    ''' Calibration with the AD log on: the step that fills the last of the eight result boxes asks
+    ''' at once whether the calibration succeeded (closed unanswered: nothing is logged).
+    ''' </summary>
+    <Fact>
+    Public Sub Calibration_LastStepAsksToLogTheADValues()
+        Mod_Comm.gintOnLineStatus = 1
+        Dim objTela As frmWMB101_Calibracao = Garravel.My.MyProject.Forms.frmWMB101_Calibracao
+        objTela.Show()
+        objTela.gbCalibracao.Visible = True
+        objTela.tabCalibracao.SelectedTab = objTela.tabGeral
+        ' Seven steps done; Span 5 V is the last.
+        For Each objCaixa As Windows.Forms.TextBox In {objTela.txtZeroEntTensao_AD, objTela.txt1mAEntCorrente, objTela.txtCalibrarSaidaTensao,
+                                                       objTela.txtSpan20mA_AD, objTela.txtSpan4mA_AD, objTela.txtSpan10V_AD, objTela.txtCaliSaidaCorrente}
+            objCaixa.Text = "1"
+        Next
+        objTela.cmdSpan5V.PerformClick()
+        Dim strLog As String = Mod_General.strADLogDBPath
+        Mod_General.strADLogDBPath = "ADLog.mdb"
+        Dim objDispositivo As New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 503, 61000))
+        Dim lstCaixas As List(Of String)
+        Try
+            lstCaixas = ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer)
+        Finally
+            objDispositivo.Para()
+            Mod_General.strADLogDBPath = strLog
+        End Try
+        objTela.Close()
+        Assert.StartsWith("A calibração foi concluída com sucesso?", Assert.Single(lstCaixas))
+    End Sub
+
+    ''' <summary>
     ''' Chart: a reading adds a row to the history file with the input (EAI) and output (OUT).
     ''' </summary>
     <Fact>
