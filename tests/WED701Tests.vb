@@ -335,7 +335,8 @@ Public Class WED701Tests
 
     ''' <summary>
     ''' Memory: Download file brings the selected file, frame by frame, into the chosen folder,
-    ''' through the screen's own download worker.
+    ''' through the screen's own download worker; a file of that name there is replaced once the
+    ''' user answers Yes.
     ''' </summary>
     <Fact>
     Public Sub Memory_DownloadTheSelectedFile()
@@ -344,6 +345,7 @@ Public Class WED701Tests
         File.WriteAllText(Path.Combine(strCartao, "REGRA1.TXT"), "FORMAT: N")
         File.WriteAllText(Path.Combine(strCartao, "REGRA2.TXT"), strDados)
         Dim strPasta As String = PastaNova()
+        File.WriteAllText(Path.Combine(strPasta, "REGRA2.TXT"), "velho")
         Dim objTela As frmWED701_Comm = Tela()
         Using objDevice As DispositivoStandIn = Logger(strCartao)
             RodaEvento(objTela, "cmdExplorarMem_Click")
@@ -354,7 +356,7 @@ Public Class WED701Tests
                 Sub()
                     Invoca(objTela, "MnuBaixarFile_Click")
                     Assert.True(EsperaAte(Function() Not objTela.bgwThread_Comm_Baixar_WED701.IsBusy, 10))
-                End Sub, "OK")
+                End Sub, "Yes")
             Assert.Contains("Arquivo recebido com sucesso!", lstCaixas)
             Assert.Contains("|DL200 DWL REGRA2.TXT|", objDevice.Registro())
         End Using
