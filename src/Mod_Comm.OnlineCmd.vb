@@ -194,10 +194,16 @@ Partial Module Mod_Comm
             Case gcstAsyncOLSendCalibWBT306SenhaLibReg
                 Call frmWBT306_Calibracao.FunBln_SD300_HabilitaRegs()
             ' WBT306 "@" frames: the 5th byte is the step (enumWBT300_ComandoExec), the reply a float.
+            ' The AD-log check runs once this step's box is filled, as the WMB101's.
             Case gcstAsyncOLSendSenhaCalibWBT306 To gcstAsyncOLSendCalibWBT306SaidaCurr2, gcstAsyncOLSendCalibWBT306Default
                 Dim sngValor As Single
-                If frmWBT306_Calibracao.FunBln_WBT306_CalibrarFloat(pstrBuffer, sngValor) Then
+                Dim strADLog As String = strADLogDBPath
+                strADLogDBPath = ""
+                Dim blnCalibrado As Boolean = frmWBT306_Calibracao.FunBln_WBT306_CalibrarFloat(pstrBuffer, sngValor)
+                strADLogDBPath = strADLog
+                If blnCalibrado Then
                     Call frmWBT306_Calibracao.SubAtualizaValorCalib(Asc(Mid(pstrBuffer, 5, 1)), sngValor, 0)
+                    If strADLogDBPath <> "" Then Call frmWBT306_Calibracao.passDataADLogger()
                 End If
             Case gcstAsyncOLSendSenhaCalibWCC201
                 Call frmWCC201_Calibracao.FunBln_WCC201_SendSenhaCalibrar()

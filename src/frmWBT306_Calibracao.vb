@@ -394,7 +394,7 @@ L0:
     ''' boxes hold a value, else step 1 (AD input, 20 mA scale, analog and DA outputs) once its nine do.
     ''' Cancel records nothing.
     ''' </summary>
-    Private Sub passDataADLogger()
+    Friend Sub passDataADLogger()
         Dim txtEtapa() As TextBox
         Dim answer As DialogResult
         Dim l_Status As Integer = 0

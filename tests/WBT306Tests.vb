@@ -242,7 +242,7 @@ Public Class WBT306Tests
 
     ''' <summary>
     ''' Calibration's new buttons, logged in as an internal user: the XS/RS scale steps send their values
-    ''' and show the device's answers in their boxes; Save then goes out and the ADLogger records step 2;
+    ''' and show the device's answers in their boxes, the fourth's exchange recording step 2 in the ADLogger; Save goes out;
     ''' Default, answered Yes, goes out with no box; the serial is written, and read back by 11h into its box.
     ''' </summary>
     <Fact>
@@ -278,17 +278,20 @@ Public Class WBT306Tests
                 Assert.Contains(" 01 40 01 02 13 00 00 00 00", objDevice.Registro())
 
                 frm.nUDZeroEscalaXS.Value = 100
-                For Each objBotao As System.Windows.Forms.Button In New System.Windows.Forms.Button() {frm.cmdZeroEscalaXS, frm.cmdSpanEscalaXS, frm.cmdZeroEscalaRS, frm.cmdSpanEscalaRS}
+                For Each objBotao As System.Windows.Forms.Button In New System.Windows.Forms.Button() {frm.cmdZeroEscalaXS, frm.cmdSpanEscalaXS, frm.cmdZeroEscalaRS}
                     objBotao.PerformClick()
                     Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
                 Next
+                ' The fourth box filled: the step's own exchange asks and records step 2.
+                frm.cmdSpanEscalaRS.PerformClick()
+                Assert.Equal(2, Responde(Sub() Mod_Comm.MDOSub_OnlineCmdAssincrono(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer, 1000)).Count)
                 ' 100 as the float 42C80000, after the password and the step code 1.
                 Assert.Contains(" 01 40 01 02 01 42 C8 00 00", objDevice.Registro())
                 Assert.Equal({"0", "0", "0", "0"}, {frm.txtZeroEscalaXS.Text, frm.txtSpanEscalaXS.Text, frm.txtZeroEscalaRS.Text, frm.txtSpanEscalaRS.Text})
 
-                ' With the four boxes filled, Save's exchange asks and records step 2.
+                ' Save (the boxes still filled, it asks again: closed, nothing more is recorded).
                 frm.cmdSalvar.PerformClick()
-                Assert.Equal(2, Responde(Sub() Mod_Comm.MDOSub_OnlineCmdAssincrono(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer, 1000)).Count)
+                ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer)
                 Assert.Contains(" 01 40 01 02 12 00 00 00 00", objDevice.Registro())
             Finally
                 Mod_Comm.gintOnLineStatus = 0
