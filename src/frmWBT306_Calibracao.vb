@@ -347,7 +347,7 @@ L0:
     ''' <summary>
     ''' Shows the reply of a calibration command: pintIndex is the function code of the "@" frame
     ''' (enumWBT300_ComandoExec), psngValor the value the device answered. The password frame (code 0) unlocks
-    ''' the screen; every other step shows its value in its box. Save, default and the serial have no box.
+    ''' the screen; every other step shows its value in its box, the default lights its box. Save and the serial have no box.
     ''' </summary>
     Public Sub SubAtualizaValorCalib(ByVal pintIndex As Integer, ByVal psngValor As Single, ByVal pintValorAD As Integer)
         Dim txtValor As TextBox = Nothing
@@ -381,6 +381,8 @@ L0:
                 txtValor = txtSaidaCurr1
             Case enumWBT300_ComandoExec.DA2_CONSTANTE20MA
                 txtValor = txtSaidaCurr2
+            Case enumWBT300_ComandoExec.DEFAULT_CALIB ' the light beside Default, red since the load
+                txtDefaultSent.BackColor = DefColorOK
         End Select
 
         If txtValor IsNot Nothing Then

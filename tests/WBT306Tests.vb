@@ -243,7 +243,7 @@ Public Class WBT306Tests
     ''' <summary>
     ''' Calibration's new buttons, logged in as an internal user: the XS/RS scale steps send their values
     ''' and show the device's answers in their boxes, the fourth's exchange recording step 2 in the ADLogger; Save goes out;
-    ''' Default, answered Yes, goes out with no box; the serial is written, and read back by 11h into its box.
+    ''' Default, answered Yes, goes out and lights its box; the serial is written, and read back by 11h into its box.
     ''' </summary>
     <Fact>
     Public Sub Calibracao_EscalasSalvarDefaultESerial()
@@ -276,6 +276,7 @@ Public Class WBT306Tests
                 Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWBT306Default, FamaApoio.UltimoComando().CommandIndex)
                 Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
                 Assert.Contains(" 01 40 01 02 13 00 00 00 00", objDevice.Registro())
+                Assert.Equal(Mod_General.DefColorOK, frm.txtDefaultSent.BackColor)
 
                 frm.nUDZeroEscalaXS.Value = 100
                 For Each objBotao As System.Windows.Forms.Button In New System.Windows.Forms.Button() {frm.cmdZeroEscalaXS, frm.cmdSpanEscalaXS, frm.cmdZeroEscalaRS}
