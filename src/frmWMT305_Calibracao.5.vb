@@ -484,13 +484,7 @@ Partial Public Class frmWMT305_Calibracao
     End Sub
 
     Private Sub Sub_FilaLeituraCalib(ByVal pstrCodigo As String, ByVal pintComando As Integer)
-        Dim lLen As Long = 0
-        If (gintOnLineStatus And 1) = 0 Then Exit Sub
-        lLen = UBound(gAsyncCmmdSend) + 1
-        ReDim Preserve gAsyncCmmdSend(lLen)
-        gAsyncCmmdSend(lLen).Buffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMT305 \ 256) & Chr(gintSenhaCalibWMT305 Mod 256) & pstrCodigo & Chr(0) & Chr(0)
-        gAsyncCmmdSend(lLen).TimeOut = 1000
-        gAsyncCmmdSend(lLen).CommandIndex = pintComando
+        Call Sub_FilaComandoCalib(Asc(pstrCodigo), Chr(0) & Chr(0), pintComando)
     End Sub
 
     ' Valor lido por um comando da fila (o executor da fila o chama): uma palavra para as frequências
