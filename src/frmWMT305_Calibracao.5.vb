@@ -590,7 +590,8 @@ Partial Public Class frmWMT305_Calibracao
     Private Sub cmdEscreverTodosCoefTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEscreverTodosCoefTemp.Click
         cmdWriteCoefCompTemp_F1_A.PerformClick() : cmdWriteCoefCompTemp_F1_B.PerformClick() : cmdWriteCoefCompTemp_F1_C.PerformClick()
         cmdWriteCoefCompTemp_F1_D.PerformClick() : cmdWriteCoefCompTemp_F1_Media.PerformClick()
-        cmdWriteCoefCompTemp_F2_A.PerformClick() : cmdWriteCoefCompTemp_F2_B.PerformClick()
+        cmdWriteCoefCompTemp_F2_A.PerformClick() : cmdWriteCoefCompTemp_F2_B.PerformClick() : cmdWriteCoefCompTemp_F2_C.PerformClick()
+        cmdWriteCoefCompTemp_F2_D.PerformClick() : cmdWriteCoefCompTemp_F2_Media.PerformClick()
     End Sub
 
     ' Relógio: hora do PC nos campos de envio.

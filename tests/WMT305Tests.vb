@@ -647,6 +647,24 @@ Public Class WMT305TelasTests
     End Sub
 
     ''' <summary>
+    ''' Escrever todos, on its page: the ten coefficients of both curves go out, codes 19 (F1_A) to 28 (F2_Media).
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_EscreverTodosEnviaOsDezCoeficientes()
+        Using objDevice As New DispositivoStandIn(38)
+            NaCalibracao(0, Sub(objTela)
+                                objTela.tabCalibracao.SelectedTab = objTela.tabCompTemp
+                                objTela.tabCompTempAutoManual.SelectedTab = objTela.tabTempCompAuto
+                                objTela.cmdEscreverTodosCoefTemp.PerformClick()
+                                ExecutaFila()
+                            End Sub)
+            For intCodigo As Integer = 19 To 28
+                Assert.Contains(" 01 40 27 0F " & Hex(intCodigo) & " 00 00 00 00", objDevice.Registro())
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Default calibration, after a Yes: code 16 goes to the device and its box turns to the colour of
     ''' a step done once the device takes it.
     ''' </summary>
