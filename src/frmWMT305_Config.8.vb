@@ -1288,7 +1288,10 @@ Partial Public Class frmWMT305_Config
     Private Sub cmbAbrir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAbrir.Click
         Using dlg As New SaveFileDialog
             dlg.Filter = "Log (*.Log)|*.Log"
-            If dlg.ShowDialog() = DialogResult.OK Then txtFileOpened.Text = dlg.FileName
+            If dlg.ShowDialog() = DialogResult.OK Then
+                txtFileOpened.Text = dlg.FileName
+                cmdExplorarMem.Enabled = True
+            End If
         End Using
     End Sub
 

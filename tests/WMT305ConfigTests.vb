@@ -76,8 +76,8 @@ Public Class WMT305ConfigTests
     End Sub
 
     ''' <summary>
-    ''' Memory: with the data logger on the device holds a packet of its readings; the download
-    ''' reads the packets PLOG counts into the chosen .Log file, which frmWMT305_DataLog opens.
+    ''' Memory: with the data logger on the device holds a packet of its readings; Ler Memória, once
+    ''' Local has chosen the .Log file, reads the packets PLOG counts into it, which frmWMT305_DataLog opens.
     ''' </summary>
     <Fact>
     Public Sub Memoria_BaixadaParaOArquivoLog()
@@ -86,8 +86,13 @@ Public Class WMT305ConfigTests
             ' The phase shift the device measures (DEFA, register 4), then the data logger on.
             Assert.Empty(ProgramaTeste.Executa(Mod_Comm.gcstAsyncOLDownloadOnlineWMT305, Chr(1) & Chr(6) & Chr(0) & Chr(4) & Chr(4) & Chr(210)))
             Clica("cmdAquiR1Iniciar_Click")
-            mobjTela.txtFileOpened.Text = strArquivo
-            Clica("cmdExplorarMem_Click")
+            ' On the Data Logger tab, the file chosen with Local (its save dialog answered), then Ler Memória.
+            mobjTela.tabWMT305.SelectedTab = mobjTela.tabDataLogger
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() mobjTela.cmbAbrir.PerformClick(), strArquivo))
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
+            mobjTela.cmdExplorarMem.PerformClick()
+            Assert.Equal(1, UBound(Mod_Comm.gAsyncCmmdSend))
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Assert.True(EsperaAte(Function() Not mobjTela.bgwThread_Comm_Baixar_DataLogger.IsBusy, 10))))
             Assert.Contains("RX 00 00 00 00 00 06 01 03 " & Hex4(Offset("WMT305_Modbus", "MLOG")) & " 00 0D", mobjDevice.Registro())
 
