@@ -359,18 +359,16 @@ Public Class frmWBT306_DataLog
                 rsDAO_IN.Edit()
 
                 Select Case pintIndexCol
-                    Case 0
-                        intIndex = dgLog.Rows(pintIndexRow).Cells(0).Value
                     Case 1
-                        strEvento = dgLog.Rows(pintIndexRow).Cells(1).Value
+                        intIndex = dgLog.Rows(pintIndexRow).Cells(1).Value
                     Case 2
-                        strTag = dgLog.Rows(pintIndexRow).Cells(2).Value
-                        rsDAO_IN.Fields("TAG").Value = strTag
+                        strEvento = dgLog.Rows(pintIndexRow).Cells(2).Value
                     Case 3
-                        strEvento = dgLog.Rows(pintIndexRow).Cells(3).Value
-                        rsDAO_IN.Fields("Evento").Value = strEvento
+                        strTag = dgLog.Rows(pintIndexRow).Cells(3).Value
+                        rsDAO_IN.Fields("TAG").Value = strTag
                     Case 4
-
+                        strEvento = dgLog.Rows(pintIndexRow).Cells(4).Value
+                        rsDAO_IN.Fields("Evento").Value = strEvento
                     Case 5
 
                     Case 6
@@ -378,16 +376,18 @@ Public Class frmWBT306_DataLog
                     Case 7
 
                     Case 8
-                        dblBrixMel = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(8).Value), dgLog.Rows(pintIndexRow).Cells(8).Value, 0)
-                        rsDAO_IN.Fields("BrixMel").Value = System.Math.Round(dblBrixMel, 3)
+
                     Case 9
-                        dblBrixMassa = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(9).Value), dgLog.Rows(pintIndexRow).Cells(9).Value, 0)
-                        rsDAO_IN.Fields("BrixMassa").Value = System.Math.Round(dblBrixMassa, 3)
+                        dblBrixMel = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(9).Value), dgLog.Rows(pintIndexRow).Cells(9).Value, 0)
+                        rsDAO_IN.Fields("BrixMel").Value = System.Math.Round(dblBrixMel, 3)
                     Case 10
-                        dblPol = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(10).Value), dgLog.Rows(pintIndexRow).Cells(10).Value, 0)
+                        dblBrixMassa = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(10).Value), dgLog.Rows(pintIndexRow).Cells(10).Value, 0)
+                        rsDAO_IN.Fields("BrixMassa").Value = System.Math.Round(dblBrixMassa, 3)
+                    Case 12
+                        dblPol = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(12).Value), dgLog.Rows(pintIndexRow).Cells(12).Value, 0)
                         rsDAO_IN.Fields("Pol").Value = System.Math.Round(dblPol, 3)
-                    Case 11
-                        dblPureza = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(11).Value), dgLog.Rows(pintIndexRow).Cells(11).Value, 0)
+                    Case 14
+                        dblPureza = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(14).Value), dgLog.Rows(pintIndexRow).Cells(14).Value, 0)
                         rsDAO_IN.Fields("Pureza").Value = System.Math.Round(dblPureza, 3)
 
                 End Select
@@ -513,7 +513,7 @@ Public Class frmWBT306_DataLog
                     'Though it may be risky change the index value directly on datagrid field, it's not safe to allow that
                     'the replacement of the existing value by any other available value, with no specific mechanism
 
-                Case 6 To 9
+                Case 7 To 10
 
                     'Prevent to crash, and force to assume value zero
                     dgLog.Refresh()
@@ -543,7 +543,7 @@ Public Class frmWBT306_DataLog
                     'validation
                     If (dblCellValue > dblMaxValue) Or (dblCellValue < dblMinValue) Then
 
-                        MsgBox(GetStrings(526 + gintLanguage) & dgLog.Rows(eventArgs.RowIndex).Cells(0).Value, MsgBoxStyle.Critical)
+                        MsgBox(GetStrings(526 + gintLanguage) & dgLog.Rows(eventArgs.RowIndex).Cells("colIndex").Value, MsgBoxStyle.Critical)
                         dgLog.Rows(eventArgs.RowIndex).Cells(eventArgs.ColumnIndex).Value = 0
                         Exit Sub
 

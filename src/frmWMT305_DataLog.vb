@@ -485,36 +485,36 @@ Public Class frmWMT305_DataLog
                 rsCmd.Edit()
 
                 Select Case pintIndexCol
-                    Case 0
-                        intIndex = (dgLog.Rows(pintIndexRow).Cells(0).Value)
                     Case 1
-                        strTAG = (dgLog.Rows(pintIndexRow).Cells(1).Value)
+                        intIndex = (dgLog.Rows(pintIndexRow).Cells(1).Value)
                     Case 2
-                        strEvento = (dgLog.Rows(pintIndexRow).Cells(2).Value)
-                        rsCmd.Fields("TAG").Value = strEvento
+                        strTAG = (dgLog.Rows(pintIndexRow).Cells(2).Value)
                     Case 3
                         strEvento = (dgLog.Rows(pintIndexRow).Cells(3).Value)
-                        rsCmd.Fields("Evento").Value = strEvento
+                        rsCmd.Fields("TAG").Value = strEvento
                     Case 4
-                        dblDEFA = (dgLog.Rows(pintIndexRow).Cells(4).Value)
-                        rsCmd.Fields("DEFA").Value = dblDEFA
+                        strEvento = (dgLog.Rows(pintIndexRow).Cells(4).Value)
+                        rsCmd.Fields("Evento").Value = strEvento
                     Case 5
-                        dblATEN = (dgLog.Rows(pintIndexRow).Cells(5).Value)
-                        rsCmd.Fields("ATEN").Value = dblATEN
-                    Case 6
-                        dblPOTE = (dgLog.Rows(pintIndexRow).Cells(6).Value)
-                        rsCmd.Fields("POTE").Value = dblPOTE
+                        dblDEFA = (dgLog.Rows(pintIndexRow).Cells(5).Value)
+                        rsCmd.Fields("DEFA").Value = dblDEFA
                     Case 7
-                        dblFREQ = (dgLog.Rows(pintIndexRow).Cells(7).Value)
-                        rsCmd.Fields("FREQ").Value = dblFREQ
-                    Case 9
-                        dblBrix = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(9).Value), (dgLog.Rows(pintIndexRow).Cells(9).Value), 0)
-                        rsCmd.Fields("Brix").Value = Math.Round(dblBrix, 3)
-                    Case 10
-                        dblPol = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(10).Value), (dgLog.Rows(pintIndexRow).Cells(10).Value), 0)
-                        rsCmd.Fields("Pol").Value = Math.Round(dblPol, 3)
+                        dblATEN = (dgLog.Rows(pintIndexRow).Cells(7).Value)
+                        rsCmd.Fields("ATEN").Value = dblATEN
+                    Case 11
+                        dblPOTE = (dgLog.Rows(pintIndexRow).Cells(11).Value)
+                        rsCmd.Fields("POTE").Value = dblPOTE
                     Case 12
-                        dblPureza = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(12).Value), (dgLog.Rows(pintIndexRow).Cells(12).Value), 0)
+                        dblFREQ = (dgLog.Rows(pintIndexRow).Cells(12).Value)
+                        rsCmd.Fields("FREQ").Value = dblFREQ
+                    Case 13
+                        dblBrix = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(13).Value), (dgLog.Rows(pintIndexRow).Cells(13).Value), 0)
+                        rsCmd.Fields("Brix").Value = Math.Round(dblBrix, 3)
+                    Case 15
+                        dblPol = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(15).Value), (dgLog.Rows(pintIndexRow).Cells(15).Value), 0)
+                        rsCmd.Fields("Pol").Value = Math.Round(dblPol, 3)
+                    Case 17
+                        dblPureza = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(17).Value), (dgLog.Rows(pintIndexRow).Cells(17).Value), 0)
                         rsCmd.Fields("Pureza").Value = Math.Round(dblPureza, 3)
                 End Select
 
@@ -618,9 +618,8 @@ Public Class frmWMT305_DataLog
     End Sub
 
     ''' <summary>
-    ''' Columns 0 (Sel) and 1 (Index) are never checked. Columns 6 to 9 are DEFA_COMP, ATEN,
-    ''' ATEN_COMP and the sample temperature, all read-only in the designer. These checks therefore
-    ''' apply only to values written to those cells by code.
+    ''' Columns 0 (Sel) and 1 (Index) are never checked. Columns 9 to 13 are the sample temperature,
+    ''' Temp Comp, Potência, Frequência and BRIX; of these only BRIX is editable in the designer.
     ''' </summary>
     Private Sub dgLog_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgLog.CellValueChanged
 
@@ -629,7 +628,7 @@ Public Class frmWMT305_DataLog
             If e.ColumnIndex = 1 Then
                 Exit Sub
 
-            ElseIf (e.ColumnIndex >= 6 And e.ColumnIndex <= 9) Then
+            ElseIf (e.ColumnIndex >= 9 And e.ColumnIndex <= 13) Then
                 dgLog.Refresh()
                 If Not (IsNumeric(dgLog.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)) Then
                     MsgBox((GetStrings(523 + gintLanguage)), MsgBoxStyle.Critical)
@@ -649,7 +648,7 @@ Public Class frmWMT305_DataLog
 
 
                     If sngNumber > sngMax Or sngNumber < sngMin Then
-                        MsgBox((GetStrings(526 + gintLanguage)) & (dgLog.Rows(e.RowIndex).Cells(0).Value), MsgBoxStyle.Critical)
+                        MsgBox((GetStrings(526 + gintLanguage)) & (dgLog.Rows(e.RowIndex).Cells("colIndex").Value), MsgBoxStyle.Critical)
                         dgLog.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = (0)
                         Exit Sub
                     Else

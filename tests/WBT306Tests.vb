@@ -312,7 +312,8 @@ Public Class WBT306Tests
     ''' <summary>
     ''' Data log: a new .Log file made as the New button makes it, and Registrar, online, records the
     ''' reading that _Modbus holds (XS, RS, the current channel) as a row of the file and of the grid;
-    ''' a value typed in the second row is saved to that row's record.
+    ''' values typed under ºBrix Mel and ºBrix Massa in the second row are saved to their own fields of
+    ''' that row's record.
     ''' </summary>
     <Fact>
     Public Sub DataLog_RegistraALeitura()
@@ -341,16 +342,18 @@ Public Class WBT306Tests
             rs.Close()
             dbLog.Close()
 
-            ' A value typed in the second row goes to that row's record, not the first's (issue 28).
+            ' Values typed in the second row go to that row's record, not the first's (issue 28), each
+            ' under its own column's field (issue 31).
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
                                                        frm.cmbLog.PerformClick()
-                                                       frm.dgLog.Rows(1).Cells(9).Value = 5
+                                                       frm.dgLog.Rows(1).Cells("colBrixMel").Value = 11.5
+                                                       frm.dgLog.Rows(1).Cells("colBrixMassa").Value = 5
                                                    End Sub))
             dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "teste.Log"))
             rs = dbLog.OpenRecordset("SELECT * FROM [WBT306_Log] ORDER BY [Index] ASC")
-            Assert.True(IsDBNull(rs.Fields("BrixMassa").Value))
+            Assert.True(IsDBNull(rs.Fields("BrixMel").Value))
             rs.MoveNext()
-            Assert.Equal(5.0, CDbl(rs.Fields("BrixMassa").Value))
+            Assert.Equal({11.5, 5.0}, {CDbl(rs.Fields("BrixMel").Value), CDbl(rs.Fields("BrixMassa").Value)})
             rs.Close()
             dbLog.Close()
         Finally
