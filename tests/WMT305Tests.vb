@@ -324,7 +324,8 @@ Public Class WMT305TelasTests
     ''' <summary>
     ''' Data log (WMT306 V2): a new .Log file, made as cmdNovo makes it, records the live reading of
     ''' _Modbus; the temperature compensation then corrects the phase shift of each row by the
-    ''' coefficient; a temperature typed in the second row is saved to that row's record.
+    ''' coefficient; a ºBrix typed in the second row is saved to that row's record, and a sample
+    ''' temperature typed after it does not overwrite it.
     ''' </summary>
     <Fact>
     Public Sub DataLog_RegistraALeituraECompensaATemperatura()
@@ -357,10 +358,12 @@ Public Class WMT305TelasTests
             rs.Close()
             dbLog.Close()
 
-            ' A temperature typed in the second row goes to that row's record, not the first's (issue 28).
+            ' A ºBrix typed in the second row goes to that row's record, not the first's (issue 28), and
+            ' to BRIX, which the sample temperature typed after it leaves as it is (issue 31).
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
                                                        Clica(objTela.cmbLog)
-                                                       objTela.dgLog.Rows(1).Cells(9).Value = 28
+                                                       objTela.dgLog.Rows(1).Cells("colBrix").Value = 28
+                                                       objTela.dgLog.Rows(1).Cells("ColTempAmostra").Value = 31
                                                    End Sub))
             dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strPasta & strNome)
             rs = dbLog.OpenRecordset("SELECT * FROM [WMT306_Log] ORDER BY [Index] ASC", DAO.RecordsetTypeEnum.dbOpenDynaset)
