@@ -494,21 +494,19 @@ Partial Public Class frmWED701_Comm
                     gblnCancelTransfData = False
 
 
+                    'enviar comando para o WED701
+                    fstrCmdBaixarDados = "DL200 DWL " & strNomeArquivoDwl
+                    MWED701_ProIntIndexArquivo = fintIndexArquivo
+
                     ' The Else branch runs only when both workers are busy. CancelAsync only
                     ' requests cancellation and does not wait, and RunWorkerAsync throws if the
-                    ' download worker is still busy. The worker starts before fstrCmdBaixarDados
-                    ' and MWED701_ProIntIndexArquivo are set below, so its thread can begin before
-                    ' they hold this file's values.
+                    ' download worker is still busy.
                     If (bgwThread_Comm_Baixar_WED701.IsBusy = False) Or (frmMain.bgwThread_Comm_Status_WED701.IsBusy = False) Then
                         bgwThread_Comm_Baixar_WED701.RunWorkerAsync()
                     Else
                         frmMain.bgwThread_Comm_Status_WED701.CancelAsync()
                         bgwThread_Comm_Baixar_WED701.RunWorkerAsync()
                     End If
-
-                    'enviar comando para o WED701
-                    fstrCmdBaixarDados = "DL200 DWL " & strNomeArquivoDwl
-                    MWED701_ProIntIndexArquivo = fintIndexArquivo
                 Else
                     MsgBox("É necessário selecionar um caminho para download do arquivo!", vbExclamation)
                 End If

@@ -352,9 +352,11 @@ Public Class WED701Tests
             ExecutaFila()
             objTela.txtFileOpened.Text = strPasta
             objTela.ListView1.Items(1).Selected = True
+            ' Mono's PerformClick clicks a hidden item too.
+            Assert.True(objTela.MnuBaixarFile.Available)
             Dim lstCaixas As List(Of String) = RespondeCaixas(
                 Sub()
-                    Invoca(objTela, "MnuBaixarFile_Click")
+                    objTela.MnuBaixarFile.PerformClick()
                     Assert.True(EsperaAte(Function() Not objTela.bgwThread_Comm_Baixar_WED701.IsBusy, 10))
                 End Sub, "Yes")
             Assert.Contains("Arquivo recebido com sucesso!", lstCaixas)
