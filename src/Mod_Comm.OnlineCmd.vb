@@ -62,13 +62,17 @@ Partial Module Mod_Comm
                 End If
 
             ' Upload of the device's configuration into Trab.mdb (MCO_FunBoolUpload is False when
-            ' it went well).
+            ' it went well). The WUI211 configuration screen's Upload runs the screen's own upload,
+            ' which shows the channels read; the open WMB101 configuration screen shows the values read.
             Case gcstAsyncOLSendUploadWUI211, gcstAsyncOLSendUploadWUC711, gcstAsyncOLSendUploadWUC712, _
                  gcstAsyncOLSendUploadWMB101, gcstAsyncOLSendUploadWUC401, gcstAsyncOLSendUploadWBT306, _
                  gcstAsyncOLSendUploadWUI101, gcstAsyncOLSendUploadWUC211, gcstAsyncOLSendUploadWCC201, _
                  gcstAsyncOLSendUploadWTC211, gcstAsyncOLSendUploadWMT305
-                If Not MCO_FunBoolUpload() Then
+                If pintCommandIndex = gcstAsyncOLSendUploadWUI211 AndAlso MGE_CheckIsFormOpened("frmConfigWUI211") Then
+                    If frmConfigWUI211.FunBlnUploadConfigWUI211() Then Call frmMain.Sub_IndicarMudanca(True)
+                ElseIf Not MCO_FunBoolUpload() Then
                     Call frmMain.Sub_IndicarMudanca(True)
+                    If MGE_CheckIsFormOpened("frmWMB101_ConfigR") Then Call frmWMB101_ConfigR.FunBlnUpdateControlsWMB101()
                 End If
 
             ' Port parameters of the device, shown by its Dwl_Up screen.

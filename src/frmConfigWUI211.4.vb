@@ -235,6 +235,8 @@ Partial Friend Class frmConfigWUI211
         ' flag at 0 it would overwrite the values just uploaded with the values held in memory.
         gintFlagControl = 1
         Mod_Sub_AtualizarArrayConfigAlarm()
+        ' Under Mono the screen shown again raises no Activated: the channel on screen is loaded here.
+        Call AtualizaControlesCanaisDM()
         frmMain.stBarLblOnOff.Text = "Offline"
 
         frmPrgBar.Close()

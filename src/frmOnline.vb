@@ -928,8 +928,10 @@ Public Class frmOnline
                     'UPLOAD ok! 
                     Select Case intIdentify
                         Case 1, 5, 6  '   'Abre Container do configurador Local do WUI211
-                            frmConfigWUI211.Show()
                             Call Mod_Sub_AtualizarArrayConfigAlarm()
+                            ' A screen still open (Mono closes no form while this dialog is up) opens again on the values read.
+                            If MGE_CheckIsFormOpened("frmConfigWUI211") Then frmConfigWUI211.Close()
+                            frmConfigWUI211.Show()
                         Case 2
                             frmWUC711Explorer.Show()
 

@@ -224,6 +224,39 @@ Public Class WMB101Tests
     End Sub
 
     ''' <summary>
+    ''' ConfigR: its Upload, queued as command 201, reads the device through the online executor and
+    ''' the screen shows the value read (the device's input maximum, 321, in place of the 500 shown);
+    ''' closed with Sair and opened again from the Explorer, it still shows 321.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigR_Upload_ShowsTheDeviceValues()
+        DefineValor("WMB101_Config", "IHCI", 500)
+        Dim decAberta As Decimal = 0
+        Using objDevice As New DispositivoStandIn(11)
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(Offset("WMB101_Config", "IHCI")) & Chr(321 \ 256) & Chr(321 Mod 256)))
+            Garravel.My.MyProject.Forms.frmWMB101_Explorer.Show()
+            Dim objTela As frmWMB101_ConfigR = Garravel.My.MyProject.Forms.frmWMB101_ConfigR
+            Assert.Equal(500D, objTela.nUpDowEnIndMax.Value)
+            Mod_Comm.gintOnLineStatus = 1
+            Try
+                objTela.cmdAtualizaConfig.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWMB101, UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                ReDim Mod_Comm.gAsyncCmmdSend(0)
+            End Try
+            Assert.Equal(321D, objTela.nUpDowEnIndMax.Value)
+            objTela.cmdSair.PerformClick()
+            FechaTelas()
+            Garravel.My.MyProject.Forms.frmWMB101_Explorer.Show()
+            decAberta = Garravel.My.MyProject.Forms.frmWMB101_ConfigR.nUpDowEnIndMax.Value
+            FechaTelas()
+        End Using
+        Assert.Equal(321D, decAberta)
+    End Sub
+
+    ''' <summary>
     ''' Front panel: the menu index decodes to the reading in tenths, the fixed texts and ENC, and the
     ''' status refresh lights the lamps from SED, REL and STA of WMB101_Modbus.
     ''' </summary>

@@ -320,8 +320,8 @@ Public Class WUITests
 
     ''' <summary>
     ''' WUI211 configuration: the download it queues writes the channels into the device, and the
-    ''' upload reads them back into the working tables and the screen; the device's address
-    ''' (register 23) stays.
+    ''' upload reads them back into the working tables and the screen (channel 1, changed on the
+    ''' screen since, shows the device's sensor type again); the device's address (register 23) stays.
     ''' </summary>
     <Fact>
     Public Sub Communication_WUI211_DownloadThenUploadKeepsTheChannels()
@@ -341,9 +341,15 @@ Public Class WUITests
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
 
             Mod_General.gdbTrab.Execute("UPDATE [WUI211_Config] SET TipoSensor = 0")
-            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdUpload.PerformClick()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(
+                Sub()
+                    objTela.cmbTipoSensor.SelectedIndex = 3
+                    objTela.cmdUpload.PerformClick()
+                End Sub))
             Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWUI211, UltimoComando().CommandIndex)
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            ' The screen shows the channel as the device holds it.
+            Assert.Equal(11, objTela.cmbTipoSensor.SelectedIndex)
             Mod_Comm.gintOnLineStatus = 0
             FamaApoio.FechaTelas()
         End Using
@@ -358,6 +364,48 @@ Public Class WUITests
                 FamaApoio.FechaTelas()
             End Sub))
         Assert.Equal(11, intTipo)
+    End Sub
+
+    ''' <summary>
+    ''' WUI211, Tools > Online with the configuration screen open: the scan finds the device, its
+    ''' Upload reads it into a new file, and the screen shows channel 1 as the device holds it.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_WUI211_UploadWithTheScreenOpenShowsTheDeviceChannels()
+        Modelo(1, "WUI211")
+        Tela(Function() Garravel.My.MyProject.Forms.frmOnline)
+        Dim intTipo As Integer = -1
+        Using objDevice As New DispositivoStandIn(1)
+            ' The device's channel 1 sensor type (TS01, register 11) holds 7, the screen 12.
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(11) & Chr(0) & Chr(7)))
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(
+                    Sub()
+                        Garravel.My.MyProject.Forms.frmConfigWUI211.Show()
+                        Garravel.My.MyProject.Forms.frmConfigWUI211.cmbTipoSensor.SelectedIndex = 12
+                        Mod_Comm.gobjFileStatus.FileSaved = True
+                        Mod_Comm.gobjFileStatus.Modified = False
+                        ComDialogo("frmOnline",
+                            Sub(objOnline As frmOnline)
+                                objOnline.optEndereco.Checked = True
+                                objOnline.nUpDownEndereco.Value = 1
+                                objOnline.cmdProcurar.PerformClick()
+                                objOnline.dgViewScan.CurrentCell = objOnline.dgViewScan.Rows(0).Cells(0)
+                                objOnline.cmdUpl.PerformClick()
+                                ' An Upload that did nothing leaves the dialog up.
+                                If objOnline.Visible Then objOnline.Close()
+                            End Sub,
+                            Sub() Garravel.My.MyProject.Forms.frmMain.MnuGoOnline.PerformClick())
+                        intTipo = Garravel.My.MyProject.Forms.frmConfigWUI211.cmbTipoSensor.SelectedIndex
+                    End Sub))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                Garravel.My.MyProject.Forms.frmMain.sub_GoOffline()
+                ReDim Mod_Comm.gAsyncCmmdSend(0)
+                FamaApoio.FechaTelas()
+            End Try
+        End Using
+        Assert.Equal(7, intTipo)
     End Sub
 
     ''' <summary>
