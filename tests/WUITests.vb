@@ -319,6 +319,28 @@ Public Class WUITests
     End Sub
 
     ''' <summary>
+    ''' WUI211/V1 configuration: Pt100 3 fios chosen in the sensor-type combo of a new file shows no
+    ''' error and the indication range of its Equip_Detail row (-99.9 to 530).
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI211_V1Pt100ShowsItsIndicationRange()
+        Modelo(1, "WUI211")
+        Dim decMin As Decimal = 0
+        Dim decMax As Decimal = 0
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
+                objTela.Show()
+                objTela.cmbTipoSensor.SelectedIndex = 8
+                decMin = objTela.nUpDowIndMin.Value
+                decMax = objTela.nUpDowIndMax.Value
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal(-99.9D, decMin)
+        Assert.Equal(530D, decMax)
+    End Sub
+
+    ''' <summary>
     ''' WUI211 configuration: the download it queues writes the channels into the device, and the
     ''' upload reads them back into the working tables and the screen (channel 1, changed on the
     ''' screen since, shows the device's sensor type again); the device's address (register 23) stays.

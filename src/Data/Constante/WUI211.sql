@@ -515,6 +515,7 @@ INSERT INTO [WUI211-16_Modbus] (Mnemonico, Descricao, Descricao_POR, Descricao_E
  ('S215', 'Alarme 2: setpoint - canal 15', 'Alarme 2: setpoint - canal 15', 'Alarm 2: setpoint - channel 15', 40287, 286, 0, 0, 0, -1, -1, 15),
  ('S216', 'Alarme 2: setpoint - canal 16', 'Alarme 2: setpoint - canal 16', 'Alarm 2: setpoint - channel 16', 40288, 287, 0, 0, 0, -1, -1, 16);
 -- Sensor types (TipoSensor = cmbTipoSensor index): 0-7 thermocouples, 8 Pt100, 9-13 linear, 14 outputs, 15 off, 16 hour meter.
+-- Id 1's Pt100 starts at -99.9 (IndMin -99 in whole units): its screen lowers the minimum to -200 only for ids above 1.
 INSERT INTO Equip_Detail ([Index], TipoSensor, NomeSensor, NomeSensor_POR, NomeSensor_ENG, Unidade, IndMax, IndMin, ValorMaximo, ValorMinimo, PDecimal, Alterar) VALUES
  (1, 0, 'Termopar J', 'Termopar J', 'Thermocouple J', '°C', 760, -50, 760, -50, 0, 0),
  (1, 1, 'Termopar K', 'Termopar K', 'Thermocouple K', '°C', 1370, -90, 1370, -90, 0, 0),
@@ -524,7 +525,7 @@ INSERT INTO Equip_Detail ([Index], TipoSensor, NomeSensor, NomeSensor_POR, NomeS
  (1, 5, 'Termopar R', 'Termopar R', 'Thermocouple R', '°C', 1760, 0, 1760, 0, 0, 0),
  (1, 6, 'Termopar S', 'Termopar S', 'Thermocouple S', '°C', 1760, 0, 1760, 0, 0, 0),
  (1, 7, 'Termopar B', 'Termopar B', 'Thermocouple B', '°C', 1820, 500, 1820, 500, 0, 0),
- (1, 8, 'Pt100 3 fios', 'Pt100 3 fios', 'Pt100 3-wire', '°C', 530, -200, 530, -200, 1, 0),
+ (1, 8, 'Pt100 3 fios', 'Pt100 3 fios', 'Pt100 3-wire', '°C', 530, -99, 530, -99.9, 1, 0),
  (1, 9, '0 a 50 mV', '0 a 50 mV', '0 to 50 mV', '', 1000, 0, 1000, 0, 0, -1),
  (1, 10, '0 a 5 V', '0 a 5 V', '0 to 5 V', '', 1000, 0, 1000, 0, 0, -1),
  (1, 11, '0 a 10 V', '0 a 10 V', '0 to 10 V', '', 1000, 0, 1000, 0, 0, -1),
