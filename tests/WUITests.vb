@@ -183,6 +183,36 @@ Public Class WUITests
     End Sub
 
     ''' <summary>
+    ''' WUI101 (ids 22 and 40) linear inputs: each decimal point gives the ±30000 row scaled, so a
+    ''' negative minimum can be set, and Pt100 then 0 a 20 mA leaves the minimum below the maximum.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_LinearTypesTakeTheScaledRangeOfTheirRow()
+        For Each intId As Integer In {22, 40}
+            Modelo(intId, "WUI101")
+            Dim objTela As frmWUI101_Config = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Config)
+            Dim decLimites As New List(Of Decimal)
+            Assert.Empty(ProgramaTeste.FechaCaixas(
+                Sub()
+                    objTela.Show()
+                    objTela.cmbTipoSensor.SelectedIndex = 8
+                    objTela.cmbTipoSensor.SelectedIndex = 14
+                    decLimites.AddRange({objTela.nUpDowIndMin.Value, objTela.nUpDowIndMax.Value})
+                    objTela.cmbTipoSensor.SelectedIndex = 15
+                    objTela.cmbPontoDecimal.SelectedIndex = 3
+                    decLimites.AddRange({objTela.nUpDowIndMin.Minimum, objTela.nUpDowIndMax.Maximum})
+                    objTela.cmbPontoDecimal.SelectedIndex = 0
+                    objTela.nUpDowIndMin.Value = -50
+                    objTela.nUpDowIndMax.Value = 150
+                    decLimites.AddRange({objTela.nUpDowIndMin.Minimum, objTela.nUpDowIndMax.Maximum, objTela.nUpDowIndMin.Value})
+                    FamaApoio.FechaTelas()
+                End Sub))
+            Assert.True(decLimites(0) <= decLimites(1), "id " & intId & ": min " & decLimites(0) & " > max " & decLimites(1))
+            Assert.Equal({-30D, 30D, -30000D, 30000D, -50D}, decLimites.Skip(2))
+        Next
+    End Sub
+
+    ''' <summary>
     ''' WUI101 status screen: forcing relay 1 writes the relay command register of the device.
     ''' </summary>
     <Fact>
