@@ -405,6 +405,31 @@ Public Class WUC211Tests
     End Sub
 
     ''' <summary>
+    ''' Config: frequency and counter chosen after a linear type at 0.000 leave the decimal point free
+    ''' (Alterar -1), so choosing 0 again gives their rows' range of 0 to 30000.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_FrequencyAndCounterAfterThreeDecimalsLetTheDecimalPointBack()
+        Dim objTela As frmWUC211_Config = Garravel.My.MyProject.Forms.frmWUC211_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            For Each intTipo As Integer In {15, 17}
+                Assert.Empty(ProgramaTeste.FechaCaixas(
+                    Sub()
+                        objTela.cmbTipoSensor.SelectedIndex = 10   ' 4-20 mA
+                        objTela.cmbPontoDecimal.SelectedIndex = 3  ' 0.000
+                        objTela.cmbTipoSensor.SelectedIndex = intTipo
+                    End Sub))
+                Assert.True(objTela.cmbPontoDecimal.Enabled)
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmbPontoDecimal.SelectedIndex = 0))
+                Assert.Equal({0D, 30000D, 0D, 30000D}, {objTela.nUpDowIndMax.Minimum, objTela.nUpDowIndMax.Maximum, objTela.nUpDowIndMin.Minimum, objTela.nUpDowIndMin.Maximum})
+            Next
+        Finally
+            FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Config, linearization table: insert a point (the rows below move down), delete it, move a
     ''' point up, sort the first points by their input (the end point asked in a box) and multiply
     ''' the inputs by a factor, each through the screen's buttons and their boxes.

@@ -16,9 +16,9 @@ INSERT INTO Equip_Detail ([Index], TipoSensor, NomeSensor, NomeSensor_POR, NomeS
  (24, 12, '0-5 V', '0-5 V', '0-5 V', '', 30000, -30000, 30000, -30000, 0, -1),
  (24, 13, '0-10 V', '0-10 V', '0-10 V', '', 30000, -30000, 30000, -30000, 0, -1),
  (24, 14, 'Potenciômetro', 'Potenciômetro', 'Potentiometer', '', 30000, -30000, 30000, -30000, 0, 0),
- (24, 15, 'Frequência', 'Frequência', 'Frequency', 'Hz', 30000, 0, 30000, 0, 0, 0),
+ (24, 15, 'Frequência', 'Frequência', 'Frequency', 'Hz', 30000, 0, 30000, 0, 0, -1),
  (24, 16, 'ON/OFF - 0/Input', 'ON/OFF - 0/Input', 'ON/OFF - 0/Input', 'Hz', 30000, 0, 30000, 0, 0, -1),
- (24, 17, 'Contador', 'Contador', 'Counter', '', 30000, 0, 30000, 0, 0, 0),
+ (24, 17, 'Contador', 'Contador', 'Counter', '', 30000, 0, 30000, 0, 0, -1),
  (25, 0, 'Termopar J', 'Termopar J', 'Thermocouple J', '°C', 760, -110, 760, -110, 0, 0),
  (25, 1, 'Termopar K', 'Termopar K', 'Thermocouple K', '°C', 1370, -150, 1370, -150, 0, 0),
  (25, 2, 'Termopar T', 'Termopar T', 'Thermocouple T', '°C', 400, -160, 400, -160, 0, 0),
@@ -34,9 +34,9 @@ INSERT INTO Equip_Detail ([Index], TipoSensor, NomeSensor, NomeSensor_POR, NomeS
  (25, 12, '0-5 V', '0-5 V', '0-5 V', '', 30000, -30000, 30000, -30000, 0, -1),
  (25, 13, '0-10 V', '0-10 V', '0-10 V', '', 30000, -30000, 30000, -30000, 0, -1),
  (25, 14, 'Potenciômetro', 'Potenciômetro', 'Potentiometer', '', 30000, -30000, 30000, -30000, 0, 0),
- (25, 15, 'Frequência', 'Frequência', 'Frequency', 'Hz', 30000, 0, 30000, 0, 0, 0),
+ (25, 15, 'Frequência', 'Frequência', 'Frequency', 'Hz', 30000, 0, 30000, 0, 0, -1),
  (25, 16, 'ON/OFF - 0/Input', 'ON/OFF - 0/Input', 'ON/OFF - 0/Input', 'Hz', 30000, 0, 30000, 0, 0, -1),
- (25, 17, 'Contador', 'Contador', 'Counter', '', 30000, 0, 30000, 0, 0, 0);
+ (25, 17, 'Contador', 'Contador', 'Counter', '', 30000, 0, 30000, 0, 0, -1);
 CREATE TABLE [WUC211_CAlarme] (
   [Index]        SHORT PRIMARY KEY,
   CondAlarme     TEXT(50) COLLATE NOCASE,
