@@ -258,10 +258,11 @@ Partial Public Class frmWTC211_Config
 #Region " Faixas dos canais "
 
     ''' <summary>
-    ''' Reads the limits, decimal point and Alterar flag of a channel's sensor type from Equip_Detail in
-    ''' Constante.mdb. Returns False when the type has no row there.
+    ''' Reads the limits, decimal point, Alterar flag and scale (ValorMaximo / ValorMinimo) of a
+    ''' channel's sensor type from Equip_Detail in Constante.mdb. Returns False when the type has no
+    ''' row there.
     ''' </summary>
-    Private Function FunBlnLeEquipDetailWTC211(ByVal pintCanal As Integer, ByRef psngIndMax As Single, ByRef psngIndMin As Single, ByRef pblnAlterar As Boolean, Optional ByRef pintPDecimal As Integer = 0) As Boolean
+    Private Function FunBlnLeEquipDetailWTC211(ByVal pintCanal As Integer, ByRef psngIndMax As Single, ByRef psngIndMin As Single, ByRef pblnAlterar As Boolean, Optional ByRef pintPDecimal As Integer = 0, Optional ByRef psngValorMax As Single = 0, Optional ByRef psngValorMin As Single = 0) As Boolean
         Dim intIDEqui As Integer = 0
         Dim strNomeEqui As String = ""
         Dim cnConst As New OleDb.OleDbConnection
@@ -283,6 +284,8 @@ Partial Public Class frmWTC211_Config
                 If Not IsDBNull(drConst.Item("IndMin")) Then psngIndMin = drConst.Item("IndMin")
                 pblnAlterar = CBool(drConst.Item("Alterar"))
                 If Not IsDBNull(drConst.Item("PDecimal")) Then pintPDecimal = drConst.Item("PDecimal")
+                If Not IsDBNull(drConst.Item("ValorMaximo")) Then psngValorMax = drConst.Item("ValorMaximo")
+                If Not IsDBNull(drConst.Item("ValorMinimo")) Then psngValorMin = drConst.Item("ValorMinimo")
                 FunBlnLeEquipDetailWTC211 = True
             End If
             drConst.Close()
@@ -323,10 +326,13 @@ Partial Public Class frmWTC211_Config
     ''' <summary>
     ''' Sets the range, step and decimal places of a channel's scaled controls from its sensor's
     ''' limits in Equip_Detail divided by 10 to the power of its decimal point. A value outside
-    ''' the new range moves to the new limit.
+    ''' the new range moves to the new limit. A fixed scale (Alterar 0) shows the sensor's own
+    ''' ValorMaximo / ValorMinimo, as the other families' screens do.
     ''' </summary>
     Private Sub Sub_AjustaFaixasWTC211(ByVal pintCanal As Integer)
-        Dim blnAlterar As Boolean
+        Dim blnAlterar As Boolean = True        ' a type with no row keeps its scale
+        Dim sngValorMax As Single
+        Dim sngValorMin As Single
         Dim sngIndMax As Single = 30000
         Dim sngIndMin As Single = -30000
         Dim intDecimais As Integer
@@ -336,7 +342,7 @@ Partial Public Class frmWTC211_Config
         If intDecimais < 0 Then intDecimais = 0
         fintPDecimal(pintCanal) = intDecimais
 
-        FunBlnLeEquipDetailWTC211(pintCanal, sngIndMax, sngIndMin, blnAlterar)
+        FunBlnLeEquipDetailWTC211(pintCanal, sngIndMax, sngIndMin, blnAlterar, , sngValorMax, sngValorMin)
 
         sngIndMax = sngIndMax / 10 ^ intDecimais
         sngIndMin = sngIndMin / 10 ^ intDecimais
@@ -350,11 +356,14 @@ Partial Public Class frmWTC211_Config
             Sub_AjustaFaixaWTC211(fUpDowHisterese(intAlarme, pintCanal), sngIndMax, sngIndMin, intDecimais)
             Sub_AjustaFaixaWTC211(fUpDowSetPoint(intAlarme, pintCanal), sngIndMax, sngIndMin, intDecimais)
         Next intAlarme
+        If Not blnAlterar And Not fblnCarregando Then
+            fnUpDowIndMax(pintCanal).Value = sngValorMax
+            fnUpDowIndMin(pintCanal).Value = sngValorMin
+        End If
     End Sub
 
     Private Sub Sub_AjustaFaixaWTC211(ByVal pnUpDow As NumericUpDown, ByVal psngMax As Single, ByVal psngMin As Single, ByVal pintDecimais As Integer)
-        If pnUpDow.Value > psngMax Then pnUpDow.Value = psngMax
-        If pnUpDow.Value < psngMin Then pnUpDow.Value = psngMin
+        ' Maximum and Minimum move a Value outside them to the new limit.
         pnUpDow.Maximum = psngMax
         pnUpDow.Minimum = psngMin
         pnUpDow.Increment = CDec(1 / 10 ^ pintDecimais)

@@ -73,6 +73,43 @@ Public Class WTC211Tests
     End Sub
 
     ''' <summary>
+    ''' Channel 1 on 0-50 mV at 0.000 (limits ±30), then Termopar B: the scale takes B's range,
+    ''' 100 to 1820, with no error.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_TermoparBAfterMilivoltsAt0000_TakesItsRange()
+        Dim objTela As frmWTC211_Config = Garravel.My.MyProject.Forms.frmWTC211_Config
+        objTela.Show()
+
+        objTela.cmbTipoSensor_C1.SelectedIndex = 9      ' 0-50 mV
+        objTela.cmbPontoDecimal_C1.SelectedIndex = 3    ' 0.000
+        objTela.cmbTipoSensor_C1.SelectedIndex = 7      ' Termopar B
+        Dim decMinimo As Decimal = objTela.nUpDowIndMin_C1.Minimum
+        Dim decMaximo As Decimal = objTela.nUpDowIndMin_C1.Maximum
+        FechaTelas()
+        Assert.Equal(100D, decMinimo)
+        Assert.Equal(1820D, decMaximo)
+    End Sub
+
+    ''' <summary>
+    ''' Channel 1: Termopar J, then Termopar K (fixed scales): the locked indication boxes show K's
+    ''' own range, -150 to 1370, not J's values.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_TermoparKAfterJ_ShowsItsOwnScale()
+        Dim objTela As frmWTC211_Config = Garravel.My.MyProject.Forms.frmWTC211_Config
+        objTela.Show()
+
+        objTela.cmbTipoSensor_C1.SelectedIndex = 0      ' Termopar J
+        objTela.cmbTipoSensor_C1.SelectedIndex = 1      ' Termopar K
+        Dim decMaximo As Decimal = objTela.nUpDowIndMax_C1.Value
+        Dim decMinimo As Decimal = objTela.nUpDowIndMin_C1.Value
+        FechaTelas()
+        Assert.Equal(1370D, decMaximo)
+        Assert.Equal(-150D, decMinimo)
+    End Sub
+
+    ''' <summary>
     ''' Communication screen: the download it queues writes the configuration into the device, and
     ''' the upload reads it back into WTC211_Config.
     ''' </summary>
