@@ -139,6 +139,39 @@ Public Class WUC711Tests
     End Sub
 
     ''' <summary>
+    ''' Channel configuration, each model's screen: the sensor and decimal point routes of issue 34, each on a channel
+    ''' of a new file, show no error and leave the offset and hysteresis in the last sensor's Equip_Detail range.
+    ''' </summary>
+    <Theory>
+    <InlineData(2, "WUC711")>
+    <InlineData(26, "WUC712")>
+    Public Sub AlarmeConfig_SensorThenDecimalPointKeepsTheSensorsRange(ByVal pintId As Integer, ByVal pstrNome As String)
+        ' T: cmbTipoSensor (7 Termopar B, 8 Pt100 3 fios, 13 4 a 20 mA, 14 Banda estreita), P: cmbPontoDecimal (3 0.000).
+        Dim strRotas() As String = {"T7 T13 P3", "T13 P3 T8", "T8 T13 P3", "T13 P3 T14"}
+        Dim lstFaixas As New List(Of String)
+        NaThreadDeTela(
+            Sub()
+                Ambiente(pintId, pstrNome)
+                Mod_General.gintFlagControl = 0
+                Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "AlarmeConfig", CallType.Get)
+                objTela.Show()
+                For intRota As Integer = 0 To 3
+                    objTela.FunBlnGetBDDadosCanal(intRota + 1)
+                    For Each strPasso As String In strRotas(intRota).Split(" "c)
+                        Controle(objTela, If(strPasso(0) = "T"c, "cmbTipoSensor", "cmbPontoDecimal")).SelectedIndex = CInt(strPasso.Substring(1))
+                    Next
+                    lstFaixas.Add(String.Join(" ", {"nUpDowOffSet", "nUpDowHisterese1", "nUpDowIndMax"}.Select(
+                        Function(strCaixa) CDbl(Controle(objTela, strCaixa).Minimum) & ".." & CDbl(Controle(objTela, strCaixa).Maximum))))
+                Next
+                objTela.Close()
+            End Sub)
+
+        ' Offset and hysteresis: IndMin..IndMax over the decimal point (4 a 20 mA -30000..30000 at 0.000, Pt100
+        ' -200..530 at 0.0, Banda estreita 0..0); Ind. máxima: the screen's range for that decimal point.
+        Assert.Equal({"-30..30 -30..30 -30..30", "-20..53 -20..53 -3000..3000", "-30..30 -30..30 -30..30", "0..0 0..0 -30000..30000"}, lstFaixas)
+    End Sub
+
+    ''' <summary>
     ''' Explorer: Copiar on channel 1 then Colar on channel 2 copies the channel and both its alarms.
     ''' </summary>
     <Fact>

@@ -282,6 +282,7 @@ CREATE TABLE [WUC711_AlarmeReport] (
 );
 -- Sensor types (TipoSensor = cmbTipoSensor index): 0-7 thermocouples, 8 Pt100 (one decimal), 9-13 linear
 -- (Alterar), 14 narrow band, 15 off, 16 frequency (IsFrequence, channels 1-4; last, so the other indexes hold).
+-- IndMin..IndMax bound the offset and hysteresis boxes, which the decimal point handler resets to 0: they hold 0.
 INSERT INTO Equip_Detail ([Index], TipoSensor, NomeSensor, NomeSensor_POR, NomeSensor_ENG, Unidade, IndMax, IndMin, ValorMaximo, ValorMinimo, PDecimal, Alterar, IsFrequence) VALUES
  (2, 0, 'Termopar J', 'Termopar J', 'Thermocouple J', '°C', 760, -50, 760, -50, 0, 0, 0),
  (2, 1, 'Termopar K', 'Termopar K', 'Thermocouple K', '°C', 1370, -90, 1370, -90, 0, 0, 0),
@@ -290,7 +291,7 @@ INSERT INTO Equip_Detail ([Index], TipoSensor, NomeSensor, NomeSensor_POR, NomeS
  (2, 4, 'Termopar N', 'Termopar N', 'Thermocouple N', '°C', 1300, -90, 1300, -90, 0, 0, 0),
  (2, 5, 'Termopar R', 'Termopar R', 'Thermocouple R', '°C', 1760, 0, 1760, 0, 0, 0, 0),
  (2, 6, 'Termopar S', 'Termopar S', 'Thermocouple S', '°C', 1760, 0, 1760, 0, 0, 0, 0),
- (2, 7, 'Termopar B', 'Termopar B', 'Thermocouple B', '°C', 1820, 500, 1820, 500, 0, 0, 0),
+ (2, 7, 'Termopar B', 'Termopar B', 'Thermocouple B', '°C', 1820, 0, 1820, 500, 0, 0, 0),
  (2, 8, 'Pt100 3 fios', 'Pt100 3 fios', 'Pt100 3-wire', '°C', 530, -200, 530, -200, 1, 0, 0),
  (2, 9, '0 a 50 mV', '0 a 50 mV', '0 to 50 mV', '', 30000, -30000, 1000, 0, 0, -1, 0),
  (2, 10, '0 a 5 V', '0 a 5 V', '0 to 5 V', '', 30000, -30000, 1000, 0, 0, -1, 0),
