@@ -1263,41 +1263,42 @@ Public Class frmWUC401_Config
                 intDecimal = 3
         End Select
 
-        ' Each value outside the new limits is replaced before the limits are changed. The offset
-        ' goes to 0, and the scale max and min go to the upper limit.
+        ' Each box's Maximum is set first: a value above it, and a Minimum above it, drop to the new
+        ' upper limit. A value still below the new limits is then replaced within the box's range,
+        ' the offset by 0, the scale max and min by the upper limit, before the Minimum is set.
+        nUpDowOffSet.Maximum = intIndMax
         If nUpDowOffSet.Value > intIndMax Or nUpDowOffSet.Value < intIndMin Then
             nUpDowOffSet.Value = 0
         End If
 
-        nUpDowOffSet.Maximum = intIndMax
         nUpDowOffSet.Minimum = intIndMin
         nUpDowOffSet.Increment = sngStep
         nUpDowOffSet.DecimalPlaces = intDecimal
 
+        nUpDowIndMax.Maximum = intIndMax
         If nUpDowIndMax.Value > intIndMax Or nUpDowIndMax.Value < intIndMin Then
             nUpDowIndMax.Value = intIndMax
         End If
 
-        nUpDowIndMax.Maximum = intIndMax
         nUpDowIndMax.Minimum = intIndMin
         nUpDowIndMax.Increment = sngStep
         nUpDowIndMax.DecimalPlaces = intDecimal
 
+        nUpDowIndMin.Maximum = intIndMax
         If nUpDowIndMin.Value > intIndMax Or nUpDowIndMin.Value < intIndMin Then
             nUpDowIndMin.Value = intIndMax
         End If
 
-        nUpDowIndMin.Maximum = intIndMax
         nUpDowIndMin.Minimum = intIndMin
         nUpDowIndMin.Increment = sngStep
         nUpDowIndMin.DecimalPlaces = intDecimal
 
         For i = 1 To 2
+            fUpDowHisterese(i).Maximum = intIndMax
             If fUpDowHisterese(i).Value > intIndMax Or fUpDowHisterese(i).Value < intIndMin Then
                 fUpDowHisterese(i).Value = intIndMax
             End If
 
-            fUpDowHisterese(i).Maximum = intIndMax
             fUpDowHisterese(i).Minimum = intIndMin
             fUpDowHisterese(i).Increment = sngStep
             fUpDowHisterese(i).DecimalPlaces = intDecimal

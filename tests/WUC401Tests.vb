@@ -91,6 +91,30 @@ Public Class WUC401Tests
     End Sub
 
     ''' <summary>
+    ''' Config (ids 12 and 15): 4-20 mA at 0.000, then Termopar B, then 4-20 mA at 0.000 again, chosen
+    ''' in the combos, throw nothing and show each sensor's Equip_Detail range.
+    ''' </summary>
+    <Theory>
+    <InlineData(12)>
+    <InlineData(15)>
+    Public Sub Config_DecimalPointThenTermoparB_ShowsEachSensorsRange(ByVal pintId As Integer)
+        AbreModelo(pintId, "WUC401", 2)
+        Dim objTela As frmWUC401_Config = Garravel.My.MyProject.Forms.frmWUC401_Config
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                objTela.Show()
+                objTela.cmbTipoSensor.SelectedIndex = 10
+                objTela.cmbPontoDecimal.SelectedIndex = 3
+                objTela.cmbTipoSensor.SelectedIndex = 7
+                Assert.Equal(New Decimal() {1820D, 100D, 1820D, 100D}, New Decimal() {objTela.nUpDowOffSet.Maximum, objTela.nUpDowOffSet.Minimum, objTela.nUpDowIndMax.Value, objTela.nUpDowIndMin.Value})
+                objTela.cmbTipoSensor.SelectedIndex = 10
+                objTela.cmbPontoDecimal.SelectedIndex = 3
+                Assert.Equal(New Decimal() {30D, -30D, 30D, -30D}, New Decimal() {objTela.nUpDowOffSet.Maximum, objTela.nUpDowOffSet.Minimum, objTela.nUpDowIndMax.Maximum, objTela.nUpDowIndMax.Minimum})
+            End Sub))
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
     ''' Communication screen: Download queues the command that frmMain's timer hands to the online
     ''' executor, and each writable setting goes to the device as a function 6 write at its register,
     ''' scaled by 10 ^ PD01 where it has a decimal point, the retransmission limits unscaled, the relay
