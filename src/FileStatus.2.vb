@@ -188,6 +188,7 @@ Public Class FileStatus
     End Sub
     Public Sub New()
         MyBase.New()
+        Class_Initialize_Renamed()
     End Sub
 
     Friend Property OldFileFromRecentFileList() As Boolean
