@@ -333,5 +333,6 @@ Public Class FileStatus
 	
 	Public Sub New()
 		MyBase.New()
+		Class_Initialize_Renamed()
 	End Sub
 End Class
