@@ -145,16 +145,19 @@ Partial Public Class frmScreen
         End If
 
         ' This removes every TelaControleDef row with the same screen, type and instance. The
-        ' values are whatever gstrucSelectedControl holds when this line runs.
-        gdbTrab.Execute("DELETE * FROM  TelaControleDef WHERE IndiceTela = " & gstrucSelectedControl.Tela & _
-                         " AND Tipo = " & gstrucSelectedControl.sintTipoControl & " AND Instancia = " & gstrucSelectedControl.sintInstancia & " ; ")
+        ' values are those set above, so it runs only for a selected widget of those types.
+        If IsNothing(xObject) = False AndAlso (xObject.GetDeviceType = DeviceType.MOVEMENT_METER OrElse xObject.GetDeviceType = DeviceType.THERMOMETER OrElse _
+            xObject.GetDeviceType = DeviceType.GAUGE OrElse xObject.GetDeviceType = DeviceType.STOP_LIGHT) Then
+            gdbTrab.Execute("DELETE * FROM  TelaControleDef WHERE IndiceTela = " & gstrucSelectedControl.Tela & _
+                             " AND Tipo = " & gstrucSelectedControl.sintTipoControl & " AND Instancia = " & gstrucSelectedControl.sintInstancia & " ; ")
+        End If
         Me.Refresh()
     End Sub
 
     ''' <summary>
     ''' Loads every saved control of screen ginSelectScreeen and applies its label, scale limits,
-    ''' position and size to the matching widget. Any error ends the whole load silently through the
-    ''' outer Catch.
+    ''' position and size to the matching widget. Any error ends the whole load through the
+    ''' outer Catch, which reports it.
     ''' </summary>
     Private Sub Sub_ShowControls()
         Dim xRs1 As DAO.Recordset
@@ -299,7 +302,9 @@ Partial Public Class frmScreen
             ' The repaint happens once, after all records are applied.
             Me.Refresh()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If IsNothing(xRs1) = False Then xRs1.Close()
         End Try
     End Sub
 

@@ -85,9 +85,13 @@ Partial Public Class frmScreen
         End If
 
         ' Tela, type and instance come from gstrucSelectedControl. They must match the IndiceTela,
-        ' Tipo and Instancia columns that Sub_ShowControls reads.
-        gdbTrab.Execute("DELETE * FROM  TelaControleDef WHERE IndiceTela = " & gstrucSelectedControl.Tela & _
-                        " AND Tipo = " & gstrucSelectedControl.sintTipoControl & " AND Instancia = " & gstrucSelectedControl.sintInstancia & " ; ")
+        ' Tipo and Instancia columns that Sub_ShowControls reads; they are set above only for a
+        ' selected meter, thermometer, gauge or stop light.
+        If Not (IsNothing(obj)) AndAlso (obj.GetDeviceType = Widgets.DeviceType.Meter OrElse obj.GetDeviceType = Widgets.DeviceType.Thermometer OrElse _
+            obj.GetDeviceType = Widgets.DeviceType.Gauge OrElse obj.GetDeviceType = Widgets.DeviceType.StopLight) Then
+            gdbTrab.Execute("DELETE * FROM  TelaControleDef WHERE IndiceTela = " & gstrucSelectedControl.Tela & _
+                            " AND Tipo = " & gstrucSelectedControl.sintTipoControl & " AND Instancia = " & gstrucSelectedControl.sintInstancia & " ; ")
+        End If
 
 
         Me.Refresh()
@@ -96,8 +100,8 @@ Partial Public Class frmScreen
 
     ''' <summary>
     ''' Loads every saved widget of the current screen and applies its label, scale, position and
-    ''' size. An exception anywhere ends the whole load silently, so rows after a bad row are not
-    ''' shown.
+    ''' size. An exception anywhere ends the whole load with a message, so rows after a bad row are
+    ''' not shown.
     ''' </summary>
     Private Sub Sub_ShowControls()
 
@@ -248,7 +252,9 @@ Partial Public Class frmScreen
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If Not (IsNothing(rs)) Then rs.Close()
         End Try
 
     End Sub

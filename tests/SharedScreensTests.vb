@@ -784,6 +784,49 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' A user screen's Deletar removes the widget selected; pressed with nothing selected, it
+    ''' removes no widget (not the one deleted before and placed again).
+    ''' </summary>
+    <Fact>
+    Public Sub TelaUsuario_DeletarWithNothingSelectedKeepsTheWidgets()
+        NovoArquivo("WUC211/V1")
+        Dim objExplorer As frmWUC211_Explorer = Forms.frmWUC211_Explorer
+        Dim objArvore As TreeView = objExplorer.trwWUC211Config
+        Dim objAnimacao As TreeNode = objArvore.Nodes.Find("nAnimation", True)(0)
+        Try
+            CliqueDireito(objArvore, objAnimacao)
+            RespondeTela(Of frmScreenPropriedade)(Sub() objExplorer.MnuNovo.PerformClick(),
+                Sub(objPropriedade)
+                    objPropriedade.txtName.Text = "Linha"
+                    objPropriedade.cmdOk.PerformClick()
+                End Sub)
+            Dim objTela As frmScreen = CType(Mod_General.MGE_GetFormOpened("Tela_0"), frmScreen)
+            Dim objClique As Action(Of Drawing.Point) =
+                Sub(objPonto) GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(objTela.VbWidgetWin1,
+                    {New MouseEventArgs(MouseButtons.Left, 1, objPonto.X, objPonto.Y, 0)})
+
+            ' Two gauges placed; the second one clicked and deleted, then placed again.
+            objTela.ImageListBoxControl1.SelectedIndex = 3
+            objTela.ImageListBoxControl1.SelectedIndex = 3
+            objClique(New Drawing.Point(180, 90))
+            objTela.MnuDeletar.PerformClick()
+            Assert.Equal(0, Contagem("SELECT * FROM TelaControleDef WHERE IndiceTela = 0 AND Tipo = 4 AND Instancia = 2"))
+            objTela.ImageListBoxControl1.SelectedIndex = 3
+            Assert.Equal(1, Contagem("SELECT * FROM TelaControleDef WHERE IndiceTela = 0 AND Tipo = 4 AND Instancia = 2"))
+
+            ' A click on the empty screen selects nothing, and Deletar then removes no widget.
+            objClique(New Drawing.Point(600, 500))
+            objTela.MnuDeletar.PerformClick()
+            Assert.Equal(2, Contagem("SELECT * FROM TelaControleDef WHERE IndiceTela = 0 AND Tipo = 4"))
+
+            CliqueDireito(objArvore, objAnimacao.Nodes(0))
+            objExplorer.MnuDeletar.PerformClick()
+        Finally
+            Fecha("Tela_0", "frmWUC211_Explorer", "frmWUC211_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' User screens of the WTC211 and the WCC201 (issue 28): Animação > Novo, named in frmScreenPropriedade,
     ''' gives the new screen its node in the Explorer's tree; then deleted.
     ''' </summary>
