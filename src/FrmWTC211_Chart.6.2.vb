@@ -184,10 +184,10 @@ Partial Public Class frmWTC211_Chart
         dtpTimeInicial.Value = Now
 
         dtDataInicial = Me.dtpDataInicial.Value
-        dtTimeInicial = Me.dtpTimeFinal.Value
+        dtTimeInicial = Me.dtpTimeInicial.Value
 
         dtDataFinal = Me.dtpDataFinal.Value
-        dtTimeFinal = Me.dtpTimeInicial.Value
+        dtTimeFinal = Me.dtpTimeFinal.Value
 
         Call Sub_LoadControls()
 
@@ -198,10 +198,11 @@ Partial Public Class frmWTC211_Chart
 
         ' Adds the Date_Time_Text column once and back-fills it from Date_Time. Once the column
         ' exists, the field check fails and no rows are touched.
+        Dim dbs As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
         Try
             Application.UseWaitCursor = True
 
-            Dim dbs As DAO.Database
             dbs = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
             '@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@
@@ -211,7 +212,6 @@ Partial Public Class frmWTC211_Chart
                 Mod_SubAdicionaCampo(dbs, "WTC211_Grafico", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
 
                 Dim sql As Object
-                Dim rs As DAO.Recordset
                 sql = "SELECT * FROM WTC211_grafico ORDER BY IndexTotal ASC;"  'tabela principal
                 rs = dbs.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
@@ -232,10 +232,12 @@ Partial Public Class frmWTC211_Chart
                 End If
 
                 rs.Close()
-
-                'Fecha Banco de dados
-                dbs.Close()
+                rs = Nothing
             End If
+
+            'Fecha Banco de dados
+            dbs.Close()
+            dbs = Nothing
             '@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@
 
             Application.UseWaitCursor = False
@@ -244,6 +246,14 @@ Partial Public Class frmWTC211_Chart
             ' This restores the cursor so a failing database does not leave the wait cursor on.
             ' The error itself is not reported.
             Application.UseWaitCursor = False
+            Try
+                If rs IsNot Nothing Then rs.Close()
+            Catch
+            End Try
+            Try
+                If dbs IsNot Nothing Then dbs.Close()
+            Catch
+            End Try
 
         End Try
 
@@ -321,6 +331,7 @@ Partial Public Class frmWTC211_Chart
             m_VerticalAxisCursor.AxisValueSnapMode = CType(Me.VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
 
             ' Clear previous cursors.
+            If Me.primaryYAxis IsNot Nothing Then Me.primaryYAxis.Cursors.Clear()
             Select Case CursorPen.SelectedIndex
                 ' The cases differ only in the Y axis, and X is always PrimaryX. The chosen axes
                 ' are kept in primaryXAxis and primaryYAxis because the tool handler and

@@ -243,10 +243,10 @@ Partial Public Class frmWTC211_Chart
         dtpTimeInicial.Value = Now()
 
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
 
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
         ' The controls load after the pickers are set, so the selection handlers it triggers run
         ' with the date fields already filled.
@@ -268,11 +268,11 @@ Partial Public Class frmWTC211_Chart
         'Caso não exista o campo em questão ele é automáticamente criado
         '####################################################################################
 
+        Dim DBO As DAO.Database = Nothing
         Try
             System.Windows.Forms.Application.UseWaitCursor = True
-            Dim DBO As DAO.Database
             ' If the history path is Nothing or cannot be opened, the exception lands in the
-            ' Catch, which only restores the cursor.
+            ' Catch, which restores the cursor and closes the file if it was opened.
             DBO = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
             'Checamos se o campo existe
@@ -309,14 +309,17 @@ Partial Public Class frmWTC211_Chart
                 ' The recordset is closed before the database that owns it.
                 RSSQLWTC211_Trend.Close()
 
-                DBO.Close()
-
             End If
+            DBO.Close()
             System.Windows.Forms.Application.UseWaitCursor = False
         Catch ex As Exception
             ' The wait cursor is restored on failure too, so an error does not leave the
             ' application showing busy.
             System.Windows.Forms.Application.UseWaitCursor = False
+            Try
+                If DBO IsNot Nothing Then DBO.Close()
+            Catch
+            End Try
         End Try
 
 
@@ -413,6 +416,7 @@ Partial Public Class frmWTC211_Chart
             ' The case numbers follow the CursorPen item order EAI0, EAI1, EAI2, EAI3, EAI4, TAMB.
             ' With no selection (-1), no case runs and primaryXAxis and primaryYAxis keep their
             ' previous axes.
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             Select Case (CursorPen.SelectedIndex)
                 Case 0
                     primaryXAxis = m_Chart.Axis(StandardAxis.Bottom)
