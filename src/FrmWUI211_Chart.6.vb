@@ -93,7 +93,7 @@ Partial Public Class frmWUI211_Chart
                 If intDemoSequencia <> intNChannels + 1 Then
                     rstZControl.Fields("Canal_" & intDemoSequencia).Value = 0
                 Else
-                    rstZControl.Fields("TAMB").Value = 0
+                    rstZControl.Fields("TempAmbiente").Value = 0
                 End If
             Else
                 If intDemoSequencia <> intNChannels + 1 Then
@@ -193,9 +193,12 @@ Partial Public Class frmWUI211_Chart
 
         Exit Function
 
-' Any error jumps here and is only written to debug output.
+' Any error jumps here, is written to debug output and the history file handles are closed.
 Fun_ERR:
         Debug.Print(Err.Description)
+        On Error Resume Next
+        rstZControl.Close()
+        dbsZControl.Close()
 
     End Function
 
@@ -249,54 +252,86 @@ Fun_ERR:
         NlineCanal1.XValues.Clear()
         NlineCanal1.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+        NlineCanal2.Values.Clear()
+        NlineCanal2.XValues.Clear()
         NlineCanal2.Values.FillFromDataTable(objZControlDataTable, "Canal_2")
         NlineCanal2.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+        NlineCanal3.Values.Clear()
+        NlineCanal3.XValues.Clear()
         NlineCanal3.Values.FillFromDataTable(objZControlDataTable, "Canal_3")
         NlineCanal3.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+        NlineCanal4.Values.Clear()
+        NlineCanal4.XValues.Clear()
         NlineCanal4.Values.FillFromDataTable(objZControlDataTable, "Canal_4")
         NlineCanal4.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+        NlineCanal5.Values.Clear()
+        NlineCanal5.XValues.Clear()
         NlineCanal5.Values.FillFromDataTable(objZControlDataTable, "Canal_5")
         NlineCanal5.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+        NlineCanal6.Values.Clear()
+        NlineCanal6.XValues.Clear()
         NlineCanal6.Values.FillFromDataTable(objZControlDataTable, "Canal_6")
         NlineCanal6.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+        NlineCanal7.Values.Clear()
+        NlineCanal7.XValues.Clear()
         NlineCanal7.Values.FillFromDataTable(objZControlDataTable, "Canal_7")
         NlineCanal7.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+        NlineCanal8.Values.Clear()
+        NlineCanal8.XValues.Clear()
         NlineCanal8.Values.FillFromDataTable(objZControlDataTable, "Canal_8")
         NlineCanal8.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+        NlineCanal9.Values.Clear()
+        NlineCanal9.XValues.Clear()
         NlineCanal9.Values.FillFromDataTable(objZControlDataTable, "Canal_9")
         NlineCanal9.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+        NlineCanal10.Values.Clear()
+        NlineCanal10.XValues.Clear()
         NlineCanal10.Values.FillFromDataTable(objZControlDataTable, "Canal_10")
         NlineCanal10.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
         ' Channels 11 to 16 are loaded, placed and scaled only for equipment type 5.
         If intTipoEquipNChan = 5 Then
+            NlineCanal11.Values.Clear()
+            NlineCanal11.XValues.Clear()
             NlineCanal11.Values.FillFromDataTable(objZControlDataTable, "Canal_11")
             NlineCanal11.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+            NlineCanal12.Values.Clear()
+            NlineCanal12.XValues.Clear()
             NlineCanal12.Values.FillFromDataTable(objZControlDataTable, "Canal_12")
             NlineCanal12.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+            NlineCanal13.Values.Clear()
+            NlineCanal13.XValues.Clear()
             NlineCanal13.Values.FillFromDataTable(objZControlDataTable, "Canal_13")
             NlineCanal13.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+            NlineCanal14.Values.Clear()
+            NlineCanal14.XValues.Clear()
             NlineCanal14.Values.FillFromDataTable(objZControlDataTable, "Canal_14")
             NlineCanal14.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+            NlineCanal15.Values.Clear()
+            NlineCanal15.XValues.Clear()
             NlineCanal15.Values.FillFromDataTable(objZControlDataTable, "Canal_15")
             NlineCanal15.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
+            NlineCanal16.Values.Clear()
+            NlineCanal16.XValues.Clear()
             NlineCanal16.Values.FillFromDataTable(objZControlDataTable, "Canal_16")
             NlineCanal16.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
         End If
 
+        NlineTempAmb.Values.Clear()
+        NlineTempAmb.XValues.Clear()
         NlineTempAmb.Values.FillFromDataTable(objZControlDataTable, "TempAmbiente")
         NlineTempAmb.XValues.FillFromDataTable(objZControlDataTable, "Date_Time")
 
@@ -306,7 +341,7 @@ Fun_ERR:
         cX1.EnableUnitSensitiveFormatting = False
         ' Unit-sensitive formatting is off, so every label uses this fixed pattern whatever the
         ' zoom.
-        cX1.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+        cX1.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
         cX1.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
         cX1.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)

@@ -57,7 +57,7 @@ Public Class frmTesteChar
         ' Disable unit sensitive format
         dateTimeScaleConfigurator.EnableUnitSensitiveFormatting = False
         ' Set axis label format
-        dateTimeScaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+        dateTimeScaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
         ' Set the scale configurator of the X axis
         chartcartesiano.Axis(StandardAxis.PrimaryX).ScaleConfigurator = dateTimeScaleConfigurator
 
@@ -102,7 +102,7 @@ Public Class frmTesteChar
         ' Disable unit sensitive format
         dateTimeScaleConfigurator.EnableUnitSensitiveFormatting = False
         ' Set axis label format
-        dateTimeScaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+        dateTimeScaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
         ' Set the scale configurator of the X axis
         chartcartesiano.Axis(StandardAxis.PrimaryX).ScaleConfigurator = dateTimeScaleConfigurator
 

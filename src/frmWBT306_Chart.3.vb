@@ -446,7 +446,7 @@ Erro_UpDateRecordset:
             ' Do not apply unit sensitive formatting
             timeConfiguratorX.EnableUnitSensitiveFormatting = False
             ' X axis shows date and time.
-            timeConfiguratorX.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            timeConfiguratorX.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             ' Rotate the result a 45 degrees
             timeConfiguratorX.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
             ' Change the font

@@ -410,7 +410,7 @@ ErrorUpdateTrend:
 
             Dim DateTimeScaleConfigurator1 As NDateTimeScaleConfigurator = New NDateTimeScaleConfigurator()
             DateTimeScaleConfigurator1.EnableUnitSensitiveFormatting = False
-            DateTimeScaleConfigurator1.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            DateTimeScaleConfigurator1.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
             With DateTimeScaleConfigurator1
 

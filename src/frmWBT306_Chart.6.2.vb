@@ -62,7 +62,7 @@ Partial Public Class frmWBT306_Chart
             ' off so that every label uses the fixed pattern, tilted 45 degrees in view space.
             Dim TimeScale As New NDateTimeScaleConfigurator()
             TimeScale.EnableUnitSensitiveFormatting = False
-            TimeScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            TimeScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             TimeScale.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
             TimeScale.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, Drawing.FontStyle.Bold)
             m_Chart.Axis(StandardAxis.PrimaryX).ScaleConfigurator = TimeScale

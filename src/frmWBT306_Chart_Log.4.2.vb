@@ -282,7 +282,7 @@ Partial Public Class frmWBT306_Chart_Log
             Dim labelDateFormatXX As New Nevron.Chart.NDateTimeScaleConfigurator
 
             labelDateFormatXX.EnableUnitSensitiveFormatting = False
-            labelDateFormatXX.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            labelDateFormatXX.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With labelDateFormatXX
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45) 'Angulo da Legenda dos Marcador na Escala Horizontal em Graus
                 .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8.0F, FontStyle.Bold)

@@ -76,7 +76,7 @@ Partial Public Class frmWBT306_Chart_Log
 			' configure the date-time scale
 			Dim dateTimeScale As New NDateTimeScaleConfigurator
 			dateTimeScale.EnableUnitSensitiveFormatting = False
-			dateTimeScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+			dateTimeScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 			dateTimeScale.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
 			dateTimeScale.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8.0, FontStyle.Bold)
 			m_Chart.Axis(StandardAxis.PrimaryX).ScaleConfigurator = dateTimeScale

@@ -271,7 +271,7 @@ Err_Handler:
             DateTimeConfigurator.EnableUnitSensitiveFormatting = False
 
             'set a custom label format specifying time with seconds
-            DateTimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            DateTimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With DateTimeConfigurator
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
                 .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, System.Drawing.FontStyle.Bold)

@@ -95,7 +95,7 @@ Partial Public Class frmWBT306_Chart_Log
             dateTimeScale.EnableUnitSensitiveFormatting = False
             ' Labels are printed day/month/year, because unit-sensitive formatting is turned off
             ' above.
-            dateTimeScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            dateTimeScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             dateTimeScale.LabelStyle.Angle = New NScaleLabelAngle( _
                 Nevron.Chart.ScaleLabelAngleMode.View, 45)
             dateTimeScale.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)

@@ -66,7 +66,7 @@ Public Class frmWBT306_GrafRSxT
             ' the axis covers.
             datetimeConfigurator.EnableUnitSensitiveFormatting = False
             ' trocar 20/20/10 12:00:000 para este formato: 20/10/10   12:00
-            datetimeConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            datetimeConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With datetimeConfigurator
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
                 .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)

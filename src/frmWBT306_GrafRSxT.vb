@@ -53,7 +53,7 @@ Public Class frmWBT306_GrafRSxT
             ' A fixed date/time format is used for every zoom level instead of one that changes
             ' with the tick unit.
             m_DateTimeXConfigurator.EnableUnitSensitiveFormatting = False
-            m_DateTimeXConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            m_DateTimeXConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
             With m_DateTimeXConfigurator
                 .LabelStyle.Angle = New Nevron.Chart.NScaleLabelAngle(Nevron.Chart.ScaleLabelAngleMode.View, 45)

@@ -77,7 +77,7 @@ Public Class frmWBT306_GrafXSxT
 
             Dim bottomDateTimeScaleConfigurator1 As New NDateTimeScaleConfigurator
             'Define a label Format
-            bottomDateTimeScaleConfigurator1.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            bottomDateTimeScaleConfigurator1.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
             'Disabling the unit sensitive formatting
             bottomDateTimeScaleConfigurator1.EnableUnitSensitiveFormatting = False

@@ -66,7 +66,7 @@ Public Class frmWBT306_GrafXSxT
             ' Configure the label template. Disable automatic time unit 
             ' determination and formatting, and set the date time format of the labels.
             m_DateTimeScaleConfigurator_XS.EnableUnitSensitiveFormatting = False
-            m_DateTimeScaleConfigurator_XS.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            m_DateTimeScaleConfigurator_XS.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
             With m_DateTimeScaleConfigurator_XS
 

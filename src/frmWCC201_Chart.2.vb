@@ -894,7 +894,7 @@ ErrorHandler:
             Dim dateTimeConfig As New NDateTimeScaleConfigurator
             ' Turned off so the fixed "dd/MM/yy hh:mm:ss" pattern is used for every label.
             dateTimeConfig.EnableUnitSensitiveFormatting = False
-            dateTimeConfig.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            dateTimeConfig.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With dateTimeConfig
                 .LabelStyle.Angle = New NScaleLabelAngle(Nevron.Chart.ScaleLabelAngleMode.View, 45)
                 .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)
@@ -1027,7 +1027,7 @@ ErrorHandler:
             'Mostrar horas minutos e segundo.
             Dim dateTimeConfig As New NDateTimeScaleConfigurator
             dateTimeConfig.EnableUnitSensitiveFormatting = False
-            dateTimeConfig.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            dateTimeConfig.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             dateTimeConfig.LabelStyle.Angle = New NScaleLabelAngle(Nevron.Chart.ScaleLabelAngleMode.View, 45)
             dateTimeConfig.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)
 

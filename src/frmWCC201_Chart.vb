@@ -987,7 +987,7 @@ ErrHandler:
             '******* Ajuste da Escala do Eixo X **********
             Dim dateTimeScaleConfigurator As New Nevron.Chart.NDateTimeScaleConfigurator()
             dateTimeScaleConfigurator.EnableUnitSensitiveFormatting = False
-            dateTimeScaleConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            dateTimeScaleConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
             With dateTimeScaleConfigurator
 
@@ -1123,7 +1123,7 @@ ErrHandler:
             '******* Ajuste da Escala do Eixo X **********
             Dim dateTimeScaleConfigurator As New Nevron.Chart.NDateTimeScaleConfigurator()
             dateTimeScaleConfigurator.EnableUnitSensitiveFormatting = False
-            dateTimeScaleConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            dateTimeScaleConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With dateTimeScaleConfigurator
 
                 .LabelStyle.Angle = New Nevron.Chart.NScaleLabelAngle(Nevron.Chart.ScaleLabelAngleMode.View, 45)

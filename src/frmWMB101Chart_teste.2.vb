@@ -445,7 +445,7 @@ Fun_UpdateChartWMB101_Err:
         AjusteScalaEixos()
         Dim dateConfigurator As New NDateTimeScaleConfigurator
         dateConfigurator.EnableUnitSensitiveFormatting = False
-        dateConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+        dateConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
         ' A 270-degree angle writes the long date labels vertically so they do not overlap along
         ' the bottom axis.
         dateConfigurator.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 270)

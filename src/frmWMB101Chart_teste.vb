@@ -407,7 +407,7 @@ RotErro:
         ' Unit-sensitive formatting is off so the fixed formatter below applies to every label.
         configDateTimeHouseScale.EnableUnitSensitiveFormatting = False
 
-        configDateTimeHouseScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+        configDateTimeHouseScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
         ' 270 degrees turns the long date labels vertical so they fit along the axis.
         configDateTimeHouseScale.LabelStyle.Angle = New NScaleLabelAngle(Nevron.Chart.ScaleLabelAngleMode.View, 270.0F)
         Me.m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScaleConfigurator = configDateTimeHouseScale

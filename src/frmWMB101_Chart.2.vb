@@ -801,7 +801,7 @@ err_Proc:
         Dim dateTimeScaleConfigurator As NDateTimeScaleConfigurator = New NDateTimeScaleConfigurator
         dateTimeScaleConfigurator.EnableUnitSensitiveFormatting = False
         ' // Specify label formatting, background color and style
-        dateTimeScaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+        dateTimeScaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
         With dateTimeScaleConfigurator
             .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
             .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)
@@ -883,7 +883,7 @@ err_Proc:
             Dim dateTimeScaleConfigurator As NDateTimeScaleConfigurator = New NDateTimeScaleConfigurator
             dateTimeScaleConfigurator.EnableUnitSensitiveFormatting = False
             ' // Specify label formatting, background color and style
-            dateTimeScaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            dateTimeScaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With dateTimeScaleConfigurator
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
                 .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)

@@ -727,7 +727,7 @@ Erro:
         Dim scale2D As NDateTimeScaleConfigurator
         scale2D = New NDateTimeScaleConfigurator
         scale2D.EnableUnitSensitiveFormatting = False
-        scale2D.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+        scale2D.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
         With scale2D
             .LabelStyle.Angle = New Nevron.Chart.NScaleLabelAngle(Nevron.Chart.ScaleLabelAngleMode.View, 45)
             .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)
@@ -820,7 +820,7 @@ Erro:
             Dim scale2D As NDateTimeScaleConfigurator
             scale2D = New NDateTimeScaleConfigurator
             scale2D.EnableUnitSensitiveFormatting = False
-            scale2D.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            scale2D.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With scale2D
                 .LabelStyle.Angle = New Nevron.Chart.NScaleLabelAngle(Nevron.Chart.ScaleLabelAngleMode.View, 45)
                 .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)

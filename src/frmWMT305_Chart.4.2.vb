@@ -303,7 +303,7 @@ ErrorHandler:
 
             Dim cfg As New NDateTimeScaleConfigurator()
             cfg.EnableUnitSensitiveFormatting = False
-            cfg.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            cfg.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With cfg
 
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)

@@ -366,7 +366,7 @@ Erro:
         Dim scaleConfiguratorTmp As NDateTimeScaleConfigurator
         scaleConfiguratorTmp = New NDateTimeScaleConfigurator()
         scaleConfiguratorTmp.EnableUnitSensitiveFormatting = False
-        scaleConfiguratorTmp.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+        scaleConfiguratorTmp.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
         With scaleConfiguratorTmp
             .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
             .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, System.Drawing.FontStyle.Bold)

@@ -61,7 +61,7 @@ Partial Public Class frmWMT305_Chart
             ' With unit-sensitive formatting off, the fixed formatter below applies at every zoom
             ' level.
             m_DateTimeScale2.EnableUnitSensitiveFormatting = False
-            m_DateTimeScale2.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            m_DateTimeScale2.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             m_DateTimeScale2.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
             m_DateTimeScale2.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)
             m_Chart.Axis(StandardAxis.PrimaryX).ScaleConfigurator = m_DateTimeScale2

@@ -82,7 +82,7 @@ Partial Public Class frmWMT305_Chart
             ' Unit-sensitive formatting is off so the fixed pattern below applies to every X
             ' label, whatever the zoom.
             configurator.EnableUnitSensitiveFormatting = False
-            configurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            configurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
             ' The labels are rotated 45 degrees relative to the view so the long timestamps don't
             ' overlap.

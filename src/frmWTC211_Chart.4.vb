@@ -66,7 +66,7 @@ Partial Public Class frmWTC211_Chart
 
             ' In this format string "hh" is a 12-hour clock with no AM/PM marker. "MM" is the
             ' month.
-            scaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            scaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With scaleConfigurator
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45 + 0)
                 .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, System.Drawing.FontStyle.Bold)
@@ -227,7 +227,7 @@ Partial Public Class frmWTC211_Chart
 
             scaleConfigurator.EnableUnitSensitiveFormatting = False 'permite formatar a data do modo que deseja ex:("dd/MM/yy hh:mm:ss")
 
-            scaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            scaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With scaleConfigurator
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45 + 0)
                 .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, System.Drawing.FontStyle.Bold)

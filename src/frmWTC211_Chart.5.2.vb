@@ -59,7 +59,7 @@ Partial Public Class frmWTC211_Chart
             'Gets or sets an Object that determines if the axis will adapt the format of the date-time labels
             mydateConfiguration.EnableUnitSensitiveFormatting = False
             ' With unit-sensitive formatting off, this one pattern is used at every zoom level.
-            mydateConfiguration.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            mydateConfiguration.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             'configure scroll labels
             With mydateConfiguration
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
@@ -203,7 +203,7 @@ Partial Public Class frmWTC211_Chart
             Dim mydateConfiguration As New NDateTimeScaleConfigurator
             'Gets or sets an Object that determines if the axis will adapt the format of the date-time labels
             mydateConfiguration.EnableUnitSensitiveFormatting = False
-            mydateConfiguration.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            mydateConfiguration.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             'configure scroll labels
             With mydateConfiguration
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)

@@ -1024,7 +1024,7 @@ Public Class frmWUC211_Chart
             m_DateTimeScale.EnableUnitSensitiveFormatting = False
 
             ' Uses a fixed label pattern instead of unit-based formatting, drawn at 45 degrees.
-            m_DateTimeScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            m_DateTimeScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             m_DateTimeScale.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
             m_DateTimeScale.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, Drawing.FontStyle.Bold)
 
@@ -1174,7 +1174,7 @@ Public Class frmWUC211_Chart
             Dim m_DateTimeScale As New NDateTimeScaleConfigurator()
 
             m_DateTimeScale.EnableUnitSensitiveFormatting = False
-            m_DateTimeScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            m_DateTimeScale.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             m_DateTimeScale.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
             m_DateTimeScale.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, Drawing.FontStyle.Bold)
             m_Chart.Axis(StandardAxis.PrimaryX).ScaleConfigurator = m_DateTimeScale

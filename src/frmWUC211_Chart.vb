@@ -916,7 +916,7 @@ l0:
             Dim datetimeConfigurator As New NDateTimeScaleConfigurator()
 
             datetimeConfigurator.EnableUnitSensitiveFormatting = False
-            datetimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            datetimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With datetimeConfigurator
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45.0F)
                 .LabelStyle.TextStyle.FontStyle = New Nevron.GraphicsCore.NFontStyle("Arial", 8, FontStyle.Bold)
@@ -1049,7 +1049,7 @@ l0:
                 Dim datetimeConfigurator As New NDateTimeScaleConfigurator()
 
                 datetimeConfigurator.EnableUnitSensitiveFormatting = False
-                datetimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+                datetimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
                 With datetimeConfigurator
                     .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45.0F)
                     .LabelStyle.TextStyle.FontStyle = New Nevron.GraphicsCore.NFontStyle("Arial", 8, FontStyle.Bold)

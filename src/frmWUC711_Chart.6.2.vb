@@ -301,7 +301,7 @@ ErrorUpdateChartWmd810:
 
       Dim dateConfigurator As New Nevron.Chart.NDateTimeScaleConfigurator
       dateConfigurator.EnableUnitSensitiveFormatting = False
-      dateConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+      dateConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
       With dateConfigurator
          .LabelStyle.Angle = New Nevron.Chart.NScaleLabelAngle(Nevron.Chart.ScaleLabelAngleMode.View, 45)
          .LabelStyle.TextStyle.FontStyle = New Nevron.GraphicsCore.NFontStyle("Arial", 8, FontStyle.Bold)

@@ -387,7 +387,7 @@ L_Erro:
         ' Unit-sensitive formatting is turned off so that every label uses the fixed pattern
         ' below, whatever the visible time span.
         axis.EnableUnitSensitiveFormatting = False
-        axis.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+        axis.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
         ' Rotate label 45 degrees for more compact label layout
         axis.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)

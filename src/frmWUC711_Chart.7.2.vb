@@ -115,7 +115,7 @@ Partial Public Class frmWUC711_Chart
             '---------------------------------------------------
             'Opções de formatação de exibição no eixo X 
             '---------------------------------------------------
-            dateTimeScaleConfigurater.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            dateTimeScaleConfigurater.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             'atribui as configuracoes a label do eixo x unico
             dateTimeScaleConfigurater.LabelStyle.Angle = New Nevron.Chart.NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
             dateTimeScaleConfigurater.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)

@@ -100,7 +100,7 @@ Partial Public Class frmWUC711_Chart
             Dim scaleConfigurator As New Nevron.Chart.NDateTimeScaleConfigurator()
             scaleConfigurator.EnableUnitSensitiveFormatting = False
             ' The same 12-hour "hh" applies to the axis labels.
-            scaleConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            scaleConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             scaleConfigurator.LabelStyle.Angle = New Nevron.Chart.NScaleLabelAngle(Nevron.Chart.ScaleLabelAngleMode.View, 45)
             scaleConfigurator.LabelStyle.TextStyle.FontStyle = New Nevron.GraphicsCore.NFontStyle("Arial", 8, Drawing.FontStyle.Bold)
             ' Replaces the X axis scale with a date-time scale so that the Date_Time values are

@@ -435,7 +435,7 @@ SubErro:
 
         ' Specify a date time value formatter
         DateTimeConfigurator.EnableUnitSensitiveFormatting = False
-        DateTimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+        DateTimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
         ' Tilt the labels for 45 degrees
         DateTimeConfigurator.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45.0F)

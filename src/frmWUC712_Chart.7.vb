@@ -103,7 +103,7 @@ Partial Public Class frmWUC712_Chart
             DateTimeScaleConfigurator.EnableUnitSensitiveFormatting = False
             ' "hh" is the 12-hour clock and the format has no AM/PM marker, so 13:05:00 and
             ' 01:05:00 show the same label.
-            DateTimeScaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            DateTimeScaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             DateTimeScaleConfigurator.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
             DateTimeScaleConfigurator.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, System.Drawing.FontStyle.Bold)
             m_Chart.Axis(StandardAxis.PrimaryX).ScaleConfigurator = DateTimeScaleConfigurator

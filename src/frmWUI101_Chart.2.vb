@@ -976,7 +976,7 @@ Handle_Error:
 
             Dim dateTimeConfigurator As New NDateTimeScaleConfigurator()
             dateTimeConfigurator.EnableUnitSensitiveFormatting = False
-            dateTimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            dateTimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
             With dateTimeConfigurator
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
@@ -1129,7 +1129,7 @@ Handle_Error:
 
             Dim dateTimeConfigurator As New NDateTimeScaleConfigurator()
             dateTimeConfigurator.EnableUnitSensitiveFormatting = False
-            dateTimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            dateTimeConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With dateTimeConfigurator
                 .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
                 .LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, FontStyle.Bold)

@@ -990,7 +990,7 @@ L0:
       Dim axisConfigurator As New NDateTimeScaleConfigurator()
       axisConfigurator.EnableUnitSensitiveFormatting = False
 
-      axisConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+      axisConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
       With axisConfigurator
         .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
@@ -1146,7 +1146,7 @@ L0:
       Dim axisConfigurator As New NDateTimeScaleConfigurator()
       axisConfigurator.EnableUnitSensitiveFormatting = False
 
-      axisConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+      axisConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
 
       With axisConfigurator
         .LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)

@@ -83,7 +83,7 @@ Partial Public Class frmWUI211_Chart
                     objRs.Fields("Canal_" & n).Value = 0
                 Else
                     '--- Limpa tempreatura ambiente no Trend
-                    objRs.Fields("TAMB").Value = 0
+                    objRs.Fields("TempAmbiente").Value = 0
                 End If
             Else 'Error Leitura
                 If n <> intCanal_Final + 1 Then
@@ -183,6 +183,9 @@ Partial Public Class frmWUI211_Chart
         Exit Function
         '----------------------------------------------------
 Shared_ErrorHandler:
+        On Error Resume Next
+        objRs.Close()
+        objDb.Close()
     End Function
 
     ''' <summary>
@@ -225,6 +228,12 @@ Shared_ErrorHandler:
         NlineCanal1.Values.FillFromDataTable(objDataTable, "Canal_1")
         NlineCanal1.XValues.Clear()
         NlineCanal1.XValues.FillFromDataTable(objDataTable, "Date_Time")
+        ' Every series is emptied before it is filled again, so a new fill does not add the
+        ' points already shown a second time.
+        For Each objSerie As NLineSeries In New NLineSeries() {NlineCanal2, NlineCanal3, NlineCanal4, NlineCanal5, NlineCanal6, NlineCanal7, NlineCanal8, NlineCanal9, NlineCanal10, NlineCanal11, NlineCanal12, NlineCanal13, NlineCanal14, NlineCanal15, NlineCanal16, NlineTempAmb}
+            objSerie.Values.Clear()
+            objSerie.XValues.Clear()
+        Next
         NlineCanal2.Values.FillFromDataTable(objDataTable, "Canal_2")
         NlineCanal2.XValues.FillFromDataTable(objDataTable, "Date_Time")
         NlineCanal3.Values.FillFromDataTable(objDataTable, "Canal_3")

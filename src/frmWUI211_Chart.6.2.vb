@@ -47,6 +47,12 @@ Partial Public Class frmWUI211_Chart
             NlineCanal1.Values.FillFromDataTable(la_dset, "Canal_1")
             NlineCanal1.XValues.Clear()
             NlineCanal1.XValues.FillFromDataTable(la_dset, "Date_Time")
+            ' Every series is emptied before it is filled again, so a new fill does not add the
+            ' points already shown a second time.
+            For Each objSerie As NLineSeries In New NLineSeries() {NlineCanal2, NlineCanal3, NlineCanal4, NlineCanal5, NlineCanal6, NlineCanal7, NlineCanal8, NlineCanal9, NlineCanal10, NlineCanal11, NlineCanal12, NlineCanal13, NlineCanal14, NlineCanal15, NlineCanal16, NlineTempAmb}
+                objSerie.Values.Clear()
+                objSerie.XValues.Clear()
+            Next
 
             NlineCanal2.Values.FillFromDataTable(la_dset, "Canal_2")
             NlineCanal2.XValues.FillFromDataTable(la_dset, "Date_Time")
@@ -104,7 +110,7 @@ Partial Public Class frmWUI211_Chart
 
             Dim la_scaleConfigurator As New NDateTimeScaleConfigurator
             la_scaleConfigurator.EnableUnitSensitiveFormatting = False
-            la_scaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            la_scaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             la_scaleConfigurator.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
             la_scaleConfigurator.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, System.Drawing.FontStyle.Bold)
             m_Chart.Axis(StandardAxis.PrimaryX).ScaleConfigurator = la_scaleConfigurator

@@ -105,7 +105,7 @@ Partial Public Class frmWUI211_Chart
             ' With unit-sensitive formatting off, the fixed date format below is used at every
             ' zoom level.
             DateAxis.EnableUnitSensitiveFormatting = False
-            DateAxis.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy hh:mm:ss")
+            DateAxis.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             DateAxis.LabelStyle.Angle = New Nevron.Chart.NScaleLabelAngle(Nevron.Chart.ScaleLabelAngleMode.View, 45)
             DateAxis.LabelStyle.TextStyle.FontStyle = New Nevron.GraphicsCore.NFontStyle("Arial", 8, FontStyle.Bold)
             ' The X values are dates from Date_Time, so the primary X axis needs a date-time scale

@@ -475,6 +475,8 @@ Public Class WUITests
                 objTela.Show()
                 objTela.FunblnUpdateChartWUI211(False)
                 objTela.FunblnUpdateChartWUI211(False)
+                ' A read error saves a row of zeros.
+                objTela.FunblnUpdateChartWUI211(True)
                 FamaApoio.FechaTelas()
             End Sub))
 
@@ -485,6 +487,9 @@ Public Class WUITests
             Assert.Equal(25.0, CDbl(rs.Fields("TempAmbiente").Value), 3)
             rs.MoveNext()
             Assert.Equal(2, CInt(rs.Fields("IndexTotal").Value))
+            rs.MoveNext()
+            Assert.Equal(3, CInt(rs.Fields("IndexTotal").Value))
+            Assert.Equal(0.0, CDbl(rs.Fields("TempAmbiente").Value), 3)
             rs.Close()
         Finally
             objBanco.Close()
