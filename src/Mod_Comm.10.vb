@@ -342,6 +342,7 @@ Partial Module Mod_Comm
                 RS.MoveNext()
             End While
         End If
+        RS.Close()
 
         aux = 0
         ' The four mask registers are sorted by Offset, so the first row gives the lowest offset.
