@@ -144,6 +144,7 @@ Partial Module Mod_Comm
             rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
+                Tab = True
             End If
             rst_Modbus.Close()
 
@@ -152,7 +153,7 @@ Partial Module Mod_Comm
             ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
             rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
-            If (rst_Modbus.EOF = False) Then
+            If (Tab AndAlso rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
                     ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
@@ -383,6 +384,7 @@ Partial Module Mod_Comm
                     rst_Table.MoveNext()
                 End While
             End If
+            rst_Table.Close()
 
             ''   Alarmes GERAIS__________________________________________________________________________
             Num = 0
@@ -481,6 +483,7 @@ Partial Module Mod_Comm
                     rst_Table.MoveNext()
                 End While
             End If
+            rst_Table.Close()
 
             Num = 0
             ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" &
@@ -973,6 +976,7 @@ Partial Module Mod_Comm
                             rst_Table("BurnOut").Value = rst_Modbus("Valor").Value / gcstAsyncOLSendSPLocal_WMP511
                             rst_Table.Update()
                         End If
+                        rst_Table.Close()
                     End While
                 End If
                 rst_Modbus.Close()
