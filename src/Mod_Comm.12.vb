@@ -436,7 +436,7 @@ Partial Module Mod_Comm
             End While
             dtsTrab.MoveLast()
             ' DAO gives an exact RecordCount on a dynaset only after MoveLast, so the move must
-            ' come before the count. This count is the register count of every per-channel block.
+            ' come before the count. This count is the register count of the blocks built from _Config rows.
             ' An empty _Config table leaves it at 0, and those blocks then declare zero registers.
             intNumSensores = dtsTrab.RecordCount
         End If
@@ -577,6 +577,7 @@ Partial Module Mod_Comm
             accBT = dtsTrab.RecordCount
         Else
             'no records
+            dtsTrab.Close()
             MsgBox(GetStrings(gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13 + gintLanguage), vbCritical + vbOKOnly)
             frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
@@ -971,7 +972,7 @@ Partial Module Mod_Comm
         strH11 = Chr(Len(strH11)) & strH11
 
         ' inserir a informacao com o tamanho do bloco do tem 6
-        strH11 = Chr(intNumSensores \ 256) & Chr(intNumSensores Mod 256) & strH11
+        strH11 = Chr(intNumMaxCanal \ 256) & Chr(intNumMaxCanal Mod 256) & strH11
 
         ' inserir posicao do bloco no array 
         strH11 = Chr(intPosIniBlock \ 256) & Chr(intPosIniBlock Mod 256) & strH11
@@ -989,7 +990,7 @@ Partial Module Mod_Comm
         strH12 = Chr(Len(strH12)) & strH12
 
         ' inserir a informacao com o tamanho do bloco do tem 6
-        strH12 = Chr(intNumSensores \ 256) & Chr(intNumSensores Mod 256) & strH12
+        strH12 = Chr(intNumMaxCanal \ 256) & Chr(intNumMaxCanal Mod 256) & strH12
 
         ' inserir posicao do bloco no array 
         strH12 = Chr(intPosIniBlock \ 256) & Chr(intPosIniBlock Mod 256) & strH12
@@ -1005,7 +1006,7 @@ Partial Module Mod_Comm
         ' inserir a informacao do item 5 acima  depois do tamanho 
         strC11 = Chr(Len(strC11)) & strC11
         ' inserir a informacao com o tamanho do bloco do tem 6
-        strC11 = Chr(intNumSensores \ 256) & Chr(intNumSensores Mod 256) & strC11
+        strC11 = Chr(intNumMaxCanal \ 256) & Chr(intNumMaxCanal Mod 256) & strC11
         ' inserir posicao do bloco no array
         strC11 = Chr(intPosIniBlock \ 256) & Chr(intPosIniBlock Mod 256) & strC11
 
@@ -1022,7 +1023,7 @@ Partial Module Mod_Comm
         strC12 = Chr(Len(strC12)) & strC12
 
         ' inserir a informacao com o tamanho do bloco do tem 6
-        strC12 = Chr(intNumSensores \ 256) & Chr(intNumSensores Mod 256) & strC12
+        strC12 = Chr(intNumMaxCanal \ 256) & Chr(intNumMaxCanal Mod 256) & strC12
 
         ' inserir posicao do bloco no array 
         strC12 = Chr(intPosIniBlock \ 256) & Chr(intPosIniBlock Mod 256) & strC12
@@ -1039,7 +1040,7 @@ Partial Module Mod_Comm
         strT11 = Chr(Len(strT11)) & strT11
 
         ' inserir a informacao com o tamanho do bloco do tem 6
-        strT11 = Chr(intNumSensores \ 256) & Chr(intNumSensores Mod 256) & strT11
+        strT11 = Chr(intNumMaxCanal \ 256) & Chr(intNumMaxCanal Mod 256) & strT11
 
         ' inserir posicao do bloco no array 
         strT11 = Chr(intPosIniBlock \ 256) & Chr(intPosIniBlock Mod 256) & strT11
@@ -1057,7 +1058,7 @@ Partial Module Mod_Comm
         strT12 = Chr(Len(strT12)) & strT12
 
         ' inserir a informacao com o tamanho do bloco do tem 6
-        strT12 = Chr(intNumSensores \ 256) & Chr(intNumSensores Mod 256) & strT12
+        strT12 = Chr(intNumMaxCanal \ 256) & Chr(intNumMaxCanal Mod 256) & strT12
 
         ' inserir posicao do bloco no array 
         strT12 = Chr(intPosIniBlock \ 256) & Chr(intPosIniBlock Mod 256) & strT12
@@ -1076,7 +1077,7 @@ Partial Module Mod_Comm
         strS11 = Chr(Len(strS11)) & strS11
 
         ' inserir a informacao com o tamanho do bloco do tem 6
-        strS11 = Chr(intNumSensores \ 256) & Chr(intNumSensores Mod 256) & strS11
+        strS11 = Chr(intNumMaxCanal \ 256) & Chr(intNumMaxCanal Mod 256) & strS11
 
         ' inserir posicao do bloco no array 
         strS11 = Chr(intPosIniBlock \ 256) & Chr(intPosIniBlock Mod 256) & strS11
@@ -1093,7 +1094,7 @@ Partial Module Mod_Comm
         strS12 = Chr(Len(strS12)) & strS12
 
         ' inserir a informacao com o tamanho do bloco do tem 6
-        strS12 = Chr(intNumSensores \ 256) & Chr(intNumSensores Mod 256) & strS12
+        strS12 = Chr(intNumMaxCanal \ 256) & Chr(intNumMaxCanal Mod 256) & strS12
 
         ' inserir posicao do bloco no array 
         strS12 = Chr(intPosIniBlock \ 256) & Chr(intPosIniBlock Mod 256) & strS12
@@ -1264,6 +1265,7 @@ Partial Module Mod_Comm
                 ' function code matches no branch.
                 If MCO_funboolEnvRecDado(intIndex, strBufferOut, strBufferIn, intSizeBufferOut, False, 500) = False Then
                     MsgBox(GetStrings(gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C15 + gintLanguage), vbCritical + vbOKOnly, GetStrings(gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C16 + gintLanguage))
+                    If gblnGeraArqCaliDM = True Then FileClose(1)
                     frmPrgBar.Close()
                     frmMain.sbStatusBar_Panel3.Visible = False
                     gblnIsCommPolling.IsCommPoll = False
@@ -1287,6 +1289,7 @@ Partial Module Mod_Comm
                             ' user after the message text.
                             If Asc(Mid(strBufferIn, 2, 1)) = gcstAsyncOLSendCalibX210CorrPT100_800_C9 Then 'point not existent 
                                 MsgBox(GetStrings(gcstAsyncOLSendCalibWUI211ZeroPT100_C1 + gintLanguage) & " " & Asc(Mid(strBufferIn, 3, 1)) & vbLf & vbCr & GetStrings(gcstAsyncOLSendCalibWUI211ZeroPT100_C2 + gintLanguage), vbCritical + vbOKOnly, CStr(64))
+                                If gblnGeraArqCaliDM = True Then FileClose(1)
                                 frmPrgBar.Close()
                                 frmMain.sbStatusBar_Panel3.Visible = False
                                 gblnIsCommPolling.IsCommPoll = False
@@ -1306,6 +1309,7 @@ Partial Module Mod_Comm
                             ' Checked only when intPartProgVal is not 16. Byte 3 is reported as in
                             ' the branch above.
                             MsgBox(GetStrings(gcstAsyncOLSendCalibWUI211ZeroPT100_C1 + gintLanguage) & " " & Asc(Mid(strBufferIn, 3, 1)) & vbLf & vbCr & GetStrings(gcstAsyncOLSendCalibWUI211ZeroPT100_C2 + gintLanguage), vbCritical + vbOKOnly, CStr(64))
+                            If gblnGeraArqCaliDM = True Then FileClose(1)
                             frmPrgBar.Close()
                             frmMain.sbStatusBar_Panel3.Visible = False
                             gblnIsCommPolling.IsCommPoll = False
@@ -1328,6 +1332,7 @@ Partial Module Mod_Comm
                     Else
                         ' A CRC mismatch aborts the whole transfer without retrying.
                         MsgBox(GetStrings(gcstAsyncOLSendCalibWUI211ZeroPT100_C3 + gintLanguage) & vbLf & vbCr & GetStrings(gcstAsyncOLSendCalibWUI211ZeroPT100_C2 + gintLanguage), vbCritical + vbOKOnly, CStr(64))
+                        If gblnGeraArqCaliDM = True Then FileClose(1)
                         frmPrgBar.Close()
                         frmMain.sbStatusBar_Panel3.Visible = False
                         gblnIsCommPolling.IsCommPoll = False
@@ -1343,6 +1348,7 @@ Partial Module Mod_Comm
                 ' True only on the final attempt, after it also failed to get an accepted reply.
                 If intIndex > gbytNumRetrans Then
                     MsgBox(GetStrings(gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C12 + gintLanguage) & vbLf & vbCr & GetStrings(gcstAsyncOLSendCalibWUI211ZeroPT100_C2 + gintLanguage), vbCritical + vbOKOnly)
+                    If gblnGeraArqCaliDM = True Then FileClose(1)
                     frmPrgBar.Close()
                     frmMain.sbStatusBar_Panel3.Visible = False
                     gblnIsCommPolling.IsCommPoll = False
@@ -1388,6 +1394,8 @@ MCM_FunBool_Download_Erro:
             FileClose(1)
         End If
 
+        Call MCM_Sub_FechaDtsDownload(dtsTrab)
+
         'grava no LOG
         Call Mod_SubRegistraLogError("BufferOut: " & DebugBin(strBufferOut))
         Call Mod_SubRegistraLogError("BufferIn: " & DebugBin(strBufferIn))
@@ -1396,6 +1404,16 @@ MCM_FunBool_Download_Erro:
 MCM_FunBool_Download_Exit:
         Exit Function
     End Function
+
+    '* Fecha o recordset se ainda estiver aberto
+    Private Sub MCM_Sub_FechaDtsDownload(ByRef dts As DAO.Recordset)
+        If dts Is Nothing Then Exit Sub
+        Try
+            dts.Close()
+        Catch
+        End Try
+        dts = Nothing
+    End Sub
 
 #End Region
 

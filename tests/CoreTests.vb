@@ -478,6 +478,49 @@ Public Class CoreTests
         Return strDir & Path.DirectorySeparatorChar
     End Function
 
+    ''' <summary>
+    ''' With Preferences' "generate file" on, a WUI211 download that fails (no device on the link)
+    ''' closes the .dmc file it was writing, so the next download, with the device there, goes
+    ''' through and writes the channels into it.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_WUI211_FailedWithTheFileOn_TheNextDownloadGoesThrough()
+        ProgramaTeste.Abre()
+        FamaApoio.FechaTelas()
+        Mod_Comm.MCO_SubCloseConfigUpl()
+        gdbTrab.Execute("DELETE FROM Equipamento")
+        gdbTrab.Execute("INSERT INTO Equipamento (EqIndex, EqId, Nome, Versao) VALUES (0, 1, 'WUI211', 1)")
+        Mod_DataBase.ModSub_CopiaTabela("WUI211_Modbus", gdbConst, gdbTrab, Mod_General.gstrAppPathDB, "Trab.mdb", "WUI211_Modbus")
+        For intCanal As Integer = 1 To 10
+            gdbTrab.Execute("INSERT INTO [WUI211_Config] (IndexCanal) VALUES (" & intCanal & ")")
+            gdbTrab.Execute("INSERT INTO [WUI211_Alarm] (IndexCanal, Alarme) VALUES (" & intCanal & ", 1)")
+            gdbTrab.Execute("INSERT INTO [WUI211_Alarm] (IndexCanal, Alarme) VALUES (" & intCanal & ", 2)")
+        Next
+        Mod_General.gintFlagControl = 1
+        Mod_DataBase.Mod_Sub_AtualizarArrayConfigAlarm()
+        Mod_Comm.gintOnLineStatus = 0
+        Mod_Comm.gbytID = 1
+        Dim strArquivo As String = gobjFileStatus.FilePath
+        gobjFileStatus.FilePath = NovaPasta() & "linha.wbs"
+        Mod_General.gblnGeraArqCaliDM = True
+        Dim blnEnviado As Boolean = True
+        Try
+            Using objDevice As New DispositivoStandIn(1)
+            End Using
+            Assert.NotEmpty(ProgramaTeste.FechaCaixas(Sub() blnEnviado = Mod_Comm.MCM_FunBool_Download()))
+            Assert.False(blnEnviado)
+
+            Using objDevice As New DispositivoStandIn(1)
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() blnEnviado = Mod_Comm.MCM_FunBool_Download()))
+                Assert.True(blnEnviado)
+                Assert.Contains(" 01 10 ", objDevice.Registro())
+            End Using
+        Finally
+            Mod_General.gblnGeraArqCaliDM = False
+            gobjFileStatus.FilePath = strArquivo
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>
