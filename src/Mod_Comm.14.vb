@@ -152,6 +152,12 @@ Partial Module Mod_Comm
             Case 36 To 39, 41, 42
                 strUploadData = "SELECT * FROM [" & strselect & "_Modbus] WHERE Pertence = -1; "
             Case 3
+                frmPrgBar.Close()
+                frmMain.sbStatusBar_Panel3.Visible = False
+                gblnIsCommPolling.IsCommPoll = False
+                Application.UseWaitCursor = False 'Volta o Cursor para o modo seta
+                Call frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, False, Nothing, Nothing, Nothing, Nothing, Nothing)
+                Exit Function
             ' Unsupported device types stop here, before any register is read.
             Case Else
                 frmPrgBar.Close()
@@ -172,7 +178,7 @@ Partial Module Mod_Comm
             intNumByte = rsUpload.RecordCount
 
         End If
-        rsUpload.MoveFirst()
+        If rsUpload.EOF = False Then rsUpload.MoveFirst()
         rsUpload.Close()
 
         strCommand = vbNullString
@@ -190,6 +196,7 @@ Partial Module Mod_Comm
         'Faz a ultima msg n importa a quantidade de msg ja feita
         If intPartProg = 0 And intPartProgNumber <> 1 Then
             intPartProgNumber -= 1
+            intPartProg = gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13
         End If
 
         For intCount = 1 To intPartProgNumber
@@ -413,6 +420,8 @@ Partial Module Mod_Comm
             frmMain.sbStatusBar_Panel3.Visible = False
             gblnIsCommPolling.IsCommPoll = False
             frmPrgBar.Close()
+            Application.UseWaitCursor = False 'Volta o Cursor para o modo seta
+            Call frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, False, Nothing, Nothing, Nothing, Nothing, Nothing)
             Exit Function
         End If
         ' This copies the _Config table into _Config_Atual in Trab.mdb after the values are stored
