@@ -267,6 +267,8 @@ Partial Module Mod_Comm
 
 Trata_Erro:
 
+        If Not rsTrab Is Nothing Then rsTrab.Close()
+
         ' Error 13 is the type-mismatch error. It is reported as invalid date and time characters;
         ' answering Yes returns False, while any other error returns True.
         If Err.Number = gcstAsyncOLSendCmdCalibrarSpanAD Then
@@ -302,8 +304,9 @@ Trata_Erro:
                     rs2.Edit()
                     rs2.Fields("Valor").Value = rs1.Fields("Valor").Value
                     rs2.Update()
-                    rs2.Close()
                 End If
+                rs2.Close()
+                rs2 = Nothing
 
                 rs1.MoveNext()
             Loop
@@ -314,6 +317,8 @@ Trata_Erro:
 
 Handler:
 
+        If Not rs2 Is Nothing Then rs2.Close()
+        If Not rs1 Is Nothing Then rs1.Close()
         Mod_Funbool_UpdateUploadWMP511 = False
         Exit Function
 
@@ -404,8 +409,9 @@ Handler:
                     End If
 
                     rs2.Update()
-                    rs2.Close()
                 End If
+                rs2.Close()
+                rs2 = Nothing
 
                 rs1.MoveNext()
             Loop
@@ -417,6 +423,8 @@ Handler:
 
 Handler:
 
+        If Not rs2 Is Nothing Then rs2.Close()
+        If Not rs1 Is Nothing Then rs1.Close()
         Mod_Funbool_UpdateUploadWMB101 = False
 
         Exit Function
@@ -523,10 +531,11 @@ Handler:
         rsConst = gdbConst.OpenRecordset(strSQL, RecordsetTypeEnum.dbOpenDynaset)
 
         If rsConst.EOF = False Then
-            Return rsConst.Fields("Nome").Value
+            Funstr_GetNameDeviceFromConst = rsConst.Fields("Nome").Value
         Else
-            Return ""
+            Funstr_GetNameDeviceFromConst = ""
         End If
+        rsConst.Close()
     End Function
 
 End Module
