@@ -58,6 +58,7 @@ Dim sSql As String = ""
 			shtEquipId = rst2.Fields("EqId").Value
 			strNomeEqui = rst2.Fields("Nome").Value.ToString
 		End If
+		rst2.Close()
 
 		frmMain.Text = "Equipamento - [" & strNomeEqui & "]"
 
@@ -78,6 +79,7 @@ Dim sSql As String = ""
 			shtQtdeAnalogIn = rst1.Fields("QtdeAnaEntradas").Value
 			shtQtdeAlarmesCh = rst1.Fields("QtdeAlarmesCanal").Value
 		End If
+		rst1.Close()
 
 		Dim shtn As Short, shtn0 As Object
 
@@ -488,7 +490,7 @@ End Sub
 				Return
 			End If
 			' Do something with the read data.
-			Dim text As String = System.Text.Encoding.ASCII.GetString(readBuffer, 0, n - 2)
+			Dim text As String = System.Text.Encoding.ASCII.GetString(readBuffer, 0, Math.Max(n - 2, 0))
 
 			sb.AppendFormat("{0}", System.Text.Encoding.ASCII.GetString(readBuffer, 0, n))
 
@@ -570,7 +572,7 @@ End Sub
 			Try
 				intQtdeBytesRead = SerialPort.Read(bytInBufferData, 0, bytInBufferData.Length)
 			Catch ex As Exception
-				intQtdeBytesRead = bytInBufferData.Length
+				intQtdeBytesRead = 0
 			End Try
 			' Convert the received bytes to text
 			resultado = System.Text.Encoding.Default.GetString(bytInBufferData, 0, intQtdeBytesRead)
