@@ -258,6 +258,7 @@ trata_erro:
 
             ' A new client is created only when the current one is not connected.
             If tcpClient.Connected = False Then
+                tcpClient.Close()
                 tcpClient = New TcpClient
                 tcpClient.Connect(gstrENIP, gintENPort)
                 networkStream = tcpClient.GetStream()
@@ -290,6 +291,7 @@ trata_erro:
                 If Not SerialPort.IsOpen Then MCO_AjustaPorta(gstrBaudRate, gstrConfigPorta, CShort(Val(gstrNumPortaCom)))
                 Return SerialPort.IsOpen
             ElseIf IsNothing(tcpClient.Client) OrElse Not tcpClient.Connected Then
+                tcpClient.Close()
                 tcpClient = New TcpClient
                 tcpClient.Connect(gstrENIP, gintENPort)
                 networkStream = tcpClient.GetStream()
