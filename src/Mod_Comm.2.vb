@@ -221,10 +221,10 @@ SubErrorTmrAjustaComm_Err:
                 .Open()
             End With
         Else
-            Dim strMensagemErro As String
-
-            ' For any other error the description is read but nothing is reported.
-            strMensagemErro = Err.Description
+            ' For any other error the setup stops here and gblnErrorPortNumber tells the caller,
+            ' which tests it after this call.
+            gblnErrorPortNumber = True
+            Exit Sub
 
         End If
         ' Continues with the statement after the one that originally failed.
