@@ -167,7 +167,7 @@ Partial Module Mod_Comm
             rstRec.MoveLast(0)
             intNumeroDefsRec = rstRec.RecordCount
         End If
-        rstRec.MoveFirst()
+        rstRec.Close()
 
         'CONTROLA OFFSET 
         intOffsetRec = 0
@@ -192,6 +192,7 @@ Partial Module Mod_Comm
         'UPLOAD: LOAD THE DEFS INTO THE DATABASE STRUCTURE
         If intNumResto = 0 And intTotalPacotes <> 1 Then
             intTotalPacotes -= 1
+            intNumResto = gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13
         End If
 
         For i = 1 To intTotalPacotes 'Loop para processar todas as definicoes a buscar da memmoria do Supervisor (Back and Fwd Movements)
@@ -329,6 +330,9 @@ Partial Module Mod_Comm
         If Mod_Funbool_UpdateUploadWUC711() = False Then
             MsgBox(CStr(GetStrings(gcstAsyncOLSendCalibWUI211ZeroPT100_C7 + gintLanguage)), MsgBoxStyle.Critical)
             frmMain.sbStatusBar_Panel3.Visible = False
+            frmPrgBar.Close()
+            System.Windows.Forms.Application.UseWaitCursor = False
+            Exit Function
         End If
 
         gintFlagControl = 1 'permite ao usuario mudar o modo de display

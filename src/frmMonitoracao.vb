@@ -520,6 +520,7 @@ error_handler:
         intNumOfPackageValues = byte_cnt Mod 100 'calcula a quantidade excedente ou quantidade TOTAL registros, se for inferior a 100
         If (intNumOfPackageValues = 0) And (intNumOfPackages <> 1) Then
             intNumOfPackages = intNumOfPackages - 1
+            intNumOfPackageValues = 100
         End If
         For intVarIndex = 1 To intNumOfPackages
             If intVarIndex <= intNumOfPackages - 1 Then 'Verificação do intervalo de variáveis para envio de leitura

@@ -276,6 +276,7 @@ Partial Public Class frmWMP511
 
         If intResto = 0 And intNumLoops <> 1 Then
             intNumLoops = intNumLoops - 1
+            intResto = 100
         End If
 
         ' The cyclic timer is paused for the whole read so it cannot tick while DoEvents pumps
