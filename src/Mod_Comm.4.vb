@@ -103,8 +103,9 @@ Partial Module Mod_Comm
           ' RecordCount gives the full total.
           rdoRS.MoveLast(0)
           intTotalNumBytes = rdoRS.RecordCount
+          rdoRS.MoveFirst()
        End If
-       rdoRS.MoveFirst()
+       rdoRS.Close()
        strBufferOut = vbNullString
 
        ' Records are read 100 per packet. For example, 250 records give 3 packets, and the last
@@ -122,6 +123,7 @@ Partial Module Mod_Comm
        ' kept.
        If intRemainder = 0 And intQuoc <> 1 Then
           intQuoc -= 1
+          intRemainder = gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13
        End If
 
        For intIndex = 1 To intQuoc
@@ -247,10 +249,13 @@ Partial Module Mod_Comm
           Next intIndex3
        Next intIndex
 
-       ' A failure to store PDCI/PDCO is reported, but the function still returns True.
+       ' A failure to store PDCI/PDCO is reported and the function returns False.
        If Mod_Funbool_UpdateUploadWMB101(intValorPDCI, intValorPDCO) = False Then
           MsgBox((Mod_General.GetStrings(gcstAsyncOLSendCalibWUI211ZeroPT100_C7 + gintLanguage)), MsgBoxStyle.Critical, Nothing)
           frmMain.sbStatusBar_Panel3.Visible = False
+          frmPrgBar.Close()
+          Application.UseWaitCursor = False
+          GoTo FINAL
        End If
 
        'Coloca Offline.
