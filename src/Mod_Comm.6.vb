@@ -145,6 +145,7 @@ Partial Module Mod_Comm
             End If
             ' On an empty table this MoveFirst raises, and the Catch reports error type 1.
             rst.MoveFirst()
+            rst.Close()
             strOL = vbNullString ' Zera String
             ' Registers are read in blocks of 100 (&H64). For example, 250 rows give 3 blocks: two
             ' of 100 and a last one of 50.
@@ -152,6 +153,7 @@ Partial Module Mod_Comm
             intResto = intY Mod gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13 'Resto da Divião dos registros por 100
             If (intResto = 0) And (intCycle <> 1) Then
                 intCycle = intCycle - 1
+                intResto = gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13
             End If
 
             For intI = 1 To intCycle
@@ -224,7 +226,7 @@ Partial Module Mod_Comm
                                     intInc = 1
                                     Do While Not rst.EOF                                        '------ Controle de teste
                                         rst.Edit()
-                                        If Len(strRx) > 2 Then
+                                        If Len(strRx) >= 2 Then
                                             intVlrInt = Asc(Mid$(strRx, intInc, 1)) * gcstOLWUC401_Meter + Asc(Mid$(strRx, intInc + 1, 1))
                                             '-------------------------------------------------------------------------------------------------------------------------------------------------
                                             '////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////
@@ -455,11 +457,13 @@ Partial Module Mod_Comm
                 rst.MoveFirst()
             End If
             rst.MoveFirst()
+            rst.Close()
             strOL = vbNullString ' Zera String
             intCycle = (intY \ gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13) + 1 'Quantidade de Ciclos de 100 registros
             intResto = intY Mod gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13 'Resto da Divião dos registros por 100
             If (intResto = 0) And (intCycle <> 1) Then
                 intCycle = intCycle - 1
+                intResto = gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13
             End If
 
             '20160720
@@ -524,7 +528,7 @@ Partial Module Mod_Comm
 
                                         rst.Edit()
 
-                                        If Len(strRx) > 2 Then
+                                        If Len(strRx) >= 2 Then
                                             intVlrInt = Asc(Mid$(strRx, intInc, 1)) * gcstOLWUC401_Meter + Asc(Mid$(strRx, intInc + 1, 1))
                                             '-------------------------------------------------------------------------------------------------------------------------------------------------
                                             'WMS194
@@ -629,7 +633,8 @@ Partial Module Mod_Comm
                     rst.MoveNext()
                 Loop
             Else
-                funbln_GetStatusAlarm = Not funbln_GetStatusAlarm
+                rst.Close()
+                funbln_GetStatusAlarm = False
                 Exit Function
             End If
             rst.Close()
