@@ -335,6 +335,7 @@ E_Handler:
                         If rstEquipFound.EOF = False Then
                             strEquipName = rstEquipFound.Fields("Nome").Value.ToString & "/V" & rstEquipFound.Fields("Versao").Value.ToString
                         End If
+                        rstEquipFound.Close()
 
                         intSerialNumberAux = Asc(Mid(strBufferIn, gcstAsyncOLSendSPLocal_WMP511, 1)) * gcstOLWUC401_Meter + Asc(Mid(strBufferIn, gcstAsyncOLSendUploadWUI211, 1))
                         ' The firmware string built above picks the register layout in
@@ -598,7 +599,7 @@ E_Handler:
                             End Try
 
                             If IsDate(strDataHoraAux) Then
-                                pstrDataHora = strDataHoraAux
+                                pstrDataHora = VB6.Format(strDataHoraAux, "dd/mm/yy hh:mm:ss")
                             Else
                                 pstrDataHora = ""
                             End If
@@ -684,9 +685,9 @@ E_Handler:
                     'se estiver tudo OK, caso não tenha alarme, sai do FOR, assume que os dados foram recebidos corretamente
                     'no caso de alarme, a caixa de confirmação de leitura não será mais mostrada
                     If Asc(Mid(strBufferIn, 2, 1)) <> gcstAsyncOLSendCalibWUI211ZeroPT100_Linha_C15 Then
-                        ' The two-byte result is bytes 6 and 7, high byte first. It is set only on
-                        ' success.
-                        pintBufferIn = Asc(Mid(strBufferIn, 6, 1)) * gcstOLWUC401_Meter + Asc(Mid(strBufferIn, 7, 1))
+                        ' The two-byte result is bytes 5 and 6 (the value echoed), high byte
+                        ' first. It is set only on success.
+                        pintBufferIn = Asc(Mid(strBufferIn, 5, 1)) * gcstOLWUC401_Meter + Asc(Mid(strBufferIn, 6, 1))
                         Exit For
                     Else
                         If Asc(Mid(strBufferIn, 2, 1)) = gcstAsyncOLSendCalibWUI211ZeroPT100_Linha_C15 Then
