@@ -79,9 +79,9 @@ Partial Module Mod_Comm
       If Len(strBuffer) > 2 Then
         If MCO_funbool_ComparaCRC(strBuffer) = True Then
           If ((Asc(Mid(strBuffer, 2, 1))) <> gcstAsyncOLSendCalibX210CorrPT100_800_C9) Then
-            ' Bytes 6 and 7 of the reply, high byte first, are combined into one value. 0 and 5
+            ' Bytes 5 and 6 of the reply, high byte first, are combined into one value. 0 and 5
             ' gives 5.
-            pintBufferIn = (Asc(Mid(strBuffer, 6, 1)) * gcstOLWUC401_Meter) + (Asc(Mid(strBuffer, 7, 1)))
+            pintBufferIn = (Asc(Mid(strBuffer, 5, 1)) * gcstOLWUC401_Meter) + (Asc(Mid(strBuffer, 6, 1)))
             Exit For
           ElseIf (Asc(Mid(strBuffer, 2, 1))) = gcstAsyncOLSendCalibX210CorrPT100_800_C9 Then
             Application.UseWaitCursor = False
@@ -400,6 +400,7 @@ FunBlnSendGenericCmd03_Error:
         For lBackCount = 1 To gbytNumRetrans + 1
           If MCO_FunboolEnvRecDado(lBackCount, strValue, strBuffer, iRetries, False, 0) = False Then
             MsgBox(Garravel.GetStrings(gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C15 + gintLanguage), MsgBoxStyle.Critical, Garravel.GetStrings(gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C16 + gintLanguage))
+            rs.Close()
             Call frmPrgBar.Close()
             ' Every abort path stops cyclic reading and clears the polling flag before returning
             ' False.
@@ -425,6 +426,7 @@ FunBlnSendGenericCmd03_Error:
                 gblnIsCyclic = False
                 gblnIsCommPolling.IsCommPoll = False
                 Application.UseWaitCursor = False
+                rs.Close()
                 Call frmPrgBar.Close()
                 frmMain.sbStatusBar_Panel3.Visible = False
                 Exit Function
@@ -435,6 +437,7 @@ FunBlnSendGenericCmd03_Error:
               Application.UseWaitCursor = False
               gblnStopCyclicRead = True
               gblnIsCyclic = False
+              rs.Close()
               Call frmPrgBar.Close()
               frmMain.sbStatusBar_Panel3.Visible = False
               Exit Function
@@ -446,6 +449,7 @@ FunBlnSendGenericCmd03_Error:
             gblnIsCyclic = False
             gblnIsCommPolling.IsCommPoll = False
             Application.UseWaitCursor = False
+            rs.Close()
             Call frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
             Exit Function
@@ -454,6 +458,8 @@ FunBlnSendGenericCmd03_Error:
         rs.MoveNext()
       Loop
     End If
+    rs.Close()
+    rs = Nothing
 
     '------------------------------------------------------------------
     '---------- Download of Configuration Information in Online Mode
@@ -577,6 +583,7 @@ FunBlnSendGenericCmd03_Error:
     Call Threading.Thread.Sleep(gcstAsyncOLSendWUI211CorrPT100mAC7)
     Exit Function
 FunBln_DownConfigWMP511_Error:
+    If Not rs Is Nothing Then rs.Close()
     MsgBox(Garravel.GetStrings(gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C12 + gintLanguage))
     gblnStopCyclicRead = True
     gblnIsCyclic = False
