@@ -254,6 +254,7 @@ Partial Module Mod_Comm
                                 If rstResult.EOF = False Then
                                     TipoEquipamento = rstResult.Fields("Nome").Value.ToString & "/V" & rstResult.Fields("Versao").Value.ToString
                                 End If
+                                rstResult.Close()
 
                                 ' Serial number is bytes 10-11, high byte first, e.g. &H01, &H2C
                                 ' give 300.
@@ -581,9 +582,9 @@ Error_Sending:
     Public Sub sub_EnableImg(ByVal pblnEnable As Boolean)
 
         With frmPrgBar
-            .lblRX.Visible = True
-            .imgRXOff.Visible = True
-            .imgRXOn.Visible = True
+            .lblRX.Visible = pblnEnable
+            .imgRXOff.Visible = pblnEnable
+            .imgRXOn.Visible = pblnEnable
         End With
 
     End Sub
