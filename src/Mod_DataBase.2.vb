@@ -51,7 +51,7 @@ Module Mod_DataBase
                 strLinha = LineInput(1)
                 intLinha = intLinha + 1
 
-                If InStr(1, strLinha, "File", CompareMethod.Binary) Then
+                If InStr(1, strLinha, pstrSearchText, CompareMethod.Binary) Then
                     Funbln_IsTextExist = True
                     Exit Do
                 Else
@@ -66,7 +66,7 @@ Module Mod_DataBase
 
     End Function
 
-    Public Sub ModSub_CriaBancoDeDados(ByVal pstrPath As String, ByVal pstrDatabaseName As String, ByVal pblnDeleteDatabase As Boolean, ByVal pblnCheckDBExist As Boolean)
+    Public Sub ModSub_CriaBancoDeDados(ByVal pstrPath As String, ByVal pstrDatabaseName As String, ByVal pblnDeleteDatabase As Boolean, ByRef pblnCheckDBExist As Boolean)
         Dim dbNewDatabase As DAO.Database
 
         ' Dir returns only the file name, so the result is compared with the name plus ".mdb". The
@@ -307,6 +307,9 @@ Module Mod_DataBase
             MDB_FunGetOffsetFromMnemonico = -1
         End If
 
+        rstRecordset.Close()
+        qdfQuery.Close()
+
     End Function
     Public Sub Mod_Sub_PreparaWUI211Report()
         Dim rstConfig As DAO.Recordset
@@ -459,7 +462,8 @@ Module Mod_DataBase
         ' When no device row matches, a message box is shown and the working Descricao is left
         ' unchanged.
         If rstEquip.EOF Then
-            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            MsgBox(GetStrings(544 + gintLanguage), MsgBoxStyle.Critical)
+            rstEquip.Close()
         Else
             ' The working Equipamento table is treated as holding one row. The first row is
             ' overwritten if present, and otherwise a row is added.
@@ -596,7 +600,8 @@ Module Mod_DataBase
         rstEquip = gdbConst.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot)
 
         If rstEquip.EOF Then
-            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            MsgBox(GetStrings(544 + gintLanguage), MsgBoxStyle.Critical)
+            rstEquip.Close()
         Else
             rstConfig = gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
 
@@ -651,7 +656,8 @@ Module Mod_DataBase
                 Else
                     ' The first offset with no working row ends the loop. Rows already updated
                     ' keep their new description.
-                    MsgBox(Err.Description, MsgBoxStyle.Critical)
+                    MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Critical)
+                    rstModbusTrab.Close()
                     Exit While
                 End If
 
@@ -934,6 +940,8 @@ NaoDeuCerto:
             Mod_FunstrGetAlarme = ""
         End If
 
+        rstTable.Close()
+
     End Function
 
     Public Function Mod_FunstrGetCasaDecimal(ByVal pintCasaDecimal As Integer) As String
@@ -950,6 +958,8 @@ NaoDeuCerto:
         Else
             Mod_FunstrGetCasaDecimal = ""
         End If
+
+        rstTable.Close()
 
     End Function
 
@@ -972,6 +982,8 @@ NaoDeuCerto:
         Else
             Mod_FunStrGetNameOfSensor = ""
         End If
+
+        rstTable.Close()
 
     End Function
 
