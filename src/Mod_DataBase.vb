@@ -82,7 +82,7 @@ Module Mod_DataBase
     ''' must end with a separator. If the file exists it is deleted when pblnDeleteDatabase is True,
     ''' otherwise the sub returns and the file is kept. The name check is case-insensitive.
     ''' </summary>
-    Public Sub ModSub_CriaBancoDeDados(ByVal pstrPath As String, ByVal pstrDatabaseName As String, ByVal pblnDeleteDatabase As Boolean, ByVal pblnCheckDBExist As Boolean)
+    Public Sub ModSub_CriaBancoDeDados(ByVal pstrPath As String, ByVal pstrDatabaseName As String, ByVal pblnDeleteDatabase As Boolean, ByRef pblnCheckDBExist As Boolean)
 
         'PARAMETROS:
         'pstrPath -> Indica o caminho onde o banco de dados será criado
@@ -393,6 +393,7 @@ Module Mod_DataBase
         Else
             MDB_FunGetOffsetFromMnemonico = -1
         End If
+        rstModbus.Close()
         '
     End Function
     '
@@ -590,7 +591,8 @@ Module Mod_DataBase
         Else
             ' An unknown device id ends here after the _Print and _AlarmeReport tables have
             ' already been rebuilt. Only the Trab Equipamento description is left unchanged.
-            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            rstEquip.Close()
+            MsgBox(GetStrings(544 + gintLanguage), MsgBoxStyle.Critical)
             Exit Sub
         End If
         '
@@ -761,7 +763,8 @@ Module Mod_DataBase
         If rstEquip.EOF = False Then
             '
         Else
-            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            rstEquip.Close()
+            MsgBox(GetStrings(544 + gintLanguage), MsgBoxStyle.Critical)
             Exit Sub
         End If
         '
@@ -819,7 +822,8 @@ Module Mod_DataBase
                 Else
                     ' The first Offset missing from Trab stops the pass. Rows after it keep their
                     ' old descriptions.
-                    MsgBox(Err.Description, MsgBoxStyle.Critical)
+                    rstTrab.Close()
+                    MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Critical)
                     Exit While
                 End If
                 rstTrab.Update()
@@ -999,7 +1003,7 @@ Local_Error:
         rsTab = pdbDatabase.OpenRecordset(pstrTableName)
         MOD_PrecisaAlterarValor = False
 
-        rsTab.MoveFirst()
+        If rsTab.EOF = False Then rsTab.MoveFirst()
 
         If rsTab.EOF = False Then
 
@@ -1042,7 +1046,7 @@ Local_Error:
         rsTab = pdbDatabase.OpenRecordset(pstrTableName)
         MOD_PrecisaAlterarValorCampo = False
 
-        rsTab.MoveFirst()
+        If rsTab.EOF = False Then rsTab.MoveFirst()
 
         If rsTab.EOF = False Then
 
@@ -1079,7 +1083,7 @@ Local_Error:
         rsTab = pdbDatabase.OpenRecordset(pstrTableName)
         MOD_PrecisaAlterarValorCampo = False
 
-        rsTab.MoveFirst()
+        If rsTab.EOF = False Then rsTab.MoveFirst()
 
         If rsTab.EOF = False Then
 
@@ -1119,7 +1123,7 @@ Local_Error:
         rsTab = pdbDatabase.OpenRecordset(pstrTableName)
         MOD_NeedToUpdateAllConfigTable = False
 
-        rsTab.MoveFirst()
+        If rsTab.EOF = False Then rsTab.MoveFirst()
 
         If rsTab.EOF = False Then
 
@@ -1266,6 +1270,7 @@ Local_Error:
         Else
             Mod_FunstrGetAlarme = ""
         End If
+        rstAlarme.Close()
     End Function
 
 
@@ -1286,6 +1291,7 @@ Local_Error:
         Else
             Mod_FunstrGetCasaDecimal = ""
         End If
+        rstCasaD.Close()
 
     End Function
 
@@ -1310,6 +1316,7 @@ Local_Error:
         Else
             Mod_FunStrGetNameOfSensor = ""
         End If
+        rstSensor.Close()
 
     End Function
 
@@ -1597,11 +1604,11 @@ Local_Error:
     '
     Public Function MDBFunObj_GetValueFromMBTable(ByVal pstrDBPath As String, ByVal pstrSQL As String, ByVal pstrField As String) As Object
 
+        Dim cnConfig As OleDbConnection = New OleDbConnection
         'comeco da função
         Try
             ' Returns the first row's "Valor" as whatever type the provider gives, or -1 for NULL,
             ' no rows or any error.
-            Dim cnConfig As OleDbConnection = New OleDbConnection
             Dim cmdConfig As OleDbCommand = New OleDbCommand
             Dim drConfig As OleDbDataReader
             Dim cnState As ConnectionState
@@ -1626,6 +1633,7 @@ Local_Error:
             cnConfig.Dispose()
         Catch ex As Exception
             MDBFunObj_GetValueFromMBTable = -1
+            cnConfig.Dispose()
         End Try
     End Function
 
