@@ -634,15 +634,25 @@ Module Mod_General
 
         ' An absent "linguagem" value comes back as Nothing, which converts to 0 under Option
         ' Strict Off. The value is then seeded as "1", so a first run starts in English.
-        lintLinguagem = My.Computer.Registry.LocalMachine.CreateSubKey("Software\Fenbenix\Garravel").GetValue("linguagem")
+        Using lKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\Fenbenix\Garravel")
+            If lKey IsNot Nothing Then
+                lintLinguagem = lKey.GetValue("linguagem")
+            End If
+        End Using
 
         If lintLinguagem = 0 Then
-            My.Computer.Registry.LocalMachine.CreateSubKey("Software\Fenbenix\Garravel").SetValue("linguagem", "1")
+            Using lKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("Software\Fenbenix\Garravel")
+                lKey.SetValue("linguagem", "1")
+            End Using
         End If
 
         ' The value is read again so that the seeded "1" goes through the same Select Case as a
         ' stored value.
-        lintLinguagem = My.Computer.Registry.LocalMachine.CreateSubKey("Software\Fenbenix\Garravel").GetValue("linguagem")
+        Using lKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\Fenbenix\Garravel")
+            If lKey IsNot Nothing Then
+                lintLinguagem = lKey.GetValue("linguagem")
+            End If
+        End Using
 
         Select Case lintLinguagem
 
@@ -857,8 +867,8 @@ GetStringsError:
 
 
         ' Options 1, 2, 5 and 6 use the equipment's own "<name>_Grafico" table with frmVBChart.
-        ' Option 4 uses "WMP511_Grafico" with frmVBChartWMP511. Any unlisted option shows string
-        ' 387 and returns before touching the database.
+        ' Option 4 uses "WMP511_Grafico" with frmVBChartWMP511. Option 3 and any unlisted option
+        ' show string 387 and return before touching the database.
         Select Case Opcao
 
             Case 1, 5, 6
@@ -870,6 +880,9 @@ GetStringsError:
                 gstrFormcolection = frmVBChart
 
             Case 3
+                MsgBox(GetStrings(387 + gintLanguage), MsgBoxStyle.Critical)
+
+                Exit Sub
 
             Case 4
 
@@ -893,6 +906,7 @@ GetStringsError:
             ' exception inside the Try, leaves the rows in place.
             If MsgBox(GetStrings(137 + gintLanguage), MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
 
+                Dim gdbTempDb As DAO.Database = Nothing
                 Try
                     ctldlgOpenFile.InitialDirectory = gstrAppPath & gcsWorking
                     ctldlgOpenFile.Filter = "Files (*.his)|*.his"
@@ -909,7 +923,7 @@ GetStringsError:
 
                         ' gstrAppPath is joined to file names with no separator, so it must end
                         ' with "\". The same holds for gstrAppPathDB.
-                        Dim gdbTempDb As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstrAppPath & "dbHistTemp.mdb")
+                        gdbTempDb = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstrAppPath & "dbHistTemp.mdb")
 
                         Mod_DataBase.ModSub_CopiaTabela(TabelaTrabalho, gdbTrab, gdbTempDb, gstrAppPath, "dbHistTemp.mdb", TabelaTrabalho)
 
@@ -931,6 +945,7 @@ GetStringsError:
                             Kill(DatabaseAPFile)
                         End If
                         gdbTempDb.Close()
+                        gdbTempDb = Nothing
                         ' CompactDatabase writes a copy of the temporary database to the chosen
                         ' .his path. It fails if the destination already exists, which is why the
                         ' old file is deleted first and the temporary database is closed just
@@ -942,6 +957,10 @@ GetStringsError:
                     End If
 
                 Catch ex As Exception
+                    If gdbTempDb IsNot Nothing Then
+                        gdbTempDb.Close()
+                        gdbTempDb = Nothing
+                    End If
                     MsgBox(GetStrings(388 + gintLanguage), MsgBoxStyle.Information)
                 End Try
             Else
@@ -1067,8 +1086,8 @@ Sub_CriaDBTrabError:
 
         End Select
 
-        ' The log line holds the text of string 408, not pstrMessageError.
-        Mod_SubRegistraLogError(GetStrings(408 + gintLanguage))
+        ' The log line holds the text of string 408 followed by pstrMessageError and pstrDica.
+        Mod_SubRegistraLogError(GetStrings(408 + gintLanguage) & " - " & pstrMessageError & " - " & pstrDica)
 
     End Sub
 
