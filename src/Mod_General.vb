@@ -216,17 +216,21 @@ Module Mod_General
     Public Sub Sub_GetLanguage()
         Dim lngLanguage As Integer
 
-        ' CreateSubKey opens the key, or creates it if absent. A missing value comes back as
-        ' Nothing and converts to 0, so the first run writes "1" (Portuguese). The value is stored
-        ' as a string, and a non-numeric value makes the implicit conversion raise.
-        lngLanguage = My.Computer.Registry.LocalMachine.CreateSubKey("Software\Fenbenix\Garravel").GetValue("linguagem")
+        ' The key is opened read-only; only a missing key or value (read as 0) opens it for writing,
+        ' so the first run writes "1" (Portuguese). The value is stored as a string, and a
+        ' non-numeric value makes the implicit conversion raise.
+        Using keyLang As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\Fenbenix\Garravel")
+            If keyLang IsNot Nothing Then lngLanguage = keyLang.GetValue("linguagem")
+        End Using
         If lngLanguage = 0 Then
-            My.Computer.Registry.LocalMachine.CreateSubKey("Software\Fenbenix\Garravel").SetValue("linguagem", "1")
+            Using keyLang As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("Software\Fenbenix\Garravel")
+                keyLang.SetValue("linguagem", "1")
+            End Using
+            lngLanguage = 1
         End If
 
-        ' The registry is read again so the value just written is used. Any number other than 1 or
-        ' 2 falls back to Portuguese without rewriting the registry.
-        Select Case CInt(My.Computer.Registry.LocalMachine.CreateSubKey("Software\Fenbenix\Garravel").GetValue("linguagem"))
+        ' Any number other than 1 or 2 falls back to Portuguese without rewriting the registry.
+        Select Case lngLanguage
             Case 1 'Portuguese
                 gintLanguage = 0
                 ' The entry for the language now in use gets False in the third argument and the
@@ -388,7 +392,7 @@ ErrorHandler:
 
                         If pctlContainer.Height > pctlControl.Height Then
                             pctlControl.SetBounds(pctlControl.Left, lngTop + (pctlContainer.Height - pctlControl.Height) _
-                            / 2, pctlContainer.Width, pctlContainer.Height)
+                            / 2, pctlControl.Width, pctlControl.Height)
                         End If
 
                     End If
@@ -417,7 +421,7 @@ ErrorHandler:
     Public Sub Sub_AskToSaveGraPh()
         Dim strSQL As String = ""
         Dim intResponse As Int16 = 0
-        Dim dbHistory As DAO.Database
+        Dim dbHistory As DAO.Database = Nothing
         Dim dyTable As DAO.Recordset
         Dim lngFilePos As Integer = 0
         Dim idxFileName As Integer = 0
@@ -438,8 +442,8 @@ ErrorHandler:
         Dim frmForm As Object = Nothing
 
         ' IDs 1, 5, 6 and 2 all take the table <equipment name>_Grafico and frmVBChart. ID 4 uses
-        ' a fixed table and its own chart form. Unknown IDs stop at message 387 before the
-        ' database is touched.
+        ' a fixed table and its own chart form. ID 3 (no chart table) and unknown IDs stop at
+        ' message 387 before the database is touched.
         Select Case intIdEquipamento
             Case 1, 5, 6
                 strTable = strNomeEquipamento & "_Grafico"
@@ -450,6 +454,8 @@ ErrorHandler:
                 frmForm = frmVBChart
 
             Case 3 'WMP301
+                MsgBox(GetStrings(387 + gintLanguage), MsgBoxStyle.Critical)
+                Exit Sub
 
             Case 4 'WMP511
                 strTable = "WMP511_Grafico"
@@ -500,6 +506,7 @@ ErrorHandler:
                         ' CompactDatabase needs the source database closed, so this must come
                         ' before the compact.
                         dbHistory.Close()
+                        dbHistory = Nothing
 
                         ' The compact writes the temporary database out under the chosen name. A
                         ' .his file is therefore an Access database holding a copy of the chart
@@ -512,6 +519,7 @@ ErrorHandler:
                         gdbTrab.Execute("Delete * From [" & strTable & "] ;")
                     End If
                 Catch ex As Exception
+                    If Not dbHistory Is Nothing Then dbHistory.Close()
                     MsgBox(GetStrings(388 + gintLanguage), MsgBoxStyle.Information)
                 End Try
             Else
@@ -723,8 +731,8 @@ ErrorHandler:
             Case CStr(4)
                 frmMessageError.Text = "Configuração WED-701 "
         End Select
-        ' The log receives the title text 408, not pstrMessageError.
-        Call Mod_SubRegistraLogError(GetStrings(408 + gintLanguage))
+        ' The log receives the title text 408 followed by pstrMessageError.
+        Call Mod_SubRegistraLogError(GetStrings(408 + gintLanguage) & " " & pstrMessageError)
 
     End Sub
 
