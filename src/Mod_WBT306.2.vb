@@ -10,6 +10,15 @@ Imports DAO
 Module Mod_WBT306
 #Region "Private Methods"
 
+    Private Sub Sub_CloseRecordsetQuiet(ByVal prec As Recordset)
+        Try
+            If (prec IsNot Nothing) Then
+                prec.Close()
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
 #End Region
 
 #Region "Public Methods"
@@ -22,10 +31,10 @@ Module Mod_WBT306
     ''' </summary>
     Public Function Mod_Funbool_UpdateUploadWBT306(ByVal pintPontoDecimal As Integer, ByVal pstrNome As String) As Boolean
 
-        Try
+        Dim lrecQuery As Recordset = Nothing
+        Dim lrecQueryConfig As Recordset = Nothing
 
-            Dim lrecQuery As Recordset
-            Dim lrecQueryConfig As Recordset
+        Try
 
             Mod_Funbool_UpdateUploadWBT306 = True
 
@@ -118,9 +127,9 @@ Module Mod_WBT306
 
                         ' Update(1, 0) is a regular update without forcing.
                         lrecQueryConfig.Update(1, 0)
-                        lrecQueryConfig.Close()
 
                     End If
+                    lrecQueryConfig.Close()
                     lrecQuery.MoveNext()
                 Loop
             End If
@@ -128,6 +137,8 @@ Module Mod_WBT306
             lrecQuery.Close()
 
         Catch exErro As Exception
+            Sub_CloseRecordsetQuiet(lrecQueryConfig)
+            Sub_CloseRecordsetQuiet(lrecQuery)
             Return False
         End Try
 
@@ -230,9 +241,9 @@ Module Mod_WBT306
                         End If
 
                         lrecQueryConfig.Update(1, 0)
-                        lrecQueryConfig.Close()
 
                     End If
+                    lrecQueryConfig.Close()
                     lrecQuery.MoveNext()
                 Loop
             End If
@@ -666,7 +677,9 @@ Module Mod_WBT306
                 End If
 
                 '### definir conversões de acordo com o equipamento####
-                If lrecQuery.Fields("Valor").Value < 32768 Then
+                If (IsDBNull(lrecQuery.Fields("Valor").Value) = True) Then
+                    lintWBT306 = 0
+                ElseIf lrecQuery.Fields("Valor").Value < 32768 Then
                     If CBool(lrecQuery.Fields("TemPontoDecimal").Value) = True Then
 
                         ' A PotDec outside 0 to 3 matches no case, so lintWBT306 keeps the
@@ -759,6 +772,8 @@ Module Mod_WBT306
 
 
             Loop
+
+            lrecQuery.Close()
 
             sub_SettingPartProg(1, intContPkg + lintNumBytesToread)
 
@@ -870,7 +885,7 @@ Module Mod_WBT306
                             frmMain.sbStatusBar_Panel3.Visible = False
                             GoTo errror
 
-                        ElseIf (CBool(Asc(Mid(lstrResponse, 1, 1)) = 0 And _
+                        ElseIf (Len(lstrResponse) >= 4 AndAlso CBool(Asc(Mid(lstrResponse, 1, 1)) = 0 And _
                             Asc(Mid(lstrResponse, 2, 1)) = 0 And _
                             Asc(Mid(lstrResponse, 3, 1)) = 0 And _
                             Asc(Mid(lstrResponse, 4, 1)) = 0)) Then
@@ -1036,13 +1051,14 @@ herror:
                     If (MCO_funbool_ComparaCRC(lstrResponse) = True) Then
 
 
-                        ' Any CRC-valid reply other than 193 ends the retries as accepted. 193 is
-                        ' 0x80 plus the code of A (0x41), and it leads to another attempt.
-                        If ((Asc(Mid(lstrResponse, 2, 1)) <> 193)) Then
+                        ' Any CRC-valid reply other than 193 or 144 ends the retries as accepted.
+                        ' 193 is 0x80 plus the code of A (0x41), and it leads to another attempt;
+                        ' 144 (0x90) shows its exception code and ends the download.
+                        If ((Asc(Mid(lstrResponse, 2, 1)) <> 193) And (Asc(Mid(lstrResponse, 2, 1)) <> 144)) Then
                             Exit For
                         End If
 
-                        If ((Asc(Mid(lstrResponse, 2, 1)) = 134)) Then
+                        If ((Asc(Mid(lstrResponse, 2, 1)) = 144)) Then
 
                             MsgBox(GetStrings(104 + gintLanguage) & " " & Asc(Mid(lstrResponse, 3, 1)) & "", MsgBoxStyle.Information)
                             System.Windows.Forms.Application.UseWaitCursor = False
@@ -1099,6 +1115,7 @@ herror:
 
 
         Catch exErro As Exception 'generic catch block
+            Sub_CloseRecordsetQuiet(lrecQuery)
             MsgBox(GetStrings(99 + gintLanguage))
             frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
@@ -1162,8 +1179,9 @@ errror:
 
             If (lintValorSTS <> -1) Then
 
-                ' 0x200 is bit 9, e.g. STS 0x0201 has it set and 0x01FF does not.
-                If ((lintValorSTS And &H200) = &H200) Then
+                ' 0x200 is bit 9, e.g. STS 0x0201 has it set and 0x01FF does not. With it clear
+                ' the calibration registers are hidden, as in Funbln_CheckStatusCalibWBT306.
+                If ((lintValorSTS And &H200) = 0) Then
 
                     frmWBT306_Config.gbPrmControle.Visible = False
                     frmWBT306_Config.cmdPassword.Text = "Habilita Ajustes"
@@ -1178,6 +1196,7 @@ errror:
                     fun_blnCtrlShowRegCalibWBT306(True)
 
                 End If
+                Return True
             Else
                 Return False
             End If
@@ -1383,10 +1402,10 @@ errror:
 
             lintTotalPackages = lrecQuery.RecordCount
 
+            lrecQuery.MoveFirst()
         End If
 
-
-        lrecQuery.MoveFirst()
+        lrecQuery.Close()
 
         '## setar o total de registro no menu principal
         lstrBufferReg = Nothing
@@ -1407,6 +1426,7 @@ errror:
 
         If (lintLastPackageNumBytes = 0 And (lintLastPackage <> 1)) Then
             lintLastPackage = lintLastPackage - 1
+            lintLastPackageNumBytes = 100
         End If
 
 
@@ -1628,11 +1648,11 @@ errorRec:
     ''' </summary>
     Public Function MDBFunInt_GetOffsetWBT306(ByVal pstrMnemonico As String) As Integer
 
-        Try
+        Dim objConnectMDB As New System.Data.OleDb.OleDbConnection
+        Dim objCommandMDB As System.Data.OleDb.OleDbCommand = Nothing
+        Dim objReaderMDB As System.Data.OleDb.OleDbDataReader = Nothing
 
-            Dim objConnectMDB As New System.Data.OleDb.OleDbConnection
-            Dim objCommandMDB As System.Data.OleDb.OleDbCommand
-            Dim objReaderMDB As System.Data.OleDb.OleDbDataReader
+        Try
 
             Dim lintComCode As Integer
             Dim lstrEquiNome As String
@@ -1675,6 +1695,9 @@ errorRec:
 
         Catch ex As Exception
             MDBFunInt_GetOffsetWBT306 = -1
+            If (objReaderMDB IsNot Nothing) Then objReaderMDB.Close()
+            If (objCommandMDB IsNot Nothing) Then objCommandMDB.Dispose()
+            objConnectMDB.Dispose()
         End Try
 
     End Function
