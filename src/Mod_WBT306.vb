@@ -88,8 +88,8 @@ Module Mod_WBT306
                             End If
                         End If
                         gstrSQL2.Update()
-                        gstrSQL2.Close()
                     End If
+                    gstrSQL2.Close()
                     gstrSQL1.MoveNext()
                 End While
             End If
@@ -168,8 +168,8 @@ Module Mod_WBT306
                             End If
                         End If
                         gstrSQL2.Update()
-                        gstrSQL2.Close()
                     End If
+                    gstrSQL2.Close()
                     gstrSQL1.MoveNext()
                 End While
             End If
@@ -547,7 +547,7 @@ Module Mod_WBT306
 
 
             ' Every early Exit Function below leaves this False, and only the end of the normal
-            ' path sets True. The outer Catch also covers DAO errors and Asc on short replies.
+            ' path sets True. The outer Catch also covers DAO errors.
             MCM_FunBool_Download_WBT306 = False
             Application.UseWaitCursor = True
             Dim strAppName As String = ""
@@ -606,7 +606,9 @@ Module Mod_WBT306
                     byt_Value = gstrSQL.Fields("Valor").Value
                 Else : byt_Value = 0
                 End If
-                If gstrSQL.Fields("Valor").Value < &H8000 Then
+                If IsDBNull(gstrSQL.Fields("Valor").Value) Then
+                    byt_Value = 0
+                ElseIf gstrSQL.Fields("Valor").Value < &H8000 Then
                     If gstrSQL.Fields("TemPontoDecimal").Value Then
                         ' dbl_PontoDecimal is a Single, so a Case matches only an exact 0, 1, 2 or
                         ' 3. In this branch any other value leaves byt_Value as the raw Valor
@@ -691,6 +693,7 @@ Module Mod_WBT306
                                 Chr(int_Offset Mod 256)
                 End If
             Loop
+            gstrSQL.Close()
             sub_SettingPartProg(1, gintCnt + intStoreAppDateLength)
             ' Retorna Valor no Form
             frmMain.sbStatusBar_Panel3.Minimum = 0
@@ -789,10 +792,10 @@ Module Mod_WBT306
                         End If
                         ' A reply whose first four bytes are all zero is sent once more, with 1000
                         ' instead of 200 as the last argument, and a failure there aborts like the
-                        ' first send. A reply shorter than four chars makes Asc throw, which ends
-                        ' in the outer Catch.
-                        If Asc(Mid(gstrStringTemp, 1, 1)) = 0 And Asc(Mid(gstrStringTemp, 2, 1)) = 0 And _
-                        Asc(Mid(gstrStringTemp, 3, 1)) = 0 And Asc(Mid(gstrStringTemp, 4, 1)) = 0 Then
+                        ' first send. A reply shorter than four chars skips this resend and goes
+                        ' on to the length check below.
+                        If Len(gstrStringTemp) >= 4 AndAlso (Asc(Mid(gstrStringTemp, 1, 1)) = 0 And Asc(Mid(gstrStringTemp, 2, 1)) = 0 And _
+                        Asc(Mid(gstrStringTemp, 3, 1)) = 0 And Asc(Mid(gstrStringTemp, 4, 1)) = 0) Then
                             gstrStringTemp = ""
 
                             Thread.Sleep(10)
@@ -914,12 +917,13 @@ Module Mod_WBT306
                 If Len(gstrStringTemp) > 2 Then
                     If MCO_funbool_ComparaCRC(gstrStringTemp) Then
                         ' A reply whose function byte is &HC1 is not accepted, and the loop tries
-                        ' again; after the last try the no-response message is shown. Any other
-                        ' reply with a good CRC counts as success.
-                        If Not (Asc(Mid(gstrStringTemp, 2, 1)) = &HC1) Then
+                        ' again; after the last try the no-response message is shown. A reply
+                        ' whose function byte is &H90 shows its exception code and ends the
+                        ' download. Any other reply with a good CRC counts as success.
+                        If Not (Asc(Mid(gstrStringTemp, 2, 1)) = &HC1 Or Asc(Mid(gstrStringTemp, 2, 1)) = &H90) Then
                             Exit For
                         Else
-                            If Asc(Mid(gstrStringTemp, 2, 1)) = &H86 Then
+                            If Asc(Mid(gstrStringTemp, 2, 1)) = &H90 Then
                                 MsgBox(GetStrings(gintLanguage + &H68) & " " & Asc(Mid(gstrStringTemp, 3, 1)) & vbNullString, MsgBoxStyle.Information)
                                 Application.UseWaitCursor = False
                                 frmPrgBar.Close()
@@ -1026,10 +1030,10 @@ Module Mod_WBT306
             If gintModbusVal = -1 Then
                 Exit Function
             Else
-                ' When bit 0x200 of STS is set, the calibration registers are hidden here.
-                ' Funbln_CheckStatusCalibWBT306 and Funbl_GetValueToCheckStatusCalibWBT306 read
-                ' the same bit the other way round and show them.
-                If (gintModbusVal And &H200) = &H200 Then
+                ' When bit 0x200 of STS is clear, the calibration registers are hidden here, and
+                ' when it is set they are shown, as in Funbln_CheckStatusCalibWBT306 and
+                ' Funbl_GetValueToCheckStatusCalibWBT306.
+                If (gintModbusVal And &H200) = 0 Then
                     frmWBT306_Config.gbPrmControle.Visible = False
                     frmWBT306_Config.cmdPassword.Text = "Habilita Ajustes"
                     Call fun_blnCtrlShowRegCalibWBT306(False)
@@ -1038,6 +1042,7 @@ Module Mod_WBT306
                     frmWBT306_Config.cmdPassword.Text = "Desabilita Ajustes"
                     Call fun_blnCtrlShowRegCalibWBT306(True)
                 End If
+                Funbln_CheckStatusAfterCmdCalibWBT306 = True
             End If
         End If
     End Function
@@ -1240,11 +1245,9 @@ Module Mod_WBT306
             ' conta registros
             gstrSQL1.MoveLast()
             int_QuantReg = gstrSQL1.RecordCount
+            gstrSQL1.MoveFirst()
         End If
-        ' This runs even on an empty recordset. DAO raises an error on MoveFirst when there is no
-        ' current record, and this function has no Try, so the error reaches the caller with the
-        ' progress form still open.
-        gstrSQL1.MoveFirst()
+        gstrSQL1.Close()
         str_FrameComand = Nothing
 
         ' Registers are read in blocks of up to 100, starting from address 0, with the block count
@@ -1263,6 +1266,7 @@ Module Mod_WBT306
 
         If int_RegPerComand = 0 And Not int_QuantAddRegs = 1 Then
             int_QuantAddRegs = int_QuantAddRegs - 1
+            int_RegPerComand = 100
         End If
         For Flag_ReadRegCont = 1 To int_QuantAddRegs
             If Flag_ReadRegCont <= int_QuantAddRegs - 1 Then
@@ -1506,10 +1510,8 @@ Module Mod_WBT306
             ' A Nothing mnemonic is sent as an empty string.
             StrCmn.Parameters.AddWithValue("@Mnemonico", If(pstrMnemonico, String.Empty))
             StrRec = StrCmn.ExecuteReader()
-            ' The result of Read is not checked. With no matching row, reading Offset throws and
-            ' the Catch returns -1; a Null Offset also gives -1.
-            StrRec.Read()
-            If Not IsDBNull(StrRec("Offset")) Then
+            ' With no matching row, or a Null Offset, the result is -1.
+            If StrRec.Read() AndAlso Not IsDBNull(StrRec("Offset")) Then
                 MDBFunInt_GetOffsetWBT306 = CInt(StrRec("Offset"))
             Else
                 MDBFunInt_GetOffsetWBT306 = -1

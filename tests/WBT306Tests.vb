@@ -130,6 +130,37 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' Download with an empty value (Null Valor) in a written row: the download completes, the
+    ''' register gets 0, and the upload brings the 0 back.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_ValorVazioVaiComoZero()
+        AbreWBT306()
+        FamaApoio.DefineValor("WBT306_Config", "SPAL1", 75)
+        Using objDevice As New DispositivoStandIn(19)
+            Mod_Comm.gintOnLineStatus = 1
+            Dim frm As frmWBT306_Dwl_Up = Forms.frmWBT306_Dwl_Up
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+                frm.cmdDownload.PerformClick()
+                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+
+                gdbTrab.Execute("UPDATE [WBT306_Config] SET Valor = NULL WHERE Mnemonico = 'SPAL1'")
+                frm.cmdDownload.PerformClick()
+                Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, FamaApoio.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+
+                frm.cmdUpload.PerformClick()
+                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                Fecha("frmWBT306_Dwl_Up")
+            End Try
+        End Using
+        Assert.Equal(0.0!, FamaApoio.Valor("WBT306_Config", "SPAL1"))
+    End Sub
+
+    ''' <summary>
     ''' Upload: decimal rows are divided by the PDMA power of ten, and values from 32767 up keep their
     ''' two's complement form (65536 minus the scaled magnitude), which the download turns back into
     ''' the register; the adjustment registers stay out until they are unlocked.
