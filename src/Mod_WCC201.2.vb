@@ -86,8 +86,8 @@ Module Mod_WCC201
                         End If
 
                         adoRst2.Update(1, False)
-                        adoRst2.Close()
                     End If
+                    adoRst2.Close()
 
                     adoRst1.MoveNext()
                 Loop
@@ -222,7 +222,8 @@ Module Mod_WCC201
             ' Below 32768, a row flagged TemPontoDecimal is scaled up by the ENGDP decimal count.
             ' Example: 12.34 with 2 decimals is sent as 1234. A count outside 0..3 leaves the
             ' value set by CInt above.
-            If adoRst.Fields("Valor").Value < 32768 Then
+            If IsDBNull(adoRst.Fields("Valor").Value) Then
+            ElseIf adoRst.Fields("Valor").Value < 32768 Then
                 If adoRst.Fields("TemPontoDecimal").Value Then
                     Select Case bytNumDecPoint
                         Case 0
@@ -260,6 +261,10 @@ Module Mod_WCC201
 
             End If
 
+            If intDataMonitoring < 0 Then
+                intDataMonitoring = intDataMonitoring + 65536
+            End If
+
             If blnEndRegister = True Then
 
                 blnEndRegister = False
@@ -292,6 +297,8 @@ Module Mod_WCC201
             End If
 
         Loop
+
+        adoRst.Close()
 
         Call Mod_Comm.sub_SettingPartProg(1, intCountFileds + CountCharacync)
 
@@ -436,9 +443,9 @@ Module Mod_WCC201
             Call Mod_Comm.MCO_Sub_GeraCRC_TCP_Com(strTMP)
             If Len(strTMP) > 2 Then
                 If MCO_funbool_ComparaCRC(strTMP) = True Then
-                    If Asc(Mid(strTMP, 2, 1)) <> &HC1 Then
+                    If Asc(Mid(strTMP, 2, 1)) <> &HC1 And Asc(Mid(strTMP, 2, 1)) <> &H90 Then
                         Exit For
-                    ElseIf Asc(Mid(strTMP, 2, 1)) = &H86 Then
+                    Else
                         MsgBox(GetStrings(104 + gintLanguage) & " " & Asc(Mid(strTMP, 3, 1)) & "", vbInformation)
                         Application.UseWaitCursor = False
                         frmPrgBar.Close()
@@ -609,9 +616,10 @@ Rotina_Erro:
             adoRstReg.MoveFirst()
             adoRstReg.MoveLast()
             intAmountOfPackages = adoRstReg.RecordCount
+            adoRstReg.MoveFirst()
         End If
 
-        adoRstReg.MoveFirst()
+        adoRstReg.Close()
 
         strReturn = Nothing
         ' Registers are read in packages of 100. Example: 250 rows give 3 packages, reading 100,
@@ -628,6 +636,7 @@ Rotina_Erro:
 
         If intRestPackages = 0 And (intTotalPackages <> 1) Then
             intTotalPackages = intTotalPackages - 1
+            intRestPackages = 100
         End If
 
         For intPackageCount = 1 To intTotalPackages
@@ -851,10 +860,9 @@ Rotina_Erro:
             gdbCmd.CommandText = "SELECT * FROM [" & strEquip & "_Config] WHERE Mnemonico = ?; "
             gdbCmd.Parameters.AddWithValue("@Mnemonico", pstrMnemonico)
             Dim gdbRdr01 As System.Data.OleDb.OleDbDataReader = gdbCmd.ExecuteReader()
-            ' With no matching row, Read returns False and reading Offset throws, which the Catch
-            ' turns into -1. A result of -1 therefore means missing, Null or failed.
-            gdbRdr01.Read()
-            If Not (IsDBNull(gdbRdr01.Item("Offset")) = True) Then
+            ' With no matching row, Read returns False and the result is -1. A result of -1
+            ' therefore means missing, Null or failed.
+            If gdbRdr01.Read() AndAlso Not (IsDBNull(gdbRdr01.Item("Offset")) = True) Then
                 MDBFunInt_GetOffsetWCC201 = gdbRdr01.Item("Offset")
             Else
                 MDBFunInt_GetOffsetWCC201 = -1
