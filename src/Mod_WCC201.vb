@@ -12,12 +12,12 @@ Module Mod_WCC201
     ''' </summary>
     Public Function Mod_Funbool_UpdateUploadWCC201(ByVal pintPontoDecimal As Integer) As Boolean
 
+        Dim rst_WCC201_Modbus As DAO.Recordset = Nothing
+        Dim rst_WCC201_Config As DAO.Recordset = Nothing
         Try
             Mod_Funbool_UpdateUploadWCC201 = True
 
             Dim msDado As String = ""
-            Dim rst_WCC201_Modbus As DAO.Recordset
-            Dim rst_WCC201_Config As DAO.Recordset
             Dim lngContaNumReg As Integer = 0
             Dim strNomeEqui As String = ""
 
@@ -90,17 +90,21 @@ Module Mod_WCC201
                         End If
 
                         rst_WCC201_Config.Update()
-                        rst_WCC201_Config.Close()
                     End If
+                    rst_WCC201_Config.Close()
+                    rst_WCC201_Config = Nothing
 
                     rst_WCC201_Modbus.MoveNext()
                 Loop
             End If
 
             rst_WCC201_Modbus.Close()
+            rst_WCC201_Modbus = Nothing
 
         Catch Excep As Exception
             Mod_Funbool_UpdateUploadWCC201 = False
+            If rst_WCC201_Config IsNot Nothing Then rst_WCC201_Config.Close()
+            If rst_WCC201_Modbus IsNot Nothing Then rst_WCC201_Modbus.Close()
 
             Exit Function
         End Try
@@ -188,6 +192,7 @@ Module Mod_WCC201
             rstConfig.MoveFirst()
         End If
         rstConfig.Close()
+        rstConfig = Nothing
 
         Application.UseWaitCursor = True
         frmPrgBar.Show()
@@ -232,7 +237,8 @@ Module Mod_WCC201
             Else
                 intValue = 0
             End If
-            If rstConfig.Fields("Valor").Value < 32768 Then
+            If IsDBNull(rstConfig.Fields("Valor").Value) Then
+            ElseIf rstConfig.Fields("Valor").Value < 32768 Then
 
                 If rstConfig.Fields("TemPontoDecimal").Value Then
                     ' Values are sent as integers scaled by ENGDP decimal places, so 23.5 with
@@ -271,6 +277,9 @@ Module Mod_WCC201
                     intValue = decValue
                     intValue = 65536 - intValue * (-1)
                 End If
+            End If
+            If intValue < 0 Then
+                intValue = intValue + 65536
             End If
 
             If blnPrimeira Then
@@ -312,6 +321,8 @@ Module Mod_WCC201
             End If
 
         End While
+        rstConfig.Close()
+        rstConfig = Nothing
 
 
         'Exemplo de Mensagem: ID + [WRITEMULTIPLES (10hex)] + [INIOFFSET (aadH aadL)] + [NUMREGISTERS (In2h in2L)] (Qtidade de bytes a serem escritos) + (Data 1째REGISTER) + (2째REGISTER)+....+(ENDDATA)
@@ -484,9 +495,9 @@ Module Mod_WCC201
             If Len(strMsg) > 2 Then
 
                 If MCO_funbool_ComparaCRC(strMsg) Then
-                    If Asc((Mid(strMsg, 2, 1))) = 193 Then
+                    If Asc((Mid(strMsg, 2, 1))) = 193 Or Asc((Mid(strMsg, 2, 1))) = 144 Then
 
-                        If Asc((Mid(strMsg, 2, 1))) = 134 Then
+                        If Asc((Mid(strMsg, 2, 1))) = 193 Or Asc((Mid(strMsg, 2, 1))) = 144 Then
                             MsgBox(GetStrings(104 + gintLanguage) & " " & Asc((Mid(strMsg, 3, 1))) & "" & vbNullString, vbInformation)
                             Application.UseWaitCursor = False
                             'Saindo do loop da transmissão e recepção de dados
@@ -530,6 +541,7 @@ Module Mod_WCC201
         Exit Function
 ' Any runtime error after On Error lands here, shows message 99 and returns False.
 ErrHandler:
+        If rstConfig IsNot Nothing Then rstConfig.Close()
         MsgBox(GetStrings(99 + gintLanguage))
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
@@ -651,9 +663,10 @@ ErrHandler:
             ' gives the full total.
             rst_WCC201_Modbus.MoveLast()
             lngTotalReg = rst_WCC201_Modbus.RecordCount
+            rst_WCC201_Modbus.MoveFirst()
         End If
 
-        rst_WCC201_Modbus.MoveFirst()
+        rst_WCC201_Modbus.Close()
 
         strBufferOut = Nothing
 
@@ -697,6 +710,7 @@ ErrHandler:
 
                 intEndReadDataH = 0
                 intEndReadDataL = lngNumRestantes
+                If lngNumRestantes = 0 And lngTotalReg > 0 Then intEndReadDataL = 100
 
                 strBufferOut = Chr(gbytID) & Chr(3) & Chr(intStartReadDataH) & Chr(intStartReadDataL) & Chr(intEndReadDataH) & Chr(intEndReadDataL)
             End If
@@ -839,14 +853,14 @@ ErrHandler:
     ''' </summary>
     Public Function MDBFunInt_GetOffsetWCC201(ByVal pstrMnemonico As String) As Integer
 
+        Dim conntwcc201_2 As New OleDbConnection
+        Dim cmdwcc201_2 As New OleDbCommand
+        Dim rdrwcc201_2 As OleDbDataReader = Nothing
         Try
             Dim lngNumReg As Integer = 0
             Dim strNomeEqui As String = ""
 
             Call Sub_GetIDandNomeEqui(lngNumReg, strNomeEqui)
-
-            Dim conntwcc201_2 As New OleDbConnection
-            Dim cmdwcc201_2 As New OleDbCommand
 
             conntwcc201_2.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; " & _
             "Data Source = " & gstrAppPathDB & "Trab.mdb"
@@ -864,7 +878,7 @@ ErrHandler:
             ' no effect and the order of additions matters.
             cmdwcc201_2.Parameters.AddWithValue("@Mnemonico", pstrMnemonico)
 
-            Dim rdrwcc201_2 As OleDbDataReader = cmdwcc201_2.ExecuteReader
+            rdrwcc201_2 = cmdwcc201_2.ExecuteReader
 
             ' When no row matches, Read returns False and reading the field raises, which the
             ' Catch turns into -1.
@@ -882,6 +896,9 @@ ErrHandler:
 
         Catch ex As Exception
             MDBFunInt_GetOffsetWCC201 = -1
+            If rdrwcc201_2 IsNot Nothing Then rdrwcc201_2.Close()
+            cmdwcc201_2.Dispose()
+            conntwcc201_2.Dispose()
 
             Exit Function
         End Try

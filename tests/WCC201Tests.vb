@@ -124,6 +124,33 @@ Public Class WCC201Tests
     End Sub
 
     ''' <summary>
+    ''' Download with an empty value (Null Valor) in a writable row: the download completes, the
+    ''' register gets 0, and the upload brings the 0 back.
+    ''' </summary>
+    <Fact>
+    Public Sub Communication_DownloadSendsAnEmptyValueAsZero()
+        DefineValor("WCC201_Config", "FLTIN", 40)
+        Using objDevice As New DispositivoStandIn(30)
+            Mod_Comm.gintOnLineStatus = 1
+            Dim objTela As frmWCC201_Dwl_Up = Garravel.My.MyProject.Forms.frmWCC201_Dwl_Up
+            objTela.Show()
+            objTela.cmdDownload.PerformClick()
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+
+            gdbTrab.Execute("UPDATE [WCC201_Config] SET Valor = NULL WHERE Mnemonico = 'FLTIN'")
+            objTela.cmdDownload.PerformClick()
+            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWCC201, UltimoComando().CommandIndex)
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+
+            objTela.cmdUpload.PerformClick()
+            Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            Mod_Comm.gintOnLineStatus = 0
+            FechaTelas()
+        End Using
+        Assert.Equal(0.0!, Valor("WCC201_Config", "FLTIN"))
+    End Sub
+
+    ''' <summary>
     ''' Status: Force on relay 1 (online) writes 4 into LDREL's register of the device.
     ''' </summary>
     <Fact>
