@@ -142,8 +142,8 @@ Module Mod_WED701
             If (networkStream.CanRead) Then
                 Do
                     'Recebe os dados do servidor
-                    intCountTimeOut = 0
                     numBytes = networkStream.Read(data, 0, data.Length)
+                    If numBytes > 0 Then intCountTimeOut = 0
                     strGetBuffer = Encoding.Default.GetString(data, 0, numBytes)
                     lngCountLoop = lngCountLoop + 1
 
@@ -186,7 +186,7 @@ Module Mod_WED701
 
                     ' The file is appended to, so whatever is already at gstrArquivoWED701 stays
                     ' in front of the new data.
-                    My.Computer.FileSystem.WriteAllText(gstrArquivoWED701, strGetBuffer, True)
+                    My.Computer.FileSystem.WriteAllText(gstrArquivoWED701, strGetBuffer, True, Encoding.Default)
 
                     ' Any exception from progress reporting is ignored so the download keeps
                     ' going.
@@ -255,7 +255,7 @@ Module Mod_WED701
                 If strRespRecv = "Start Log" & pintRegra & " Append OK." Then
                     FunBlnSendCmdIniciarRegra = True
                     Exit For
-                ElseIf strRespRecv = "Log1 already it was initiated." Then
+                ElseIf strRespRecv = "Log" & pintRegra & " already it was initiated." Then
                     FunBlnSendCmdIniciarRegra = True
                     Exit For
                 Else
@@ -483,16 +483,14 @@ Module Mod_WED701
                     intVoltMainCo = strArrayIPsVolts(0)
                     intVoltMainDec = strArrayIPsVolts(1)
                     Dim bytTipo As Integer = 0
-                    ' The divisor depends on the digits after the point: "1234.56" has 56 below
-                    ' 100, so it is divided by 100 and gives 12.3456; "12345.678" is divided by
-                    ' 1000 and gives 12.345678.
-                    If intVoltMainDec < 100 Then
+                    ' The divisor is set by the digit count after the point: "12.34" gives
+                    ' 12 + 34 / 100, "12.050" gives 12 + 50 / 1000, whatever the culture.
+                    If strArrayIPsVolts(1).Length < 3 Then
                         bytTipo = 100
                     Else
                         bytTipo = 1000
                     End If
-                    ' CSng reads the value using the current culture's decimal separator.
-                    FunsngSendCmdLerVoltsBateria = CSng(strArrayIPs(1)) / bytTipo
+                    FunsngSendCmdLerVoltsBateria = CSng(intVoltMainCo + intVoltMainDec / bytTipo)
                     Exit For
                 Else
                     If (bytRetransCount > gbytNumRetrans) Then
