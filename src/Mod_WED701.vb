@@ -197,10 +197,10 @@ Module Mod_WED701
                     Do
 
                         ' The inner Do always runs its body once, so each outer pass starts with a
-                        ' blocking read, and every read resets this counter.
-                        _shrtCount = 0
-
+                        ' blocking read, and every read that brings data resets this counter. Empty
+                        ' reads (a closed connection) end the loop after 30 passes.
                         _intBytesLidos = networkStream.Read(_bytArrdados, 0, _bytArrdados.Length)
+                        If _intBytesLidos > 0 Then _shrtCount = 0
                         ' Decoding works one character at a time with Asc/Chr, so it relies on one
                         ' byte mapping to one character.
                         _strDummy = System.Text.Encoding.Default.GetString(_bytArrdados, 0, _intBytesLidos)
@@ -250,7 +250,7 @@ Module Mod_WED701
                         End If
 
                         'Salva em disco
-                        My.Computer.FileSystem.WriteAllText(gstrArquivoWED701, _strDummy, True)
+                        My.Computer.FileSystem.WriteAllText(gstrArquivoWED701, _strDummy, True, System.Text.Encoding.Default)
 
                         'Mostra as barrinhas.
 
@@ -335,7 +335,7 @@ Module Mod_WED701
                     Exit For
 
 
-                ElseIf _strBufferString = "Log1 already it was initiated." Then
+                ElseIf _strBufferString = "Log" & pintRegra & " already it was initiated." Then
                     FunBlnSendCmdIniciarRegra = True
                     Exit For
 
@@ -569,18 +569,17 @@ Module Mod_WED701
                     Dim _intInteiro As Integer = CInt(_strArrayDec(0))
                     Dim _intDecimal As Integer = CInt(_strArrayDec(1))
                     Dim _intMultiplicador As Integer = 0
-                    ' The test uses the numeric value of the fractional part, not its digit count.
-                    ' "12.34" gives 34 < 100, so the result is 12.34 / 100 = 0.1234. "12.345"
-                    ' gives 345, so the result is 12.345 / 1000. "12.050" gives 50, so it is
-                    ' divided by 100.
-                    If _intDecimal < 100 Then
+                    ' The test uses the digit count of the fractional part. "12.34" has two
+                    ' digits, so its fraction is divided by 100. "12.345" and "12.050" have
+                    ' three, so their fractions are divided by 1000.
+                    If _strArrayDec(1).Length < 3 Then
                         _intMultiplicador = 100
                     Else
                         _intMultiplicador = 1000
                     End If
-                    ' CSng parses the text with the current culture, so the result depends on that
-                    ' culture's decimal separator.
-                    FunsngSendCmdLerVoltsBateria = CSng(_strArrayResult(1)) / _intMultiplicador
+                    ' The value is built from the integer and fractional parts, so it does not
+                    ' depend on the culture's decimal separator.
+                    FunsngSendCmdLerVoltsBateria = CSng(_intInteiro + _intDecimal / _intMultiplicador)
                     Exit For
 
                 Else

@@ -245,6 +245,25 @@ Public Class WED701Tests
     End Sub
 
     ''' <summary>
+    ''' Acquisition: Start pressed again on rule 2 while it logs is taken as done ("Log2 already it
+    ''' was initiated."), with no error box.
+    ''' </summary>
+    <Fact>
+    Public Sub Acquisition_Rule2StartedAgainWhileLogging()
+        Dim objTela As frmWED701_Comm = Tela()
+        objTela.tabComm.SelectedTab = objTela.tabIniPararAqui
+        Using objDevice As DispositivoStandIn = Logger(PastaNova())
+            objTela.cmdAquiR2Iniciar.PerformClick()
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdIniciarRegra2, UltimoComando().CommandIndex)
+            Assert.Empty(ExecutaFila())
+            objTela.cmdAquiR2Iniciar.PerformClick()
+            Assert.Empty(ExecutaFila())
+            Assert.Contains("|Log2 already it was initiated.|", objDevice.Registro())
+        End Using
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
     ''' Status: frmMain's WED701 worker reads "DL200 STATUS" and lights the status screen's LED of
     ''' each rule that logs.
     ''' </summary>
