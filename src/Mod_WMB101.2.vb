@@ -97,11 +97,11 @@ Module Mod_WMB101
         'Função : Consulta o banco de dados WMB101 para obter o offset do Mnemonico
         '[desc_retorno] = [funName]([Param])
         '---------------------------------------------------------------------------------------
+        Dim connect As New OleDb.OleDbConnection
+        Dim command As New OleDb.OleDbCommand
         Try
             ' The result is -1 when Offset is null, when no row matches (the field read then
             ' throws), or on any connection error. Callers cannot tell these cases apart.
-            Dim connect As New OleDb.OleDbConnection
-            Dim command As New OleDb.OleDbCommand
             connect.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
             If connect.State = ConnectionState.Closed Then connect.Open()
             command.Connection = connect
@@ -121,6 +121,9 @@ Module Mod_WMB101
             connect.Dispose()
         Catch ex As Exception
             MDBFunInt_GetOffsetWMB101 = -1
+        Finally
+            command.Dispose()
+            connect.Dispose()
         End Try
 
     End Function
@@ -281,8 +284,8 @@ Module Mod_WMB101
                 '------------------------------------------------------------------------------------------------------------------------
                 'Pegar os demais Index
                 '------------------------------------------------------------------------------------------------------------------------
-                Dim connect As New OleDb.OleDbConnection
-                Dim command As New OleDb.OleDbCommand
+                Using connect As New OleDb.OleDbConnection
+                Using command As New OleDb.OleDbCommand
                 connect.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Constante.mdb"
                 If connect.State = ConnectionState.Closed Then connect.Open()
                 command.Connection = connect
@@ -303,6 +306,8 @@ Module Mod_WMB101
                 Data_Reader_SQL.Close()
                 command.Dispose()
                 connect.Dispose()
+                End Using
+                End Using
             End If
         Catch ex As Exception
             MDBFunStr_GetValueDisplayWMB101 = -1
@@ -343,9 +348,9 @@ Module Mod_WMB101
             Dim intVerRevisao As Integer = 0
             Call FunGetFirmwareVersion(intVerMajor, intVerMinor, intVerRevisao)
             ' Both firmware checks run before any register is written, so an incompatible
-            ' configuration is refused without a partial download. Only the minor number is
-            ' compared. Here the block applies when CAS has bit 16 set.
-            If intVerMinor < 3 Then
+            ' configuration is refused without a partial download. The minor number is compared
+            ' only below major 2. Here the block applies when CAS has bit 16 set.
+            If intVerMajor < 2 AndAlso intVerMinor < 3 Then
                 strSql = "SELECT * FROM [WMB101_Config] WHERE Mnemonico = 'CAS' ;"
                 Dim sngCAS As Single = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
                 If sngCAS <> -1 AndAlso (CLng(sngCAS) And 16) = 16 Then
@@ -358,8 +363,8 @@ Module Mod_WMB101
             End If
 
             Call FunGetFirmwareVersion(intVerMajor, intVerMinor, intVerRevisao)
-            ' Firmware below minor 4 is refused only when FRA is exactly 16.
-            If intVerMinor < 4 Then
+            ' Firmware below major 2 and minor 4 is refused only when FRA is exactly 16.
+            If intVerMajor < 2 AndAlso intVerMinor < 4 Then
                 strSql = "SELECT * FROM [WMB101_Config] WHERE Mnemonico = 'FRA' ;"
                 Dim sngFRA As Single = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
                 If sngFRA <> -1 AndAlso sngFRA = 16 Then
@@ -566,6 +571,7 @@ Module Mod_WMB101
                                     ' retries.
                                     MsgBox(GetStrings(106 + gintLanguage), vbInformation)
                                     Application.UseWaitCursor = False
+                                    frmPrgBar.Close()
                                     frmMain.sbStatusBar_Panel3.Visible = False
                                     Exit Function
                                 End If
@@ -627,15 +633,15 @@ Module Mod_WMB101
                 '------------------------------------------------------
                 Call MCO_Sub_GeraCRC_TCP_Com(strResposta)
                 If Len(strResposta) > 2 Then
-                    ' A reply with a valid CRC and a second byte other than 193 counts as accepted
-                    ' and ends the retries.
+                    ' A reply with a valid CRC and a second byte other than 193 or 144 counts as
+                    ' accepted and ends the retries.
                     If MCO_funbool_ComparaCRC(strResposta) = True Then
 
                         'TESTE ADICIONAL É UTILIZADO PARA TRATAR O BYTE DENTRO DA RESPOSTA PARA NÃO GRAVAR
-                        If Asc(Mid(strResposta, 2, 1)) <> 193 Then
+                        If Asc(Mid(strResposta, 2, 1)) <> 193 AndAlso Asc(Mid(strResposta, 2, 1)) <> 144 Then
                             Exit For
-                        ElseIf Asc(Mid(strResposta, 2, 1)) = 134 Then
-                            'caso seja 134 -ERRO
+                        Else
+                            'caso seja 193 ou 144 -ERRO
                             MsgBox(GetStrings(104 + gintLanguage) & " " & Asc(Mid(strResposta, 3, 1)) & "", vbInformation)
                             Application.UseWaitCursor = False
                             frmPrgBar.Close()
@@ -669,6 +675,8 @@ Module Mod_WMB101
             frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
             Application.UseWaitCursor = False
+        Finally
+            If rsRegistro IsNot Nothing Then rsRegistro.Close()
         End Try
 
     End Function
@@ -702,9 +710,9 @@ Module Mod_WMB101
     '=======================================================================================================
     '=======================================================================================================
     Public Function MDBFunInt_UpdateHistoricoWMB101() As Integer
+        Dim connect As New OleDb.OleDbConnection
+        Dim command As New OleDb.OleDbCommand
         Try
-            Dim connect As New OleDb.OleDbConnection
-            Dim command As New OleDb.OleDbCommand
             ' The Static counter keeps its value for the life of the process. It starts again at 1
             ' after a restart and advances even when the insert fails.
             Static lngIndexHistorico As Integer = 0
@@ -712,7 +720,7 @@ Module Mod_WMB101
             connect.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
             If connect.State = ConnectionState.Closed Then connect.Open()
             command.Connection = connect
-            command.CommandText = "INSERT INTO WMB101_Grafico (Sequencia, Index, IndexTotal, Date_Time, Saida) VALUES (1,1, '" & lngIndexHistorico & "', '" & Date.Now & "'; "
+            command.CommandText = "INSERT INTO WMB101_Grafico (Sequencia, [Index], IndexTotal, Date_Time) VALUES (1,1, '" & lngIndexHistorico & "', '" & Date.Now & "'); "
             ' The result is the number of rows affected, and 0 on any exception.
             MDBFunInt_UpdateHistoricoWMB101 = command.ExecuteNonQuery()
 
@@ -720,6 +728,9 @@ Module Mod_WMB101
             connect.Dispose()
         Catch ex As Exception
             MDBFunInt_UpdateHistoricoWMB101 = 0
+        Finally
+            command.Dispose()
+            connect.Dispose()
         End Try
 
     End Function
