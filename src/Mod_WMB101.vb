@@ -91,10 +91,11 @@ Module Mod_WMB101
         End Try
     End Function
     Public Function MDBFunInt_GetOffsetWMB101(ByVal pstrMnemonico As String) As Integer
+        Dim mConnect As New OleDb.OleDbConnection
+        Dim mCmd As New OleDb.OleDbCommand
+        Dim DBReader As OleDbDataReader = Nothing
 
         Try
-            Dim mConnect As New OleDb.OleDbConnection
-            Dim mCmd As New OleDb.OleDbCommand
 
             mConnect.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
 
@@ -106,7 +107,6 @@ Module Mod_WMB101
             mCmd.CommandText = "SELECT * FROM WMB101_Config WHERE Mnemonico = ?; "
             mCmd.Parameters.AddWithValue("@Mnemonico", pstrMnemonico)
 
-            Dim DBReader As OleDbDataReader
             DBReader = mCmd.ExecuteReader()
 
             ' The result of Read is not checked. A missing row, a null Offset or any database
@@ -126,6 +126,10 @@ Module Mod_WMB101
             mConnect.Dispose()
         Catch ex As Exception
             MDBFunInt_GetOffsetWMB101 = -1
+        Finally
+            If DBReader IsNot Nothing Then DBReader.Close()
+            mCmd.Dispose()
+            mConnect.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -153,6 +157,9 @@ Module Mod_WMB101
     ''' </summary>
     Public Function MDBFunStr_GetValueDisplayWMB101(ByVal pintValorIndex As Integer) As String
         Dim pstrSQLCommand As String = String.Empty
+        Dim mConnect As OleDb.OleDbConnection = Nothing
+        Dim mCmd As OleDb.OleDbCommand = Nothing
+        Dim DBReader As OleDbDataReader = Nothing
         Dim psngValue As Single = 0.0
 
         Try
@@ -307,8 +314,8 @@ Module Mod_WMB101
 
                 ' Any other index is looked up in the WMB101_IndexMenu table of Constante.mdb. The
                 ' Tela text becomes both the result and the form title.
-                Dim mConnect As New OleDb.OleDbConnection
-                Dim mCmd As New OleDb.OleDbCommand
+                mConnect = New OleDb.OleDbConnection
+                mCmd = New OleDb.OleDbCommand
 
                 mConnect.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Constante.mdb"
 
@@ -319,7 +326,6 @@ Module Mod_WMB101
                 mCmd.Connection = mConnect
                 mCmd.CommandText = "SELECT * FROM WMB101_IndexMenu WHERE [Index] = " & pintValorIndex & ";"
 
-                Dim DBReader As OleDbDataReader
                 DBReader = mCmd.ExecuteReader()
 
                 ' An index with no row makes the field access throw, and the Catch returns -1.
@@ -341,6 +347,10 @@ Module Mod_WMB101
 
         Catch ex As Exception
             MDBFunStr_GetValueDisplayWMB101 = -1
+        Finally
+            If DBReader IsNot Nothing Then DBReader.Close()
+            If mCmd IsNot Nothing Then mCmd.Dispose()
+            If mConnect IsNot Nothing Then mConnect.Dispose()
         End Try
 
     End Function
@@ -376,7 +386,7 @@ Module Mod_WMB101
         Dim Modbustx As String = CStr(0)
         Dim pstrSQLComand As String = CStr(0)
 
-        Dim prsConfigWMB101 As Recordset
+        Dim prsConfigWMB101 As Recordset = Nothing
 
         Dim pintIDEqui As Integer = 0
         Dim pstrNameEqui As String = ""
@@ -391,9 +401,9 @@ Module Mod_WMB101
             'Get equipment version
             Dim functionReturnValue As Boolean = FunGetFirmwareVersion(pintMajorVersion, pintMinorVersion, pintAditionalVersion)   'Get versão de firmware
 
-            ' Only the minor number is compared here. A device below minor 3 is refused when the
-            ' CAS value has bit &H10 set.
-            If pintMinorVersion < 3 Then
+            ' The minor number is compared only below major 2. A device below minor 3 is refused
+            ' when the CAS value has bit &H10 set.
+            If pintMajorVersion < 2 AndAlso pintMinorVersion < 3 Then
 
                 'CHECA SE EQUIPAMENTO POSSUI FUNÇÃO NOVA OU NÃO EX.:(ALARME ISA)
                 pstrSQLComand = "SELECT * FROM [WMB101_Config] WHERE Mnemonico = 'CAS' ;"
@@ -415,8 +425,8 @@ Module Mod_WMB101
             'Checa a versao do Firmware do WMB-101
             functionReturnValue = FunGetFirmwareVersion(pintMajorVersion, pintMinorVersion, pintAditionalVersion)
 
-            ' Below minor 4, a FRA value of exactly 16 is refused.
-            If pintMinorVersion < 4 Then
+            ' Below major 2 and minor 4, a FRA value of exactly 16 is refused.
+            If pintMajorVersion < 2 AndAlso pintMinorVersion < 4 Then
 
                 'CHECA SE EQUIPAMENTO POSSUI FUNÇÃO NOVA OU NÃO EX.:(ALARME ISA)
                 pstrSQLComand = "SELECT * FROM [WMB101_Config] WHERE Mnemonico = 'FRA' ;"
@@ -707,14 +717,14 @@ Module Mod_WMB101
 
                     If MCO_funbool_ComparaCRC(Modbusrx) Then 'Testa o CRC
 
-                        ' In this loop a reply is refused only when its function byte is 193. Such
-                        ' a reply falls through to the retry count below and is sent again until
-                        ' the attempts run out.
-                        If Not Asc(Mid(Modbusrx, 2, 1)) = 193 Then
+                        ' In this loop a reply is refused when its function byte has the high bit
+                        ' set. A 193 reply falls through to the retry count below and is sent again
+                        ' until the attempts run out; any other such reply ends the download.
+                        If (Asc(Mid(Modbusrx, 2, 1)) And &H80) = 0 Then
                             Exit For
                         Else
 
-                            If Asc(Mid(Modbusrx, 2, 1)) = &H86 Then
+                            If Asc(Mid(Modbusrx, 2, 1)) <> 193 Then
                                 MsgBox(GetStrings(104 + gintLanguage) & " " & Asc(Mid(Modbusrx, 3, 1)) & "", MsgBoxStyle.Information)
                                 System.Windows.Forms.Application.UseWaitCursor = False  'Seta o cursor se estiver ligado
                                 frmPrgBar.Close()
@@ -760,6 +770,8 @@ Module Mod_WMB101
             System.Windows.Forms.Application.UseWaitCursor = False
             Exit Function
 
+        Finally
+            If prsConfigWMB101 IsNot Nothing Then prsConfigWMB101.Close()
         End Try
 
     End Function
@@ -784,9 +796,9 @@ Module Mod_WMB101
         ' The counter is Static, so it keeps counting across calls for the life of the process and
         ' advances even when the insert fails.
         Static pintSequencia As Integer = 0
+        Dim mConnect As New OleDb.OleDbConnection
+        Dim mCmd As New OleDb.OleDbCommand
         Try
-            Dim mConnect As New OleDb.OleDbConnection
-            Dim mCmd As New OleDb.OleDbCommand
 
             pintSequencia = pintSequencia + 1
             mConnect.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
@@ -796,12 +808,15 @@ Module Mod_WMB101
             End If
 
             mCmd.Connection = mConnect
-            mCmd.CommandText = "INSERT INTO WMB101_Grafico (Sequencia, Index, IndexTotal, Date_Time, Saida) VALUES (1,1, '" & pintSequencia & "', '" & System.DateTime.Now & "'; "
+            mCmd.CommandText = "INSERT INTO WMB101_Grafico (Sequencia, [Index], IndexTotal, Date_Time) VALUES (1,1, '" & pintSequencia & "', '" & System.DateTime.Now & "'); "
             MDBFunInt_UpdateHistoricoWMB101 = mCmd.ExecuteNonQuery
             mCmd.Dispose()
             mConnect.Dispose()
         Catch ex As Exception
             MDBFunInt_UpdateHistoricoWMB101 = 0
+        Finally
+            mCmd.Dispose()
+            mConnect.Dispose()
         End Try
     End Function
 End Module

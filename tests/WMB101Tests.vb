@@ -224,6 +224,39 @@ Public Class WMB101Tests
     End Sub
 
     ''' <summary>
+    ''' Download: a firmware newer than 1.3 (here 2.1) takes a configuration with the ISA alarm on
+    ''' (CAS bit 10h); it is written to the device, not refused as outdated.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_NewerFirmwareTakesTheIsaAlarm()
+        DefineValor("WMB101_Config", "CAS", 16)
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "2.1.0"
+        Using objDevice As New DispositivoStandIn(11)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Assert.True(Mod_WMB101.FunBln_DownConfigWMB101())))
+            Assert.Contains(Escrita(Offset("WMB101_Config", "CAS"), 16), objDevice.Registro())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Download: a device that answers the configuration name (function 16 at AAAAh) with an
+    ''' exception (90h) makes the download fail with its code shown.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_ExceptionToTheNameFrame_Fails()
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.4.0"
+        Dim objDispositivo As New DispositivoResposta(
+            Function(p) If(p(1) = &H10, New Byte() {p(0), &H90, 4}, p.Take(6).ToArray()))
+        Dim lstCaixas As List(Of String)
+        Try
+            lstCaixas = ProgramaTeste.FechaCaixas(Sub() Assert.False(Mod_WMB101.FunBln_DownConfigWMB101()))
+        Finally
+            objDispositivo.Para()
+        End Try
+        Assert.Equal(1, lstCaixas.Count)
+        Assert.EndsWith(" 4", lstCaixas(0))
+    End Sub
+
+    ''' <summary>
     ''' ConfigR: its Upload, queued as command 201, reads the device through the online executor and
     ''' the screen shows the value read (the device's input maximum, 321, in place of the 500 shown);
     ''' closed with Sair and opened again from the Explorer, it still shows 321.
