@@ -96,6 +96,8 @@ Module Mod_WTC211
                         mRsConfig.Update()
                         'Fecha tabela
                         mRsConfig.Close()
+                    Else
+                        mRsConfig.Close()
                     End If
                     'move a buffer. 
                     mRs.MoveNext()
@@ -197,7 +199,7 @@ Module Mod_WTC211
         Dim pd As String = String.Empty
 
 
-        gdbTrab.OpenRecordset(strSQLConfig, DAO.RecordsetTypeEnum.dbOpenDynaset)
+        gdbTrab.OpenRecordset(strSQLConfig, DAO.RecordsetTypeEnum.dbOpenDynaset).Close()
         'Retorna parâmetro de ponto decimal para uso do cálculo.
         If intIDEnable = 31 Then
 
@@ -248,7 +250,9 @@ Module Mod_WTC211
             End If
 
             'Armazena o valor de acordo com o valor do DB
-            If (mRsEscrita.Fields("Valor").Value) < (32768) Then
+            If IsDBNull(mRsEscrita.Fields("Valor").Value) Then
+                slngValorPD = 0
+            ElseIf (mRsEscrita.Fields("Valor").Value) < (32768) Then
                 slngValorPD = mRsEscrita.Fields("Valor").Value
             Else
                 ' A stored value of 32768 or more is a raw 16-bit word, so 65535 becomes -1.
@@ -363,6 +367,7 @@ Module Mod_WTC211
 
             End If
         Loop
+        mRsEscrita.Close()
 
         ' The maximum is the block count plus one step for the name frame. With 3 blocks, intBufID
         ' is 2 and the maximum is 4; intCount reaches 4 after the name step.
@@ -516,11 +521,12 @@ Module Mod_WTC211
             'Checa validade da mensagem recebida e ajusta operador intRetrans de acordo com o número de retransmissões configuradas.
             If Len(strMsgRecv) > 2 Then
                 If MCO_funbool_ComparaCRC(strMsgRecv) Then
-                    ' A CRC-valid reply is accepted unless its second byte is 0xC1. Such a reply
-                    ' falls through and counts as a failed attempt.
-                    If Asc(Mid(strMsgRecv, 2, 1)) <> &HC1 Then
+                    ' A CRC-valid reply is accepted unless its second byte is 0xC1 or 0x90. 0xC1
+                    ' counts as a failed attempt; 0x90 shows its exception code and ends the
+                    ' download.
+                    If Asc(Mid(strMsgRecv, 2, 1)) <> &HC1 And Asc(Mid(strMsgRecv, 2, 1)) <> &H90 Then
                         Exit For
-                    ElseIf Asc(Mid(strMsgRecv, 2, 1)) = &H86 Then
+                    ElseIf Asc(Mid(strMsgRecv, 2, 1)) = &H90 Then
                         MsgBox(GetStrings(104 + gintLanguage) & " " & Asc(Mid(strMsgRecv, 3, 1)) & "", vbInformation)
                         System.Windows.Forms.Application.UseWaitCursor = False
 
@@ -689,7 +695,8 @@ ErroDown:
             mRsTable.MoveLast(0)
             intTotalRecord = mRsTable.RecordCount()
         End If
-        mRsTable.MoveFirst()
+        If Not mRsTable.EOF Then mRsTable.MoveFirst()
+        mRsTable.Close()
         strReadBuffer = Nothing
 
         ' Pages hold 100 registers each. 250 rows give 3 pages: two of 100 registers and a last
@@ -705,6 +712,7 @@ ErroDown:
 
         If intLastPage = 0 And intPageCount <> 1 Then
             intPageCount = intPageCount - 1
+            intLastPage = 100
         End If
 
         'realiza quantas retransmissões forem definidas pelo usuário
@@ -905,10 +913,9 @@ VaiSimbora:
             vCm.Parameters.AddWithValue("@Mnemonico", pstrMnemonico)
 
             vDR = vCm.ExecuteReader()
-            ' With no matching row, Read returns False and reading Offset throws, which the Catch
-            ' turns into -1. When several rows match, the first row's offset is returned.
-            vDR.Read()
-            If Not IsDBNull(vDR("Offset")) Then
+            ' With no matching row, Read returns False and -1 is returned. When several rows
+            ' match, the first row's offset is returned.
+            If vDR.Read() AndAlso Not IsDBNull(vDR("Offset")) Then
                 MDBFunInt_GetOffsetWTC211 = vDR("Offset")
             Else
                 MDBFunInt_GetOffsetWTC211 = -1
