@@ -10,11 +10,11 @@ Module Mod_WTC211
     ''' Returns False if any step throws, True otherwise.
     ''' </summary>
     Public Function Mod_Funbool_UpdateUploadWTC211(ByVal pintPontoDecimal As Integer) As Boolean
+        Dim rsWTC211_Config As DAO.Recordset = Nothing
         Try
             Mod_Funbool_UpdateUploadWTC211 = True
 
             Dim rsModbus As DAO.Recordset
-            Dim rsWTC211_Config As DAO.Recordset
             Dim strCalculoValor As String = ""
             Dim intValorDecimal As Integer
             Dim intValorInt As Integer
@@ -94,13 +94,15 @@ Module Mod_WTC211
 
                         ' Update must come before Close, or DAO discards the edit to this row.
                         rsWTC211_Config.Update()
-                        rsWTC211_Config.Close()
                     End If
+                    rsWTC211_Config.Close()
+                    rsWTC211_Config = Nothing
                     rsModbus.MoveNext()
                 End While
             End If
             rsModbus.Close()
         Catch Exc As Exception
+            If rsWTC211_Config IsNot Nothing Then rsWTC211_Config.Close()
             Mod_Funbool_UpdateUploadWTC211 = False
         End Try
     End Function
@@ -268,6 +270,7 @@ Module Mod_WTC211
         strCommand = "SELECT * FROM " & strNomeEquip & "_Config Where Escrita = -1 ORDER BY Offset ASC; "
 
 
+        rsFind.Close()
         rsFind = gdbTrab.OpenRecordset(strCommand, DAO.RecordsetTypeEnum.dbOpenDynaset)
         boolNewOffset = True 'essa é default para offset que não são predefinidos.
         'portanto, aparentemente, vamos garantir que o primeiro registro ligado ao modbus começa com um offset par
@@ -295,10 +298,10 @@ Module Mod_WTC211
 
             ' Stored values of 32768 and above are taken as raw 16-bit words and turned back into
             ' the negative number they encode before scaling. For example, 65535 becomes -1.
-            If rsFind.Fields("Valor").Value < 32768 Then
-                sngValue = rsFind.Fields("Valor").Value
+            If sngValue < 32768 Then
+                sngValue = sngValue
             Else
-                sngValue = (65536 - rsFind.Fields("Valor").Value) * (-1)
+                sngValue = (65536 - sngValue) * (-1)
             End If
             ' Scaling multiplies by 10 to the power of the decimal digits, then negatives are
             ' written as 16-bit two's complement. Example: -1.5 with 1 digit gives -15, sent as
@@ -418,6 +421,7 @@ Module Mod_WTC211
             End If
 
         End While
+        rsFind.Close()
 
         'i transmite dados para Disp.
 
@@ -576,7 +580,7 @@ Module Mod_WTC211
         strBufferIn = ""
 
         ' Same attempt rules as the block writes. A valid reply whose second byte is 193 is not
-        ' accepted, and the frame is sent again until attempts run out.
+        ' accepted, and the frame is sent again until attempts run out; 144 ends the download.
         For intC = 1 To gbytNumRetrans + 1
             intE = 200
             If MCO_FunboolEnvRecDado(CByte(intC), strBufferPart, _
@@ -596,9 +600,9 @@ Module Mod_WTC211
 
             If Len(strBufferIn) > 2 Then
                 If MCO_funbool_ComparaCRC(strBufferIn) Then
-                    If Not Asc(Mid(strBufferIn, 2, 1)) = 193 Then
+                    If Not Asc(Mid(strBufferIn, 2, 1)) = 193 And Not Asc(Mid(strBufferIn, 2, 1)) = 144 Then
                         Exit For
-                    ElseIf Asc(Mid(strBufferIn, 2, 1)) = 134 Then
+                    ElseIf Asc(Mid(strBufferIn, 2, 1)) = 144 Then
                         ' *************************************************
                         '  TrataErro_ModBus
                         ' *************************************************
@@ -779,7 +783,8 @@ errTratar:
             intTotSPAlarme = rsFind.RecordCount
         End If
 
-        rsFind.MoveFirst()
+        If rsFind.EOF = False Then rsFind.MoveFirst()
+        rsFind.Close()
 
         strBufferOut = Nothing
 
@@ -798,6 +803,7 @@ errTratar:
 
         If intContEnvioGrupo = 0 And Not intRetrans = 1 Then
             intRetrans = intRetrans - 1
+            intContEnvioGrupo = 100
         End If
         Dim intCont2 As Integer
         For intCont2 = 1 To intRetrans
@@ -982,11 +988,11 @@ errTratar:
     ''' </summary>
     Public Function MDBFunInt_GetOffsetWTC211(ByVal pstrMnemonico As String) As Integer
 
-        Try
+        Dim dbConDB As New System.Data.OleDb.OleDbConnection
+        Dim dbcmdDBCom As New System.Data.OleDb.OleDbCommand
+        Dim dbFieldDBRd As System.Data.OleDb.OleDbDataReader = Nothing
 
-            Dim dbConDB As New System.Data.OleDb.OleDbConnection
-            Dim dbcmdDBCom As New System.Data.OleDb.OleDbCommand
-            Dim dbFieldDBRd As System.Data.OleDb.OleDbDataReader
+        Try
 
             dbConDB.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " _
                 & gstrAppPathDB & "Trab.mdb"
@@ -1017,6 +1023,9 @@ errTratar:
             dbConDB.Dispose()
 
         Catch Exc As Exception
+            If dbFieldDBRd IsNot Nothing Then dbFieldDBRd.Close()
+            dbcmdDBCom.Dispose()
+            dbConDB.Dispose()
             MDBFunInt_GetOffsetWTC211 = (-1)
         End Try
 
