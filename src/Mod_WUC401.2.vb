@@ -21,7 +21,7 @@ Module Mod_WUC401
                     If dbNome.EOF = False Then
                         dbNome.Edit()
                         dbNome.Fields("Valor").Value = dbNomeConfig.Fields("Valor").Value
-                        ' Values below 32767 are divided by 10^decimal point. Example: 1234 with
+                        ' Values below 32768 are divided by 10^decimal point. Example: 1234 with
                         ' decimal point 2 becomes 12.34. A decimal point outside 0..3 leaves the
                         ' copied value unscaled.
                         If dbNome.Fields("Tempontodecimal").Value Then
@@ -34,21 +34,21 @@ Module Mod_WUC401
                                         dbNome.Fields("Valor").Value = 65536 - (dbNome.Fields("Valor").Value * -1)
                                     End If
                                 Case 1
-                                    If dbNome.Fields("Valor").Value < 32767 Then
+                                    If dbNome.Fields("Valor").Value < 32768 Then
                                         dbNome.Fields("Valor").Value = dbNome.Fields("Valor").Value / 10
                                     Else
                                         dbNome.Fields("Valor").Value = -1 * ((65536 - dbNome.Fields("Valor").Value) / 10)
                                         dbNome.Fields("Valor").Value = 65536 - (dbNome.Fields("Valor").Value * -1)
                                     End If
                                 Case 2
-                                    If dbNome.Fields("Valor").Value < 32767 Then
+                                    If dbNome.Fields("Valor").Value < 32768 Then
                                         dbNome.Fields("Valor").Value = dbNome.Fields("Valor").Value / 100
                                     Else
                                         dbNome.Fields("Valor").Value = -1 * ((65536 - dbNome.Fields("Valor").Value) / 100)
                                         dbNome.Fields("Valor").Value = 65536 - (dbNome.Fields("Valor").Value * -1)
                                     End If
                                 Case 3
-                                    If dbNome.Fields("Valor").Value < 32767 Then
+                                    If dbNome.Fields("Valor").Value < 32768 Then
                                         dbNome.Fields("Valor").Value = dbNome.Fields("Valor").Value / 1000
                                     Else
                                         dbNome.Fields("Valor").Value = -1 * ((65536 - dbNome.Fields("Valor").Value) / 1000)
@@ -65,8 +65,8 @@ Module Mod_WUC401
 
                         End If
                         dbNome.Update(DAO.UpdateTypeEnum.dbUpdateRegular)
-                        dbNome.Close()
                     End If
+                    dbNome.Close()
                     dbNomeConfig.MoveNext()
                 Loop
             End If
@@ -170,7 +170,9 @@ Module Mod_WUC401
                     intValor = 0
                 End If
 
-                If dbcfg.Fields("Valor").Value < 32768 Then
+                If IsDBNull(dbcfg.Fields("Valor").Value) Then
+                    ' A null Valor is sent as 0.
+                ElseIf dbcfg.Fields("Valor").Value < 32768 Then
 
                     If dbcfg.Fields("TemPontoDecimal").Value = True Then
                         Dim bFields As Boolean
@@ -237,7 +239,7 @@ Module Mod_WUC401
                 vartemp = Chr(gbytID) & Chr(6) & Chr(bytOffSet \ 256) & Chr(CInt(bytOffSet Mod 256)) & Chr(intValor \ 256) & Chr(CInt(intValor Mod 256))
                 ' Once TS01 with a value of 8 or less sets the expected reply length to 8, it
                 ' stays 8 for every later row, because nothing resets it.
-                If dbcfg.Fields("Mnemonico").Value.ToString = "TS01" And dbcfg.Fields("Valor").Value <= 8 Then
+                If dbcfg.Fields("Mnemonico").Value.ToString = "TS01" AndAlso Not IsDBNull(dbcfg.Fields("Valor").Value) AndAlso dbcfg.Fields("Valor").Value <= 8 Then
                     req_byte = 8
                 End If
                 strBuffIn = ""
@@ -248,6 +250,7 @@ Module Mod_WUC401
                     If Not MCO_FunboolEnvRecDado(CByte(i), vartemp, strBuffIn, req_byte, False, 50) Then
                         MsgBox(GetStrings(102 + gintLanguage), vbCritical, GetStrings(103 + gintLanguage))
                         frmPrgBar.Close() : Application.UseWaitCursor = False : frmMain.sbStatusBar_Panel3.Visible = False
+                        dbcfg.Close()
                         Exit Function
                     Else
                         ' DoEvents is called only for connection types below 2, the same types the
@@ -279,11 +282,13 @@ Module Mod_WUC401
 
                                     Application.UseWaitCursor = False
                                     frmPrgBar.Close() : frmMain.sbStatusBar_Panel3.Visible = False
+                                    dbcfg.Close()
                                     Exit Function
                                 End If
                             Else
 
                                 MsgBox(GetStrings(106 + gintLanguage), MsgBoxStyle.Information)
+                                dbcfg.Close()
                                 Application.UseWaitCursor = False
                                 frmPrgBar.Close() : frmMain.sbStatusBar_Panel3.Visible = False
                                 Exit Function
@@ -292,6 +297,7 @@ Module Mod_WUC401
                     End If
                     If i > gbytNumRetrans Then
                         MsgBox(GetStrings(99 + gintLanguage), MsgBoxStyle.Information)
+                        dbcfg.Close()
                         Application.UseWaitCursor = False
                         frmPrgBar.Close() : frmMain.sbStatusBar_Panel3.Visible = False
                         Exit Function
@@ -300,6 +306,7 @@ Module Mod_WUC401
                 dbcfg.MoveNext()
             Loop
         End If
+        dbcfg.Close() : dbcfg = Nothing
 
         lvalue = lvalue + 1
         sub_UpdatePrgBar(lvalue, False)
@@ -312,8 +319,9 @@ Module Mod_WUC401
         If Maj > 1 Or Maj = 1 And Min >= 3 Then
 
             ' Register count is the text length / 2 and the byte count is the length. Example: 20
-            ' characters give 0, 10, 20. CInt rounds half to even, so an odd length of 21 gives 10
-            ' registers and 23 gives 12.
+            ' characters give 0, 10, 20. An odd length is first padded with one zero byte, so 21
+            ' characters give 11 registers and 22 bytes.
+            If Len(szNomeDtConfig) Mod 2 = 1 Then szNomeDtConfig = szNomeDtConfig & Chr(0)
             vartemp = Chr(gbytID) & Chr(16) & Chr(&HAA) & Chr(&HAA) & Chr(CInt(Len(szNomeDtConfig) / 2 / 256)) &
                 Chr(CInt(Len(szNomeDtConfig) / 2 Mod 256)) & Chr(Len(szNomeDtConfig)) & szNomeDtConfig
             req_byte = 6
@@ -336,9 +344,9 @@ Module Mod_WUC401
                     If MCO_funbool_ComparaCRC(strBuffIn) Then
 
                         ' Any function byte other than 193 (&HC1, which is "A" with the exception
-                        ' bit set) ends the retries as accepted.
-                        If Not Asc(Mid(strBuffIn, 2, 1)) = 193 Then Exit For
-                        If Asc(Mid(strBuffIn, 2, 1)) = &H86 Then
+                        ' bit set) or 144 (&H90, function 16 with it) ends the retries as accepted.
+                        If Asc(Mid(strBuffIn, 2, 1)) <> 193 And Asc(Mid(strBuffIn, 2, 1)) <> 144 Then Exit For
+                        If Asc(Mid(strBuffIn, 2, 1)) = 193 Or Asc(Mid(strBuffIn, 2, 1)) = 144 Then
                             MsgBox(GetStrings(104 + gintLanguage) & " " & CStr(Asc(Mid(strBuffIn, 3, 1))) & "", MsgBoxStyle.Information)
                             Application.UseWaitCursor = False
                             frmPrgBar.Close() : frmMain.sbStatusBar_Panel3.Visible = False
@@ -370,6 +378,7 @@ Module Mod_WUC401
 ErrHandler:
 
         MsgBox(GetStrings(99 + gintLanguage), MsgBoxStyle.OkOnly)
+        If dbcfg IsNot Nothing Then dbcfg.Close()
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False
@@ -495,7 +504,7 @@ ErrHandler:
             dbCfg.MoveFirst() : dbCfg.MoveLast()
             intLastPos = dbCfg.RecordCount
         End If
-        dbCfg.MoveFirst()
+        dbCfg.Close()
 
         strBufferApoio = vbNullString
         ' Records are read in pages of 100 registers. The last page requests only the remainder.
@@ -512,6 +521,7 @@ ErrHandler:
         ' When the count is an exact multiple of 100, the extra page added above is dropped.
         If intBaseBlock = 0 And Not intNumPages = 1 Then
             intNumPages = intNumPages - 1
+            intBaseBlock = 100
         End If
 
         For bytContLoop = 1 To intNumPages
@@ -650,10 +660,8 @@ ErrHandler:
             ocm.CommandText = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = ?; "
             ocm.Parameters.AddWithValue("@Mnemonico", pstrMnemonico)
             Dim dr As Data.OleDb.OleDbDataReader = ocm.ExecuteReader
-            ' When no row matches, Read returns False and reading Offset throws, which returns -1
-            ' through the Catch.
-            dr.Read() ' Read the first (only) record.
-            If Not IsDBNull(dr("Offset")) Then
+            ' When no row matches, Read returns False and -1 is returned.
+            If dr.Read() AndAlso Not IsDBNull(dr("Offset")) Then ' Read the first (only) record.
                 MDBFunInt_GetOffsetWUC401 = CInt(dr("Offset"))
             Else
                 ' Callers get -1 both for a null Offset and for any failure.
