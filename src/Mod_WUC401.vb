@@ -41,10 +41,10 @@ Module Mod_WUC401
                             ' the raw word copied above.
                             Select Case pintPontoDecimal
                                 Case 0
-                                    If lbdlRecordset2.Fields("Valor").Value < 32767 Then
+                                    If lbdlRecordset2.Fields("Valor").Value < 32768 Then
                                         lbdlRecordset2.Fields("Valor").Value = lbdlRecordset2.Fields("Valor").Value / 1
                                     Else 'Tratando valores negativos
-                                        ' Raw words from 32767 up take this branch as two's
+                                        ' Raw words from 32768 up take this branch as two's
                                         ' complement. With pintPontoDecimal 1 and a raw 65526,
                                         ' 65536 - 65526 = 10 and 10 / 10 = 1, so this line stores
                                         ' -1 and the next stores 65536 - 1 = 65535.
@@ -52,21 +52,21 @@ Module Mod_WUC401
                                         lbdlRecordset2.Fields("Valor").Value = 65536 - (lbdlRecordset2.Fields("Valor").Value * -1)
                                     End If
                                 Case 1
-                                    If lbdlRecordset2.Fields("Valor").Value < 32767 Then
+                                    If lbdlRecordset2.Fields("Valor").Value < 32768 Then
                                         lbdlRecordset2.Fields("Valor").Value = lbdlRecordset2.Fields("Valor").Value / 10
                                     Else 'Tratando valores negativos
                                         lbdlRecordset2.Fields("Valor").Value = -1 * ((65536 - lbdlRecordset2.Fields("Valor").Value) / 10) 'valor hexa retorna negativo
                                         lbdlRecordset2.Fields("Valor").Value = 65536 - (lbdlRecordset2.Fields("Valor").Value * -1)
                                     End If
                                 Case 2
-                                    If lbdlRecordset2.Fields("Valor").Value < 32767 Then
+                                    If lbdlRecordset2.Fields("Valor").Value < 32768 Then
                                         lbdlRecordset2.Fields("Valor").Value = lbdlRecordset2.Fields("Valor").Value / 100
                                     Else 'Tratando valores negativos
                                         lbdlRecordset2.Fields("Valor").Value = -1 * ((65536 - lbdlRecordset2.Fields("Valor").Value) / 100) 'valor hexa retorna negativo
                                         lbdlRecordset2.Fields("Valor").Value = 65536 - (lbdlRecordset2.Fields("Valor").Value * -1)
                                     End If
                                 Case 3
-                                    If lbdlRecordset2.Fields("Valor").Value < 32767 Then
+                                    If lbdlRecordset2.Fields("Valor").Value < 32768 Then
                                         lbdlRecordset2.Fields("Valor").Value = lbdlRecordset2.Fields("Valor").Value / 1000
                                     Else 'Tratando valores negativos
                                         lbdlRecordset2.Fields("Valor").Value = -1 * ((65536 - lbdlRecordset2.Fields("Valor").Value) / 1000) 'valor hexa retorna negativo
@@ -83,8 +83,8 @@ Module Mod_WUC401
                         End If
 
                         lbdlRecordset2.Update()
-                        lbdlRecordset2.Close()
                     End If
+                    lbdlRecordset2.Close()
 
                     lbdlRecordSet.MoveNext()
 
@@ -218,7 +218,9 @@ Module Mod_WUC401
                     lintValueConfig = 0
                 End If
 
-                If lbdlRecordSet.Fields("Valor").Value < 32768 Then 'Se não é hexadecimal
+                If IsDBNull(lbdlRecordSet.Fields("Valor").Value) Then
+                    ' A null Valor is sent as 0.
+                ElseIf lbdlRecordSet.Fields("Valor").Value < 32768 Then 'Se não é hexadecimal
                     If lbdlRecordSet.Fields("TemPontoDecimal").Value = True Then ' Valores inteiros q possuem ponto decimal
                         ' These four mnemonics are never scaled; they keep the value read above.
                         If lbdlRecordSet.Fields("Mnemonico").Value = "RM01" Or _
@@ -283,7 +285,8 @@ Module Mod_WUC401
                 lstrOffset = Chr(gbytID) & Chr(6) & Chr(lintOffset \ 256) & Chr(lintOffset Mod 256) & _
                                 Chr(lintValueConfig \ 256) & Chr(lintValueConfig Mod 256)
 
-                If lbdlRecordSet.Fields("Mnemonico").Value.ToString = "TS01" And _
+                If lbdlRecordSet.Fields("Mnemonico").Value.ToString = "TS01" AndAlso _
+                    Not IsDBNull(lbdlRecordSet.Fields("Valor").Value) AndAlso _
                     lbdlRecordSet.Fields("Valor").Value <= 8 Then
                     lblnIsSignEquipID = True
                 End If
@@ -300,6 +303,7 @@ Module Mod_WUC401
 
                     If Not (MCO_FunboolEnvRecDado(lintCont, lstrOffset, lstrRecibo, lshtSizeCmd, False, 50)) Then
                         MsgBox(GetStrings(102 + gintLanguage), MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, GetStrings(103 + gintLanguage))
+                        lbdlRecordSet.Close()
                         frmPrgBar.Close()
                         Application.UseWaitCursor = False
                         frmMain.sbStatusBar_Panel3.Visible = False
@@ -332,6 +336,7 @@ Module Mod_WUC401
                                 Else
                                     MsgBox(GetStrings(104 + gintLanguage) & " " & Asc(Mid(lstrRecibo, 3, 1)), MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
                                 End If
+                                lbdlRecordSet.Close()
                                 Application.UseWaitCursor = False
                                 frmPrgBar.Close()
                                 frmMain.sbStatusBar_Panel3.Visible = False
@@ -339,6 +344,7 @@ Module Mod_WUC401
                             End If
                         Else
                             MsgBox(GetStrings(106 + gintLanguage), MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
+                            lbdlRecordSet.Close()
                             Application.UseWaitCursor = False
                             frmPrgBar.Close()
                             frmMain.sbStatusBar_Panel3.Visible = False
@@ -349,6 +355,7 @@ Module Mod_WUC401
                     ' Reached only when the last attempt got no usable reply.
                     If lintCont > gbytNumRetrans Then
                         MsgBox(GetStrings(99 + gintLanguage), MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
+                        lbdlRecordSet.Close()
                         Application.UseWaitCursor = False
                         frmPrgBar.Close()
                         frmMain.sbStatusBar_Panel3.Visible = False
@@ -359,6 +366,7 @@ Module Mod_WUC401
                 lbdlRecordSet.MoveNext()
             End While
         End If
+        lbdlRecordSet.Close()
 
         lintCount = lintCount + 1
         Call sub_UpdatePrgBar(lintCount)
@@ -404,12 +412,12 @@ Module Mod_WUC401
 
             If Len(lstrRecibo) > 2 Then
                 If MCO_funbool_ComparaCRC(lstrRecibo) = True Then ' Se mbinrecibo não for zero
-                    ' An exception reply to function 65 (193, i.e. the function with the high bit
-                    ' set) does not leave the loop; it is sent again until the attempts run out.
-                    If Asc(Mid(lstrRecibo, 2, 1)) <> 193 Then
+                    ' An exception reply to function 65 (193) or 16 (144), i.e. the function with
+                    ' the high bit set, shows the exception code and ends the download.
+                    If Asc(Mid(lstrRecibo, 2, 1)) <> 193 And Asc(Mid(lstrRecibo, 2, 1)) <> 144 Then
                         Exit For
                     End If
-                    If Asc(Mid(lstrRecibo, 2, 1)) = 134 Then
+                    If Asc(Mid(lstrRecibo, 2, 1)) = 193 Or Asc(Mid(lstrRecibo, 2, 1)) = 144 Then
                         MsgBox(GetStrings(104 + gintLanguage) & " " & Asc(Mid(lstrRecibo, 3, 1)), MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
                         Application.UseWaitCursor = False
                         frmPrgBar.Close()
@@ -574,8 +582,9 @@ Err:
             lbdlRecordSet.MoveFirst()
             lbdlRecordSet.MoveLast()
             lintTamanhoRs = lbdlRecordSet.RecordCount
+            lbdlRecordSet.MoveFirst()
         End If
-        lbdlRecordSet.MoveFirst()
+        lbdlRecordSet.Close()
 
         lstrBufferOut = Nothing
         ' Registers are read in packets of up to 100. With 250 rows there are 3 packets at offsets
@@ -592,6 +601,7 @@ Err:
 
         If lintNumCadaPacote = 0 And lintNumPacotes <> 1 Then
             lintNumPacotes = lintNumPacotes - 1
+            lintNumCadaPacote = 100
         End If
         For lintPacote = 1 To (lintNumPacotes)
 
@@ -754,10 +764,10 @@ Err:
     ''' </summary>
     Public Function MDBFunInt_GetOffsetWUC401(ByVal pstrMnemonico As String) As Integer
 
+        Dim lconConn As New OleDb.OleDbConnection
+        Dim lreaReader As OleDb.OleDbDataReader = Nothing
         Try
-            Dim lconConn As New OleDb.OleDbConnection
             Dim lcommComm As New OleDb.OleDbCommand
-            Dim lreaReader As OleDb.OleDbDataReader
             Dim lstConnState As System.Data.ConnectionState
 
             lconConn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
@@ -793,6 +803,8 @@ Err:
             lconConn.Dispose()
 
         Catch ex As Exception
+            If lreaReader IsNot Nothing Then lreaReader.Close()
+            lconConn.Dispose()
             MDBFunInt_GetOffsetWUC401 = -1
         End Try
     End Function

@@ -158,6 +158,36 @@ Public Class WUC401Tests
     End Sub
 
     ''' <summary>
+    ''' Communication screen: the largest positive setting, 3276.7 at one decimal place (the word
+    ''' 32767), is read back by the upload as 3276.7, not as a negative value.
+    ''' </summary>
+    <Fact>
+    Public Sub DwlUp_UploadKeepsTheLargestPositiveWord()
+        DefineValor("WUC401_Config", "PD01", 1)
+        DefineValor("WUC401_Config", "IH01", 3276.7)
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.0.0"
+        Dim objTela As frmWUC401_Dwl_Up = Garravel.My.MyProject.Forms.frmWUC401_Dwl_Up
+        Using objDevice As New DispositivoStandIn(13)
+            Mod_Comm.gintOnLineStatus = 1
+            Try
+                objTela.Show()
+                objTela.cmdDownload.PerformClick()
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+                Assert.Contains(Escrita(Offset("WUC401_Config", "IH01"), 32767), objDevice.Registro())
+
+                DefineValor("WUC401_Config", "IH01", 0)
+                objTela.cmdUpload.PerformClick()
+                Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
+            Finally
+                Mod_Comm.gintOnLineStatus = 0
+                ReDim Mod_Comm.gAsyncCmmdSend(0)
+                objTela.Close()
+            End Try
+        End Using
+        Assert.Equal(3276.7!, Valor("WUC401_Config", "IH01"))
+    End Sub
+
+    ''' <summary>
     ''' Status: the alarm and relay indicators follow MSA1 and SR01; Set relay queues a function 6
     ''' write of 2 at R101's register, online only.
     ''' </summary>
