@@ -26,10 +26,10 @@ Module Mod_WUI101
     ''' </summary>
     Public Function Mod_Funbool_UpdateUploadWUI101(ByVal pintPontoDecimal As Integer) As Boolean
 
+        Dim rsModbus As DAO.Recordset = Nothing
         Try
             Mod_Funbool_UpdateUploadWUI101 = True
             Dim strMensagem As String = ""
-            Dim rsModbus As DAO.Recordset
             Dim rsConfig As DAO.Recordset
             Dim iEqui As Integer = 0
             Dim strEqui As String = ""
@@ -51,10 +51,10 @@ Module Mod_WUI101
                         If rsConfig.Fields("Tempontodecimal").Value Then
                             Select Case pintPontoDecimal
                                 Case 0
-                                    ' Raw values from 32767 upward take the negative path, and
-                                    ' 32767 itself lands there too. Positive example with two
-                                    ' decimals: 1234 / 100 = 12.34.
-                                    If rsConfig.Fields("Valor").Value < 32767 Then
+                                    ' Raw values from 32768 upward take the negative path, as
+                                    ' in the download. Positive example with two decimals:
+                                    ' 1234 / 100 = 12.34.
+                                    If rsConfig.Fields("Valor").Value < 32768 Then
                                         rsConfig.Fields("Valor").Value = rsConfig.Fields("Valor").Value / 1
                                     Else
                                         rsConfig.Fields("Valor").Value = -1 * ((65536 - rsConfig.Fields("Valor").Value) / 1)
@@ -66,7 +66,7 @@ Module Mod_WUI101
                                     End If
                                     rsConfig.Fields("Valor").Value = Math.Round(rsConfig.Fields("Valor").Value, 0)
                                 Case 1
-                                    If rsConfig.Fields("Valor").Value < 32767 Then
+                                    If rsConfig.Fields("Valor").Value < 32768 Then
                                         rsConfig.Fields("Valor").Value = rsConfig.Fields("Valor").Value / 10
                                     Else
                                         rsConfig.Fields("Valor").Value = -1 * ((65536 - rsConfig.Fields("Valor").Value) / 10)
@@ -74,7 +74,7 @@ Module Mod_WUI101
                                     End If
                                     rsConfig.Fields("Valor").Value = Math.Round(rsConfig.Fields("Valor").Value, 1)
                                 Case 2
-                                    If rsConfig.Fields("Valor").Value < 32767 Then
+                                    If rsConfig.Fields("Valor").Value < 32768 Then
                                         rsConfig.Fields("Valor").Value = rsConfig.Fields("Valor").Value / 100
                                     Else
                                         rsConfig.Fields("Valor").Value = -1 * ((65536 - rsConfig.Fields("Valor").Value) / 100)
@@ -82,7 +82,7 @@ Module Mod_WUI101
                                     End If
                                     rsConfig.Fields("Valor").Value = Math.Round(rsConfig.Fields("Valor").Value, 2)
                                 Case 3
-                                    If rsConfig.Fields("Valor").Value < 32767 Then
+                                    If rsConfig.Fields("Valor").Value < 32768 Then
                                         rsConfig.Fields("Valor").Value = rsConfig.Fields("Valor").Value / 1000
                                     Else
                                         rsConfig.Fields("Valor").Value = -1 * ((65536 - rsConfig.Fields("Valor").Value) / 1000)
@@ -104,8 +104,8 @@ Module Mod_WUI101
                         End If
 
                         rsConfig.Update()
-                        rsConfig.Close()
                     End If
+                    rsConfig.Close()
                     rsModbus.MoveNext()
                 End While
             End If
@@ -115,6 +115,7 @@ Module Mod_WUI101
 
         Catch ex As Exception
             ' Rows updated before the error stay updated, since each Update is saved on its own.
+            If rsModbus IsNot Nothing Then rsModbus.Close()
             Mod_Funbool_UpdateUploadWUI101 = False
             Exit Function
         End Try
@@ -229,15 +230,15 @@ Module Mod_WUI101
 
             Else
 
-                ' Firmware below 1.2.26 (per the check above): a stored alarm option of 7 to 9
-                ' falls back to 0, and the last three entries are removed from the alarm combo.
+                ' Firmware below 1.2.26 (per the check above): a stored alarm option of 7 to 9 (4 to 9
+                ' below 1.2.25) falls back to 0, and the last three entries are removed from the alarm combo.
                 strLenCfgSend_WUI101 = "SELECT * FROM [" & nomeEqui & "_Config] WHERE Mnemonico = 'TPAL1' ;"
                 rsWUI_101 = gdbTrab.OpenRecordset(strLenCfgSend_WUI101, DAO.RecordsetTypeEnum.dbOpenDynaset)
                 If rsWUI_101.EOF = False Then
                     intOPCAlarm_WUI101 = rsWUI_101.Fields("Valor").Value
                 End If
                 rsWUI_101.Close()
-                If intOPCAlarm_WUI101 = 9 Or intOPCAlarm_WUI101 = 8 Or intOPCAlarm_WUI101 = 7 Then
+                If intOPCAlarm_WUI101 = 9 Or intOPCAlarm_WUI101 = 8 Or intOPCAlarm_WUI101 = 7 Or (intOPCAlarm_WUI101 >= 4 And Not (iFirm1 = 1 And iFirm2 = 2 And iFirm3 >= 25)) Then
                     intOPCAlarm_WUI101 = 0
                 End If
 
@@ -267,7 +268,7 @@ Module Mod_WUI101
                 End If
                 rsWUI_101.Close()
 
-                If intOPCAlarm_WUI101 = 9 Or intOPCAlarm_WUI101 = 8 Or intOPCAlarm_WUI101 = 7 Then
+                If intOPCAlarm_WUI101 = 9 Or intOPCAlarm_WUI101 = 8 Or intOPCAlarm_WUI101 = 7 Or (intOPCAlarm_WUI101 >= 4 And Not (iFirm1 = 1 And iFirm2 = 2 And iFirm3 >= 25)) Then
                     intOPCAlarm_WUI101 = 0
                 End If
                 If frmWUI101_Config.fcmbCondAlarme(2).Items.Count = 10 Then
@@ -364,7 +365,9 @@ Module Mod_WUI101
             Else
                 iValorTela = 0
             End If
-            If rsConfgWUI101.Fields("Valor").Value < 32768 Then
+            If IsDBNull(rsConfgWUI101.Fields("Valor").Value) Then
+                iValorTela = 0
+            ElseIf rsConfgWUI101.Fields("Valor").Value < 32768 Then
                 If rsConfgWUI101.Fields("TemPontoDecimal").Value Then
                     ' Reverses the upload division using the ENGDP decimal count, so 12.34 with
                     ' two decimals is sent as 1234. A count outside 0 to 3 leaves iValorTela at
@@ -434,6 +437,7 @@ Module Mod_WUI101
                 strStringHEX = (Chr(strOffsetConfgSend_WUI101 \ 256) & Chr(strOffsetConfgSend_WUI101 Mod 256))
             End If
         End While
+        rsConfgWUI101.Close()
 
         ' Progress steps are one per block plus one for the name/date frame. That is index_Array +
         ' 1 blocks plus 1, which equals index_Array + iLenPkg while iLenPkg still holds 2. iLenPkg
@@ -552,12 +556,12 @@ Module Mod_WUI101
         If firmware_main > 1 Or (firmware_main = 1 And firmware_sub >= 0) Then
             ' Name and date go to address &HAAAA with function 16. The quantity is half the text
             ' length and the byte count is the full length, so the combined text must have an even
-            ' length of at most 255 characters. A 6-byte reply is expected.
+            ' length of at most 255 characters. An 8-byte reply is expected.
             strOffsetConfgSend_WUI101 = Chr(gbytID) & Chr(&H10) & Chr(&HAA) & Chr(&HAA) & Chr((Len(bufferOutConfig_WUI101) / 2) / 256) & Chr((Len(bufferOutConfig_WUI101) / 2) Mod 256) & Chr(Len(bufferOutConfig_WUI101)) & bufferOutConfig_WUI101
 
 
 
-            intoffsetPrevLoop = 6
+            intoffsetPrevLoop = 8
         Else
             strOffsetConfgSend_WUI101 = Chr(gbytID) & "A" & bufferOutConfig_WUI101
             intoffsetPrevLoop = 4
@@ -590,10 +594,10 @@ Module Mod_WUI101
             If Len(strStringHEX) > 2 Then
 
                 If MCO_funbool_ComparaCRC(strStringHEX) Then
-                    If Asc(Mid(strStringHEX, 2, 1)) <> 193S Then
+                    If Asc(Mid(strStringHEX, 2, 1)) <> 193S And Asc(Mid(strStringHEX, 2, 1)) <> &H90S Then
                         Exit For
                     Else
-                        If Asc(Mid(strStringHEX, 2, 1)) = &H86 Then
+                        If Asc(Mid(strStringHEX, 2, 1)) = &H90S Or Asc(Mid(strStringHEX, 2, 1)) = 193S Then
                             MsgBox(GetStrings(104 + gintLanguage) & " " & Asc(Mid(strStringHEX, 3, 1)) & "", MsgBoxStyle.Information)
                             Application.UseWaitCursor = False
                             frmPrgBar.Close()
@@ -783,7 +787,7 @@ subErr:
 
             End If
 
-            rsConfigMB.MoveFirst()
+            rsConfigMB.Close()
 
             strMessageComm = Nothing
             ' Blocks of 100 plus a remainder: 250 rows give 3 passes reading 100, 100 and 50
@@ -800,6 +804,7 @@ subErr:
 
             If intNumChannel = 0 And iNumEnd <> 1 Then
                 iNumEnd = iNumEnd - 1
+                intNumChannel = 100
             End If
             For iPasso = 1 To iNumEnd
                 If iPasso <= iNumEnd - 1 Then
@@ -995,10 +1000,8 @@ subErr:
 
             rsrConfigCanal = cmdMDBGetOffsetCanal.ExecuteReader()
 
-            ' With no matching row, Read returns False and reading Item throws, which the Catch
-            ' turns into -1.
-            rsrConfigCanal.Read()
-            If Not IsDBNull(rsrConfigCanal.Item("Offset")) Then
+            ' With no matching row, Read returns False and the result is -1.
+            If rsrConfigCanal.Read() AndAlso Not IsDBNull(rsrConfigCanal.Item("Offset")) Then
                 MDBFunInt_GetOffsetWUI101 = rsrConfigCanal.Item("Offset")
             Else
                 MDBFunInt_GetOffsetWUI101 = -1

@@ -32,6 +32,24 @@ Public Class WUITests
     End Sub
 
     ''' <summary>
+    ''' WUI101 download to a device with firmware below 1.2.25: the alarm types 4 to 6, which it lacks
+    ''' too, fall back to 0 in the configuration before it goes out.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_WUI101_FirmwareBelow1225TakesAlarmTypes4To6BackTo0()
+        Modelo(22, "WUI101")
+        DefineValor("WUI101_Config", "TPAL1", 5)
+        Dim blnEnviado As Boolean = False
+        Using objDevice As New DispositivoStandIn(22)
+            Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.2.0"
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() blnEnviado = Mod_WUI101.FunBln_DownConfigWUI101()))
+            Garravel.My.MyProject.Forms.frmWUI101_Config = Nothing
+        End Using
+        Assert.True(blnEnviado)
+        Assert.Equal(0.0!, Valor("WUI101_Config", "TPAL1"))
+    End Sub
+
+    ''' <summary>
     ''' WUI101 configuration: what the screen holds is saved into the working configuration.
     ''' </summary>
     <Fact>
