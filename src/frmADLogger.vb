@@ -221,7 +221,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -303,7 +303,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -418,7 +418,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -499,7 +499,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -582,7 +582,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -656,7 +656,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -780,7 +780,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -892,7 +892,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -974,7 +974,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -1071,7 +1071,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -1183,7 +1183,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -1262,7 +1262,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -1330,7 +1330,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -1405,7 +1405,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbADLog.Close()
             Catch ex As Exception
 
@@ -1456,7 +1456,7 @@ Public Class frmADLogger
             Finally
                 ' Close database
                 Try
-                    rsaved.Close()
+                    If rsaved IsNot Nothing Then rsaved.Close()
                     gdbUsers.Close()
                 Catch ex As Exception
 
@@ -1496,10 +1496,12 @@ Public Class frmADLogger
 
         Catch ex As Exception
 
+            MsgBox("Não foi possível carregar a lista de usuários!", MsgBoxStyle.Critical)
+
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbUsers.Close()
             Catch ex As Exception
 
@@ -1541,7 +1543,7 @@ Public Class frmADLogger
                 Finally
                     ' Close database
                     Try
-                        rsaved.Close()
+                        If rsaved IsNot Nothing Then rsaved.Close()
                         gdbUsers.Close()
                     Catch ex As Exception
 
@@ -1583,7 +1585,7 @@ Public Class frmADLogger
         Finally
             ' Close database
             Try
-                rsaved.Close()
+                If rsaved IsNot Nothing Then rsaved.Close()
                 gdbUsers.Close()
             Catch ex As Exception
 
