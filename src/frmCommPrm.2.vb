@@ -190,6 +190,7 @@ Partial Public Class frmCommPrm
                 If blnRet = False Then
                     MsgBox(GetStrings(102 + gintLanguage), MsgBoxStyle.Critical, GetStrings(102 + gintLanguage))
                     lblInformacao1.Text = GetStrings(203 + gintLanguage)
+                    Application.UseWaitCursor = False
                     Exit Function
                 End If
 
@@ -263,7 +264,7 @@ Partial Public Class frmCommPrm
                                 cmbNovoParidadeP1.SelectedIndex = intValorLido
                             Else
                                 intValorLido = Asc(Mid(strDadoRec, 4, 1)) * 256 + Asc(Mid(strDadoRec, 5, 1))
-                                If (pintID = 10 Or pintID = 11 Or (pintID >= 12 And pintID <= 15) Or pintID = 22 Or pintID = 40 Or pintID = 24 Or pintID = 25 Or pintID = 27 Or pintID = 30 Or pintID = 36 Or pintID = 37 Or pintID = 38 Or pintID = 39 Or pintID = 41 Or pintID = 42) Then
+                                If (pintID = 10 Or pintID = 11 Or (pintID >= 12 And pintID <= 15) Or pintID = 22 Or pintID = 40 Or pintID = 24 Or pintID = 25 Or pintID = 27 Or pintID = 30 Or pintID = 31 Or pintID = 36 Or pintID = 37 Or pintID = 38 Or pintID = 39 Or pintID = 41 Or pintID = 42) Then
                                     ' intIndiceTmp - 3 is the device baud code. The allowed
                                     ' minimum delay falls as the code rises. Code 0 allows 11, or
                                     ' 5 for models 12 to 15, and code 4 allows 0.
@@ -298,8 +299,6 @@ Partial Public Class frmCommPrm
                                             GoTo express_err
                                     End Select
                                 End If
-                                ' For models outside the list above, this shows the control's
-                                ' current value, not the reading.
                                 txtDR1Atual.Text = nUDDelayRespostaP1.Value
                             End If
                             Exit For

@@ -382,7 +382,7 @@ Partial Public Class frmCommPrm
                                     gstrParidade = txtAtualParidadeP1.Text
                                     gstrBaudRate = txtAtualBaudRateP1.Text
 
-                                    If pintID = 10 Or pintID = 11 Or (pintID >= 12 And pintID <= 15) Or pintID = 22 Or pintID = 40 Or pintID = 24 Or pintID = 25 Or pintID = 27 Or pintID = 30 Then
+                                    If pintID = 10 Or pintID = 11 Or (pintID >= 12 And pintID <= 15) Or pintID = 22 Or pintID = 40 Or pintID = 24 Or pintID = 25 Or pintID = 27 Or pintID = 30 Or pintID = 31 Then
                                         'mostra delay
                                         txtDR1Atual.Text = CInt(DR1)
                                     End If

@@ -275,6 +275,32 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > Online > Com Prm with a WTC211 (T5sm): the answer delay shown is the one the device
+    ''' holds (11 at 9600), also as the new delay offered.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_CommPrm_ShowsAWTC211sDelay()
+        AbreModelo(31, "WTC211", 1)
+        Dim objTela As frmOnline = Forms.frmOnline
+        Using objDevice As New DispositivoStandIn(31)
+            Try
+                objTela.Show()
+                objTela.optEndereco.Checked = True
+                objTela.nUpDownEndereco.Value = 1
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdProcurar_Click(objTela.cmdProcurar, EventArgs.Empty)))
+                objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdCommPrm.PerformClick()))
+                Dim objPrm As frmCommPrm = Forms.frmCommPrm
+                Assert.Equal("9600", objPrm.txtAtualBaudRateP1.Text)
+                Assert.Equal("11", objPrm.txtDR1Atual.Text)
+                Assert.Equal(11D, objPrm.nUDDelayRespostaP1.Value)
+            Finally
+                Fecha("frmCommPrm", "frmOnline")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Tools > Online > Com Prm with a WMT305: its own change (6.Set_CommPrm_Addr) writes the new
     ''' address, baud code (from 9600) and parity, and the device answers at the new address.
     ''' </summary>
