@@ -129,6 +129,7 @@ Partial Public Class frmCommPrm
 
                 MsgBox(GetStrings(102 + gintLanguage), MsgBoxStyle.Critical, GetStrings(102 + gintLanguage))
                 lblInformacao1.Text = GetStrings(203 + gintLanguage)
+                System.Windows.Forms.Application.UseWaitCursor = False
                 Fun_BlnReadCommPrmWUC711 = False
                 Exit Function
 
@@ -387,6 +388,7 @@ Partial Public Class frmCommPrm
                         MsgBox(GetStrings(106 + gintLanguage), MsgBoxStyle.Information, Nothing)
                         lblInformacao1.Text = GetStrings(203 + gintLanguage)
                         System.Windows.Forms.Application.UseWaitCursor = False
+                        Exit Function
                     End If
 
                 End If
