@@ -91,6 +91,7 @@ Partial Public Class frmCommPrm
             If Not blnReadOK Then
                 MsgBox(GetStrings(102 + gintLanguage), MsgBoxStyle.Critical, GetStrings(102 + gintLanguage))
                 lblInformacao1.Text = GetStrings(203 + gintLanguage)
+                Application.UseWaitCursor = False
                 Exit Function
             End If
 
@@ -326,6 +327,7 @@ Partial Public Class frmCommPrm
                     MsgBox(GetStrings(106 + gintLanguage), MsgBoxStyle.Information)
                     lblInformacao1.Text = GetStrings(203 + gintLanguage)
                     Application.UseWaitCursor = False
+                    Exit Function
 
                 End If
             End If
