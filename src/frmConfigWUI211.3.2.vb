@@ -54,6 +54,7 @@ Partial Friend Class frmConfigWUI211
             If (MajorFirmwareVersion < 2 Or (MajorFirmwareVersion = 2 And MinorFirmwareVersion < 9)) And sensorSignal = 1 Then
 
                 MsgBox(GetStrings(633 + gintLanguage), vbInformation)
+                frmMain.sub_AjustaMenuToolBar(frmMain.MnuDownload, , , False, frmMain._tbToolBar_Download, , , False)
                 Exit Sub
 
             End If

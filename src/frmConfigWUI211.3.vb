@@ -62,6 +62,8 @@ Partial Friend Class frmConfigWUI211
                 ' 2.8 and 1.x are rejected, while 2.9 and 3.0 pass.
                 If ((firmwareHigh < 2) Or ((firmwareHigh = 2) And (firmwareLow < 9))) And sensorSignal = 1 Then
                     MsgBox(GetStrings(633 + gintLanguage), MsgBoxStyle.Information)
+                    frmMain.Sub_AjustaMenuToolBar(frmMain.MnuDownload, Nothing, Nothing, False, _
+                          frmMain._tbToolBar_Download, Nothing, Nothing, False)
                     Exit Sub
                 End If
 

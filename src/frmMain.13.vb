@@ -63,6 +63,7 @@ Partial Public Class frmMain
                 ' leaves them untouched the device counts as older than 2.9.
                 If (lngFirmware_A < 2 Or (lngFirmware_A = 2 And lngFirmware_B < 9)) And sensorSignal = 1 Then
                     MsgBox(GetStrings(633 + gintLanguage), vbInformation)
+                    sub_AjustaMenuToolBar(MnuDownload, Nothing, Nothing, False, _tbToolBar_Download, Nothing, Nothing, False)
                     Exit Sub
                 End If
             End If
