@@ -121,8 +121,9 @@ Partial Friend Class frmConfigWUI211
             rs.MoveFirst()
             rs.MoveLast(0)
             intTotalNumReg = rs.RecordCount
+            rs.MoveFirst()
         End If
-        rs.MoveFirst()
+        rs.Close()
 
         strBufferOut = Nothing
 
@@ -138,6 +139,7 @@ Partial Friend Class frmConfigWUI211
 
         If intNumRegRestante = 0 And intTotalNumPak <> 1 Then
             intTotalNumPak = intTotalNumPak - 1
+            intNumRegRestante = 100
         End If
 
         'EN UPLOAD's cicle:
