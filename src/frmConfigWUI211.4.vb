@@ -92,7 +92,8 @@ Partial Friend Class frmConfigWUI211
             tb_Modbus.MoveLast()
             i_NumRegs = tb_Modbus.RecordCount
         End If
-        tb_Modbus.MoveFirst()
+        If tb_Modbus.BOF = False Then tb_Modbus.MoveFirst()
+        tb_Modbus.Close()
         strmensagem = Nothing
         I_Max = (i_NumRegs \ 100) + 1
         I_Reg = i_NumRegs Mod 100
