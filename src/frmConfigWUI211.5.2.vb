@@ -94,13 +94,13 @@ Partial Friend Class frmConfigWUI211
         dgViewSaida.Columns(2).HeaderText = GetStrings(96 + gintLanguage)
         ' The grid combo items are replaced by position, so both alarm columns must already hold
         ' at least three items.
-        Alarme_1.Items.Item(0) = GetStrings(90 + gintLanguage)
-        Alarme_1.Items.Item(1) = GetStrings(91 + gintLanguage)
-        Alarme_1.Items.Item(2) = GetStrings(92 + gintLanguage)
+        Alarme_1.Items.Item(0) = GetStrings(89 + gintLanguage)
+        Alarme_1.Items.Item(1) = GetStrings(90 + gintLanguage)
+        Alarme_1.Items.Item(2) = GetStrings(91 + gintLanguage)
 
-        Alarme_2.Items.Item(0) = GetStrings(90 + gintLanguage)
-        Alarme_2.Items.Item(1) = GetStrings(91 + gintLanguage)
-        Alarme_2.Items.Item(2) = GetStrings(92 + gintLanguage)
+        Alarme_2.Items.Item(0) = GetStrings(89 + gintLanguage)
+        Alarme_2.Items.Item(1) = GetStrings(90 + gintLanguage)
+        Alarme_2.Items.Item(2) = GetStrings(91 + gintLanguage)
 
         dgViewSaida.Update()
 
@@ -289,6 +289,7 @@ Partial Friend Class frmConfigWUI211
         'Update 16/06/2005
         'A partir do firmware 2.8 pode-se configurar
         'qual canal está controlando os relés
+        cmbCanalInicial.Items.Clear()
 
         Select Case intIDEquipamento
             Case 1, 6
@@ -305,6 +306,7 @@ Partial Friend Class frmConfigWUI211
                 Next
         End Select
 
+        cmbVarredura.Items.Clear()
         For intCont = 1 To 10
             cmbVarredura.Items.Add(intCont)
         Next
