@@ -335,6 +335,7 @@ Partial Friend Class frmConfigWUI211
         ' entries, id 6 gets 10, and ids 2 and 5 get 16.
         cmbRALAutoLocal.Items.Add(GetStrings(22 + gintLanguage))
 
+        cmbCanalInicial.Items.Clear()
         Select Case varId
 
             Case 1, 6
@@ -360,6 +361,7 @@ Partial Friend Class frmConfigWUI211
 
         '-----------------------------------------
         'add string
+        cmbVarredura.Items.Clear()
         For intNumMaxCana = 1 To 10
 
             cmbVarredura.Items.Add(intNumMaxCana)
