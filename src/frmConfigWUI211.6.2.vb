@@ -222,6 +222,7 @@ Partial Friend Class frmConfigWUI211
 ' Any failure, including a value outside a control's range, shows the error and leaves the
 ' remaining fields unloaded.
 ErrHand: 
+		fblnVemClickEvent = False
 		MsgBox(Err.Description, MsgBoxStyle.Critical)
 		
     End Sub
@@ -326,6 +327,7 @@ ErrHand:
             If objRec.Fields("TipoSensor").Value = 8 Then
                 gStrParamCanal(intGrupo).PDecimal = 1
                 cmbPontoDecimal.SelectedIndex = 1
+                sensorSignal = 0
                 'Adjust the minimum value to -200
                 If intCanal > 1 Then
                     nUpDowIndMin.Minimum = -200
