@@ -293,6 +293,7 @@ Partial Friend Class frmConfigWUI211
 
 Err_Events:
 
+        fblnVemClickEvent = False
         MsgBox(Err.Description, MsgBoxStyle.Critical)
 
     End Sub
@@ -416,7 +417,7 @@ Err_Events:
         ' If no row matches, a message is shown and the controls keep their previous state.
         If rsCalibra.EOF = False Then
 
-            ' sensorSignal becomes 1 only for type 16. The type 8 branch leaves it unchanged.
+            ' sensorSignal becomes 1 only for type 16. Every other type, type 8 too, sets it to 0.
             If rsCalibra!TipoSensor = 8 Then
 
                 ' Type 8 always gets one decimal place, and its range may go down to -200 when the
@@ -424,6 +425,8 @@ Err_Events:
                 gStrParamCanal(lIntIndTabConfig).PDecimal = 1
 
                 cmbPontoDecimal.SelectedIndex = 1
+
+                sensorSignal = 0
 
                 If lIntIDEquip > 1 Then
 
