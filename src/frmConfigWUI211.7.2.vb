@@ -72,7 +72,6 @@ Partial Class frmConfigWUI211
                 Else
                     nUpDowOffSet.Minimum = New [Decimal](999, 0, 0, True, 1)
                 End If
-                nUpDowOffSet.Minimum = New [Decimal](999, 0, 0, True, 1)
                 nUpDowOffSet.Increment = New [Decimal](1, 0, 0, False, 1)
                 nUpDowOffSet.DecimalPlaces = 1
 
@@ -109,7 +108,6 @@ Partial Class frmConfigWUI211
                     nUpDwnLLow.Minimum = New [Decimal](999, 0, 0, True, 1)
                 End If
 
-                nUpDwnLLow.Minimum = New [Decimal](999, 0, 0, True, 1)
                 nUpDwnLLow.Increment = New [Decimal](1, 0, 0, False, 1)
                 nUpDwnLLow.DecimalPlaces = 1
 
@@ -663,6 +661,9 @@ Partial Class frmConfigWUI211
                 Me.ColarToolStripMenuItem.Text = GetStrings(228 + gintLanguage) & ": " & fintCanalCopiado
             End If
             Me.ContextMenuStrip = Me.ContextMenuStrip_CopyPaste
+            RemoveHandler Me.CopiarToolStripMenuItem.Click, AddressOf Me.CopiarToolStripMenuItem_Click
+            RemoveHandler Me.ColarToolStripMenuItem.Click, AddressOf Me.ColarToolStripMenuItem_Click
+            RemoveHandler Me.ColarTodosToolStripMenuItem.Click, AddressOf Me.ColarTodosToolStripMenuItem_Click
             AddHandler Me.CopiarToolStripMenuItem.Click, AddressOf Me.CopiarToolStripMenuItem_Click
             AddHandler Me.ColarToolStripMenuItem.Click, AddressOf Me.ColarToolStripMenuItem_Click
             AddHandler Me.ColarTodosToolStripMenuItem.Click, AddressOf Me.ColarTodosToolStripMenuItem_Click

@@ -87,7 +87,6 @@ Partial Friend Class frmConfigWUI211
                 Else
                     nUpDowOffSet.Minimum = -99.9
                 End If
-                nUpDowOffSet.Minimum = -99.9
                 nUpDowOffSet.Increment = 0.1
                 nUpDowOffSet.DecimalPlaces = 1
 
@@ -124,7 +123,6 @@ Partial Friend Class frmConfigWUI211
                 Else
                     nUpDwnLLow.Minimum = -99.9
                 End If
-                nUpDwnLLow.Minimum = -99.9
                 nUpDwnLLow.Increment = 0.1
                 nUpDwnLLow.DecimalPlaces = 1
 
