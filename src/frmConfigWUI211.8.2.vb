@@ -275,7 +275,8 @@ Partial Friend Class frmConfigWUI211
 		End If
 		
 		If cmdModoRele2.SelectedIndex = -1 Then
-			cmdModoRele1.SelectedIndex = 0
+			gStrParamCanal(1).Modo_Rele = cmdModoRele1.SelectedIndex
+			cmdModoRele2.SelectedIndex = 0
 		ElseIf cmdModoRele2.SelectedIndex = 0 And cmdModoRele1.SelectedIndex = 0 Then 
 			gStrParamCanal(1).Modo_Rele = 0
 		ElseIf cmdModoRele2.SelectedIndex = 0 And cmdModoRele1.SelectedIndex = 1 Then 
