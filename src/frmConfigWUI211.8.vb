@@ -288,7 +288,8 @@ Partial Friend Class frmConfigWUI211
         End If
         'rele2
         If cmdModoRele2.SelectedIndex = -1 Then
-            cmdModoRele1.SelectedIndex = 0
+            gStrParamCanal(1).Modo_Rele = cmdModoRele1.SelectedIndex
+            cmdModoRele2.SelectedIndex = 0
         Else
             If cmdModoRele2.SelectedIndex = 0 And cmdModoRele1.SelectedIndex = 0 Then
                 gStrParamCanal(1).Modo_Rele = 0
