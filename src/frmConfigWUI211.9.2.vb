@@ -122,7 +122,7 @@ Partial Friend Class frmConfigWUI211
 
     Private Sub cmdModoRele2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdModoRele2.SelectedIndexChanged
         ' Relay 2 reads bit 1 of the same channel 1 Modo_Rele.
-        If cmdModoRele2.SelectedIndex <> (gStrParamCanal(1).Modo_Rele And 2) Then
+        If cmdModoRele2.SelectedIndex <> ((gStrParamCanal(1).Modo_Rele And 2) \ 2) Then
             AtualizaArrayDMSemAlarme()
             If gobjFileStatus.FileOpened Or gobjFileStatus.FileSaved Then
                 frmMain.Sub_IndicarMudanca(True)
