@@ -103,7 +103,7 @@ Partial Friend Class frmConfigWUI211
     End Sub
 
     Private Sub cmdModoRele2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdModoRele2.SelectedIndexChanged
-        If Not cmdModoRele2.SelectedIndex = (gStrParamCanal(1).Modo_Rele And &H2) Then
+        If Not cmdModoRele2.SelectedIndex = ((gStrParamCanal(1).Modo_Rele And &H2) >> 1) Then
             'Foram feitas modificações
             AtualizaArrayDMSemAlarme()
             If gobjFileStatus.FileOpened Or gobjFileStatus.FileSaved Then

@@ -644,4 +644,32 @@ Public Class WUITests
         Return (pintValor \ 256).ToString("X2") & " " & (pintValor Mod 256).ToString("X2")
     End Function
 
+    ''' <summary>
+    ''' WUI211 configuration: a file whose relay 2 is automatic (Config_Modo_Reles 2) opens with it
+    ''' shown so, and the opening alone does not mark the file as changed.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI211_Relay2AutomaticOpensUnchanged()
+        Modelo(1, "WUI211")
+        Mod_General.gdbTrab.Execute("UPDATE [WUI211_Config] SET Config_Modo_Reles = 2 WHERE IndexCanal = 1")
+        Mod_DataBase.Mod_Sub_AtualizarArrayConfigAlarm()
+        Mod_Comm.gobjFileStatus.FileSaved = True
+        Mod_Comm.gobjFileStatus.Modified = False
+        Dim intRele1 As Integer = -1
+        Dim intRele2 As Integer = -1
+        Dim blnModificado As Boolean = True
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
+                objTela.Show()
+                intRele1 = objTela.cmdModoRele1.SelectedIndex
+                intRele2 = objTela.cmdModoRele2.SelectedIndex
+                blnModificado = Mod_Comm.gobjFileStatus.Modified
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal(0, intRele1)
+        Assert.Equal(1, intRele2)
+        Assert.False(blnModificado)
+    End Sub
+
 End Class
