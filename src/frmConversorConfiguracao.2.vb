@@ -42,8 +42,10 @@ Public Class frmConversorConfiguracao
 
 
         Catch ex As Exception
-            ' Failures here only reset the wait cursor and show no message.
+            ' Failures here reset the wait cursor, clear the path and show the error.
             Application.UseWaitCursor = False
+            txtFileOpened.Text = ""
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
     End Sub
@@ -83,6 +85,7 @@ Public Class frmConversorConfiguracao
         ' contents.
         If frmMain.FunBln_CorrigeArquivoAberto(FileName) = False Then
             Application.UseWaitCursor = False
+            txtFileOpened.Text = ""
             Exit Sub
         End If
 
@@ -225,6 +228,7 @@ Public Class frmConversorConfiguracao
     Public Function fun_ConversorConfiguracao(ByVal pintID As Integer) As Boolean
 
         Dim gdbDatabaseWorking As DAO.Database = Nothing
+        Dim blnBrancoAberto As Boolean = False
 
         Dim intFreq1 As Integer = 0
         Dim intFreq2 As Integer = 0
@@ -281,6 +285,7 @@ Public Class frmConversorConfiguracao
 
             Dim rtbTable As DAO.Recordset
             Dim intEqId As Integer = 0
+            Dim intVersaoNova As Integer = 0
 
 
             'Atualizando tabela equipamento para factory
@@ -296,14 +301,10 @@ Public Class frmConversorConfiguracao
                     gdbDatabaseWorking.Close()
                     Exit Function
                 Else
-                    rtbTable.Edit()
-                    rtbTable.Fields("Nome").Value = EqNome
-                    rtbTable.Fields("Descricao").Value = EqDescricao
                     ' Versao is stored as an integer. If Constante.mdb has no row for pintID,
                     ' EqVersao stays "", the conversion throws, and the Catch shows the error.
-                    rtbTable.Fields("Versao").Value = Convert.ToInt32(EqVersao)
-                    rtbTable.Fields("EqId").Value = pintID
-                    rtbTable.Update()
+                    ' The row itself is updated once the tables are converted.
+                    intVersaoNova = Convert.ToInt32(EqVersao)
                 End If
 
             Else
@@ -357,6 +358,17 @@ Public Class frmConversorConfiguracao
                 End If
             Next
 
+            Dim strConfigAnterior As String = lblEquip.Text & "_Config"
+            Dim strNomeProcessoAnterior As String = lblEquip.Text & "_NOMEPROCESSO"
+            ' With the same model name, the template copies below replace the old tables, so
+            ' those are first kept under another name for the carry-over.
+            If lblEquip.Text = EqNome Then
+                strConfigAnterior = lblEquip.Text & "_Config_Anterior"
+                strNomeProcessoAnterior = lblEquip.Text & "_NOMEPROCESSO_Anterior"
+                sub_CopiaTabelaAnterior(gdbDatabaseWorking, lblEquip.Text & "_Config", strConfigAnterior)
+                sub_CopiaTabelaAnterior(gdbDatabaseWorking, lblEquip.Text & "_NOMEPROCESSO", strNomeProcessoAnterior)
+            End If
+
             'Alterando tabela do Modbus
             strTabela = EqNome & "_Modbus"
             ModSub_CopiaTabela(strTabela, gdbConst, gdbDatabaseWorking, strPath, NewFileNameOnly & ".wbs", strTabela)
@@ -369,12 +381,12 @@ Public Class frmConversorConfiguracao
             Dim rtbAjustaArquivo As DAO.Recordset
             Dim strSQL As String
 
-            ' lblEquip.Text still holds the source model name, so this reads the old _Config
-            ' table, while strTabela names the target model's table. Each Valor is carried over by
-            ' Mnemonico. Rows with no match in the old table keep the reference value.
-            rtbArquivos = gdbDatabaseWorking.OpenRecordset(lblEquip.Text & "_Config", DAO.RecordsetTypeEnum.dbOpenDynaset)
-            rtbArquivos.MoveFirst()
+            ' strConfigAnterior names the old _Config table, while strTabela names the target
+            ' model's table. Each Valor is carried over by Mnemonico. Rows with no match in the old
+            ' table keep the reference value.
+            rtbArquivos = gdbDatabaseWorking.OpenRecordset(strConfigAnterior, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If rtbArquivos.EOF = False Then
+                rtbArquivos.MoveFirst()
                 While rtbArquivos.EOF = False
 
 
@@ -408,16 +420,18 @@ Public Class frmConversorConfiguracao
 
             'Branco.mdb
             gdbBranco = DAODBEngine_definst.OpenDatabase(gstrAppPathDB & "Branco.mdb")
+            blnBrancoAberto = True
             'NOMEPROCESSO
             strTabela = EqNome & "_NOMEPROCESSO"
             ModSub_CopiaTabela(strTabela, gdbBranco, gdbDatabaseWorking, strPath, NewFileNameOnly & ".wbs", strTabela)
             gdbBranco.Close()
+            blnBrancoAberto = False
 
             ' Process names are restored the same way, by CURVA, onto the blank table copied from
             ' Branco.mdb.
-            rtbArquivos = gdbDatabaseWorking.OpenRecordset(lblEquip.Text & "_NOMEPROCESSO", DAO.RecordsetTypeEnum.dbOpenDynaset)
-            rtbArquivos.MoveFirst()
+            rtbArquivos = gdbDatabaseWorking.OpenRecordset(strNomeProcessoAnterior, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If rtbArquivos.EOF = False Then
+                rtbArquivos.MoveFirst()
                 While rtbArquivos.EOF = False
 
                     strSQL = "Select * From [" & strTabela & "] Where CURVA = '" & Replace(rtbArquivos.Fields("CURVA").Value & "", "'", "''") & "'"
@@ -433,6 +447,20 @@ Public Class frmConversorConfiguracao
                 End While
             End If
             rtbArquivos.Close()
+            If lblEquip.Text = EqNome Then
+                gdbDatabaseWorking.Execute("DROP TABLE [" & strConfigAnterior & "]")
+                gdbDatabaseWorking.Execute("DROP TABLE [" & strNomeProcessoAnterior & "]")
+            End If
+
+            'Atualizando tabela equipamento
+            rtbTable = gdbDatabaseWorking.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rtbTable.Edit()
+            rtbTable.Fields("Nome").Value = EqNome
+            rtbTable.Fields("Descricao").Value = EqDescricao
+            rtbTable.Fields("Versao").Value = intVersaoNova
+            rtbTable.Fields("EqId").Value = pintID
+            rtbTable.Update()
+            rtbTable.Close()
 
             gdbDatabaseWorking.Close()
 
@@ -442,12 +470,24 @@ Public Class frmConversorConfiguracao
 
             MsgBox("Erro Fatal! Não é possível prosseguir com o processo de conversão de configuração.", MsgBoxStyle.Critical)
 
-            gdbDatabaseWorking.Close()
-            gdbBranco.Close()
+            If gdbDatabaseWorking IsNot Nothing Then gdbDatabaseWorking.Close()
+            If blnBrancoAberto Then gdbBranco.Close()
 
         End Try
 
     End Function
+
+    ''' <summary>
+    ''' Copies table strOrigem of db into a new table strDestino, replacing any earlier strDestino.
+    ''' </summary>
+    Private Sub sub_CopiaTabelaAnterior(ByVal db As DAO.Database, ByVal strOrigem As String, ByVal strDestino As String)
+        Try
+            db.Execute("DROP TABLE [" & strDestino & "]")
+        Catch
+            ' The table may not exist yet.
+        End Try
+        db.Execute("SELECT * INTO [" & strDestino & "] FROM [" & strOrigem & "]")
+    End Sub
 
     Private Sub cmdConverterToWMT306_V2_Click(sender As Object, e As EventArgs) Handles cmdConverterToWMT306_V2.Click
         Dim intVersaoFinal As Integer
