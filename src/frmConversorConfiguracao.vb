@@ -42,8 +42,16 @@ Public Class frmConversorConfiguracao
             cmdConverterToWMT306_V2.Enabled = True
 
         Catch ex As Exception
-            ' Any error only clears the wait cursor, and no message is shown.
+            ' Any error clears the wait cursor, the chosen path and the labels, and shows a message.
             Application.UseWaitCursor = False
+            txtFileOpened.Text = ""
+            lblEquip.Text = ""
+            lblDesc.Text = ""
+            lblConfig.Text = ""
+            lblVersao.Text = ""
+            lblDataInicial.Text = ""
+            lblTag.Text = ""
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -85,10 +93,12 @@ Public Class frmConversorConfiguracao
         vFileName = varFileName.Split(".")
         P_Objeto = vFileName(0)
 
-        ' On failure the file is not opened and the labels keep their previous values. The wait
-        ' cursor is reset here because the caller does not reset it.
+        ' On failure the file is not opened and its path is cleared, so no conversion runs on it
+        ' with the labels of another file. The wait cursor is reset here because the caller does
+        ' not reset it.
         If Not frmMain.FunBln_CorrigeArquivoAberto(FileName) Then
             Application.UseWaitCursor = False
+            txtFileOpened.Text = ""
             Exit Sub
         End If
 
@@ -308,6 +318,7 @@ Public Class frmConversorConfiguracao
             Dim ModelTag As String = ""
             Dim ModelData As String = ""
             Dim intEqId As Integer = 0
+            Dim intVersaoNova As Integer = 0
 
             Rst = dblProtheus.OpenRecordset("Equipamento", RecordsetTypeEnum.dbOpenDynaset)
 
@@ -323,18 +334,10 @@ Public Class frmConversorConfiguracao
                     GoTo FimProc
                 End If
 
-                ''Atualizando equipamento
-                Rst.Edit()
-                Rst.Fields("Nome").Value = ModelName
-                Rst.Fields("Descricao").Value = ModelDescricao
                 ' The target's Versao from Constante.mdb must be numeric. If no row matched
                 ' pintID, ModelVersao is still "" and Convert.ToInt32 throws into the Catch, after
                 ' which the function returns False.
-                Rst.Fields("Versao").Value = Convert.ToInt32(ModelVersao)
-                ' Writing the new EqId means a second attempt at the same target stops at the
-                ' check above.
-                Rst.Fields("EqId").Value = pintID
-                Rst.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
+                intVersaoNova = Convert.ToInt32(ModelVersao)
             Else
                 MsgBox("Erro Fatal! Não é possível prosseguir com o processo de conversão de configuração.", MsgBoxStyle.Critical)
                 dblProtheus.Close()
@@ -402,6 +405,17 @@ Public Class frmConversorConfiguracao
             StringModelModbus = ModelName & "_Modbus"
             StringModelConfig = ModelName & "_Config"
 
+            Dim strConfigAnterior As String = lblEquip.Text & "_Config"
+            Dim strNomeProcessoAnterior As String = lblEquip.Text & "_NOMEPROCESSO"
+            ' With the same model name, the template copies below replace the old tables, so
+            ' those are first kept under another name for the carry-over.
+            If lblEquip.Text = ModelName Then
+                strConfigAnterior = lblEquip.Text & "_Config_Anterior"
+                strNomeProcessoAnterior = lblEquip.Text & "_NOMEPROCESSO_Anterior"
+                sub_CopiaTabelaAnterior(dblProtheus, lblEquip.Text & "_Config", strConfigAnterior)
+                sub_CopiaTabelaAnterior(dblProtheus, lblEquip.Text & "_NOMEPROCESSO", strNomeProcessoAnterior)
+            End If
+
             ' The target model's _Modbus and _Config template tables come from gdbConst into the
             ' file under the target model's name.
             Mod_DataBase.ModSub_CopiaTabela(StringModelModbus, gdbConst, dblProtheus, varPath, varFileNameMDB & ".wbs", StringModelModbus)
@@ -410,9 +424,9 @@ Public Class frmConversorConfiguracao
             ' For each row of the old _Config table, a row in the new table with the same
             ' Mnemonico takes the old Valor. Old mnemonics with no match are dropped, and new ones
             ' keep the template value.
-            rstConfigColName = dblProtheus.OpenRecordset(lblEquip.Text & "_Config", RecordsetTypeEnum.dbOpenDynaset)
-            rstConfigColName.MoveFirst()
+            rstConfigColName = dblProtheus.OpenRecordset(strConfigAnterior, RecordsetTypeEnum.dbOpenDynaset)
             If Not rstConfigColName.EOF Then
+                rstConfigColName.MoveFirst()
                 Do While Not rstConfigColName.EOF
                     ' Single quotes are doubled so a mnemonic containing a quote stays one string
                     ' literal.
@@ -446,9 +460,9 @@ Public Class frmConversorConfiguracao
             StringModelNomeProcesso = ModelName & "_NOMEPROCESSO"
             Mod_DataBase.ModSub_CopiaTabela(StringModelNomeProcesso, gdbBranco, dblProtheus, varPath, varFileNameMDB & ".wbs", StringModelNomeProcesso)
             gdbBranco.Close()
-            rstDataBranco = dblProtheus.OpenRecordset(lblEquip.Text & "_NOMEPROCESSO", RecordsetTypeEnum.dbOpenDynaset)
-            rstDataBranco.MoveFirst()
+            rstDataBranco = dblProtheus.OpenRecordset(strNomeProcessoAnterior, RecordsetTypeEnum.dbOpenDynaset)
             If Not rstDataBranco.EOF Then
+                rstDataBranco.MoveFirst()
                 Do While Not rstDataBranco.EOF
                     ' Process names carry over by matching CURVA between the old and new
                     ' _NOMEPROCESSO tables. Unmatched curves keep the template's name.
@@ -465,18 +479,53 @@ Public Class frmConversorConfiguracao
             End If
 
             rstDataBranco.Close()
+            If lblEquip.Text = ModelName Then
+                dblProtheus.Execute("DROP TABLE [" & strConfigAnterior & "]")
+                dblProtheus.Execute("DROP TABLE [" & strNomeProcessoAnterior & "]")
+            End If
+
+            ''Atualizando equipamento
+            Rst = dblProtheus.OpenRecordset("Equipamento", RecordsetTypeEnum.dbOpenDynaset)
+            Rst.Edit()
+            Rst.Fields("Nome").Value = ModelName
+            Rst.Fields("Descricao").Value = ModelDescricao
+            Rst.Fields("Versao").Value = intVersaoNova
+            ' Writing the new EqId means a second attempt at the same target stops at the
+            ' check above.
+            Rst.Fields("EqId").Value = pintID
+            Rst.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
+            Rst.Close()
+
             dblProtheus.Close()
             fun_ConversorConfiguracao = True
             Exit Function
 
         Catch ex As Exception
             MsgBox("Erro Fatal! Não é possível prosseguir com o processo de conversão de configuração.", MsgBoxStyle.Critical)
-            dblProtheus.Close()
-            gdbBranco.Close()
+            Try
+                dblProtheus.Close()
+            Catch
+            End Try
+            Try
+                gdbBranco.Close()
+            Catch
+            End Try
         End Try
 ' Every early exit jumps here with the return value still False.
 FimProc:
     End Function
+
+    ''' <summary>
+    ''' Copies table strOrigem of db into a new table strDestino, replacing any earlier strDestino.
+    ''' </summary>
+    Private Sub sub_CopiaTabelaAnterior(ByVal db As Database, ByVal strOrigem As String, ByVal strDestino As String)
+        Try
+            db.Execute("DROP TABLE [" & strDestino & "]")
+        Catch
+            ' The table may not exist yet.
+        End Try
+        db.Execute("SELECT * INTO [" & strDestino & "] FROM [" & strOrigem & "]")
+    End Sub
 
     Private Sub cmdConverterToWMT306_V2_Click(sender As Object, e As EventArgs) Handles cmdConverterToWMT306_V2.Click
         Dim ResultOpen As Boolean

@@ -510,6 +510,42 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > Conversor Configuração, WMT305 V1 to V2 (both named WMT305): the file's own settings
+    ''' and process names are carried over, not replaced by the model's blank tables.
+    ''' </summary>
+    <Fact>
+    Public Sub Conversor_ToVersion2KeepsTheFilesSettingsAndProcessNames()
+        AbreModelo(36, "WMT305", 1)
+        Dim strArquivo As String = Path.Combine(NovaPasta(), "sonda.wbs")
+        gobjFileStatus.FileSaved = False
+        Assert.Empty(Responde(Sub() Forms.frmMain.cmdFileSave(), DialogResult.None, strArquivo))
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strArquivo)
+        objBanco.Execute("UPDATE [WMT305_Config] SET Valor = 25 WHERE Mnemonico = 'FLTIN'")
+        objBanco.Execute("UPDATE [WMT305_NOMEPROCESSO] SET NOMEPROCESSO = 'Suco' WHERE CURVA = 'RF1'")
+        objBanco.Close()
+
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuConversorConfiguracao.PerformClick()))
+        Dim objTela As frmConversorConfiguracao = Forms.frmConversorConfiguracao
+        Try
+            Assert.Single(Responde(Sub() objTela.cmbAbrir.PerformClick(), DialogResult.OK, strArquivo))
+            Assert.Equal({"Arquivo convertido com sucesso!"}, Responde(Sub() objTela.cmdConverterToWMT305_V2.PerformClick(), DialogResult.OK))
+        Finally
+            Fecha("frmConversorConfiguracao")
+        End Try
+        objBanco = New DAO.DBEngine().OpenDatabase(strArquivo)
+        Try
+            Dim rs As DAO.Recordset = objBanco.OpenRecordset("SELECT Valor FROM [WMT305_Config] WHERE Mnemonico = 'FLTIN'")
+            Assert.Equal(25, CInt(rs.Fields("Valor").Value))
+            rs.Close()
+            rs = objBanco.OpenRecordset("SELECT NOMEPROCESSO FROM [WMT305_NOMEPROCESSO] WHERE CURVA = 'RF1'")
+            Assert.Equal("Suco", CStr(rs.Fields("NOMEPROCESSO").Value))
+            rs.Close()
+        Finally
+            objBanco.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Tools > Monitoring, online: the screen lists the device's Modbus table; its cyclic read has
     ''' frmMain's poll bring the device's registers into it, and the table is exported to a
     ''' spreadsheet file.
