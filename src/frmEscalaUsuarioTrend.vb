@@ -173,9 +173,9 @@ Public Class frmEscalaUsuarioTrend
         End If
 
         'Checar se é numerico
-        If (IsNumeric(txtQtdPontos.Text) = True) Then
-            ' CInt rounds, so "1.5" becomes 2 and passes. Text that IsNumeric accepts but exceeds
-            ' Integer range makes CInt throw OverflowException.
+        If (EhInteiro(txtQtdPontos.Text) = True) Then
+            ' CInt rounds, so "1.5" becomes 2 and passes. Text beyond Integer range takes the
+            ' fallback below.
             If (CInt(txtQtdPontos.Text) > 1) Then
                 gstrucChart.PontosJanela = CInt(txtQtdPontos.Text)
             Else
@@ -218,7 +218,7 @@ Public Class frmEscalaUsuarioTrend
 
         Else
             'checa se é numerico
-            If (IsNumeric(txtStartTrend.Text) = False) Then
+            If (EhInteiro(txtStartTrend.Text) = False) Then
                 MsgBox(GetStrings(266 + gintLanguage), MsgBoxStyle.Information)
                 Exit Sub
             Else
@@ -234,7 +234,7 @@ Public Class frmEscalaUsuarioTrend
 
 
         ' An empty box fails IsNumeric and gets the same message.
-        If (txtPontoFinal.Text.Length < 0) Or (IsNumeric(txtPontoFinal.Text) = False) Then
+        If (txtPontoFinal.Text.Length < 0) Or (EhInteiro(txtPontoFinal.Text) = False) Then
             MsgBox(GetStrings(267 + gintLanguage), MsgBoxStyle.Information)
             Exit Sub
         ElseIf (CInt(txtPontoFinal.Text) < 0) Then
@@ -260,6 +260,10 @@ Public Class frmEscalaUsuarioTrend
 
 
     End Sub
+
+    Private Function EhInteiro(ByVal texto As String) As Boolean
+        Return IsNumeric(texto) AndAlso CDbl(texto) > Integer.MinValue - 0.5 AndAlso CDbl(texto) < Integer.MaxValue + 0.5
+    End Function
 
     Private Sub ndNDivX_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ndNDivX.ValueChanged
 
@@ -316,7 +320,7 @@ Public Class frmEscalaUsuarioTrend
             Exit Sub
         Else
             'checa se é numerico
-            If (IsNumeric(txtStartTrend.Text) = False) Then
+            If (EhInteiro(txtStartTrend.Text) = False) Then
                 MsgBox(GetStrings(266 + gintLanguage), MsgBoxStyle.Information)
                 Exit Sub
             Else
@@ -329,7 +333,7 @@ Public Class frmEscalaUsuarioTrend
             sintPontoInicial = txtStartTrend.Text
         End If
 
-        If (txtPontoFinal.Text.Length < 0) Or (IsNumeric(txtPontoFinal.Text) = False) Then
+        If (txtPontoFinal.Text.Length < 0) Or (EhInteiro(txtPontoFinal.Text) = False) Then
             MsgBox(GetStrings(267 + gintLanguage), MsgBoxStyle.Information)
             Exit Sub
         ElseIf (CInt(txtPontoFinal.Text) < 0) Then
@@ -375,7 +379,7 @@ Public Class frmEscalaUsuarioTrend
         End If
 
         'Checar se é numerico
-        If (IsNumeric(txtQtdPontos.Text) = True) Then
+        If (EhInteiro(txtQtdPontos.Text) = True) Then
             If (CInt(txtQtdPontos.Text) > 1) Then
                 gstrucChart.PontosJanela = CInt(txtQtdPontos.Text)
             Else

@@ -950,6 +950,28 @@ Public Class SharedScreensTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The trend's user scale (frmEscalaUsuarioTrend): a points-per-window number too large to be
+    ''' taken falls back to 60 points, as other unusable numbers do, and OK closes the dialog.
+    ''' </summary>
+    <Fact>
+    Public Sub VBChart_UserScaleTooManyPointsFallsBackTo60()
+        NovoArquivo("WUI211/V1")
+        Fecha("frmConfigWUI211")
+        Dim objTela As frmVBChart = Forms.frmVBChart
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdEscUser.PerformClick()))
+            Dim objEscala As frmEscalaUsuarioTrend = Forms.frmEscalaUsuarioTrend
+            objEscala.txtQtdPontos.Text = "99999999999"
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objEscala.cmdOk.PerformClick()))
+            Assert.Equal(60, CInt(Mod_General.gstrucChart.PontosJanela))
+            Assert.False(objEscala.Visible)
+        Finally
+            Fecha("frmEscalaUsuarioTrend", "frmVBChart")
+        End Try
+    End Sub
+
     ''' <summary>A right click on a tree node, as the user gives it (it selects the node first).</summary>
     Private Shared Sub CliqueDireito(ByVal objArvore As TreeView, ByVal objNo As TreeNode)
         objArvore.SelectedNode = objNo
