@@ -48,7 +48,7 @@ Public Class frmExportToExcel
 
     Private Sub cmdExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExport.Click
 
-        Dim objMacrosdb As DAO.Database
+        Dim objMacrosdb As DAO.Database = Nothing
 
         Dim strF1 As String = ""
         Dim strF2 As String = ""
@@ -163,6 +163,12 @@ Public Class frmExportToExcel
             End If
 
         Catch ex As Exception
+            If objMacrosdb IsNot Nothing Then
+                Try
+                    objMacrosdb.Close()
+                Catch
+                End Try
+            End If
             ' The error message depends on the format chosen in the save dialog.
             Select Case objSavedialog.FilterIndex
                 Case 1
