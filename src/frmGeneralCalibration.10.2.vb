@@ -229,6 +229,7 @@ Partial Public Class frmGeneralCalibration
                 ReDim fstrDwlFileDefaultDM(0)
 
                 FileOpen(DmtrFileReader, strFullFileName, OpenMode.Input)
+                Try
                 Do While Not EOF(DmtrFileReader)
 
                     DmstrFileLine = LineInput(DmtrFileReader)
@@ -253,7 +254,9 @@ Partial Public Class frmGeneralCalibration
                         ReDim Preserve fstrDwlFileDefaultDM(UBound(fstrDwlFileDefaultDM) + 1)
                     End If
                 Loop
+                Finally
                 FileClose(DmtrFileReader)
+                End Try
 
 
             End If
@@ -264,7 +267,10 @@ Partial Public Class frmGeneralCalibration
                 cmdDownload.Enabled = False
             End If
         Catch ex As Exception
+            txtPathArquivoCal.Text = ""
             cmdDownload.Enabled = False
+        Finally
+            Application.UseWaitCursor = False
         End Try
 
     End Sub
