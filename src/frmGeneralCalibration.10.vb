@@ -118,8 +118,6 @@ Partial Public Class frmGeneralCalibration
         End If
 
         If (gintOnLineStatus And 1) Then
-            lngItemtoPoll = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngItemtoPoll)
             Dim strHexValue As String
             Dim tempSingle2 As Single
             Dim tempInt As Int32
@@ -134,13 +132,15 @@ Partial Public Class frmGeneralCalibration
                     ' "25.3" becomes 253 and is sent as Chr(0) & Chr(253).
                     tempSingle2 = tempSingle2 * 10
                     ' CInt rounds, so digits beyond the first decimal are lost.
-                    tempInt = CInt(tempSingle2)
+                    tempInt = CInt(tempSingle2) And &HFFFF
                     strHexValue = Chr(tempInt \ 256) & Chr(tempInt Mod 256)
                 End If
             Else
                 MsgBox(GetStrings(250 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
+            lngItemtoPoll = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngItemtoPoll)
             ' Sub-code 0 here. The two data bytes carry the temperature instead of zeros.
             strMessage = Chr(gbytID) & "@" & Chr(gintSenhaCalibWUI211 \ 256) & Chr(gintSenhaCalibWUI211 Mod 256) & Chr(23) & Chr(0) & strHexValue
             gAsyncCmmdSend(lngItemtoPoll).Buffer = strMessage
@@ -463,6 +463,7 @@ Partial Public Class frmGeneralCalibration
                     rs.MoveNext()
                 Loop
             Else
+                rs.Close()
                 Exit Function
             End If
             rs.Close()
