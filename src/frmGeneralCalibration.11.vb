@@ -100,8 +100,6 @@ Partial Public Class frmGeneralCalibration
         End If
 
         If (gintOnLineStatus And 1) Then
-            lngSend = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngSend)
             Dim strTempEnv As String = ""
             Dim intTempEnvInInt As Integer = 0
             ' An empty box and non-numeric text both get message 250 and stop before the frame is
@@ -112,15 +110,17 @@ Partial Public Class frmGeneralCalibration
                     Exit Sub
                 End If
                 ' The value goes out in tenths as two bytes, high byte first. For example, "25.3"
-                ' becomes 253 and is sent as Chr(0) + Chr(253). The split assumes the scaled value
-                ' lies between 0 and 65535.
-                intTempEnvInInt = CInt(CType(txtPT100_1Temp_In.Text, Single) * 10)
+                ' becomes 253 and is sent as Chr(0) + Chr(253). A negative value goes out as its
+                ' 16-bit two's complement, so "-25.3" is sent as Chr(255) + Chr(3).
+                intTempEnvInInt = CInt(CType(txtPT100_1Temp_In.Text, Single) * 10) And &HFFFF
                 strTempEnv = Chr(intTempEnvInInt \ 256) + Chr(intTempEnvInInt Mod 256)
             Else
                 MsgBox(GetStrings(250 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
 
+            lngSend = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngSend)
             ' Unlike the zero and span frames, the last two bytes here carry the entered
             ' temperature instead of zeros.
             strBufToSend = Chr(gbytID) + "@" + Chr(gintSenhaCalibWUI211 \ 256) + Chr(gintSenhaCalibWUI211 Mod 256) + Chr(23) + Chr(&H0) + strTempEnv
@@ -379,6 +379,7 @@ Partial Public Class frmGeneralCalibration
                             "WHERE Offset >= " & intOffSet & " AND " & _
                             "Offset <= " & intOffSet + lngTotalToRead - 1
             dtsrcs = gdbTrab.OpenRecordset(strQuery1, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            Try
             If Not (dtsrcs.EOF) Then
                 Dim lngvalor As Integer = 0
                 Dim fValor As Single = 0.0
@@ -396,7 +397,6 @@ Partial Public Class frmGeneralCalibration
                     lngvalor += 1
                     dtsrcs.MoveNext()
                 End While
-                dtsrcs.Close()
                 If fillDataGrid = 0 Then
                     dgPT100_Canais.Refresh()
                 ElseIf fillDataGrid = 1 Then
@@ -406,6 +406,9 @@ Partial Public Class frmGeneralCalibration
                 ' empty range returns False.
                 funBlnUpdateCanais = True
             End If
+            Finally
+                dtsrcs.Close()
+            End Try
         End If
     End Function
 
@@ -442,6 +445,12 @@ Partial Public Class frmGeneralCalibration
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSendCmdTrocaWUI211.Click
         Dim lngSend As Long
         Dim strBufToSend As String = ""
+
+        'Antes de tudo verifica se pode usar comunicacao serial
+        If gblnIsCommPolling.IsCommPoll = True Then
+            MsgBox(GetStrings(133 + gintLanguage), MsgBoxStyle.Information)
+            Exit Sub
+        End If
 
         If (gintOnLineStatus And 1) Then
 
