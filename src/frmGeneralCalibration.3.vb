@@ -336,10 +336,10 @@ Partial Public Class frmGeneralCalibration
                     lblPT100_700.Visible = False
                     gbTrocaWUI211.Enabled = True
 
-                    ' For type 6 the first button reads Span, and the 700 °C button keeps whatever
-                    ' text it already has.
-                    cmdZeroPT100_1.Text = "Span"
+                    ' For type 6 both the 0 °C and the 700 °C buttons read Cal.
+                    cmdZeroPT100_1.Text = "Cal"
                     gbZeroPT100.Text = "PT100 para 0 ºC"
+                    cmdSpanPT100_620mV.Text = "Cal"
                     gbEscalaPT620mV.Text = "PT100 para 700° C"
 
                     'IF WUI211 then add RTD   PQ? nao checou tipo?
@@ -649,11 +649,12 @@ ErrHnd:
 
         Exit Function
 ErrHnd:
-        ' Any runtime error lands here. The progress display and wait cursor are cleared, False is
-        ' returned, and the outputs may be unset.
+        ' Any runtime error lands here. The progress display and wait cursor are cleared and the
+        ' error is shown. An error in passDataADLogger comes after a good reply, so True stays.
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Exit Function
     End Function
 End Class
