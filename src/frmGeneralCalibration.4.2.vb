@@ -489,8 +489,9 @@ Partial Public Class frmGeneralCalibration
                     Me.lblPT100_700.Visible = False
 
                     Me.gbTrocaWUI211.Enabled = True
-                    Me.cmdZeroPT100_1.Text = "Span"
+                    Me.cmdZeroPT100_1.Text = "Cal"
                     Me.gbZeroPT100.Text = "PT100 para 0 ºC"
+                    Me.cmdSpanPT100_620mV.Text = "Cal"
                     Me.gbEscalaPT620mV.Text = "PT100 para 700° C"
 
                     '=> para o WUI211 dos elevadores, não devem aparecer essas tabs:
