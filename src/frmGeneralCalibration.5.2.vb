@@ -115,8 +115,8 @@ Partial Public Class frmGeneralCalibration
 
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
-        ' True is set before logging. An error raised inside passDataADLogger jumps to Err_Main,
-        ' and the function still returns True.
+        ' True is set before logging: the reply was good. An error raised inside passDataADLogger
+        ' jumps to Err_Main, which reports it, and the function still returns True.
         FunBln_WUI211_WUC711_Calibrar = True
         Application.UseWaitCursor = False 'A1.4.1 Efeito na Est cursor
 
@@ -129,12 +129,13 @@ Partial Public Class frmGeneralCalibration
         End If
 
         Exit Function
-' Cleanup shared by any runtime error. It hides the progress form and the status bar and clears
-' the wait cursor, but it shows no message.
+' Cleanup shared by any runtime error. It hides the progress form and the status bar, clears
+' the wait cursor and shows the error message.
 Err_Main:
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False 'A1.4.1 Efeito na Est cursor
+        MsgBox(Err.Description, vbExclamation)
     End Function
 
     ''' <summary>
