@@ -457,10 +457,10 @@ ErrorHandle:
 
                 ' An empty or non-numeric entry shows message 250 and queues nothing.
                 If (txtZeroSaidaAna.Text.Length > 0) Then
-                    If IsNumeric(txtZeroSaidaAna.Text) Then
+                    If IsNumeric(txtZeroSaidaAna.Text) AndAlso CDbl(txtZeroSaidaAna.Text) >= 0 AndAlso CDbl(txtZeroSaidaAna.Text) <= 65535 Then
 
                         ' CInt rounds the entry to a whole number. The value must be 0 to 65535 to
-                        ' fit in the two bytes below, and IsNumeric does not check that range. For
+                        ' fit in the two bytes below; any other shows message 250. For
                         ' example, 1000 gives Chr(3) & Chr(232), because 1000 \ 256 = 3 and 1000
                         ' Mod 256 = 232.
                         intSpan = CInt(txtZeroSaidaAna.Text)

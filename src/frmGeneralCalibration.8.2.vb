@@ -409,10 +409,10 @@ FunBln_WUI211_SendSenhaCalibrar_error:
 
             ' An empty box and non-numeric text both show message 250 and queue nothing.
             If txtZeroSaidaAna.Text.Length > 0 Then
-                If IsNumeric(txtZeroSaidaAna.Text) Then
+                If IsNumeric(txtZeroSaidaAna.Text) AndAlso CDbl(txtZeroSaidaAna.Text) >= 0 AndAlso CDbl(txtZeroSaidaAna.Text) <= 65535 Then
                     ' IsNumeric accepts decimals, and CInt rounds them half to even, so "12.5"
-                    ' gives 12 and "13.5" gives 14. Numbers outside the Integer range make CInt
-                    ' throw, and nothing in this handler catches it.
+                    ' gives 12 and "13.5" gives 14. Numbers outside 0 to 65535 show message 250
+                    ' and queue nothing.
                     value = CInt(txtZeroSaidaAna.Text)
                     ' The value is sent high byte first, so 1000 becomes Chr(3) & Chr(232). Only
                     ' values from 0 to 65535 fit in the two bytes.
