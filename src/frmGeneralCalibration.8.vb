@@ -100,8 +100,11 @@ Partial Public Class frmGeneralCalibration
             ' is grown, so a rejected value leaves the queue unchanged.
             If txtTensaoRefAD.Text.Length > 0 Then
                 ' The text is converted to Single using the current culture's decimal separator.
-                ' Text that is not a number raises InvalidCastException instead of reaching the
-                ' range message.
+                ' Text that is not a number shows the range message.
+                If Not VB.IsNumeric(txtTensaoRefAD.Text) Then
+                    MsgBox(GetStrings(250 + gintLanguage), vbExclamation)
+                    Exit Sub
+                End If
                 fValorTensao = txtTensaoRefAD.Text
                 ' Both bounds are inclusive, so 1.0 and 2.0 are accepted.
                 If fValorTensao >= 1.0 And fValorTensao <= 2.0 Then

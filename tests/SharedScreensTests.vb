@@ -758,6 +758,38 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > Calibração, online with a WUI211/V2: an A/D reference voltage typed with its unit
+    ''' ("1,5 V") gets the range message and nothing goes to the device; 1,5 then goes out as 1500 mV.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_ReferenceVoltageNotANumberGetsTheRangeMessage()
+        AbreModelo(6, "WUI211", 2)
+        Dim strUsuario As String = NovoOperador(1)
+        Using objDevice As New DispositivoStandIn(6)
+            VaiOnline("02.09.00")
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.MnuCalibracao.PerformClick()))
+                Dim objTela As frmGeneralCalibration = Forms.frmGeneralCalibration
+                objTela.txtUsuario.Text = strUsuario
+                objTela.txtSenha.Text = "s1"
+                objTela.btnLogin.PerformClick()
+                Espera(Function() objTela.gbCalibracao.Visible)
+
+                objTela.tabCalibracao.SelectedTab = objTela.tabGeral
+                objTela.txtTensaoRefAD.Text = "1,5 V"
+                Assert.Equal(Mod_General.GetStrings(250 + Mod_General.gintLanguage), Assert.Single(ProgramaTeste.FechaCaixas(Sub() objTela.cmdTensaoRefAD.PerformClick())))
+                Assert.DoesNotContain(" 01 40 27 0F 13 ", objDevice.Registro())
+                objTela.txtTensaoRefAD.Text = "1,5"
+                objTela.cmdTensaoRefAD.PerformClick()
+                Espera(Function() objDevice.Registro().Contains("RX 00 00 00 00 00 08 01 40 27 0F 13 00 05 DC"))
+            Finally
+                VaiOffline()
+                Fecha("frmGeneralCalibration")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' An operator account (Ana Lima, password s1) of the level given in the program's Users.mdb, as
     ''' Tools > Gerenciador registers it; returns its user name.
     ''' </summary>
