@@ -99,9 +99,9 @@ Partial Public Class frmGeneralCalibration
             Dim ADvalue As Integer = 0
 
             ' Empty text gets the same range message as an out-of-range value. Non-empty text that
-            ' is not a number makes CSng throw before the range check is reached, and parsing
+            ' is not a number gets that message too, and parsing
             ' follows the current culture's decimal separator.
-            If txtTensaoRefAD.Text.Length > 0 Then
+            If txtTensaoRefAD.Text.Length > 0 AndAlso IsNumeric(txtTensaoRefAD.Text) Then
                 Zero = CSng(txtTensaoRefAD.Text)
 
                 ' Both bounds are inclusive, so exactly 1 and exactly 2 pass.
