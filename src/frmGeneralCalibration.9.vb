@@ -185,6 +185,7 @@ Partial Public Class frmGeneralCalibration
         Dim strFileNamePath As String = ""
         Dim strFileNamePathError As String = ""
         Dim InputFileDialog As OpenFileDialog = New OpenFileDialog
+        Dim iB As Short = 0
         Try
 
             ' "Working" is appended directly, so gstrAppPath must already end with a path
@@ -225,7 +226,7 @@ Partial Public Class frmGeneralCalibration
                 splArrayBarraInvert = istrPathAux.Split(CChar("."))
                 Dim istrNameFile As String = splArrayBarraInvert(0)
                 '-----------------------------------------------------
-                Dim iB, i As Short
+                Dim i As Short
                 iB = 0
                 i = 0
                 Dim InputString As String = ""
@@ -273,7 +274,11 @@ Partial Public Class frmGeneralCalibration
                 cmdDownload.Enabled = False
             End If
         Catch ex As Exception
+            If iB > 0 Then FileClose(iB)
+            txtPathArquivoCal.Text = ""
             cmdDownload.Enabled = False
+        Finally
+            System.Windows.Forms.Application.UseWaitCursor = False
         End Try
     End Sub
 
