@@ -31,6 +31,9 @@ Public Class frmHistorico
     ''' </summary>
     Private Sub frmHistorico_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
+        ' This local hides the fdbHistTemp field, so the database opened here is not visible
+        ' to other handlers.
+        Dim fdbHistTemp As DAO.Database = Nothing
         Try
 
             ' With no stored path, no file has been chosen yet, and the form opens with an empty
@@ -41,9 +44,6 @@ Public Class frmHistorico
 
             txtFilePath.Text = gstructDadosTrend.strPathFileHistoricoTrend
 
-            ' This local hides the fdbHistTemp field, so the database opened here is not visible
-            ' to other handlers.
-            Dim fdbHistTemp As DAO.Database
             fdbHistTemp = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
             Dim fstrSQL As String = ""
@@ -166,7 +166,7 @@ Public Class frmHistorico
                         Exit Sub
                     End If
 
-                    fDadosComm = fdbHistTemp.OpenRecordset("SELECT * FROM " & fstrGraficoWUI211 & " ;")
+                    fDadosComm = fdbHistTemp.OpenRecordset("SELECT * FROM [" & fstrGraficoWUI211 & "] ;")
                     If Not fDadosComm.EOF Then
                         fintTipoEquipTemp = fDadosComm.Fields("Tipo_Equip").Value
                     Else
@@ -225,7 +225,7 @@ Public Class frmHistorico
                         fstrSQL = "SELECT * FROM [" & fstrTipoEquip & "_Grafico] WHERE Sequencia = " & fintIndexDB & "  ORDER BY Sequencia, Index ASC ;"
                     Case Device.WUC211, Device.WUC212
                         fstrSQL = "SELECT * FROM [" & fstrTipoEquip & "_Grafico] WHERE Sequencia = " & fintIndexDB & "  ORDER BY Sequencia, Index ASC ;"
-                    Case Device.WUI301
+                    Case Device.WUI301, Device.WCC201, Device.WTC211, Device.WUI101Ex
                         fstrSQL = "SELECT * FROM [" & fstrTipoEquip & "_Grafico] WHERE Sequencia = " & fintIndexDB & "  ORDER BY Sequencia, Index ASC ;"
                     Case Device.Wmt305, Device.Wmt305i, Device.WMT315, Device.WMT302N, Device.WMT302NA, Device.WMT692
 
@@ -255,6 +255,7 @@ Public Class frmHistorico
             fdbHistTemp.Close()
 
         Catch ex As Exception
+            Sub_CloseDatabase(fdbHistTemp)
             MsgBox("Erro ao processar comando.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
         End Try
 
@@ -454,7 +455,7 @@ Public Class frmHistorico
 
                         ' Busca qual é o tipo de equipphamento de acordo com o nome da tabela do Grafico //
                         ' De acordo com o formado às tabelas que começam com o tipo de equipamento _Grafico //
-                        fDadosComm = fdbHistTemp.OpenRecordset("SELECT * FROM " & fstrGraficoTemp & " ;")
+                        fDadosComm = fdbHistTemp.OpenRecordset("SELECT * FROM [" & fstrGraficoTemp & "] ;")
                         If Not fDadosComm.EOF Then
                             fintTipoEquipTemp = fDadosComm.Fields("Tipo_Equip").Value
                         Else
@@ -540,6 +541,8 @@ Public Class frmHistorico
                             ' device name B, becomes B_Grafico.
                             ModSub_CopiaTabela(fstrGraficoTemp, fdbHistTemp, fdbHistTemp, strPath, strFileTemp, fstrTipoEquip & "_Grafico")
                             ModSub_DeletaTabela(fdbHistTemp, fstrGraficoTemp)
+                            fstrGraficoTemp = fstrTipoEquip & "_Grafico"
+                            fintTipoEquipTemp = fintTipoEquip
                         End If
 
                         fstrSQL = "SELECT DISTINCT Sequencia FROM [" & fstrTipoEquip & "_Grafico] ;"
@@ -590,7 +593,7 @@ Public Class frmHistorico
                         Case Device.WBT306, DEVICE_MULTIPASS
                             fstrSQL = "SELECT * FROM [" & fstrTipoEquip & "_Grafico] WHERE Sequencia = " & fintIndexDB & "  ORDER BY Sequencia, Index ASC ;"
 
-                        Case Device.WUI101
+                        Case Device.WUI101, Device.WUI101Ex
                             fstrSQL = "SELECT * FROM [" & fstrTipoEquip & "_Grafico] WHERE Sequencia = " & fintIndexDB & "  ORDER BY Sequencia, Index ASC ;"
 
                         Case Device.WUC211, Device.WUC212
@@ -633,8 +636,8 @@ Public Class frmHistorico
                 fdbHistTemp.Close()
                 ' The global trend state is written only after a complete listing, so every early
                 ' exit above leaves the previously chosen file in place. Both sequence values go
-                ' back to 0. sintIdTabela takes the type read from the file, not the current
-                ' device.
+                ' back to 0. sintIdTabela takes the type read from the file, or the current
+                ' device's type once the file has been converted.
                 With gstructDadosTrend
                     .strPathFileHistoricoTrend = fstrFileName
                     .sintSizeSequencia = 0
@@ -647,6 +650,7 @@ Public Class frmHistorico
                 Application.UseWaitCursor = False
             End If
         Catch ex As Exception
+            Sub_CloseDatabase(fdbHistTemp)
             MsgBox(GetStrings(269 + gintLanguage), MsgBoxStyle.Information)
             Application.UseWaitCursor = False
             Exit Sub
@@ -1447,5 +1451,13 @@ Public Class frmHistorico
             MsgBox(GetStrings(139 + gintLanguage), MsgBoxStyle.Information)
         End Try
 
+    End Sub
+
+    Private Sub Sub_CloseDatabase(ByVal pdb As DAO.Database)
+        If pdb Is Nothing Then Exit Sub
+        Try
+            pdb.Close()
+        Catch
+        End Try
     End Sub
 End Class

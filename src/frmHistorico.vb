@@ -151,7 +151,7 @@ Public Class frmHistorico
                             Exit Sub
                         End If
 
-                        objTemp1 = .OpenRecordset("SELECT * FROM " & strTempTabelaTabela & " ;", RecordsetTypeEnum.dbOpenDynaset)
+                        objTemp1 = .OpenRecordset("SELECT * FROM [" & strTempTabelaTabela & "] ;", RecordsetTypeEnum.dbOpenDynaset)
                         If Not objTemp1.EOF Then
                             intTempEquip = objTemp1.Fields("Tipo_Equip").Value
                         Else
@@ -203,7 +203,7 @@ Public Class frmHistorico
                             strTempSequencia = "SELECT * FROM [" & strNameEquip & "_Grafico] WHERE Sequencia = " & iCont & "  ORDER BY Sequencia, Index ASC ;"
                         Case 24, 25
                             strTempSequencia = "SELECT * FROM [" & strNameEquip & "_Grafico] WHERE Sequencia = " & iCont & "  ORDER BY Sequencia, Index ASC ;"
-                        Case 27
+                        Case 27, 30, 31, 40
                             strTempSequencia = "SELECT * FROM [" & strNameEquip & "_Grafico] WHERE Sequencia = " & iCont & "  ORDER BY Sequencia, Index ASC ;"
                         Case 36, 37, 38, 39, 41, 42
                             strTempSequencia = "SELECT * FROM [" & strNameEquip & "_Grafico] WHERE Sequencia = " & iCont & "  ORDER BY Sequencia, Index ASC ;"
@@ -235,6 +235,10 @@ Public Class frmHistorico
         Catch e1 As Exception
             ' Any failure while reading the file shows only this generic message. The grid may
             ' then be partly filled.
+            Try
+                If dbHistTemp IsNot Nothing Then dbHistTemp.Close()
+            Catch
+            End Try
             MsgBox("Erro ao processar comando.", MsgBoxStyle.Exclamation)
 
         End Try
@@ -461,7 +465,7 @@ Public Class frmHistorico
                                 Application.UseWaitCursor = False
                                 Exit Sub
                             End If
-                            objTemp1 = .OpenRecordset("SELECT * FROM " & strTempTabelaTabela & " ;", RecordsetTypeEnum.dbOpenDynaset)
+                            objTemp1 = .OpenRecordset("SELECT * FROM [" & strTempTabelaTabela & "] ;", RecordsetTypeEnum.dbOpenDynaset)
 
                             If Not objTemp1.EOF Then
                                 intTempEquip = objTemp1.Fields("Tipo_Equip").Value
@@ -538,6 +542,8 @@ Public Class frmHistorico
                                 Call ModSub_CopiaTabela(strTempTabelaTabela, fdbHistTemp, fdbHistTemp, strFolder, strName, strNameEquip & "_Grafico")
                                 ' The source table is deleted only after the copy has been made.
                                 Call ModSub_DeletaTabela(fdbHistTemp, strTempTabelaTabela)
+                                strTempTabelaTabela = strNameEquip & "_Grafico"
+                                intTempEquip = intEquipament
 
                             End If
                             ' This name exists after a rename, or when the found table already had
@@ -580,7 +586,7 @@ Public Class frmHistorico
                                 strTempSequencia = "SELECT * FROM [" & strNameEquip & "_Grafico] WHERE Sequencia = " & iCont & "  ORDER BY Sequencia, Index ASC ;"
                             Case 19, 34
                                 strTempSequencia = "SELECT * FROM [" & strNameEquip & "_Grafico] WHERE Sequencia = " & iCont & "  ORDER BY Sequencia, Index ASC ;"
-                            Case 22
+                            Case 22, 40
                                 strTempSequencia = "SELECT * FROM [" & strNameEquip & "_Grafico] WHERE Sequencia = " & iCont & "  ORDER BY Sequencia, Index ASC ;"
                             Case 24, 25
                                 strTempSequencia = "SELECT * FROM [" & strNameEquip & "_Grafico] WHERE Sequencia = " & iCont & "  ORDER BY Sequencia, Index ASC ;"
@@ -620,8 +626,8 @@ Public Class frmHistorico
                     .sintSizeSequencia = 0
                     .sintHistoricoSequencia = 0
                     .sstrNameTabela = strTempTabelaTabela
-                    ' This holds the ID read from the file, which can differ from the connected
-                    ' device for the family IDs 36 to 42.
+                    ' This holds the ID read from the file, or the connected device's ID once a
+                    ' family table (IDs 36 to 42) has been converted above.
                     .sintIdTabela = intTempEquip
                 End With
 
@@ -633,6 +639,10 @@ Public Class frmHistorico
 
         Catch e1 As Exception
             ' Any exception while opening is reported with the same message as a missing table.
+            Try
+                If fdbHistTemp IsNot Nothing Then fdbHistTemp.Close()
+            Catch
+            End Try
             MsgBox(GetStrings(269 + gintLanguage), MsgBoxStyle.Information)
             Application.UseWaitCursor = False
         End Try

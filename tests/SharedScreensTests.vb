@@ -444,6 +444,35 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' frmHistorico on a WUI101 V2 (Id 40): an existing history file of the model lists its
+    ''' sequences, and so does the History button once that file is the chart's history.
+    ''' </summary>
+    <Fact>
+    Public Sub Historico_WUI101V2FileListsItsSequences()
+        AbreModelo(40, "WUI101", 2)
+        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = ""
+        Dim strPasta As String = NovaPasta()
+        Dim strArquivo As String = Path.Combine(strPasta, "linha.his")
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
+        Mod_DataBase.ModSub_CopiaTabela("WUI101_Grafico", gdbTrab, objHistorico, strPasta & Path.DirectorySeparatorChar, "linha.his", "WUI101_Grafico")
+        objHistorico.Close()
+        GravaSequencia(strArquivo, "WUI101", 40, 1, 3)
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWUI101_Chart.Show()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWUI101_Chart.cmdHistorico.PerformClick()))
+            Assert.Empty(Responde(Sub() Forms.frmHistorico.cmdExistente.PerformClick(), DialogResult.None, strArquivo))
+            Assert.Equal(1, Forms.frmHistorico.dgridHistorico.Rows.Count)
+            Assert.Equal("3", CStr(Forms.frmHistorico.dgridHistorico.Rows(0).Cells(3).Value))
+            Fecha("frmHistorico")
+
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWUI101_Chart.cmdHistorico.PerformClick()))
+            Assert.Equal(1, Forms.frmHistorico.dgridHistorico.Rows.Count)
+        Finally
+            Fecha("frmHistorico", "frmWUI101_Chart")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Tools > Export: each sequence of the history file chosen goes to its own sheet of the
     ''' spreadsheet file chosen.
     ''' </summary>
