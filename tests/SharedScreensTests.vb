@@ -275,6 +275,32 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > Online > Com Prm with a WTC211 (T5sm): the answer delay shown is the one the device
+    ''' holds (11 at 9600), also as the new delay offered.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_CommPrm_ShowsAWTC211sDelay()
+        AbreModelo(31, "WTC211", 1)
+        Dim objTela As frmOnline = Forms.frmOnline
+        Using objDevice As New DispositivoStandIn(31)
+            Try
+                objTela.Show()
+                objTela.optEndereco.Checked = True
+                objTela.nUpDownEndereco.Value = 1
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdProcurar_Click(objTela.cmdProcurar, EventArgs.Empty)))
+                objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdCommPrm.PerformClick()))
+                Dim objPrm As frmCommPrm = Forms.frmCommPrm
+                Assert.Equal("9600", objPrm.txtAtualBaudRateP1.Text)
+                Assert.Equal("11", objPrm.txtDR1Atual.Text)
+                Assert.Equal(11D, objPrm.nUDDelayRespostaP1.Value)
+            Finally
+                Fecha("frmCommPrm", "frmOnline")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Tools > Online > Com Prm with a WMT305: its own change (6.Set_CommPrm_Addr) writes the new
     ''' address, baud code (from 9600) and parity, and the device answers at the new address.
     ''' </summary>
@@ -418,6 +444,35 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' frmHistorico on a WUI101 V2 (Id 40): an existing history file of the model lists its
+    ''' sequences, and so does the History button once that file is the chart's history.
+    ''' </summary>
+    <Fact>
+    Public Sub Historico_WUI101V2FileListsItsSequences()
+        AbreModelo(40, "WUI101", 2)
+        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = ""
+        Dim strPasta As String = NovaPasta()
+        Dim strArquivo As String = Path.Combine(strPasta, "linha.his")
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
+        Mod_DataBase.ModSub_CopiaTabela("WUI101_Grafico", gdbTrab, objHistorico, strPasta & Path.DirectorySeparatorChar, "linha.his", "WUI101_Grafico")
+        objHistorico.Close()
+        GravaSequencia(strArquivo, "WUI101", 40, 1, 3)
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWUI101_Chart.Show()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWUI101_Chart.cmdHistorico.PerformClick()))
+            Assert.Empty(Responde(Sub() Forms.frmHistorico.cmdExistente.PerformClick(), DialogResult.None, strArquivo))
+            Assert.Equal(1, Forms.frmHistorico.dgridHistorico.Rows.Count)
+            Assert.Equal("3", CStr(Forms.frmHistorico.dgridHistorico.Rows(0).Cells(3).Value))
+            Fecha("frmHistorico")
+
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWUI101_Chart.cmdHistorico.PerformClick()))
+            Assert.Equal(1, Forms.frmHistorico.dgridHistorico.Rows.Count)
+        Finally
+            Fecha("frmHistorico", "frmWUI101_Chart")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Tools > Export: each sequence of the history file chosen goes to its own sheet of the
     ''' spreadsheet file chosen.
     ''' </summary>
@@ -477,6 +532,42 @@ Public Class SharedScreensTests
         Try
             Dim rs As DAO.Recordset = objBanco.OpenRecordset("Equipamento")
             Assert.Equal(38, CInt(rs.Fields("EqId").Value))
+            rs.Close()
+        Finally
+            objBanco.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Conversor Configuração, WMT305 V1 to V2 (both named WMT305): the file's own settings
+    ''' and process names are carried over, not replaced by the model's blank tables.
+    ''' </summary>
+    <Fact>
+    Public Sub Conversor_ToVersion2KeepsTheFilesSettingsAndProcessNames()
+        AbreModelo(36, "WMT305", 1)
+        Dim strArquivo As String = Path.Combine(NovaPasta(), "sonda.wbs")
+        gobjFileStatus.FileSaved = False
+        Assert.Empty(Responde(Sub() Forms.frmMain.cmdFileSave(), DialogResult.None, strArquivo))
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strArquivo)
+        objBanco.Execute("UPDATE [WMT305_Config] SET Valor = 25 WHERE Mnemonico = 'FLTIN'")
+        objBanco.Execute("UPDATE [WMT305_NOMEPROCESSO] SET NOMEPROCESSO = 'Suco' WHERE CURVA = 'RF1'")
+        objBanco.Close()
+
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.mnuConversorConfiguracao.PerformClick()))
+        Dim objTela As frmConversorConfiguracao = Forms.frmConversorConfiguracao
+        Try
+            Assert.Single(Responde(Sub() objTela.cmbAbrir.PerformClick(), DialogResult.OK, strArquivo))
+            Assert.Equal({"Arquivo convertido com sucesso!"}, Responde(Sub() objTela.cmdConverterToWMT305_V2.PerformClick(), DialogResult.OK))
+        Finally
+            Fecha("frmConversorConfiguracao")
+        End Try
+        objBanco = New DAO.DBEngine().OpenDatabase(strArquivo)
+        Try
+            Dim rs As DAO.Recordset = objBanco.OpenRecordset("SELECT Valor FROM [WMT305_Config] WHERE Mnemonico = 'FLTIN'")
+            Assert.Equal(25, CInt(rs.Fields("Valor").Value))
+            rs.Close()
+            rs = objBanco.OpenRecordset("SELECT NOMEPROCESSO FROM [WMT305_NOMEPROCESSO] WHERE CURVA = 'RF1'")
+            Assert.Equal("Suco", CStr(rs.Fields("NOMEPROCESSO").Value))
             rs.Close()
         Finally
             objBanco.Close()
@@ -696,6 +787,38 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > Calibração, online with a WUI211/V2: an A/D reference voltage typed with its unit
+    ''' ("1,5 V") gets the range message and nothing goes to the device; 1,5 then goes out as 1500 mV.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_ReferenceVoltageNotANumberGetsTheRangeMessage()
+        AbreModelo(6, "WUI211", 2)
+        Dim strUsuario As String = NovoOperador(1)
+        Using objDevice As New DispositivoStandIn(6)
+            VaiOnline("02.09.00")
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmMain.MnuCalibracao.PerformClick()))
+                Dim objTela As frmGeneralCalibration = Forms.frmGeneralCalibration
+                objTela.txtUsuario.Text = strUsuario
+                objTela.txtSenha.Text = "s1"
+                objTela.btnLogin.PerformClick()
+                Espera(Function() objTela.gbCalibracao.Visible)
+
+                objTela.tabCalibracao.SelectedTab = objTela.tabGeral
+                objTela.txtTensaoRefAD.Text = "1,5 V"
+                Assert.Equal(Mod_General.GetStrings(250 + Mod_General.gintLanguage), Assert.Single(ProgramaTeste.FechaCaixas(Sub() objTela.cmdTensaoRefAD.PerformClick())))
+                Assert.DoesNotContain(" 01 40 27 0F 13 ", objDevice.Registro())
+                objTela.txtTensaoRefAD.Text = "1,5"
+                objTela.cmdTensaoRefAD.PerformClick()
+                Espera(Function() objDevice.Registro().Contains("RX 00 00 00 00 00 08 01 40 27 0F 13 00 05 DC"))
+            Finally
+                VaiOffline()
+                Fecha("frmGeneralCalibration")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' An operator account (Ana Lima, password s1) of the level given in the program's Users.mdb, as
     ''' Tools > Gerenciador registers it; returns its user name.
     ''' </summary>
@@ -784,6 +907,49 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' A user screen's Deletar removes the widget selected; pressed with nothing selected, it
+    ''' removes no widget (not the one deleted before and placed again).
+    ''' </summary>
+    <Fact>
+    Public Sub TelaUsuario_DeletarWithNothingSelectedKeepsTheWidgets()
+        NovoArquivo("WUC211/V1")
+        Dim objExplorer As frmWUC211_Explorer = Forms.frmWUC211_Explorer
+        Dim objArvore As TreeView = objExplorer.trwWUC211Config
+        Dim objAnimacao As TreeNode = objArvore.Nodes.Find("nAnimation", True)(0)
+        Try
+            CliqueDireito(objArvore, objAnimacao)
+            RespondeTela(Of frmScreenPropriedade)(Sub() objExplorer.MnuNovo.PerformClick(),
+                Sub(objPropriedade)
+                    objPropriedade.txtName.Text = "Linha"
+                    objPropriedade.cmdOk.PerformClick()
+                End Sub)
+            Dim objTela As frmScreen = CType(Mod_General.MGE_GetFormOpened("Tela_0"), frmScreen)
+            Dim objClique As Action(Of Drawing.Point) =
+                Sub(objPonto) GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(objTela.VbWidgetWin1,
+                    {New MouseEventArgs(MouseButtons.Left, 1, objPonto.X, objPonto.Y, 0)})
+
+            ' Two gauges placed; the second one clicked and deleted, then placed again.
+            objTela.ImageListBoxControl1.SelectedIndex = 3
+            objTela.ImageListBoxControl1.SelectedIndex = 3
+            objClique(New Drawing.Point(180, 90))
+            objTela.MnuDeletar.PerformClick()
+            Assert.Equal(0, Contagem("SELECT * FROM TelaControleDef WHERE IndiceTela = 0 AND Tipo = 4 AND Instancia = 2"))
+            objTela.ImageListBoxControl1.SelectedIndex = 3
+            Assert.Equal(1, Contagem("SELECT * FROM TelaControleDef WHERE IndiceTela = 0 AND Tipo = 4 AND Instancia = 2"))
+
+            ' A click on the empty screen selects nothing, and Deletar then removes no widget.
+            objClique(New Drawing.Point(600, 500))
+            objTela.MnuDeletar.PerformClick()
+            Assert.Equal(2, Contagem("SELECT * FROM TelaControleDef WHERE IndiceTela = 0 AND Tipo = 4"))
+
+            CliqueDireito(objArvore, objAnimacao.Nodes(0))
+            objExplorer.MnuDeletar.PerformClick()
+        Finally
+            Fecha("Tela_0", "frmWUC211_Explorer", "frmWUC211_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' User screens of the WTC211 and the WCC201 (issue 28): Animação > Novo, named in frmScreenPropriedade,
     ''' gives the new screen its node in the Explorer's tree; then deleted.
     ''' </summary>
@@ -840,6 +1006,28 @@ Public Class SharedScreensTests
             Assert.Equal(-10.0, CDbl(Mod_General.gstrucChart.EsUsVMinY))
             objTela.cmdZoomOut.PerformClick()
             Assert.Equal(0, CInt(Mod_General.gstrucChart.TipoEscala))
+        Finally
+            Fecha("frmEscalaUsuarioTrend", "frmVBChart")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The trend's user scale (frmEscalaUsuarioTrend): a points-per-window number too large to be
+    ''' taken falls back to 60 points, as other unusable numbers do, and OK closes the dialog.
+    ''' </summary>
+    <Fact>
+    Public Sub VBChart_UserScaleTooManyPointsFallsBackTo60()
+        NovoArquivo("WUI211/V1")
+        Fecha("frmConfigWUI211")
+        Dim objTela As frmVBChart = Forms.frmVBChart
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdEscUser.PerformClick()))
+            Dim objEscala As frmEscalaUsuarioTrend = Forms.frmEscalaUsuarioTrend
+            objEscala.txtQtdPontos.Text = "99999999999"
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objEscala.cmdOk.PerformClick()))
+            Assert.Equal(60, CInt(Mod_General.gstrucChart.PontosJanela))
+            Assert.False(objEscala.Visible)
         Finally
             Fecha("frmEscalaUsuarioTrend", "frmVBChart")
         End Try

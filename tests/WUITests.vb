@@ -32,6 +32,24 @@ Public Class WUITests
     End Sub
 
     ''' <summary>
+    ''' WUI101 download to a device with firmware below 1.2.25: the alarm types 4 to 6, which it lacks
+    ''' too, fall back to 0 in the configuration before it goes out.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_WUI101_FirmwareBelow1225TakesAlarmTypes4To6BackTo0()
+        Modelo(22, "WUI101")
+        DefineValor("WUI101_Config", "TPAL1", 5)
+        Dim blnEnviado As Boolean = False
+        Using objDevice As New DispositivoStandIn(22)
+            Mod_Comm.gtypCmdLook.strFirmwareVersion = "1.2.0"
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() blnEnviado = Mod_WUI101.FunBln_DownConfigWUI101()))
+            Garravel.My.MyProject.Forms.frmWUI101_Config = Nothing
+        End Using
+        Assert.True(blnEnviado)
+        Assert.Equal(0.0!, Valor("WUI101_Config", "TPAL1"))
+    End Sub
+
+    ''' <summary>
     ''' WUI101 configuration: what the screen holds is saved into the working configuration.
     ''' </summary>
     <Fact>
@@ -475,6 +493,8 @@ Public Class WUITests
                 objTela.Show()
                 objTela.FunblnUpdateChartWUI211(False)
                 objTela.FunblnUpdateChartWUI211(False)
+                ' A read error saves a row of zeros.
+                objTela.FunblnUpdateChartWUI211(True)
                 FamaApoio.FechaTelas()
             End Sub))
 
@@ -485,6 +505,9 @@ Public Class WUITests
             Assert.Equal(25.0, CDbl(rs.Fields("TempAmbiente").Value), 3)
             rs.MoveNext()
             Assert.Equal(2, CInt(rs.Fields("IndexTotal").Value))
+            rs.MoveNext()
+            Assert.Equal(3, CInt(rs.Fields("IndexTotal").Value))
+            Assert.Equal(0.0, CDbl(rs.Fields("TempAmbiente").Value), 3)
             rs.Close()
         Finally
             objBanco.Close()
@@ -620,5 +643,33 @@ Public Class WUITests
     Private Shared Function Hex4(ByVal pintValor As Integer) As String
         Return (pintValor \ 256).ToString("X2") & " " & (pintValor Mod 256).ToString("X2")
     End Function
+
+    ''' <summary>
+    ''' WUI211 configuration: a file whose relay 2 is automatic (Config_Modo_Reles 2) opens with it
+    ''' shown so, and the opening alone does not mark the file as changed.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI211_Relay2AutomaticOpensUnchanged()
+        Modelo(1, "WUI211")
+        Mod_General.gdbTrab.Execute("UPDATE [WUI211_Config] SET Config_Modo_Reles = 2 WHERE IndexCanal = 1")
+        Mod_DataBase.Mod_Sub_AtualizarArrayConfigAlarm()
+        Mod_Comm.gobjFileStatus.FileSaved = True
+        Mod_Comm.gobjFileStatus.Modified = False
+        Dim intRele1 As Integer = -1
+        Dim intRele2 As Integer = -1
+        Dim blnModificado As Boolean = True
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmConfigWUI211 = Garravel.My.MyProject.Forms.frmConfigWUI211
+                objTela.Show()
+                intRele1 = objTela.cmdModoRele1.SelectedIndex
+                intRele2 = objTela.cmdModoRele2.SelectedIndex
+                blnModificado = Mod_Comm.gobjFileStatus.Modified
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal(0, intRele1)
+        Assert.Equal(1, intRele2)
+        Assert.False(blnModificado)
+    End Sub
 
 End Class
