@@ -365,8 +365,8 @@ Public Class frmConversorConfiguracao
             If lblEquip.Text = EqNome Then
                 strConfigAnterior = lblEquip.Text & "_Config_Anterior"
                 strNomeProcessoAnterior = lblEquip.Text & "_NOMEPROCESSO_Anterior"
-                sub_CopiaTabelaAnterior(gdbDatabaseWorking, lblEquip.Text & "_Config", strConfigAnterior)
-                sub_CopiaTabelaAnterior(gdbDatabaseWorking, lblEquip.Text & "_NOMEPROCESSO", strNomeProcessoAnterior)
+                ModSub_CopiaTabela(lblEquip.Text & "_Config", gdbDatabaseWorking, gdbDatabaseWorking, strPath, NewFileNameOnly & ".wbs", strConfigAnterior)
+                ModSub_CopiaTabela(lblEquip.Text & "_NOMEPROCESSO", gdbDatabaseWorking, gdbDatabaseWorking, strPath, NewFileNameOnly & ".wbs", strNomeProcessoAnterior)
             End If
 
             'Alterando tabela do Modbus
@@ -448,8 +448,8 @@ Public Class frmConversorConfiguracao
             End If
             rtbArquivos.Close()
             If lblEquip.Text = EqNome Then
-                gdbDatabaseWorking.Execute("DROP TABLE [" & strConfigAnterior & "]")
-                gdbDatabaseWorking.Execute("DROP TABLE [" & strNomeProcessoAnterior & "]")
+                ModSub_DeletaTabela(gdbDatabaseWorking, strConfigAnterior)
+                ModSub_DeletaTabela(gdbDatabaseWorking, strNomeProcessoAnterior)
             End If
 
             'Atualizando tabela equipamento
@@ -476,18 +476,6 @@ Public Class frmConversorConfiguracao
         End Try
 
     End Function
-
-    ''' <summary>
-    ''' Copies table strOrigem of db into a new table strDestino, replacing any earlier strDestino.
-    ''' </summary>
-    Private Sub sub_CopiaTabelaAnterior(ByVal db As DAO.Database, ByVal strOrigem As String, ByVal strDestino As String)
-        Try
-            db.Execute("DROP TABLE [" & strDestino & "]")
-        Catch
-            ' The table may not exist yet.
-        End Try
-        db.Execute("SELECT * INTO [" & strDestino & "] FROM [" & strOrigem & "]")
-    End Sub
 
     Private Sub cmdConverterToWMT306_V2_Click(sender As Object, e As EventArgs) Handles cmdConverterToWMT306_V2.Click
         Dim intVersaoFinal As Integer

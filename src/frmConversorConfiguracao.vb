@@ -45,12 +45,7 @@ Public Class frmConversorConfiguracao
             ' Any error clears the wait cursor, the chosen path and the labels, and shows a message.
             Application.UseWaitCursor = False
             txtFileOpened.Text = ""
-            lblEquip.Text = ""
-            lblDesc.Text = ""
-            lblConfig.Text = ""
-            lblVersao.Text = ""
-            lblDataInicial.Text = ""
-            lblTag.Text = ""
+            Sub_LimpaRotulos()
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
@@ -174,12 +169,7 @@ Public Class frmConversorConfiguracao
 
     Private Sub frmExportToExcel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        lblEquip.Text = ""
-        lblDesc.Text = ""
-        lblConfig.Text = ""
-        lblVersao.Text = ""
-        lblDataInicial.Text = ""
-        lblTag.Text = ""
+        Sub_LimpaRotulos()
 
         ' The conversion buttons stay disabled until a file has been chosen in cmbAbrir_Click.
         cmdConverterToWMT305_V1.Enabled = False
@@ -187,6 +177,15 @@ Public Class frmConversorConfiguracao
 
         cmdConverterToWMT305_V2.Enabled = False
         cmdConverterToWMT306_V2.Enabled = False
+    End Sub
+
+    Private Sub Sub_LimpaRotulos()
+        lblEquip.Text = ""
+        lblDesc.Text = ""
+        lblConfig.Text = ""
+        lblVersao.Text = ""
+        lblDataInicial.Text = ""
+        lblTag.Text = ""
     End Sub
 
     Public Sub Sub_AtualizaLinguaFrmExportToExcel()
@@ -412,8 +411,8 @@ Public Class frmConversorConfiguracao
             If lblEquip.Text = ModelName Then
                 strConfigAnterior = lblEquip.Text & "_Config_Anterior"
                 strNomeProcessoAnterior = lblEquip.Text & "_NOMEPROCESSO_Anterior"
-                sub_CopiaTabelaAnterior(dblProtheus, lblEquip.Text & "_Config", strConfigAnterior)
-                sub_CopiaTabelaAnterior(dblProtheus, lblEquip.Text & "_NOMEPROCESSO", strNomeProcessoAnterior)
+                Mod_DataBase.ModSub_CopiaTabela(lblEquip.Text & "_Config", dblProtheus, dblProtheus, varPath, varFileNameMDB & ".wbs", strConfigAnterior)
+                Mod_DataBase.ModSub_CopiaTabela(lblEquip.Text & "_NOMEPROCESSO", dblProtheus, dblProtheus, varPath, varFileNameMDB & ".wbs", strNomeProcessoAnterior)
             End If
 
             ' The target model's _Modbus and _Config template tables come from gdbConst into the
@@ -480,8 +479,8 @@ Public Class frmConversorConfiguracao
 
             rstDataBranco.Close()
             If lblEquip.Text = ModelName Then
-                dblProtheus.Execute("DROP TABLE [" & strConfigAnterior & "]")
-                dblProtheus.Execute("DROP TABLE [" & strNomeProcessoAnterior & "]")
+                Mod_DataBase.ModSub_DeletaTabela(dblProtheus, strConfigAnterior)
+                Mod_DataBase.ModSub_DeletaTabela(dblProtheus, strNomeProcessoAnterior)
             End If
 
             ''Atualizando equipamento
@@ -514,18 +513,6 @@ Public Class frmConversorConfiguracao
 ' Every early exit jumps here with the return value still False.
 FimProc:
     End Function
-
-    ''' <summary>
-    ''' Copies table strOrigem of db into a new table strDestino, replacing any earlier strDestino.
-    ''' </summary>
-    Private Sub sub_CopiaTabelaAnterior(ByVal db As Database, ByVal strOrigem As String, ByVal strDestino As String)
-        Try
-            db.Execute("DROP TABLE [" & strDestino & "]")
-        Catch
-            ' The table may not exist yet.
-        End Try
-        db.Execute("SELECT * INTO [" & strDestino & "] FROM [" & strOrigem & "]")
-    End Sub
 
     Private Sub cmdConverterToWMT306_V2_Click(sender As Object, e As EventArgs) Handles cmdConverterToWMT306_V2.Click
         Dim ResultOpen As Boolean
