@@ -151,14 +151,7 @@ Partial Module Mod_Comm
                 strUploadData = "SELECT * FROM [" & strselect & "_Modbus] WHERE Pertence = -1; "
             Case 36 To 39, 41, 42
                 strUploadData = "SELECT * FROM [" & strselect & "_Modbus] WHERE Pertence = -1; "
-            Case 3
-                frmPrgBar.Close()
-                frmMain.sbStatusBar_Panel3.Visible = False
-                gblnIsCommPolling.IsCommPoll = False
-                Application.UseWaitCursor = False 'Volta o Cursor para o modo seta
-                Call frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, False, Nothing, Nothing, Nothing, Nothing, Nothing)
-                Exit Function
-            ' Unsupported device types stop here, before any register is read.
+            ' Unsupported device types (3 among them) stop here, before any register is read.
             Case Else
                 frmPrgBar.Close()
                 frmMain.sbStatusBar_Panel3.Visible = False

@@ -442,7 +442,7 @@ ErrorHandler:
         Dim frmForm As Object = Nothing
 
         ' IDs 1, 5, 6 and 2 all take the table <equipment name>_Grafico and frmVBChart. ID 4 uses
-        ' a fixed table and its own chart form. ID 3 (no chart table) and unknown IDs stop at
+        ' a fixed table and its own chart form. ID 3 (WMP301, no chart table) and unknown IDs stop at
         ' message 387 before the database is touched.
         Select Case intIdEquipamento
             Case 1, 5, 6
@@ -452,10 +452,6 @@ ErrorHandler:
             Case 2 'WMB101
                 strTable = strNomeEquipamento & "_Grafico"
                 frmForm = frmVBChart
-
-            Case 3 'WMP301
-                MsgBox(GetStrings(387 + gintLanguage), MsgBoxStyle.Critical)
-                Exit Sub
 
             Case 4 'WMP511
                 strTable = "WMP511_Grafico"

@@ -121,9 +121,6 @@ Module Mod_WMB101
                 MDBFunInt_GetOffsetWMB101 = -1
             End If
 
-            DBReader.Close()
-            mCmd.Dispose()
-            mConnect.Dispose()
         Catch ex As Exception
             MDBFunInt_GetOffsetWMB101 = -1
         Finally
@@ -337,11 +334,6 @@ Module Mod_WMB101
                 Else
                     MDBFunStr_GetValueDisplayWMB101 = -1
                 End If
-
-                DBReader.Close()
-                mCmd.Dispose()
-                mConnect.Dispose()
-
 
             End If
 
