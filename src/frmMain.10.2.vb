@@ -239,6 +239,7 @@ Partial Public Class frmMain
             ' checka se eof
             If dbRecord.EOF Then
                 dbRecord.Close()
+                dbRecord = Nothing
             Else
                 Do While Not dbRecord.EOF
 
@@ -375,6 +376,9 @@ Partial Public Class frmMain
                             Loop
                         End If
 
+                        dbConfig.Close()
+                        dbConfig = Nothing
+
                     End If
 
                     dbRecord.MoveNext()
@@ -383,6 +387,9 @@ Partial Public Class frmMain
 
         Catch ex As Exception
 
+        Finally
+            If Not IsNothing(dbConfig) Then dbConfig.Close()
+            If Not IsNothing(dbRecord) Then dbRecord.Close()
         End Try
 
     End Function
@@ -440,6 +447,7 @@ Partial Public Class frmMain
         ' As with WMP511, e.Result stays Nothing on success and the completed handler reads it as
         ' 0.
         If Not FunBln_WED701_MonitStatus() Then
+            intNumRegs = 2
             e.Result = intNumRegs
         End If
         bgwThread_Comm_Status_WED701.ReportProgress(1)
