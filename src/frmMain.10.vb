@@ -92,10 +92,9 @@ Partial Public Class frmMain
                                 'Comando 1B ou 03
                                 If ProductId = 1 Or ProductId = 5 Or ProductId = 6 Then
 
-                                    ' Each part is compared on its own, not as one version number.
-                                    ' For example, 2.4 and 3.5 pass, but 3.1 fails because 1 < 4,
-                                    ' so it falls through to command 03.
-                                    If bytPrincipal >= 2 And bytSecundario >= 4 Then
+                                    ' Firmware 2.4 or newer uses command 1B. For example, 2.4, 3.1
+                                    ' and 3.5 pass, while 2.3 falls through to command 03.
+                                    If bytPrincipal > 2 Or (bytPrincipal = 2 And bytSecundario >= 4) Then
 
                                         ' The pattern in every branch below: a busy worker 11 is
                                         ' asked to cancel instead of starting the polling worker.
@@ -198,7 +197,7 @@ Partial Public Class frmMain
                         Case 21
 
                             '--------------------------------
-                            If Not bgwThread_Comm_Status_WED701.IsBusy Then
+                            If Not bgwThread_Comm_11.IsBusy Then
                                 If Not bgwThread_Comm_Status_WED701.IsBusy Then
                                     System.Threading.Thread.Sleep(5)
                                     bgwThread_Comm_Status_WED701.RunWorkerAsync()
@@ -206,7 +205,7 @@ Partial Public Class frmMain
                                     bgwThread_Comm_Status_WED701.CancelAsync()
                                 End If
                             Else
-                                bgwThread_Comm_Status_WED701.CancelAsync()
+                                bgwThread_Comm_11.CancelAsync()
                             End If
 
                         ' These models start no polling worker even when a read bit is set.
@@ -267,6 +266,7 @@ Partial Public Class frmMain
             bgwThread_Comm_03.CancelAsync()
             bgwThread_Comm_11.CancelAsync()
             bgwThread_Comm_03_WMP511.CancelAsync()
+            bgwThread_Comm_Status_WED701.CancelAsync()
         End If
 
         '------------------------------------------------------------------------------------------------------------

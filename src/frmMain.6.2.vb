@@ -138,9 +138,8 @@ Partial Public Class frmMain
                         Else
                             bgwThread_Comm_11.CancelAsync()
                         End If
-                    ' ID 21 uses its status worker without checking worker 11.
                     Case 21
-                        If Not (bgwThread_Comm_Status_WED701.IsBusy) Then
+                        If Not (bgwThread_Comm_11.IsBusy) Then
                             If Not (bgwThread_Comm_Status_WED701.IsBusy) Then
                                 Thread.Sleep(5)
                                 bgwThread_Comm_Status_WED701.RunWorkerAsync()
@@ -148,7 +147,7 @@ Partial Public Class frmMain
                                 bgwThread_Comm_Status_WED701.CancelAsync()
                             End If
                         Else
-                            bgwThread_Comm_Status_WED701.CancelAsync()
+                            bgwThread_Comm_11.CancelAsync()
                         End If
                     Case Else
                 End Select
