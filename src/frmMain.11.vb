@@ -174,7 +174,7 @@ Partial Public Class frmMain
                 Case "frmExportToExcel"
 
                 Case "FrmVBChart"
-                    frmVBChart.cmdStart.Enabled = False
+                    frmVBChart.cmdStart.Enabled = True
                     frmVBChart.cmdStop.Enabled = False
 
                 Case "frmHistorico"

@@ -27,11 +27,10 @@ Partial Public Class frmMain
                         .cmdUpload.Enabled = True
                     End With
                 Case "frmWMP511", "frmExportToExcel"
-                Case "FrmVBChart" 'desabilita botoes
-                    ' Start and Stop are disabled here because periodic polling now comes from
-                    ' tmrOnLineComm.
+                Case "FrmVBChart" 'habilita Start
+                    ' Start is enabled, as the chart's Load does online; Stop waits for Start.
                     With frmVBChart
-                        .cmdStart.Enabled = False
+                        .cmdStart.Enabled = True
                         .cmdStop.Enabled = False
                     End With
                 Case "frmHistorico", "frmMonitoraAlarme"

@@ -1033,6 +1033,28 @@ Public Class SharedScreensTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' frmVBChart opened offline has Start off; going online turns Start on, as opening it online does.
+    ''' </summary>
+    <Fact>
+    Public Sub VBChart_GoingOnlineEnablesStart()
+        NovoArquivo("WUI211/V1")
+        Fecha("frmConfigWUI211")
+        Dim objTela As frmVBChart = Forms.frmVBChart
+        Using objDevice As New DispositivoStandIn(1)
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+                Assert.False(objTela.cmdStart.Enabled)
+                VaiOnline("02.08.16")
+                Assert.True(objTela.cmdStart.Enabled)
+                Assert.False(objTela.cmdStop.Enabled)
+            Finally
+                VaiOffline()
+                Fecha("frmVBChart")
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>A right click on a tree node, as the user gives it (it selects the node first).</summary>
     Private Shared Sub CliqueDireito(ByVal objArvore As TreeView, ByVal objNo As TreeNode)
         objArvore.SelectedNode = objNo
