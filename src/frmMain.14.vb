@@ -17,8 +17,8 @@ Partial Public Class frmMain
 
         Application.UseWaitCursor = True
 
-        ' Any runtime error from here on jumps to the label at the end, which exits without
-        ' further handling.
+        ' Any runtime error from here on jumps to the label at the end, which clears the wait
+        ' cursor and shows the error message.
         On Error GoTo Err_mnuHistoryFilePath1_Click
 
         If Len(gstrFileHistoryPath(1) & gstrFileHistoryName(1)) = 0 Then
@@ -84,6 +84,8 @@ Partial Public Class frmMain
         Exit Sub
 
 Err_mnuHistoryFilePath1_Click:
+        Application.UseWaitCursor = False
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
 
     End Sub
 
@@ -146,6 +148,8 @@ Err_mnuHistoryFilePath1_Click:
         Exit Sub
 
 Err_mnuHistoryFilePath2_Click:
+        Application.UseWaitCursor = False
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
 
     End Sub
 
@@ -214,6 +218,8 @@ Err_mnuHistoryFilePath2_Click:
         Exit Sub
 
 Err_mnuHistoryFilePath3_Click:
+        Application.UseWaitCursor = False
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
 
     End Sub
 
@@ -350,11 +356,13 @@ Err_mnuHistoryFilePath3_Click:
             ' On this path blnRetorno is False, so each chart is called with True.
             If (gintOnLineStatus And 4) = 4 Then
                 If intIDEqui = 1 Or intIDEqui = 5 Or intIDEqui = 6 Then
-                    blnRetorno = frmVBChart.FunblnUpdateChartWUI211(Not blnRetorno)
+                    blnRetorno = frmWUI211_Chart.FunblnUpdateChartWUI211(Not blnRetorno)
                 ElseIf intIDEqui = 4 Then
                     blnRetorno = frmVBChartWMP511.FunblnUpdateChartWMP511(Not blnRetorno)
-                ElseIf intIDEqui = 2 Or intIDEqui = 26 Then
-                    blnRetorno = frmVBChart.FunblnUpdateChartWUI211(Not blnRetorno)
+                ElseIf intIDEqui = 2 Then
+                    blnRetorno = frmWUC711_Chart.FunblnUpdateChartWUC711(Not blnRetorno)
+                ElseIf intIDEqui = 26 Then
+                    blnRetorno = frmWUC712_Chart.FunblnUpdateChartWUC712(Not blnRetorno)
                 End If
             End If
             ' A failed poll counts as both an error and a transmission, so intTotalTx stays at or

@@ -255,6 +255,42 @@ Public Class WUC711Tests
     End Sub
 
     ''' <summary>
+    ''' Chart, each model's screen, online: a poll of frmMain's polling worker that fails adds a row of
+    ''' zeros to that screen's history file.
+    ''' </summary>
+    <Theory>
+    <InlineData(2, "WUC711", "1B")>
+    <InlineData(26, "WUC712", "1B")>
+    Public Sub Chart_FailedPollAddsAZeroRow(ByVal pintId As Integer, ByVal pstrNome As String, ByVal pstrTrabalho As String)
+        Dim strHistorico As String = ""
+        NaThreadDeTela(
+            Sub()
+                Ambiente(pintId, pstrNome)
+                GravaValor(pstrNome & "_Modbus", "EAI16", 42)
+                strHistorico = NovoHistorico(pstrNome)
+                Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "_Chart", CallType.Get)
+                objTela.Show()
+                Mod_Comm.gintOnLineStatus = 1 Or 4
+                Try
+                    FamdApoio.Invoca(Garravel.My.MyProject.Forms.frmMain, "bgwThread_Comm_" & pstrTrabalho & "_RunWorkerCompleted", New System.ComponentModel.RunWorkerCompletedEventArgs(2, Nothing, False))
+                Finally
+                    Mod_Comm.gintOnLineStatus = 0
+                    objTela.Close()
+                End Try
+            End Sub)
+
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
+        Try
+            Dim rs As DAO.Recordset = objBanco.OpenRecordset("SELECT * FROM [" & pstrNome & "_Grafico]")
+            Assert.False(rs.EOF)
+            Assert.Equal(0.0, CDbl(rs.Fields("Canal_16").Value), 3)
+            rs.Close()
+        Finally
+            objBanco.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Communication screen: the port parameters read from the device (baud rate and parity codes
     ''' of the Constante tables) are shown.
     ''' </summary>

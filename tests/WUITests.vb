@@ -479,7 +479,8 @@ Public Class WUITests
     End Sub
 
     ''' <summary>
-    ''' WUI211 chart: each reading adds a row with every channel's value to the history file.
+    ''' WUI211 chart: each reading adds a row with every channel's value to the history file, and a
+    ''' failed poll of frmMain's polling worker a row of zeros.
     ''' </summary>
     <Fact>
     Public Sub Chart_WUI211_ReadingAddsAHistoryRowPerScan()
@@ -495,6 +496,11 @@ Public Class WUITests
                 objTela.FunblnUpdateChartWUI211(False)
                 ' A read error saves a row of zeros.
                 objTela.FunblnUpdateChartWUI211(True)
+                Mod_Comm.gintOnLineStatus = 1 Or 4
+                For Each strTrabalho As String In New String() {"1B"}
+                    FamdApoio.Invoca(Garravel.My.MyProject.Forms.frmMain, "bgwThread_Comm_" & strTrabalho & "_RunWorkerCompleted", New System.ComponentModel.RunWorkerCompletedEventArgs(2, Nothing, False))
+                Next
+                Mod_Comm.gintOnLineStatus = 0
                 FamaApoio.FechaTelas()
             End Sub))
 
@@ -508,6 +514,9 @@ Public Class WUITests
             rs.MoveNext()
             Assert.Equal(3, CInt(rs.Fields("IndexTotal").Value))
             Assert.Equal(0.0, CDbl(rs.Fields("TempAmbiente").Value), 3)
+            rs.MoveLast()
+            Assert.Equal(4, CInt(rs.Fields("IndexTotal").Value))
+            Assert.Equal(0.0, CDbl(rs.Fields("Canal_3").Value), 3)
             rs.Close()
         Finally
             objBanco.Close()
