@@ -407,11 +407,10 @@ Partial Public Class frmMain
                         frmWMT305_Config.txtATEN_BRIX_RF1.Text = CStr(sngRet)
                         frmWMT305_Config.txtATEN_BRIX_RF2.Text = CStr(sngRet)
 
-                        ' sngMonitBRIX is set only while frmWMT305_Config is open, so otherwise
-                        ' the calibration screen shows 0 for Brix. DEFA and ATEN are kept either
-                        ' way.
-                        sngMonitBRIX = sngRet
                     End If
+                    ' sngMonitBRIX is kept whether or not frmWMT305_Config is open, like DEFA
+                    ' and ATEN.
+                    sngMonitBRIX = sngRet
                 Else
 
                 End If
@@ -544,13 +543,13 @@ Partial Public Class frmMain
                 'Atualiza GRAFICO
                 If intTypeReceivedFrame = 1 Or intTypeReceivedFrame = 5 Or intTypeReceivedFrame = 6 Then '0001 e 0005 e 0006
                     ' In this branch blnCommOK is always False, so every chart receives True.
-                    ' Frames 1, 5, 6, 2 and 26 all go to frmVBChart here, not to the per-device
-                    ' charts used on success.
-                    blnCommOK = frmVBChart.FunblnUpdateChartWUI211(Not blnCommOK)
+                    blnCommOK = frmWUI211_Chart.FunblnUpdateChartWUI211(Not blnCommOK)
                 ElseIf intTypeReceivedFrame = 4 Then  '0004
                     blnCommOK = frmVBChartWMP511.FunblnUpdateChartWMP511(Not blnCommOK)
-                ElseIf intTypeReceivedFrame = 2 Or intTypeReceivedFrame = 26 Then '0002
-                    blnCommOK = frmVBChart.FunblnUpdateChartWUI211(Not blnCommOK)
+                ElseIf intTypeReceivedFrame = 2 Then '0002
+                    blnCommOK = frmWUC711_Chart.FunblnUpdateChartWUC711(Not blnCommOK)
+                ElseIf intTypeReceivedFrame = 26 Then  '0026
+                    blnCommOK = frmWUC712_Chart.FunblnUpdateChartWUC712(Not blnCommOK)
                 ElseIf intTypeReceivedFrame = 11 Then  '0011
                     blnCommOK = frmWMB101_Chart.FunblnUpdateChartWMB101(Not blnCommOK)
                 ElseIf intTypeReceivedFrame = 12 Or intTypeReceivedFrame = 13 Or intTypeReceivedFrame = 14 Or intTypeReceivedFrame = 15 Then  '12 13 14 15

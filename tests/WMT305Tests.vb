@@ -270,6 +270,25 @@ Public Class WMT305TelasTests
     End Sub
 
     ''' <summary>
+    ''' Calibration, online: a reading that frmMain's polling worker hands on shows the device's Brix
+    ''' on the screen, with the configuration screen closed.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_LeituraDoPollingMostraOBrix()
+        DefineValor("WMT305_Modbus", "BRIX", 12)
+        Dim objTela As frmWMT305_Calibracao = Garravel.My.MyProject.Forms.frmWMT305_Calibracao
+        Try
+            objTela.Show()
+            Mod_Comm.gintOnLineStatus = 1
+            Assert.Empty(RespondeCaixas(Sub() Invoca(Garravel.My.MyProject.Forms.frmMain, "bgwThread_Comm_03_RunWorkerCompleted", New System.ComponentModel.RunWorkerCompletedEventArgs(0, Nothing, False)), "OK"))
+            Assert.Equal("12", objTela.txtBrixMonitTempManual.Text)
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Chart: Iniciar, online, opens the run with a zero row, and each reading the polling hands on is
     ''' recorded and drawn; paused, a reading is recorded but not drawn; Parar closes the run with zero
     ''' rows; the history shows the whole run again; the data cursor and the zoom tool are taken.

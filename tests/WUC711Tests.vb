@@ -261,6 +261,8 @@ Public Class WUC711Tests
     <Theory>
     <InlineData(2, "WUC711", "1B")>
     <InlineData(26, "WUC712", "1B")>
+    <InlineData(2, "WUC711", "03")>
+    <InlineData(26, "WUC712", "03")>
     Public Sub Chart_FailedPollAddsAZeroRow(ByVal pintId As Integer, ByVal pstrNome As String, ByVal pstrTrabalho As String)
         Dim strHistorico As String = ""
         NaThreadDeTela(

@@ -497,7 +497,7 @@ Public Class WUITests
                 ' A read error saves a row of zeros.
                 objTela.FunblnUpdateChartWUI211(True)
                 Mod_Comm.gintOnLineStatus = 1 Or 4
-                For Each strTrabalho As String In New String() {"1B"}
+                For Each strTrabalho As String In New String() {"1B", "03"}
                     FamdApoio.Invoca(Garravel.My.MyProject.Forms.frmMain, "bgwThread_Comm_" & strTrabalho & "_RunWorkerCompleted", New System.ComponentModel.RunWorkerCompletedEventArgs(2, Nothing, False))
                 Next
                 Mod_Comm.gintOnLineStatus = 0
@@ -515,7 +515,7 @@ Public Class WUITests
             Assert.Equal(3, CInt(rs.Fields("IndexTotal").Value))
             Assert.Equal(0.0, CDbl(rs.Fields("TempAmbiente").Value), 3)
             rs.MoveLast()
-            Assert.Equal(4, CInt(rs.Fields("IndexTotal").Value))
+            Assert.Equal(5, CInt(rs.Fields("IndexTotal").Value))
             Assert.Equal(0.0, CDbl(rs.Fields("Canal_3").Value), 3)
             rs.Close()
         Finally
