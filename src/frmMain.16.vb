@@ -339,6 +339,8 @@ Partial Public Class frmMain
                                 objForm.Refresh()
                             End While
                         End If
+                        rstTelaControle.Close()
+                        rstTelaControle = Nothing
                     End If
 
                     rsTelasDef.MoveNext()
@@ -346,8 +348,12 @@ Partial Public Class frmMain
 
             End If
             rsTelasDef.Close()
+            rsTelasDef = Nothing
         Catch ex As Exception
             Dim strAux As String = ""
+        Finally
+            If Not IsNothing(rstTelaControle) Then rstTelaControle.Close()
+            If Not IsNothing(rsTelasDef) Then rsTelasDef.Close()
         End Try
     End Function
 #End Region
@@ -416,6 +422,7 @@ Partial Public Class frmMain
         If Not blnOK Then
             ' Result stays unset when the poll succeeds, and RunWorkerCompleted reads an unset
             ' Result as 0.
+            bytGCBits = 2
             e.Result = bytGCBits
         End If
 
