@@ -52,7 +52,6 @@ Partial Public Class frmMain
                     Next
 
                     strFilePnt = strFullFilePath
-                    gobjFileStatus.FilePath = strFilePnt
                     strDBPath = gstrAppPathDB & "Trab.mdb"
                     'compact the app database to a new file from the load file so that we open a fresh file each time
 
@@ -82,6 +81,7 @@ Partial Public Class frmMain
                         Windows.Forms.Application.UseWaitCursor = False
                         Exit Sub
                     End If
+                    gobjFileStatus.FilePath = strFilePnt
 
                     '===============================================================================
                     gdbTrab.Close()
@@ -216,7 +216,10 @@ Partial Public Class frmMain
                 frmMdiChildren(intCount).Close()
             Next
             '----------------------------------------------
-            gdbTrab.Close()
+            Try
+                gdbTrab.Close()
+            Catch
+            End Try
             ' Dir$ is checked again rather than reusing strNewDb, because a failed compact or
             ' reopen may or may not have left a Trab.mdb behind.
             If StrComp(Dir$(gstrAppPathDB & "Trab.mdb"), "Trab.mdb", vbTextCompare) = 0 Then Kill(gstrAppPathDB & "Trab.mdb")
@@ -269,7 +272,6 @@ Partial Public Class frmMain
             Next
 
             strFilePnt = strFullFilePath
-            gobjFileStatus.FilePath = strFilePnt
             strDBPath = gstrAppPathDB & "Trab.mdb"
             'compact the app database to a new file from the load file so that we open a fresh file each time
 
@@ -292,6 +294,7 @@ Partial Public Class frmMain
                 Windows.Forms.Application.UseWaitCursor = False
                 Exit Sub
             End If
+            gobjFileStatus.FilePath = strFilePnt
 
             '===============================================================================
             gdbTrab.Close()
@@ -409,7 +412,10 @@ Partial Public Class frmMain
                 frmMdiChildren(intCount).Close()
             Next
             '----------------------------------------------
-            gdbTrab.Close()
+            Try
+                gdbTrab.Close()
+            Catch
+            End Try
             If StrComp(Dir$(gstrAppPathDB & "Trab.mdb"), "Trab.mdb", vbTextCompare) = 0 Then Kill(gstrAppPathDB & "Trab.mdb")
             strAppCompactDbPath = 3
             strFilePnt = gstrAppPathDB & "Branco.mdb"
