@@ -37,8 +37,6 @@ Partial Public Class frmMain
                         Exit Sub
                 End Select
             End If
-            ' The screen properties are cleared before the new file replaces the working database.
-            gstrucPropTela = Nothing
             Sub_OpenFile()
         End If
 
@@ -159,6 +157,7 @@ Partial Public Class frmMain
         Dim intX As Integer
 
         Dim rsAux As DAO.Recordset
+        Dim blnTrabFechado As Boolean = False
 
 
         Try
@@ -201,7 +200,6 @@ Partial Public Class frmMain
 
                 '-> Variaveis de trabalho
                 strPathAndFName = nfile                                     '-> Fullname arquivo aberto
-                gobjFileStatus.FilePath = strPathAndFName                    '-> Load abrir arquivo windows
                 strcaminho1 = gstrAppPathDB & "Trab.mdb"
 
                 strcaminho2 = Dir(gstrAppPathDB & "Trab.mdb")
@@ -227,9 +225,13 @@ Partial Public Class frmMain
                     Application.UseWaitCursor = False
                     Exit Sub
                 End If
+                gobjFileStatus.FilePath = strPathAndFName                    '-> Load abrir arquivo windows
 
+                ' The screen properties are cleared before the new file replaces the working database.
+                gstrucPropTela = Nothing
                 '-> Fechando arquivo de banco de dados
                 gdbTrab.Close()
+                blnTrabFechado = True
 
                 ' gdbTrab must already be closed so Trab.mdb can be deleted. CompactDatabase fails
                 ' when its destination file already exists.
@@ -245,6 +247,7 @@ Partial Public Class frmMain
                 strcaminho1 = gstrAppPathDB & "Trab.mdb"
                 ' From here on gdbTrab points to the copy of the opened file.
                 gdbTrab = DAODBEngine_definst.OpenDatabase(strcaminho1)
+                blnTrabFechado = False
 
                 '-> Flag controla flag activechilddialogs para createmenus
                 gintFlagControl = 1
@@ -389,7 +392,7 @@ Partial Public Class frmMain
             '-> Carga de valor nulo
             str = ""
             '-> Fechando o acesso às tabelas
-            gdbTrab.Close()
+            If Not blnTrabFechado Then gdbTrab.Close()
 
             '-> Apagando arquivo Trab.mdb
             str = Dir(gstrAppPathDB & "Trab.mdb")
