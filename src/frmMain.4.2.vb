@@ -353,7 +353,7 @@ Partial Public Class frmMain
                             ' Stepping back one makes Next revisit this slot, so the entry just
                             ' shifted into it is checked for existence and numbered like the
                             ' others.
-                            If intRead < 2 Then
+                            If intRead < 3 Then
                                 intRead = intRead - 1
                             End If
 
@@ -392,6 +392,8 @@ Partial Public Class frmMain
             ' Sub_INISetup, which indexes these arrays.
             ReDim gstrFileHistoryName(4) 'File history
             ReDim gstrFileHistoryPath(4)
+
+            gstrNumPortaCom = "1"
 
             Sub_INISetup() 'INI setup and history menu. Also reads startup parameters.
 
@@ -470,7 +472,6 @@ Partial Public Class frmMain
 
             gstrParidade = "NONE"        'Padrão das comunicações seriais entre o Power Up e o MicroPC
             gstrBaudRate = "19200"
-            gstrNumPortaCom = "1"
             gbytID = 1                   'ID Default na comunicação para o caso de PowerUp
 
             stBarLblStatusIDEquip.Text = GetStrings(68 + gintLanguage) & " " & gbytID
