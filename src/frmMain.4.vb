@@ -22,6 +22,7 @@ Partial Public Class frmMain
         Dim intPosInPath As Short, strHoraModif As String
 
         Dim strTituloFile, strArquivoAberto, strDateHora As String
+        Dim blnTrabAberto As Boolean = True
 
         Try
 
@@ -41,7 +42,6 @@ Partial Public Class frmMain
             Next
 
             strArqLocal = strArquivoAberto
-            gobjFileStatus.FilePath = strArqLocal
 
             strNomeBase = gstrAppPathDB & "Trab.mdb"
 
@@ -78,8 +78,10 @@ Partial Public Class frmMain
                 Application.UseWaitCursor = False
                 Exit Sub
             End If
+            gobjFileStatus.FilePath = strArqLocal
 
             gdbTrab.Close()
+            blnTrabAberto = False
 
             '   Copia e reabre a base temporária
             '   Se ela já existir, mata (deleta)
@@ -93,6 +95,7 @@ Partial Public Class frmMain
 
             strNomeBase = gstrAppPathDB & "Trab.mdb"
             gdbTrab = DAODBEngine_definst.OpenDatabase(strNomeBase)
+            blnTrabAberto = True
 
             gintFlagControl = giFlagConfigParam.Idle
 
@@ -227,7 +230,7 @@ Partial Public Class frmMain
 
             strRotinaFileBaseTemp = ""
 
-            gdbTrab.Close()
+            If blnTrabAberto Then gdbTrab.Close()
 
             strRotinaFileBaseTemp = Dir(gstrAppPathDB & "Trab.mdb", FileAttribute.Normal)
 
