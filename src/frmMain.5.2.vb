@@ -267,9 +267,10 @@ Partial Public Class frmMain
                 strSourceFile = gstrAppPathDB & "Trab.mdb"
                 strTargetFile = gobjFileStatus.FilePath
 
-                ' The saved file is deleted first because CompactDatabase will not write over an
-                ' existing target.
-                Kill(strTargetFile)
+                ' CompactDatabase will not write over an existing target, so the copy goes to a
+                ' temporary file beside the saved one, which is replaced only once the copy exists.
+                Dim strTempFile As String = strTargetFile & ".tmp"
+                If System.IO.File.Exists(strTempFile) Then System.IO.File.Delete(strTempFile)
 
                 Dim arrFile() As String = strAuxFilePath.Split("\"c)
                 shtIndexofPath = arrFile.GetUpperBound(0)
@@ -278,11 +279,16 @@ Partial Public Class frmMain
                 ' Trab.mdb must be closed before it can serve as the compaction source.
                 gdbTrab.Close()
 
-                DAODBEngine_definst.CompactDatabase(strSourceFile, strTargetFile)
-                ' After the copy, the working database is reopened from Trab.mdb, not from the
-                ' saved file.
-                strTargetFile = gstrAppPathDB & "Trab.mdb"
-                gdbTrab = DAODBEngine_definst.OpenDatabase(strTargetFile)
+                Try
+                    DAODBEngine_definst.CompactDatabase(strSourceFile, strTempFile)
+                    If System.IO.File.Exists(strTargetFile) Then Kill(strTargetFile)
+                    System.IO.File.Move(strTempFile, strTargetFile)
+                Finally
+                    ' After the copy, the working database is reopened from Trab.mdb, not from the
+                    ' saved file.
+                    strTargetFile = gstrAppPathDB & "Trab.mdb"
+                    gdbTrab = DAODBEngine_definst.OpenDatabase(strTargetFile)
+                End Try
                 stBarTitle.Text = stbFileNAme
 
                 gobjFileStatus.FileSaved = True
@@ -549,8 +555,10 @@ Partial Public Class frmMain
 
 
             ' The form is made invisible before Show, so only Show makes it appear.
-            frmAux.Visible = False
-            frmAux.Show()
+            If frmAux IsNot Nothing Then
+                frmAux.Visible = False
+                frmAux.Show()
+            End If
 
 
             Call sub_AjustaMenuToolBar(mnuConfiguracao, Nothing, False, True, _tbToolBar_Configuracao, Nothing, False, True)
