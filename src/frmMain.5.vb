@@ -46,6 +46,8 @@ Partial Public Class frmMain
             lintBidSubType = lRec.Fields("EqId").Value
             lstrEquipName = lRec.Fields("Nome").Value.ToString
         Else
+            lRec.Close()
+            lobjDataBase.Close()
             GoTo TratarErro
         End If
         lRec.Close()
@@ -277,14 +279,20 @@ Partial Public Class frmMain
                                 MsgBox(GetStrings(277 + gintLanguage) & " " & pstrFileName & GetStrings(367 + gintLanguage) & " " & GetStrings(368 + gintLanguage), MsgBoxStyle.Critical) 'Arquivo criado com versão mais recente;Criar novo arquivo;;;;
                                 ' The user sees this message and then the generic one from
                                 ' TratarErro.
+                                lRecInfor.Close()
+                                lobjDataBase.Close()
                                 GoTo TratarErro
                             End If
                             If lintVersionMajor = My.Application.Info.Version.Major And lintVersionMinor > My.Application.Info.Version.Minor Then
                                 MsgBox(GetStrings(277 + gintLanguage) & " " & pstrFileName & GetStrings(367 + gintLanguage) & " " & GetStrings(368 + gintLanguage), MsgBoxStyle.Critical) 'Arquivo criado com versão mais recente;Criar novo arquivo;;;;
+                                lRecInfor.Close()
+                                lobjDataBase.Close()
                                 GoTo TratarErro
                             End If
                         Else
                             ' An Information table with no rows is rejected as well.
+                            lRecInfor.Close()
+                            lobjDataBase.Close()
                             GoTo TratarErro
                         End If
                         lRecInfor.Close()
@@ -316,9 +324,9 @@ Partial Public Class frmMain
                 Case fenmChangesTypes.chgUpdateAllConfigTable_WMT305
                     If lintBidSubType = 36 Or lintBidSubType = 37 Or lintBidSubType = 38 Or lintBidSubType = 39 Or lintBidSubType = 41 Or lintBidSubType = 42 Then
                         lblnCampoInserido(lintcont) = Not (Mod_DataBase.MOD_NeedToUpdateAllConfigTable(lobjDataBase, lstFieldVersionWBT(lintcont).TabName, lstFieldVersionWBT(lintcont).FieldName, "DEFVRF2_01"))
-                        lblnCampoInserido(lintcont) = Not (Mod_DataBase.MOD_NeedToUpdateAllConfigTable(lobjDataBase, lstFieldVersionWBT(lintcont).TabName, lstFieldVersionWBT(lintcont).FieldName, "TEMPCOEF"))
-                        lblnCampoInserido(lintcont) = Not (Mod_DataBase.MOD_NeedToUpdateAllConfigTable(lobjDataBase, lstFieldVersionWBT(lintcont).TabName, lstFieldVersionWBT(lintcont).FieldName, "THRE_FLT"))
-                        lblnCampoInserido(lintcont) = Not (Mod_DataBase.MOD_NeedToUpdateAllConfigTable(lobjDataBase, lstFieldVersionWBT(lintcont).TabName, lstFieldVersionWBT(lintcont).FieldName, "SSCO1"))
+                        lblnCampoInserido(lintcont) = lblnCampoInserido(lintcont) Or Not (Mod_DataBase.MOD_NeedToUpdateAllConfigTable(lobjDataBase, lstFieldVersionWBT(lintcont).TabName, lstFieldVersionWBT(lintcont).FieldName, "TEMPCOEF"))
+                        lblnCampoInserido(lintcont) = lblnCampoInserido(lintcont) Or Not (Mod_DataBase.MOD_NeedToUpdateAllConfigTable(lobjDataBase, lstFieldVersionWBT(lintcont).TabName, lstFieldVersionWBT(lintcont).FieldName, "THRE_FLT"))
+                        lblnCampoInserido(lintcont) = lblnCampoInserido(lintcont) Or Not (Mod_DataBase.MOD_NeedToUpdateAllConfigTable(lobjDataBase, lstFieldVersionWBT(lintcont).TabName, lstFieldVersionWBT(lintcont).FieldName, "SSCO1"))
                     End If
 
                 ' An unknown change type aborts the whole check.
@@ -593,13 +601,20 @@ TratarErro:
             End If
             rs.Close()
 
-            ' CompactDatabase does not write over an existing file; the dialog has already asked.
-            If Dir(strFilePath) <> "" Then
-                Kill(strFilePath)
-            End If
+            ' CompactDatabase does not write over an existing file, so the copy goes to a
+            ' temporary file that replaces the chosen one (the dialog has already asked) once it
+            ' exists.
+            If Dir(strFilePath & ".tmp") <> "" Then Kill(strFilePath & ".tmp")
             gdbTrab.Close()
-            DAODBEngine_definst.CompactDatabase(gstrAppPathDB & "Trab.mdb", strFilePath)
-            gdbTrab = DAODBEngine_definst.OpenDatabase(gstrAppPathDB & "Trab.mdb")
+            Try
+                DAODBEngine_definst.CompactDatabase(gstrAppPathDB & "Trab.mdb", strFilePath & ".tmp")
+                If Dir(strFilePath) <> "" Then
+                    Kill(strFilePath)
+                End If
+                System.IO.File.Move(strFilePath & ".tmp", strFilePath)
+            Finally
+                gdbTrab = DAODBEngine_definst.OpenDatabase(gstrAppPathDB & "Trab.mdb")
+            End Try
 
             gobjFileStatus.FilePath = strFilePath
             gobjFileStatus.FileSaved = True

@@ -432,6 +432,34 @@ Public Class CoreTests
     End Sub
 
     ''' <summary>
+    ''' File > Open of a WMT305 file whose configuration lacks the parameter TEMPCOEF (but holds
+    ''' SSCO1) brings its configuration table up to the current one.
+    ''' </summary>
+    <Fact>
+    Public Sub FileOpen_WMT305FileMissingAParameter_IsUpgraded()
+        ProgramaTeste.Abre()
+        FamaApoio.FechaTelas()
+        Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
+        Dim strDir As String = NovaPasta()
+        File.Copy(Mod_General.gstrAppPathDB & "Branco.mdb", strDir & "wmt.wbs")
+        Dim objBanco As DAO.Database = DAODBEngine_definst.OpenDatabase(strDir & "wmt.wbs")
+        objBanco.Execute("INSERT INTO Equipamento (EqIndex, EqId, Nome, Versao) VALUES (1, 36, 'WMT305', 1)")
+        Mod_DataBase.ModSub_CopiaTabela("WMT305_Config", gdbConst, objBanco, strDir, "wmt.wbs", "WMT305_Config")
+        Mod_DataBase.ModSub_CopiaTabela("WMT305_Modbus", gdbConst, objBanco, strDir, "wmt.wbs", "WMT305_Modbus")
+        objBanco.Execute("DELETE FROM WMT305_Config WHERE Mnemonico = 'TEMPCOEF'")
+        objBanco.Close()
+        Mod_Comm.gintOnLineStatus = 0
+        gobjFileStatus.FileOpened = False
+        Try
+            ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileOpen.PerformClick(), strDir & "wmt.wbs")
+            Assert.Equal(strDir & "wmt.wbs", gobjFileStatus.FilePath)
+            Assert.True(Mod_DataBase.MOD_NeedToUpdateAllConfigTable(gdbTrab, "WMT305_Config", "Mnemonico", "TEMPCOEF"))
+        Finally
+            FechaArquivo()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Tools > English keeps the language in the registry and re-translates frmMain's menus and the
     ''' open forms (Tools > Communication); Tools > Portuguese brings them back.
     ''' </summary>
