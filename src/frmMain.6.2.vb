@@ -75,9 +75,9 @@ Partial Public Class frmMain
                         Call MDC_SubGetFirmwareMajorMinorRevision(intFirmwareMajor, intFirmwareMinor, intFirmwareRev)
                         If gbytTipoConexao < 2 Then
                             If intEquipmentID = 1 Or intEquipmentID = 5 Or intEquipmentID = 6 Then
-                                ' Major and minor are compared separately. Example: 2.4 and 3.5
-                                ' use worker 1B, while 3.0 and 2.3 use worker 03.
-                                If (intFirmwareMajor >= 2) And (intFirmwareMinor >= 4) Then
+                                ' Firmware 2.4 or newer uses worker 1B. Example: 2.4, 3.0 and 3.5
+                                ' use worker 1B, while 2.3 uses worker 03.
+                                If (intFirmwareMajor > 2) Or ((intFirmwareMajor = 2) And (intFirmwareMinor >= 4)) Then
                                     ' Worker 11 must be idle before a status poll starts. If it is
                                     ' busy, it is cancelled and the poll waits for a later tick.
                                     If Not (bgwThread_Comm_11.IsBusy) Then
@@ -187,6 +187,7 @@ Partial Public Class frmMain
             bgwThread_Comm_03.CancelAsync()
             bgwThread_Comm_11.CancelAsync()
             bgwThread_Comm_03_WMP511.CancelAsync()
+            bgwThread_Comm_Status_WED701.CancelAsync()
         End If
         'Este trecho abre os forms on-line de comunicação automaticamente,
         'por exemplo o grafico (FrmVBChart)
