@@ -324,10 +324,10 @@ Partial Public Class frmMain
                                 End Select
                             End If
                         Next
-                        ' With the decrement and the increment at the end of the loop, slot 0 or 1
+                        ' With the decrement and the increment at the end of the loop, slot 0, 1 or 2
                         ' is examined again with its new entry. Each move empties one more slot at
                         ' the end, so the repeats stop.
-                        If intLoop < 2 Then
+                        If intLoop < 3 Then
                             intLoop = intLoop - 1
                         End If
                     End If

@@ -232,11 +232,19 @@ Public Class CoreTests
     Public Sub Ini_SaveThenSetup_KeepsTheSettingsAndTheRecentFiles()
         Dim strDir As String = NovaPasta()
         File.WriteAllText(strDir & "Linha1.wbs", "")
+        File.WriteAllText(strDir & "Linha2.wbs", "")
+        File.WriteAllText(strDir & "Linha4.wbs", "")
         Mod_General.gstrAppPath = strDir
         ReDim Mod_General.gstrFileHistoryName(4)
         ReDim Mod_General.gstrFileHistoryPath(4)
-        Mod_General.gstrFileHistoryPath(0) = strDir
+        For intSlot As Integer = 0 To 3
+            Mod_General.gstrFileHistoryPath(intSlot) = strDir
+        Next
         Mod_General.gstrFileHistoryName(0) = "Linha1.wbs"
+        Mod_General.gstrFileHistoryName(1) = "Linha2.wbs"
+        ' Gone from disk: the entry after it moves up into its slot.
+        Mod_General.gstrFileHistoryName(2) = "Linha3.wbs"
+        Mod_General.gstrFileHistoryName(3) = "Linha4.wbs"
         Mod_Comm.gbytTipoConexao = 2
         Mod_Comm.glngTimeOutUser = 1500
         Mod_Comm.gbytNumRetrans = 5
@@ -260,6 +268,8 @@ Public Class CoreTests
             Assert.Equal("Linha1.wbs", Mod_General.gstrFileHistoryName(0))
             Assert.Equal(strDir & "Linha1.wbs", objForm.mnuHistoryFilePath0.ToolTipText)
             Assert.StartsWith("1. ", objForm.mnuHistoryFilePath0.Text)
+            Assert.Equal(strDir & "Linha4.wbs", objForm.mnuHistoryFilePath2.ToolTipText)
+            Assert.StartsWith("3. ", objForm.mnuHistoryFilePath2.Text)
         End Using
     End Sub
 
