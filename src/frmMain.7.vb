@@ -36,6 +36,8 @@ Partial Public Class frmMain
             ReDim gstrFileHistoryName(4)    'Redimensiona vetor de historico de nomes de arquivos
             ReDim gstrFileHistoryPath(4)    'Redimensiona vetor de historico de caminhos de arquivos
 
+            gstrNumPortaCom = "1"
+
             Call Sub_INISetup()
 
 
@@ -133,8 +135,6 @@ Partial Public Class frmMain
             'Inicializa porta e id do usuário
             gstrParidade = "NONE"
             gstrBaudRate = "19200"
-
-            gstrNumPortaCom = "1"
 
             gbytID = 1
             stBarLblStatusIDEquip.Text = GetStrings(68 + gintLanguage) + " " + CStr(gbytID)
@@ -493,10 +493,11 @@ Partial Public Class frmMain
 
                 strFinalFileName = gobjFileStatus.FilePath
 
-                ' The old saved file is removed because CompactDatabase will not write over an
-                ' existing file. If it is already missing, Kill throws, nothing is written and the
-                ' message in the Catch is shown.
-                Kill(strFinalFileName)
+                ' CompactDatabase will not write over an existing file, so the working database is
+                ' compacted into a temporary file beside the saved one, and the old saved file is
+                ' replaced only once the new copy exists.
+                Dim strTempFileName As String = strFinalFileName & ".tmp"
+                If File.Exists(strTempFileName) Then File.Delete(strTempFileName)
 
                 ' The last path segment becomes the status bar title, e.g. "C:\Cfg\plant.mdb"
                 ' gives "plant.mdb".
@@ -507,10 +508,14 @@ Partial Public Class frmMain
                 ' Trab.mdb must be closed to compact it into the saved file, then reopened so work
                 ' can continue in it.
                 gdbTrab.Close()
-                DAODBEngine_definst.CompactDatabase(strInitialFileName, strFinalFileName)
-
-                strFinalFileName = gstrAppPathDB & "Trab.mdb"
-                gdbTrab = DAODBEngine_definst.OpenDatabase(strFinalFileName)
+                Try
+                    DAODBEngine_definst.CompactDatabase(strInitialFileName, strTempFileName)
+                    If File.Exists(strFinalFileName) Then Kill(strFinalFileName)
+                    File.Move(strTempFileName, strFinalFileName)
+                Finally
+                    strFinalFileName = gstrAppPathDB & "Trab.mdb"
+                    gdbTrab = DAODBEngine_definst.OpenDatabase(strFinalFileName)
+                End Try
 
                 stBarTitle.Text = strSaveFileName
 

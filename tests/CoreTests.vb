@@ -377,6 +377,11 @@ Public Class CoreTests
             Assert.True(File.Exists(strArquivo))
             Assert.Equal("linha.wbs", objMain.stBarTitle.Text)
             Assert.Equal(strArquivo, objMain.mnuHistoryFilePath0.ToolTipText)
+            ' File > Save writes the saved file again where it was removed meanwhile.
+            File.Delete(strArquivo)
+            objMain.Sub_IndicarMudanca(True)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileSave.PerformClick()))
+            Assert.True(File.Exists(strArquivo))
 
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileClose.PerformClick()))
             Assert.False(gobjFileStatus.FileOpened)
