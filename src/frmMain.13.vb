@@ -421,7 +421,6 @@ Err_Handler:
             If My.Computer.FileSystem.FileExists(gstrFileHistoryPath(intRecentFileNo) & gstrFileHistoryName(intRecentFileNo)) Then
                 'abrir arquvivo 
                 pFileName = str_FilePath
-                gobjFileStatus.FilePath = pFileName
                 pFileNameDB_Target = gstrAppPathDB & "Trab.mdb"
                 pFileNameDB_Source = Dir(gstrAppPathDB & "Trab.mdb")
                 ' Splits on backslashes: "C:\cfg\a.wbs" gives File_Last "a.wbs" and Path_Dir
@@ -448,6 +447,7 @@ Err_Handler:
                     System.Windows.Forms.Application.UseWaitCursor = False
                     Exit Function
                 End If
+                gobjFileStatus.FilePath = pFileName
 
                 ' The working database must be closed before its file can be deleted and replaced
                 ' below.

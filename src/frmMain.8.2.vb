@@ -25,9 +25,6 @@ Partial Public Class frmMain
                 'CORRIGE O ARQUIVO CASO ESTEJA COM ERRO DE COMPATIBILIDADE 
                 ' --- ALTERADO EM 08/07/2010 ---
                 strDB1 = strFileRecent
-                ' Set before the repair call, so it already holds the new path if that call fails
-                ' and the function exits.
-                gobjFileStatus.FilePath = strDB1
 
                 'Verifica se esta aberto o banco de trabalho (Trab.mdb)
                 strDB2 = gstrAppPathDB & gcstDBTrab
@@ -87,6 +84,9 @@ Partial Public Class frmMain
 
                 'seta flag de abertura de arquivo configuracao e atualiza barra de titulo
                 gdbTrab = DAODBEngine_definst.OpenDatabase(strDB2)
+
+                ' Set only once the file has been opened.
+                gobjFileStatus.FilePath = strDB1
 
                 gintFlagControl = giOpenFileConfig
                 gobjFileStatus.FileOpened = True
@@ -169,6 +169,8 @@ Partial Public Class frmMain
                 Call sub_AjustaMenuToolBar(mnuConfiguracao, Nothing, False, Nothing, Nothing, Nothing, Nothing, Nothing)
                 Call sub_AjustaMenuToolBar(mnuFileSaveAs, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
 
+                Funbln_OpenRecentFile = True
+
             End If
 
         End If
@@ -183,7 +185,7 @@ Partial Public Class frmMain
     ''' Option Compare Text makes these comparisons case-insensitive, so "C:\CFG\" matches
     ''' "c:\cfg\". Slots 0 to 3 are searched and the first match wins.
     ''' </summary>
-    Private Function Funbln_FileinRecentList(ByVal pintRecentFileNo As Integer, ByVal pstrFilePath As String, ByVal pstrFileName As String) As Boolean
+    Private Function Funbln_FileinRecentList(ByRef pintRecentFileNo As Integer, ByVal pstrFilePath As String, ByVal pstrFileName As String) As Boolean
         Dim lintaux As Integer = 0
 
         For lintaux = 0 To 3
@@ -235,6 +237,7 @@ Partial Public Class frmMain
                 If (gintOnLineStatus And giONLINE) Then
                     'Led indica que esta on_line
                     MsgBox(GetStrings(366 + gintLanguage), MsgBoxStyle.Information)
+                    Application.UseWaitCursor = False
                     Exit Sub
                 End If
 
@@ -245,6 +248,7 @@ Partial Public Class frmMain
 
                     ' Cancel leaves the current file and windows as they are.
                     If Msg = MsgBoxResult.Cancel Then
+                        Application.UseWaitCursor = False
                         Exit Sub
                     End If
                     If Msg = MsgBoxResult.Yes Then
@@ -284,6 +288,8 @@ Partial Public Class frmMain
         Exit Sub
 Trapping:    ' Rotina de erro caso 
         ' Ocorre erro se um formulario for aberto mas nao fisicamente
+        Application.UseWaitCursor = False
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
         Exit Sub
     End Sub
 
@@ -317,12 +323,14 @@ Trapping:    ' Rotina de erro caso
                 If (gintOnLineStatus And giONLINE) Then
                     'Led indica que esta on_line
                     MsgBox(GetStrings(366 + gintLanguage), MsgBoxStyle.Information)
+                    Application.UseWaitCursor = False
                     Exit Sub
                 End If
 
                 If gobjFileStatus.FileOpened And Not gobjFileStatus.FileSaved Or gobjFileStatus.FileOpened And gobjFileStatus.FileSaved And gobjFileStatus.Modified Then
                     Msg = MsgBox(GetStrings(187 + gintLanguage), MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore)
                     If Msg = MsgBoxResult.Cancel Then
+                        Application.UseWaitCursor = False
                         Exit Sub
                     End If
                     If Msg = MsgBoxResult.Yes Then
@@ -358,6 +366,8 @@ Trapping:    ' Rotina de erro caso
         Exit Sub
 Trapping:    ' Rotina de erro caso 
         ' Ocorre erro se um formulario for aberto mas nao fisicamente
+        Application.UseWaitCursor = False
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
         Exit Sub
     End Sub
 
@@ -398,12 +408,14 @@ Trapping:    ' Rotina de erro caso
                 If (gintOnLineStatus And giONLINE) Then
                     'Led indica que esta on_line
                     MsgBox(GetStrings(366 + gintLanguage), MsgBoxStyle.Information)
+                    Application.UseWaitCursor = False
                     Exit Sub
                 End If
 
                 If gobjFileStatus.FileOpened And Not gobjFileStatus.FileSaved Or gobjFileStatus.FileOpened And gobjFileStatus.FileSaved And gobjFileStatus.Modified Then
                     Msg = MsgBox(GetStrings(187 + gintLanguage), MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore)
                     If Msg = MsgBoxResult.Cancel Then
+                        Application.UseWaitCursor = False
                         Exit Sub
                     End If
                     If Msg = MsgBoxResult.Yes Then
@@ -439,6 +451,8 @@ Trapping:    ' Rotina de erro caso
         Exit Sub
 Trapping:    ' Rotina de erro caso 
         ' Ocorre erro se um formulario for aberto mas nao fisicamente
+        Application.UseWaitCursor = False
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
         Exit Sub
     End Sub
 
@@ -577,11 +591,13 @@ Trapping:    ' Rotina de erro caso
             If gintOnLineStatus And giGRAFICOS Then
                 'Atualiza o grafico caso esteja ativo'
                 If (intEquipID = giWUI211_Normal Or intEquipID = giWUI211_0800TO26 Or intEquipID = giWUI211_DEMO) Then
-                    blnFlagCommOK = frmVBChart.FunblnUpdateChartWUI211((Not (blnFlagCommOK)))
+                    blnFlagCommOK = frmWUI211_Chart.FunblnUpdateChartWUI211((Not (blnFlagCommOK)))
                 ElseIf (intEquipID = giWMP511_NoPrese_Normal) Then
                     blnFlagCommOK = frmVBChartWMP511.FunblnUpdateChartWMP511((Not (blnFlagCommOK)))
-                ElseIf (intEquipID = giWUC711Modbus Or intEquipID = giWUC712_2400_Canais_Error) Then
-                    blnFlagCommOK = frmVBChart.FunblnUpdateChartWUI211((Not (blnFlagCommOK)))
+                ElseIf (intEquipID = giWUC711Modbus) Then
+                    blnFlagCommOK = frmWUC711_Chart.FunblnUpdateChartWUC711((Not (blnFlagCommOK)))
+                ElseIf (intEquipID = giWUC712_2400_Canais_Error) Then
+                    blnFlagCommOK = frmWUC712_Chart.FunblnUpdateChartWUC712((Not (blnFlagCommOK)))
                 End If
             End If
 
@@ -634,7 +650,7 @@ Trapping:    ' Rotina de erro caso
     End Sub
 
     Private Sub bgwThread_Comm_11_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwThread_Comm_11.RunWorkerCompleted
-        If e.Result = 1 Then
+        If e.Result <> 0 Then
             ' Messages are suppressed once gblnStopLooking is set or the link is offline.
             If Not (gblnStopLooking) AndAlso gintOnLineStatus <> giOFFLINE Then
                 Select Case e.Result
@@ -647,7 +663,7 @@ Trapping:    ' Rotina de erro caso
                 End Select
             End If
         Else
-            ' Any result other than 1, including Nothing on success, refreshes the WMB101 screen
+            ' Success, where the result stays Nothing, refreshes the WMB101 screen
             ' when it is open.
             If MGE_CheckIsFormOpened(gcstFormName_WMB101_CONFIG) Then
                 frmWMB101_Config.Sub_AtualizaDisplay(gintIndexMenuWMB101)
