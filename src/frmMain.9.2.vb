@@ -335,7 +335,7 @@ Partial Public Class frmMain
                 '-------- Forçar valor de BRIX para valor medido-----------
                 'Leitura do registrador BRIX
                 strSQLPetro = "SELECT * FROM [" & Nome_Tabela & "_Modbus] WHERE Mnemonico = 'BRIX' ;"
-                ' BRIX is copied to sngVazaoV only inside the open-form check, unlike DEFA and
+                ' BRIX is copied to sngVazaoV outside the open-form check, like DEFA and
                 ' ATEN.
                 sngBombStart = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQLPetro, "Mnemonico")
                 If Not sngBombStart = -1 Then
@@ -344,8 +344,8 @@ Partial Public Class frmMain
                         frmWMT305_Config.txtDEF_BRIX_RF2.Text = sngBombStart
                         frmWMT305_Config.txtATEN_BRIX_RF1.Text = sngBombStart
                         frmWMT305_Config.txtATEN_BRIX_RF2.Text = sngBombStart
-                        sngVazaoV = sngBombStart
                     End If
+                    sngVazaoV = sngBombStart
                 End If
 
                 'Leitura do registrador Temp Ambiente
@@ -463,11 +463,13 @@ Partial Public Class frmMain
         If ((gintOnLineStatus And 4) = 4) Then
             '                                    Al. I    Al. II   RS232
             If (intModelProg = 1 Or intModelProg = 5 Or intModelProg = 6) Then 'Controlador de temperatura WUI211
-                blnIsValid = frmVBChart.FunblnUpdateChartWUI211(Not blnIsValid)
+                blnIsValid = frmWUI211_Chart.FunblnUpdateChartWUI211(Not blnIsValid)
             ElseIf (intModelProg = 4) Then 'Controlador de temperatura WMP511
                 blnIsValid = frmVBChartWMP511.FunblnUpdateChartWMP511(Not blnIsValid)
-            ElseIf (intModelProg = 2 Or intModelProg = 26) Then
-                blnIsValid = frmVBChart.FunblnUpdateChartWUI211(Not blnIsValid)
+            ElseIf (intModelProg = 2) Then
+                blnIsValid = frmWUC711_Chart.FunblnUpdateChartWUC711(Not blnIsValid)
+            ElseIf (intModelProg = 26) Then
+                blnIsValid = frmWUC712_Chart.FunblnUpdateChartWUC712(Not blnIsValid)
             ElseIf (intModelProg = 11) Then
                 blnIsValid = frmWMB101_Chart.FunblnUpdateChartWMB101(Not blnIsValid)
             ElseIf (intModelProg = 12 Or intModelProg = 13 Or intModelProg = 14 Or intModelProg = 15) Then
