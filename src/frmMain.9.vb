@@ -28,10 +28,9 @@ Partial Public Class frmMain
 
         ' Sub_GetLanguage below reads the language from this registry value, so the write must
         ' come first.
-        My.Computer.Registry.LocalMachine.CreateSubKey("Software\Fenbenix\Garravel").
-            SetValue("linguagem", "2")
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Fenbenix\Garravel", "linguagem", "2")
 
-        stChaveTeste = CStr(My.Computer.Registry.LocalMachine.CreateSubKey("Software\Fenbenix\Garravel").GetValue("linguagem"))
+        stChaveTeste = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Fenbenix\Garravel", "linguagem", Nothing))
 
         Sub_GetLanguage()  '' preenche de acordo com a linguagem escolhida
 
