@@ -51,8 +51,8 @@ Public Class frmMessageError
 
             Select Case .TipoAction
 
-                ' The main form is disabled here and never re-enabled by this form, as OK ends the
-                ' program for this type.
+                ' The main form is disabled here; OK ends the program for this type, and the
+                ' offline button re-enables the main form before closing.
                 Case 1
                     ' Show close Program Button
                     cmdOk.Visible = True
@@ -81,8 +81,8 @@ Public Class frmMessageError
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
 
-        'Make it an MDI child form
-        Me.MdiParent = frmMain
+        'Make it an MDI child form, but for type 1, which disables the main form and its children
+        If gstrMessageError.TipoAction <> 1 Then Me.MdiParent = frmMain
 
         ' Constructing this dialog also shows the main form it is parented to.
         frmMain.Show()
@@ -106,6 +106,11 @@ Public Class frmMessageError
 
         ' Put the comm Off-Line
         frmMain.stBarLblOnOff.Text = "Offline"
+
+        ' Type 1 disabled the main form at load
+        If gstrMessageError.TipoAction = 1 Then
+            frmMain.Enabled = True
+        End If
 
         Me.Close()
 
