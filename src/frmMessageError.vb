@@ -48,7 +48,7 @@ Public Class frmMessageError
         Select Case gstrMessageError.TipoAction
             Case 1 'apenas avisa e sai do programa
                 cmdOk.Visible = True
-                ' Case 1 disables the main window, and nothing here enables it again.
+                ' Case 1 disables the main window, and the offline button enables it again.
                 frmMain.Enabled = False
             Case 2 'dizendo que deve sair dos parametros
             Case 3
@@ -68,7 +68,8 @@ Public Class frmMessageError
 
         ' Add any initialization after the InitializeComponent() call.
 
-        Me.MdiParent = frmMain
+        ' Type 1 disables the main window, and with it its MDI children: that dialog stands alone.
+        If gstrMessageError.TipoAction <> 1 Then Me.MdiParent = frmMain
         ' The main window is made the MDI parent and shown before this dialog appears.
         frmMain.Show()
     End Sub
@@ -90,6 +91,7 @@ Public Class frmMessageError
         frmMain.sbarLbl_Rx.Visible = False
         frmMain.sbarLbl_Tx.Visible = False
         frmMain.stBarLblOnOff.Text = "Offline"
+        If gstrMessageError.TipoAction = 1 Then frmMain.Enabled = True
 
         Me.Close()
     End Sub
