@@ -198,10 +198,12 @@ Partial Public Class frmMonit_Alarmes
             intEndInic = CType(rsModbus.Fields("Offset").Value, Integer)
         Else
             MsgBox("Erro de leitura", MsgBoxStyle.Critical)
+            rsModbus.Close()
             Exit Sub
         End If
 
         rsModbus.MoveFirst()
+        rsModbus.Close()
 
         strModbus = Nothing
 
@@ -373,10 +375,11 @@ trata_erro:
     ''' </summary>
     Public Function funbln_GetStatusAlarm(ByRef pintVlrMSA1 As Integer, ByRef pintVlrMSA2 As Integer, ByRef pintSR01 As Integer) As Boolean
 
+        Dim rsWUI211 As DAO.Recordset = Nothing
+
         Try
 
             Dim strQuery As String = ""
-            Dim rsWUI211 As DAO.Recordset
 
             Dim intIDEqui As Integer = 0
             Dim strNomeEqui As String = ""
@@ -407,6 +410,7 @@ trata_erro:
                 Loop
 
             Else
+                rsWUI211.Close()
                 Return Not funbln_GetStatusAlarm
             End If
 
@@ -416,6 +420,7 @@ trata_erro:
 
         Catch ex As Exception
 
+            If rsWUI211 IsNot Nothing Then rsWUI211.Close()
             Return False
 
         End Try
@@ -524,6 +529,8 @@ trata_erro:
                 intEndInic = CType(rsModbus.Fields("Offset").Value, Integer)
             Else
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+                rsModbus.Close()
+                ReDim Preserve gAsyncCmmdSend(0 To intNumOfBytes - 1)
                 Exit Sub
             End If
 

@@ -327,10 +327,12 @@ Partial Public Class frmMonit_Alarmes
             intOffset = rst!Offset
         Else
             MsgBox("Erro de leitura", MsgBoxStyle.Critical)
+            rst.Close()
             Exit Sub
         End If
         Debug.WriteLine(intQtdBytes)
         rst.MoveFirst()
+        rst.Close()
 
 
         strSend = Nothing
@@ -496,7 +498,7 @@ TheError:
     ''' </summary>
     Public Function funbln_GetStatusAlarm(ByRef pintVlrMSA1 As Integer, ByRef pintVlrMSA2 As Integer, ByRef pintSR01 As Integer) As Boolean
         Dim strSQL As String = ""
-        Dim rst As DAO.Recordset
+        Dim rst As DAO.Recordset = Nothing
         Dim sType As Integer
         Dim sTipoNome As String
 
@@ -523,12 +525,14 @@ TheError:
             Else
                 ' The function's own value is still False here, so this returns True and leaves
                 ' the ByRef values as passed in.
+                rst.Close()
                 Return Not funbln_GetStatusAlarm
 
             End If
             rst.Close()
             Return True
         Catch ex As Exception
+            If rst IsNot Nothing Then rst.Close()
             Return False
         End Try
     End Function
