@@ -32,6 +32,8 @@ Partial Public Class frmMonit_Alarmes
             If rs.EOF = False Then
                 ofsetOffSet = rs.Fields("Offset").Value
             Else
+                rs.Close()
+                ReDim Preserve gAsyncCmmdSend(0 To lngNo - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
 
@@ -90,6 +92,8 @@ Partial Public Class frmMonit_Alarmes
             If rs.EOF = False Then
                 ofsetOffSet = rs.Fields("Offset").Value
             Else
+                rs.Close()
+                ReDim Preserve gAsyncCmmdSend(0 To lngNo - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
 
@@ -130,6 +134,8 @@ Partial Public Class frmMonit_Alarmes
             If rs.EOF = False Then
                 ofsetOffSet = rs.Fields("Offset").Value
             Else
+                rs.Close()
+                ReDim Preserve gAsyncCmmdSend(0 To lngNo - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
 
