@@ -37,6 +37,8 @@ Partial Public Class frmMonit_Alarmes
                     intOffset = rs.Fields("Offset").Value
                 Else
                     'Comando não está definido
+                    rs.Close()
+                    ReDim Preserve gAsyncCmmdSend(lngNumCmmnd - 1)
                     MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
@@ -88,6 +90,8 @@ Partial Public Class frmMonit_Alarmes
                     intOffset = rs.Fields("Offset").Value
                 Else
                     'Comando não está definido
+                    rs.Close()
+                    ReDim Preserve gAsyncCmmdSend(lngNumCmmnd - 1)
                     MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
@@ -145,6 +149,8 @@ Partial Public Class frmMonit_Alarmes
                     intOffset = rs.Fields("Offset").Value
                 Else
                     'Comando não está definido
+                    rs.Close()
+                    ReDim Preserve gAsyncCmmdSend(lngNumCmmnd - 1)
                     MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
@@ -189,6 +195,8 @@ Partial Public Class frmMonit_Alarmes
                     intOffset = rs.Fields("Offset").Value
                 Else
                     'Comando não está definido
+                    rs.Close()
+                    ReDim Preserve gAsyncCmmdSend(lngNumCmmnd - 1)
                     MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
