@@ -60,11 +60,13 @@ Public Class frmmonitoracao
         lblErros.Text = GetStrings(608 + gintLanguage)
 
 
-        DataGridView1.Columns("colEndModbus").HeaderText = GetStrings(609 + gintLanguage)
-        DataGridView1.Columns("colValor").HeaderText = GetStrings(610 + gintLanguage)
-        DataGridView1.Columns("colTimeStamp").HeaderText = GetStrings(611 + gintLanguage)
-        DataGridView1.Columns("colMnemonico").HeaderText = GetStrings(612 + gintLanguage)
-        DataGridView1.Columns("colDescricao").HeaderText = GetStrings(613 + gintLanguage)
+        If DataGridView1.Columns.Contains("colEndModbus") Then
+            DataGridView1.Columns("colEndModbus").HeaderText = GetStrings(609 + gintLanguage)
+            DataGridView1.Columns("colValor").HeaderText = GetStrings(610 + gintLanguage)
+            DataGridView1.Columns("colTimeStamp").HeaderText = GetStrings(611 + gintLanguage)
+            DataGridView1.Columns("colMnemonico").HeaderText = GetStrings(612 + gintLanguage)
+            DataGridView1.Columns("colDescricao").HeaderText = GetStrings(613 + gintLanguage)
+        End If
 
 
         DataGridView1.Refresh()
@@ -80,10 +82,11 @@ Public Class frmmonitoracao
     ''' own connection and command, not the class fields.
     ''' </summary>
     Public Sub Sub_PopulateDataGrid()
+        Dim conn As New System.Data.OleDb.OleDbConnection
+        Dim cmd As New System.Data.OleDb.OleDbCommand
+        Dim reader As OleDb.OleDbDataReader = Nothing
         Try
             Dim strSQLString As String = Nothing
-            Dim conn As New System.Data.OleDb.OleDbConnection
-            Dim cmd As New System.Data.OleDb.OleDbCommand
 
             conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
             Select Case conn.State
@@ -135,7 +138,7 @@ Public Class frmmonitoracao
             End If
 
             DataGridView1.Rows.Clear()
-            Dim reader As OleDb.OleDbDataReader = cmd.ExecuteReader()
+            reader = cmd.ExecuteReader()
             Dim strDescrição As String = " "
             While reader.Read()
                 ' A null description becomes a single space.
@@ -151,6 +154,8 @@ Public Class frmmonitoracao
             conn.Close()
             cmd.Dispose()
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            conn.Close()
             MsgBox("Erro interno.", MsgBoxStyle.Exclamation)
         End Try
 
@@ -164,11 +169,12 @@ Public Class frmmonitoracao
     ''' </summary>
     Public Function Funbln_AtualizaCamposDataGrid() As Boolean
 
+        Dim conn As New System.Data.OleDb.OleDbConnection
+        Dim cmd As New System.Data.OleDb.OleDbCommand
+        Dim reader As OleDb.OleDbDataReader = Nothing
         Try
             Funbln_AtualizaCamposDataGrid = False
             Dim str As String = Nothing
-            Dim conn As New System.Data.OleDb.OleDbConnection
-            Dim cmd As New System.Data.OleDb.OleDbCommand
 
             conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
             Select Case conn.State
@@ -194,7 +200,7 @@ Public Class frmmonitoracao
 
             cmd.CommandText = str
 
-            Dim reader As OleDb.OleDbDataReader = cmd.ExecuteReader()
+            reader = cmd.ExecuteReader()
             Dim i As Short = 0
             While reader.Read()
 
@@ -208,6 +214,8 @@ Public Class frmmonitoracao
             cmd.Dispose()
             Funbln_AtualizaCamposDataGrid = True
         Catch exc As Exception
+            If reader IsNot Nothing Then reader.Close()
+            conn.Close()
             Funbln_AtualizaCamposDataGrid = False
         End Try
 
@@ -511,7 +519,7 @@ error_handler:
             byte_cnt = rsTrab.RecordCount
         End If
         Debug.WriteLine(byte_cnt)
-        rsTrab.MoveFirst()
+        rsTrab.Close()
         strAuxRead = Nothing
         ' Registers are read in packages of up to 100. With 250 records: 250 \ 100 + 1 = 3
         ' packages, and the last one asks for 250 Mod 100 = 50. When the count is an exact
@@ -966,8 +974,8 @@ error_handler:
     End Sub
 
     Private Sub DataGridView1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyUp
-        ' KeyValue is kept only when no row is selected.
-        fintRow = e.KeyValue
+        ' The current cell's row is kept only when no row is selected.
+        If DataGridView1.CurrentCell IsNot Nothing Then fintRow = DataGridView1.CurrentCell.RowIndex
         Dim row As DataGridViewRow
         For Each row In DataGridView1.SelectedRows()
             fintRow = row.Index
@@ -985,17 +993,17 @@ error_handler:
     End Sub
 
     Private Sub DataGridView1_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseWheel
-        ' Moves fintRow by two rows per wheel event, with no bounds. FunBlnUpdateGrid clamps only
-        ' negative values.
+        ' Moves fintRow by two rows per wheel event, stopping at the last row. FunBlnUpdateGrid
+        ' clamps negative values.
         If e.Delta > 0 Then
             fintRow = fintRow - 2
         Else
-            fintRow = fintRow + 2
+            fintRow = Math.Min(fintRow + 2, DataGridView1.Rows.Count - 1)
         End If
     End Sub
 
     Private Sub DataGridView1_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles DataGridView1.Scroll
-        fintRow = e.NewValue
+        If e.ScrollOrientation = ScrollOrientation.VerticalScroll Then fintRow = e.NewValue
     End Sub
 
     Private Sub frmmonitoracao_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing

@@ -54,11 +54,13 @@ Public Class frmmonitoracao
         lblNumOfRegistries.Text = GetStrings(157 + gintLanguage)
         cmbExportToExcel.Text = GetStrings(607 + gintLanguage)
         lblErros.Text = GetStrings(608 + gintLanguage)
-        DataGridView1.Columns("colEndModbus").HeaderText = GetStrings(609 + gintLanguage)
-        DataGridView1.Columns("colValor").HeaderText = GetStrings(610 + gintLanguage)
-        DataGridView1.Columns("colTimeStamp").HeaderText = GetStrings(611 + gintLanguage)
-        DataGridView1.Columns("colMnemonico").HeaderText = GetStrings(612 + gintLanguage)
-        DataGridView1.Columns("colDescricao").HeaderText = GetStrings(613 + gintLanguage)
+        If DataGridView1.Columns.Contains("colEndModbus") Then
+            DataGridView1.Columns("colEndModbus").HeaderText = GetStrings(609 + gintLanguage)
+            DataGridView1.Columns("colValor").HeaderText = GetStrings(610 + gintLanguage)
+            DataGridView1.Columns("colTimeStamp").HeaderText = GetStrings(611 + gintLanguage)
+            DataGridView1.Columns("colMnemonico").HeaderText = GetStrings(612 + gintLanguage)
+            DataGridView1.Columns("colDescricao").HeaderText = GetStrings(613 + gintLanguage)
+        End If
 
         DataGridView1.Refresh()
     End Sub
@@ -66,9 +68,10 @@ Public Class frmmonitoracao
 
     End Sub
     Public Sub Sub_PopulateDataGrid()
+        Dim conn As OleDbConnection = New OleDbConnection()
+        Dim cmd As OleDbCommand = New OleDbCommand()
+        Dim ldr1 As OleDbDataReader = Nothing
         Try
-            Dim conn As OleDbConnection = New OleDbConnection()
-            Dim cmd As OleDbCommand = New OleDbCommand()
 
             ' The Jet 4.0 OLE DB provider is 32-bit only, so the process must run as 32-bit to
             ' open Trab.mdb.
@@ -118,7 +121,7 @@ Public Class frmmonitoracao
                 cmd.CommandText = strSQLSentence
             End If
             DataGridView1.Rows.Clear()
-            Dim ldr1 As OleDbDataReader = cmd.ExecuteReader
+            ldr1 = cmd.ExecuteReader
             'Preenchimento do DataGridView
             Do While ldr1.Read
                 Dim strDescricao1 As String = " "
@@ -140,6 +143,8 @@ Public Class frmmonitoracao
             cmd.Dispose()
 
         Catch ex As Exception
+            If ldr1 IsNot Nothing Then ldr1.Close()
+            conn.Close()
             MsgBox("Erro interno.", MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -151,6 +156,9 @@ Public Class frmmonitoracao
     Public Function Funbln_AtualizaCamposDataGrid() As Boolean
 
         Dim strSQLSentence As String
+        Dim conn As OleDbConnection = New OleDbConnection()
+        Dim cmd As OleDbCommand = New OleDbCommand()
+        Dim ldr1 As OleDbDataReader = Nothing
 
         Try
             ' Inicializa o retorno da funcao, utilizado para saber se a funcao foi concluida OK.
@@ -158,10 +166,6 @@ Public Class frmmonitoracao
 
             ' Atribui NULL a variável strSQLSentence.
             strSQLSentence = Nothing
-
-            ' Instanciacao de objeto
-            Dim conn As OleDbConnection = New OleDbConnection()
-            Dim cmd As OleDbCommand = New OleDbCommand()
 
             ' Conexao
             conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
@@ -186,7 +190,7 @@ Public Class frmmonitoracao
                 strSQLSentence = "SELECT" & " Modbus_End , Valor , Timestamp , Mnemonico , Descricao" & strEndModbus & "  FROM [" & strNomeEqui & "_Modbus] WHERE Pertence = True ORDER BY Modbus_End ASC; "
             End If
             cmd.CommandText = strSQLSentence
-            Dim ldr1 As OleDbDataReader = cmd.ExecuteReader
+            ldr1 = cmd.ExecuteReader
             'Preenchimento do DataGridView
 
             Dim intNumOfreg As Short = 0
@@ -207,6 +211,8 @@ Public Class frmmonitoracao
             Exit Function
 
         Catch ex As Exception
+            If ldr1 IsNot Nothing Then ldr1.Close()
+            conn.Close()
             Funbln_AtualizaCamposDataGrid = False
             Exit Function
         End Try
@@ -487,7 +493,7 @@ err_Routine:
             rstMonit.MoveLast(0)
             lintTotalReg = rstMonit.RecordCount
         End If
-        rstMonit.MoveFirst()
+        rstMonit.Close()
         gstrBufferSend = Chr(0)
 
         ' Calcula total de scans a realizar
@@ -990,7 +996,7 @@ err_Routine:
 
     Private Sub DataGridView1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyUp
 
-        fintRow = e.KeyValue
+        If DataGridView1.CurrentCell IsNot Nothing Then fintRow = DataGridView1.CurrentCell.RowIndex
         Dim row As DataGridViewRow
         For Each row In DataGridView1.SelectedRows
             fintRow = row.Index
@@ -1011,16 +1017,16 @@ err_Routine:
 
         If e.Delta > 0 Then
             ' Moves two rows per wheel notch whatever the delta size. FunBlnUpdateGrid clamps the
-            ' result at 0.
+            ' result at 0, and the last row stops it going down.
             fintRow = fintRow - 2
         Else
-            fintRow = fintRow + 2
+            fintRow = Math.Min(fintRow + 2, DataGridView1.Rows.Count - 1)
         End If
 
     End Sub
 
     Private Sub DataGridView1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles DataGridView1.Scroll
-        fintRow = e.NewValue
+        If e.ScrollOrientation = ScrollOrientation.VerticalScroll Then fintRow = e.NewValue
     End Sub
 
 
