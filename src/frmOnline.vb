@@ -17,7 +17,7 @@ Public Class frmOnline
     Private fbytIDInicial As Byte = 1
     Private fbytIDFinal As Byte = 1
     ''' <summary>
-    ''' Status byte of the last device that reported one, kept across addresses and scans.
+    ''' Status byte of the device being read, 0 when its reply carries none.
     ''' </summary>
     Private fintStatus As Integer = 0
 #End Region ' Variaveis Gerais
@@ -163,6 +163,14 @@ Public Class frmOnline
             ' No scan is started while communication polling is active.
             If gblnIsCommPolling.IsCommPoll = True Then
                 MsgBox(GetStrings(CInt(96 + gintLanguage)), MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
+                If dgViewScan.Rows.Count > 0 Then 'habita botões se modelos foram selecionados
+                    cmdUpl.Enabled = True
+                    cmdCommPrm.Enabled = True
+                    If gobjFileStatus.FileOpened Then cmdDwl.Enabled = True
+                End If
+                cmdParar.Enabled = False
+                cmdSair.Enabled = True
+                cmdProcurar.Enabled = True
                 Exit Sub
             End If
 
@@ -342,6 +350,7 @@ Public Class frmOnline
                         cmdSair.Enabled = True
                         cmdProcurar.Enabled = True
                         Me.lblInformation.Text = GetStrings(CInt(290 + gintLanguage))
+                        Application.UseWaitCursor = False 'Fim do ciclo de espera
                         frmMain.sbarLbl_Rx.Visible = False
                         frmMain.sbarLbl_Tx.Visible = False
                         dgTotalEquip.Rows.Clear()
@@ -389,6 +398,7 @@ Public Class frmOnline
                             Dim strSetorCarac1 As String = ""
                             Dim strSetorCarac2 As String = ""
                             Dim blnErrorComd51 As Boolean = False
+                            fintStatus = 0
 
                             'verifica se é um equipamento Wirebus
                             Dim AsciiInteger As Integer = Asc(Mid(strRecBuff, 4, 1))
@@ -474,9 +484,7 @@ Public Class frmOnline
                                             End If
                                             ' For this ID the status comes from byte 13. The
                                             ' branches for IDs 1, 4, 5, 6, 10 and 12 to 15 do not
-                                            ' set fintStatus, so their rows carry the value left
-                                            ' by the last device that set it, or 0 if none has
-                                            ' since the form was created.
+                                            ' set fintStatus, so their rows carry 0.
                                             fintStatus = Asc(Mid(strRecBuff, 13, 1))
 
                                         ElseIf NuId = 11 Then
@@ -1409,15 +1417,15 @@ Public Class frmOnline
                 Dim RevVersaoFirmware As Integer = Nothing
                 Call Mod_Comm.FunGetFirmwareVersion(MaiorVersaoFirmware, MenorVersaoFirmware, RevVersaoFirmware)
 
-                ' Each firmware part is compared with its own minimum, and every group also needs
-                ' bit 0, the on-line bit, to be set.
-                If (gintOnLineStatus And 1) <> 0 And (MaiorVersaoFirmware >= 1 And MenorVersaoFirmware >= 1) Then
+                ' The firmware version is compared as major, then minor, then revision, and every
+                ' group also needs bit 0, the on-line bit, to be set.
+                If (gintOnLineStatus And 1) <> 0 And (MaiorVersaoFirmware > 1 Or (MaiorVersaoFirmware = 1 And MenorVersaoFirmware >= 1)) Then
                     frmWMT305_Config.gbAutoLimpante.Enabled = True
                 Else
                     frmWMT305_Config.gbAutoLimpante.Enabled = False
                 End If
 
-                If (gintOnLineStatus And 1) <> 0 And (MaiorVersaoFirmware >= 2 And MenorVersaoFirmware >= 3) Then
+                If (gintOnLineStatus And 1) <> 0 And (MaiorVersaoFirmware > 2 Or (MaiorVersaoFirmware = 2 And MenorVersaoFirmware >= 3)) Then
                     frmWMT305_Config.gbCoefTemp.Visible = True
                     frmWMT305_Config.gbTempRef.Visible = True
                 Else
@@ -1426,7 +1434,7 @@ Public Class frmOnline
 
                 End If
 
-                If (gintOnLineStatus And 1) <> 0 And (MaiorVersaoFirmware >= 2 And MenorVersaoFirmware >= 3 And RevVersaoFirmware >= 16) Then
+                If (gintOnLineStatus And 1) <> 0 And (MaiorVersaoFirmware > 2 Or (MaiorVersaoFirmware = 2 And (MenorVersaoFirmware > 3 Or (MenorVersaoFirmware = 3 And RevVersaoFirmware >= 16)))) Then
                     frmWMT305_Config.gbdThresholdFiltro.Visible = True
                     frmWMT305_Config.gbdNumPtsBrix.Visible = True
                 Else
@@ -1601,8 +1609,8 @@ Public Class frmOnline
         lblIPAddress.Text = gstrENIP
         lblPortaE.Text = CStr(gintENPort)
 
-        ' Only type 1 shows the serial settings; every other value shows the network ones.
-        If gbytTipoConexao = 1 Then
+        ' Types below 2, the serial links, show the serial settings; every other value shows the network ones.
+        If gbytTipoConexao < 2 Then
             cmbParity.Visible = True
             lblParity.Visible = True
             cmbPort.Visible = True

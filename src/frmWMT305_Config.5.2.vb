@@ -364,19 +364,18 @@ Partial Public Class frmWMT305_Config
         Dim svrsoft, svrhard, fsngNV3 As Integer
         Call FunGetFirmwareVersion(svrsoft, svrhard, fsngNV3)
 
-        ' The firmware check requires both the software and the hardware number to reach the
-        ' threshold on their own. Software 3 with hardware 0 still disables the group. Offline
-        ' (bit 0 of gintOnLineStatus clear) always disables it.
-        If CBool(gintOnLineStatus And &H1) And (svrsoft >= 1 And svrhard >= 1) Then
+        ' The firmware version is compared as major (svrsoft), then minor (svrhard), then NV3, so
+        ' 3.0 enables the group. Offline (bit 0 of gintOnLineStatus clear) always disables it.
+        If CBool(gintOnLineStatus And &H1) And (svrsoft > 1 Or (svrsoft = 1 And svrhard >= 1)) Then
             gbAutoLimpante.Enabled = True
 
         Else
             gbAutoLimpante.Enabled = False
         End If
 
-        ' Temperature coefficient and reference temperature need software 2 or higher and hardware
-        ' 3 or higher, while online.
-        If CBool(gintOnLineStatus And &H1) And (svrsoft >= 2 And svrhard >= 3) Then
+        ' Temperature coefficient and reference temperature need version 2.3 or higher, while
+        ' online.
+        If CBool(gintOnLineStatus And &H1) And (svrsoft > 2 Or (svrsoft = 2 And svrhard >= 3)) Then
             gbCoefTemp.Visible = True
             gbTempRef.Visible = True
         Else
@@ -384,9 +383,8 @@ Partial Public Class frmWMT305_Config
             gbTempRef.Visible = False
         End If
 
-        ' The filter threshold and Brix point count need the same versions as the temperature
-        ' groups plus NV3 of at least 16.
-        If CBool(gintOnLineStatus And &H1) And (svrsoft >= 2 And svrhard >= 3 And fsngNV3 >= 16) Then
+        ' The filter threshold and Brix point count need version 2.3.16 or higher.
+        If CBool(gintOnLineStatus And &H1) And (svrsoft > 2 Or (svrsoft = 2 And (svrhard > 3 Or (svrhard = 3 And fsngNV3 >= 16)))) Then
             Me.gbdThresholdFiltro.Visible = True
             Me.gbdNumPtsBrix.Visible = True
 

@@ -58,15 +58,15 @@ Partial Public Class frmWMT305_Config
         Dim pintMinorVersion As Integer = 0
         Dim pintSubMinorVersion As Integer = 0
         Call FunGetFirmwareVersion(pintMajorVersion, pintMinorVersion, pintSubMinorVersion)
-        ' Requires bit 0 of gintOnLineStatus, and each firmware version part is compared on its
-        ' own against its threshold.
-        If (gintOnLineStatus And 1) = CByte(1) And pintMajorVersion >= 1 And pintMinorVersion >= 1 Then
+        ' Requires bit 0 of gintOnLineStatus, and the firmware version is compared as major, then
+        ' minor, then sub-minor.
+        If (gintOnLineStatus And 1) = CByte(1) And (pintMajorVersion > 1 Or (pintMajorVersion = 1 And pintMinorVersion >= 1)) Then
             gbAutoLimpante.Enabled = True
         Else
             gbAutoLimpante.Enabled = False
         End If
 
-        If (gintOnLineStatus And 1) = CByte(1) And pintMajorVersion >= 2 And pintMinorVersion >= 3 Then
+        If (gintOnLineStatus And 1) = CByte(1) And (pintMajorVersion > 2 Or (pintMajorVersion = 2 And pintMinorVersion >= 3)) Then
             gbCoefTemp.Visible = True
             gbTempRef.Visible = True
         Else
@@ -74,9 +74,8 @@ Partial Public Class frmWMT305_Config
             gbTempRef.Visible = False
 
         End If
-        ' Adds the sub-minor part to the same test as the block above, so both threshold groups
-        ' need at least 2.3 and sub-minor 16.
-        If (gintOnLineStatus And 1) = CByte(1) And pintMajorVersion >= 2 And pintMinorVersion >= 3 And pintSubMinorVersion >= 16 Then
+        ' Both threshold groups need at least 2.3.16.
+        If (gintOnLineStatus And 1) = CByte(1) And (pintMajorVersion > 2 Or (pintMajorVersion = 2 And (pintMinorVersion > 3 Or (pintMinorVersion = 3 And pintSubMinorVersion >= 16)))) Then
             Me.gbdThresholdFiltro.Visible = True
             Me.gbdNumPtsBrix.Visible = True
         Else
@@ -84,8 +83,8 @@ Partial Public Class frmWMT305_Config
             Me.gbdNumPtsBrix.Visible = False
         End If
 
-        ' Simulated retransmission output needs sub-minor 17 on top of the 2.3 test.
-        If (gintOnLineStatus And 1) = CByte(1) And pintMajorVersion >= 2 And pintMinorVersion >= 3 And pintSubMinorVersion >= 17 Then
+        ' Simulated retransmission output needs at least 2.3.17.
+        If (gintOnLineStatus And 1) = CByte(1) And (pintMajorVersion > 2 Or (pintMajorVersion = 2 And (pintMinorVersion > 3 Or (pintMinorVersion = 3 And pintSubMinorVersion >= 17)))) Then
             Me.gbSimSaidaRetrans1.Visible = True
         Else
             Me.gbSimSaidaRetrans1.Visible = False

@@ -207,6 +207,11 @@ Public Class SharedScreensTests
         Using objDevice As New DispositivoStandIn(24)
             Try
                 objTela.Show()
+                ' While a poll runs the scan is refused, and the screen's buttons stay usable.
+                Mod_Comm.gblnIsCommPolling.IsCommPoll = True
+                Assert.Single(ProgramaTeste.FechaCaixas(Sub() objTela.cmdProcurar.PerformClick()))
+                Mod_Comm.gblnIsCommPolling.IsCommPoll = False
+                Assert.True(objTela.cmdProcurar.Enabled And objTela.cmdSair.Enabled)
                 objTela.optEndereco.Checked = True
                 objTela.nUpDownEndereco.Value = 1
                 Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdProcurar_Click(objTela.cmdProcurar, EventArgs.Empty)))
