@@ -35,19 +35,20 @@ Partial Public Class frmScreen
             Sub_HabilitaDesabilitaMenuPopUp(True)
         End If
 
-        ' The Movable and Adjust check marks show the flags of the first device in the list, not
-        ' those of the clicked one.
-        Dim device As Object = VbWidgetWin1.Widget.DeviceList(0)
+        ' The Movable and Adjust check marks show the flags of the selected device, if any.
+        Dim device As Object = ctrSelected
 
-        If device.IsMovable Then
-            MnuMovable.Checked = True
-        Else
-            MnuMovable.Checked = False
-        End If
-        If device.IsResizable Then
-            MnuAjusteObjeto.Checked = True
-        Else
-            MnuAjusteObjeto.Checked = False
+        If Not IsNothing(device) Then
+            If device.IsMovable Then
+                MnuMovable.Checked = True
+            Else
+                MnuMovable.Checked = False
+            End If
+            If device.IsResizable Then
+                MnuAjusteObjeto.Checked = True
+            Else
+                MnuAjusteObjeto.Checked = False
+            End If
         End If
 
     End Sub
