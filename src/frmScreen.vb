@@ -42,8 +42,9 @@ Partial Public Class frmScreen
             Sub_HabilitaDesabilitaMenuPopUp(True)
         End If
 
-        ' The check marks show the first device in the list, not the clicked one.
-        objDevice = VbWidgetWin1.Widget.DeviceList(0)
+        ' The check marks show the clicked device; with no selection they stay as they are.
+        If IsNothing(objReturn) Then Exit Sub
+        objDevice = objReturn
         If objDevice.IsMovable Then
             MnuMovable.Checked = True
         Else
