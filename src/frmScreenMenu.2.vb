@@ -65,8 +65,8 @@ Public Class frmScreenMenu
         cmbGetVariable.SourceDataTable = dtTemp
         dtTemp.Dispose()
 
-        ' This runs only after the combo has its items, because the saved Var1 is shown through
-        ' SelectedText.
+        ' This runs only after the combo has its items, because the saved Var1 is shown by
+        ' selecting its item.
         Sub_AtualizaControls()
 
     End Sub
@@ -104,7 +104,12 @@ Public Class frmScreenMenu
                     chkAnimate.Checked = False
                 End If
                 If IsDBNull(dbNew.Fields("Var1").Value) = False Then
-                    cmbGetVariable.SelectedText = dbNew.Fields("Var1").Value
+                    For intItem As Integer = 0 To cmbGetVariable.Items.Count - 1
+                        If CStr(cmbGetVariable.Items(intItem).Col1) = CStr(dbNew.Fields("Var1").Value) Then
+                            cmbGetVariable.SelectedIndex = intItem
+                            Exit For
+                        End If
+                    Next
                 End If
                 If IsDBNull(dbNew.Fields("Min").Value) = False Then
                     txtLimMin.Text = dbNew.Fields("Min").Value
@@ -126,6 +131,7 @@ Public Class frmScreenMenu
                     txtTexto.Text = "Var"
                 End If
             End If
+            dbNew.Close()
 
         Catch ex As Exception
 
@@ -218,7 +224,7 @@ Public Class frmScreenMenu
 
 
                     ' The record is written before the open screen is updated. If updating the
-                    ' widget throws, the empty Catch still leaves the saved values in place.
+                    ' widget throws, the saved values still stay in place.
                     dbNew.Update()
                     dbNew.Close()
 
@@ -227,6 +233,7 @@ Public Class frmScreenMenu
                     If Not IsNothing(MGE_GetFormOpened("Tela_" & gstrucSelectedControl.Tela)) Then
                         F = CType(MGE_GetFormOpened("Tela_" & gstrucSelectedControl.Tela), Form)
                     End If
+                    If Not IsNothing(F) Then
                     Dim VBWidgetWin As GraphicsServer.GSNet.Widgets.VBWidgetWin = F.Controls.Find("VBWidgetWin1", True)(0)
 
                     If gstrucSelectedControl.sintTipoControl = 1 Or _
@@ -311,17 +318,21 @@ Public Class frmScreenMenu
 
                     ' The form is repainted so the new label, scale and reset values show at once.
                     F.Refresh()
+                    End If
                 Else
                     dbNew.Fields("Habilitado").Value = False
                     dbNew.Update()
+                    dbNew.Close()
                 End If
+            Else
+                dbNew.Close()
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
-        ' The dialog always closes, even after an error, because the Catch above is empty.
+        ' The dialog always closes, even after an error, once the Catch above has shown it.
         Me.Close()
         Me.Dispose()
 
