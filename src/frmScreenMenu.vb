@@ -104,7 +104,12 @@ Public Class frmScreenMenu
                 End If
 
                 If IsDBNull(recResultSet.Fields("Var1").Value) = False Then
-                    Me.cmbGetVariable.SelectedText = recResultSet.Fields("Var1").Value
+                    For intItem As Integer = 0 To Me.cmbGetVariable.Items.Count - 1
+                        If CStr(Me.cmbGetVariable.Items(intItem).Col1) = CStr(recResultSet.Fields("Var1").Value) Then
+                            Me.cmbGetVariable.SelectedIndex = intItem
+                            Exit For
+                        End If
+                    Next
                 End If
 
                 If IsDBNull(recResultSet.Fields("Min").Value) = False Then
@@ -129,6 +134,8 @@ Public Class frmScreenMenu
             Else
 
             End If
+
+            recResultSet.Close()
 
         Catch ex As Exception
 
@@ -245,7 +252,8 @@ Public Class frmScreenMenu
                     If IsNothing(MGE_GetFormOpened("Tela_" & gstrucSelectedControl.Tela)) = False Then
                         frm = MGE_GetFormOpened("Tela_" & gstrucSelectedControl.Tela)
                     Else
-
+                        ' With the screen closed there is no widget to update.
+                        Exit Try
                     End If
 
                     ' The widget host is searched by name through all nested controls, and only
@@ -344,18 +352,19 @@ Public Class frmScreenMenu
                     ' screen is not reset here.
                     recResultSet.Fields("Habilitado").Value = False
                     recResultSet.Update()
+                    recResultSet.Close()
                 End If
 
             Else
-
+                recResultSet.Close()
             End If
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
-        ' These run even when an error above was caught, so the dialog always closes.
+        ' These run even when an error above was caught and shown, so the dialog always closes.
         Me.Close()
         Me.Dispose()
 
