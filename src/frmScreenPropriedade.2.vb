@@ -40,7 +40,7 @@ Public Class frmScreenPropriedade
             gTreeviewScreen = frmWUC401_Explorer.trwWUC401Config
         ElseIf lintID_Equipment = 19 Or lintID_Equipment = 34 Then
             gTreeviewScreen = frmWBT306_Explorer.trwWBT306Config
-        ElseIf lintID_Equipment = 22 Then
+        ElseIf lintID_Equipment = 22 Or lintID_Equipment = 40 Then
             gTreeviewScreen = frmWUI101_Explorer.trwWUI101Config
         ElseIf lintID_Equipment = 24 Or lintID_Equipment = 25 Then
             gTreeviewScreen = frmWUC211_Explorer.trwWUC211Config
@@ -48,16 +48,19 @@ Public Class frmScreenPropriedade
             gTreeviewScreen = frmWUI301_Explorer.trwWUI301Config
         ElseIf lintID_Equipment = 26 Then
             gTreeviewScreen = frmWUC712Explorer.trwWUC712Config
-        ElseIf lintID_Equipment = 36 Or lintID_Equipment = 37 Or lintID_Equipment = 38 Or lintID_Equipment = 39 Then
+        ElseIf lintID_Equipment = 36 Or lintID_Equipment = 37 Or lintID_Equipment = 38 Or lintID_Equipment = 39 Or lintID_Equipment = 41 Or lintID_Equipment = 42 Then
             gTreeviewScreen = frmWMT305_Explorer.trwWMT305Config
         End If
 
         Dim gNodeScreen As TreeNode
         ' The first node keyed "nAnimation" at any depth holds one child per screen, in the same
         ' order as gstrucPropTela, so fintIndex addresses both.
-        gNodeScreen = gTreeviewScreen.Nodes.Find("nAnimation", True)(0)
-        gTreeviewScreen.SelectedNode = gNodeScreen.Nodes(fintIndex)
-        gTreeviewScreen.SelectedNode.Text = gstrucPropTela(fintIndex).sstrNomeTela
+        Dim lNodesFound() As TreeNode = gTreeviewScreen.Nodes.Find("nAnimation", True)
+        If lNodesFound.Length > 0 Then
+            gNodeScreen = lNodesFound(0)
+            gTreeviewScreen.SelectedNode = gNodeScreen.Nodes(fintIndex)
+            gTreeviewScreen.SelectedNode.Text = gstrucPropTela(fintIndex).sstrNomeTela
+        End If
 
         Me.Close()
 

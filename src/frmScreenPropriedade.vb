@@ -31,7 +31,7 @@ Public Class frmScreenPropriedade
             lstrTreeview = frmWUC401_Explorer.trwWUC401Config
         ElseIf aintEquiID = 19 Or aintEquiID = 34 Then
             lstrTreeview = frmWBT306_Explorer.trwWBT306Config
-        ElseIf aintEquiID = 22 Then
+        ElseIf aintEquiID = 22 Or aintEquiID = 40 Then
             lstrTreeview = frmWUI101_Explorer.trwWUI101Config
         ElseIf aintEquiID = 24 Or aintEquiID = 25 Then
             lstrTreeview = frmWUC211_Explorer.trwWUC211Config

@@ -982,6 +982,30 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' The same on a WUI101 V2 (Id 40), whose Explorer is the WUI101's: the screen named gets its node.
+    ''' </summary>
+    <Fact>
+    Public Sub TelaUsuario_NovaNoWUI101V2()
+        AbreModelo(40, "WUI101", 2)
+        Dim objExplorer As frmWUI101_Explorer = Forms.frmWUI101_Explorer
+        Dim objAnimacao As TreeNode = objExplorer.trwWUI101Config.Nodes.Find("nAnimation", True)(0)
+        Try
+            ProgramaTeste.FechaCaixas(Sub() objExplorer.Show())
+            CliqueDireito(objExplorer.trwWUI101Config, objAnimacao)
+            RespondeTela(Of frmScreenPropriedade)(Sub() objExplorer.MnuNovo.PerformClick(),
+                Sub(objPropriedade)
+                    objPropriedade.txtName.Text = "Linha"
+                    objPropriedade.cmdOk.PerformClick()
+                End Sub)
+            Assert.Equal("Linha", objAnimacao.Nodes(0).Text)
+            CliqueDireito(objExplorer.trwWUI101Config, objAnimacao.Nodes(0))
+            objExplorer.MnuDeletar.PerformClick()
+        Finally
+            Fecha("Tela_0", "frmWUI101_Explorer", "frmWUI101_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' frmVBChart, the generic trend (offline, as the WED701 Explorer opens it): its History button makes
     ''' the history file; the user scale (frmEscalaUsuarioTrend) is kept for
     ''' the chart, and Zoom Out goes back to the automatic scale.
