@@ -129,6 +129,7 @@ Friend Class frmSelecEquip
             strSQL = "SELECT * FROM Equipamento WHERE Id = " & nEquip & ";" 'BF3CA6AE-DEF6-4d13-AB76-7CDD692A6E1D
             'UPGRADE_WARNING: Couldn't resolve default property of object gdbConst.OpenRecordset. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
             rc2 = gdbConst.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset) 'E24B12DE-9561-49af-9F51-B48252CD03E9
+            Dim rcConst As DAO.Recordset = rc2
             ' This Case list and the one after Me.Close must stay aligned. An Id missing here gets
             ' no table setup, and an Id missing there opens no editor.
             Select Case nEquip
@@ -267,6 +268,7 @@ Friend Class frmSelecEquip
                     ModSub_CopiaTabela(strTabelaConfig, gdbConst, gdbTrab, gstrAppPathDB, "Trab.mdb", strTabelaConfig)
                     '*****************************
             End Select
+            rcConst.Close()
             '***************
             ' Recuperando as telas default de controle e da WON211 e WON116
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -537,9 +539,9 @@ Friend Class frmSelecEquip
             cmdFechar.Enabled = True
 
         Else
-            ' "hh" is the 12-hour field with no AM/PM marker. 15:10:12 on 28 Aug 2006 shows as
-            ' "28/8/06 03:10:12" where the date separator is "/".
-            lblDataInicialI.Text = Format(Date.Now, "d/M/yy hh:mm:ss")
+            ' "HH" is the 24-hour field. 15:10:12 on 28 Aug 2006 shows as
+            ' "28/8/06 15:10:12" where the date separator is "/".
+            lblDataInicialI.Text = Format(Date.Now, "d/M/yy HH:mm:ss")
 
             lblDataFinalF.Text = ""
 
@@ -705,7 +707,8 @@ Friend Class frmSelecEquip
     ''' the working Equipamento row and shows it in the grid.
     ''' </summary>
     Private Sub comboTest_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles comboTest.SelectedIndexChanged
-        Dim rsLocal As DAO.Recordset
+        Dim rsLocal As DAO.Recordset = Nothing
+        Dim rs1 As DAO.Recordset = Nothing
         Dim strSQL As String = String.Empty
         Dim strNOME As String = String.Empty
         Dim strDESCRICAO As String = String.Empty
@@ -748,7 +751,6 @@ Friend Class frmSelecEquip
 
                 gstrEquip = strNOME & "/V" & strVersaoRetornada
 
-                Dim rs1 As DAO.Recordset
                 rs1 = gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
                 ' The working Equipamento table is kept to one row: the first row is edited, or a
                 ' row is added if the table is empty. EqIndex is always 1.
@@ -767,7 +769,9 @@ Friend Class frmSelecEquip
                 rs1.Fields.Item("Versao").Value = rsLocal.Fields.Item("Versao").Value
                 rs1.Update()
                 rs1.Close()
+                rs1 = Nothing
                 rsLocal.Close()
+                rsLocal = Nothing
 
                 DataGridView1.ColumnCount = 2
 
@@ -800,6 +804,8 @@ Friend Class frmSelecEquip
 
             End If
         Catch ex As Exception
+            If rs1 IsNot Nothing Then rs1.Close()
+            If rsLocal IsNot Nothing Then rsLocal.Close()
             MsgBox("Não foi possível selecionar o equipamento.", MsgBoxStyle.Critical)
 
         End Try
@@ -816,8 +822,8 @@ Friend Class frmSelecEquip
         Dim strDESCRICAO As String = String.Empty
         Dim strTagLocal As String = ""
 
-        Dim rs1 As DAO.Recordset
-        Dim rsLocal As DAO.Recordset
+        Dim rs1 As DAO.Recordset = Nothing
+        Dim rsLocal As DAO.Recordset = Nothing
         Dim strSQL As String = String.Empty
 
         Try
@@ -868,7 +874,9 @@ Friend Class frmSelecEquip
                 rs1.Update()
 
                 rs1.Close()
+                rs1 = Nothing
                 rsLocal.Close()
+                rsLocal = Nothing
 
                 DataGridView1.ColumnCount = 2
 
@@ -906,6 +914,8 @@ Friend Class frmSelecEquip
 
             End If
         Catch ex As Exception
+            If rs1 IsNot Nothing Then rs1.Close()
+            If rsLocal IsNot Nothing Then rsLocal.Close()
             MsgBox("Não foi possível selecionar o equipamento.", MsgBoxStyle.Critical)
 
         End Try
