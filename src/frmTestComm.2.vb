@@ -244,9 +244,10 @@ Friend Class frmTestComm
                     Exit Sub
                 End If
                 MCO_Sub_GeraCRC_TCP_Com(strRetorno)
-                ' Any reply longer than two characters ends the retries. Here the text box is
-                ' written only when no reply arrives.
+                ' Any reply longer than two characters ends the retries and is shown in the
+                ' text box.
                 If Len(strRetorno) > 2 Then
+                    Me.txtRec.Text = MCO_Fun0MostraResp(strRetorno)
                     Exit For
                 Else
                     If intCount > gbytNumRetrans Then
@@ -407,9 +408,12 @@ Friend Class frmTestComm
 
     Private Sub tmrProfibus_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrProfibus.Tick
         ' The interval is reread on every tick, so a change applies from the next tick. The first
-        ' tick uses the Timer's own interval. The text must be a whole number of at least 1,
-        ' because Timer.Interval rejects values below 1.
-        Me.tmrProfibus.Interval = Me.txtTimer.Text
+        ' tick uses the Timer's own interval. Text that is not a whole number of at least 1 is
+        ' ignored and the current interval is kept, because Timer.Interval rejects values below 1.
+        Dim intInterval As Integer
+        If Integer.TryParse(Me.txtTimer.Text, intInterval) AndAlso intInterval > 0 Then
+            Me.tmrProfibus.Interval = intInterval
+        End If
         ' Sends whatever txtSend holds at each tick, so editing the box changes the cyclic
         ' command.
         Sub_SendCmd_Profibus(Me.txtSend.Text)
@@ -619,7 +623,7 @@ Friend Class frmTestComm
         Try
             intCharacters = SerialPort.Read(bytesRead, 0, bytesRead.Length)
         Catch ex As Exception
-            intCharacters = bytesRead.Length
+            intCharacters = 0
         End Try
         spResult = System.Text.Encoding.Default.GetString(bytesRead, 0, intCharacters)
 
