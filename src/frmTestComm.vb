@@ -87,6 +87,7 @@ Friend Class frmTestComm
         txtRec.Text = vbNullString
         intIndex = 1
         If Len(txtSend.Text) = 0 Then
+            System.Windows.Forms.Application.UseWaitCursor = False
             Exit Sub
         End If
         ' The trailing space guarantees InStr finds a terminator for the last token. It is written
@@ -131,6 +132,7 @@ Friend Class frmTestComm
         ' last attempt.
         For intRetryCount = 1 To gbytNumRetrans + 1
             If Not MCO_FunboolEnvRecDado(intRetryCount, strDataOut, strReturn, 600, False, 500) Then
+                System.Windows.Forms.Application.UseWaitCursor = False
                 Exit Sub
             End If
 
@@ -248,6 +250,7 @@ Friend Class frmTestComm
 
             MCO_Sub_GeraCRC_TCP_Com(strReturn)
             If Len(strReturn) > 2 Then
+                txtRec.Text = MCO_Fun0MostraResp(strReturn)
                 Exit For
             ElseIf intRetryCount > gbytNumRetrans Then
                 txtRec.Text = GetStrings(99 + gintLanguage)
@@ -404,7 +407,8 @@ Friend Class frmTestComm
         ' The interval is read from txtTimer on each tick, so the first tick uses the designer
         ' default and a change takes effect one tick later. The field must hold a positive whole
         ' number of milliseconds.
-        tmrProfibus.Interval = CInt(txtTimer.Text) 'MILISEGUNDOS
+        Dim intInterval As Integer
+        If Integer.TryParse(txtTimer.Text, intInterval) AndAlso intInterval > 0 Then tmrProfibus.Interval = intInterval 'MILISEGUNDOS
         ' The current text of txtSend is sent on each tick, so edits apply to the next send.
         Sub_SendCmd_Profibus(txtSend.Text)
     End Sub
@@ -451,6 +455,10 @@ Friend Class frmTestComm
                 .DiscardInBuffer()
                 .RtsEnable = True
                 SerialPort.Write(byteBufferOut, 0, byteBufferOut.Length)
+                If Err.Number <> 0 Then
+                    MCO_FunBool_BufferSaida_Generico = False
+                    Exit Function
+                End If
                 Debug.Print("Sent: {0}")
                 ' This waits until the driver has sent everything, leaving early on gblnGetout or
                 ' if the port closes.
@@ -669,7 +677,7 @@ Friend Class frmTestComm
                 bytes = SerialPort.Read(receiveBuffer, 0, receiveBuffer.Length)
 
             Catch ex As Exception
-                bytes = receiveBuffer.Length
+                bytes = 0
                 Debug.Print("Host no response")
             End Try
             ' Convert response bytes to an ASCII String.

@@ -340,7 +340,8 @@ Public Class SharedScreensTests
 
     ''' <summary>
     ''' Tools > Communication Test, offline: the hex frame typed is sent to the device and its reply is
-    ''' shown in hex with its CRC; a Profibus preset gets its checksum and end byte.
+    ''' shown in hex with its CRC; a Profibus preset gets its checksum and end byte, and a frame sent
+    ''' cyclically as Profibus has its reply shown too.
     ''' </summary>
     <Fact>
     Public Sub TestComm_SendsTheTypedFrameAndShowsTheReply()
@@ -357,6 +358,14 @@ Public Class SharedScreensTests
                 objTela.chkProfibus.Checked = True
                 objTela.cb.SelectedIndex = 2
                 Assert.Equal("10 07 02 49 52 16", objTela.txtSend.Text)
+
+                ' Sent cyclically as a Profibus frame, the reply is shown as well.
+                objTela.cmdClean.PerformClick()
+                objTela.txtSend.Text = "01 11"
+                objTela.txtTimer.Text = "100"
+                objTela.cmdCyclic.PerformClick()
+                Espera(Function() objTela.txtRec.Text.StartsWith("01  11"))
+                objTela.cmdCyclic.PerformClick()
             Finally
                 Fecha("frmTestComm")
             End Try
