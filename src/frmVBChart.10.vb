@@ -29,16 +29,19 @@ Partial Public Class frmVBChart
         ' The path is checked first for Nothing and then for length, so Length is never read on a
         ' null string. On any early exit the chart and scroll bar are left untouched.
         If IsNothing(gstructDadosTrend.strPathFileHistoricoTrend) Then
+            System.Windows.Forms.Application.UseWaitCursor = False
             Exit Sub
         End If
 
         If gstructDadosTrend.strPathFileHistoricoTrend.Length = 0 Then
+            System.Windows.Forms.Application.UseWaitCursor = False
             Exit Sub
         End If
 
         ' A sequence size of zero means there is nothing to plot, so the method leaves before
         ' opening the database.
         If gstructDadosTrend.sintSizeSequencia = 0 Then
+            System.Windows.Forms.Application.UseWaitCursor = False
             Exit Sub
         End If
 
@@ -57,7 +60,7 @@ Partial Public Class frmVBChart
         ' Both ends of the Index range are inclusive. For example, PlotPontoInicial 100 and
         ' PlotPontoFinal 199 return at most 100 rows of this sequence, in ascending Index order,
         ' so the points plot left to right.
-        ChartProvider.SelectString = "Select * From [" & strEquipamento & "_Grafico] Where Sequencia = " & gstructDadosTrend.sintHistoricoSequencia & " AND [Index] >= " & lngPontoInicial & " AND [Index] <= " & lngPontoFinal & " ORDER BY Index ASC ;"
+        ChartProvider.SelectString = "Select * From [" & strEquipamento & "_Grafico] Where Sequencia = " & gstructDadosTrend.sintHistoricoSequencia & " AND [Index] >= " & lngPontoInicial & " AND [Index] <= " & lngPontoFinal & " ORDER BY [Index] ASC ;"
 
         ChartProvider.OpenConnection()
 
@@ -556,7 +559,8 @@ Partial Public Class frmVBChart
 
         VbChartWin1.Chart.RecalcLayout()
 
-
+        Me.Refresh()
+        ChartProvider.CloseConnection()
 
     End Sub
 
