@@ -44,11 +44,11 @@ Partial Public Class frmVBChart
 
     Private Sub SetUpScroller()
 
-        HScrollBar1.Minimum = SeriesMinX
-        HScrollBar1.Maximum = SeriesMaxX
-
         HScrollBar1.Minimum = SeriesMinY
         HScrollBar1.Maximum = SeriesMaxY
+
+        HScrollBar1.Minimum = SeriesMinX
+        HScrollBar1.Maximum = SeriesMaxX
 
         HScrollBar1.SmallChange = 1
         HScrollBar1.SmallChange = 1
@@ -80,6 +80,8 @@ Partial Public Class frmVBChart
         ' A user minimum below the scroll bar's Minimum is pinned to Minimum.
         If MinValue < HScrollBar1.Minimum Then
             HScrollBar1.Value = HScrollBar1.Minimum
+        ElseIf MinValue > HScrollBar1.Maximum Then
+            HScrollBar1.Value = HScrollBar1.Maximum
         Else
             HScrollBar1.Value = MinValue
         End If
@@ -294,7 +296,10 @@ Partial Public Class frmVBChart
                     hoverAnnotation.TextFormat.Font = New Font("Arial", 10, System.Drawing.FontStyle.Regular)
                     hoverAnnotation.TextFormat.TextRenderingMode = System.Drawing.Text.TextRenderingHint.SystemDefault
                     ' The box is sized from the measured text so the tooltip text fits inside it.
-                    Dim newSize As SizeF = Me.CreateGraphics.MeasureString(toolTipText, hoverAnnotation.TextFormat.Font)
+                    Dim newSize As SizeF
+                    Using g As Graphics = Me.CreateGraphics
+                        newSize = g.MeasureString(toolTipText, hoverAnnotation.TextFormat.Font)
+                    End Using
                     hoverAnnotation.Size = New Size(newSize.Width, newSize.Height)
                     hoverAnnotation.Location = New Point(e.ChartPoint.X, e.ChartPoint.Y)
 
@@ -652,6 +657,8 @@ Partial Public Class frmVBChart
         If Not fResult.EOF Then
             intQtde = CInt(fResult.Fields("QtdeAnaEntradas").Value)
         End If
+
+        fResult.Close()
 
         'Carrega campo Unidade para cada canal analógico
         For i = 1 To intQtde
