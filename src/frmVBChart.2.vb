@@ -51,11 +51,11 @@ Partial Public Class frmVBChart
     End Sub
     Private Sub SetUpScroller()
 
-        HScrollBar1.Minimum = CType(seriesMinX, Integer)
-        HScrollBar1.Maximum = CType(seriesMaxX, Integer)
-
         HScrollBar1.Minimum = CType(seriesMinY, Integer)
         HScrollBar1.Maximum = CType(seriesMaxY, Integer)
+
+        HScrollBar1.Minimum = CType(seriesMinX, Integer)
+        HScrollBar1.Maximum = CType(seriesMaxX, Integer)
 
         'set small scroll change
 
@@ -93,6 +93,8 @@ Partial Public Class frmVBChart
 
         If boundMinX < HScrollBar1.Minimum Then
             HScrollBar1.Value = HScrollBar1.Minimum
+        ElseIf boundMinX > HScrollBar1.Maximum Then
+            HScrollBar1.Value = HScrollBar1.Maximum
         Else
             HScrollBar1.Value = boundMinX
         End If
@@ -323,6 +325,7 @@ Partial Public Class frmVBChart
                     ' Measured with the tooltip's own font, so the box fits the text.
                     Dim g As Graphics = Me.CreateGraphics()
                     Dim sizef As SizeF = g.MeasureString(tip, hoverAnnotation.TextFormat.Font)
+                    g.Dispose()
 
                     hoverAnnotation.Size = New Size(CInt(sizef.Width), CInt(sizef.Height))
 
@@ -680,6 +683,7 @@ Partial Public Class frmVBChart
         If rs_Channels_Types.EOF = False Then
             intQtdeCanais = rs_Channels_Types.Fields("QtdeAnaEntradas").Value 'coleta qtd total de canais
         End If
+        rs_Channels_Types.Close()
         ' One query per channel, keyed by the equipment ID and that channel's sensor type.
         For intCanal = 1 To intQtdeCanais Step 1
             prm_Sql = "SELECT * FROM [Equip_Detail] WHERE [Index] = " & ID & " AND TipoSensor = " & FunStrGetTypeSensor(intCanal) & " ; "
