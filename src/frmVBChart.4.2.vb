@@ -18,6 +18,8 @@ Partial Public Class frmVBChart
         Dim I As Short = 0
         Dim J As Short = 0
         Dim xTag As String = String.Empty
+        Dim ws As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
 
         Try
 
@@ -130,11 +132,11 @@ Partial Public Class frmVBChart
                         Next
                     Next
 
-                    ' Execution continues after the stop call. The timestamp column is still
-                    ' written, and a database row is still added with no channel fields.
+                    ' With no channel the trend stops and the update ends here, returning False.
                     If fintNumOfChan = 0 Then
                         MsgBox("Nenhum canal habilitado. A função Trend irá parar.", MsgBoxStyle.Information)
                         Call cmdStop_Click(cmdStop, New System.EventArgs())
+                        Return fblnRet
                     End If
                     ' ReDim without Preserve zeroes the array on every update. Entries 1 to
                     ' fintNumOfChan map each column J to a channel number from 1 to 17, and entry
@@ -151,8 +153,6 @@ Partial Public Class frmVBChart
 
                     'Grava no Arquivo mdb
                     Dim strSQL As String = String.Empty
-                    Dim ws As DAO.Database
-                    Dim rs As DAO.Recordset
 
                     ' The database file is opened on every update and closed once the row is
                     ' written.
@@ -377,8 +377,10 @@ Partial Public Class frmVBChart
                     ' Update would drop it.
                     rs.Update()
                     rs.Close()
+                    rs = Nothing
 
                     ws.Close()
+                    ws = Nothing
 
                     Call sub_SelectTipoGrafico()
 
@@ -820,6 +822,15 @@ Partial Public Class frmVBChart
             Else
                 Call cmdStop_Click(cmdStop, New System.EventArgs())
                 MsgBox(GetStrings(358 + gintLanguage), MsgBoxStyle.Critical)
+            End If
+        Finally
+            If rs IsNot Nothing Then
+                rs.Close()
+                rs = Nothing
+            End If
+            If ws IsNot Nothing Then
+                ws.Close()
+                ws = Nothing
             End If
         End Try
 
