@@ -166,6 +166,7 @@ Partial Public Class frmVBChart
         If (fintNumOfChan = 0) Then
             MsgBox("Nenhum canal habilitado. A função Trend irá parar.", MsgBoxStyle.Information, Nothing)
             Call cmdStop_Click(cmdStop, New System.EventArgs())
+            Exit Function
         End If
         'ReDim se utiliza para mudar o tamanho do vetor
         ReDim sVecCanalSelected(fintNumOfChan)
@@ -422,7 +423,9 @@ Partial Public Class frmVBChart
         ObjectRecordSet.Update()
 
         ObjectRecordSet.Close()
+        ObjectRecordSet = Nothing
         ObjectDataBase.Close()
+        ObjectDataBase = Nothing
 
 
         Call sub_SelectTipoGrafico()
@@ -886,6 +889,8 @@ Partial Public Class frmVBChart
         Exit Function
 
 L0:
+        If Not ObjectRecordSet Is Nothing Then ObjectRecordSet.Close()
+        If Not ObjectDataBase Is Nothing Then ObjectDataBase.Close()
         ' Error 9 is subscript out of range. In that case the trend is stopped and started again
         ' at once, with no message. Every other error, and each explicit jump, stops it and shows
         ' message 358 plus the language offset.
