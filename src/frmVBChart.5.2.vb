@@ -22,6 +22,7 @@ Partial Public Class frmVBChart
         If Not (rdo.EOF) Then
             If IsDBNull(rdo.Fields("TipoSensor").Value) Then
                 FunStrGetUnidade = ""
+                rdo.Close()
                 GoTo FunctionEnding
             End If
 
@@ -277,7 +278,12 @@ FunctionEnding:
         Sub_GetIDandNomeEqui(lintIndexEquipamento, strNomeOficialEquipamento)
 
         strSelect = "SELECT * FROM [" & strNomeOficialEquipamento & "_Grafico] ;"
-        rdo = dbTrendFile.OpenRecordset(strSelect, RecordsetTypeEnum.dbOpenDynaset)
+        Try
+            rdo = dbTrendFile.OpenRecordset(strSelect, RecordsetTypeEnum.dbOpenDynaset)
+        Catch
+            dbTrendFile.Close()
+            Throw
+        End Try
         If Not (rdo.EOF) Then
             ' The numbering continues from the last record in the history table, so a last
             ' Sequencia of 7 makes this run 8.
