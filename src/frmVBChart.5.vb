@@ -32,6 +32,7 @@ Partial Public Class frmVBChart
         If mobjrsConfig.EOF = False Then
             If IsDBNull(mobjrsConfig.Fields("TipoSensor").Value) Then
                 FunStrGetUnidade = ""
+                mobjrsConfig.Close()
                 Exit Function
             Else
                 intTipoSensor = mobjrsConfig.Fields("TipoSensor").Value
@@ -301,6 +302,7 @@ err_FunStrGetUnidade:
         Dim strEqup As String = ""
 
         gbdHistorico = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+        Try
 
         Sub_GetIDandNomeEqui(intIndex, strEqup)
 
@@ -327,7 +329,9 @@ err_FunStrGetUnidade:
             fintIndexTotal = 0
         End If
         grsHistorico.Close()
-        gbdHistorico.Close()
+        Finally
+            gbdHistorico.Close()
+        End Try
         ' The chosen sequence number is also published globally.
         gstructDadosTrend.sintHistoricoSequencia = fintSequencia
     End Sub
