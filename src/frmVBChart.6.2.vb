@@ -91,6 +91,8 @@ Partial Public Class frmVBChart
 
             ' Returns with the zero-filled table when the query found no rows.
             If blnSemRegistro Then
+                datasetMenu.Close()
+                db.Close()
                 Exit Sub
             End If
 
@@ -102,12 +104,11 @@ Partial Public Class frmVBChart
             ' Index 1..5, slots 2, 1 and 0 get Index 5, 4 and 3.
             For varCol = fintQtdPontos To 0 Step -1
 
-                ' Reallocated, and so zeroed, at the start of every row, including rows after BOF.
-                ' It only keeps the mapping written during the last pass.
-                ReDim sVecCanalSelected(fintNumOfChan)
-
-
                 If (Not (datasetMenu.BOF)) Then
+
+                    ' Reallocated, and so zeroed, for every row read; a row after BOF keeps the
+                    ' mapping of the last row read.
+                    ReDim sVecCanalSelected(fintNumOfChan)
 
                     For varRow = 0 To fintNumOfChan
 
@@ -275,12 +276,14 @@ Partial Public Class frmVBChart
 Mistake:
 
         ' DAO error 3021 (no current record) closes the recordset and the database. Any other
-        ' error only shows a message.
+        ' error shows a message and closes whatever was opened.
         If Err.Number = 3021 Then
             datasetMenu.Close()
             db.Close()
         Else
             MsgBox("Erro interno!", MsgBoxStyle.Critical)
+            If Not datasetMenu Is Nothing Then datasetMenu.Close()
+            If Not db Is Nothing Then db.Close()
             Exit Sub
         End If
 

@@ -149,6 +149,8 @@ Partial Public Class frmVBChart
 
         'preenche a matriz com os indexes
         If blnEmpty Then
+            rs.Close()
+            db.Close()
             Exit Sub
         End If
 
@@ -160,12 +162,12 @@ Partial Public Class frmVBChart
         ' fintQtdPontos + 1 are read. Example: with 3 records fintQtdPontos becomes 3, rows 3, 2
         ' and 1 get records 3, 2 and 1, and row 0 meets BOF and keeps its "0" values.
         For m = fintQtdPontos To 0 Step -1 'Laco para linhas
-            ' Re-created empty for every row, so after the loop this holds only what the last row
-            ' processed (m = 0) set. If that row hit BOF it is all zeros. Values are the channel
-            ' number per column, 1 to 16, or 17 for TempAmbiente; column 0 stays 0.
-            ReDim sVecCanalSelected(0 To fintNumOfChan)
-
             If Not rs.BOF Then
+                ' Re-created empty for every row read, so funblnChecaCanal assigns the columns
+                ' afresh; a row that meets BOF keeps the map of the last row read. Values are the
+                ' channel number per column, 1 to 16, or 17 for TempAmbiente; column 0 stays 0.
+                ReDim sVecCanalSelected(0 To fintNumOfChan)
+
                 For j = 0 To fintNumOfChan 'Laco para colunas
                     If j = 0 Then
                         If Not IsDBNull(rs.Fields("Date_Time").Value) Then
@@ -358,13 +360,15 @@ Partial Public Class frmVBChart
 ErrHandler:
 
         ' 3021 is DAO's no-current-record error, treated as the end of the data and closed
-        ' quietly; any other error only shows a message.
+        ' quietly; any other error shows a message and closes whatever was opened.
         If Err.Number = 3021 Then ' registro
             rs.Close()
             db.Close()
             Exit Sub
         Else
             MsgBox("Erro interno!", vbCritical)
+            If Not rs Is Nothing Then rs.Close()
+            If Not db Is Nothing Then db.Close()
         End If
 
     End Sub
