@@ -51,6 +51,8 @@ Partial Public Class frmVBChart
 
         ' The database is opened before the checks below, so each early exit from here closes it
         ' first. It stays open for the second query near the end.
+        If gstructDadosTrend.strPathFileHistoricoTrend.Length = 0 Then Exit Sub
+
         db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
         'Verifica se Historico comeca do Zero
@@ -446,7 +448,7 @@ Partial Public Class frmVBChart
             .Grid.MarginAxisLeft = 70
             CType(VbChartWin1.Chart.Grid.AxisX, GSNet.Charting.AxisBase).GridLineProperties.Transparency = 50
 
-            CType(VbChartWin1.Chart.Grid.AxisY, GSNet.Charting.AxisBase).GridLinesOn = True
+            If gstrucChart.TipoEscala <> 1 Then CType(VbChartWin1.Chart.Grid.AxisY, GSNet.Charting.AxisBase).GridLinesOn = True
             CType(VbChartWin1.Chart.Grid.AxisY, GSNet.Charting.AxisBase).GridLineProperties.Transparency = 50
 
 
@@ -524,6 +526,12 @@ Partial Public Class frmVBChart
 Trata_Erro:
 
         MsgBox(Err.Description, MsgBoxStyle.Critical)
+
+        On Error GoTo -1
+        On Error Resume Next
+        rs.Close()
+        db.Close()
+        lDataProvider.CloseConnection()
 
         Exit Sub
 
