@@ -60,6 +60,10 @@ Partial Public Class frmVBChart
         'Retorna o valor do timer do Windows (em segundos)
         Dim TimerTrocaGrafico As Double = Timer
 
+        If gstructDadosTrend.strPathFileHistoricoTrend.Length = 0 Then
+            Exit Sub
+        End If
+
         ' Each early return after this closes ldbHist before leaving.
         ldbHist = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
@@ -449,9 +453,8 @@ Partial Public Class frmVBChart
             'deixa o grid x transparente
             .Grid.AxisX.GridLineProperties.Transparency = 50
 
-            ' This forces Y grid lines on after the user setting was applied, so VerGridY is read
-            ' back as True further down.
-            .Grid.AxisY.GridLinesOn = True
+            ' In automatic scale the Y grid lines are shown; in user scale VerGridY decides.
+            If gstrucChart.TipoEscala <> EnumTypeScale.ESCALA_USER Then .Grid.AxisY.GridLinesOn = True
 
             'deixa o grid y transparente
             .Grid.AxisY.GridLineProperties.Transparency = 50
@@ -535,6 +538,11 @@ ErrorHandler:
         ' Any error in the steps above ends the redraw with a message box. The error is not raised
         ' to the caller.
         MsgBox(Err.Description, MsgBoxStyle.Critical)
+        On Error GoTo -1
+        On Error Resume Next
+        lrsHist.Close()
+        ldbHist.Close()
+        myOleDBDP.CloseConnection()
     End Sub
 
 End Class
