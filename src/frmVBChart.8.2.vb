@@ -80,7 +80,7 @@ Partial Public Class frmVBChart
         VbChartWin1.Chart.Grid.MarginAxisLeft = 70
 
         DirectCast(VbChartWin1.Chart.Grid.AxisX, AxisBase).GridLineProperties.Transparency = 50
-        VbChartWin1.Chart.Grid.AxisY.GridLinesOn = True
+        If gstrucChart.TipoEscala <> 1 Then VbChartWin1.Chart.Grid.AxisY.GridLinesOn = True
         DirectCast(VbChartWin1.Chart.Grid.AxisY, AxisBase).GridLineProperties.Transparency = 50
     End Sub
 
@@ -112,7 +112,7 @@ Partial Public Class frmVBChart
         ' the name cannot end the bracketed identifier. The sequence is passed as a positional OLE
         ' DB parameter. Only rows with Index from 1 to 1000 are read, so at most 1000 points are
         ' shown.
-        Cmd.CommandText = "Select * From [" & nomeequip.Replace("]", "") & "_Grafico] Where Sequencia = ? AND [Index] >= 1 AND [Index] <= 1000 ORDER BY Index ASC ;"
+        Cmd.CommandText = "Select * From [" & nomeequip.Replace("]", "") & "_Grafico] Where Sequencia = ? AND [Index] >= 1 AND [Index] <= 1000 ORDER BY [Index] ASC ;"
         Cmd.Parameters.AddWithValue("?", gstructDadosTrend.sintHistoricoSequencia)
         Adapter.SelectCommand = Cmd
         Adapter.Fill(dataSetTEC1)
