@@ -79,6 +79,7 @@ Partial Public Class frmVBChart
         ' A window of zero or fewer points cannot be charted.
         If gstrucChart.PontosJanela <= 0 Then
             fblnScrollProcessing = False
+            mydbcon.Close()
             Exit Sub
         End If
 
@@ -123,6 +124,8 @@ Partial Public Class frmVBChart
         Else
             rs.Close()
             mydb.Close()
+            mydbcon.Close()
+            fblnScrollProcessing = False
             Exit Sub    'no reg found
         End If
 
@@ -132,11 +135,13 @@ Partial Public Class frmVBChart
 
         If gstructDadosTrend.sintSizeSequencia = 0 Then
             fblnScrollProcessing = False
+            mydbcon.Close()
             Exit Sub
         End If
 
         If gstructDadosTrend.strPathFileHistoricoTrend.Length = 0 Then
             fblnScrollProcessing = False
+            mydbcon.Close()
             Exit Sub
         End If
 
@@ -438,6 +443,7 @@ Partial Public Class frmVBChart
             .Grid.AxisX.AxisMode = AxisMode.Series
             CType(.Grid.AxisX, AxisLinear).AxisScale = AxisScaleType.ManualFixed
             CType(.Grid.AxisX, Axis2DLinear).AxisPosition = AxisPositionType.Edge
+            CType(.Grid.AxisX, AxisLinear).MajorTickCount = 8
 
             ' With TipoEscala 1 the Y axis uses the user's limits and divisions. Otherwise it
             ' scales automatically, and the resulting range, tick count and grid flags are copied
@@ -463,8 +469,6 @@ Partial Public Class frmVBChart
                 gstrucChart.VerGridY = .Grid.AxisY.GridLinesOn
             End If
 
-            CType(.Grid.AxisX, AxisLinear).MajorTickCount = 8
-
             .Grid.AxisBackground.Color = gstrucChart.CorFundo
             .Grid.AxisY.LabelFormatMask = "#0.##"
 
@@ -476,7 +480,7 @@ Partial Public Class frmVBChart
             .Grid.MarginAxisLeft = 70
 
             .Grid.AxisX.GridLineProperties.Transparency = 50
-            .Grid.AxisY.GridLinesOn = True
+            If gstrucChart.TipoEscala <> 1 Then .Grid.AxisY.GridLinesOn = True
             .Grid.AxisY.GridLineProperties.Transparency = 50
         End With
 
@@ -603,6 +607,13 @@ Partial Public Class frmVBChart
 ' flag is cleared.
 ErrHandler:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
+        On Error GoTo -1
+        On Error Resume Next
+        mydbreader_grafico.Close()
+        mydbcon.Close()
+        rs.Close()
+        mydb.Close()
+        dp.CloseConnection()
         fblnScrollProcessing = False
     End Sub
 
