@@ -56,7 +56,7 @@ Partial Public Class frmVBChart
                 ' The table name is the equipment name followed by "_Grafico". It is bracketed so
                 ' names with spaces still parse. Both Index bounds are inclusive, so Ponto_inicial
                 ' 100 and Ponto_final 199 select at most 100 rows of this sequence.
-                objData.SelectString = "Select * From [" & strNomeEqui & "_Grafico] Where Sequencia = " & gstructDadosTrend.sintHistoricoSequencia & " AND [Index] >= " & Ponto_inicial & " AND [Index] <= " & Ponto_final & " ORDER BY Index ASC ;"
+                objData.SelectString = "Select * From [" & strNomeEqui & "_Grafico] Where Sequencia = " & gstructDadosTrend.sintHistoricoSequencia & " AND [Index] >= " & Ponto_inicial & " AND [Index] <= " & Ponto_final & " ORDER BY [Index] ASC ;"
 
                 objData.OpenConnection()
                 objData.DataPointCount("IndexTotal")
@@ -472,6 +472,8 @@ Partial Public Class frmVBChart
 
         End If
 
+        Application.UseWaitCursor = False
+
     End Sub
 
     ''' <summary>
@@ -527,6 +529,9 @@ Partial Public Class frmVBChart
 
 
         VbChartWin1.Chart.RecalcLayout()
+
+        Me.Refresh()
+        objData.CloseConnection()
 
 
     End Sub
