@@ -83,8 +83,8 @@ Partial Public Class frmVBChart
         '--- Set the transparency to some value to finalize the settings
         VbChartWin1.Chart.Grid.AxisX.GridLineProperties.Transparency = 50
 
-        ' This runs after both branches, so the Y grid is shown whatever VerGridY holds.
-        VbChartWin1.Chart.Grid.AxisY.GridLinesOn = True
+        ' In automatic mode the Y grid is shown; in manual mode VerGridY decides.
+        If gstrucChart.TipoEscala <> 1 Then VbChartWin1.Chart.Grid.AxisY.GridLinesOn = True
         VbChartWin1.Chart.Grid.AxisY.GridLineProperties.Transparency = 50
 
     End Sub
@@ -138,7 +138,7 @@ Partial Public Class frmVBChart
         ' to 1000 for the selected Sequencia are read, in ascending Index order.
         datacmd.CommandText = "Select * From [" & Replace(strNomeEqui, "]", "]]") & "_Grafico] " & _
                               "Where Sequencia = " & CStr(gstructDadosTrend.sintHistoricoSequencia) & " AND [Index] >= 1 AND [Index] <= 1000 " & _
-                              "ORDER BY Index ASC ;"
+                              "ORDER BY [Index] ASC ;"
 
         dataAdapter.SelectCommand = datacmd
 
