@@ -326,11 +326,14 @@ Public Class frmVBChartWMP511
                     ' is found again by its Name.
                     If hoverAnnotation Is Nothing Then
                         hoverAnnotation = New Annotation()
+                        hoverAnnotation.TextFormat.Font = New Font("Arial", 10, FontStyle.Regular)
                     End If
                     hoverAnnotation.Text = markerText
-                    hoverAnnotation.TextFormat.Font = New Font("Arial", 10, FontStyle.Regular)
                     hoverAnnotation.TextFormat.TextRenderingMode = Drawing.Text.TextRenderingHint.SystemDefault
-                    Dim textSize As SizeF = Me.CreateGraphics().MeasureString(markerText, hoverAnnotation.TextFormat.Font)
+                    Dim textSize As SizeF
+                    Using g As Graphics = Me.CreateGraphics()
+                        textSize = g.MeasureString(markerText, hoverAnnotation.TextFormat.Font)
+                    End Using
                     hoverAnnotation.Size = New Size(CInt(textSize.Width), CInt(textSize.Height))
                     hoverAnnotation.Location = New Point(e.ChartPoint.X, e.ChartPoint.Y)
                     hoverAnnotation.Background.BackgroundType = BackgroundType.Solid
@@ -592,7 +595,8 @@ Public Class frmVBChartWMP511
 
     ''' <summary>
     ''' Reloads the current history sequence (sintHistoricoSequencia) from the file into sArray. It
-    ''' starts at the newest record and walks backwards, so row 0 receives the newest record.
+    ''' starts at the newest record and walks backwards, so row fintQtdPontos - 1 receives the newest
+    ''' record and row fintQtdPontos is left for the reading being added.
     ''' </summary>
     Public Sub Sub_FillArraySequenciaIndex()
         'Esta funçãoo da valor as variaveis iniciais da sequencia e index
@@ -629,7 +633,7 @@ Public Class frmVBChartWMP511
             fintQtdPontos = pintRegistros
         End If
 
-        For intLinha = 0 To fintQtdPontos
+        For intLinha = fintQtdPontos - 1 To 0 Step -1
             ' Cleared for every row, so each row assigns channels afresh. The first column after
             ' the time takes PV if checked, and the next column takes the set point.
             ReDim sVecCanalSelected(fintNumOfChan)
@@ -739,7 +743,7 @@ Public Class frmVBChartWMP511
     ''' <summary>
     ''' Adds one live reading: shifts the window, takes the new values, redraws both series and
     ''' appends a row to the history table. pblnErrorLeitura marks a failed device read. Any runtime
-    ''' error jumps to the end without a message.
+    ''' error jumps to the end, shows its description and returns False.
     ''' </summary>
     Public Function FunblnUpdateChartWMP511(ByVal pblnErrorLeitura As Boolean) As Boolean
         Dim itens As Short = 0
@@ -813,7 +817,7 @@ Public Class frmVBChartWMP511
         Next i_sub
 
         For i_sub = 0 To fintNumOfChan Step 1
-            For j_sub = 0 To fintQtdPontos - 1 Step 1
+            For j_sub = 0 To fintQtdPontos Step 1
                 If (i_sub = 0) Then
                     SerieTempo.SetValue(SeriesData.SeriesComponent.Scalar9, j_sub, sArray(j_sub, i_sub))
                 ElseIf (sVecCanalSelected(i_sub) = 1) Then
@@ -1033,8 +1037,11 @@ Public Class frmVBChartWMP511
             frmMain.tmrFormShow.Interval = 17
             frmMain.tmrFormShow.Enabled = True
         End If
+        FunblnUpdateChartWMP511 = True
+        Exit Function
 
 UpdateChartErro:
+        MsgBox(Err.Description, vbCritical)
 
     End Function
 
@@ -1160,7 +1167,7 @@ UpdateChartErro:
                         intL = Asc(Mid(sResposta, 3, 1))
                         jitens = 4 'Carac de inicio do dado truncado.
 
-                        For intIndex = 1 To CType(intL / 2, Integer)
+                        For intIndex = 1 To Math.Min(CType(intL / 2, Integer), UBound(fVecValorLeitura))
                             ' Each value is two bytes, high byte first. Bytes 1 and 44 give 1*256
                             ' + 44 = 300.
                             fVecValorLeitura(intIndex).valor = CType((Asc(Mid(sResposta, jitens, 1)) * 256) + Asc(Mid(sResposta, jitens + 1, 1)), Single)
@@ -1532,7 +1539,7 @@ RecalcScrollBarErro:
         VbChartWin1.Chart.Grid.AxisX.LabelProperties.RotateAngle = 270 ' Reverse a força de texto para a vertical
         VbChartWin1.Chart.Grid.AxisX.GridLineProperties.Transparency = 50 'Plota as linhas vertical meio transparente
 
-        VbChartWin1.Chart.Grid.AxisY.GridLinesOn = True
+        If CType(gstrucChart.TipoEscala, Integer) <> 1 Then VbChartWin1.Chart.Grid.AxisY.GridLinesOn = True
         VbChartWin1.Chart.Grid.AxisY.GridLineProperties.Transparency = 50
 
         CType(VbChartWin1.Chart.Grid.AxisX, AxisBase).Color = Color.Black
@@ -1605,6 +1612,7 @@ RecalcScrollBarErro:
         End If
         r.Close()
         dbBD.Close()
+        dbBD = Nothing
 
         gstrucChart.EsUsVMaxY = CType(CType(VbChartWin1.Chart.Grid.AxisY, AxisLinear).GetActiveMaxValue, Decimal)
         gstrucChart.EsUsVMinY = CType(CType(VbChartWin1.Chart.Grid.AxisY, AxisLinear).GetActiveMinValue, Decimal)
@@ -1612,8 +1620,12 @@ RecalcScrollBarErro:
 
         gstrucChart.VerGridX = VbChartWin1.Chart.Grid.AxisX.GridLinesOn
         gstrucChart.VerGridY = VbChartWin1.Chart.Grid.AxisY.GridLinesOn
+        Me.Refresh()
+        grdataProvider.CloseConnection()
         Exit Sub
 RecalcScrollBarErro:
+        If grdataProvider IsNot Nothing Then grdataProvider.CloseConnection()
+        If dbBD IsNot Nothing Then dbBD.Close()
         MsgBox(Err.Description, vbCritical)
     End Sub
 
