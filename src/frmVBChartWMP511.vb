@@ -347,13 +347,14 @@ Public Class frmVBChartWMP511
                     '' Create hover annotation if it is not created yet 
                     If hoverAnnotation Is Nothing Then
                         hoverAnnotation = New Annotation()
+                        hoverAnnotation.TextFormat.Font = New System.Drawing.Font("Arial", 10, FontStyle.Regular)
                     End If
                     ' Set the tip text and the size 
                     hoverAnnotation.Text = tipText
-                    hoverAnnotation.TextFormat.Font = New System.Drawing.Font("Arial", 10, FontStyle.Regular)
                     hoverAnnotation.TextFormat.TextRenderingMode = System.Drawing.Text.TextRenderingHint.SystemDefault
                     Dim g As System.Drawing.Graphics = Me.CreateGraphics
                     Dim toolTipSize As System.Drawing.SizeF = g.MeasureString(tipText, hoverAnnotation.TextFormat.Font)
+                    g.Dispose()
                     hoverAnnotation.Size = New Size(CInt(toolTipSize.Width), CInt(toolTipSize.Height))
                     hoverAnnotation.Location = New Point(e.ChartPoint.X, e.ChartPoint.Y)
 
@@ -713,9 +714,9 @@ Public Class frmVBChartWMP511
             fintQtdPontos = xLenght
         End If
 
-        ' Records are read from the newest backwards: row 0 gets the record with the highest
-        ' IndexTotal, and each later row the record before it.
-        For j = 0 To fintQtdPontos
+        ' Records are read from the newest backwards: row fintQtdPontos - 1 gets the record with
+        ' the highest IndexTotal, and each earlier row the record before it.
+        For j = fintQtdPontos - 1 To 0 Step -1
 
             ReDim sVecCanalSelected(fintNumOfChan)
 
@@ -883,10 +884,8 @@ Public Class frmVBChartWMP511
         For i = 0 To fintNumOfChan
             For j = 0 To fintQtdPontos - 1
                 ' Shifts every column one row toward the start, dropping row 0; row fintQtdPontos
-                ' is then overwritten with the new reading below. The plot loops stop at
-                ' fintQtdPontos - 1, so a reading is drawn from the reading after the one that
-                ' stored it. Example with 60 points: rows 1 to 60 move to 0 to 59, and row 60
-                ' takes the new sample.
+                ' is then overwritten with the new reading below. Example with 60 points: rows 1
+                ' to 60 move to 0 to 59, and row 60 takes the new sample.
                 sArray(j, i) = sArray(j + 1, i)
             Next j
         Next i
@@ -965,7 +964,7 @@ Public Class frmVBChartWMP511
         Next k
 
         For i = 0 To fintNumOfChan
-            For j = 0 To fintQtdPontos - 1
+            For j = 0 To fintQtdPontos
                 If i = 0 Then
 
                     AxisDataSeries.SetValue(SeriesComponent.XLabelArray, j, sArray(j, i))
@@ -1008,7 +1007,7 @@ Public Class frmVBChartWMP511
             .RemoveAllSeries()
 
             VbChartWin1.Chart.Grid.AxisX.AxisMode = AxisMode.Fixed
-            VbChartWin1.Chart.Grid.AxisX.AxisScale = GraphicsServer.GSNet.Charting.AxisScaleType.Logarithmic
+            VbChartWin1.Chart.Grid.AxisX.AxisScale = GraphicsServer.GSNet.Charting.AxisScaleType.Linear
             VbChartWin1.Chart.Grid.AxisX.AxisPosition = AxisPositionType.Opposite
             VbChartWin1.Chart.Grid.AxisX.LabelFormatMask = "#0.##"
             VbChartWin1.Chart.Grid.AxisY.LabelFormatMask = "#0.##"
@@ -1241,6 +1240,8 @@ Public Class frmVBChartWMP511
             frmMain.tmrFormShow.Enabled = True
 
         End If
+
+        FunblnUpdateChartWMP511 = True
 
         Exit Function
 ' Errors are swallowed here, and the Function returns its default, False.
@@ -1542,6 +1543,7 @@ ERROR_HANDLER:
         '! Verifica se o arquivo tem Seq ENTRE Start e Stop
 
         If gstructDadosTrend.sintSizeSequencia = 0 Then
+            Application.UseWaitCursor = False
             Exit Sub
         End If
 
@@ -1702,14 +1704,14 @@ ERROR_HANDLER:
         ' processes all waiting messages
         My.Application.DoEvents()
 
-        Application.UseWaitCursor = True
+        Application.UseWaitCursor = False
 
         Exit Sub
 ERROR_HANDLER:
 
         xDataProvider.CloseConnection()
 
-        Application.UseWaitCursor = True
+        Application.UseWaitCursor = False
 
     End Sub
     ''' <summary>
@@ -1908,7 +1910,7 @@ ERROR_HANDLER:
 
             VbChartWin1.Chart.Grid.AxisX.LabelProperties.RotateAngle = 270
             VbChartWin1.Chart.Grid.AxisX.GridLineProperties.Transparency = 50
-            VbChartWin1.Chart.Grid.AxisY.GridLinesOn = True
+            If gstrucChart.TipoEscala <> 1 Then VbChartWin1.Chart.Grid.AxisY.GridLinesOn = True
             VbChartWin1.Chart.Grid.AxisY.GridLineProperties.Transparency = 50
 
             .Grid.AxisX.Color = Color.Black
@@ -2014,6 +2016,10 @@ ERROR_HANDLER:
         gstrucChart.EsUsDivY = CType(VbChartWin1.Chart.Grid.AxisY.MajorTickCount, Decimal)
         gstrucChart.VerGridX = CType(VbChartWin1.Chart.Grid.AxisX.GridLinesOn, Boolean)
         gstrucChart.VerGridY = CType(VbChartWin1.Chart.Grid.AxisY.GridLinesOn, Boolean)
+
+        Me.Refresh()
+
+        xDataProvider.CloseConnection()
 
         Exit Sub
 

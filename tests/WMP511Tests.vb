@@ -270,7 +270,7 @@ Public Class WMP511Tests
         Assert.Empty(RodaEvento(objTela, "cmdStart_Click"))
         For Each sngPV As Single In {10, 20, 30}
             DefineValor("WMP511_Modbus", "PV", sngPV)
-            objTela.FunblnUpdateChartWMP511(False)
+            Assert.True(objTela.FunblnUpdateChartWMP511(False))
         Next
         Assert.Empty(RodaEvento(objTela, "cmdStop_Click"))
         Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False
@@ -286,6 +286,38 @@ Public Class WMP511Tests
         Assert.Equal({10.0, 20.0, 30.0}, Enumerable.Range(0, 3).Select(Function(i) CDbl(objPV.GetValue(GraphicsServer.GSNet.SeriesData.SeriesComponent.YArray, i))))
         Assert.True(objTela.HScrollBar1.Enabled)
         Fecha(objHistorico)
+        Fecha(objTela)
+    End Sub
+
+    ''' <summary>
+    ''' Chart: a window of more points than recorded so far, chosen in Prm while recording, reloads the
+    ''' window from the history file; the next reading is still recorded and drawn last.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WindowChangedWhileRecordingKeepsTheReadings()
+        Dim strArquivo As String = NovoHistorico("WMP511")
+        Mod_Comm.gintOnLineStatus = 1
+        Dim objTela As frmVBChartWMP511 = Garravel.My.MyProject.Forms.frmVBChartWMP511
+        objTela.Show()
+        objTela.chkPV.Checked = True
+        Assert.Empty(RodaEvento(objTela, "cmdStart_Click"))
+        For Each sngPV As Single In {10, 20}
+            DefineValor("WMP511_Modbus", "PV", sngPV)
+            objTela.FunblnUpdateChartWMP511(False)
+        Next
+        Assert.Empty(RodaEvento(objTela, "cmdEscUser_Click"))
+        Dim objEscala As frmEscalaUsuarioTrend = Garravel.My.MyProject.Forms.frmEscalaUsuarioTrend
+        objEscala.txtQtdPontos.Text = "5"
+        Assert.Empty(RespondeCaixas(Sub() objEscala.cmdOk.PerformClick(), "OK"))
+        DefineValor("WMP511_Modbus", "PV", 30)
+        objTela.FunblnUpdateChartWMP511(False)
+        Assert.Empty(RodaEvento(objTela, "cmdStop_Click"))
+        Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False
+        Mod_Comm.gintOnLineStatus = 0
+        Assert.Equal(30.0!, UltimaLeitura(strArquivo, "WMP511", "PV"))
+        Dim objPV As GraphicsServer.GSNet.SeriesData.Series = objTela.VbChartWin1.Chart.SeriesDrawingList.Cast(Of GraphicsServer.GSNet.Charting.SeriesDrawing)().Select(Function(d) d.GetSeries()).First(Function(s) s.SeriesName = "PV")
+        Assert.Equal({10.0, 20.0, 30.0}, Enumerable.Range(0, 3).Select(Function(i) CDbl(objPV.GetValue(GraphicsServer.GSNet.SeriesData.SeriesComponent.YArray, i))))
+        Fecha(objEscala)
         Fecha(objTela)
     End Sub
 
