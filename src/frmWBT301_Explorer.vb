@@ -363,6 +363,8 @@ Public Class frmWBT301_Explorer
                 MnuNovo.Enabled = True
                 mnuParar.Enabled = False
             ElseIf objNode.Name.StartsWith("Tela") = True Then
+                trwWBT301Config.SelectedNode = objNode
+                Sub_HabilitaDesabilitaMenuPopUp(True)
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True
                 MnuNovo.Enabled = False

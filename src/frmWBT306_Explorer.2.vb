@@ -469,6 +469,8 @@ Public Class frmWBT306_Explorer
                 mnuParar.Enabled = False
 
             ElseIf noCurrent.Name.StartsWith("Tela") Then
+                trwWBT306Config.SelectedNode = noCurrent
+                Sub_HabilitaDesabilitaMenuPopUp(True)
 
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True

@@ -378,6 +378,8 @@ Public Class frmWBT306_Explorer
                 MnuNovo.Enabled = True
                 mnuParar.Enabled = False
             ElseIf ntAtual.Name.StartsWith("Tela") Then
+                trwWBT306Config.SelectedNode = ntAtual
+                Call Sub_HabilitaDesabilitaMenuPopUp(True)
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True
                 MnuNovo.Enabled = False

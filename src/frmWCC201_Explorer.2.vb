@@ -372,6 +372,8 @@ Public Class frmWCC201_Explorer
                 MnuNovo.Enabled = True
                 mnuParar.Enabled = False
             ElseIf pNodeClicked.Name.StartsWith("Tela") Then
+                Me.trwWCC201Config.SelectedNode = pNodeClicked
+                Sub_HabilitaDesabilitaMenuPopUp(True)
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True
                 MnuNovo.Enabled = False

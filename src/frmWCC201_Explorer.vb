@@ -360,6 +360,8 @@ Public Class frmWCC201_Explorer
                 MnuNovo.Enabled = True
                 mnuParar.Enabled = False
             ElseIf trwNodeSender.Name.StartsWith("Tela") Then
+                trwWCC201Config.SelectedNode = trwNodeSender
+                Call Sub_HabilitaDesabilitaMenuPopUp(True)
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True
                 MnuNovo.Enabled = False
@@ -379,7 +381,6 @@ Public Class frmWCC201_Explorer
                 End If
             Else
                 ' Nodes that are neither the animation node nor a screen hide the whole menu.
-                ' Screen nodes keep whatever visibility was set before.
                 Call Sub_HabilitaDesabilitaMenuPopUp(False)
             End If
             Me.ContextMenuStrip = MnuWMB101_Animation

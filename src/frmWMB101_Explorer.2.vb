@@ -398,9 +398,7 @@ Public Class frmWMB101_Explorer
                 Me.MnuRun.Enabled = False
                 Me.mnuParar.Enabled = False
 
-                ' Menu state comes from the clicked node (e.Node), while the menu handlers act on
-                ' SelectedNode. "nAnima" matches the Animation node and "Tela" matches screen
-                ' nodes.
+                ' "nAnima" matches the Animation node and "Tela" matches screen nodes.
                 If lchkTelaTelaPropertyCopyPaste.Name.StartsWith("nAnima") Then
 
                     Call Sub_HabilitaDesabilitaMenuPopUp(True)
@@ -412,6 +410,8 @@ Public Class frmWMB101_Explorer
                     Me.mnuParar.Enabled = False
 
                 ElseIf lchkTelaTelaPropertyCopyPaste.Name.StartsWith("Tela") Then
+                    Me.trwWMB101Config.SelectedNode = lchkTelaTelaPropertyCopyPaste
+                    Call Sub_HabilitaDesabilitaMenuPopUp(True)
 
                     Me.MnuDeletar.Enabled = True
                     Me.MnuEditar.Enabled = True

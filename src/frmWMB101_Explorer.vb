@@ -491,6 +491,7 @@ Public Class frmWMB101_Explorer
 
 
             ElseIf lnode.Name.StartsWith("Tela") Then
+                trwWMB101Config.SelectedNode = lnode
                 Sub_HabilitaDesabilitaMenuPopUp(True)
 
                 MnuDeletar.Enabled = True

@@ -521,6 +521,8 @@ Public Class frmWMT305_Explorer
                 Me.MnuNovo.Enabled = True
                 Me.mnuParar.Enabled = False
             ElseIf noAux.Name.StartsWith("Tela") Then
+                Me.trwWMT305Config.SelectedNode = noAux
+                Call Sub_HabilitaDesabilitaMenuPopUp(True)
                 Me.MnuDeletar.Enabled = True
                 Me.MnuEditar.Enabled = True
                 Me.MnuNovo.Enabled = False

@@ -584,6 +584,8 @@ Public Class frmWMT305_Explorer
                 mnuParar.Enabled = False
 
             ElseIf tNodeAtual.Name.StartsWith("Tela") Then
+                trwWMT305Config.SelectedNode = tNodeAtual
+                Call Sub_HabilitaDesabilitaMenuPopUp(True)
 
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True

@@ -378,8 +378,8 @@ Public Class frmWTC211_Explorer
                 mnuParar.Enabled = False
 
             ElseIf pTreeNodeCLickNode.Name.StartsWith("Tela") Then ' Clicou com o botao direito do mouse na tela
-                ' This branch changes only Enabled. Item visibility stays as the last
-                ' Sub_HabilitaDesabilitaMenuPopUp call left it.
+                trwWTC211Config.SelectedNode = pTreeNodeCLickNode
+                Call Sub_HabilitaDesabilitaMenuPopUp(True)
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True
                 MnuNovo.Enabled = False
@@ -401,8 +401,6 @@ Public Class frmWTC211_Explorer
             Else
                 Call Sub_HabilitaDesabilitaMenuPopUp(False)
             End If
-            ' The menu handlers below act on trwWTC211Config.SelectedNode, not on the node passed
-            ' to this event.
             Me.ContextMenuStrip = MnuWMB101_Animation
         End If
     End Sub

@@ -449,8 +449,7 @@ Public Class frmWTC211_Explorer
             mnuParar.Enabled = False
 
             If nodeF.Name.StartsWith("nAnima") Then 'da permissao de criar novas telas
-                ' Shows every menu item for the animation node. A screen node does not change
-                ' visibility, so it keeps whatever the previous right-click set.
+                ' Shows every menu item for the animation node.
                 Sub_HabilitaDesabilitaMenuPopUp(True)
                 MnuDeletar.Enabled = False
                 MnuEditar.Enabled = False
@@ -459,6 +458,8 @@ Public Class frmWTC211_Explorer
                 mnuParar.Enabled = False
 
             ElseIf nodeF.Name.StartsWith("Tela") Then 'da permissao de editar e deletar
+                trwWTC211Config.SelectedNode = nodeF
+                Sub_HabilitaDesabilitaMenuPopUp(True)
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True
                 MnuNovo.Enabled = False
@@ -486,8 +487,6 @@ Public Class frmWTC211_Explorer
                 Sub_HabilitaDesabilitaMenuPopUp(False)
             End If
 
-            ' Items are enabled from the right-clicked node, while the click handlers act on
-            ' trwWTC211Config.SelectedNode.
             Me.ContextMenuStrip = MnuWMB101_Animation
         End If
     End Sub

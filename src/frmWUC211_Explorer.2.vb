@@ -407,6 +407,8 @@ Public Class frmWUC211_Explorer
                 MnuNovo.Enabled = True
                 mnuParar.Enabled = False
             ElseIf nDestinationNode.Name.StartsWith("Tela") Then
+                trwWUC211Config.SelectedNode = nDestinationNode
+                Call Sub_HabilitaDesabilitaMenuPopUp(True)
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True
                 MnuNovo.Enabled = False

@@ -405,6 +405,8 @@ Public Class frmWUC211_Explorer
                 MnuNovo.Enabled = True
                 mnuParar.Enabled = False
             ElseIf objNode2.Name.StartsWith("Tela") Then
+                trwWUC211Config.SelectedNode = objNode2
+                Call Sub_HabilitaDesabilitaMenuPopUp(True)
 
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True

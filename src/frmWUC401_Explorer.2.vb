@@ -399,6 +399,8 @@ Public Class frmWUC401_Explorer
                 mnuParar.Enabled = False
 
             ElseIf pnodeClicked.Name.StartsWith("Tela") Then
+                trwWUC401Config.SelectedNode = pnodeClicked
+                Sub_HabilitaDesabilitaMenuPopUp(True)
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True
                 MnuNovo.Enabled = False

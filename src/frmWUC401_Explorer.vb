@@ -509,6 +509,8 @@ Public Class frmWUC401_Explorer
 
 
             ElseIf Nodo.Name.StartsWith("Tela") Then
+                trwWUC401Config.SelectedNode = Nodo
+                Call Sub_HabilitaDesabilitaMenuPopUp(True)
 
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True

@@ -460,6 +460,7 @@ Public Class frmWUC711Explorer
                         MnuNovo.Enabled = True
                         mnuParar.Enabled = False
                     ElseIf lntNewNode.Name.StartsWith("Tela") Then
+                        trwWUC711Config.SelectedNode = lntNewNode
                         MnuDeletar.Enabled = True
                         MnuEditar.Enabled = True
                         MnuNovo.Enabled = False

@@ -451,6 +451,7 @@ Public Class frmWUC711Explorer
                     MnuNovo.Enabled = True
                     mnuParar.Enabled = False
                 ElseIf tnCurrentNode.Name.StartsWith("Tela") Then
+                    trwWUC711Config.SelectedNode = tnCurrentNode
                     MnuDeletar.Enabled = True
                     MnuEditar.Enabled = True
                     MnuNovo.Enabled = False

@@ -562,6 +562,7 @@ Public Class frmWUC712Explorer
                         mnuParar.Enabled = False
 
                     ElseIf pCn3.Name.StartsWith("Tela") Then
+                        trwWUC712Config.SelectedNode = pCn3
                         MnuDeletar.Enabled = True
                         MnuEditar.Enabled = True
                         MnuNovo.Enabled = False

@@ -564,6 +564,7 @@ Partial Public Class frmWUC712Explorer
                     mnuParar.Enabled = False
 
                 ElseIf fNextinTreeView.Name.StartsWith("Tela") Then
+                    trwWUC712Config.SelectedNode = fNextinTreeView
                     MnuDeletar.Enabled = True
                     MnuEditar.Enabled = True
                     MnuNovo.Enabled = False

@@ -381,6 +381,8 @@ Public Class frmWUI101_Explorer
                     Me.mnuParar.Enabled = False
 
                 ElseIf TreeNodeTelas.Name.StartsWith("Tela") Then
+                    trwWUI101Config.SelectedNode = TreeNodeTelas
+                    Sub_HabilitaDesabilitaMenuPopUp(True)
                     Me.MnuDeletar.Enabled = True
                     Me.MnuEditar.Enabled = True
                     Me.MnuNovo.Enabled = False

@@ -371,8 +371,7 @@ Public Class frmWUI101_Explorer
             MnuRun.Enabled = False
             mnuParar.Enabled = False
             ' On the animation node all menu items are made visible, with only "Nova Tela"
-            ' enabled. On other non-screen nodes every item is hidden. Screen nodes keep the
-            ' visibility from the last call.
+            ' enabled. On other non-screen nodes every item is hidden.
             If (ltrwNodeClick.Name.StartsWith("nAnima")) Then
                 Call Sub_HabilitaDesabilitaMenuPopUp(True)
                 MnuDeletar.Enabled = False
@@ -381,6 +380,8 @@ Public Class frmWUI101_Explorer
                 MnuNovo.Enabled = True
                 mnuParar.Enabled = False
             ElseIf (ltrwNodeClick.Name.StartsWith("Tela")) Then
+                trwWUI101Config.SelectedNode = ltrwNodeClick
+                Call Sub_HabilitaDesabilitaMenuPopUp(True)
                 MnuDeletar.Enabled = True
                 MnuEditar.Enabled = True
                 MnuNovo.Enabled = False

@@ -921,6 +921,40 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Two user screens on the WUC211 Explorer, the first one selected: a right click on the second
+    ''' (the tree does not select it) and Deletar remove the second screen, not the first.
+    ''' </summary>
+    <Fact>
+    Public Sub TelaUsuario_DeletarRemovesTheScreenRightClicked()
+        NovoArquivo("WUC211/V1")
+        Dim objExplorer As frmWUC211_Explorer = Forms.frmWUC211_Explorer
+        Dim objArvore As TreeView = objExplorer.trwWUC211Config
+        Dim objAnimacao As TreeNode = objArvore.Nodes.Find("nAnimation", True)(0)
+        Try
+            For Each strNome As String In {"Linha", "Tanque"}
+                CliqueDireito(objArvore, objAnimacao)
+                RespondeTela(Of frmScreenPropriedade)(Sub() objExplorer.MnuNovo.PerformClick(),
+                    Sub(objPropriedade)
+                        objPropriedade.txtName.Text = strNome
+                        objPropriedade.cmdOk.PerformClick()
+                    End Sub)
+            Next
+            objArvore.SelectedNode = objAnimacao.Nodes(0)
+            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(objArvore,
+                {New TreeNodeMouseClickEventArgs(objAnimacao.Nodes(1), MouseButtons.Right, 1, 0, 0)})
+            objExplorer.MnuDeletar.PerformClick()
+            Assert.Equal({"Linha"}, objAnimacao.Nodes.Cast(Of TreeNode)().Select(Function(objNo) objNo.Text).ToArray())
+            Assert.Equal(1, Contagem("SELECT * FROM TelasDef WHERE Indice = 0 AND Nome = 'Linha'"))
+            Assert.Equal(0, Contagem("SELECT * FROM TelasDef WHERE Nome = 'Tanque'"))
+
+            CliqueDireito(objArvore, objAnimacao.Nodes(0))
+            objExplorer.MnuDeletar.PerformClick()
+        Finally
+            Fecha("Tela_0", "Tela_1", "frmWUC211_Explorer", "frmWUC211_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A user screen's Deletar removes the widget selected; pressed with nothing selected, it
     ''' removes no widget (not the one deleted before and placed again).
     ''' </summary>
