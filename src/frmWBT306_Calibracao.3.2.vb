@@ -54,7 +54,7 @@ Partial Public Class frmWBT306_Calibracao
                 nDUDA1.Value = CDec(sngValue)
             Else
                 nDUDA1.Value = CDec(0)
-                ' The Catch below swallows this, so DA2, DA4 and every Funbl_UpdateControls field
+                ' The Catch below reports this, but DA2, DA4 and every Funbl_UpdateControls field
                 ' keep their designer values. Each read depends on all earlier ones succeeding.
                 Throw New Exception("An exception has occurred.")
             End If
@@ -80,7 +80,7 @@ Partial Public Class frmWBT306_Calibracao
             End If
             Funbl_UpdateControls()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
