@@ -19,9 +19,6 @@ Partial Public Class frmWBT306_Calibracao
         ' Only bit 0 of gintOnLineStatus is tested. While it is clear, neither the DA2 read nor
         ' the password send does anything.
         If gintOnLineStatus And 1 Then
-            lngId = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngId)
-
             Dim id As Integer = 0
             Dim nomeEquipamento As String = ""
             Dim Sql As String = ""
@@ -45,6 +42,7 @@ Partial Public Class frmWBT306_Calibracao
                     algumacoisa = .Fields("Valor").Value
                 Else
                     MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+                    .Close()
                     Exit Sub
                 End If
             End With
