@@ -16,8 +16,6 @@ Partial Public Class frmWBT306_Calibracao
         Dim lngTam As Long = 0
         ' Runs only when bit 0 of gintOnLineStatus is set.
         If (gintOnLineStatus And 1) <> 0 Then
-            lngTam = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngTam)
             Dim Id As Integer = 0
             Dim nomeEqui As String = ""
             Sub_GetIDandNomeEqui(Id, nomeEqui)
@@ -37,6 +35,7 @@ Partial Public Class frmWBT306_Calibracao
                 da2 = CInt(rDA2.Fields("Valor").Value)
             Else
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+                rDA2.Close()
                 Exit Sub
             End If
 
