@@ -73,7 +73,7 @@ Partial Public Class frmWBT306_Calibracao
                 nDUDA1.Value = Convert.ToDecimal(sngValue)
             Else
                 nDUDA1.Value = 0
-                ' This exception lands in the empty Catch below. The remaining fields keep their
+                ' This exception lands in the Catch below, which reports it. The remaining fields keep their
                 ' previous values and Funbl_UpdateControls is not called.
                 Throw New Exception("An exception has occurred.")
             End If
@@ -96,10 +96,11 @@ Partial Public Class frmWBT306_Calibracao
                 Throw New Exception("An exception has occurred.")
             End If
 
-            ' Any exception thrown inside Funbl_UpdateControls is also swallowed by this Catch, so
-            ' a missing Modbus value only leaves later fields unfilled.
+            ' Any exception thrown inside Funbl_UpdateControls is also reported by this Catch, and
+            ' a missing Modbus value leaves later fields unfilled.
             Funbl_UpdateControls()
         Catch ex As Exception
+            MsgBox(ex.Message, vbExclamation)
         End Try
     End Sub
 
