@@ -25,8 +25,8 @@ Partial Public Class frmWBT306_Chart
             Call Sub_GetIDandNomeEqui(intIDEquip, strIDNome)
 
             ' While this flag is True, SubUpdateScalaTempoXFromDateTimePicker exits at once, so
-            ' the picker values written by UpdatePreviewChart do not rebuild the paging view. An
-            ' exception before the reset at the end leaves it True.
+            ' the picker values written by UpdatePreviewChart do not rebuild the paging view. It is
+            ' cleared at the end and, after an exception, in the Catch.
             fblnCameFromScroll = True
             Call ShowSeriesChart()
             Call UpdatePreviewChart()
@@ -34,7 +34,7 @@ Partial Public Class frmWBT306_Chart
             If InteractivityToolComboBox.SelectedIndex = 3 Then
                 Dim dateAux As Date
                 Dim dbAPP As DAO.Database
-                Dim rec As DAO.Recordset
+                Dim rec As DAO.Recordset = Nothing
                 Dim strSQL As Object
 
                 ' The scroll bar value is an OLE Automation date. The fractional part is the time
@@ -43,6 +43,7 @@ Partial Public Class frmWBT306_Chart
 
 
                 dbAPP = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+                Try
 
                 ' Matches one stored row by sequence and by date parts down to the second. If no
                 ' row exists for that exact second, EOF is True and the text boxes keep their
@@ -99,8 +100,10 @@ Partial Public Class frmWBT306_Chart
 
                     txtAxisX.Text = dateAux.ToString
                 End If
-                rec.Close()
-                dbAPP.Close()
+                Finally
+                    If rec IsNot Nothing Then rec.Close()
+                    dbAPP.Close()
+                End Try
 
             End If
 
@@ -111,6 +114,7 @@ Partial Public Class frmWBT306_Chart
 
         Catch ex As Exception
             Dim ss As String = CStr(0)
+            fblnCameFromScroll = False
         End Try
     End Sub
 
@@ -133,14 +137,13 @@ Partial Public Class frmWBT306_Chart
             ' Only the hours, minutes and seconds of the span are shown, so a span of 1 day 2
             ' hours reads 02:00:00.
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim periodoTime As System.TimeSpan = New System.TimeSpan(CInt((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours), CInt((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes), CInt((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds))
+            Dim periodoTime As System.TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
-            ' The span is rebuilt from hours, minutes and seconds. The first nonzero of hours,
-            ' then minutes, selects the unit. For example, 01:30:00 selects hours with the value
-            ' 1.
+            ' The first nonzero of days, hours, then minutes selects the unit. For example,
+            ' 01:30:00 selects hours with the value 1.
             If Math.Abs(periodoTime.Days) > 0 Then
                 optDias.Checked = True
                 nUDDias.Value = periodoTime.Days

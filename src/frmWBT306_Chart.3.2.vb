@@ -229,13 +229,12 @@ Partial Public Class frmWBT306_Chart
             Sub_GetIDandNomeEqui(intID, strNomeEqui)
 
 
-            Dim auxrs As DAO.Recordset
+            Dim auxrs As DAO.Recordset = Nothing
             Dim aux As DAO.Database
             Dim SQLaux As Object
             Dim DataAux As Date
-            ' The flag stays True from here through the preview update and is cleared only at the
-            ' end of the Try. An exception in between goes to the empty Catch, which does not
-            ' clear it.
+            ' The flag stays True from here through the preview update and is cleared at the
+            ' end of the Try. An exception in between goes to the Catch, which also clears it.
             fblnCameFromScroll = True
 
             ShowSeriesChart()
@@ -250,6 +249,7 @@ Partial Public Class frmWBT306_Chart
                 ' The database is opened and closed again on each scroll step while index 3 is
                 ' selected.
                 aux = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend, )
+                Try
 
                 ' The row must match the scrolled moment to the exact second. When no row has that
                 ' second, EOF is True and all the text boxes keep what they showed before.
@@ -278,8 +278,10 @@ Partial Public Class frmWBT306_Chart
                 End If
 
                 ' The recordset is closed before the database it came from.
-                auxrs.Close()
-                aux.Close()
+                Finally
+                    If auxrs IsNot Nothing Then auxrs.Close()
+                    aux.Close()
+                End Try
 
             End If
             ' The horizontal cursor holds the same OLE date number as the axis. The vertical value
@@ -290,6 +292,7 @@ Partial Public Class frmWBT306_Chart
             fblnCameFromScroll = False
 
         Catch ex As Exception
+            fblnCameFromScroll = False
         End Try
 
     End Sub
@@ -317,11 +320,11 @@ Partial Public Class frmWBT306_Chart
             ' Only the Hours, Minutes and Seconds parts of the difference are used, and the Days
             ' part is dropped. A 26 h 05 min window shows as 02:05:00.
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            ' This span is rebuilt from hours, minutes and seconds alone.
-            Dim spanValue As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' This span is rebuilt from the full difference, days included.
+            Dim spanValue As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Ticks)
 
 
             ' The largest non-zero unit wins and the smaller units are discarded. For 2 h 30 min,
