@@ -211,8 +211,8 @@ Partial Public Class frmWBT306_Chart
             dtpTimeFinal.Value = dateRangePager.Begin + MyPeriodo
 
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             chartControl.Refresh()
 
@@ -269,10 +269,10 @@ Partial Public Class frmWBT306_Chart
 
 
             MaskedTextBox1.Text = TimeSerial((dataFinalHistorico - dataInicialHistorico).Hours, (dataFinalHistorico - dataInicialHistorico).Minutes, (dataFinalHistorico - dataInicialHistorico).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim periodoTime As System.TimeSpan = New System.TimeSpan(CInt((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours), CInt((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes), CInt((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds))
+            Dim periodoTime As System.TimeSpan = timeSpanHistorico
 
             If Math.Abs(periodoTime.Days) > 0 Then
                 optDias.Checked = True
@@ -384,9 +384,15 @@ Partial Public Class frmWBT306_Chart
         rec.Close()
 
         dbAPP.Close()
+        FunblnUpdateWithZeroWhenStopEnd = True
         Exit Function
 errControl:
         Debug.Print(Err.Description)
+        Resume Close_Excep
+Close_Excep:
+        On Error Resume Next
+        rec.Close()
+        dbAPP.Close()
     End Function
     Private Sub UpdateAxisAnchors()
         Try

@@ -71,8 +71,8 @@ Partial Public Class frmWBT306_Chart
             ' Only the hours, minutes and seconds of the span are used, so whole days are dropped.
             ' For example, a span of 1 day 2 h shows 02:00:00.
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
             '
             chartControl.Refresh()
         Catch ex As Exception
@@ -121,12 +121,12 @@ Partial Public Class frmWBT306_Chart
             chartControl.Controller.Tools.Add(New NAxisScrollTool)
             '
             MaskedTextBox1.Text = TimeSerial((Data1 - Data2).Hours, (Data1 - Data2).Minutes, (Data1 - Data2).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
             Dim TimeSpan1 As System.TimeSpan
-            TimeSpan1 = New System.TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            ' The largest non-zero unit of the picker time difference selects the option button
-            ' and its count.
+            TimeSpan1 = Diff
+            ' The largest non-zero unit of the picker date and time difference selects the option
+            ' button and its count.
             If Math.Abs(TimeSpan1.Days) > 0 Then
                 optDias.Checked = True
                 nUDDias.Value = TimeSpan1.Days
@@ -154,12 +154,12 @@ Partial Public Class frmWBT306_Chart
         Dim strSQL As String = ""
         Dim intTipoEquip As Integer = 0
         Dim StrEquip As String = ""
+        Dim objDBWBT306 As Database = Nothing
+        Dim objRDWBT306 As Recordset = Nothing
 
         'get opened equip
         Call Sub_GetIDandNomeEqui(intTipoEquip, StrEquip)
         With gstructDadosTrend
-            Dim objDBWBT306 As Database = Nothing
-            Dim objRDWBT306 As Recordset = Nothing
 
             'Open database
             objDBWBT306 = DAODBEngine_definst.OpenDatabase(.strPathFileHistoricoTrend)
@@ -227,8 +227,14 @@ Partial Public Class frmWBT306_Chart
             objRDWBT306.Close()
             objDBWBT306.Close()
         End With
+        FunblnUpdateWithZeroWhenStopEnd = True
         Exit Function
 Err_Excep:    '
+        Resume Close_Excep
+Close_Excep:
+        On Error Resume Next
+        If objRDWBT306 IsNot Nothing Then objRDWBT306.Close()
+        If objDBWBT306 IsNot Nothing Then objDBWBT306.Close()
     End Function
 #End Region
 
@@ -401,16 +407,16 @@ Err_Excep:    '
         m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pv
         '
         m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-        chartControl.Controller.Tools.Add(New NAxisScrollTool)
+        If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
         '
         fblnControlChart = True
-        lblTimeInicial.Text = Format(Data1 - tdiff, "hh:mm:ss")
+        lblTimeInicial.Text = Format(Data1 - tdiff, "HH:mm:ss")
         dtpTimeInicial.Value = Data1 - tdiff
         dtpDataInicial.Value = Data1 - tdiff
         ' Data2 is reset to the view start, so the text box shows the selected span, not the span
         ' of the data.
         Data2 = Data1 - tdiff
-        lblTimeFinal.Text = Format(Data1, "hh:mm:ss")
+        lblTimeFinal.Text = Format(Data1, "HH:mm:ss")
         dtpTimeFinal.Value = Data1
         dtpDataFinal.Value = Data1
         MaskedTextBox1.Text = TimeSerial((Data1 - Data2).Hours, (Data1 - Data2).Minutes, (Data1 - Data2).Seconds)
