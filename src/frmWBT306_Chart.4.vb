@@ -140,22 +140,34 @@ Partial Public Class frmWBT306_Chart
             Me.NlineCanalXS.XValues.Clear()
             NlineCanalXS.XValues.FillFromDataTable(dtHistorico, "Date_Time")
 
+            Me.NlineCanalXSLin.Values.Clear()
             Me.NlineCanalXSLin.Values.FillFromDataTable(dtHistorico, "CXSL")
+            Me.NlineCanalXSLin.XValues.Clear()
             Me.NlineCanalXSLin.XValues.FillFromDataTable(dtHistorico, "Date_Time")
 
+            Me.NlineRSLin.Values.Clear()
             Me.NlineRSLin.Values.FillFromDataTable(dtHistorico, "CRSL")
+            Me.NlineRSLin.XValues.Clear()
             Me.NlineRSLin.XValues.FillFromDataTable(dtHistorico, "Date_Time")
 
+            Me.NlineMETA.Values.Clear()
             Me.NlineMETA.Values.FillFromDataTable(dtHistorico, "CM")
+            Me.NlineMETA.XValues.Clear()
             Me.NlineMETA.XValues.FillFromDataTable(dtHistorico, "Date_Time")
 
+            Me.NlineCanalCorrente.Values.Clear()
             Me.NlineCanalCorrente.Values.FillFromDataTable(dtHistorico, "CCOR")
+            Me.NlineCanalCorrente.XValues.Clear()
             Me.NlineCanalCorrente.XValues.FillFromDataTable(dtHistorico, "Date_Time")
 
+            Me.NlineCanalRS.Values.Clear()
             Me.NlineCanalRS.Values.FillFromDataTable(dtHistorico, "CRSV")
+            Me.NlineCanalRS.XValues.Clear()
             Me.NlineCanalRS.XValues.FillFromDataTable(dtHistorico, "Date_Time")
 
+            Me.NlineTAMB.Values.Clear()
             Me.NlineTAMB.Values.FillFromDataTable(dtHistorico, "TEMPI")
+            Me.NlineTAMB.XValues.Clear()
             Me.NlineTAMB.XValues.FillFromDataTable(dtHistorico, "Date_Time")
 
             Call AjusteScalaEixos()
@@ -272,7 +284,7 @@ Partial Public Class frmWBT306_Chart
                 Me.m_Chart.Axis(StandardAxis.Bottom).ScrollBar.Visible = True
                 Me.m_Chart.Axis(StandardAxis.Bottom).ScrollBar.ResetButton.Visible = True
                 'Add an axis scroll tool
-                Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool())
+                If Not Me.chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool())
 
                 lblTimeInicial.Text = Format(dtInicio, "HH:mm:ss")
                 dtpTimeInicial.Value = dtInicio
@@ -308,13 +320,14 @@ Partial Public Class frmWBT306_Chart
 
         Catch ex As System.IndexOutOfRangeException
 
-            ' Errors only go to the debug output, and the user sees no message.
+            ' An empty history only goes to the debug output; other errors are shown below.
             Debug.Print(ex.Message)
             fblnControlChart = False
 
         Catch ex As Exception
             Debug.Print(ex.Message)
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
 
         End Try
     End Sub

@@ -493,6 +493,52 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' History: Resetar eixos, pressed twice, reloads the run of the history file once into every
+    ''' series and keeps one scroll tool; moving the scroll bar shows the afternoon window in 24-hour
+    ''' time.
+    ''' </summary>
+    <Fact>
+    Public Sub Grafico_ResetarEixosRecarregaOHistorico()
+        AbreWBT306()
+        Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strPasta)
+        Mod_DataBase.ModSub_CriaBancoDeDados(strPasta & "\", "trend.mdb", True, False)
+        Dim dbHist As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "trend.mdb"))
+        Mod_DataBase.ModSub_CopiaTabela("WBT306_Grafico", gdbTrab, dbHist, strPasta & "\", "trend.mdb", "WBT306_Grafico")
+        Dim rs As DAO.Recordset = dbHist.OpenRecordset("WBT306_Grafico", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        For intMinuto As Integer = 0 To 2
+            rs.AddNew()
+            rs.Fields("Sequencia").Value = 1
+            rs.Fields("IndexTotal").Value = intMinuto + 1
+            rs.Fields("Date_Time").Value = New Date(2020, 5, 4, 14, intMinuto, 0)
+            rs.Update()
+        Next
+        rs.Close()
+        dbHist.Close()
+
+        Dim intSequenciaAntes As Integer = Mod_General.gstructDadosTrend.sintHistoricoSequencia
+        Dim frm As frmWBT306_Chart = Forms.frmWBT306_Chart
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = Path.Combine(strPasta, "trend.mdb")
+            Mod_General.gstructDadosTrend.sintHistoricoSequencia = 1
+            Dim btnResetar As System.Windows.Forms.Button = frm.Controls.Find("ResetAxesButton", True)(0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() btnResetar.PerformClick()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() btnResetar.PerformClick()))
+            For Each objSerie As Object In frm.chartControl.Charts(0).Series
+                Assert.Equal(3, CInt(objSerie.Values.Count))
+            Next
+            Assert.Single(frm.chartControl.Controller.Tools.OfType(Of Global.Nevron.Chart.WinForm.NAxisScrollTool)())
+
+            frm.chartControl.Charts(0).Axis(Global.Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.Value = 1
+            Assert.Equal({"14:00:00", "14:02:00"}, {frm.lblTimeInicial.Text, frm.lblTimeFinal.Text})
+        Finally
+            Mod_General.gstructDadosTrend.sintHistoricoSequencia = intSequenciaAntes
+            Fecha("frmWBT306_Chart")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Linearization tables, through the tabs' own buttons and menu, each answered Yes: XS insert a
     ''' point below and above, delete, move up, sort the first points by input, add the XS reading;
     ''' RS move down, sort by output descending, delete, insert, add the RS reading.
