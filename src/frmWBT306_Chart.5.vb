@@ -159,7 +159,8 @@ Partial Public Class frmWBT306_Chart
                 dtDate = DateTime.FromOADate(m_HorizontalAxisCursor.Value)
                 Dim dbDatabase As DAO.Database
                 dbDatabase = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-                Dim rstDados As DAO.Recordset
+                Dim rstDados As DAO.Recordset = Nothing
+                Try
                 Valordefault = m_HorizontalAxisCursor.Value
 
                 'N Seq Ano  Mes  MES Hora Minuto Segundo 
@@ -208,8 +209,10 @@ Partial Public Class frmWBT306_Chart
                     txtAxisX.Text = dtDate.ToString
 
                 End If
-                rstDados.Close()
-                dbDatabase.Close()
+                Finally
+                    If rstDados IsNot Nothing Then rstDados.Close()
+                    dbDatabase.Close()
+                End Try
 
             End If
 
@@ -326,10 +329,9 @@ Partial Public Class frmWBT306_Chart
                     rstDados.MoveLast()
                 End If
                 rstDados.Close()
-                ' The database is closed only when the column was added. If the column already
-                ' exists, this sub leaves the database open.
-                dbDatabase.Close()
             End If
+            ' The database is closed whether or not the column was added.
+            dbDatabase.Close()
 
             System.Windows.Forms.Application.UseWaitCursor = False
 
@@ -337,6 +339,7 @@ Partial Public Class frmWBT306_Chart
         Catch ex As Exception
             ' The wait cursor is cleared on both the normal and the failure path.
             System.Windows.Forms.Application.UseWaitCursor = False
+            If dbDatabase IsNot Nothing Then dbDatabase.Close()
 
         End Try
 
@@ -364,7 +367,7 @@ Partial Public Class frmWBT306_Chart
             System.Windows.Forms.Application.UseWaitCursor = True
 
             dbDatabase = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-
+            Try
 
             ' Ano, Mes, Dia, Hora, Minuto and Segundo are the fields OnValueChanged queries, so
             ' the cursor lookup needs all six.
@@ -475,8 +478,10 @@ Partial Public Class frmWBT306_Chart
             End If
 
 
-            ' The database is closed only after all six checks have succeeded.
-            dbDatabase.Close()
+            Finally
+                ' The database is closed whether or not the six checks succeed.
+                dbDatabase.Close()
+            End Try
 
             System.Windows.Forms.Application.UseWaitCursor = False
 
