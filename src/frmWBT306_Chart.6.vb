@@ -20,6 +20,7 @@ Partial Public Class frmWBT306_Chart
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
             ' clear all  cursor types
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             Select Case CursorPen.SelectedIndex
 
                 ' Indexes outside 0 to 6, such as -1 with nothing selected, match no case.
@@ -231,6 +232,7 @@ Partial Public Class frmWBT306_Chart
     Private Sub InteractivityToolComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles InteractivityToolComboBox.SelectedIndexChanged
         ' create the chosen tool
         Dim tool As NTool = Nothing
+        Dim tool2 As NAxisScrollTool = Nothing
 
         Try
             ' Every tool except index 2 removes the axis cursors. Index 2 adds them back to the
@@ -244,8 +246,7 @@ Partial Public Class frmWBT306_Chart
                     primaryYAxis.Cursors.Clear()
                 Case 1
                     ' Aggiungo anche il tool Zoom al grafico in questione
-                    Dim tool2 As New NAxisScrollTool()
-                    chartControl.Controller.Tools.Add(tool2)
+                    tool2 = New NAxisScrollTool()
                     Dim toto1 As NChart
                     toto1 = chartControl.Charts(0)
 
@@ -255,6 +256,8 @@ Partial Public Class frmWBT306_Chart
                     primaryYAxis.Cursors.Clear()
                 Case 2
                     tool = m_DataCursorTool
+                    primaryXAxis.Cursors.Clear()
+                    primaryYAxis.Cursors.Clear()
                     ' inserisco il cursore 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
@@ -295,7 +298,7 @@ Partial Public Class frmWBT306_Chart
                     primaryYAxis.Cursors.Clear()
             End Select
             ' Every other tool hides the scroll bar, so it is visible only while index 3 is
-            ' selected. The controller is then cleared, so only the chosen tool stays in it.
+            ' selected. The controller is then cleared, so only the chosen entry's tools stay in it.
             If InteractivityToolComboBox.SelectedIndex <> 3 Then
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = False
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = False
@@ -305,6 +308,7 @@ Partial Public Class frmWBT306_Chart
             chartControl.Controller.Tools.Clear()
 
             ' add the chosen tool
+            If tool2 IsNot Nothing Then chartControl.Controller.Tools.Add(tool2)
             chartControl.Controller.Tools.Add(tool)
 
             ' refresh the chart
@@ -498,7 +502,7 @@ Partial Public Class frmWBT306_Chart
         Try
             ' Starts from the document's current settings. Cancel returns with them unchanged,
             ' while OK writes them back before the preview.
-            Dim setup As New PageSetupDialog()
+            Using setup As New PageSetupDialog()
 
             ' Set the initial settings
             setup.PrinterSettings = Me.m_PrintDocument.PrinterSettings
@@ -514,10 +518,12 @@ Partial Public Class frmWBT306_Chart
             Me.m_PrintDocument.DefaultPageSettings = setup.PageSettings
 
             ' show a print preview
-            Dim preview As New PrintPreviewDialog()
+            Using preview As New PrintPreviewDialog()
             preview.Document = m_PrintDocument
 
             preview.ShowDialog()
+            End Using
+            End Using
         Catch ex As Exception
             ' Any failure while setting up or showing the dialogs shows the raw exception message.
             MessageBox.Show(ex.Message)
@@ -645,11 +651,11 @@ Partial Public Class frmWBT306_Chart
     ''' </summary>
     Private Function funbln_GetStatusTimer(ByRef timerInterval As Double, ByRef timerInjection As Integer, ByRef timerUnfreeze As Integer) As Boolean
 
+        Dim rs As Recordset = Nothing
         Try
 
 
             Dim strSQL As String
-            Dim rs As Recordset
             strSQL = ""
 
             Dim lngEquipID As Integer
@@ -698,6 +704,7 @@ Partial Public Class frmWBT306_Chart
                 funbln_GetStatusTimer = False
                 ' No matching rows returns False and leaves all three ByRef values as the caller
                 ' passed them.
+                rs.Close()
                 GoTo err_Exit
             End If
             rs.Close()
@@ -708,6 +715,7 @@ Partial Public Class frmWBT306_Chart
 
         Catch ex As Exception
             funbln_GetStatusTimer = False
+            If rs IsNot Nothing Then rs.Close()
         End Try
 err_Exit:
     End Function
