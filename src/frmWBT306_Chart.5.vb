@@ -297,6 +297,7 @@ Partial Public Class frmWBT306_Chart
 
         Dim varSeq As String
         Dim rstDados As DAO.Recordset
+        Dim strTabelaConvertida As String = ""
 
 
         Try
@@ -309,11 +310,12 @@ Partial Public Class frmWBT306_Chart
             Sub_GetIDandNomeEqui(sintIDEqui, strNomeEqui)
 
 
-            ' The column is added and filled only when it is absent. Once it exists this block is
-            ' skipped, so rows left unfilled by an interrupted pass stay unfilled.
+            ' The column is added and filled only when it is absent. A pass that fails midway
+            ' removes it again (below), so the next call fills every row.
             If MOD_FunBool_CampoExistente(dbDatabase, strNomeEqui + "_Grafico", "Date_Time_Text") = False Then
 
                 ' Adicona a tabela os novos campos 
+                strTabelaConvertida = strNomeEqui + "_Grafico"
                 Mod_SubAdicionaCampo(dbDatabase, strNomeEqui + "_Grafico", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
                 varSeq = "SELECT * FROM " & strNomeEqui & "_grafico ORDER BY IndexTotal ASC;"
                 rstDados = dbDatabase.OpenRecordset(varSeq, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -329,6 +331,7 @@ Partial Public Class frmWBT306_Chart
                     rstDados.MoveLast()
                 End If
                 rstDados.Close()
+                strTabelaConvertida = ""
             End If
             ' The database is closed whether or not the column was added.
             dbDatabase.Close()
@@ -339,6 +342,15 @@ Partial Public Class frmWBT306_Chart
         Catch ex As Exception
             ' The wait cursor is cleared on both the normal and the failure path.
             System.Windows.Forms.Application.UseWaitCursor = False
+            If strTabelaConvertida <> "" Then
+                ' A partly filled column is removed so the next call converts the table again.
+                Try
+                    If rstDados IsNot Nothing Then rstDados.Close()
+                    dbDatabase.TableDefs(strTabelaConvertida).Fields.Delete("Date_Time_Text")
+                Catch
+                End Try
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+            End If
             If dbDatabase IsNot Nothing Then dbDatabase.Close()
 
         End Try

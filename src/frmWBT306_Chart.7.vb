@@ -29,6 +29,8 @@ Partial Public Class frmWBT306_Chart
 
         ' This handler runs on every cursor move, so the database is opened and closed once per
         ' ValueChanged event.
+        Dim rdoHistorico As DAO.Recordset = Nothing
+        Dim db As DAO.Database = Nothing
         Try
             Dim sintIDEqui As Integer = 0
             Dim strNomeEqui As String = ""
@@ -40,8 +42,7 @@ Partial Public Class frmWBT306_Chart
                 ' The cursor value is an OLE Automation date: whole days plus a fraction of a day,
                 ' so a fraction of 0.25 is 06:00:00.
                 Dim dtaCursor As Date = DateTime.FromOADate(m_HorizontalAxisCursor.Value)
-                Dim rdoHistorico As DAO.Recordset
-                Dim db As DAO.Database = DAODBEngine_Definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+                db = DAODBEngine_Definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
                 Dim dblValorX As Double = m_HorizontalAxisCursor.Value
                 ' The row is matched to the second through the Ano/Mes/Dia/Hora/Minuto/Segundo
                 ' columns, which Sub_CheckFields_Ano_Mes_Dia_Hora_Min_Seg adds to older tables. A
@@ -100,6 +101,7 @@ Partial Public Class frmWBT306_Chart
             ' Any failure, including a table without the date-part columns, ends here. The text
             ' boxes stay as they were and nothing reaches the caller.
             Dim Errdescription As String = Err.Description
+            Call Sub_FecharDAO(rdoHistorico, db)
         End Try
 
 
@@ -172,22 +174,24 @@ Partial Public Class frmWBT306_Chart
     ''' every row in IndexTotal order. An empty table gets the column and no copies.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
+        Dim db As DAO.Database = Nothing
+        Dim rdoHistorico As DAO.Recordset = Nothing
+        Dim strTabelaConvertida As String = ""
         Try
 
 
             System.Windows.Forms.Application.UseWaitCursor = True
 
-            Dim db As DAO.Database
             db = DAODBEngine_Definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
             Dim sintIDEqui As Integer = 0
             Dim strNomeEqui As String = ""
             Call Sub_GetIDandNomeEqui(sintIDEqui, strNomeEqui)
             'Cria campo Date_Time_Text após checar se o mesmo já existe
             If MOD_FunBool_CampoExistente(db, strNomeEqui & "_Grafico", "Date_Time_Text") = False Then
-                ' The column exists from this call on. If the copy loop below fails midway, the
-                ' next run sees the column and does not copy the remaining rows.
+                ' If the copy loop below fails midway, the column is removed again (below), so
+                ' the next run copies every row.
+                strTabelaConvertida = strNomeEqui & "_Grafico"
                 Call Mod_SubAdicionaCampo(db, strNomeEqui & "_Grafico", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False) 'Uso de texto
-                Dim rdoHistorico As DAO.Recordset
                 Dim strSQL As Object
                 strSQL = "SELECT * FROM " & strNomeEqui & "_grafico ORDER BY IndexTotal ASC;"
                 rdoHistorico = db.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -201,12 +205,23 @@ Partial Public Class frmWBT306_Chart
                     rdoHistorico.MoveLast()
                 End If
                 rdoHistorico.Close()
+                strTabelaConvertida = ""
             End If
             db.Close()
 
             ' The wait cursor is reset on both the normal path and the Catch path.
             System.Windows.Forms.Application.UseWaitCursor = False
         Catch ex As Exception
+            If strTabelaConvertida <> "" Then
+                Try
+                    If rdoHistorico IsNot Nothing Then rdoHistorico.Close()
+                    rdoHistorico = Nothing
+                    db.TableDefs(strTabelaConvertida).Fields.Delete("Date_Time_Text")
+                Catch
+                End Try
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+            End If
+            Call Sub_FecharDAO(rdoHistorico, db)
             System.Windows.Forms.Application.UseWaitCursor = False
         End Try
     End Sub
@@ -217,13 +232,14 @@ Partial Public Class frmWBT306_Chart
     ''' </summary>
     Private Sub Sub_CheckFields_Ano_Mes_Dia_Hora_Min_Seg()
         '20/07/2011 Essa sub confere os campos adicionados na última atualização do programa Ano/Mes/Dia/Hora/Min/Seg
+        Dim db As DAO.Database = Nothing
+        Dim rdoHistorico As DAO.Recordset = Nothing
         Try
             Dim sintIDEqui As Integer = 0
             Dim strNomeEqui As String = ""
             Call Sub_GetIDandNomeEqui(sintIDEqui, strNomeEqui)
             System.Windows.Forms.Application.UseWaitCursor = True
 
-            Dim db As DAO.Database
             db = DAODBEngine_Definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
             'Cria campo Ano_Mes_Dia_Hora_Min_Seg após checar se o mesmo já existe
@@ -232,7 +248,6 @@ Partial Public Class frmWBT306_Chart
                 ' Once added, the column is filled from the Year of each row's Date_Time, so
                 ' existing rows match by date in later queries.
                 Call Mod_SubAdicionaCampo(db, strNomeEqui & "_Grafico", "Ano", DAO.DataTypeEnum.dbInteger, 255, False, False, False)
-                Dim rdoHistorico As DAO.Recordset
                 Dim strSQL As Object
                 strSQL = "SELECT * FROM " & strNomeEqui & "_grafico ORDER BY IndexTotal ASC;"
                 rdoHistorico = db.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -256,7 +271,6 @@ Partial Public Class frmWBT306_Chart
             'MES
             If MOD_FunBool_CampoExistente(db, strNomeEqui & "_Grafico", "Mes") = False Then
                 Call Mod_SubAdicionaCampo(db, strNomeEqui & "_Grafico", "Mes", DAO.DataTypeEnum.dbInteger, 255, False, False, False)
-                Dim rdoHistorico As DAO.Recordset
                 Dim strSQL As Object
                 strSQL = "SELECT * FROM " & strNomeEqui & "_grafico ORDER BY IndexTotal ASC;"
                 rdoHistorico = db.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -277,7 +291,6 @@ Partial Public Class frmWBT306_Chart
             'DIA
             If MOD_FunBool_CampoExistente(db, strNomeEqui & "_Grafico", "Dia") = False Then
                 Call Mod_SubAdicionaCampo(db, strNomeEqui & "_Grafico", "Dia", DAO.DataTypeEnum.dbInteger, 255, False, False, False)
-                Dim rdoHistorico As DAO.Recordset
                 Dim strSQL As Object
                 strSQL = "SELECT * FROM " & strNomeEqui & "_grafico ORDER BY IndexTotal ASC;"
                 rdoHistorico = db.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -298,7 +311,6 @@ Partial Public Class frmWBT306_Chart
             'Hora
             If MOD_FunBool_CampoExistente(db, strNomeEqui & "_Grafico", "Hora") = False Then
                 Call Mod_SubAdicionaCampo(db, strNomeEqui & "_Grafico", "Hora", DAO.DataTypeEnum.dbInteger, 255, False, False, False)
-                Dim rdoHistorico As DAO.Recordset
                 Dim strSQL As Object
                 strSQL = "SELECT * FROM " & strNomeEqui & "_grafico ORDER BY IndexTotal ASC;"
                 rdoHistorico = db.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -319,7 +331,6 @@ Partial Public Class frmWBT306_Chart
             'Minuto
             If MOD_FunBool_CampoExistente(db, strNomeEqui & "_Grafico", "Minuto") = False Then
                 Call Mod_SubAdicionaCampo(db, strNomeEqui & "_Grafico", "Minuto", DAO.DataTypeEnum.dbInteger, 255, False, False, False)
-                Dim rdoHistorico As DAO.Recordset
                 Dim strSQL As Object
                 strSQL = "SELECT * FROM " & strNomeEqui & "_grafico ORDER BY IndexTotal ASC;"
                 rdoHistorico = db.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -340,7 +351,6 @@ Partial Public Class frmWBT306_Chart
             'SEGUNDO
             If MOD_FunBool_CampoExistente(db, strNomeEqui & "_Grafico", "Segundo") = False Then
                 Call Mod_SubAdicionaCampo(db, strNomeEqui & "_Grafico", "Segundo", DAO.DataTypeEnum.dbInteger, 255, False, False, False)
-                Dim rdoHistorico As DAO.Recordset
                 Dim strSQL As Object
                 strSQL = "SELECT * FROM " & strNomeEqui & "_grafico ORDER BY IndexTotal ASC;"
                 rdoHistorico = db.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -363,9 +373,22 @@ Partial Public Class frmWBT306_Chart
             System.Windows.Forms.Application.UseWaitCursor = False
 
         Catch ex As Exception
+            Call Sub_FecharDAO(rdoHistorico, db)
             System.Windows.Forms.Application.UseWaitCursor = False
         End Try
 
+    End Sub
+
+    ' Closes the recordset and then the database, ignoring objects that are already closed.
+    Private Sub Sub_FecharDAO(ByVal rdo As DAO.Recordset, ByVal db As DAO.Database)
+        Try
+            If rdo IsNot Nothing Then rdo.Close()
+        Catch
+        End Try
+        Try
+            If db IsNot Nothing Then db.Close()
+        Catch
+        End Try
     End Sub
 
     Private Sub Sub_LoadControls()
@@ -462,6 +485,7 @@ Partial Public Class frmWBT306_Chart
 
             ' Each case clears both axes' cursor lists before adding. Without the Clear, switching
             ' pens and back would attach the same cursor to an axis again.
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             Select Case CursorPen.SelectedIndex
 
                 Case 0
