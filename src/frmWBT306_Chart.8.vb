@@ -72,6 +72,7 @@ Partial Public Class frmWBT306_Chart
 
         Try
             Dim tool As NTool = Nothing
+            Dim scrolltool As NAxisScrollTool = Nothing
 
             ' Entries map to 0 scroll, 1 data zoom, 2 data cursor, 3 paging scroll, 4 zoom and 5
             ' offset. The entry order in the combo box must match.
@@ -85,8 +86,7 @@ Partial Public Class frmWBT306_Chart
                     primaryYAxis.Cursors.Clear()
                 Case 1
 
-                    Dim scrolltool As NAxisScrollTool = New NAxisScrollTool
-                    chartControl.Controller.Tools.Add(scrolltool)
+                    scrolltool = New NAxisScrollTool
 
                     ' Here we will use the ready made data zoom tool
                     Dim chart As NChart = chartControl.Charts(0)
@@ -102,6 +102,8 @@ Partial Public Class frmWBT306_Chart
                     tool = m_DataCursorTool
 
                     ' Add axis cursors to the X and Y axis
+                    primaryXAxis.Cursors.Clear()
+                    primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
                 Case 3
@@ -159,9 +161,10 @@ Partial Public Class frmWBT306_Chart
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = False
             End If
 
-            ' Clearing before adding keeps exactly one interactivity tool active, whatever entry
+            ' Clearing before adding keeps only the tools of the chosen entry active, whatever entry
             ' was chosen before.
             chartControl.Controller.Tools.Clear()
+            If scrolltool IsNot Nothing Then chartControl.Controller.Tools.Add(scrolltool)
             chartControl.Controller.Tools.Add(tool)
 
             chartControl.Refresh()
@@ -392,7 +395,7 @@ Partial Public Class frmWBT306_Chart
     Private Sub NButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdImprimir.Click
 
         Try
-            Dim setDialog As New System.Windows.Forms.PageSetupDialog()
+            Using setDialog As New System.Windows.Forms.PageSetupDialog()
 
             setDialog.PrinterSettings = m_PrintDocument.PrinterSettings
             setDialog.PageSettings = m_PrintDocument.DefaultPageSettings
@@ -407,10 +410,12 @@ Partial Public Class frmWBT306_Chart
             ' them.
             m_PrintDocument.PrinterSettings = setDialog.PrinterSettings
             m_PrintDocument.DefaultPageSettings = setDialog.PageSettings
+            End Using
 
-            Dim previewDialog As New PrintPreviewDialog
+            Using previewDialog As New PrintPreviewDialog
             previewDialog.Document = m_PrintDocument
             previewDialog.ShowDialog()
+            End Using
         Catch ex As Exception
             ' Any setup or preview error is shown to the user rather than propagated.
             MessageBox.Show(ex.Message)
@@ -529,10 +534,10 @@ Partial Public Class frmWBT306_Chart
     ''' </summary>
     Private Function funbln_GetStatusTimer(ByRef timerInterval As Double, ByRef timerInjection As Integer, ByRef timerUnfreeze As Integer) As Boolean
 
+        Dim rs As Recordset = Nothing
         Try
 
             Dim strSql As String = ""
-            Dim rs As Recordset
 
 
             Dim intIDEquipamento As Integer = 0
@@ -574,10 +579,13 @@ Partial Public Class frmWBT306_Chart
             End If
 
             rs.Close()
+            rs = Nothing
 
             Return True
         Catch ex As Exception
             Return False
+        Finally
+            If rs IsNot Nothing Then rs.Close()
         End Try
 
     End Function
