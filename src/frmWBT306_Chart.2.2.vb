@@ -18,10 +18,10 @@ Partial Public Class frmWBT306_Chart
     ' The form becomes an MDI child of frmMain, and frmMain is shown before Initialize runs.
     frmMain.Show()
     Initialize()
-    ' "hh" is the 12-hour clock with no AM/PM marker, so 15:05:09 shows as 03:05:09. Both labels
-    ' start at the same moment.
-    lblTimeInicial.Text = Format(System.DateTime.Now, "hh:mm:ss")
-    lblTimeFinal.Text = Format(System.DateTime.Now, "hh:mm:ss")
+    ' "HH" is the 24-hour clock, so 15:05:09 shows as 15:05:09. Both labels start at the same
+    ' moment.
+    lblTimeInicial.Text = Format(System.DateTime.Now, "HH:mm:ss")
+    lblTimeFinal.Text = Format(System.DateTime.Now, "HH:mm:ss")
 
     ' initialize the data cursor tool
     m_DataCursorTool = New NDataCursorTool()

@@ -34,9 +34,9 @@ Partial Public Class frmWBT306_Chart
         frmMain.Show()
         Initialize()
 
-        ' "hh" is the 12-hour clock with no AM/PM marker, so 14:05:09 shows as 02:05:09.
-        lblTimeInicial.Text = Format(DateTime.Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(DateTime.Now, "hh:mm:ss")
+        ' "HH" is the 24-hour clock, so 14:05:09 shows as 14:05:09.
+        lblTimeInicial.Text = Format(DateTime.Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(DateTime.Now, "HH:mm:ss")
 
         m_DataCursorTool = New Nevron.Chart.WinForm.NDataCursorTool
         m_DataZoomTool = New Nevron.Chart.WinForm.NDataZoomTool
