@@ -29,9 +29,9 @@ Partial Class frmWBT306_Chart_Log
         '' Inicialização do ChartControl de configuração
         Initialize()
 
-        ' "hh" is the 12-hour clock, so 13:05:00 shows as 01:05:00 with no AM/PM marker.
-        Me.lblTimeInicial.Text = Format(Date.Now, "hh:mm:ss")
-        Me.lblTimeFinal.Text = Format(Date.Now, "hh:mm:ss")
+        ' "HH" is the 24-hour clock, so 13:05:00 shows as 13:05:00.
+        Me.lblTimeInicial.Text = Format(Date.Now, "HH:mm:ss")
+        Me.lblTimeFinal.Text = Format(Date.Now, "HH:mm:ss")
 
         m_DataCursorTool = New NDataCursorTool()
         m_DataZoomTool = New NDataZoomTool()
@@ -367,6 +367,8 @@ Partial Class frmWBT306_Chart_Log
     End Sub
 
     Private Sub ScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Db As DAO.Database = Nothing '' Declaração das variáveis
+        Dim RsPen As DAO.Recordset = Nothing '' tabela temporária
         Try
             Dim intID As Integer = 0
             Dim strNomeEqui As String = ""
@@ -385,9 +387,6 @@ Partial Class frmWBT306_Chart_Log
             ' The scrollbar position is an OLE Automation date: whole days plus a fraction for the
             ' time of day, so a fractional part of 0.25 becomes 06:00:00.
             Dim days As Date = DateTime.FromOADate(axis.ScrollBar.Value)
-
-            Dim Db As DAO.Database '' Declaração das variáveis
-            Dim RsPen As DAO.Recordset '' tabela temporária 
 
 
             ' The history file is opened and closed once per scroll change, so each step of the
@@ -461,7 +460,9 @@ Partial Class frmWBT306_Chart_Log
 
             ' The recordset is closed before the database it came from.
             RsPen.Close() '' fecha a tabela de pens 
+            RsPen = Nothing
             Db.Close() ' fecha a base de dados 
+            Db = Nothing
 
             ' The horizontal cursor also holds an OLE Automation date and is shown as a date and
             ' time.
@@ -469,10 +470,12 @@ Partial Class frmWBT306_Chart_Log
             ' Rounded to three decimals, so 12.34567 is shown as 12.346.
             YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString
 
-            ' This is reached only when every step above succeeded. An exception goes straight to
-            ' the Catch and skips this line.
             fblnCameFromScroll = False
         Catch ex As Exception
+        Finally
+            fblnCameFromScroll = False
+            If RsPen IsNot Nothing Then RsPen.Close()
+            If Db IsNot Nothing Then Db.Close()
         End Try
 
     End Sub
