@@ -33,12 +33,12 @@ Partial Public Class frmWBT306_Chart_Log
             ' Only the hours, minutes and seconds of the span reach TimeSerial, so whole days are
             ' dropped: a span of 1 day 2 h 5 min gives 02:05:00.
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            ' "hh" is the 12-hour clock with no AM/PM, so 13:05:00 shows as 01:05:00.
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            ' "HH" is the 24-hour clock, so 13:05:00 shows as 13:05:00.
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             'atualiza ComboBox
-            Dim ltspControl As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ltspControl As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
             If Math.Abs(ltspControl.Days) > 0 Then
                 optDias.Checked = True
                 nUDDias.Value = ltspControl.Days
@@ -58,6 +58,13 @@ Partial Public Class frmWBT306_Chart_Log
 #End Region
 
 #Region "SubUpdateScalaTempoX"
+    Private Sub AddAxisScrollToolOnce()
+        For Each tool As Object In chartControl.Controller.Tools
+            If TypeOf tool Is NAxisScrollTool Then Exit Sub
+        Next
+        chartControl.Controller.Tools.Add(New NAxisScrollTool())
+    End Sub
+
     ''' <summary>
     ''' Rebuilds the X paging window from the span selector, ending at the picker end time. Unlike
     ''' the picker variant, this does not check the re-entry flags.
@@ -94,7 +101,7 @@ Partial Public Class frmWBT306_Chart_Log
 
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = dateTimeAxisPagingView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            AddAxisScrollToolOnce()
 
             ' The pickers are rewritten from the view itself, so they show the window actually
             ' applied.
@@ -105,8 +112,8 @@ Partial Public Class frmWBT306_Chart_Log
             Me.dtpDataFinal.Value = dateTimeAxisPagingView.Begin + length
             Me.dtpTimeFinal.Value = dateTimeAxisPagingView.Begin + length
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
             chartControl.Refresh()
 
         Catch lexc As Exception
@@ -135,7 +142,7 @@ Partial Public Class frmWBT306_Chart_Log
             Dim dateTimeAxisPagingView As NDateTimeAxisPagingView = Nothing
             ' Only the largest non-zero unit of the typed span sets the page, and the rest is
             ' dropped: 1 day 5 h pages by 1 day, and 2 h 30 min pages by 2 h. A span under one
-            ' minute (45 s) leaves the view Nothing, and Nothing is then assigned to the axis.
+            ' minute (45 s) pages by seconds.
             If ltspControl.Days > 0 Then
                 dateTimeAxisPagingView = New NDateTimeAxisPagingView(lstDtInicial, New NDateTimeSpan(Fix(ltspControl.Days), NDateTimeUnit.Day))
                 dateTimeAxisPagingView.Enabled = True
@@ -145,20 +152,23 @@ Partial Public Class frmWBT306_Chart_Log
             ElseIf ltspControl.Minutes > 0 Then
                 dateTimeAxisPagingView = New NDateTimeAxisPagingView(lstDtInicial, New NDateTimeSpan(Fix(ltspControl.Minutes), NDateTimeUnit.Minute))
                 dateTimeAxisPagingView.Enabled = True
+            ElseIf ltspControl.Seconds > 0 Then
+                dateTimeAxisPagingView = New NDateTimeAxisPagingView(lstDtInicial, New NDateTimeSpan(Fix(ltspControl.Seconds), NDateTimeUnit.Second))
+                dateTimeAxisPagingView.Enabled = True
             End If
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = dateTimeAxisPagingView
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            AddAxisScrollToolOnce()
 
             ' This shows the span typed into the pickers, not the page length, so it can differ
             ' from the window set above.
             MaskedTextBox1.Text = TimeSerial((lstDtFinal - lstDtInicial).Hours, (lstDtFinal - lstDtInicial).Minutes, (lstDtFinal - lstDtInicial).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             'atualiza ComboBox
-            Dim ltspControl2 As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ltspControl2 As TimeSpan = lstDtFinal - lstDtInicial
             If Math.Abs(ltspControl2.Days) > 0 Then
                 optDias.Checked = True
                 nUDDias.Value = ltspControl2.Days
@@ -358,16 +368,16 @@ Partial Public Class frmWBT306_Chart_Log
                 dateTimeAxisPagingView.Enabled = True
                 m_Chart.Axis(StandardAxis.PrimaryX).PagingView = dateTimeAxisPagingView
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-                chartControl.Controller.Tools.Add(New NAxisScrollTool())
+                AddAxisScrollToolOnce()
 
                 ' While this flag is True, SubUpdateScalaTempoXFromDateTimePicker ignores the
                 ' picker writes below. It must be reset after them.
                 fblnControlChart = True
-                lblTimeInicial.Text = Format(lstDtFinal - lstsTime, "hh:mm:ss")
+                lblTimeInicial.Text = Format(lstDtFinal - lstsTime, "HH:mm:ss")
                 dtpTimeInicial.Value = lstDtFinal - lstsTime
                 dtpDataInicial.Value = lstDtFinal - lstsTime
                 Dim lstDtVeioInicio As DateTime = lstDtFinal - lstsTime
-                lblTimeFinal.Text = Format(lstDtFinal, "hh:mm:ss")
+                lblTimeFinal.Text = Format(lstDtFinal, "HH:mm:ss")
                 dtpTimeFinal.Value = lstDtFinal
                 dtpDataFinal.Value = lstDtFinal
                 MaskedTextBox1.Text = TimeSerial((lstDtFinal - lstDtVeioInicio).Hours, (lstDtFinal - lstDtVeioInicio).Minutes, (lstDtFinal - lstDtVeioInicio).Seconds)
