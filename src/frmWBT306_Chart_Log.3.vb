@@ -26,8 +26,8 @@ Partial Public Class frmWBT306_Chart_Log
 
         Initialize
 
-        lblTimeInicial.Text = Format(Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(Now, "hh:mm:ss")
+        lblTimeInicial.Text = Format(Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(Now, "HH:mm:ss")
 
         m_DataCursorTool = New NDataCursorTool()
         m_DataZoomTool = New NDataZoomTool()
@@ -307,6 +307,8 @@ Partial Public Class frmWBT306_Chart_Log
     Private Sub ScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim intEquipamento As Integer = 0
         Dim strNomeEqui As String = ""
+        Dim rs As DAO.Recordset = Nothing 'Class Recordset
+        Dim db As DAO.Database = Nothing
 
         Try
             Call Sub_GetIDandNomeEqui(intEquipamento, strNomeEqui)
@@ -321,8 +323,6 @@ Partial Public Class frmWBT306_Chart_Log
             ' a fraction. For example, 1.5 gives 31 Dec 1899 12:00.
             Dim dtData As DateTime = CDate(DateTime.FromOADate(axis.ScrollBar.Value))
 
-            Dim rs As DAO.Recordset 'Class Recordset
-            Dim db As DAO.Database
             Dim strSql As String
 
             'CREATE CONNECTION TO A DATABASE
@@ -394,7 +394,9 @@ Partial Public Class frmWBT306_Chart_Log
             End If
 
             rs.Close()
+            rs = Nothing
             db.Close()
+            db = Nothing
 
             ' The horizontal cursor holds an OLE Automation date and is shown as date text. The
             ' vertical value is rounded to 3 decimals, so 12.34567 shows as 12.346.
@@ -403,6 +405,10 @@ Partial Public Class frmWBT306_Chart_Log
 
             fblnCameFromScroll = False
         Catch ex As System.Exception
+        Finally
+            fblnCameFromScroll = False
+            If rs IsNot Nothing Then rs.Close()
+            If db IsNot Nothing Then db.Close()
         End Try
     End Sub
 
@@ -437,12 +443,12 @@ Partial Public Class frmWBT306_Chart_Log
                                              dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Seconds)
 
 
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
 
-            ' The span is rebuilt from its hours, minutes and seconds only.
-            Dim tsTemp As New TimeSpan(dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Hours, dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Minutes, dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Seconds)
+            ' The span is taken whole, days included.
+            Dim tsTemp As TimeSpan = dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value)
 
             ' Only the largest non-zero unit is selected, and the smaller units are ignored. With
             ' 2h 30m, optHoras is checked and nUDHoras becomes 2. A span under one minute changes
