@@ -56,7 +56,7 @@ Partial Public Class frmWBT306_Chart_Log
 
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = daxisPaginView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not HasAxisScrollTool() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             ' The pickers are set from the view itself, so they show the window actually
             ' displayed.
@@ -71,8 +71,8 @@ Partial Public Class frmWBT306_Chart_Log
             ' Only the hours, minutes and seconds of the span are shown here. A span of exactly
             ' one day shows as 00:00:00.
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = CStr(Format(dtpTimeInicial.Value, "hh:mm:ss"))
-            lblTimeFinal.Text = CStr(Format(dtpTimeFinal.Value, "hh:mm:ss"))
+            lblTimeInicial.Text = CStr(Format(dtpTimeInicial.Value, "HH:mm:ss"))
+            lblTimeFinal.Text = CStr(Format(dtpTimeFinal.Value, "HH:mm:ss"))
 
             chartControl.Refresh()
 
@@ -107,7 +107,7 @@ Partial Public Class frmWBT306_Chart_Log
             Else
                 ' Only the largest nonzero unit sets the view length. For example, 1 day 5 hours
                 ' gives a one-day view and 2 h 30 min gives a two-hour view. A span under one
-                ' minute builds no view.
+                ' minute pages by seconds.
                 If (timDifferences.Days > 0) Then
                     dAxisPagingView = New NDateTimeAxisPagingView(datDateTimeInicial, New NDateTimeSpan(Fix(timDifferences.Days), NDateTimeUnit.Day))
                     dAxisPagingView.Enabled = True
@@ -120,23 +120,27 @@ Partial Public Class frmWBT306_Chart_Log
                     dAxisPagingView = New NDateTimeAxisPagingView(datDateTimeInicial, New NDateTimeSpan(Fix(timDifferences.Minutes), NDateTimeUnit.Minute))
                     dAxisPagingView.Enabled = True
 
+                ElseIf (timDifferences.Seconds > 0) Then
+                    dAxisPagingView = New NDateTimeAxisPagingView(datDateTimeInicial, New NDateTimeSpan(Fix(timDifferences.Seconds), NDateTimeUnit.Second))
+                    dAxisPagingView.Enabled = True
+
                 End If
             End If
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = dAxisPagingView
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not HasAxisScrollTool() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             ' As above, whole days of the span are left out of this text.
             MaskedTextBox1.Text = TimeSerial((datDateTime - datDateTimeInicial).Hours, (datDateTime - datDateTimeInicial).Minutes, (datDateTime - datDateTimeInicial).Seconds)
-            lblTimeInicial.Text = CStr(Format(dtpTimeInicial.Value, "hh:mm:ss"))
-            lblTimeFinal.Text = CStr(Format(dtpTimeFinal.Value, "hh:mm:ss"))
+            lblTimeInicial.Text = CStr(Format(dtpTimeInicial.Value, "HH:mm:ss"))
+            lblTimeFinal.Text = CStr(Format(dtpTimeFinal.Value, "HH:mm:ss"))
 
             'Updates the range preferences
             Dim tsDifference As TimeSpan
-            ' The span is rebuilt from its hours, minutes and seconds only. The option and spinner
-            ' below then follow its largest nonzero part.
-            tsDifference = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' The span is the full difference from start to end, days included. The option and
+            ' spinner below then follow its largest nonzero part.
+            tsDifference = datDateTime - datDateTimeInicial
 
             If Abs(tsDifference.Days) > 0 Then
                 optDias.Checked = True
@@ -338,18 +342,18 @@ Partial Public Class frmWBT306_Chart_Log
 
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = daxisPaginView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not HasAxisScrollTool() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
             ' Set while the pickers are written one by one below. This makes
             ' SubUpdateScalaTempoXFromDateTimePicker return at once instead of rebuilding the view
             ' from a half-written start and end.
             fblnControlChart = True
 
-            lblTimeInicial.Text = CStr(Format(dateFinal - tsDifference, "hh:mm:ss"))
+            lblTimeInicial.Text = CStr(Format(dateFinal - tsDifference, "HH:mm:ss"))
             dtpTimeInicial.Value = (dateFinal - tsDifference)
             dtpDataInicial.Value = (dateFinal - tsDifference)
 
             Dim dtminut As Date = (dateFinal - tsDifference)
-            lblTimeFinal.Text = CStr(Format(dateFinal, "hh:mm:ss"))
+            lblTimeFinal.Text = CStr(Format(dateFinal, "HH:mm:ss"))
             dtpTimeFinal.Value = dateFinal
             dtpDataFinal.Value = dateFinal
 
@@ -367,4 +371,11 @@ Partial Public Class frmWBT306_Chart_Log
         End Try
 
     End Sub
+
+    Private Function HasAxisScrollTool() As Boolean
+        For Each tool As Object In chartControl.Controller.Tools
+            If TypeOf tool Is NAxisScrollTool Then Return True
+        Next
+        Return False
+    End Function
 End Class

@@ -395,6 +395,51 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' Data log chart, opened by the log screen's RSxT button: the end of the window shows on the
+    ''' 24-hour clock, and after a scroll a start picked two days back selects a span of two days and
+    ''' keeps it.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_GraficoMostraOPeriodoEscolhido()
+        AbreWBT306()
+        Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strPasta)
+        Mod_DataBase.ModSub_CriaBancoDeDados(strPasta & "\", "teste.Log", True, False, ".Log")
+        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "teste.Log"))
+        Mod_DataBase.ModSub_CopiaTabela("WBT306_Log", gdbTrab, dbLog, strPasta & "\", "teste.Log", "WBT306_Log")
+        Dim rs As DAO.Recordset = dbLog.OpenRecordset("WBT306_Log")
+        For Each datLinha As Date In {#3/1/2024 9:00:00 AM#, #3/3/2024 2:30:00 PM#}
+            rs.AddNew()
+            rs.Fields("Index").Value = If(datLinha.Day = 1, 1, 2)
+            rs.Fields("Date_Time").Value = datLinha
+            rs.Fields("XS").Value = 10
+            rs.Update()
+        Next
+        rs.Close()
+        dbLog.Close()
+
+        Dim frm As frmWBT306_DataLog = Forms.frmWBT306_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Mod_General.gstrFilePathLOG = Path.Combine(strPasta, "teste.Log")
+            Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = ""
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdGraficoRSxT.PerformClick()))
+            Dim frmGrafico As frmWBT306_Chart_Log = Forms.frmWBT306_Chart_Log
+            Assert.Equal("14:30:00", frmGrafico.lblTimeFinal.Text)
+
+            Dim objEixo As Nevron.Chart.NAxis = frmGrafico.chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objEixo.ScrollBar.Value = #3/3/2024 2:28:00 PM#.ToOADate()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frmGrafico.dtpDataInicial.Value = #3/1/2024 2:30:00 PM#))
+            Assert.True(frmGrafico.optDias.Checked)
+            Assert.Equal(2D, frmGrafico.nUDDias.Value)
+            Assert.Equal(#3/1/2024 2:30:00 PM#, frmGrafico.dtpDataInicial.Value)
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            Fecha("frmWBT306_Chart_Log", "frmWBT306_DataLog")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Linearization table: the factor multiplies the BRIX column of every point; addition only
     ''' touches the points whose input is above zero.
     ''' </summary>
