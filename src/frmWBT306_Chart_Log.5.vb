@@ -32,14 +32,14 @@ Partial Public Class frmWBT306_Chart_Log
         Dim pobjrdoLog As DAO.Recordset
         'Select e grava banco de dados - Dados de Historico Monitoracao Garravel 
         pobjDBAnalise = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-        pstrSql = "SELECT * FROM " & pstrNomeEquiSOE & "_Log ORDER BY [Index] ASC;"
+        pstrSql = "SELECT * FROM " & pstrNomeEquiSOE & "_Log ORDER BY [Sequencia] ASC, [Index] ASC;"
         pobjrdoLog = pobjDBAnalise.OpenRecordset(pstrSql, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
-        ' The new row continues from the last row in Index order. On an empty log table the first
-        ' row gets Index 1, Sequencia 1 and IndexTotal 1.
+        ' The new row continues from the last row in Sequencia and Index order. On an empty log
+        ' table the first row gets Index 1, Sequencia 1 and IndexTotal 1.
         If pobjrdoLog.EOF = False Then
             pobjrdoLog.MoveLast()
-            pintIndexTotal = pobjrdoLog.Fields("Index").Value
+            pintIndexTotal = pobjrdoLog.Fields("IndexTotal").Value
             pintIndexSequencia = pobjrdoLog.Fields("Index").Value
             pintSequencia = pobjrdoLog.Fields("Sequencia").Value
             pintIndexSequencia = pintIndexSequencia + 1
@@ -201,6 +201,10 @@ Partial Public Class frmWBT306_Chart_Log
 ' debug output.
 Err_Handler:
         Debug.Print(Err.Description)
+        On Error GoTo -1
+        On Error Resume Next
+        If Not pobjrdoLog Is Nothing Then pobjrdoLog.Close()
+        If Not pobjDBAnalise Is Nothing Then pobjDBAnalise.Close()
     End Function
 #End Region
 
@@ -240,7 +244,7 @@ Err_Handler:
 
             NlineCanalXSLin.Values.FillFromDataTable(pdtaTable, "BrixMel")
             NlineCanalXSLin.XValues.FillFromDataTable(pdtaTable, "Date_Time")
-            NlineCanalXS.Labels.FillFromDataTable(pdtaTable, "TAG")
+            NlineCanalXSLin.Labels.FillFromDataTable(pdtaTable, "TAG")
 
             NlineRSLin.Values.FillFromDataTable(pdtaTable, "BrixMassa")
             NlineRSLin.XValues.FillFromDataTable(pdtaTable, "Date_Time")
