@@ -18,17 +18,19 @@ Partial Public Class frmWBT306_Chart_Log
     ''' filled here.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
+        Dim BDADO As DAO.Database = Nothing
+        Dim RSLog As DAO.Recordset = Nothing
+        Dim strTabelaConvertida As String = ""
         Try
             Dim itemp_ID As Integer = 0
             Dim tmpNomeEquip As String = ""
             'Get Nome Equipamento
             Call Sub_GetIDandNomeEqui(itemp_ID, tmpNomeEquip)
 
-            ' The wait cursor is cleared on both the normal and the exception path. Any failure is
-            ' swallowed without a message.
+            ' The wait cursor is cleared on both the normal and the exception path. A failure is
+            ' swallowed without a message, unless it leaves the table half converted.
             System.Windows.Forms.Application.UseWaitCursor = True
 
-            Dim BDADO As DAO.Database
             BDADO = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
             ' Checking for the field first makes the column creation and the backfill run once per
@@ -38,9 +40,9 @@ Partial Public Class frmWBT306_Chart_Log
 
                 ' The field is a 255-character text field, so the value copied from Date_Time is
                 ' stored as text.
+                strTabelaConvertida = tmpNomeEquip & "_Log"
                 Call Mod_SubAdicionaCampo(BDADO, tmpNomeEquip & "_Log", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
                 'Obter Existing Field
-                Dim RSLog As DAO.Recordset
                 ' Index is bracketed because it is a reserved word in Access SQL.
                 Dim StrQueryTrend As String = "SELECT * FROM " & tmpNomeEquip & "_Log ORDER BY [Index] ASC;"
                 ' A dynaset is required because the loop edits rows. A snapshot recordset could
@@ -62,12 +64,26 @@ Partial Public Class frmWBT306_Chart_Log
                 End If
 
                 RSLog.Close()
-                BDADO.Close()
+                RSLog = Nothing
+                strTabelaConvertida = ""
             End If
+            BDADO.Close()
+            BDADO = Nothing
 
             System.Windows.Forms.Application.UseWaitCursor = False
         Catch ex As Exception
             System.Windows.Forms.Application.UseWaitCursor = False
+            Try
+                If RSLog IsNot Nothing Then RSLog.Close()
+                RSLog = Nothing
+                ' A partly filled field is removed so the next call converts the table again.
+                If strTabelaConvertida <> "" Then BDADO.TableDefs(strTabelaConvertida).Fields.Delete("Date_Time_Text")
+            Catch
+            End Try
+            If strTabelaConvertida <> "" Then MsgBox("Error internal!", MsgBoxStyle.Critical)
+        Finally
+            If RSLog IsNot Nothing Then RSLog.Close()
+            If BDADO IsNot Nothing Then BDADO.Close()
         End Try
     End Sub
 
@@ -155,6 +171,7 @@ Partial Public Class frmWBT306_Chart_Log
             ' X is always PrimaryX and only the Y axis varies. The mapping is 0 PrimaryY, 1
             ' orange, 2 SecondaryY, 3 blue, 4 violet, 5 brown, 6 turquoise. If an axis field is
             ' not assigned, reading AxisId throws and the catch shows the error box.
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             Select Case CursorPen.SelectedIndex
                 Case 0
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
@@ -300,12 +317,16 @@ Partial Public Class frmWBT306_Chart_Log
         horzAxisCursor.AxisValueSnapMode = AxisValueSnapMode.MinorTicks
     End Sub
     ''' <summary>
-    ''' Installs exactly one interactivity tool for the selected index. Tools are cleared before the
-    ''' chosen one is added, so only that tool is active afterwards.
+    ''' Installs the interactivity tool for the selected index. Tools are cleared before the
+    ''' chosen one is added, so only that tool (plus the Data Zoom axis scroll tool) is active afterwards.
     ''' </summary>
     Private Sub InteractivityToolComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles InteractivityToolComboBox.SelectedIndexChanged
         Try
             Dim tool As NTool = Nothing
+
+            ' Tools are cleared before any tool is added, so only the chosen tool (plus the axis
+            ' scroll tool for Data Zoom) remains afterwards.
+            chartControl.Controller.Tools.Clear()
 
             Select Case InteractivityToolComboBox.SelectedIndex
                 ' "None" still installs an axis scroll tool, and it removes the cursors from the
@@ -336,6 +357,8 @@ Partial Public Class frmWBT306_Chart_Log
                     ' axes.
                     tool = m_DataCursorTool
 
+                    primaryXAxis.Cursors.Clear()
+                    primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor) ' Cursors come from design, add them to the visible axis directly
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
                 Case 3
@@ -383,9 +406,6 @@ Partial Public Class frmWBT306_Chart_Log
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = False
             End If
 
-            ' Tools are cleared just before the chosen tool is added, so only that tool remains
-            ' afterwards.
-            chartControl.Controller.Tools.Clear()
             chartControl.Controller.Tools.Add(tool)
 
             chartControl.Refresh()
@@ -461,13 +481,13 @@ Partial Public Class frmWBT306_Chart_Log
 
     End Sub
     Private Sub nUDDias_ValueChanged(sender As Object, e As EventArgs) Handles nUDDias.ValueChanged
-
+        SubUpdateScalaTempoX()
     End Sub
     Private Sub optHoras_CheckedChanged(sender As Object, e As EventArgs) Handles optHoras.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
     Private Sub optDias_CheckedChanged(sender As Object, e As EventArgs) Handles optDias.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
 
     Private Sub dtpDataFinal_CausesValidationChanged(sender As Object, e As EventArgs) Handles dtpDataFinal.CausesValidationChanged
@@ -542,7 +562,7 @@ Partial Public Class frmWBT306_Chart_Log
 
         Try
 
-            Dim dlgPageSetup As New PageSetupDialog
+            Using dlgPageSetup As New PageSetupDialog
 
             dlgPageSetup.PrinterSettings = m_PrintDocument.PrinterSettings
             dlgPageSetup.PageSettings = m_PrintDocument.DefaultPageSettings
@@ -559,13 +579,15 @@ Partial Public Class frmWBT306_Chart_Log
             m_PrintDocument.DefaultPageSettings = dlgPageSetup.PageSettings
 
             ' You can display a print preview of the charts, just like you can do with print views
-            Dim dlgPrintPreview As New PrintPreviewDialog
+            Using dlgPrintPreview As New PrintPreviewDialog
 
             ' Assign the print document to the print preview dialog (just like you assign the PrintView property
             ' to the print preview dialog
             dlgPrintPreview.Document = m_PrintDocument
 
             dlgPrintPreview.ShowDialog()
+            End Using
+            End Using
         Catch ex As Exception
             ' Any failure, including an unset m_PrintDocument, is shown as the exception message.
             MessageBox.Show(ex.Message)
