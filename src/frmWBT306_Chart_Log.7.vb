@@ -13,6 +13,10 @@ Partial Public Class frmWBT306_Chart_Log
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
 
+        Dim Database As DAO.Database = Nothing
+        Dim Records As DAO.Recordset = Nothing
+        Dim strTabelaConvertida As String = ""
+
         Try
             Dim intDeviceID As Integer = 0
             Dim strDevice As String = ""
@@ -20,17 +24,18 @@ Partial Public Class frmWBT306_Chart_Log
 
             Application.UseWaitCursor = True
 
-            Dim Database As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-            ' The table name is the device name plus "_Log". If the field already exists, neither
-            ' the table nor the database object is touched further here.
+            Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            ' The table name is the device name plus "_Log". If the field already exists, the
+            ' table is not touched further here and the database is just closed.
             If MOD_FunBool_CampoExistente(Database, strDevice & "_Log", "Date_Time_Text") = False Then
 
                 'Construir Campo para guardar Totalizador Parcial
+                strTabelaConvertida = strDevice & "_Log"
                 Call Mod_SubAdicionaCampo(Database, strDevice & "_Log", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
 
                 ' Rows are filled in Index order. The dynaset lets each row be edited in place.
                 Dim Query As Object = "SELECT * FROM " & strDevice & "_Log ORDER BY [Index] ASC;"
-                Dim Records As DAO.Recordset = Database.OpenRecordset(Query, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                Records = Database.OpenRecordset(Query, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
                 ' An empty table gets the new column and no rows are edited.
                 If Not Records.EOF Then
@@ -48,8 +53,12 @@ Partial Public Class frmWBT306_Chart_Log
                 End If
 
                 Records.Close()
-                Database.Close()
+                Records = Nothing
+                strTabelaConvertida = ""
             End If
+
+            Database.Close()
+            Database = Nothing
 
             Application.UseWaitCursor = False
 
@@ -57,6 +66,14 @@ Partial Public Class frmWBT306_Chart_Log
             ' Resets the wait cursor on any failure. Otherwise the whole application would stay
             ' busy-looking.
             Application.UseWaitCursor = False
+            Try
+                If Records IsNot Nothing Then Records.Close()
+                ' A partly filled field is removed so the next call converts the table again.
+                If strTabelaConvertida <> "" Then Database.TableDefs(strTabelaConvertida).Fields.Delete("Date_Time_Text")
+            Catch
+            End Try
+            If Database IsNot Nothing Then Database.Close()
+            If strTabelaConvertida <> "" Then MsgBox("Error internal!", MsgBoxStyle.Critical)
         End Try
     End Sub
 #Region " Sub Clear Layers Arrays "
@@ -150,7 +167,8 @@ Partial Public Class frmWBT306_Chart_Log
 
             ' Each case puts the horizontal cursor on primary X and the vertical cursor on the Y
             ' axis chosen in CursorPen. Clearing first keeps each axis from collecting duplicate
-            ' cursors on repeated calls.
+            ' cursors on repeated calls, and the Y axis of the previous pen is cleared too.
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             Select Case CursorPen.SelectedIndex
                 Case 0
 
@@ -314,12 +332,15 @@ Partial Public Class frmWBT306_Chart_Log
 
 #Region " Controls Events "
     ''' <summary>
-    ''' Builds one active tool for the chosen option. The later Tools.Clear and Add leave only that
-    ''' tool installed.
+    ''' Builds one active tool for the chosen option. Tools.Clear first and the Add at the end leave
+    ''' only that tool installed (with Data Zoom, also its axis scroll tool).
     ''' </summary>
     Private Sub InteractivityToolComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles InteractivityToolComboBox.SelectedIndexChanged
         Try
             Dim activeTool As NTool = Nothing
+
+            ' Clear all the tools
+            Me.chartControl.Controller.Tools.Clear()
 
             Select Case InteractivityToolComboBox.SelectedIndex
                 Case 0
@@ -344,6 +365,8 @@ Partial Public Class frmWBT306_Chart_Log
                     ' Dta Cursor
                     activeTool = m_DataCursorTool
 
+                    primaryXAxis.Cursors.Clear()
+                    primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
@@ -394,8 +417,6 @@ Partial Public Class frmWBT306_Chart_Log
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = False
             End If
 
-            ' Clear all the tools
-            Me.chartControl.Controller.Tools.Clear()
             ' Add the active tool
             Me.chartControl.Controller.Tools.Add(activeTool)
 
@@ -478,15 +499,15 @@ Partial Public Class frmWBT306_Chart_Log
     End Sub
 #End Region
     Private Sub nUDDias_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nUDDias.ValueChanged
-
+        SubUpdateScalaTempoX()
     End Sub
 
     Private Sub optHoras_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optHoras.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
 
     Private Sub optDias_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDias.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
 
     Private Sub dtpDataFinal_CausesValidationChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpDataFinal.CausesValidationChanged
@@ -544,32 +565,34 @@ Partial Public Class frmWBT306_Chart_Log
 
         Try
 
-            Dim pgSetup As New PageSetupDialog()
+            Using pgSetup As New PageSetupDialog()
 
 
-            ' The dialog edits the document's own printer and page settings. Cancel returns before
-            ' anything is copied back.
-            pgSetup.PrinterSettings = m_PrintDocument.PrinterSettings
-            pgSetup.PageSettings = m_PrintDocument.DefaultPageSettings
+                ' The dialog edits the document's own printer and page settings. Cancel returns before
+                ' anything is copied back.
+                pgSetup.PrinterSettings = m_PrintDocument.PrinterSettings
+                pgSetup.PageSettings = m_PrintDocument.DefaultPageSettings
 
-            If pgSetup.ShowDialog() = DialogResult.Cancel Then
-                Return
-            End If
+                If pgSetup.ShowDialog() = DialogResult.Cancel Then
+                    Return
+                End If
 
 
-            ' Copies the chosen settings back so the preview and later prints use them.
-            m_PrintDocument.PrinterSettings = pgSetup.PrinterSettings
-            m_PrintDocument.DefaultPageSettings = pgSetup.PageSettings
+                ' Copies the chosen settings back so the preview and later prints use them.
+                m_PrintDocument.PrinterSettings = pgSetup.PrinterSettings
+                m_PrintDocument.DefaultPageSettings = pgSetup.PageSettings
+            End Using
 
 
             ' The preview draws its pages through m_PrintDocument's PrintPage event.
-            Dim printPreviewDialog As New PrintPreviewDialog()
+            Using printPreviewDialog As New PrintPreviewDialog()
 
-            ' Specify the document being previewed
-            printPreviewDialog.Document = m_PrintDocument
+                ' Specify the document being previewed
+                printPreviewDialog.Document = m_PrintDocument
 
-            ' Display the dialog
-            printPreviewDialog.ShowDialog()
+                ' Display the dialog
+                printPreviewDialog.ShowDialog()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
