@@ -286,14 +286,13 @@ Partial Public Class frmWBT306_Config
 
         If gsngData <> -1 Then
             llngFaixa1 = CLng(gsngData) And 15
-            ' Setting SelectedIndex past the end of the list throws, and this method has no
-            ' handler. The stored index must therefore fit the list as filled at start-up, which
-            ' holds six or seven entries.
-            cmbVarRetr1.SelectedIndex = llngFaixa1
+            ' An index past the end of the list (6 once Sensores has been removed at start-up)
+            ' falls back to 0, as the start-up moves a Sensores selection.
+            If llngFaixa1 < cmbVarRetr1.Items.Count Then cmbVarRetr1.SelectedIndex = llngFaixa1 Else cmbVarRetr1.SelectedIndex = 0
 
             gsngData /= (2 ^ 4)
             llngFaixa2 = CLng(gsngData) And 15
-            cmbVarRetr2.SelectedIndex = llngFaixa2
+            If llngFaixa2 < cmbVarRetr2.Items.Count Then cmbVarRetr2.SelectedIndex = llngFaixa2 Else cmbVarRetr2.SelectedIndex = 0
 
         End If
 
@@ -389,6 +388,12 @@ Partial Public Class frmWBT306_Config
     ''' adjustments after the Try still run.
     ''' </summary>
     Public Sub Sub_InicializaWBT306()
+        'DAO Connection
+        Dim objDAOConnection As New OleDb.OleDbConnection
+
+        'DAO Command
+        Dim objDAOCommand As New OleDb.OleDbCommand
+
         Try
 
             Dim StrNumber As String
@@ -397,12 +402,6 @@ Partial Public Class frmWBT306_Config
             StrNumber = GetStrings(392 + gintLanguage)
 
             Dim lstrSqlCmdString As String = Nothing 'Sql command to carryout sql string
-
-            'DAO Connection
-            Dim objDAOConnection As New OleDb.OleDbConnection
-
-            'DAO Command
-            Dim objDAOCommand As New OleDb.OleDbCommand
 
             'DAO DataReader
             Dim objDAODataReader As OleDb.OleDbDataReader
@@ -660,6 +659,9 @@ Partial Public Class frmWBT306_Config
             objDAOCommand.Dispose()
 
         Catch ex As Exception
+        Finally
+            objDAOCommand.Dispose()
+            objDAOConnection.Dispose()
         End Try
 
         '===============================================================================
