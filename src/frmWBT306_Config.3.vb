@@ -204,16 +204,24 @@ Partial Public Class frmWBT306_Config
 
         If sngProgramado <> -1 Then
             intTR1 = sngProgramado And &HF
-            ' Assigning an index past the item count throws. For example, 6 fails once Sensores
-            ' has been removed in Sub_InicializaWBT306.
-            cmbVarRetr1.SelectedIndex = intTR1
+            ' An index past the item count (6 once Sub_InicializaWBT306 has removed Sensores) falls
+            ' back to 0, as Sub_InicializaWBT306 moves a Sensores selection.
+            If intTR1 < cmbVarRetr1.Items.Count Then
+                cmbVarRetr1.SelectedIndex = intTR1
+            Else
+                cmbVarRetr1.SelectedIndex = 0
+            End If
 
             ' The same rounding rule applies here. CRET low nibbles reach 6 at most (6 / 16 =
             ' 0.375), so output 2's index comes out exact.
             sngProgramado = sngProgramado / 16
 
             intTR2 = sngProgramado And &HF
-            cmbVarRetr2.SelectedIndex = intTR2
+            If intTR2 < cmbVarRetr2.Items.Count Then
+                cmbVarRetr2.SelectedIndex = intTR2
+            Else
+                cmbVarRetr2.SelectedIndex = 0
+            End If
         End If
 
 
@@ -301,18 +309,17 @@ Partial Public Class frmWBT306_Config
     ''' grid refresh and menu adjustment below run even if setup stopped partway.
     ''' </summary>
     Public Sub Sub_InicializaWBT306()
+        Dim dbTrab As System.Data.OleDb.OleDbConnection = Nothing
+        Dim reader As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             Dim strComando As String
             Dim strTabela As String
             Dim strTabelaConst As String
-            Dim dbTrab As System.Data.OleDb.OleDbConnection
             Dim cmdTrab As System.Data.OleDb.OleDbCommand
 
             Dim state As ConnectionState
             Dim intTipoEqui As Integer
             Dim strNomeEqui As String
-
-            Dim reader As System.Data.OleDb.OleDbDataReader
 
             Dim strLingua As String = GetStrings(392 + gintLanguage)
 
@@ -580,6 +587,12 @@ Partial Public Class frmWBT306_Config
             cmdTrab.Dispose()
         Catch exc As Exception
             Debug.Print("Erro: " & exc.Message)
+            If reader IsNot Nothing Then
+                reader.Close()
+            End If
+            If dbTrab IsNot Nothing Then
+                dbTrab.Dispose()
+            End If
         End Try
 
         Sub_AtualizaGridAlarmeWBT306()
