@@ -364,14 +364,14 @@ Partial Public Class frmWBT306_Config
                         ' example, 18 (&H12) gives index 2, then 18 / 16 = 1.125 and CLng gives 1.
                         varVarAlarm1 = CInt(CLng(snValeTemp) And &HF)
                         cmbVarAlarm1.SelectedIndex = varVarAlarm1
-                        snValeTemp = snValeTemp / 16
+                        snValeTemp = Math.Floor(snValeTemp / 16)
 
                         varAutoMan = CInt(CLng(snValeTemp) And &HF)
                         cmbVarAlarm2.SelectedIndex = varAutoMan
                     ElseIf idequipamento = 34 Then
                         varVarAlarm1 = CInt(CLng(snValeTemp) And &HF)
                         cmbVarAlarm1.SelectedIndex = varVarAlarm1
-                        snValeTemp = snValeTemp / 16
+                        snValeTemp = Math.Floor(snValeTemp / 16)
 
                         varAutoMan = CInt(CLng(snValeTemp) And &HF)
                         cmbAutoManual.SelectedIndex = varAutoMan

@@ -388,7 +388,7 @@ Partial Public Class frmWBT306_Config
 
                         ' Dividing by 16 and converting brings the high nibble down. For example,
                         ' 33 / 16 = 2.0625, which converts to 2.
-                        sngValue = sngValue / 16
+                        sngValue = Math.Floor(sngValue / 16)
                         intAuxShift = CLng(sngValue) And 15
                         cmbVarAlarm2.SelectedIndex = intAuxShift
                     ElseIf intSerialNumber = 34 Then
@@ -396,7 +396,7 @@ Partial Public Class frmWBT306_Config
                         intVarAlarmShift = CLng(sngValue) And 15
                         cmbVarAlarm1.SelectedIndex = intVarAlarmShift
 
-                        sngValue = sngValue / 16
+                        sngValue = Math.Floor(sngValue / 16)
                         intAuxShift = CLng(sngValue) And 15
                         cmbAutoManual.SelectedIndex = intAuxShift
                     End If
@@ -1090,8 +1090,8 @@ Partial Public Class frmWBT306_Config
         End If
 
         'Salvar parâmetros lineares e as opções de retransmissão
-        blnSavedSucessfull = FunBln_SaveDBGridValueLin(inttemp3)
-        blnSavedSucessfull = FunblnSaveDBCtrlRetrans(inttemp3)
+        blnSavedSucessfull = FunBln_SaveDBGridValueLin(inttemp3) And blnSavedSucessfull
+        blnSavedSucessfull = FunblnSaveDBCtrlRetrans(inttemp3) And blnSavedSucessfull
 
         'Update data saved status 
         If gobjFileStatus.FileOpened = True Or gobjFileStatus.FileSaved Then
