@@ -79,9 +79,12 @@ Partial Public Class frmWBT306_Config
         Exit Sub
 errSQL:
         MsgBox("Error unexpected.", MsgBoxStyle.Critical)
+        If Not IsNothing(xDr) Then xDr.Close()
+        objCmdAux.Dispose()
         If enumEstado = ConnectionState.Closed Then
             xconnAux.Close()
         End If
+        xconnAux.Dispose()
         Exit Sub
     End Sub
 
@@ -353,8 +356,8 @@ errSQL:
                         sngMinExt = -300
                         sngMaxExt = 300
                     Case 3
-                        sngMinExt = -3
-                        sngMaxExt = 3
+                        sngMinExt = -30
+                        sngMaxExt = 30
                 End Select
                 If sngSaidaExt > sngMaxExt Or sngSaidaExt < sngMinExt Then
                     blnAdjusted = True
@@ -420,17 +423,19 @@ errSQL:
             End Select
 
             '----------------------indicacao------------------------------------------------
-            nUpDowIndMax.Value = nUpDowIndMax.Value / intDiv
+            Dim decIndMax As Decimal = nUpDowIndMax.Value * CDec(10 ^ nUpDowIndMax.DecimalPlaces) / intDiv
+            Dim decIndMin As Decimal = nUpDowIndMin.Value * CDec(10 ^ nUpDowIndMin.DecimalPlaces) / intDiv
             nUpDowIndMax.Increment = sngDiv
             nUpDowIndMax.DecimalPlaces = intPDec
             nUpDowIndMax.Maximum = sngMaxVal
             nUpDowIndMax.Minimum = sngMinVal
+            nUpDowIndMax.Value = decIndMax
 
-            nUpDowIndMin.Value = nUpDowIndMin.Value / intDiv
             nUpDowIndMin.Increment = sngDiv
             nUpDowIndMin.DecimalPlaces = intPDec
             nUpDowIndMin.Maximum = sngMaxVal
             nUpDowIndMin.Minimum = sngMinVal
+            nUpDowIndMin.Value = decIndMin
 
             ' The change is flagged only once a file has been opened or saved.
             If gobjFileStatus.FileOpened Or gobjFileStatus.FileSaved Then
@@ -695,7 +700,7 @@ errSQL:
                     sngMax = 30000
             End Select
             If sngValata > sngMax Or sngValata < sngMin Then
-                MsgBox(GetStrings(524 + gintLanguage) & " " & dgViewLinXS.Rows(e.RowIndex).Cells(0).Value & " " & GetStrings(524 + gintLanguage), MsgBoxStyle.Critical)
+                MsgBox(GetStrings(524 + gintLanguage) & " " & dgViewLinRS.Rows(e.RowIndex).Cells(0).Value & " " & GetStrings(524 + gintLanguage), MsgBoxStyle.Critical)
                 dgViewLinRS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = 0
                 Exit Sub
             End If
