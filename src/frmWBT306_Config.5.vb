@@ -121,7 +121,10 @@ Partial Public Class frmWBT306_Config
 
 Err_dgViewConfigVarAnalog_CellValueChanged:
         MsgBox("Error unexpected.", MsgBoxStyle.Critical)
+        If reader IsNot Nothing Then reader.Close()
+        cmd.Dispose()
         If ConnectionState = ConnectionState.Closed Then sqlConnection1.Close()
+        sqlConnection1.Dispose()
     End Sub
 #End Region
 #Region "Sub_PopulateGridLin"
@@ -397,7 +400,7 @@ Err_dgViewConfigVarAnalog_CellValueChanged:
                 Dim sRefFonte As String = ""
 
                 ' The fixed range for each decimal-point setting: 0 gives ±30000, 1 gives ±3000, 2
-                ' gives ±300 and 3 gives ±3.
+                ' gives ±300 and 3 gives ±30.
                 Select Case fintPDecimal
                     Case 0
                         linRS = -30000
@@ -412,8 +415,8 @@ Err_dgViewConfigVarAnalog_CellValueChanged:
                         linRig = 300
                         sRefFonte = ".00"
                     Case 3
-                        linRS = -3
-                        linRig = 3
+                        linRS = -30
+                        linRig = 30
                         sRefFonte = ".000"
                 End Select
 
@@ -481,19 +484,20 @@ Err_dgViewConfigVarAnalog_CellValueChanged:
                     mintPDecimal = 3
             End Select
 
-            ' The current value is divided again on every change, so it is scaled relative to the
-            ' previous setting. Going from 0 to 2 decimals turns 1234 into 12.34. Going from 1 to
-            ' 2 divides by 100 again.
-            nUpDowIndMax.Value = nUpDowIndMax.Value / mdbldiviso
+            ' The digits stay and only the decimal point moves, from the previous setting: going
+            ' from 0 to 2 decimals turns 1234 into 12.34, and from 1 to 2 turns 123.4 into 12.34.
+            Dim decIndMax As Decimal = nUpDowIndMax.Value * CDec(10 ^ nUpDowIndMax.DecimalPlaces) / mdbldiviso
+            Dim decIndMin As Decimal = nUpDowIndMin.Value * CDec(10 ^ nUpDowIndMin.DecimalPlaces) / mdbldiviso
             nUpDowIndMax.Increment = ms
             nUpDowIndMax.DecimalPlaces = mintPDecimal
             nUpDowIndMax.Maximum = mdblMax
             nUpDowIndMax.Minimum = mdblMin
-            nUpDowIndMin.Value = nUpDowIndMin.Value / mdbldiviso
+            nUpDowIndMax.Value = decIndMax
             nUpDowIndMin.Increment = ms
             nUpDowIndMin.DecimalPlaces = mintPDecimal
             nUpDowIndMin.Maximum = mdblMax
             nUpDowIndMin.Minimum = mdblMin
+            nUpDowIndMin.Value = decIndMin
             ' The change mark is set only when a file is open or has been saved.
             If gobjFileStatus.FileOpened Or gobjFileStatus.FileSaved Then
                 frmMain.Sub_IndicarMudanca(True)
