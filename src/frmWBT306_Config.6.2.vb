@@ -22,7 +22,7 @@ Partial Public Class frmWBT306_Config
             nUDLowR2.Enabled = False
             nUDHighR2.Enabled = False
             'atribuir os valores pegos pelos indicadores em fisica para a retrans
-            If cmbVarRetr1.SelectedIndex = 5 Then
+            If cmbVarRetr2.SelectedIndex = 5 Then
                 ' Range and decimal places are set before Value because NumericUpDown throws if
                 ' Value falls outside Minimum..Maximum.
                 nUDLowR2.Maximum = nUpDowIndMin.Maximum
@@ -555,8 +555,13 @@ Partial Public Class frmWBT306_Config
         Next
         For intCont = 0 To dgViewLinXS.Rows.Count - 1
             If intCont >= i Then
-                dgViewLinXS.Rows(intCont).Cells(1).Value = fdgvAuxLin(intCont + 1).sintLinIn
-                dgViewLinXS.Rows(intCont).Cells(2).Value = fdgvAuxLin(intCont + 1).sintLinOut
+                If intCont < dgViewLinXS.Rows.Count - 1 Then
+                    dgViewLinXS.Rows(intCont).Cells(1).Value = fdgvAuxLin(intCont + 1).sintLinIn
+                    dgViewLinXS.Rows(intCont).Cells(2).Value = fdgvAuxLin(intCont + 1).sintLinOut
+                Else
+                    dgViewLinXS.Rows(intCont).Cells(1).Value = 0
+                    dgViewLinXS.Rows(intCont).Cells(2).Value = 0
+                End If
             End If
         Next
 
@@ -578,6 +583,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If NumPontosLinearizacao > dgViewLinXS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
 
         Application.UseWaitCursor = True
         ' XS_Temp is dropped and rebuilt on every run, so no rows from a previous sort remain.
@@ -600,7 +609,7 @@ Partial Public Class frmWBT306_Config
 
         Dim rst As DAO.Recordset = gdbTrab.OpenRecordset("XS_Temp", DAO.RecordsetTypeEnum.dbOpenDynaset)
 
-        ' An N larger than the grid's row count makes Rows(i) throw; this block has no Try.
+        ' N was checked above against the grid's row count; this block has no Try.
         For i As Integer = 0 To NumPontosLinearizacao
             rst.AddNew()
             rst.Fields("LINI_XS").Value = dgViewLinXS.Rows(i).Cells(1).Value

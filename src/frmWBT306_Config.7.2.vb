@@ -64,6 +64,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If sintUltLinA > dgViewLinXS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Application.UseWaitCursor = True
         ' The temporary table is dropped first so that appending a TableDef with the same name
         ' does not clash with one left by an earlier sort.
@@ -132,6 +136,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If sintUltLinA > dgViewLinXS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Application.UseWaitCursor = True
         ModSub_DeletaTabela(gdbTrab, "XS_Temp")
         'Criar a Tabela
@@ -193,6 +201,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If sintUltLinA > dgViewLinXS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Application.UseWaitCursor = True
         ModSub_DeletaTabela(gdbTrab, "XS_Temp")
         'Criar a Tabela
@@ -486,6 +498,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If sintUltLinA > dgViewLinRS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Application.UseWaitCursor = True
         ' The temporary table is dropped first so that the append below does not clash with one
         ' left by an earlier sort.
@@ -549,6 +565,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If sintUltLinA > dgViewLinRS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Application.UseWaitCursor = True
         ModSub_DeletaTabela(gdbTrab, "RS_Temp")
         'Criar a Tabela

@@ -18,6 +18,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If intNroPontoFinal > Me.dgViewLinXS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Application.UseWaitCursor = True
 
         ' The temporary table is dropped and rebuilt on every sort, so it holds only the rows
@@ -115,6 +119,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If intNroPontoFinal > Me.dgViewLinXS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Application.UseWaitCursor = True
 
         ModSub_DeletaTabela(Mod_General.gdbTrab, "XS_Temp")
@@ -181,6 +189,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If intNroPontoFinal > Me.dgViewLinXS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Application.UseWaitCursor = True
 
         ModSub_DeletaTabela(Mod_General.gdbTrab, "XS_Temp")
@@ -246,6 +258,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If intNroPontoFinal > Me.dgViewLinXS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Application.UseWaitCursor = True
 
         ModSub_DeletaTabela(Mod_General.gdbTrab, "XS_Temp")
@@ -545,6 +561,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If intNroPontoFinal > Me.dgViewLinRS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Application.UseWaitCursor = True
 
         ModSub_DeletaTabela(Mod_General.gdbTrab, "RS_Temp")

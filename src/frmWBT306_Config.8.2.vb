@@ -40,6 +40,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If intPF > dgViewLinRS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
 
         Application.UseWaitCursor = True
         'Cria uma tabela temporária
@@ -116,6 +120,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Exit Sub
         End Try
+        If intPF > dgViewLinRS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
 
         Application.UseWaitCursor = True
         'Cria uma tabela temporária

@@ -30,6 +30,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Return
         End Try
+        If intQtdeLinhas > dgViewLinRS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Return
+        End If
 
         Application.UseWaitCursor = True
         '==============================
@@ -116,6 +120,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Return
         End Try
+        If intQtdeLinhas > dgViewLinRS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Return
+        End If
 
         Application.UseWaitCursor = True
         '==============================
@@ -202,6 +210,10 @@ Partial Public Class frmWBT306_Config
             MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
             Return
         End Try
+        If intQtdeLinhas > dgViewLinRS.Rows.Count - 1 Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Return
+        End If
 
         Application.UseWaitCursor = True
         '==============================

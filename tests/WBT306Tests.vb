@@ -614,6 +614,7 @@ Public Class WBT306Tests
             objXS.Rows(4).Cells(1).Value = 5
             Responde(Sub() frm.cmdOrdenarCrescenteLIN_XS.PerformClick(), "4")
             Assert.Equal({"10/1", "20/2", "30/3", "40/4", "5/5"}, {Celula(objXS, 0), Celula(objXS, 1), Celula(objXS, 2), Celula(objXS, 3), Celula(objXS, 4)})
+            Assert.Equal({"Valor não válido! Não é possível executar a operação."}, Responde(Sub() frm.cmdOrdenarCrescenteLIN_XS.PerformClick(), "60"))
             objXS.CurrentCell = objXS.Rows(2).Cells(1)
             Responde(Sub() frm.MnuAddLineUpXS.PerformClick())
             Assert.Equal({"20/2", "30/3", "0/0", "40/4"}, {Celula(objXS, 0), Celula(objXS, 1), Celula(objXS, 2), Celula(objXS, 3)})
