@@ -29,7 +29,7 @@ Partial Public Class frmWBT306_Config
 
             ' Both columns accept -30000 to 30000. A value outside that range is replaced by 0.
             If sngValor > sngValorMAX Or sngValor < sngValorMIN Then
-                MsgBox(GetStrings(524 + gintLanguage) & " " & dgViewLinXS.Rows(e.RowIndex).Cells(0).Value & " " & GetStrings(524 + gintLanguage), MsgBoxStyle.Critical, Nothing)
+                MsgBox(GetStrings(524 + gintLanguage) & " " & dgViewLinRS.Rows(e.RowIndex).Cells(0).Value & " " & GetStrings(524 + gintLanguage), MsgBoxStyle.Critical, Nothing)
                 dgViewLinRS.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = 0
             Else
                 ' The decimal-point combo index is used as the number of decimals. With index 2,
@@ -54,7 +54,7 @@ Partial Public Class frmWBT306_Config
 
             'Adicionado em 23/04/08
             'Não habilita limite haja vista não ter informações quando seleciona-se variável retransmitida com a configuração de inderterminação
-            If cmbVarRetr1.SelectedIndex = 5 Then
+            If cmbVarRetr2.SelectedIndex = 5 Then
                 'Habilita adequa limites superior e inferior ao do equipamento
                 nUDLowR2.Maximum = nUpDowIndMin.Maximum
                 ' Maximum and Minimum are copied before Value, so the copied value lies inside the
@@ -617,11 +617,14 @@ JumpHere:
         'Move values to datagrid view
         For xC = 0 To dgViewLinXS.Rows.Count - 1
             ' The current row and every row after it take the next row's values. The last row
-            ' reads the buffer element one past the copied rows. For example, a,b,c,d with row 1
-            ' current becomes a,c,d and then that element.
-            If (xC >= yLin) Then
+            ' becomes 0. For example, a,b,c,d with row 1
+            ' current becomes a,c,d,0.
+            If (xC >= yLin) And (xC < dgViewLinXS.Rows.Count - 1) Then
                 dgViewLinXS.Rows(xC).Cells(1).Value = fdgvAuxLin(xC + 1).sintLinIn
                 dgViewLinXS.Rows(xC).Cells(2).Value = fdgvAuxLin(xC + 1).sintLinOut
+            ElseIf (xC = dgViewLinXS.Rows.Count - 1) Then
+                dgViewLinXS.Rows(xC).Cells(1).Value = 0
+                dgViewLinXS.Rows(xC).Cells(2).Value = 0
             ElseIf (xC < yLin) Then
             End If
         Next xC
