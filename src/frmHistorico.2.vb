@@ -385,12 +385,12 @@ Public Class frmHistorico
                         fDadosComm.Close()
 
                         ' A stored type that differs from the current device is still accepted
-                        ' when it is 36 to 39, 41 or 42. In VB, And binds tighter than Or, so the
-                        ' test reads (36 to 39) Or 41 Or 42. For example, a stored 38 passes
-                        ' whatever the current device is, and a stored 40 with a different current
-                        ' device stops here. These are compared as raw numbers, not through the
+                        ' when both are 36 to 39, 41 or 42. In VB, And binds tighter than Or, so
+                        ' each test reads (36 to 39) Or 41 Or 42. For example, a stored 38 passes
+                        ' for a current 36, and a stored 40, or any other type with a current 40,
+                        ' stops here. These are compared as raw numbers, not through the
                         ' Device names.
-                        If fintTipoEquipTemp <> fintTipoEquip AndAlso Not (fintTipoEquipTemp >= 36 And fintTipoEquipTemp <= 39 Or fintTipoEquipTemp = 41 Or fintTipoEquipTemp = 42) Then
+                        If fintTipoEquipTemp <> fintTipoEquip AndAlso Not ((fintTipoEquip >= 36 And fintTipoEquip <= 39 Or fintTipoEquip = 41 Or fintTipoEquip = 42) And (fintTipoEquipTemp >= 36 And fintTipoEquipTemp <= 39 Or fintTipoEquipTemp = 41 Or fintTipoEquipTemp = 42)) Then
                             MsgBox(GetStrings(271 + gintLanguage) & " " & Funstr_GetNameDeviceFromConst(fintTipoEquipTemp) & ". " &
                                    GetStrings(272 + gintLanguage) & " " & GetStrings(273 + gintLanguage), MsgBoxStyle.OkOnly + MsgBoxStyle.Critical)
                             fdbHistTemp.Close()
@@ -467,12 +467,13 @@ Public Class frmHistorico
                             Exit Sub
                         End If
 
-                        ' This check is strict, as in the load path; on a mismatch the name box is
-                        ' cleared.
+                        ' This check is strict, as in the load path; on a mismatch the name box and
+                        ' the list are cleared.
                         If fintTipoEquipTemp <> fintTipoEquip Then
                             MsgBox(GetStrings(271 + gintLanguage) & " " & Funstr_GetNameDeviceFromConst(fintTipoEquipTemp) & ". " &
                                    GetStrings(272 + gintLanguage) & " " & GetStrings(273 + gintLanguage), MsgBoxStyle.OkOnly + MsgBoxStyle.Critical)
                             Me.txtFilePath.Text = ""
+                            Me.dgridHistorico.Rows.Clear()
                             fdbHistTemp.Close()
                             Application.UseWaitCursor = False
                             Exit Sub
@@ -562,7 +563,7 @@ Public Class frmHistorico
                 fstrTipoView.Close()
 
                 ' As in the load path, the grid is emptied only once the file has passed every
-                ' check.
+                ' check, except a WMP511 type mismatch, which empties it with the name box.
                 Me.dgridHistorico.Rows.Clear()
 
                 ' Sequence numbers are taken to run from 1 to N, where N is the count of distinct

@@ -393,12 +393,13 @@ Public Class frmHistorico
                             objTemp1.Close()
 
                             ' File IDs 36 to 39, 41 and 42 pass even when they differ from the
-                            ' connected ID. And binds tighter than Or, so the test reads (ID >= 36
-                            ' And ID <= 39) Or ID = 41 Or ID = 42; a file ID of 40 that differs
-                            ' from the connected one is rejected.
+                            ' connected ID, when the connected ID is also one of them. And binds
+                            ' tighter than Or, so each test reads (ID >= 36 And ID <= 39) Or
+                            ' ID = 41 Or ID = 42; a file ID of 40 that differs from the connected
+                            ' one is rejected, and so is any differing ID for a connected 40.
                             If intTempEquip <> intEquipament Then
                                 'Se o Fem x Tempo é do FC402, há de aceitar o histórico de FC403, FC404 e FC405.
-                                If intTempEquip >= 36 And intTempEquip <= 39 Or intTempEquip = 41 Or intTempEquip = 42 Then
+                                If (intEquipament >= 36 And intEquipament <= 39 Or intEquipament = 41 Or intEquipament = 42) And (intTempEquip >= 36 And intTempEquip <= 39 Or intTempEquip = 41 Or intTempEquip = 42) Then
 
                                 Else
 
@@ -479,6 +480,7 @@ Public Class frmHistorico
                                 MsgBox(GetStrings(271 + gintLanguage) & " " & Funstr_GetNameDeviceFromConst(intTempEquip) & ". " & GetStrings(272 + gintLanguage) & " " _
                                    & GetStrings(273 + gintLanguage), MsgBoxStyle.Critical)
                                 txtFilePath.Text = ""
+                                dgridHistorico.Rows.Clear()
                                 .Close()
                                 Application.UseWaitCursor = False
                                 Exit Sub
@@ -562,7 +564,8 @@ Public Class frmHistorico
                     End If
                     objTemp2.Close()
                     ' The old rows are cleared only after the new file has passed all checks, so a
-                    ' rejected file leaves the previous list in place.
+                    ' rejected file leaves the previous list in place, except an ID 4 device
+                    ' mismatch, which clears both the list and the path.
                     dgridHistorico.Rows.Clear()
 
 

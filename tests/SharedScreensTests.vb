@@ -487,6 +487,31 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' frmHistorico on a WUI101 V2 (Id 40): a WMT305's history file (Id 36) is refused as another
+    ''' device's, and it is not taken as the history.
+    ''' </summary>
+    <Fact>
+    Public Sub Historico_WUI101V2RefusesAWMT305File()
+        AbreModelo(40, "WUI101", 2)
+        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = ""
+        Dim strPasta As String = NovaPasta()
+        Dim strArquivo As String = Path.Combine(strPasta, "wmt.his")
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
+        Mod_DataBase.ModSub_CopiaTabela("WMT305_Grafico", gdbTrab, objHistorico, strPasta & Path.DirectorySeparatorChar, "wmt.his", "WMT305_Grafico")
+        objHistorico.Execute("INSERT INTO [WMT305_Grafico] (Sequencia, [Index], Tipo_Equip) VALUES (1, 1, 36)")
+        objHistorico.Close()
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWUI101_Chart.Show()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWUI101_Chart.cmdHistorico.PerformClick()))
+            Dim strCaixa As String = Assert.Single(Responde(Sub() Forms.frmHistorico.cmdExistente.PerformClick(), DialogResult.None, strArquivo))
+            Assert.StartsWith(Mod_General.GetStrings(271 + Mod_General.gintLanguage), strCaixa)
+            Assert.Equal("", Mod_General.gstructDadosTrend.strPathFileHistoricoTrend)
+        Finally
+            Fecha("frmHistorico", "frmWUI101_Chart")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Tools > Export: each sequence of the history file chosen goes to its own sheet of the
     ''' spreadsheet file chosen.
     ''' </summary>
