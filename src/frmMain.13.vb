@@ -106,6 +106,7 @@ Partial Public Class frmMain
                 Case 4
                     If gblnReadWMP511 Then
                         MsgBox(GetStrings(275 + gintLanguage), MsgBoxStyle.OkOnly)
+                        ReDim Preserve gAsyncCmmdSend(lngMessages - 1)
                         sub_AjustaMenuToolBar(MnuDownload, Nothing, Nothing, False, _tbToolBar_Download, Nothing, Nothing, False)
                         Exit Sub
                     Else
@@ -125,12 +126,6 @@ Partial Public Class frmMain
 
                     ' An open WBT306 configuration screen saves its values to the database so the
                     ' download sends what is shown.
-                    If Mod_General.MGE_CheckIsFormOpened("frmWBT306_Config") = True Then
-                        frmWBT306_Config.FunBlnSalvarConfigDB_WBT306()
-                    End If
-
-                    gAsyncCmmdSend(lngMessages).TimeOut = 1000 'Informa o timeout para envio do comando
-                    gAsyncCmmdSend(lngMessages).CommandIndex = 501 'Informa qual é o comando
                     If Mod_General.MGE_CheckIsFormOpened("frmWBT306_Config") = True Then 'Feito para garantir o download da necessidade do Main_Xs = Main_Rs
 
                         If frmWBT306_Config.dgViewLinXS.IsCurrentCellInEditMode() = True Then
@@ -141,7 +136,11 @@ Partial Public Class frmMain
                             frmWBT306_Config.dgViewLinRS.EndEdit()
                         End If
 
+                        frmWBT306_Config.FunBlnSalvarConfigDB_WBT306()
                     End If
+
+                    gAsyncCmmdSend(lngMessages).TimeOut = 1000 'Informa o timeout para envio do comando
+                    gAsyncCmmdSend(lngMessages).CommandIndex = 501 'Informa qual é o comando
 
                 Case 22, 40
                     Call Mod_AtualizaDBCanalWUI101()
@@ -166,6 +165,8 @@ Partial Public Class frmMain
                     If Mod_General.MGE_CheckIsFormOpened("frmWMT305_Config") = True Then
                         If frmWMT305_Config.FunBlnSalvarConfigDB_WMT305() = False Then
                             MsgBox(GetStrings(571 + gintLanguage) & " Download cancelado.", vbCritical + vbOKOnly)
+                            ReDim Preserve gAsyncCmmdSend(lngMessages - 1)
+                            sub_AjustaMenuToolBar(MnuDownload, Nothing, Nothing, False, _tbToolBar_Download, Nothing, Nothing, False)
                             Exit Sub
                         End If
                     End If
@@ -335,6 +336,7 @@ Partial Public Class frmMain
                 ' Switching files is refused while a device is online.
                 If gintOnLineStatus And 1 Then
                     MsgBox(GetStrings(366 + gintLanguage), vbInformation Or vbOKOnly)
+                    System.Windows.Forms.Application.UseWaitCursor = False
                     Exit Sub
                 End If
 
@@ -345,6 +347,7 @@ Partial Public Class frmMain
                         Case vbYes
                             Call mnuFileSave_Click(mnuFileSave, New System.EventArgs)
                         Case vbCancel
+                            System.Windows.Forms.Application.UseWaitCursor = False
                             Exit Sub
                     End Select
                 End If
@@ -547,6 +550,7 @@ Err_Handler:
 
                 sub_AjustaMenuToolBar(mnuConfiguracao, Nothing, False, Nothing, Nothing, Nothing, Nothing, Nothing)
                 sub_AjustaMenuToolBar(mnuFileSaveAs, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                Funbln_OpenRecentFile = True
 
             End If
         End If
@@ -556,6 +560,9 @@ Err_Handler:
         Exit Function
 
 Err_Handler:
+        System.Windows.Forms.Application.UseWaitCursor = False
+        MsgBox(Err.Description, vbCritical Or vbOKOnly)
+        Funbln_OpenRecentFile = False
 
     End Function
 
@@ -563,7 +570,7 @@ Err_Handler:
     ''' Searches history slots 0 to 3 for an entry whose path and name both match. Under Option
     ''' Compare Text the match ignores case.
     ''' </summary>
-    Private Function Funbln_FileinRecentList(ByVal pintRecentFileNo As Integer, ByVal pstrFilePath As String, ByVal pstrFileName As String) As Boolean
+    Private Function Funbln_FileinRecentList(ByRef pintRecentFileNo As Integer, ByVal pstrFilePath As String, ByVal pstrFileName As String) As Boolean
 
         Dim intcount As Integer
         For intcount = 0 To 3

@@ -130,6 +130,32 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' frmMain's Download (answered Yes) with the configuration screen open sends what it shows: a
+    ''' linearization cell still being edited is saved before the command is queued.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_PeloMenuLevaACelulaEmEdicao()
+        AbreWBT306()
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            frm.dgViewLinXS.CurrentCell = frm.dgViewLinXS.Rows(1).Cells(2)
+            frm.dgViewLinXS.BeginEdit(True)
+            frm.dgViewLinXS.EditingControl.Text = "300"
+            ' Online, the Download menu on, as Sub_GoOnline leaves them.
+            Mod_Comm.gintOnLineStatus = 1
+            Forms.frmMain.sub_AjustaMenuToolBar(Forms.frmMain.MnuDownload, , True)
+            Assert.Single(FamdApoio.RespondeCaixas(Sub() Forms.frmMain.MnuDownload.PerformClick(), "Yes"))
+            Assert.Equal(501, FamaApoio.UltimoComando().CommandIndex)
+            Assert.Equal(300.0!, FamaApoio.Valor("WBT306_Config", "LINOXS02"))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
+            Fecha("frmWBT306_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Download with an empty value (Null Valor) in a written row: the download completes, the
     ''' register gets 0, and the upload brings the 0 back.
     ''' </summary>
