@@ -105,7 +105,7 @@ Partial Public Class frmScreen
     ''' </summary>
     Private Sub Sub_ShowControls()
 
-        Dim rs As Recordset
+        Dim rs As Recordset = Nothing
         Dim Qrys As String
         Dim obj As Object
         Dim strDevice As String
