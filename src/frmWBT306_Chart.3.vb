@@ -64,17 +64,17 @@ Partial Public Class frmWBT306_Chart
             ' Since we change the time ranges, make sure the scrollbar reset button is visible
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             ' Adding the NAxisScrollTool to change the view in the visualization environment.
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             ' True only while the range labels and pickers below are being set from code.
             fblnControlChart = True
             ' Set the new range of time
-            lblTimeInicial.Text = Format(m_ToCustomDate - MyPagingRange, "hh:mm:ss")
+            lblTimeInicial.Text = Format(m_ToCustomDate - MyPagingRange, "HH:mm:ss")
             dtpTimeInicial.Value = m_ToCustomDate - MyPagingRange
             dtpDataInicial.Value = m_ToCustomDate - MyPagingRange
             Dim m_iniciodia As Date = m_ToCustomDate - MyPagingRange
 
-            lblTimeFinal.Text = Format(m_ToCustomDate, "hh:mm:ss")
+            lblTimeFinal.Text = Format(m_ToCustomDate, "HH:mm:ss")
             dtpTimeFinal.Value = m_ToCustomDate
             dtpDataFinal.Value = m_ToCustomDate
             ' Only the hours, minutes and seconds of the window are shown. A 15-minute window
@@ -107,7 +107,7 @@ Partial Public Class frmWBT306_Chart
         Dim sglValue As Single = 0.0#
         Dim intTipo_Grafico As Integer = 0
 
-        ' Any failure jumps to the handler, which skips closing the database and the window queue
+        ' Any failure jumps to the handler, which skips the window queue
         ' below.
         On Error GoTo Erro_UpDateRecordset
 
@@ -255,7 +255,9 @@ Partial Public Class frmWBT306_Chart
         End With
 
         rst.Close()
+        rst = Nothing
         mDB.Close()
+        mDB = Nothing
 
         ' Se o gráfico estiver sendo observado refresh the chart
         If InteractivityToolComboBox.SelectedIndex = 3 Then
@@ -355,6 +357,8 @@ Partial Public Class frmWBT306_Chart
 Erro_UpDateRecordset:
         ' Only printed. The caller gets False, as on success.
         Debug.Print(Err.Description)
+        If rst IsNot Nothing Then rst.Close()
+        If mDB IsNot Nothing Then mDB.Close()
         Exit Function
     End Function
 
@@ -409,35 +413,47 @@ Erro_UpDateRecordset:
             NlineCanalXS.XValues.FillFromDataTable(myDataTable, "Date_Time")
 
             ' Values for Canal XS LIN
+            NlineCanalXSLin.Values.Clear()
             NlineCanalXSLin.Values.FillFromDataTable(myDataTable, "CXSL")
             ' x Values for Canal XS LIN
+            NlineCanalXSLin.XValues.Clear()
             NlineCanalXSLin.XValues.FillFromDataTable(myDataTable, "Date_Time")
 
             ' Values for Canal RS LIN
+            NlineRSLin.Values.Clear()
             NlineRSLin.Values.FillFromDataTable(myDataTable, "CRSL")
             ' x Values for Canal RS LIN
+            NlineRSLin.XValues.Clear()
             NlineRSLin.XValues.FillFromDataTable(myDataTable, "Date_Time")
 
 
             ' Values for Meta
+            NlineMETA.Values.Clear()
             NlineMETA.Values.FillFromDataTable(myDataTable, "CM")
             ' x Values for Meta
+            NlineMETA.XValues.Clear()
             NlineMETA.XValues.FillFromDataTable(myDataTable, "Date_Time")
 
 
             ' Values for Canal Corrente
+            NlineCanalCorrente.Values.Clear()
             NlineCanalCorrente.Values.FillFromDataTable(myDataTable, "CCOR")
             ' x Values for Canal Corrente
+            NlineCanalCorrente.XValues.Clear()
             NlineCanalCorrente.XValues.FillFromDataTable(myDataTable, "Date_Time")
 
             ' Values for Canal RS
+            NlineCanalRS.Values.Clear()
             NlineCanalRS.Values.FillFromDataTable(myDataTable, "CRSV")
             ' x Values for Canal RS
+            NlineCanalRS.XValues.Clear()
             NlineCanalRS.XValues.FillFromDataTable(myDataTable, "Date_Time")
 
             ' Values for Temp Amb
+            NlineTAMB.Values.Clear()
             NlineTAMB.Values.FillFromDataTable(myDataTable, "TEMPI")
             ' x Values for Temp Amb
+            NlineTAMB.XValues.Clear()
             NlineTAMB.XValues.FillFromDataTable(myDataTable, "Date_Time")
 
             Call AjusteScalaEixos()

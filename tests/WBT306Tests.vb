@@ -548,6 +548,13 @@ Public Class WBT306Tests
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdIniciar.PerformClick()))
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.FunblnUpdateChartWBT306(False)))
             Assert.Equal("1500", frm.txtCanalXS.Text)
+            ' A second reading reloads the run: each series holds its three rows once, and the time
+            ' axis keeps one scroll tool.
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.FunblnUpdateChartWBT306(False)))
+            For Each objSerie As Object In frm.chartControl.Charts(0).Series
+                Assert.Equal(3, CInt(objSerie.Values.Count))
+            Next
+            Assert.Single(frm.chartControl.Controller.Tools.OfType(Of Global.Nevron.Chart.WinForm.NAxisScrollTool)())
 
             dbHist = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "trend.mdb"))
             Dim rs As DAO.Recordset = dbHist.OpenRecordset("SELECT * FROM [WBT306_Grafico] ORDER BY IndexTotal ASC")
