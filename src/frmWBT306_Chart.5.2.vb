@@ -216,8 +216,10 @@ Partial Public Class frmWBT306_Chart
         TB1.Update()
 
         TB1.Close()
+        TB1 = Nothing
 
         DB.Close()
+        DB = Nothing
 
         ' While the interactivity tool at index 3 is selected, the chart is not reloaded. The row
         ' is still stored, but only the X scrollbar is shown and the existing plot is repainted.
@@ -322,7 +324,9 @@ Partial Public Class frmWBT306_Chart
 
 ErrorUpdateTrend:
 
-        Resume Next
+        If TB1 IsNot Nothing Then TB1.Close()
+        If DB IsNot Nothing Then DB.Close()
+        Exit Function
 
     End Function
     ''' <summary>
@@ -393,17 +397,29 @@ ErrorUpdateTrend:
 
             CType(Me.NlineCanalXS, NXYScatterSeries).XValues.FillFromDataTable(myTable, "Date_Time")
 
+            Me.NlineCanalXSLin.Values.Clear()
             Me.NlineCanalXSLin.Values.FillFromDataTable(myTable, "CXSL")
+            CType(Me.NlineCanalXSLin, NXYScatterSeries).XValues.Clear()
             CType(Me.NlineCanalXSLin, NXYScatterSeries).XValues.FillFromDataTable(myTable, "Date_Time")
+            Me.NlineRSLin.Values.Clear()
             Me.NlineRSLin.Values.FillFromDataTable(myTable, "CRSL")
+            CType(Me.NlineRSLin, NXYScatterSeries).XValues.Clear()
             CType(Me.NlineRSLin, NXYScatterSeries).XValues.FillFromDataTable(myTable, "Date_Time")
+            Me.NlineMETA.Values.Clear()
             Me.NlineMETA.Values.FillFromDataTable(myTable, "CM")
+            CType(Me.NlineMETA, NXYScatterSeries).XValues.Clear()
             CType(Me.NlineMETA, NXYScatterSeries).XValues.FillFromDataTable(myTable, "Date_Time")
+            Me.NlineCanalCorrente.Values.Clear()
             Me.NlineCanalCorrente.Values.FillFromDataTable(myTable, "CCOR")
+            CType(Me.NlineCanalCorrente, NXYScatterSeries).XValues.Clear()
             CType(Me.NlineCanalCorrente, NXYScatterSeries).XValues.FillFromDataTable(myTable, "Date_Time")
+            Me.NlineCanalRS.Values.Clear()
             Me.NlineCanalRS.Values.FillFromDataTable(myTable, "CRSV")
+            CType(Me.NlineCanalRS, NXYScatterSeries).XValues.Clear()
             CType(Me.NlineCanalRS, NXYScatterSeries).XValues.FillFromDataTable(myTable, "Date_Time")
+            Me.NlineTAMB.Values.Clear()
             Me.NlineTAMB.Values.FillFromDataTable(myTable, "TEMPI")
+            CType(Me.NlineTAMB, NXYScatterSeries).XValues.Clear()
             CType(Me.NlineTAMB, NXYScatterSeries).XValues.FillFromDataTable(myTable, "Date_Time")
 
             AjusteScalaEixos()
