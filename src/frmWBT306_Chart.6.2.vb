@@ -39,22 +39,34 @@ Partial Public Class frmWBT306_Chart
             NlineCanalXS.XValues.Clear()
             NlineCanalXS.XValues.FillFromDataTable(dta, "Date_Time")
 
+            NlineCanalXSLin.Values.Clear()
             NlineCanalXSLin.Values.FillFromDataTable(dta, "CXSL")
+            NlineCanalXSLin.XValues.Clear()
             NlineCanalXSLin.XValues.FillFromDataTable(dta, "Date_Time")
 
+            NlineRSLin.Values.Clear()
             NlineRSLin.Values.FillFromDataTable(dta, "CRSL")
+            NlineRSLin.XValues.Clear()
             NlineRSLin.XValues.FillFromDataTable(dta, "Date_Time")
 
+            NlineMETA.Values.Clear()
             NlineMETA.Values.FillFromDataTable(dta, "CM")
+            NlineMETA.XValues.Clear()
             NlineMETA.XValues.FillFromDataTable(dta, "Date_Time")
 
+            NlineCanalCorrente.Values.Clear()
             NlineCanalCorrente.Values.FillFromDataTable(dta, "CCOR")
+            NlineCanalCorrente.XValues.Clear()
             NlineCanalCorrente.XValues.FillFromDataTable(dta, "Date_Time")
 
+            NlineCanalRS.Values.Clear()
             NlineCanalRS.Values.FillFromDataTable(dta, "CRSV")
+            NlineCanalRS.XValues.Clear()
             NlineCanalRS.XValues.FillFromDataTable(dta, "Date_Time")
 
+            NlineTAMB.Values.Clear()
             NlineTAMB.Values.FillFromDataTable(dta, "TEMPI")
+            NlineTAMB.XValues.Clear()
             NlineTAMB.XValues.FillFromDataTable(dta, "Date_Time")
             AjusteScalaEixos()
 
@@ -156,13 +168,13 @@ Partial Public Class frmWBT306_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView2
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not Me.chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-            lblTimeInicial.Text = Format(dateStart, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dateStart, "HH:mm:ss")
             dtpTimeInicial.Value = dateStart
             dtpDataInicial.Value = dateStart
             dateEnd = DataFim
-            lblTimeFinal.Text = Format(dateEnd, "hh:mm:ss")
+            lblTimeFinal.Text = Format(dateEnd, "HH:mm:ss")
 
 
             dtpTimeFinal.Value = dateEnd
@@ -185,9 +197,11 @@ Partial Public Class frmWBT306_Chart
 
         Catch ex As System.IndexOutOfRangeException
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
 
         Catch ex As Exception
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
 
         End Try
     End Sub
