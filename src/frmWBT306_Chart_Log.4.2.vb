@@ -14,29 +14,30 @@ Partial Public Class frmWBT306_Chart_Log
     Public Function FunblnUpdateChartWBT306(ByVal pblnErrorLeitura As Boolean) As Boolean
         Dim lintSequencia As Integer = 0, lintIndex As Integer = 0, lstrMnemonico As String = ""
         Dim lsngValue As Single = 0
+        Dim lrecResultset As DAO.Recordset = Nothing
+        Dim ldbDataBaseFile As DAO.Database = Nothing
         Try
             Dim lintIDEquipamento As Integer = 0
             Dim lstrTagEquipamento As String = ""
             Call Sub_GetIDandNomeEqui(lintIDEquipamento, lstrTagEquipamento)
             Dim lintIndexTotal As Integer = 0
-            Dim lrecResultset As DAO.Recordset
-            Dim ldbDataBaseFile As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            ldbDataBaseFile = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
-            lstrMnemonico = "SELECT * FROM " & lstrTagEquipamento & "_Log ORDER BY [Index] ASC;"
+            lstrMnemonico = "SELECT * FROM " & lstrTagEquipamento & "_Log ORDER BY [Sequencia] ASC, [Index] ASC;"
             ' A dynaset is needed here because the same recordset takes the new row through AddNew
             ' and Update.
             lrecResultset = ldbDataBaseFile.OpenRecordset(lstrMnemonico, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             ' An empty log table starts numbering at Sequencia 1, Index 1, IndexTotal 1. Otherwise
-            ' the new row continues from the row with the highest Index.
+            ' the new row continues from the row with the highest Sequencia and Index.
             If lrecResultset.EOF = False Then
                 lrecResultset.MoveLast()
-                lintIndexTotal = lrecResultset.Fields("Index").Value
+                lintIndexTotal = lrecResultset.Fields("IndexTotal").Value
                 lintIndex = lrecResultset.Fields("Index").Value
                 lintSequencia = lrecResultset.Fields("Sequencia").Value
                 lintIndex = lintIndex + 1
-                ' IndexTotal is derived from the same Index field, not from IndexTotal. It equals
-                ' the new Index except at the wrap, where it keeps 32768 while Index drops to 1.
+                ' IndexTotal continues from the stored IndexTotal, so it keeps growing across the
+                ' wrap while Index drops to 1.
                 lintIndexTotal = lintIndexTotal + 1
             Else
                 lintIndexTotal = 1
@@ -119,11 +120,13 @@ Partial Public Class frmWBT306_Chart_Log
 
             ' Nothing reaches the log until Update runs. An exception before this point leaves no
             ' row, skips the chart refresh and the pending-screen dispatch, and is swallowed by
-            ' the empty Catch.
+            ' the Catch, which only closes the log.
             lrecResultset.Update()
             lrecResultset.Close()
+            lrecResultset = Nothing
 
             ldbDataBaseFile.Close()
+            ldbDataBaseFile = Nothing
 
             ' While tool 3 is selected the chart is only repainted, not reloaded, so rows logged
             ' in the meantime appear once another tool is chosen and a later cycle calls
@@ -195,6 +198,8 @@ Partial Public Class frmWBT306_Chart_Log
                 frmMain.tmrFormShow.Enabled = True
             End If
         Catch
+            If lrecResultset IsNot Nothing Then lrecResultset.Close()
+            If ldbDataBaseFile IsNot Nothing Then ldbDataBaseFile.Close()
         End Try
     End Function
 
