@@ -48,7 +48,7 @@ Partial Public Class frmWBT306_Chart_Log
 
 			NlineCanalXSLin.Values.FillFromDataTable(Intransdt, "BrixMel")
 			NlineCanalXSLin.XValues.FillFromDataTable(Intransdt, "Date_Time")
-			NlineCanalXS.Labels.FillFromDataTable(Intransdt, "TAG")
+			NlineCanalXSLin.Labels.FillFromDataTable(Intransdt, "TAG")
 
 			NlineRSLin.Values.FillFromDataTable(Intransdt, "BrixMassa")
 			NlineRSLin.XValues.FillFromDataTable(Intransdt, "Date_Time")
@@ -88,19 +88,19 @@ Partial Public Class frmWBT306_Chart_Log
 			NlineCanalXS.DisplayOnAxis(StandardAxis.PrimaryY, True)
 			MostrarMarcador_Valor(NlineCanalXSLin, True, True)
 			NlineCanalXSLin.DisplayOnAxis(StandardAxis.PrimaryY, False)
-			NlineCanalXSLin.DisplayOnAxis(StandardAxis.SecondaryY, False)
+			NlineCanalXSLin.DisplayOnAxis(StandardAxis.SecondaryY, True)
 			MostrarMarcador_Valor(NlineRSLin, True, True)
 			NlineRSLin.DisplayOnAxis(StandardAxis.PrimaryY, False)
 			NlineRSLin.DisplayOnAxis(m_BlueAxis.AxisId, True)
 			MostrarMarcador_Valor(NlineMETA, True, True)
 			NlineMETA.DisplayOnAxis(StandardAxis.PrimaryY, False)
 			NlineMETA.DisplayOnAxis(m_VioletAxis.AxisId, True)
-			NlineMETA.Name = "Brix Mel"
+			NlineMETA.Name = "Pol"
 
 			MostrarMarcador_Valor(NlineCanalCorrente, True, True)
 			NlineCanalCorrente.DisplayOnAxis(StandardAxis.PrimaryY, False)
 			NlineCanalCorrente.DisplayOnAxis(m_BrownAxis.AxisId, True)
-			NlineCanalCorrente.Name = "Brix Massa"
+			NlineCanalCorrente.Name = "Pureza"
 			MostrarMarcador_Valor(NlineCanalRS, True, True)
 			NlineCanalRS.DisplayOnAxis(StandardAxis.PrimaryY, False)
 			NlineCanalRS.DisplayOnAxis(m_OrangeAxis.AxisId, True)
@@ -169,9 +169,9 @@ Partial Public Class frmWBT306_Chart_Log
 			m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 			' Also add a NAxisScrollTool to the chart controller so that paging can
 			' be invoked from the keyboard
-			chartControl.Controller.Tools.Add(New NAxisScrollTool)
+			AddAxisScrollToolOnce()
 
-			lblTimeInicial.Text = Format(strDateTimeI, "hh:mm:ss")
+			lblTimeInicial.Text = Format(strDateTimeI, "HH:mm:ss")
 			dtpTimeInicial.Value = strDateTimeI
 			dtpDataInicial.Value = strDateTimeI
 
@@ -179,7 +179,7 @@ Partial Public Class frmWBT306_Chart_Log
 			' This is always the first sample's time again, so the text box below shows the whole
 			' logged span.
 			strDateTimeF = strDateTimeI2 - TimePagingInicio
-			lblTimeFinal.Text = Format(strDateTimeI2, "hh:mm:ss")
+			lblTimeFinal.Text = Format(strDateTimeI2, "HH:mm:ss")
 			dtpTimeFinal.Value = strDateTimeI2
 			dtpDataFinal.Value = strDateTimeI2
 
@@ -205,6 +205,7 @@ Partial Public Class frmWBT306_Chart_Log
 			fblnControlChart = False
 		Catch ex As Exception
 			fblnControlChart = False
+			MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 		End Try
 	End Sub
 	''' <summary>
