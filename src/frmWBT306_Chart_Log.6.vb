@@ -107,19 +107,19 @@ Partial Public Class frmWBT306_Chart_Log
             NlineCanalXS.DisplayOnAxis(StandardAxis.PrimaryY, True)
             MostrarMarcador_Valor(NlineCanalXSLin, True, True)
             NlineCanalXSLin.DisplayOnAxis(StandardAxis.PrimaryY, False)
-            NlineCanalXSLin.DisplayOnAxis(StandardAxis.SecondaryY, False)
+            NlineCanalXSLin.DisplayOnAxis(m_GreenAxis.AxisId, True)
             MostrarMarcador_Valor(NlineRSLin, True, True)
             NlineRSLin.DisplayOnAxis(StandardAxis.PrimaryY, False)
             NlineRSLin.DisplayOnAxis(m_BlueAxis.AxisId, True)
             MostrarMarcador_Valor(NlineMETA, True, True)
             NlineMETA.DisplayOnAxis(StandardAxis.PrimaryY, False)
             NlineMETA.DisplayOnAxis(m_VioletAxis.AxisId, True)
-            NlineMETA.Name = "Brix Mel"
+            NlineMETA.Name = "Pol"
 
             MostrarMarcador_Valor(NlineCanalCorrente, True, True)
             NlineCanalCorrente.DisplayOnAxis(StandardAxis.PrimaryY, False)
             NlineCanalCorrente.DisplayOnAxis(m_BrownAxis.AxisId, True)
-            NlineCanalCorrente.Name = "Brix Massa"
+            NlineCanalCorrente.Name = "Pureza"
 
             MostrarMarcador_Valor(NlineCanalRS, True, True)
             NlineCanalRS.DisplayOnAxis(StandardAxis.PrimaryY, False)
@@ -170,11 +170,11 @@ Partial Public Class frmWBT306_Chart_Log
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-                Me.chartControl.Controller.Tools.Add(New NAxisScrollTool)
+                If Not HasAxisScrollTool() Then Me.chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
 
                 ' Setting these pickers raises their ValueChanged handlers.
-                lblTimeInicial.Text = Format(dtFirstRecord, "hh:mm:ss")
+                lblTimeInicial.Text = Format(dtFirstRecord, "HH:mm:ss")
                 dtpTimeInicial.Value = dtFirstRecord
                 dtpDataInicial.Value = dtFirstRecord
 
@@ -183,7 +183,7 @@ Partial Public Class frmWBT306_Chart_Log
                 ' The day part is dropped: 1 d 2 h 3 m 4 s shows as 02:03:04.
                 Dim dtStart As DateTime = dtLastRecord - tsInterval
 
-                lblTimeFinal.Text = Format(dtLastRecord, "hh:mm:ss")
+                lblTimeFinal.Text = Format(dtLastRecord, "HH:mm:ss")
                 dtpTimeFinal.Value = dtLastRecord
                 dtpDataFinal.Value = dtLastRecord
                 ' maskedtextbox
@@ -207,9 +207,11 @@ Partial Public Class frmWBT306_Chart_Log
         Catch ep As IndexOutOfRangeException
             Debug.Print(ep.Message)
             fblnControlChart = False
+            MsgBox(ep.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
         Catch ex As Exception
             Debug.Print(ex.Message)
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
         End Try
     End Sub
 
