@@ -159,7 +159,8 @@ Partial Public Class frmWBT306_Chart
                 dtDate = DateTime.FromOADate(m_HorizontalAxisCursor.Value)
                 Dim dbDatabase As DAO.Database
                 dbDatabase = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-                Dim rstDados As DAO.Recordset
+                Dim rstDados As DAO.Recordset = Nothing
+                Try
                 Valordefault = m_HorizontalAxisCursor.Value
 
                 'N Seq Ano  Mes  MES Hora Minuto Segundo 
@@ -208,8 +209,10 @@ Partial Public Class frmWBT306_Chart
                     txtAxisX.Text = dtDate.ToString
 
                 End If
-                rstDados.Close()
-                dbDatabase.Close()
+                Finally
+                    If rstDados IsNot Nothing Then rstDados.Close()
+                    dbDatabase.Close()
+                End Try
 
             End If
 
@@ -294,6 +297,7 @@ Partial Public Class frmWBT306_Chart
 
         Dim varSeq As String
         Dim rstDados As DAO.Recordset
+        Dim strTabelaConvertida As String = ""
 
 
         Try
@@ -306,11 +310,12 @@ Partial Public Class frmWBT306_Chart
             Sub_GetIDandNomeEqui(sintIDEqui, strNomeEqui)
 
 
-            ' The column is added and filled only when it is absent. Once it exists this block is
-            ' skipped, so rows left unfilled by an interrupted pass stay unfilled.
+            ' The column is added and filled only when it is absent. A pass that fails midway
+            ' removes it again (below), so the next call fills every row.
             If MOD_FunBool_CampoExistente(dbDatabase, strNomeEqui + "_Grafico", "Date_Time_Text") = False Then
 
                 ' Adicona a tabela os novos campos 
+                strTabelaConvertida = strNomeEqui + "_Grafico"
                 Mod_SubAdicionaCampo(dbDatabase, strNomeEqui + "_Grafico", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
                 varSeq = "SELECT * FROM " & strNomeEqui & "_grafico ORDER BY IndexTotal ASC;"
                 rstDados = dbDatabase.OpenRecordset(varSeq, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -326,10 +331,10 @@ Partial Public Class frmWBT306_Chart
                     rstDados.MoveLast()
                 End If
                 rstDados.Close()
-                ' The database is closed only when the column was added. If the column already
-                ' exists, this sub leaves the database open.
-                dbDatabase.Close()
+                strTabelaConvertida = ""
             End If
+            ' The database is closed whether or not the column was added.
+            dbDatabase.Close()
 
             System.Windows.Forms.Application.UseWaitCursor = False
 
@@ -337,6 +342,16 @@ Partial Public Class frmWBT306_Chart
         Catch ex As Exception
             ' The wait cursor is cleared on both the normal and the failure path.
             System.Windows.Forms.Application.UseWaitCursor = False
+            If strTabelaConvertida <> "" Then
+                ' A partly filled column is removed so the next call converts the table again.
+                Try
+                    If rstDados IsNot Nothing Then rstDados.Close()
+                    dbDatabase.TableDefs(strTabelaConvertida).Fields.Delete("Date_Time_Text")
+                Catch
+                End Try
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+            End If
+            If dbDatabase IsNot Nothing Then dbDatabase.Close()
 
         End Try
 
@@ -364,7 +379,7 @@ Partial Public Class frmWBT306_Chart
             System.Windows.Forms.Application.UseWaitCursor = True
 
             dbDatabase = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-
+            Try
 
             ' Ano, Mes, Dia, Hora, Minuto and Segundo are the fields OnValueChanged queries, so
             ' the cursor lookup needs all six.
@@ -475,8 +490,10 @@ Partial Public Class frmWBT306_Chart
             End If
 
 
-            ' The database is closed only after all six checks have succeeded.
-            dbDatabase.Close()
+            Finally
+                ' The database is closed whether or not the six checks succeed.
+                dbDatabase.Close()
+            End Try
 
             System.Windows.Forms.Application.UseWaitCursor = False
 

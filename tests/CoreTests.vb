@@ -232,11 +232,19 @@ Public Class CoreTests
     Public Sub Ini_SaveThenSetup_KeepsTheSettingsAndTheRecentFiles()
         Dim strDir As String = NovaPasta()
         File.WriteAllText(strDir & "Linha1.wbs", "")
+        File.WriteAllText(strDir & "Linha2.wbs", "")
+        File.WriteAllText(strDir & "Linha4.wbs", "")
         Mod_General.gstrAppPath = strDir
         ReDim Mod_General.gstrFileHistoryName(4)
         ReDim Mod_General.gstrFileHistoryPath(4)
-        Mod_General.gstrFileHistoryPath(0) = strDir
+        For intSlot As Integer = 0 To 3
+            Mod_General.gstrFileHistoryPath(intSlot) = strDir
+        Next
         Mod_General.gstrFileHistoryName(0) = "Linha1.wbs"
+        Mod_General.gstrFileHistoryName(1) = "Linha2.wbs"
+        ' Gone from disk: the entry after it moves up into its slot.
+        Mod_General.gstrFileHistoryName(2) = "Linha3.wbs"
+        Mod_General.gstrFileHistoryName(3) = "Linha4.wbs"
         Mod_Comm.gbytTipoConexao = 2
         Mod_Comm.glngTimeOutUser = 1500
         Mod_Comm.gbytNumRetrans = 5
@@ -260,6 +268,8 @@ Public Class CoreTests
             Assert.Equal("Linha1.wbs", Mod_General.gstrFileHistoryName(0))
             Assert.Equal(strDir & "Linha1.wbs", objForm.mnuHistoryFilePath0.ToolTipText)
             Assert.StartsWith("1. ", objForm.mnuHistoryFilePath0.Text)
+            Assert.Equal(strDir & "Linha4.wbs", objForm.mnuHistoryFilePath2.ToolTipText)
+            Assert.StartsWith("3. ", objForm.mnuHistoryFilePath2.Text)
         End Using
     End Sub
 
@@ -367,6 +377,11 @@ Public Class CoreTests
             Assert.True(File.Exists(strArquivo))
             Assert.Equal("linha.wbs", objMain.stBarTitle.Text)
             Assert.Equal(strArquivo, objMain.mnuHistoryFilePath0.ToolTipText)
+            ' File > Save writes the saved file again where it was removed meanwhile.
+            File.Delete(strArquivo)
+            objMain.Sub_IndicarMudanca(True)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileSave.PerformClick()))
+            Assert.True(File.Exists(strArquivo))
 
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileClose.PerformClick()))
             Assert.False(gobjFileStatus.FileOpened)
@@ -428,6 +443,34 @@ Public Class CoreTests
             Assert.True(Mod_DataBase.MOD_FunBool_CampoExistente(objBanco, "WUI211_Config", "Tempo_Varredura"))
         Finally
             objBanco.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' File > Open of a WMT305 file whose configuration lacks the parameter TEMPCOEF (but holds
+    ''' SSCO1) brings its configuration table up to the current one.
+    ''' </summary>
+    <Fact>
+    Public Sub FileOpen_WMT305FileMissingAParameter_IsUpgraded()
+        ProgramaTeste.Abre()
+        FamaApoio.FechaTelas()
+        Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
+        Dim strDir As String = NovaPasta()
+        File.Copy(Mod_General.gstrAppPathDB & "Branco.mdb", strDir & "wmt.wbs")
+        Dim objBanco As DAO.Database = DAODBEngine_definst.OpenDatabase(strDir & "wmt.wbs")
+        objBanco.Execute("INSERT INTO Equipamento (EqIndex, EqId, Nome, Versao) VALUES (1, 36, 'WMT305', 1)")
+        Mod_DataBase.ModSub_CopiaTabela("WMT305_Config", gdbConst, objBanco, strDir, "wmt.wbs", "WMT305_Config")
+        Mod_DataBase.ModSub_CopiaTabela("WMT305_Modbus", gdbConst, objBanco, strDir, "wmt.wbs", "WMT305_Modbus")
+        objBanco.Execute("DELETE FROM WMT305_Config WHERE Mnemonico = 'TEMPCOEF'")
+        objBanco.Close()
+        Mod_Comm.gintOnLineStatus = 0
+        gobjFileStatus.FileOpened = False
+        Try
+            ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileOpen.PerformClick(), strDir & "wmt.wbs")
+            Assert.Equal(strDir & "wmt.wbs", gobjFileStatus.FilePath)
+            Assert.True(Mod_DataBase.MOD_NeedToUpdateAllConfigTable(gdbTrab, "WMT305_Config", "Mnemonico", "TEMPCOEF"))
+        Finally
+            FechaArquivo()
         End Try
     End Sub
 

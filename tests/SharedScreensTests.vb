@@ -207,6 +207,11 @@ Public Class SharedScreensTests
         Using objDevice As New DispositivoStandIn(24)
             Try
                 objTela.Show()
+                ' While a poll runs the scan is refused, and the screen's buttons stay usable.
+                Mod_Comm.gblnIsCommPolling.IsCommPoll = True
+                Assert.Single(ProgramaTeste.FechaCaixas(Sub() objTela.cmdProcurar.PerformClick()))
+                Mod_Comm.gblnIsCommPolling.IsCommPoll = False
+                Assert.True(objTela.cmdProcurar.Enabled And objTela.cmdSair.Enabled)
                 objTela.optEndereco.Checked = True
                 objTela.nUpDownEndereco.Value = 1
                 Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdProcurar_Click(objTela.cmdProcurar, EventArgs.Empty)))
@@ -335,7 +340,8 @@ Public Class SharedScreensTests
 
     ''' <summary>
     ''' Tools > Communication Test, offline: the hex frame typed is sent to the device and its reply is
-    ''' shown in hex with its CRC; a Profibus preset gets its checksum and end byte.
+    ''' shown in hex with its CRC; a Profibus preset gets its checksum and end byte, and a frame sent
+    ''' cyclically as Profibus has its reply shown too.
     ''' </summary>
     <Fact>
     Public Sub TestComm_SendsTheTypedFrameAndShowsTheReply()
@@ -352,6 +358,14 @@ Public Class SharedScreensTests
                 objTela.chkProfibus.Checked = True
                 objTela.cb.SelectedIndex = 2
                 Assert.Equal("10 07 02 49 52 16", objTela.txtSend.Text)
+
+                ' Sent cyclically as a Profibus frame, the reply is shown as well.
+                objTela.cmdClean.PerformClick()
+                objTela.txtSend.Text = "01 11"
+                objTela.txtTimer.Text = "100"
+                objTela.cmdCyclic.PerformClick()
+                Espera(Function() objTela.txtRec.Text.StartsWith("01  11"))
+                objTela.cmdCyclic.PerformClick()
             Finally
                 Fecha("frmTestComm")
             End Try
@@ -467,6 +481,31 @@ Public Class SharedScreensTests
 
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWUI101_Chart.cmdHistorico.PerformClick()))
             Assert.Equal(1, Forms.frmHistorico.dgridHistorico.Rows.Count)
+        Finally
+            Fecha("frmHistorico", "frmWUI101_Chart")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' frmHistorico on a WUI101 V2 (Id 40): a WMT305's history file (Id 36) is refused as another
+    ''' device's, and it is not taken as the history.
+    ''' </summary>
+    <Fact>
+    Public Sub Historico_WUI101V2RefusesAWMT305File()
+        AbreModelo(40, "WUI101", 2)
+        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = ""
+        Dim strPasta As String = NovaPasta()
+        Dim strArquivo As String = Path.Combine(strPasta, "wmt.his")
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
+        Mod_DataBase.ModSub_CopiaTabela("WMT305_Grafico", gdbTrab, objHistorico, strPasta & Path.DirectorySeparatorChar, "wmt.his", "WMT305_Grafico")
+        objHistorico.Execute("INSERT INTO [WMT305_Grafico] (Sequencia, [Index], Tipo_Equip) VALUES (1, 1, 36)")
+        objHistorico.Close()
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWUI101_Chart.Show()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWUI101_Chart.cmdHistorico.PerformClick()))
+            Dim strCaixa As String = Assert.Single(Responde(Sub() Forms.frmHistorico.cmdExistente.PerformClick(), DialogResult.None, strArquivo))
+            Assert.StartsWith(Mod_General.GetStrings(271 + Mod_General.gintLanguage), strCaixa)
+            Assert.Equal("", Mod_General.gstructDadosTrend.strPathFileHistoricoTrend)
         Finally
             Fecha("frmHistorico", "frmWUI101_Chart")
         End Try
@@ -907,6 +946,40 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Two user screens on the WUC211 Explorer, the first one selected: a right click on the second
+    ''' (the tree does not select it) and Deletar remove the second screen, not the first.
+    ''' </summary>
+    <Fact>
+    Public Sub TelaUsuario_DeletarRemovesTheScreenRightClicked()
+        NovoArquivo("WUC211/V1")
+        Dim objExplorer As frmWUC211_Explorer = Forms.frmWUC211_Explorer
+        Dim objArvore As TreeView = objExplorer.trwWUC211Config
+        Dim objAnimacao As TreeNode = objArvore.Nodes.Find("nAnimation", True)(0)
+        Try
+            For Each strNome As String In {"Linha", "Tanque"}
+                CliqueDireito(objArvore, objAnimacao)
+                RespondeTela(Of frmScreenPropriedade)(Sub() objExplorer.MnuNovo.PerformClick(),
+                    Sub(objPropriedade)
+                        objPropriedade.txtName.Text = strNome
+                        objPropriedade.cmdOk.PerformClick()
+                    End Sub)
+            Next
+            objArvore.SelectedNode = objAnimacao.Nodes(0)
+            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(objArvore,
+                {New TreeNodeMouseClickEventArgs(objAnimacao.Nodes(1), MouseButtons.Right, 1, 0, 0)})
+            objExplorer.MnuDeletar.PerformClick()
+            Assert.Equal({"Linha"}, objAnimacao.Nodes.Cast(Of TreeNode)().Select(Function(objNo) objNo.Text).ToArray())
+            Assert.Equal(1, Contagem("SELECT * FROM TelasDef WHERE Indice = 0 AND Nome = 'Linha'"))
+            Assert.Equal(0, Contagem("SELECT * FROM TelasDef WHERE Nome = 'Tanque'"))
+
+            CliqueDireito(objArvore, objAnimacao.Nodes(0))
+            objExplorer.MnuDeletar.PerformClick()
+        Finally
+            Fecha("Tela_0", "Tela_1", "frmWUC211_Explorer", "frmWUC211_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A user screen's Deletar removes the widget selected; pressed with nothing selected, it
     ''' removes no widget (not the one deleted before and placed again).
     ''' </summary>
@@ -977,6 +1050,30 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' The same on a WUI101 V2 (Id 40), whose Explorer is the WUI101's: the screen named gets its node.
+    ''' </summary>
+    <Fact>
+    Public Sub TelaUsuario_NovaNoWUI101V2()
+        AbreModelo(40, "WUI101", 2)
+        Dim objExplorer As frmWUI101_Explorer = Forms.frmWUI101_Explorer
+        Dim objAnimacao As TreeNode = objExplorer.trwWUI101Config.Nodes.Find("nAnimation", True)(0)
+        Try
+            ProgramaTeste.FechaCaixas(Sub() objExplorer.Show())
+            CliqueDireito(objExplorer.trwWUI101Config, objAnimacao)
+            RespondeTela(Of frmScreenPropriedade)(Sub() objExplorer.MnuNovo.PerformClick(),
+                Sub(objPropriedade)
+                    objPropriedade.txtName.Text = "Linha"
+                    objPropriedade.cmdOk.PerformClick()
+                End Sub)
+            Assert.Equal("Linha", objAnimacao.Nodes(0).Text)
+            CliqueDireito(objExplorer.trwWUI101Config, objAnimacao.Nodes(0))
+            objExplorer.MnuDeletar.PerformClick()
+        Finally
+            Fecha("Tela_0", "frmWUI101_Explorer", "frmWUI101_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' frmVBChart, the generic trend (offline, as the WED701 Explorer opens it): its History button makes
     ''' the history file; the user scale (frmEscalaUsuarioTrend) is kept for
     ''' the chart, and Zoom Out goes back to the automatic scale.
@@ -1031,6 +1128,28 @@ Public Class SharedScreensTests
         Finally
             Fecha("frmEscalaUsuarioTrend", "frmVBChart")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' frmVBChart opened offline has Start off; going online turns Start on, as opening it online does.
+    ''' </summary>
+    <Fact>
+    Public Sub VBChart_GoingOnlineEnablesStart()
+        NovoArquivo("WUI211/V1")
+        Fecha("frmConfigWUI211")
+        Dim objTela As frmVBChart = Forms.frmVBChart
+        Using objDevice As New DispositivoStandIn(1)
+            Try
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+                Assert.False(objTela.cmdStart.Enabled)
+                VaiOnline("02.08.16")
+                Assert.True(objTela.cmdStart.Enabled)
+                Assert.False(objTela.cmdStop.Enabled)
+            Finally
+                VaiOffline()
+                Fecha("frmVBChart")
+            End Try
+        End Using
     End Sub
 
     ''' <summary>A right click on a tree node, as the user gives it (it selects the node first).</summary>

@@ -130,6 +130,32 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' frmMain's Download (answered Yes) with the configuration screen open sends what it shows: a
+    ''' linearization cell still being edited is saved before the command is queued.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_PeloMenuLevaACelulaEmEdicao()
+        AbreWBT306()
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            frm.dgViewLinXS.CurrentCell = frm.dgViewLinXS.Rows(1).Cells(2)
+            frm.dgViewLinXS.BeginEdit(True)
+            frm.dgViewLinXS.EditingControl.Text = "300"
+            ' Online, the Download menu on, as Sub_GoOnline leaves them.
+            Mod_Comm.gintOnLineStatus = 1
+            Forms.frmMain.sub_AjustaMenuToolBar(Forms.frmMain.MnuDownload, , True)
+            Assert.Single(FamdApoio.RespondeCaixas(Sub() Forms.frmMain.MnuDownload.PerformClick(), "Yes"))
+            Assert.Equal(501, FamaApoio.UltimoComando().CommandIndex)
+            Assert.Equal(300.0!, FamaApoio.Valor("WBT306_Config", "LINOXS02"))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
+            Fecha("frmWBT306_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Download with an empty value (Null Valor) in a written row: the download completes, the
     ''' register gets 0, and the upload brings the 0 back.
     ''' </summary>
@@ -395,6 +421,51 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' Data log chart, opened by the log screen's RSxT button: the end of the window shows on the
+    ''' 24-hour clock, and after a scroll a start picked two days back selects a span of two days and
+    ''' keeps it.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_GraficoMostraOPeriodoEscolhido()
+        AbreWBT306()
+        Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strPasta)
+        Mod_DataBase.ModSub_CriaBancoDeDados(strPasta & "\", "teste.Log", True, False, ".Log")
+        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "teste.Log"))
+        Mod_DataBase.ModSub_CopiaTabela("WBT306_Log", gdbTrab, dbLog, strPasta & "\", "teste.Log", "WBT306_Log")
+        Dim rs As DAO.Recordset = dbLog.OpenRecordset("WBT306_Log")
+        For Each datLinha As Date In {#3/1/2024 9:00:00 AM#, #3/3/2024 2:30:00 PM#}
+            rs.AddNew()
+            rs.Fields("Index").Value = If(datLinha.Day = 1, 1, 2)
+            rs.Fields("Date_Time").Value = datLinha
+            rs.Fields("XS").Value = 10
+            rs.Update()
+        Next
+        rs.Close()
+        dbLog.Close()
+
+        Dim frm As frmWBT306_DataLog = Forms.frmWBT306_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Mod_General.gstrFilePathLOG = Path.Combine(strPasta, "teste.Log")
+            Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = ""
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdGraficoRSxT.PerformClick()))
+            Dim frmGrafico As frmWBT306_Chart_Log = Forms.frmWBT306_Chart_Log
+            Assert.Equal("14:30:00", frmGrafico.lblTimeFinal.Text)
+
+            Dim objEixo As Nevron.Chart.NAxis = frmGrafico.chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objEixo.ScrollBar.Value = #3/3/2024 2:28:00 PM#.ToOADate()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frmGrafico.dtpDataInicial.Value = #3/1/2024 2:30:00 PM#))
+            Assert.True(frmGrafico.optDias.Checked)
+            Assert.Equal(2D, frmGrafico.nUDDias.Value)
+            Assert.Equal(#3/1/2024 2:30:00 PM#, frmGrafico.dtpDataInicial.Value)
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            Fecha("frmWBT306_Chart_Log", "frmWBT306_DataLog")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Linearization table: the factor multiplies the BRIX column of every point; addition only
     ''' touches the points whose input is above zero.
     ''' </summary>
@@ -477,6 +548,13 @@ Public Class WBT306Tests
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdIniciar.PerformClick()))
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.FunblnUpdateChartWBT306(False)))
             Assert.Equal("1500", frm.txtCanalXS.Text)
+            ' A second reading reloads the run: each series holds its three rows once, and the time
+            ' axis keeps one scroll tool.
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.FunblnUpdateChartWBT306(False)))
+            For Each objSerie As Object In frm.chartControl.Charts(0).Series
+                Assert.Equal(3, CInt(objSerie.Values.Count))
+            Next
+            Assert.Single(frm.chartControl.Controller.Tools.OfType(Of Global.Nevron.Chart.WinForm.NAxisScrollTool)())
 
             dbHist = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "trend.mdb"))
             Dim rs As DAO.Recordset = dbHist.OpenRecordset("SELECT * FROM [WBT306_Grafico] ORDER BY IndexTotal ASC")
@@ -488,6 +566,52 @@ Public Class WBT306Tests
             dbHist.Close()
         Finally
             Mod_Comm.gintOnLineStatus = 0
+            Fecha("frmWBT306_Chart")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' History: Resetar eixos, pressed twice, reloads the run of the history file once into every
+    ''' series and keeps one scroll tool; moving the scroll bar shows the afternoon window in 24-hour
+    ''' time.
+    ''' </summary>
+    <Fact>
+    Public Sub Grafico_ResetarEixosRecarregaOHistorico()
+        AbreWBT306()
+        Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strPasta)
+        Mod_DataBase.ModSub_CriaBancoDeDados(strPasta & "\", "trend.mdb", True, False)
+        Dim dbHist As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "trend.mdb"))
+        Mod_DataBase.ModSub_CopiaTabela("WBT306_Grafico", gdbTrab, dbHist, strPasta & "\", "trend.mdb", "WBT306_Grafico")
+        Dim rs As DAO.Recordset = dbHist.OpenRecordset("WBT306_Grafico", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        For intMinuto As Integer = 0 To 2
+            rs.AddNew()
+            rs.Fields("Sequencia").Value = 1
+            rs.Fields("IndexTotal").Value = intMinuto + 1
+            rs.Fields("Date_Time").Value = New Date(2020, 5, 4, 14, intMinuto, 0)
+            rs.Update()
+        Next
+        rs.Close()
+        dbHist.Close()
+
+        Dim intSequenciaAntes As Integer = Mod_General.gstructDadosTrend.sintHistoricoSequencia
+        Dim frm As frmWBT306_Chart = Forms.frmWBT306_Chart
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = Path.Combine(strPasta, "trend.mdb")
+            Mod_General.gstructDadosTrend.sintHistoricoSequencia = 1
+            Dim btnResetar As System.Windows.Forms.Button = frm.Controls.Find("ResetAxesButton", True)(0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() btnResetar.PerformClick()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() btnResetar.PerformClick()))
+            For Each objSerie As Object In frm.chartControl.Charts(0).Series
+                Assert.Equal(3, CInt(objSerie.Values.Count))
+            Next
+            Assert.Single(frm.chartControl.Controller.Tools.OfType(Of Global.Nevron.Chart.WinForm.NAxisScrollTool)())
+
+            frm.chartControl.Charts(0).Axis(Global.Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.Value = 1
+            Assert.Equal({"14:00:00", "14:02:00"}, {frm.lblTimeInicial.Text, frm.lblTimeFinal.Text})
+        Finally
+            Mod_General.gstructDadosTrend.sintHistoricoSequencia = intSequenciaAntes
             Fecha("frmWBT306_Chart")
         End Try
     End Sub
@@ -523,6 +647,7 @@ Public Class WBT306Tests
             objXS.Rows(4).Cells(1).Value = 5
             Responde(Sub() frm.cmdOrdenarCrescenteLIN_XS.PerformClick(), "4")
             Assert.Equal({"10/1", "20/2", "30/3", "40/4", "5/5"}, {Celula(objXS, 0), Celula(objXS, 1), Celula(objXS, 2), Celula(objXS, 3), Celula(objXS, 4)})
+            Assert.Equal({"Valor não válido! Não é possível executar a operação."}, Responde(Sub() frm.cmdOrdenarCrescenteLIN_XS.PerformClick(), "60"))
             objXS.CurrentCell = objXS.Rows(2).Cells(1)
             Responde(Sub() frm.MnuAddLineUpXS.PerformClick())
             Assert.Equal({"20/2", "30/3", "0/0", "40/4"}, {Celula(objXS, 0), Celula(objXS, 1), Celula(objXS, 2), Celula(objXS, 3)})
