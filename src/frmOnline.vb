@@ -163,14 +163,7 @@ Public Class frmOnline
             ' No scan is started while communication polling is active.
             If gblnIsCommPolling.IsCommPoll = True Then
                 MsgBox(GetStrings(CInt(96 + gintLanguage)), MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
-                If dgViewScan.Rows.Count > 0 Then 'habita botões se modelos foram selecionados
-                    cmdUpl.Enabled = True
-                    cmdCommPrm.Enabled = True
-                    If gobjFileStatus.FileOpened Then cmdDwl.Enabled = True
-                End If
-                cmdParar.Enabled = False
-                cmdSair.Enabled = True
-                cmdProcurar.Enabled = True
+                Sub_HabilitaBotoesFimProcura()
                 Exit Sub
             End If
 
@@ -206,14 +199,7 @@ Public Class frmOnline
                 Call MCO_SubChecaPortaCom(blnError, strErrorDescrp)
                 If blnError Then
                     MsgBox(strErrorDescrp, MsgBoxStyle.Critical, gcstPrgExcp)
-                    If dgViewScan.Rows.Count > 0 Then 'habita botões se modelos foram selecionados
-                        cmdUpl.Enabled = True
-                        cmdCommPrm.Enabled = True
-                        If gobjFileStatus.FileOpened Then cmdDwl.Enabled = True
-                    End If
-                    cmdParar.Enabled = False
-                    cmdSair.Enabled = True
-                    cmdProcurar.Enabled = True
+                    Sub_HabilitaBotoesFimProcura()
                     Exit Sub
                 End If
 
@@ -223,14 +209,7 @@ Public Class frmOnline
 
                 'Verifica se houve erro no momento de abertura da porta com
                 If gblnErrorPortNumber Then
-                    If dgViewScan.Rows.Count > 0 Then 'habita botões se modelos foram selecionados
-                        cmdUpl.Enabled = True
-                        cmdCommPrm.Enabled = True
-                        If gobjFileStatus.FileOpened Then cmdDwl.Enabled = True
-                    End If
-                    cmdParar.Enabled = False
-                    cmdSair.Enabled = True
-                    cmdProcurar.Enabled = True
+                    Sub_HabilitaBotoesFimProcura()
                     Exit Sub
                 End If
 
@@ -311,14 +290,7 @@ Public Class frmOnline
                         'houve erro, saindo
                         MsgBox(GetStrings(CInt(102 + gintLanguage)), MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, GetStrings(CInt(103 + gintLanguage)))
                         Call Mod_SubRegistraLogError("Erro Comando 11h! " + DebugBin(strRecBuff))
-                        If dgViewScan.Rows.Count > 0 Then 'habita botões se modelos foram selecionados
-                            cmdUpl.Enabled = True
-                            cmdCommPrm.Enabled = True
-                            If gobjFileStatus.FileOpened Then cmdDwl.Enabled = True
-                        End If
-                        cmdParar.Enabled = False
-                        cmdSair.Enabled = True
-                        cmdProcurar.Enabled = True
+                        Sub_HabilitaBotoesFimProcura()
                         Me.lblInformation.Text = GetStrings(CInt(289 + gintLanguage))
                         frmMain.sbarLbl_Rx.Visible = False
                         frmMain.sbarLbl_Tx.Visible = False
@@ -1545,6 +1517,21 @@ Public Class frmOnline
         dgViewScan.Columns(5).HeaderText = GetStrings(CInt(7 + gintLanguage))
         dgViewScan.Columns(6).HeaderText = GetStrings(CInt(288 + gintLanguage))
 
+    End Sub
+
+    ''' <summary>
+    ''' A search that ends early gives the buttons back: Upload and the comm parameters when the grid
+    ''' holds devices (Download too with a file open), Search and Exit, and not Stop.
+    ''' </summary>
+    Private Sub Sub_HabilitaBotoesFimProcura()
+        If dgViewScan.Rows.Count > 0 Then 'habita botões se modelos foram selecionados
+            cmdUpl.Enabled = True
+            cmdCommPrm.Enabled = True
+            If gobjFileStatus.FileOpened Then cmdDwl.Enabled = True
+        End If
+        cmdParar.Enabled = False
+        cmdSair.Enabled = True
+        cmdProcurar.Enabled = True
     End Sub
 
     ' *************************************************************************
