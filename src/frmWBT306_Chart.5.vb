@@ -346,7 +346,7 @@ Partial Public Class frmWBT306_Chart
                 ' A partly filled column is removed so the next call converts the table again.
                 Try
                     If rstDados IsNot Nothing Then rstDados.Close()
-                    dbDatabase.TableDefs(strTabelaConvertida).Fields.Delete("Date_Time_Text")
+                    ModSub_DeletaCampo(dbDatabase, strTabelaConvertida, "Date_Time_Text")
                 Catch
                 End Try
                 MsgBox(ex.Message, MsgBoxStyle.Critical)

@@ -216,7 +216,7 @@ Partial Public Class frmWBT306_Chart
                 Try
                     If rdoHistorico IsNot Nothing Then rdoHistorico.Close()
                     rdoHistorico = Nothing
-                    db.TableDefs(strTabelaConvertida).Fields.Delete("Date_Time_Text")
+                    ModSub_DeletaCampo(db, strTabelaConvertida, "Date_Time_Text")
                 Catch
                 End Try
                 MsgBox(ex.Message, MsgBoxStyle.Critical)

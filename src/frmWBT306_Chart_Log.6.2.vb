@@ -77,7 +77,7 @@ Partial Public Class frmWBT306_Chart_Log
                 If RSLog IsNot Nothing Then RSLog.Close()
                 RSLog = Nothing
                 ' A partly filled field is removed so the next call converts the table again.
-                If strTabelaConvertida <> "" Then BDADO.TableDefs(strTabelaConvertida).Fields.Delete("Date_Time_Text")
+                If strTabelaConvertida <> "" Then ModSub_DeletaCampo(BDADO, strTabelaConvertida, "Date_Time_Text")
             Catch
             End Try
             If strTabelaConvertida <> "" Then MsgBox("Error internal!", MsgBoxStyle.Critical)

@@ -69,7 +69,7 @@ Partial Public Class frmWBT306_Chart_Log
             Try
                 If Records IsNot Nothing Then Records.Close()
                 ' A partly filled field is removed so the next call converts the table again.
-                If strTabelaConvertida <> "" Then Database.TableDefs(strTabelaConvertida).Fields.Delete("Date_Time_Text")
+                If strTabelaConvertida <> "" Then ModSub_DeletaCampo(Database, strTabelaConvertida, "Date_Time_Text")
             Catch
             End Try
             If Database IsNot Nothing Then Database.Close()

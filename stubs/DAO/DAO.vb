@@ -586,15 +586,6 @@ Namespace Global.DAO
             mList.Add([Object])
         End Sub
 
-        ''' <summary>Removes a field; on a table of the database the column is dropped from the table.</summary>
-        Public Sub Delete(ByVal Name As String)
-            Dim f As Field = Item(Name)
-            If mTableDef IsNot Nothing AndAlso mTableDef.Database IsNot Nothing Then
-                JetEngine.RunNonQuery(mTableDef.Database.Conn, "ALTER TABLE " & JetEngine.Quote(mTableDef.Name) & " DROP COLUMN " & JetEngine.Quote(f.Name), Nothing)
-            End If
-            mList.Remove(f)
-        End Sub
-
         Public Sub Refresh()
         End Sub
 
