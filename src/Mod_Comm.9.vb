@@ -540,6 +540,9 @@ Error_Sending:
     ''' Neither image is hidden here. The one brought to front last is the one seen.
     ''' </summary>
     Public Sub sub_RxTxImg(ByVal pblnImgRXTx As Boolean)
+        ' A worker's DoWork has a My.Forms of its own: there frmPrgBar would be a new hidden form, made off
+        ' the screens' thread (under Mono its fonts then race the screens' own).
+        If System.Threading.Thread.CurrentThread.IsThreadPoolThread Then Exit Sub
 
 
         If pblnImgRXTx = True Then

@@ -72,7 +72,7 @@ Partial Public Class frmWED701_Comm
 
                     Dim sngTimeIni As Double = Microsoft.VisualBasic.Timer
                     If MCO_FunboolEnvRecDado(shtCont, strBufferPort, strBufferEnvio_WED701, shtTimeOut, False, 60) = False Then
-                        MsgBox("Erro na transferência de dados do arquivo!", MsgBoxStyle.Critical, GetStrings(103 + gintLanguage))
+                        FunMsgBoxTela("Erro na transferência de dados do arquivo!", MsgBoxStyle.Critical, GetStrings(103 + gintLanguage))
                         Application.UseWaitCursor = False
                         blnArquivoBaixadoComSucesso = False
                         Exit Do
@@ -81,14 +81,14 @@ Partial Public Class frmWED701_Comm
                             ' The device echoes the abort command exactly when it accepts the
                             ' cancel; any other reply is shown as an error code.
                             If strBufferEnvio_WED701 = strBufferPort Then
-                                MsgBox("Cancelado transferência de dados do arquivo!", MsgBoxStyle.Exclamation, GetStrings(103 + gintLanguage))
+                                FunMsgBoxTela("Cancelado transferência de dados do arquivo!", MsgBoxStyle.Exclamation, GetStrings(103 + gintLanguage))
                                 Application.UseWaitCursor = False
                                 blnArquivoBaixadoComSucesso = False
                                 My.Computer.FileSystem.WriteAllText(gstrArquivoWED701, "*********Tranfer Cancelled!********* " & DateTime.Now.ToString, append:=True)
                                 Exit Do
                             Else
                                 blnArquivoBaixadoComSucesso = False
-                                MsgBox("Arquivo não baixado. Código: " & strBufferEnvio_WED701, MsgBoxStyle.Exclamation)
+                                FunMsgBoxTela("Arquivo não baixado. Código: " & strBufferEnvio_WED701, MsgBoxStyle.Exclamation)
                                 Exit Do
                             End If
                         End If
@@ -101,7 +101,7 @@ Partial Public Class frmWED701_Comm
                             blnArquivoBaixadoComSucesso = True
                             lngFrameAtual = 1
                         Else
-                            MsgBox("Arquivo não baixado. Código: " & strBufferEnvio_WED701, MsgBoxStyle.Exclamation)
+                            FunMsgBoxTela("Arquivo não baixado. Código: " & strBufferEnvio_WED701, MsgBoxStyle.Exclamation)
                             Exit Do
                         End If
                     Else
@@ -113,7 +113,7 @@ Partial Public Class frmWED701_Comm
                         ' fewer than three tokens throws and ends the download through the Catch.
                         If strWED701DL200CmdSplit(2) = "ABORTED" Or strWED701DL200CmdSplit(2) = "END" Or strWED701DL200CmdSplit(2) = "DONT" Then
                             blnArquivoBaixadoComSucesso = False
-                            MsgBox("Arquivo não baixado. Código: " & strBufferEnvio_WED701, MsgBoxStyle.Exclamation)
+                            FunMsgBoxTela("Arquivo não baixado. Código: " & strBufferEnvio_WED701, MsgBoxStyle.Exclamation)
                             Exit Do
                         End If
 
@@ -126,7 +126,7 @@ Partial Public Class frmWED701_Comm
                         If lngBufferAux_SplitFrameNumber = lngFrameAtual Or lngBufferAux_SplitFrameNumber = 0 Then
                             If lngFrameAtual = 0 Then
                                 My.Computer.FileSystem.WriteAllText(gstrArquivoWED701, "*********End of file!********* " & DateTime.Now.ToString, append:=True)
-                                MsgBox("Arquivo recebido com sucesso!", MsgBoxStyle.Exclamation)
+                                FunMsgBoxTela("Arquivo recebido com sucesso!", MsgBoxStyle.Exclamation)
                                 ' Cleared only to leave the outer loop; success is carried by
                                 ' e.Result.
                                 blnArquivoBaixadoComSucesso = False
@@ -224,7 +224,7 @@ Partial Public Class frmWED701_Comm
 
                     ' The third failed attempt for the same request ends the download.
                     If shtCont > 2 Then
-                        MsgBox("Erro enviar comando baixar arquivo!", MsgBoxStyle.Critical, GetStrings(103 + gintLanguage))
+                        FunMsgBoxTela("Erro enviar comando baixar arquivo!", MsgBoxStyle.Critical, GetStrings(103 + gintLanguage))
                         blnArquivoBaixadoComSucesso = False
                         Exit Do
                     Else
@@ -238,11 +238,18 @@ Partial Public Class frmWED701_Comm
             Sub_CtrlExpMem(True)
 
         Catch ex As Exception
-            MsgBox("Erro ao enviar/receber dados do equipamento. Transferência do arquivo abortada!", MsgBoxStyle.Critical)
+            FunMsgBoxTela("Erro ao enviar/receber dados do equipamento. Transferência do arquivo abortada!", MsgBoxStyle.Critical)
             gblnBaixarArquivoWED701 = False
             Application.UseWaitCursor = False
         End Try
     End Sub
+    ''' <summary>
+    ''' A box of the download worker, shown on this screen's thread; the worker waits for its answer. A box
+    ''' made on the worker's own thread would make its form and fonts off the screens' thread.
+    ''' </summary>
+    Private Function FunMsgBoxTela(ByVal pstrTexto As String, ByVal penmEstilo As MsgBoxStyle, Optional ByVal pstrTitulo As String = Nothing) As MsgBoxResult
+        Return CType(Me.Invoke(New Func(Of MsgBoxResult)(Function() MsgBox(pstrTexto, penmEstilo, pstrTitulo))), MsgBoxResult)
+    End Function
     ''' <summary>
     ''' Runs on the UI thread, so the forms can be touched here.
     ''' </summary>
