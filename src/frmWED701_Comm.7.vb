@@ -245,10 +245,15 @@ Partial Public Class frmWED701_Comm
     End Sub
     ''' <summary>
     ''' A box of the download worker, shown on this screen's thread; the worker waits for its answer. A box
-    ''' made on the worker's own thread would make its form and fonts off the screens' thread.
+    ''' made on the worker's own thread would make its form and fonts off the screens' thread. A screen closed
+    ''' during the download leaves the box to the worker, as before.
     ''' </summary>
     Private Function FunMsgBoxTela(ByVal pstrTexto As String, ByVal penmEstilo As MsgBoxStyle, Optional ByVal pstrTitulo As String = Nothing) As MsgBoxResult
-        Return CType(Me.Invoke(New Func(Of MsgBoxResult)(Function() MsgBox(pstrTexto, penmEstilo, pstrTitulo))), MsgBoxResult)
+        Try
+            Return CType(Me.Invoke(New Func(Of MsgBoxResult)(Function() MsgBox(pstrTexto, penmEstilo, pstrTitulo))), MsgBoxResult)
+        Catch ex As InvalidOperationException
+            Return MsgBox(pstrTexto, penmEstilo, pstrTitulo)
+        End Try
     End Function
     ''' <summary>
     ''' Runs on the UI thread, so the forms can be touched here.
