@@ -49,7 +49,8 @@ Partial Public Class frmWBT306_Config
 
         ' Appending the TableDef is what creates the table, so it must come before OpenRecordset.
         Mod_General.gdbTrab.TableDefs.Append(tdf)
-        Dim gdb As DAO.Recordset
+        Dim gdb As DAO.Recordset = Nothing
+        Try
         gdb = Mod_General.gdbTrab.OpenRecordset("XS_Temp", DAO.RecordsetTypeEnum.dbOpenDynaset)
 
         ' Only rows 0..intNroPontoFinal are copied, and the write-back below refills exactly those
@@ -62,6 +63,7 @@ Partial Public Class frmWBT306_Config
         Next
         ' The insert recordset is closed before the same variable is reused for the sorted query.
         gdb.Close()
+        gdb = Nothing
 
         Dim intAux As Integer = 0
         Dim Str_SQL As String
@@ -82,9 +84,12 @@ Partial Public Class frmWBT306_Config
             Loop
         End If
         gdb.Close()
+        gdb = Nothing
 
-
-        Application.UseWaitCursor = False
+        Finally
+            If gdb IsNot Nothing Then gdb.Close()
+            Application.UseWaitCursor = False
+        End Try
     End Sub
 
     'Ordenação dos Valores em ordem crescente
@@ -538,6 +543,11 @@ Partial Public Class frmWBT306_Config
         Dim intCurColumn As Integer
         intCurRow = Me.dgViewLinRS.CurrentCellAddress.Y
         intCurColumn = Me.dgViewLinRS.CurrentCellAddress.X
+
+        If intCurRow < 0 OrElse Not IsNumeric(txtCalReg40004RS.Text) Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
 
         ' The row number is shown as intCurRow + 1 so the user sees 1-based numbering.
         If MsgBox(GetStrings(533 + gintLanguage) & " " & txtCalReg40004RS.Text & " " & GetStrings(534 + gintLanguage) & " " & (intCurRow + 1) & " " & GetStrings(535 + gintLanguage) & " " & Me.dgViewLinRS.Columns(1).HeaderText & ". " & GetStrings(536 + gintLanguage), MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
