@@ -361,6 +361,7 @@ Partial Public Class frmWBT306_Config
                 ' missing, a message is shown and nothing is sent.
                 OffsetR = rstMSSENSA.Fields("Offset").Value
             Else
+                rstMSSENSA.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -396,6 +397,7 @@ Partial Public Class frmWBT306_Config
             If (rstMSSENSA.EOF <> True) Then
                 OffsetR = rstMSSENSA.Fields("Offset").Value
             Else
+                rstMSSENSA.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -489,6 +491,7 @@ Partial Public Class frmWBT306_Config
                     rst.MoveNext()
                 End While
             Else
+                rst.Close()
                 Return Not funbln_GetStatusTimer
             End If
             rst.Close()
