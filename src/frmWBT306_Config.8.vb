@@ -292,7 +292,7 @@ Partial Public Class frmWBT306_Config
         intColIndexRS_In = dgViewLinRS.CurrentCellAddress.X
 
         ' The current row is selected even when the bounds check below exits.
-        dgViewLinRS.Rows(intLinIndexRS).Selected = True
+        If intLinIndexRS >= 0 Then dgViewLinRS.Rows(intLinIndexRS).Selected = True
 
         ' Row 0 cannot move up. -1 means there is no current cell.
         If (intLinIndexRS = 0 Or intLinIndexRS = -1) Then
@@ -335,7 +335,7 @@ Partial Public Class frmWBT306_Config
         intLinIndexRS = dgViewLinRS.CurrentCellAddress.Y
         intColIndexRS_In = dgViewLinRS.CurrentCellAddress.X
 
-        dgViewLinRS.Rows(intLinIndexRS).Selected = True
+        If intLinIndexRS >= 0 Then dgViewLinRS.Rows(intLinIndexRS).Selected = True
 
         ' The bound 49 treats the grid as 50 rows, indices 0 to 49. -1 means there is no current
         ' cell.
@@ -493,10 +493,6 @@ Partial Public Class frmWBT306_Config
 
         strStrToSend = ""
 
-        lngCmmdSendCount = UBound(gAsyncCmmdSend) + 1
-
-        ReDim Preserve gAsyncCmmdSend(lngCmmdSendCount)
-
         Dim intIDEqui As Integer
         Dim strNomeEqui As String
 
@@ -525,11 +521,15 @@ Partial Public Class frmWBT306_Config
         Else
             'validar existencia do offset adequado
             MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+            rrsTable.Close()
             Exit Sub
         End If
 
         rrsTable.Close()
 
+        lngCmmdSendCount = UBound(gAsyncCmmdSend) + 1
+
+        ReDim Preserve gAsyncCmmdSend(lngCmmdSendCount)
 
         ' Modbus function 6 (write single register) at the RSA offset with the value 0x0008. This
         ' differs from btnDesliga_Click only in the last byte.
@@ -552,10 +552,6 @@ Partial Public Class frmWBT306_Config
         End If
 
         strStrToSend = ""
-
-        lngCmmdSendCount = UBound(gAsyncCmmdSend) + 1
-
-        ReDim Preserve gAsyncCmmdSend(lngCmmdSendCount)
 
         Dim intIDEqui As Integer
         Dim strNomeEqui As String
@@ -581,11 +577,15 @@ Partial Public Class frmWBT306_Config
         Else
             'validar existencia do offset adequado
             MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+            rrsTable.Close()
             Exit Sub
         End If
 
         rrsTable.Close()
 
+        lngCmmdSendCount = UBound(gAsyncCmmdSend) + 1
+
+        ReDim Preserve gAsyncCmmdSend(lngCmmdSendCount)
 
         ' Same single-register write as btnLiga_Click, but with the value 0x0002 in the RSA
         ' register.
@@ -691,13 +691,15 @@ Partial Public Class frmWBT306_Config
                 Loop
             Else
                 'validar existencia do offset adequado
-                funbln_GetStatusTimer = Not funbln_GetStatusTimer
+                rrsTable.Close()
+                funbln_GetStatusTimer = False
                 Exit Function
             End If
             rrsTable.Close()
 
             Return True
         Catch objException As Exception
+            If rrsTable IsNot Nothing Then rrsTable.Close()
             Return False
         End Try
     End Function
