@@ -21,6 +21,7 @@ Partial Public Class frmWBT306_Config
             Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If Table.EOF Then
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
+                Table.Close()
                 Exit Sub
             Else
                 l_offset = CInt(Table.Fields.Item("Offset").Value)
