@@ -215,6 +215,7 @@ Public Class frmWBT306_DataLog
             End If
 
             rs_static.Close()
+            dbstatic.Close()
             txtFilePath.Text = gstrFilePathLOG
         End If
 
@@ -291,7 +292,7 @@ Public Class frmWBT306_DataLog
     End Sub
 
     ''' <summary>
-    ''' Writes one edited cell back to the log. Only column numbers 2, 3 and 8 to 11 change a field;
+    ''' Writes one edited cell back to the log. Only column numbers 2, 3 and 9 to 11 change a field;
     ''' for any other number the record is opened and updated unchanged. Non-numeric input becomes
     ''' 0, and numbers are rounded to 3 decimals.
     ''' </summary>
@@ -305,7 +306,7 @@ Public Class frmWBT306_DataLog
         Dim Ind As Integer
 
         Call Sub_GetIDandNomeEqui(lngIDprrog, strNomeComponetLOG)
-        Ind = 0
+        Ind = dgLog.Rows(pintIndexRow).Cells("colIndex").Value
 
         Dim log_Selecionado As Boolean
         Dim log_Index As Integer
@@ -344,11 +345,11 @@ Public Class frmWBT306_DataLog
                     Case 3
                         log_Event = dgLog.Rows(pintIndexRow).Cells(3).Value
                         rs_static.Fields("Evento").Value = log_Event
-                    Case 8
-                        log_BrixMel = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(8).Value), dgLog.Rows(pintIndexRow).Cells(8).Value, 0)
-                        rs_static.Fields("BrixMel").Value = Math.Round(log_BrixMel, 3)
                     Case 9
-                        log_BrixMassa = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(9).Value), dgLog.Rows(pintIndexRow).Cells(9).Value, 0)
+                        log_BrixMel = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(9).Value), dgLog.Rows(pintIndexRow).Cells(9).Value, 0)
+                        rs_static.Fields("BrixMel").Value = Math.Round(log_BrixMel, 3)
+                    Case 10
+                        log_BrixMassa = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(10).Value), dgLog.Rows(pintIndexRow).Cells(10).Value, 0)
                         rs_static.Fields("BrixMassa").Value = Math.Round(log_BrixMassa, 3)
                     Case 10
                         log_BrixEstimado = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(10).Value), dgLog.Rows(pintIndexRow).Cells(10).Value, 0)
@@ -421,7 +422,7 @@ Public Class frmWBT306_DataLog
                 log_BrixEstimado = IIf(IsNumeric(dgLog.Rows(Ind).Cells("ColBrixEstimado").Value), dgLog.Rows(Ind).Cells("ColBrixEstimado").Value, 0)
                 log_Pol = IIf(IsNumeric(dgLog.Rows(Ind).Cells("colPol").Value), dgLog.Rows(Ind).Cells("colPol").Value, 0)
                 log_Nivel = IIf(IsNumeric(dgLog.Rows(Ind).Cells("ColNivel").Value), dgLog.Rows(Ind).Cells("ColNivel").Value, 0)
-                log_Pureza = IIf(IsNumeric(dgLog.Rows(Ind).Cells(11).Value), dgLog.Rows(Ind).Cells(11).Value, 0)
+                log_Pureza = IIf(IsNumeric(dgLog.Rows(Ind).Cells("colPureza").Value), dgLog.Rows(Ind).Cells("colPureza").Value, 0)
                 log_XSLin = IIf(IsNumeric(dgLog.Rows(Ind).Cells("ColXSlin").Value), dgLog.Rows(Ind).Cells("ColXSlin").Value, 0)
                 log_RSLin = IIf(IsNumeric(dgLog.Rows(Ind).Cells("ColRSLin").Value), dgLog.Rows(Ind).Cells("ColRSLin").Value, 0)
 
@@ -627,6 +628,7 @@ Public Class frmWBT306_DataLog
                 End If
             End If
         Catch ex As Exception
+            If dbPrrog IsNot Nothing Then dbPrrog.Close()
             ' The error message follows the format the user picked.
             Select Case sfdDialog.FilterIndex
                 Case 1
@@ -698,6 +700,7 @@ Public Class frmWBT306_DataLog
                 End If
 
                 Dim ColumnExists As Boolean = False
+                Dim blnAdded(6) As Boolean
 
                 ' Adds any of these six fields the log table lacks, so files without them can be
                 ' shown and edited like new ones.
@@ -720,14 +723,13 @@ Public Class frmWBT306_DataLog
 
                     If ColumnExists Then
                         Mod_SubAdicionaCampo(dbPrrog, strNomeComponetLOG & "_Log", strField, intFieldType, 2)
+                        blnAdded(i) = True
                     End If
                 Next
 
-                ' After the loop, ColumnExists holds only the result for CanalCorrente (i = 6).
-                ' This block therefore runs only when that field was just added, and it then sets
-                ' all six fields on every row, overwriting values already stored in the other
-                ' five.
-                If ColumnExists Then 'BrixEstimado
+                ' This block runs when any of the six fields was just added, and it sets only
+                ' the added fields on every row, keeping values already stored in the others.
+                If blnAdded(1) Or blnAdded(2) Or blnAdded(3) Or blnAdded(4) Or blnAdded(5) Or blnAdded(6) Then 'BrixEstimado
                     Dim tmp_Text As String
                     Dim rs_static As DAO.Recordset
 
@@ -738,12 +740,12 @@ Public Class frmWBT306_DataLog
 
                         While Not rs_static.EOF
                             rs_static.Edit()
-                            rs_static.Fields("Selecionado").Value = True
-                            rs_static.Fields("BrixEstimado").Value = 0
-                            rs_static.Fields("Nivel").Value = 0
-                            rs_static.Fields("XSLin").Value = 0
-                            rs_static.Fields("RSLin").Value = 0
-                            rs_static.Fields("CanalCorrente").Value = 0
+                            If blnAdded(1) Then rs_static.Fields("Selecionado").Value = True
+                            If blnAdded(2) Then rs_static.Fields("BrixEstimado").Value = 0
+                            If blnAdded(3) Then rs_static.Fields("Nivel").Value = 0
+                            If blnAdded(4) Then rs_static.Fields("XSLin").Value = 0
+                            If blnAdded(5) Then rs_static.Fields("RSLin").Value = 0
+                            If blnAdded(6) Then rs_static.Fields("CanalCorrente").Value = 0
                             rs_static.Update()
 
                             rs_static.MoveNext()
@@ -753,6 +755,9 @@ Public Class frmWBT306_DataLog
                     rs_static.Close()
 
                 End If
+
+                dbPrrog.Close()
+                dbPrrog = Nothing
 
                 ' The log path changes only after the file has opened and its fields have been
                 ' checked, so any failure keeps the previous log active.
@@ -764,6 +769,7 @@ Public Class frmWBT306_DataLog
 
         Catch ex As Exception
 
+            If dbPrrog IsNot Nothing Then dbPrrog.Close()
             ' Any failure while opening or upgrading the file shows this same message.
             MsgBox(GetStrings(269 + gintLanguage), MsgBoxStyle.Information) 'This is not a registry file
         End Try
@@ -944,11 +950,11 @@ Public Class frmWBT306_DataLog
                 ' The grid row number is used directly as the Index to delete. This relies on the
                 ' grid listing records by ascending Index, starting at 0 with no gaps, which the
                 ' renumbering below preserves.
-                dbLog.Execute("DELETE * FROM " & strNomeComponetLOG & "_Log WHERE Index = " & row & "; ")
+                dbLog.Execute("DELETE * FROM " & strNomeComponetLOG & "_Log WHERE [Index] = " & row & "; ")
 
                 ' Closes the gap left by the delete so Index stays contiguous. Example: with Index
                 ' 0 to 4, deleting row 2 removes Index 2 and turns 3 and 4 into 2 and 3.
-                dbLog.Execute("UPDATE " & strNomeComponetLOG & "_Log SET Index = Index - 1 WHERE Index > " & CStr(row) & "; ")
+                dbLog.Execute("UPDATE " & strNomeComponetLOG & "_Log SET [Index] = [Index] - 1 WHERE [Index] > " & CStr(row) & "; ")
 
                 dbLog.Close()
 
@@ -1051,6 +1057,7 @@ Public Class frmWBT306_DataLog
 
             End If
             rs_LOG.Close()
+            dbLog.Close()
 
             ' Slots after the last copied one are zeroed up to 50. Example: a last copied Index of
             ' 7 fills slot 8, so slots 9 to 50 are set to 0. With no rows, ind is 0 and slots 1 to
@@ -1110,7 +1117,7 @@ Public Class frmWBT306_DataLog
 
             dbLog = DAODBEngine_definst.OpenDatabase(txtFilePath.Text)
 
-            SearchText = "SELECT * FROM [" & strNomeComponetLOG & "_Log] ORDER BY [Index] ASC  ; "
+            SearchText = "SELECT * FROM [" & strNomeComponetLOG & "_Log] WHERE Selecionado = -1 ORDER BY [Index] ASC  ; "
 
             rs_LOG = dbLog.OpenRecordset(SearchText, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
@@ -1160,6 +1167,7 @@ Public Class frmWBT306_DataLog
             End If
 
             rs_LOG.Close()
+            dbLog.Close()
 
             ' As in the XS transfer, slots after the last copied one are zeroed up to 50.
             ind = ind + 1
