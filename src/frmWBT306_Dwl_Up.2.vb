@@ -5,15 +5,16 @@ Public Class frmWBT306_Dwl_Up
         ' When offline (bit 0 clear) the click does nothing and shows no message.
         If (gintOnLineStatus And 1) <> 0 Then
             If MGE_CheckIsFormOpened("frmWBT306_Config") Then
-                ' A failed save only raises a message; the download command is still queued below.
-                If frmWBT306_Config.FunBlnSalvarConfigDB_WBT306() = False Then
-                    MsgBox(GetStrings(571 + gintLanguage), MsgBoxStyle.Critical)
-                End If
                 If frmWBT306_Config.dgViewLinXS.IsCurrentCellInEditMode Then
                     frmWBT306_Config.dgViewLinXS.EndEdit()
                 End If
                 If frmWBT306_Config.dgViewLinRS.IsCurrentCellInEditMode Then
                     frmWBT306_Config.dgViewLinRS.EndEdit()
+                End If
+                ' A failed save raises a message and no download command is queued.
+                If frmWBT306_Config.FunBlnSalvarConfigDB_WBT306() = False Then
+                    MsgBox(GetStrings(571 + gintLanguage), MsgBoxStyle.Critical)
+                    Exit Sub
                 End If
             End If
 
