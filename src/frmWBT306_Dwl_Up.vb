@@ -27,14 +27,17 @@ Public Class frmWBT306_Dwl_Up
 
             'salva a configuração caso a tela de configuração esteja aberta
             If MGE_CheckIsFormOpened("frmWBT306_Config") Then
-                Dim blnSalvou As Boolean = My.Forms.frmWBT306_Config.FunBlnSalvarConfigDB_WBT306()
-                ' A failed save shows a message, but the download command is still queued.
-                If Not blnSalvou Then MsgBox(GetStrings(571 + gintLanguage), MsgBoxStyle.Critical, Nothing)
-
                 Dim blnEmEdicao As Boolean = My.Forms.frmWBT306_Config.dgViewLinXS.IsCurrentCellInEditMode
                 If blnEmEdicao Then My.Forms.frmWBT306_Config.dgViewLinXS.EndEdit()
                 blnEmEdicao = My.Forms.frmWBT306_Config.dgViewLinRS.IsCurrentCellInEditMode
                 If blnEmEdicao Then My.Forms.frmWBT306_Config.dgViewLinRS.EndEdit()
+
+                Dim blnSalvou As Boolean = My.Forms.frmWBT306_Config.FunBlnSalvarConfigDB_WBT306()
+                ' A failed save shows a message and the download command is not queued.
+                If Not blnSalvou Then
+                    MsgBox(GetStrings(571 + gintLanguage), MsgBoxStyle.Critical, Nothing)
+                    Exit Sub
+                End If
             End If
 
             'inicializa variável
