@@ -665,9 +665,9 @@ Public Class frmWBT306_Explorer
                 For j As Int16 = 0 To gstrucPropTela.Length() - 1
 
                     gstrucPropTela(j) = gstrucPropTela(j)
-                    ' Only visible windows are renamed. The name is what the edit handler passes
-                    ' to MGE_CheckIsFormOpened.
-                    If (gstrucPropTela(j).frmTela.Visible) Then
+                    ' Every window is renamed, closed ones included. The name is what the edit
+                    ' handler passes to MGE_CheckIsFormOpened.
+                    If Not (gstrucPropTela(j).frmTela Is Nothing) Then
 
                         gstrucPropTela(j).frmTela.Name = "Tela_" & j
 
@@ -700,6 +700,7 @@ Public Class frmWBT306_Explorer
 
         ' The Run flag is stored under the tree position as Indice. Access stores True as -1 and
         ' False as 0.
+        If Not trwWBT306Config.SelectedNode.Name.StartsWith("Tela") Then Exit Sub
         Dim intIndex As Integer = trwWBT306Config.SelectedNode.Index
         gstrucPropTela(intIndex).run = True
         gdbTrab.Execute("UPDATE TelasDef SET Run = -1 WHERE Indice = " & intIndex & "; ")
@@ -718,6 +719,7 @@ Public Class frmWBT306_Explorer
 
     Private Sub mnuParar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuParar.Click
 
+        If Not trwWBT306Config.SelectedNode.Name.StartsWith("Tela") Then Exit Sub
         Dim intIndex As Integer = trwWBT306Config.SelectedNode.Index
         gstrucPropTela(intIndex).run = False
         gdbTrab.Execute("UPDATE TelasDef SET Run = 0 WHERE Indice = " & intIndex & "; ")
