@@ -100,7 +100,7 @@ Public Class frmWBT306_GrafBRIX
             mdtbHistorico.Dispose()
 
         Catch ex As Exception
-            MsgBox("Error internal!", vbCritical)
+            MsgBox("Error internal!" & vbCrLf & ex.Message, vbCritical)
         End Try
 
     End Sub
@@ -267,7 +267,9 @@ Public Class frmWBT306_GrafBRIX
 
         'linha de Canal Nb
         NlineCanalXS = CreateLineSeries(Color.Blue, Color.DarkBlue)
+        NlineCanalXS.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanalXS.DisplayOnAxis(StandardAxis.SecondaryY, True)
+        m_Chart.Axis(StandardAxis.SecondaryY).Visible = True
         NlineCanalXS.Name = "Canal XS"
 
         Dim chart As NChart = ChartControl.Charts(0)
