@@ -87,6 +87,8 @@ Partial Public Class frmWBT306_GrafBRIX
 
         NlineCanalXS = CreateLineSeries(Color.Blue, Color.DarkBlue)
         NlineCanalXS.DisplayOnAxis(StandardAxis.SecondaryY, True)
+        NlineCanalXS.DisplayOnAxis(StandardAxis.PrimaryY, False)
+        m_Chart.Axis(StandardAxis.SecondaryY).Visible = True
         DirectCast(Me.NlineCanalXS, NChartElement).Name = "Canal XS"
 
 
@@ -212,6 +214,7 @@ Partial Public Class frmWBT306_GrafBRIX
             LogDadosAdapter.SelectCommand = LogDadosCommand
 
             Dim srcTableLogs As New DataTable()
+            Try
             ' Fill opens and closes the connection by itself.
             LogDadosAdapter.Fill(srcTableLogs)
 
@@ -229,7 +232,9 @@ Partial Public Class frmWBT306_GrafBRIX
 
             m_Chart.Refresh()
 
-            LogDadosConnection.Dispose() : LogDadosCommand.Dispose() : LogDadosAdapter.Dispose() : srcTableLogs.Dispose()
+            Finally
+                LogDadosConnection.Dispose() : LogDadosCommand.Dispose() : LogDadosAdapter.Dispose() : srcTableLogs.Dispose()
+            End Try
 
         Catch ex As Exception
             MsgBox("Error internal!", MsgBoxStyle.Critical)
