@@ -389,6 +389,8 @@ Public Class frmWBT306_MonitoraStatus
             If Not rsTrab.EOF Then
                 intAddBase = rsTrab.Fields("Offset").Value
             Else
+                rsTrab.Close()
+                ReDim Preserve gAsyncCmmdSend(LLngCmndQtdd - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -429,6 +431,8 @@ Public Class frmWBT306_MonitoraStatus
             If Not rsTrab.EOF Then
                 intAddBase = rsTrab.Fields("Offset").Value
             Else
+                rsTrab.Close()
+                ReDim Preserve gAsyncCmmdSend(LLngCmndQtdd - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -467,6 +471,8 @@ Public Class frmWBT306_MonitoraStatus
             If Not rsTrab.EOF Then
                 intAddBase = rsTrab.Fields("Offset").Value
             Else
+                rsTrab.Close()
+                ReDim Preserve gAsyncCmmdSend(LLngCmndQtdd - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -506,6 +512,8 @@ Public Class frmWBT306_MonitoraStatus
             If Not rsTrab.EOF Then
                 intAddBase = rsTrab.Fields("Offset").Value
             Else
+                rsTrab.Close()
+                ReDim Preserve gAsyncCmmdSend(LLngCmndQtdd - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
