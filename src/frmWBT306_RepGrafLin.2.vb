@@ -294,8 +294,6 @@ Public Class frmWBT306_RepGrafLin
         Dim serieSelecionada As NSeries = CType(m_ChartControlXS.Charts(0).Series(0), NSeries)
         Dim pointup As NDataPoint = New NDataPoint
 
-        serieSelecionada.AddDataPoint(pointup)
-
         Dim solidSeries As NLineSeries = CType(serieSelecionada, NLineSeries)
         Dim y As Single
 
@@ -343,8 +341,6 @@ Public Class frmWBT306_RepGrafLin
 
         Dim serieSelecionada As NSeries = CType(m_ChartControlRS.Charts(0).Series(0), NSeries)
         Dim pointup As NDataPoint = New NDataPoint
-
-        serieSelecionada.AddDataPoint(pointup)
 
         Dim solidSeries As NLineSeries = CType(serieSelecionada, NLineSeries)
         Dim y As Single
@@ -509,11 +505,13 @@ Public Class frmWBT306_RepGrafLin
             ' Ignored until Load has stored the starting bounds.
             If m_bInitOk = True Then
 
-                ' Shrinking removes only the last row, at index max - min (range 1..10 removes
-                ' index 9). One row per event assumes the value moved by a single step.
+                ' Shrinking removes the last rows, from index max - min down to val - min + 1
+                ' (range 1..10 set to 1..8 removes indexes 9 and 8).
                 If val < m_maxData_XS Then
                     'intervalo diminuir
-                    dgViewLinXS.Rows.RemoveAt(CInt(m_maxData_XS - m_minData_XS))
+                    For k As Integer = CInt(m_maxData_XS - m_minData_XS) To CInt(val - m_minData_XS) + 1 Step -1
+                        dgViewLinXS.Rows.RemoveAt(k)
+                    Next
                     m_maxData_XS = val
                     ChangeData_XS()
                 ElseIf val > m_maxData_XS Then
@@ -521,10 +519,12 @@ Public Class frmWBT306_RepGrafLin
                     With frmWBT306_Config.dgViewLinXS
 
                         Dim row0 As String()
-                        ' Growing appends config row val - 1. Going from 10 to 11 appends point 11
+                        ' Growing appends config rows max .. val - 1. Going from 10 to 11 appends point 11
                         ' from config row 10, so the config grid must have at least val rows.
-                        row0 = New String() {.Rows(CInt(val - 1)).Cells(0).Value, .Rows(CInt(val - 1)).Cells(1).Value, .Rows(CInt(val - 1)).Cells(2).Value}
-                        dgViewLinXS.Rows.Add(row0)
+                        For k As Integer = CInt(m_maxData_XS) To CInt(val - 1)
+                            row0 = New String() {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                            dgViewLinXS.Rows.Add(row0)
+                        Next
                         m_maxData_XS = val
                         ChangeData_XS()
                     End With
@@ -559,8 +559,10 @@ Public Class frmWBT306_RepGrafLin
                     With frmWBT306_Config.dgViewLinRS
 
                         Dim row0 As String()
-                        row0 = New String() {.Rows(CInt(val - 1)).Cells(0).Value, .Rows(CInt(val - 1)).Cells(1).Value, .Rows(CInt(val - 1)).Cells(2).Value}
-                        dgViewLinRS.Rows.Add(row0)
+                        For k As Integer = CInt(m_maxData_RS) To CInt(val - 1)
+                            row0 = New String() {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                            dgViewLinRS.Rows.Add(row0)
+                        Next
                         m_maxData_RS = val
                         ChangeData_RS()
                     End With
@@ -640,11 +642,13 @@ Public Class frmWBT306_RepGrafLin
                     'intervalo aumentou
                     With frmWBT306_Config.dgViewLinXS
                         Dim row0 As String()
-                        row0 = New String() {.Rows(CInt(val - 1)).Cells(0).Value, .Rows(CInt(val - 1)).Cells(1).Value, .Rows(CInt(val - 1)).Cells(2).Value}
-                        dgViewLinXS.Rows.Add(row0)
+                        For k As Integer = CInt(val - 1) To CInt(m_minData_XS - 2)
+                            row0 = New String() {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                            dgViewLinXS.Rows.Add(row0)
+                        Next
                         With dgViewLinXS
                             ' Same rotation as the RS grid: one pass per row that was there before
-                            ' the new point was appended.
+                            ' the new points were appended.
                             For i As Integer = CInt(m_minData_XS - 1) To CInt(Me.nUDNumFinalRegXS.Value - 1)
                                 row0 = New String() {.Rows(0).Cells(0).Value, .Rows(0).Cells(1).Value, .Rows(0).Cells(2).Value}
                                 dgViewLinXS.Rows.Add(row0)
