@@ -689,7 +689,7 @@ LblErrorHandler:
     End Sub
     ''' <summary>
     ''' Sends the zero command, code 1, synchronously, taking the password bytes from
-    ''' gintSenhaCalibWUC211.
+    ''' gintSenhaCalibWCC201.
     ''' </summary>
     Public Function FunBln_WCC201_CalibrarZero(Optional ByVal pintTimeOut As Integer = 2000) As Boolean
         FunBln_WCC201_CalibrarZero = False
@@ -713,9 +713,9 @@ LblErrorHandler:
         sub_UpdatePrgBar(CWait3, False)
         frmMain.sbStatusBar_Panel3.Value = CWait3
         Dim BufferASCIISend As String = ""
-        BufferASCIISend = Chr(gbytID) & "@" & Chr(gintSenhaCalibWUC211 \ 256) & Chr(gintSenhaCalibWUC211 Mod 256) & Chr(1) & vbNullChar & vbNullChar
+        BufferASCIISend = Chr(gbytID) & "@" & Chr(gintSenhaCalibWCC201 \ 256) & Chr(gintSenhaCalibWCC201 Mod 256) & Chr(1) & vbNullChar & vbNullChar
         Dim BufferSingle As Single = 0
-        Call FunBln_WCC201_CalibrarFloat(BufferASCIISend, BufferSingle, pintTimeOut)
+        If Not FunBln_WCC201_CalibrarFloat(BufferASCIISend, BufferSingle, pintTimeOut) Then GoTo LblErrorHandler
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         FunBln_WCC201_CalibrarZero = True
