@@ -231,6 +231,9 @@ Public Class frmWCC201_Chart
 
     Private Sub ScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
+        Dim db As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
+
         Try
 
             ' While this flag is True, the picker ValueChanged handlers return early when
@@ -250,8 +253,6 @@ Public Class frmWCC201_Chart
             ' where a fraction of 0.5 is noon.
             Dim datadelet As Date = DateTime.FromOADate(axis.ScrollBar.Value)
 
-            Dim db As DAO.Database
-            Dim rs As DAO.Recordset
             Dim qdf As DAO.QueryDef
 
             db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
@@ -294,9 +295,6 @@ Public Class frmWCC201_Chart
 
                 End If
 
-                rs.Close()
-                db.Close()
-
             End If
 
             ' The horizontal cursor value is an OLE Automation date.
@@ -307,6 +305,10 @@ Public Class frmWCC201_Chart
 
         Catch ex As Exception
             Debug.Print("Error: ScrollBar_ValueChanged ")
+        Finally
+            fblnCameFromScroll = False
+            If rs IsNot Nothing Then rs.Close()
+            If db IsNot Nothing Then db.Close()
         End Try
 
     End Sub
@@ -486,13 +488,13 @@ Public Class frmWCC201_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
 
-            Dim span As New System.TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim span As System.TimeSpan = final - inicial
 
-            ' The rule in UpdatePreviewChart applies here too: Days is always 0, and changing the
-            ' option or counter rebuilds the view through SubUpdateScalaTempoX.
+            ' Unlike UpdatePreviewChart, the whole range is used here, so Days can be set;
+            ' changing the option or counter rebuilds the view through SubUpdateScalaTempoX.
             If Math.Abs(span.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = span.Days
+                nUDDias.Value = Math.Min(span.Days, nUDDias.Maximum)
             ElseIf Math.Abs(span.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = span.Hours
@@ -791,11 +793,11 @@ Public Class frmWCC201_Chart
 
         End If
 
-        rs.Fields("Date_Time").Value = Date.Now
+        Dim ldtAgora As Date = Date.Now
+        rs.Fields("Date_Time").Value = ldtAgora
         ' ScrollBar_ValueChanged compares against this text column, so it must keep the same
-        ' ToString format used there. Date.Now is read a second time here, so the text can fall in
-        ' the next second after the Date_Time value.
-        rs.Fields("date_Time_Text").Value = Date.Now.ToString
+        ' ToString format used there. Both columns take the same Date.Now reading.
+        rs.Fields("date_Time_Text").Value = ldtAgora.ToString
 
         rs.Fields("Tipo_Equip").Value = lintEquipamento
 
@@ -917,12 +919,20 @@ Public Class frmWCC201_Chart
 
         End If
 
+        FunblnUpdateChartWCC201 = True
+
 Retorno:
         Exit Function
 
 ErrHandler:
         Debug.Print(Err.Description)
 
+        Resume Fechar
+
+Fechar:
+        On Error Resume Next
+        rs.Close()
+        db.Close()
         GoTo Retorno
 
     End Function
@@ -976,10 +986,14 @@ ErrHandler:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(DTDtSet, "PesoLiquido")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(DTDtSet, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
             AjusteScalaEixos()
@@ -1111,10 +1125,14 @@ ErrHandler:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(DTDtSet, "PesoLiquido")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(DTDtSet, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
 
@@ -1575,10 +1593,10 @@ ErrHandler:
 
             db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
-            If Not MOD_FunBool_CampoExistente(db, "[" & lstr_NomeEqui & "Grafico]", "Date_Time_Text") Then
-                Mod_SubAdicionaCampo(db, "[" & lstr_NomeEqui & "Grafico]", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
+            If Not MOD_FunBool_CampoExistente(db, "[" & lstr_NomeEqui & "_Grafico]", "Date_Time_Text") Then
+                Mod_SubAdicionaCampo(db, "[" & lstr_NomeEqui & "_Grafico]", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
 
-                strSQL = "SELECT * FROM [" & lstr_NomeEqui & "Grafico] ORDER BY IndexTotal ASC;"
+                strSQL = "SELECT * FROM [" & lstr_NomeEqui & "_Grafico] ORDER BY IndexTotal ASC;"
 
                 rs = db.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
@@ -1596,14 +1614,15 @@ ErrHandler:
 
                 End If
                 rs.Close()
-                db.Close()
 
             End If
+            db.Close()
 
             Application.UseWaitCursor = False
 
         Catch ex As Exception
             Application.UseWaitCursor = False
+            If db IsNot Nothing Then db.Close()
         End Try
 
     End Sub
