@@ -275,13 +275,17 @@ Partial Public Class frmWCC201_Config
                 ' encoding. For example, 65436 loads as -(65536 - 65436) = -100, and 32767 stays
                 ' positive. A value above 65535 is clamped only for this test; the unclamped value
                 ' is still what gets shown.
-                If (intAux1 And 32768) = 32768 Then
-                    ' Assigning a value outside the control's Minimum/Maximum throws. The empty
-                    ' Catch then skips RTMIN1 as well, leaving the low limit unloaded.
-                    nUpDwnLHigh1.Value = CDec(-1 * (65536 - fltValue))
-                Else
-                    nUpDwnLHigh1.Value = CDec(fltValue)
-                End If
+                Try
+                    If (intAux1 And 32768) = 32768 Then
+                        ' Assigning a value outside the control's Minimum/Maximum throws. The
+                        ' error is reported and RTMIN1 is still loaded.
+                        nUpDwnLHigh1.Value = CDec(-1 * (65536 - fltValue))
+                    Else
+                        nUpDwnLHigh1.Value = CDec(fltValue)
+                    End If
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
             End If
 
             '*************************************FIM RT MAXIMO 1
@@ -321,13 +325,13 @@ Partial Public Class frmWCC201_Config
     ''' </summary>
     Public Sub Sub_InicializaWCC201()
 
+        Dim dbConn As New OleDbConnection
+        Dim dbCmd As New OleDbCommand
         Try
             'Definindo valores constantes no combo
             Dim strLanguage As String = GetStrings(392 + gintLanguage)
 
             Dim strSqlSelect As String = Nothing
-            Dim dbConn As New OleDbConnection
-            Dim dbCmd As New OleDbCommand
             'String de conexão com banco de dados
 
 
@@ -488,7 +492,10 @@ Partial Public Class frmWCC201_Config
             dbConn.Dispose()
             dbCmd.Dispose()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            dbCmd.Dispose()
+            dbConn.Dispose()
         End Try
 
         ' Runs outside the Try, so the menu and toolbar are adjusted even when loading failed.
