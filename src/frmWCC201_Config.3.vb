@@ -159,6 +159,8 @@ Partial Public Class frmWCC201_Config
         ' Fills the item lists of the combos. It must run before FunBlnUpdateControlsWCC201, which
         ' sets SelectedIndex on these combos and would throw on an empty list. The menu and
         ' toolbar calls after the Try still run if any step fails.
+        Dim cnn As New OleDb.OleDbConnection
+        Dim cmd As New OleDb.OleDbCommand
         Try
             Dim i As Int16
             '
@@ -168,8 +170,6 @@ Partial Public Class frmWCC201_Config
             strGetStr = GetStrings(392 + gintLanguage)
             '
             Dim strSQL As String = Nothing
-            Dim cnn As New OleDb.OleDbConnection
-            Dim cmd As New OleDb.OleDbCommand
             With cnn
                 ' The Jet 4.0 OLE DB provider is only available to 32-bit processes.
                 .ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
@@ -297,6 +297,10 @@ Partial Public Class frmWCC201_Config
             cmd.Dispose()
         Catch ex As Exception
             Debug.Print("Erro: " & ex.Message)
+        Finally
+            cnn.Close()
+            cnn.Dispose()
+            cmd.Dispose()
         End Try
         '
         Call frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, False, True, _
@@ -675,7 +679,7 @@ Partial Public Class frmWCC201_Config
             blnErro = False
         End If
         '
-        blnErro = FunblnSaveDBCtrlRetrans(intInteiro)
+        If Not FunblnSaveDBCtrlRetrans(intInteiro) Then blnErro = False
         '
         If optTempC.Checked Then
             sngValor = 0
@@ -695,7 +699,7 @@ Partial Public Class frmWCC201_Config
         ElseIf intInteiro = 1 Then
             sngValor = 1
         End If
-        If MDBFunInt_UpdateConfigWCC201("SOSTR", sngValor) > 0 Then
+        If (intInteiro <> 0 AndAlso intInteiro <> 1) OrElse MDBFunInt_UpdateConfigWCC201("SOSTR", sngValor) > 0 Then
         Else
             blnErro = False
         End If
@@ -705,7 +709,7 @@ Partial Public Class frmWCC201_Config
         ElseIf opt18bits.Checked Then
             sngValor = 0
         End If
-        If MDBFunInt_UpdateConfigWCC201("SPSAD", sngValor) > 0 Then
+        If Not (opt16bits.Checked Or opt18bits.Checked) OrElse MDBFunInt_UpdateConfigWCC201("SPSAD", sngValor) > 0 Then
         Else
             blnErro = False
         End If
