@@ -306,6 +306,7 @@ Partial Public Class frmWCC201_Config
             sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
 
             If ((sngValue <> -1)) Then ''Testa se achou e se nao deu erro
+                If (sngValue > (65536 / 2)) Then sngValue = -1 * (65536 - sngValue)
                 nUDPesoInstavel.Value = sngValue
 
             Else
@@ -529,7 +530,9 @@ Partial Public Class frmWCC201_Config
 
         '------------------------
         ''Retransmissao 
-        blnGravarBD = FunblnSaveDBCtrlRetrans(j)
+        If Not FunblnSaveDBCtrlRetrans(j) Then
+            blnGravarBD = False
+        End If
 
 
         ''Configuracao de Temperatura
@@ -621,8 +624,8 @@ Partial Public Class frmWCC201_Config
         Dim objRec As DAO.Recordset
         Dim strQuery As String = ""
 
-        Dim intIndMax As Integer = 0
-        Dim intIndMin As Integer = 0
+        Dim intIndMax As Decimal = 0
+        Dim intIndMin As Decimal = 0
         Dim dblsngFatorAumento As Single = 0
         Dim intDiv As Integer = 0
         Dim intMultiplicador As Integer = 0
@@ -665,9 +668,8 @@ Partial Public Class frmWCC201_Config
             Select Case gintENGDP_WCC201
                 Case 0
                     intDiv = 1
-                    ' The quotient is a Double assigned to an Integer, so the limits become whole
-                    ' numbers, rounded half to even. IndMax 12345 with two decimals gives 123.45,
-                    ' which becomes 123; 12350 gives 123.5, which becomes 124.
+                    ' The quotient keeps its fractional part, so IndMax 12345 with two decimals
+                    ' gives 123.45.
                     intIndMax = intIndMax / intDiv
                     intIndMin = intIndMin / intDiv
                     dblsngFatorAumento = (1 / intDiv)
