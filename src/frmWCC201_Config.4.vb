@@ -25,6 +25,7 @@ Partial Public Class frmWCC201_Config
         Dim intNumEqui As Integer
         Dim Item As Integer
         Dim StrNomeEqui As String
+        Dim blnFora As Boolean
 
         Try
             intNumEqui = 0
@@ -100,31 +101,35 @@ Partial Public Class frmWCC201_Config
             End Select
 
             ' An out-of-range value is moved to the new maximum, not the nearest limit. This
-            ' happens before the limits change, while the old range still applies.
-            If (nUpDwnLHigh1.Value > MaxIndValue Or nUpDwnLHigh1.Value < MinIndValue) Then nUpDwnLHigh1.Value = MaxIndValue
+            ' check is made before the limits change, and the value is set once the new range applies.
+            blnFora = (nUpDwnLHigh1.Value > MaxIndValue Or nUpDwnLHigh1.Value < MinIndValue)
             nUpDwnLHigh1.Maximum = MaxIndValue
             nUpDwnLHigh1.Minimum = MinIndValue
+            If blnFora Then nUpDwnLHigh1.Value = MaxIndValue
             nUpDwnLHigh1.Increment = ValueIncremnt
             nUpDwnLHigh1.DecimalPlaces = DecPlaceNumber
 
-            If (nUpDwnLLow1.Value > MaxIndValue Or nUpDwnLLow1.Value < MinIndValue) Then nUpDwnLLow1.Value = MaxIndValue
+            blnFora = (nUpDwnLLow1.Value > MaxIndValue Or nUpDwnLLow1.Value < MinIndValue)
             nUpDwnLLow1.Maximum = MaxIndValue
             nUpDwnLLow1.Minimum = MinIndValue
+            If blnFora Then nUpDwnLLow1.Value = MaxIndValue
             nUpDwnLLow1.Increment = ValueIncremnt
             nUpDwnLLow1.DecimalPlaces = DecPlaceNumber
 
-            If (nUDPesoInstavel.Value > MaxIndValue Or nUDPesoInstavel.Value < MinIndValue) Then nUDPesoInstavel.Value = MaxIndValue
+            blnFora = (nUDPesoInstavel.Value > MaxIndValue Or nUDPesoInstavel.Value < MinIndValue)
             nUDPesoInstavel.Maximum = MaxIndValue
             nUDPesoInstavel.Minimum = MinIndValue
+            If blnFora Then nUDPesoInstavel.Value = MaxIndValue
             nUDPesoInstavel.Increment = ValueIncremnt
             nUDPesoInstavel.DecimalPlaces = DecPlaceNumber
 
             ' Elements 1 to 16 are used, so each array needs at least 17 entries and index 0 is
             ' not touched here.
             For intIndex = 1 To 16
-                If (fUpDowHisterese(intIndex).Value > MaxIndValue Or fUpDowHisterese(intIndex).Value < MinIndValue) Then fUpDowHisterese(intIndex).Value = MaxIndValue
+                blnFora = (fUpDowHisterese(intIndex).Value > MaxIndValue Or fUpDowHisterese(intIndex).Value < MinIndValue)
                 fUpDowHisterese(intIndex).Maximum = MaxIndValue
                 fUpDowHisterese(intIndex).Minimum = MinIndValue
+                If blnFora Then fUpDowHisterese(intIndex).Value = MaxIndValue
                 fUpDowHisterese(intIndex).Increment = ValueIncremnt
                 fUpDowHisterese(intIndex).DecimalPlaces = DecPlaceNumber
 
@@ -348,9 +353,9 @@ Partial Public Class frmWCC201_Config
         Dim strBuff As String
         strBuff = ""
 
-        ' The command is queued only while bit 0 of the online status is set. Otherwise the click
-        ' does nothing.
-        If (gintOnLineStatus And 1) Then
+        ' The command is queued only while bit 0 of the online status is set and a tare option is
+        ' selected. Otherwise the click does nothing.
+        If (gintOnLineStatus And 1) <> 0 AndAlso cmbTaraDestara.SelectedIndex >= 0 Then
 
             ' A slot is appended to the shared send queue, and the queue sends the command
             ' asynchronously.
@@ -373,6 +378,7 @@ Partial Public Class frmWCC201_Config
             If (rstTabelaModbusAir.EOF = False) Then
                 Offset = rstTabelaModbusAir.Fields("Offset").Value
             Else
+                rstTabelaModbusAir.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -381,7 +387,7 @@ Partial Public Class frmWCC201_Config
             ' This frame is a Modbus write-single-register (function 6): slave ID, register
             ' address high and low bytes, then value high byte 0 and the selected index as low
             ' byte. For example, offset 300 gives address bytes 1 and 44. The offset must fit in 0
-            ' to 65535. With no selection, SelectedIndex is -1 and Chr raises an error.
+            ' to 65535. This runs only when a tare option is selected.
             strBuff = Chr(gbytID) & Chr(6) & Chr(Offset \ 256) & Chr(Offset Mod 256) & Chr(0) & Chr(cmbTaraDestara.SelectedIndex)
 
             gAsyncCmmdSend(Command).Buffer = strBuff
@@ -420,6 +426,7 @@ Partial Public Class frmWCC201_Config
             If (rstTabelaModbusReset.EOF = False) Then
                 Offset = rstTabelaModbusReset.Fields("Offset").Value
             Else
+                rstTabelaModbusReset.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -530,7 +537,8 @@ Partial Public Class frmWCC201_Config
                 End While
 
             Else
-                funbln_GetStatusAlarm = Not funbln_GetStatusAlarm
+                rstTabelaModbus.Close()
+                funbln_GetStatusAlarm = False
 
                 Exit Function
             End If
@@ -542,6 +550,7 @@ Partial Public Class frmWCC201_Config
             funbln_GetStatusAlarm = True
 
         Catch excp As Exception
+            If Not rstTabelaModbus Is Nothing Then rstTabelaModbus.Close()
             funbln_GetStatusAlarm = False
         End Try
 
