@@ -79,7 +79,8 @@ Partial Public Class frmWCC201_Config
                     lrstSql1.MoveNext()
                 Loop
             Else
-                Return Not funbln_GetStatusAlarm
+                lrstSql1.Close()
+                Return False
             End If
 
             lrstSql1.Close()
@@ -117,6 +118,7 @@ Partial Public Class frmWCC201_Config
             If Not lrstSql.EOF Then
                 lint_Off = CInt(lrstSql.Fields("Offset").Value)
             Else
+                lrstSql.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -159,6 +161,7 @@ Partial Public Class frmWCC201_Config
             If Not lrstSql.EOF Then
                 lint_Off = CInt(lrstSql.Fields("Offset").Value)
             Else
+                lrstSql.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
