@@ -91,6 +91,7 @@ Public Class frmWCC201_MonitoraStatus
                 ' The function's return value is still False at this point, so this line returns
                 ' True.
                 funbln_GetStatusAlarm = Not funbln_GetStatusAlarm
+                recTemp.Close()
                 Exit Function
             End If
 
@@ -315,6 +316,8 @@ Public Class frmWCC201_MonitoraStatus
             Else
                 ' The language index is added to the base message number to pick the translated
                 ' text.
+                recTemp.Close()
+                ReDim Preserve gAsyncCmmdSend(lngIndex4GenRele - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -357,6 +360,8 @@ Public Class frmWCC201_MonitoraStatus
                 If Not recTemp.EOF Then
                     lngAddressCommand = recTemp.Fields("Offset").Value
                 Else
+                    recTemp.Close()
+                    ReDim Preserve gAsyncCmmdSend(lngIndex4GenRele - 1)
                     MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
