@@ -57,9 +57,9 @@ Public Class frmWCC201_MonitoraStatus
                                              ByRef pintSRELE As Integer, _
                                              ByRef pintSGERA As Integer) As Boolean
 
+        Dim rsModbus As DAO.Recordset = Nothing
         Try
             Dim strsql As String = ""
-            Dim rsModbus As DAO.Recordset
             Dim intIdEqui As Integer = 0
             Dim strNomeEqui As String = ""
 
@@ -87,6 +87,7 @@ Public Class frmWCC201_MonitoraStatus
                     rsModbus.MoveNext()
                 Loop
             Else
+                rsModbus.Close()
                 Return True
             End If
 
@@ -94,6 +95,7 @@ Public Class frmWCC201_MonitoraStatus
             Return (True)
 
         Catch ex As Exception
+            If Not rsModbus Is Nothing Then rsModbus.Close()
             Return (False)
         End Try
     End Function
@@ -370,6 +372,8 @@ Public Class frmWCC201_MonitoraStatus
             If rsModbus.EOF = False Then
                 intRegisterAddress = rsModbus.Fields("Offset").Value
             Else
+                rsModbus.Close()
+                ReDim Preserve gAsyncCmmdSend(index - 1)
                 MsgBox(GetStrings(233 + gintLanguage), vbExclamation)
                 Exit Sub
             End If
@@ -409,6 +413,8 @@ Public Class frmWCC201_MonitoraStatus
             If rsModbus.EOF = False Then
                 intRegisterAddress = rsModbus.Fields("Offset").Value
             Else
+                rsModbus.Close()
+                ReDim Preserve gAsyncCmmdSend(index - 1)
                 MsgBox(GetStrings(233 + gintLanguage), vbExclamation)
                 Exit Sub
             End If
