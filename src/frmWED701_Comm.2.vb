@@ -146,6 +146,7 @@ Partial Public Class frmWED701_Comm
             Next
 
             Application.UseWaitCursor = False
+            FunBlnBaixarTodosArquivos = True
 
         Catch ex As Exception
             ' Any exception ends the whole batch, so the remaining files are not downloaded, and
