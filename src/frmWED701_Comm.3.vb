@@ -40,7 +40,7 @@ Partial Public Class frmWED701_Comm
             lbytNumBufferWED701 = 512
 
             'ESTE MODO DEVE SER TURBO OU SEMI-TURBO. 
-            System.Windows.Forms.Application.UseWaitCursor = False
+            System.Windows.Forms.Application.UseWaitCursor = True
             Sub_CtrlExpMem(False)
 
             Dim lstrResp As String = ""
