@@ -134,12 +134,13 @@ Partial Public Class frmWED701_Comm
 
             If rcsTmp.EOF Then
                 blnResp = False
+                rcsTmp.Close()
                 Exit For
             Else
                 'posiciona na regra para extrair o nome do arquivo e depois fecha o rcsTmp
                 Dim strNomeArquivoA As String = ""
 
-                strNomeArquivoA = CStr(rcsTmp.Fields("NomeArquivo").Value)
+                strNomeArquivoA = FunStrPrefixoNome(rcsTmp.Fields("NomeArquivo").Value)
                 rcsTmp.Close()
 
 
@@ -153,7 +154,7 @@ Partial Public Class frmWED701_Comm
 
                         ' Regra <> intCanal keeps a rule from matching its own row. Option Compare
                         ' Text makes the name comparison case-insensitive.
-                        If rcsTmp.Fields("Regra").Value <> intCanal And strNomeArquivoA = rcsTmp.Fields("NomeArquivo").Value Then
+                        If rcsTmp.Fields("Regra").Value <> intCanal And strNomeArquivoA = FunStrPrefixoNome(rcsTmp.Fields("NomeArquivo").Value) Then
                             rcsTmp.Close()
                             blnResp = True
                             Return blnResp
@@ -169,6 +170,15 @@ Partial Public Class frmWED701_Comm
 
         Return blnResp
 
+    End Function
+
+    ''' <summary>
+    ''' Returns the part of the file name that is sent to the device (text before the first
+    ''' underscore). A NULL name gives "".
+    ''' </summary>
+    Private Function FunStrPrefixoNome(ByVal pobjNome As Object) As String
+        If pobjNome Is DBNull.Value OrElse pobjNome Is Nothing Then Return ""
+        Return CStr(pobjNome).Split("_"c)(0)
     End Function
 
 
@@ -364,6 +374,7 @@ BadAddress:
 
     Private Sub cmdComSettApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdComSettApply.Click
 
+        If Not Fun_ValidarTodosDados() Then Exit Sub
         Call Sub_SaveIPtoDB(txtIPAddress.Text, txtMask.Text)
         Dim strIPAddress As String = ""
         Dim strNetMask As String = ""
@@ -497,6 +508,7 @@ BadAddress:
 
         ' The bar advances for all four rules, checked or not, so it reaches Maximum 4 on the last
         ' rule.
+        lblnResp = True
         progBar.Maximum = CInt(4)
         For lintCanal = 1 To CInt(4)
             '***  atualiza Barra de progresso --------------------
@@ -518,8 +530,22 @@ BadAddress:
                 Dim strSQL As String = "SELECT * FROM " & strTabela & "_Config " _
                                      & "WHERE Regra = " & CStr(lintCanal) & " ;"
 
-                ' All these variables are declared outside the loop. A NULL field, or a missing
-                ' row, leaves the value read for the previous checked rule in this rule's command.
+                ' All these variables are declared outside the loop, so they are reset here for
+                ' each checked rule before the row is read.
+                intID = 0
+                intEndInicial = 0
+                intFuncao = 0
+                intFormatacao = 0
+                intFifo = 0
+                intEndFinal = 0
+                intIntervalo = 0
+                intMath = 0
+                intMedia = 0
+                dtData_Inicial = Nothing
+                dtHora_Inicial = Nothing
+                dtData_Final = Nothing
+                dtHora_Final = Nothing
+                strNomeArquivo = ""
                 Dim rcsTmp As DAO.Recordset = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                 If Not rcsTmp.EOF Then
                     '*** ID ***
@@ -788,6 +814,7 @@ BadAddress:
                             Call Mod_SubRegistraLogError("BufferIn: " & DebugBin(SBuffer))
 
                             Sub_ControlPicDwlRegras(lintCanal, False)
+                            lblnResp = False
                         End If
 
                     End If
@@ -796,6 +823,14 @@ BadAddress:
             End If
 
         Next
+
+        If Not lblnResp Then
+            Me.lblMsgDwlRegras.Text = ""
+            progBar.Visible = False
+            Me.cmdDownload.Enabled = True
+            Application.UseWaitCursor = False
+            Return lblnResp
+        End If
 
         lblMsgDwlRegras.Text = "Último download de regras: " & VB.Now
         progBar.Visible = False
@@ -812,6 +847,7 @@ BadAddress:
 
         Application.UseWaitCursor = False
 
+        Return lblnResp
     End Function
 
 #End Region
