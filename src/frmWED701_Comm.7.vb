@@ -241,6 +241,7 @@ Partial Public Class frmWED701_Comm
             FunMsgBoxTela("Erro ao enviar/receber dados do equipamento. Transferência do arquivo abortada!", MsgBoxStyle.Critical)
             gblnBaixarArquivoWED701 = False
             Application.UseWaitCursor = False
+            Sub_CtrlExpMem(True)
         End Try
     End Sub
     ''' <summary>
