@@ -36,6 +36,11 @@ Friend Class frmWED701_Config
     ''' When True, the register range checks are skipped during programmatic updates.
     ''' </summary>
     Public fblnFlagNaoChecarRegistros As Boolean = False
+    ''' <summary>
+    ''' False after a load that did not complete, so closing the form does not save partly loaded
+    ''' values.
+    ''' </summary>
+    Private fblnRegraCarregada As Boolean = True
 
     Public Function FunBlnSalvarBDDadosCanal(ByVal pintCanal As Short) As Boolean
 
@@ -128,6 +133,7 @@ Friend Class frmWED701_Config
 
     Public Function FunBlnGetBDDadosCanal(ByVal pintCanal As Short) As Boolean
 
+        Dim rs As DAO.Recordset = Nothing
         Try
             FunBlnGetBDDadosCanal = False
 
@@ -152,7 +158,6 @@ Friend Class frmWED701_Config
             Dim intMaxMin As Integer = 0
             Dim objTimeSpan As TimeSpan
             'IRA ARMAZENAR O TOTAL DE REGRAS DOS CANAIS 
-            Dim rs As DAO.Recordset
             Dim strSqlSelect As String
 
             'SELECIONAR O NOME COM ID DO EQUIPAMENTO SELECIONADO
@@ -299,7 +304,12 @@ Friend Class frmWED701_Config
             rs.Close()
 
             FunBlnGetBDDadosCanal = True
+            fblnRegraCarregada = True
         Catch ex As Exception
+            If rs IsNot Nothing Then
+                rs.Close()
+            End If
+            fblnRegraCarregada = False
             FunBlnGetBDDadosCanal = False
         End Try
     End Function
@@ -341,6 +351,9 @@ Friend Class frmWED701_Config
             FunBlnCheckRepNomeArquivo = False
         End If
 
+        rs.Close()
+        qdf.Close()
+
     End Function
 
     Public Function FunBlnGetNomeArquivo _
@@ -368,6 +381,7 @@ Friend Class frmWED701_Config
         Else
             FunBlnGetNomeArquivo = False
         End If
+        rs.Close()
     End Function
 
     Public Function IsMAC(ByVal Mac)
@@ -386,14 +400,16 @@ Friend Class frmWED701_Config
     End Sub
 	
 	''' <summary>
-	''' Closing the form always saves the rule last loaded into fintCanal.
+	''' Closing the form saves the rule last loaded into fintCanal, unless that load did not complete.
 	''' </summary>
 	Private Sub frmWED701_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, True, False, frmMain._tbToolBar_Configuracao, Nothing, True, False)
 
         Dim blnRet As Boolean
-        blnRet = FunBlnSalvarBDDadosCanal(fintCanal)
+        If fblnRegraCarregada Then
+            blnRet = FunBlnSalvarBDDadosCanal(fintCanal)
+        End If
 
 	End Sub
 	
@@ -591,12 +607,12 @@ ErrorHandler:
             nUDREndFinal.Value = nUDREndIni.Value
         End If
 
-        ' Average or Max/Min allows at most 40 registers. Only the Max/Min combo is reset to
-        ' "Nenhum" here.
+        ' Average or Max/Min allows at most 40 registers. The Max/Min combo is reset to
+        ' "Nenhum" and sampling mode is selected here.
         If Math.Abs(nUDREndIni.Value - nUDREndFinal.Value) > 40 And (cmbMaxMin.SelectedIndex = 1 Or optMedia.Checked = True) Then
             MsgBox("As funções Média e/ou Max Min permitem no máximo 40 registros modbus.", MsgBoxStyle.Exclamation)
             cmbMaxMin.SelectedIndex = 0 'nenhuma
-            Exit Sub
+            optAmostragem.Checked = True
 
         End If
 
@@ -677,6 +693,7 @@ ErrorHandler:
         If Math.Abs(nUDREndIni.Value - nUDREndFinal.Value) > 40 And (cmbMaxMin.SelectedIndex = 1 Or optMedia.Checked = True) Then
             MsgBox("As funções Média e/ou Max Min permitem no máximo 40 registros modbus.", MsgBoxStyle.Exclamation)
             cmbMaxMin.SelectedIndex = 0 'nenhuma
+            optAmostragem.Checked = True
 
         End If
 
@@ -763,7 +780,7 @@ ErrorHandler:
             dtpRDataTermino.Value = dtpRDataInicio.Value
             Exit Sub
 
-        ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+        ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
             MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
             dtpRTimeTermino.Value = dtpRTimeInicio.Value
             Exit Sub
@@ -782,7 +799,7 @@ ErrorHandler:
             dtpRDataTermino.Value = dtpRDataInicio.Value
             Exit Sub
 
-        ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+        ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
             MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
             dtpRTimeTermino.Value = dtpRTimeInicio.Value
             Exit Sub
@@ -801,7 +818,7 @@ ErrorHandler:
             dtpRDataTermino.Value = dtpRDataInicio.Value
             Exit Sub
 
-        ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+        ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
             MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
             dtpRTimeTermino.Value = dtpRTimeInicio.Value
             Exit Sub
@@ -820,7 +837,7 @@ ErrorHandler:
             dtpRDataTermino.Value = dtpRDataInicio.Value
             Exit Sub
 
-        ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+        ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
             MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
             dtpRTimeTermino.Value = dtpRTimeInicio.Value
             Exit Sub
