@@ -111,6 +111,7 @@ Partial Friend Class frmWED701_Config
     ''' </summary>
     Public Function _
         FunBlnGetBDDadosCanal(ByVal pintCanal As Short) As Boolean
+        Dim rs As DAO.Recordset = Nothing
         Try
             Dim blnRetorno As Boolean = False
             Dim intID As Integer
@@ -140,7 +141,6 @@ Partial Friend Class frmWED701_Config
 
             strSQL = "SELECT * FROM " & nomeEqui & "_Config WHERE Regra = " & CInt(pintCanal) & " ;"
 
-            Dim rs As DAO.Recordset
             rs = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             If Not rs.EOF Then
@@ -297,6 +297,7 @@ Partial Friend Class frmWED701_Config
             Return blnRetorno
 
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             Return False
         End Try
     End Function
@@ -322,16 +323,21 @@ Partial Friend Class frmWED701_Config
         Dim rs As DAO.Recordset
         rs = qdfConsulta.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset)
 
-        If Not rs.EOF Then
-            If rs.Fields("Regra").Value <> pintCanal Then
-                pintRegra = rs.Fields("Regra").Value
-                Return True
+        Try
+            If Not rs.EOF Then
+                If rs.Fields("Regra").Value <> pintCanal Then
+                    pintRegra = rs.Fields("Regra").Value
+                    Return True
+                Else
+                    Return False
+                End If
             Else
                 Return False
             End If
-        Else
-            Return False
-        End If
+        Finally
+            rs.Close()
+            qdfConsulta.Close()
+        End Try
 
     End Function
     Public Function _
@@ -348,12 +354,16 @@ Partial Friend Class frmWED701_Config
         Dim rs As DAO.Recordset
         rs = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
-        If Not rs.EOF Then
-            pstrNomeRegra = rs.Fields("NomeArquivo").Value
-            Return True
-        Else
-            Return False
-        End If
+        Try
+            If Not rs.EOF Then
+                pstrNomeRegra = rs.Fields("NomeArquivo").Value
+                Return True
+            Else
+                Return False
+            End If
+        Finally
+            rs.Close()
+        End Try
 
     End Function
 
@@ -574,7 +584,6 @@ InvalidAddress:
             If Math.Abs(nUDREndIni.Value - nUDREndFinal.Value) > 40 And (cmbMaxMin.SelectedIndex = 1 Or optMedia.Checked = True) Then
                 MsgBox("As funções Média e/ou Max Min permitem no máximo 40 registros modbus.", MsgBoxStyle.Exclamation)
                 cmbMaxMin.SelectedIndex = 0
-                Exit Sub
             End If
             Call funbln_CalcTamanhoArquivo()
             Select Case cmbFuncao.SelectedIndex
@@ -698,13 +707,13 @@ InvalidAddress:
 
     Private Sub dtpRDataTermino_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpRDataTermino.ValueChanged
         If fblnFlagNaoChecarDataHora = False Then
-            ' The date and time pickers are compared separately. Each Value is a full DateTime, so
-            ' the whole value takes part in the comparison, not only the part shown. Correcting a
-            ' picker raises its own handler again, which then passes.
+            ' The date and time pickers are compared separately. Each date Value is a full DateTime,
+            ' so the whole date value takes part; the time pickers compare only the time of day
+            ' shown. Correcting a picker raises its own handler again, which then passes.
             If dtpRDataTermino.Value < dtpRDataInicio.Value Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRDataTermino.Value = dtpRDataInicio.Value
-            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRTimeTermino.Value = dtpRTimeInicio.Value
             End If
@@ -716,7 +725,7 @@ InvalidAddress:
             If dtpRDataTermino.Value < dtpRDataInicio.Value Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRDataTermino.Value = dtpRDataInicio.Value
-            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRTimeTermino.Value = dtpRTimeInicio.Value
             End If
@@ -729,7 +738,7 @@ InvalidAddress:
             If dtpRDataTermino.Value < dtpRDataInicio.Value Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRDataTermino.Value = dtpRDataInicio.Value
-            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRTimeTermino.Value = dtpRTimeInicio.Value
             End If
@@ -741,7 +750,7 @@ InvalidAddress:
             If dtpRDataTermino.Value < dtpRDataInicio.Value Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRDataTermino.Value = dtpRDataInicio.Value
-            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRTimeTermino.Value = dtpRTimeInicio.Value
             End If
