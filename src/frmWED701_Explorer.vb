@@ -313,7 +313,7 @@ Public Class frmWED701_Explorer
             With frmWED701_Config
 
                 If Not IsNothing(pobjNode2Parent) Then
-                    If pobjNodeParent.Name = "nCConfig" Or pobjNode.Name = "nCConfig" Then
+                    If (Not IsNothing(pobjNodeParent) AndAlso pobjNodeParent.Name = "nCConfig") OrElse pobjNode.Name = "nCConfig" Then
                         Dim pblnRes As Boolean
                         pblnRes = frmWED701_Config.FunBlnSalvarBDDadosCanal(pintCanAux)
                         If pblnRes = False Then
@@ -571,7 +571,7 @@ Public Class frmWED701_Explorer
 
             'leitura do banco de dados para frmWED701_Config
 
-            pblnRes = frmWED701_Config.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC711)
+            pblnRes = frmWED701_Config.FunBlnGetBDDadosCanal(CShort(trwWED701Config.SelectedNode.Index + 1))
             If pblnRes = False Then
                 MsgBox("Não foi possível salvar os dados do canal: " & fintCanalCopiadoWUC711, MsgBoxStyle.Critical)
             End If
@@ -622,12 +622,17 @@ Public Class frmWED701_Explorer
         If MnuColarTodos.CheckState = CheckState.Checked Then
             Dim pblnRes As Boolean
             pblnRes = FunBlnColarTodosCanais()
-
-            'leitura para o formulário de configuração
-            pblnRes = frmWED701_Config.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC711)
             If pblnRes = False Then
                 MsgBox("Não foi possível concluir a operação.", MsgBoxStyle.Critical)
-                MnuColar.CheckState = CheckState.Unchecked
+                MnuColarTodos.CheckState = CheckState.Unchecked
+                Exit Sub
+            End If
+
+            'leitura para o formulário de configuração
+            pblnRes = frmWED701_Config.FunBlnGetBDDadosCanal(CShort(trwWED701Config.SelectedNode.Index + 1))
+            If pblnRes = False Then
+                MsgBox("Não foi possível concluir a operação.", MsgBoxStyle.Critical)
+                MnuColarTodos.CheckState = CheckState.Unchecked
                 Exit Sub
             End If
 
