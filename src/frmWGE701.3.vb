@@ -295,8 +295,8 @@ Partial Friend Class frmWGE701
                         End If
                     ElseIf byt_TipoEq = 26 Then
                         ' Type 26 carries only the serial number and firmware (31 to 35) plus a
-                        ' 4-byte gateway address. The gateway sits at 27 for firmware with major
-                        ' >= 2 and minor >= 3, and at 37 otherwise.
+                        ' 4-byte gateway address. The gateway sits at 27 for firmware 2.3 or
+                        ' newer, and at 37 otherwise.
                         Device_IP = Mid(str_data, 13, 4)
                         Device_MAC = Mid(str_data, 17, 6)
                         Device_Mask = Mid(str_data, 23, 4)
@@ -312,7 +312,7 @@ Partial Friend Class frmWGE701
                         intFirmV_revision(0) = Asc(Mid(str_data, 35, 1))
 
 
-                        If (intFirmV_major(0) >= 2 And intFirmV_minor(0) >= 3) Then
+                        If (intFirmV_major(0) > 2 Or (intFirmV_major(0) = 2 And intFirmV_minor(0) >= 3)) Then
                             Str_Gateway = Mid(str_data, 27, 4)
                         Else
                             Str_Gateway = Mid(str_data, 37, 4)
@@ -669,7 +669,7 @@ Partial Friend Class frmWGE701
 
             End If
             '-------------------------------------------------------------
-            If byt_TipoEq = 26 And intFirmV_major(0) >= 2 And intFirmV_minor(0) >= 3 Then  'SE10 V2.3 or newer
+            If byt_TipoEq = 26 And (intFirmV_major(0) > 2 Or (intFirmV_major(0) = 2 And intFirmV_minor(0) >= 3)) Then  'SE10 V2.3 or newer
                 ' Type 26 with firmware of at least this level stores zero serial settings and its
                 ' gateway. Older type 26 replies go through the loop below with the zero
                 ' placeholders made above.
