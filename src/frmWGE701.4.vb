@@ -79,8 +79,8 @@ Partial Friend Class frmWGE701
             tmrSendCmd.Enabled = False
 
             MsgBox("Please, it is necessary to select the Ethernet interface!", MsgBoxStyle.Exclamation)
-            ' With no interface selected, both timers stop, but this tick still binds to the
-            ' default address and sends once.
+            ' With no interface selected, both timers stop and this tick ends without sending.
+            Exit Sub
             SckUDP.Bind()
         Else
             SckUDP.Bind(DiscoveryPort, gstrIP_InterfaceSel)
@@ -93,9 +93,9 @@ HANDLER:
         'SE A PORTA CORRENTE (4049) ESTIVER SENDO USADA POR ALGUM OUTRO
         'APLICATIVO, INCREMENTA O NUMERO DA PORTA PARA TENTAR LOCALIZAR 
         'OS DISPOSITIVOS CONECTADOS A VÁRIOS CLIENTES ETHERNET-SERIAIS
-        If Err.Number = 10049 Then
-            ' Error 10049 means the address could not be bound. The next tick tries the following
-            ' local port.
+        If Err.Number = 10048 Or Err.Number = 10049 Then
+            ' Error 10048 means the port is in use and 10049 means the address could not be
+            ' bound. The next tick tries the following local port.
             DiscoveryPort = DiscoveryPort + 1
         End If
     End Sub
@@ -175,8 +175,8 @@ HANDLER:
             If typDataCurrent(0, sIndexNode).ID = GE_ECR_ID Then
                 fnUDOffsetCmd(sMode).Value = typDataCurrent(sMode, sIndexNode).OffsetCmd
             End If
-            ' Each firmware part is compared on its own, so 1.1.30 passes and 2.0.10 does not.
-            If typDataCurrent(0, sIndexNode).ID = WGE804_ID And typDataCurrent(0, sIndexNode).FirmV.Major >= 1 And typDataCurrent(0, sIndexNode).FirmV.Minor >= 0 And typDataCurrent(0, sIndexNode).FirmV.Revision >= 25 Then
+            ' The firmware is compared as a whole version, so 1.1.10 and 2.0.10 pass and 1.0.10 does not.
+            If typDataCurrent(0, sIndexNode).ID = WGE804_ID And (typDataCurrent(0, sIndexNode).FirmV.Major > 1 Or (typDataCurrent(0, sIndexNode).FirmV.Major = 1 And (typDataCurrent(0, sIndexNode).FirmV.Minor > 0 Or typDataCurrent(0, sIndexNode).FirmV.Revision >= 25))) Then
                 fnUDKeepAlive(sMode).Value = typDataCurrent(sMode, sIndexNode).KeepAlive
             End If
 
@@ -252,9 +252,9 @@ HANDLER:
             lblMode_C3.Visible = False
             lblMode_C4.Visible = False
         ElseIf typDataCurrent(0, sIndexNode).ID = WGE804_ID Then
-            ' Same part-by-part firmware test as above. Only the keep-alive controls depend on it,
+            ' Same firmware test as above. Only the keep-alive controls depend on it,
             ' and port 1's mode is shown either way.
-            If typDataCurrent(0, sIndexNode).FirmV.Major >= 1 And typDataCurrent(0, sIndexNode).FirmV.Minor >= 0 And typDataCurrent(0, sIndexNode).FirmV.Revision >= 25 Then
+            If typDataCurrent(0, sIndexNode).FirmV.Major > 1 Or (typDataCurrent(0, sIndexNode).FirmV.Major = 1 And (typDataCurrent(0, sIndexNode).FirmV.Minor > 0 Or typDataCurrent(0, sIndexNode).FirmV.Revision >= 25)) Then
                 cmdUploadConfig.Visible = True
                 fcmbFlagByPass(0).Visible = True
                 lblMode_C1.Visible = True
