@@ -358,19 +358,21 @@ Partial Friend Class frmWGE701
     Private Sub cmdEnviar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdEnviar.Click
         'Faz a validação de todos os dados de configuração.
 
-        If typDataCurrent(0, gintIndexNode).ID = 20 Or typDataCurrent(0, gintIndexNode).ID = 33 Then
-            ' The user has already seen the error inside Fun_BlnCheckAddress, so this only aborts.
-            ' The timers and caption are left as they were.
-            If Fun_BlnCheckAddress(typDataCurrent(0, gintIndexNode).ID) Then 'Valida os endereços dos escravos.
+        If cmdEnviar.Text = "Send" Then
+            If typDataCurrent(0, gintIndexNode).ID = 20 Or typDataCurrent(0, gintIndexNode).ID = 33 Then
+                ' The user has already seen the error inside Fun_BlnCheckAddress, so this only aborts.
+                ' The timers and caption are left as they were.
+                If Fun_BlnCheckAddress(typDataCurrent(0, gintIndexNode).ID) Then 'Valida os endereços dos escravos.
+                    Exit Sub
+                End If
+            End If
+
+            ' The address check and the general validation both run before the Send/Stop toggle,
+            ' only when the caption says "Send".
+            If Fun_ValidarTodosDados() = False Then
+                MsgBox("Wrong data! It is not possible to continue. Tracking: cmdEnviar_Click", MsgBoxStyle.Critical)
                 Exit Sub
             End If
-        End If
-
-        ' The address check and the general validation both run before the Send/Stop toggle, on
-        ' every click, whatever the caption says.
-        If Fun_ValidarTodosDados() = False Then
-            MsgBox("Wrong data! It is not possible to continue. Tracking: cmdEnviar_Click", MsgBoxStyle.Critical)
-            Exit Sub
         End If
 
         ' This compares against the literal caption. Changing the button text in the designer
