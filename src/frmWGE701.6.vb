@@ -67,7 +67,7 @@ Partial Friend Class frmWGE701
                     ArrayEndFinal(intCount) = Chr(fnUDEndFinal(intCount).Value)
                 End If
 
-                If (typDataCurrent(0, gintIndexNode).ID <> 21 And typDataCurrent(0, gintIndexNode).FirmV.Minor >= 2) Or typDataCurrent(0, gintIndexNode).ID = 33 Then
+                If (typDataCurrent(0, gintIndexNode).ID <> 21 And typDataCurrent(0, gintIndexNode).ID <> 35 And typDataCurrent(0, gintIndexNode).FirmV.Minor >= 2) Or typDataCurrent(0, gintIndexNode).ID = 33 Then
                     ' Each channel's bypass choice sets one bit of a single byte, with bit n
                     ' belonging to channel n. For example, channels 0 and 2 set give 1 + 4 = 5.
                     nValorSwitch = nValorSwitch + CInt(fcmbFlagByPass(intCount).SelectedIndex * 2 ^ intCount)
@@ -365,7 +365,7 @@ Partial Friend Class frmWGE701
             gobjFileStatus.FileOpened = False
             frmMain.sub_AjustaMenuToolBar(frmMain.mnuFileSaveAs, Nothing, False, Nothing, Nothing, Nothing, Nothing, Nothing)
 
-            Dim frmFilhos() As Form = MdiChildren
+            Dim frmFilhos() As Form = frmMain.MdiChildren
             Dim intIndice As Integer = 0
             gobjFileStatus.FilePath = ""
             gstrucPropTela = Nothing
@@ -373,7 +373,7 @@ Partial Friend Class frmWGE701
                 intIndice = 0
             End If
             For intIndice = 0 To frmFilhos.Length - 1
-                frmFilhos(intIndice).Close()
+                If frmFilhos(intIndice) IsNot Me Then frmFilhos(intIndice).Close()
             Next
             For Each frmAberto As Form In My.Application.OpenForms
                 If frmAberto.Name = "frmReportViewer" Then
