@@ -67,6 +67,7 @@ Partial Friend Class frmWGE701
             strDescrEquip = objDBTabTrab.Fields("Nome").Value.ToString
         End If
         frmMain.Text = "Equipamento - [" & strDescrEquip & "]"
+        objDBTabTrab.Close()
 
 
         Dim shtCanalLidoAtual As Short
@@ -81,6 +82,7 @@ Partial Friend Class frmWGE701
             shtQtdeAnaEntradas = objDBTabProp.Fields("QtdeAnaEntradas").Value
             shtQtdeAlarmesCanal = objDBTabProp.Fields("QtdeAlarmesCanal").Value
         End If
+        objDBTabProp.Close()
 
 
         ' The working table names are built from Nome, e.g. Nome "XY" gives XY_Config, XY_Alarm
@@ -222,6 +224,7 @@ Partial Friend Class frmWGE701
             strDescrEquip = objDBTabTrab.Fields("Nome").Value.ToString
         End If
         frmMain.Text = "Equipamento - [" & strDescrEquip & "]"
+        objDBTabTrab.Close()
 
         '-------------------------------------------------------------------------------
         ' Configura novos dados de tempo em uploads de configuração, dado um signoficado
@@ -241,8 +244,8 @@ Partial Friend Class frmWGE701
 
 
             ' Each of rules 1 to 4 gets a five-hour window from now, e.g. at 14:00 the start is
-            ' 14:00 and the end 19:00. Hora_Final keeps the full date and time, so from 19:00 on
-            ' it falls on the next day while Data_Final stays on today.
+            ' 14:00 and the end 19:00. Hora_Final keeps the full date and time, and Data_Final takes
+            ' the date of that end time, so from 19:00 on both fall on the next day.
             Dim tsdiffence As TimeSpan = New TimeSpan(5, 0, 0)
             For i As Short = 1 To 4
                 ' Rule numbers 1 to 4 are fixed; a rule with no row is skipped, and only the first
@@ -254,7 +257,7 @@ Partial Friend Class frmWGE701
                     setdb.Edit()
                     setdb.Fields("Data_Inicial").Value = System.DateTime.Today
                     setdb.Fields("Hora_Inicial").Value = Now
-                    setdb.Fields("Data_Final").Value = System.DateTime.Today
+                    setdb.Fields("Data_Final").Value = (Now + tsdiffence).Date
                     setdb.Fields("Hora_Final").Value = Now + tsdiffence
                     setdb.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
 
@@ -449,10 +452,9 @@ Partial Friend Class frmWGE701
                 Me.fcmbFlagByPass(tabIndex).SelectedIndex = typDataCurrent(tabIndex, intIndexNode).FlagByPass
 
                 If typDataCurrent(0, intIndexNode).ID = 35 Then
-                    ' For ID 35 the value flows the other way from the lines above: the port's
-                    ' stored OffsetCmd is overwritten with whatever fnUDOffsetCmd for this tab
-                    ' currently shows.
-                    typDataCurrent(tabIndex, intIndexNode).OffsetCmd = fnUDOffsetCmd(tabIndex).Value
+                    ' For ID 35 the port's stored OffsetCmd is shown in fnUDOffsetCmd for this
+                    ' tab, like the values above.
+                    fnUDOffsetCmd(tabIndex).Value = typDataCurrent(tabIndex, intIndexNode).OffsetCmd
                     lblOffsetCmd.Visible = True
                     nUDOffset_cmd.Visible = True
                 Else
