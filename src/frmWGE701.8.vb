@@ -186,13 +186,13 @@ Partial Class frmWGE701
     End Sub
 
     ''' <summary>
-    ''' Mode 2 needs ID 21, major version at least 1 and revision at least 25. Minor is not checked.
+    ''' Mode 2 needs ID 21 and firmware version 1.0.25 or later, compared as major, then minor, then revision.
     ''' </summary>
     Private Sub cmbMode_C4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMode_C4.SelectedIndexChanged
         If cmbMode_C4.SelectedIndex = 2 Then
             ' gintIndexNode is set only when a channel tab changes, so the device checked is the
             ' one current at the last tab switch.
-            If Not (typDataCurrent(0, gintIndexNode).ID = 21 And typDataCurrent(0, gintIndexNode).FirmV.Major >= 1 And typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25) Then
+            If Not (typDataCurrent(0, gintIndexNode).ID = 21 And (typDataCurrent(0, gintIndexNode).FirmV.Major > 1 Or (typDataCurrent(0, gintIndexNode).FirmV.Major = 1 And (typDataCurrent(0, gintIndexNode).FirmV.Minor > 0 Or typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25)))) Then
                 MsgBox("Função não disponível para esta versão de firmware.", vbExclamation)
                 ' Resetting to 0 raises this handler again, but it stops there because 0 is not 2.
                 cmbMode_C4.SelectedIndex = 0
@@ -202,7 +202,7 @@ Partial Class frmWGE701
 
     Private Sub cmbMode_C1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMode_C1.SelectedIndexChanged
         If cmbMode_C1.SelectedIndex = 2 Then
-            If Not (typDataCurrent(0, gintIndexNode).ID = 21 And typDataCurrent(0, gintIndexNode).FirmV.Major >= 1 And typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25) Then
+            If Not (typDataCurrent(0, gintIndexNode).ID = 21 And (typDataCurrent(0, gintIndexNode).FirmV.Major > 1 Or (typDataCurrent(0, gintIndexNode).FirmV.Major = 1 And (typDataCurrent(0, gintIndexNode).FirmV.Minor > 0 Or typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25)))) Then
                 MsgBox("Função não disponível para esta versão de firmware.", vbExclamation)
                 cmbMode_C1.SelectedIndex = 0
             End If
@@ -211,7 +211,7 @@ Partial Class frmWGE701
 
     Private Sub cmbMode_C2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMode_C2.SelectedIndexChanged
         If cmbMode_C2.SelectedIndex = 2 Then
-            If Not (typDataCurrent(0, gintIndexNode).ID = 21 And typDataCurrent(0, gintIndexNode).FirmV.Major >= 1 And typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25) Then
+            If Not (typDataCurrent(0, gintIndexNode).ID = 21 And (typDataCurrent(0, gintIndexNode).FirmV.Major > 1 Or (typDataCurrent(0, gintIndexNode).FirmV.Major = 1 And (typDataCurrent(0, gintIndexNode).FirmV.Minor > 0 Or typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25)))) Then
                 MsgBox("Função não disponível para esta versão de firmware.", vbExclamation)
                 cmbMode_C2.SelectedIndex = 0
             End If
@@ -220,7 +220,7 @@ Partial Class frmWGE701
 
     Private Sub cmbMode_C3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMode_C3.SelectedIndexChanged
         If cmbMode_C3.SelectedIndex = 2 Then
-            If Not (typDataCurrent(0, gintIndexNode).ID = 21 And typDataCurrent(0, gintIndexNode).FirmV.Major >= 1 And typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25) Then
+            If Not (typDataCurrent(0, gintIndexNode).ID = 21 And (typDataCurrent(0, gintIndexNode).FirmV.Major > 1 Or (typDataCurrent(0, gintIndexNode).FirmV.Major = 1 And (typDataCurrent(0, gintIndexNode).FirmV.Minor > 0 Or typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25)))) Then
                 MsgBox("Função não disponível para esta versão de firmware.", vbExclamation)
                 cmbMode_C3.SelectedIndex = 0
             End If
