@@ -59,7 +59,7 @@ Public Class frmWGE701_Interfaces
                     Exit For
                 End If
             Next
-        Else
+        ElseIf Me.dgViewInterfaces.Rows.Count > 0 Then
             fintIndexRow = 0
             gstrIP_InterfaceSel = Me.dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
             Me.dgViewInterfaces.Rows(fintIndexRow).Selected = True
