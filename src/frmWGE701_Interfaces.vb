@@ -24,7 +24,9 @@ Public Class frmWGE701_Interfaces
         Next
         ' Runs on every close, including the one from Exit, so the global always holds the IP of
         ' the row in view.
-        gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+        If fintIndexRow < dgViewInterfaces.Rows.Count Then
+            gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+        End If
     End Sub
 
     Private Sub frmWGE701_Interfaces_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -48,7 +50,10 @@ Public Class frmWGE701_Interfaces
                 Dim row() As String = {ipAddrs(0).ToString(), _MObject("MacAddress").ToString(), _MObject("Description").ToString()}
                 dgViewInterfaces.Rows.Add(row)
             End If
+            _MObject.Dispose()
         Next
+        _MCollection.Dispose()
+        _MClass.Dispose()
 
         ' Reselect the earlier choice by its IP text. With no match nothing is selected and
         ' fintIndexRow keeps its value.
@@ -65,10 +70,12 @@ Public Class frmWGE701_Interfaces
         Else
             ' No earlier choice, so the first listed adapter becomes the default.
             fintIndexRow = 0
-            gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
-            dgViewInterfaces.Rows(fintIndexRow).Selected = True
-            gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
-            lblIPSelecionado.Text = gstrIP_InterfaceSel
+            If dgViewInterfaces.Rows.Count > 0 Then
+                gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+                dgViewInterfaces.Rows(fintIndexRow).Selected = True
+                gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+                lblIPSelecionado.Text = gstrIP_InterfaceSel
+            End If
         End If
 
     End Sub
@@ -93,13 +100,18 @@ Public Class frmWGE701_Interfaces
                 Dim row() As String = {ipAddrs(0).ToString(), _MObject("MacAddress").ToString(), _MObject("Description").ToString()}
                 dgViewInterfaces.Rows.Add(row)
             End If
+            _MObject.Dispose()
         Next
+        _MCollection.Dispose()
+        _MClass.Dispose()
 
         ' A refresh always drops the earlier choice and falls back to the first row.
         fintIndexRow = 0
-        dgViewInterfaces.Rows(fintIndexRow).Selected = True
-        gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
-        lblIPSelecionado.Text = gstrIP_InterfaceSel
+        If dgViewInterfaces.Rows.Count > 0 Then
+            dgViewInterfaces.Rows(fintIndexRow).Selected = True
+            gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+            lblIPSelecionado.Text = gstrIP_InterfaceSel
+        End If
 
     End Sub
 
@@ -110,7 +122,9 @@ Public Class frmWGE701_Interfaces
             Exit For
         Next
 
-        gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+        If fintIndexRow < dgViewInterfaces.Rows.Count Then
+            gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+        End If
         
         ' Only this button updates the main window's status text. Closing the form another way
         ' updates just the global.
@@ -153,8 +167,10 @@ Public Class frmWGE701_Interfaces
             Exit For
         Next
 
-        gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
-        lblIPSelecionado.Text = gstrIP_InterfaceSel
+        If fintIndexRow < dgViewInterfaces.Rows.Count Then
+            gstrIP_InterfaceSel = dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+            lblIPSelecionado.Text = gstrIP_InterfaceSel
+        End If
 
     End Sub
 End Class

@@ -46,6 +46,10 @@ Namespace Global.System.Management
             Next
             Return New ManagementObjectCollection(lst)
         End Function
+
+        ''' <summary>WMI releases the class here; the stand-in holds nothing to release.</summary>
+        Public Sub Dispose()
+        End Sub
     End Class
 
     Public Class ManagementObjectCollection
@@ -64,6 +68,11 @@ Namespace Global.System.Management
         Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
             Return mItems.GetEnumerator()
         End Function
+
+        ''' <summary>Releases the objects it holds.</summary>
+        Public Sub Dispose()
+            mItems.Clear()
+        End Sub
     End Class
 
     Public Class ManagementObject
@@ -75,6 +84,11 @@ Namespace Global.System.Management
                 Return Props(propertyName)
             End Get
         End Property
+
+        ''' <summary>Releases the properties it holds.</summary>
+        Public Sub Dispose()
+            Props.Clear()
+        End Sub
     End Class
 
 End Namespace
