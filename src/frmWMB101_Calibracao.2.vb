@@ -114,7 +114,7 @@ Public Class frmWMB101_Calibracao
 
                                     Exit For
 
-                                ElseIf Not Asc(Mid(strBufferIn, 2, 1)) = 192 Then
+                                ElseIf Asc(Mid(strBufferIn, 2, 1)) = 192 Then
 
                                 Else
                                     System.Windows.Forms.Application.UseWaitCursor = False
@@ -186,7 +186,7 @@ fim:
             ' Every calibration frame has the same layout: device ID, "@", password high byte,
             ' password low byte, command code, then three parameter bytes. For example, password
             ' 1234 is sent as Chr(4) & Chr(210), because 4 * 256 + 210 = 1234.
-            strBufferOut = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMB101 \ 256) & Chr(gintSenhaCalibWMB101 Mod 256) & Chr(20) & vbNullChar & vbNullChar
+            strBufferOut = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMB101 \ 256) & Chr(gintSenhaCalibWMB101 Mod 256) & Chr(20) & vbNullChar & vbNullChar & vbNullChar
 
             gAsyncCmmdSend(lngCmmdSeqOnLineComm).Buffer = strBufferOut
             gAsyncCmmdSend(lngCmmdSeqOnLineComm).TimeOut = 1000
@@ -490,7 +490,7 @@ fim:
                 txt1mAEntCorrente.Text = pintValor
             Case 6
                 sngDiferenca = (1000 - pintValor) / 100
-                If sngDiferenca > 10 Or sngDiferenca < 10 Then
+                If sngDiferenca > 0.05 Or sngDiferenca < -0.05 Then
                     txtCalibrarSaidaTensao.BackColor = DefColorError
                 Else
                     txtCalibrarSaidaTensao.BackColor = DefColorOK
@@ -498,7 +498,7 @@ fim:
                 txtCalibrarSaidaTensao.Text = pintValor / 100
             Case 7
                 sngDiferenca = (2000 - pintValor) / 100
-                If sngDiferenca > 20 Or sngDiferenca < 20 Then
+                If sngDiferenca > 0.05 Or sngDiferenca < -0.05 Then
                     txtCaliSaidaCorrente.BackColor = DefColorError
                 Else
                     txtCaliSaidaCorrente.BackColor = DefColorOK
