@@ -518,7 +518,7 @@ eFunBln_WMB101_Calibrar_Error:
 
                 TelaCal = (1000 - pintValor) / 100
 
-                If ((TelaCal > 10) Or (TelaCal < 10)) Then
+                If ((TelaCal > 0) Or (TelaCal < 0)) Then
                     txtCalibrarSaidaTensao.BackColor = DefColorError
                 Else
                     txtCalibrarSaidaTensao.BackColor = DefColorOK
@@ -531,7 +531,7 @@ eFunBln_WMB101_Calibrar_Error:
                 '20mA
                 TelaCal = (2000 - pintValor) / 100
 
-                If ((TelaCal > 20) Or (TelaCal < 20)) Then
+                If ((TelaCal > 0) Or (TelaCal < 0)) Then
                     txtCaliSaidaCorrente.BackColor = DefColorError
                 Else
                     txtCaliSaidaCorrente.BackColor = DefColorOK
