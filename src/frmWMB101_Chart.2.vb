@@ -233,9 +233,9 @@ Public Class frmWMB101_Chart
                 End If
                 Me.txtAxisX.Text = dtpData.ToString
             End If
-            rs.Close()
-            db.Close()
         End If
+        rs.Close()
+        db.Close()
         Me.XAxisTextBox.Text = CStr(Date.FromOADate(m_HorizontalAxisCursor.Value))
         Me.YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString()
         Me.fblnCameFromScroll = False
@@ -291,6 +291,9 @@ Public Class frmWMB101_Chart
         Dim logging_End As DateTime
         Dim logging_Begin As DateTime
         Try
+            If Me.fblnCameFromScroll Then
+                Exit Sub
+            End If
             ' Update the DateTime scale within the current date/times intervals
 
             ' Determine the selected unit size
@@ -748,6 +751,10 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
         End If
         Exit Function 'Para não entrar na area de erro
 err_Proc:
+        On Error GoTo -1
+        On Error Resume Next
+        If Not rs Is Nothing Then rs.Close()
+        If Not db Is Nothing Then db.Close()
     End Function
     ''' <summary>
     ''' Clearing the path stops FunblnUpdateChartWMB101 from logging and makes cmdIniciar ask for a
@@ -794,7 +801,9 @@ err_Proc:
         NlineEntrada.XValues.Clear()
         NlineEntrada.XValues.FillFromDataTable(TabelaTemp, "Date_Time")
 
+        NlineSaida.Values.Clear()
         NlineSaida.Values.FillFromDataTable(TabelaTemp, "Saida")
+        NlineSaida.XValues.Clear()
         NlineSaida.XValues.FillFromDataTable(TabelaTemp, "Date_Time")
         Call Me.AjusteScalaEixos()
 
@@ -876,7 +885,9 @@ err_Proc:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(TabelaTemp, "Date_Time")
 
+            NlineSaida.Values.Clear()
             NlineSaida.Values.FillFromDataTable(TabelaTemp, "Saida")
+            NlineSaida.XValues.Clear()
             NlineSaida.XValues.FillFromDataTable(TabelaTemp, "Date_Time")
             Call Me.AjusteScalaEixos()
 
@@ -1218,8 +1229,8 @@ err_Proc:
                     rs.MoveLast()
                 End If
                 rs.Close()
-                db.Close()
             End If
+            db.Close()
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
@@ -1619,21 +1630,23 @@ err_Proc:
     ''' </summary>
     Private Sub NButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NButton1.Click
         Try
-            Dim pageSetup As New System.Windows.Forms.PageSetupDialog()
-            pageSetup.PrinterSettings = Me.m_PrintDocument.PrinterSettings
-            pageSetup.PageSettings = Me.m_PrintDocument.DefaultPageSettings
-            If (pageSetup.ShowDialog() = System.Windows.Forms.DialogResult.Cancel) Then
-                Return
-            End If
+            Using pageSetup As New System.Windows.Forms.PageSetupDialog()
+                pageSetup.PrinterSettings = Me.m_PrintDocument.PrinterSettings
+                pageSetup.PageSettings = Me.m_PrintDocument.DefaultPageSettings
+                If (pageSetup.ShowDialog() = System.Windows.Forms.DialogResult.Cancel) Then
+                    Return
+                End If
 
-            ' the user clicked Ok - so set the settings chosen 
-            ' in the page setup dialog
-            Me.m_PrintDocument.PrinterSettings = pageSetup.PrinterSettings
-            Me.m_PrintDocument.DefaultPageSettings = pageSetup.PageSettings
+                ' the user clicked Ok - so set the settings chosen 
+                ' in the page setup dialog
+                Me.m_PrintDocument.PrinterSettings = pageSetup.PrinterSettings
+                Me.m_PrintDocument.DefaultPageSettings = pageSetup.PageSettings
+            End Using
 
-            Dim printPreviewDialog As New System.Windows.Forms.PrintPreviewDialog()
-            printPreviewDialog.Document = Me.m_PrintDocument
-            printPreviewDialog.ShowDialog()
+            Using printPreviewDialog As New System.Windows.Forms.PrintPreviewDialog()
+                printPreviewDialog.Document = Me.m_PrintDocument
+                printPreviewDialog.ShowDialog()
+            End Using
         Catch exc As Exception
 
             System.Windows.Forms.MessageBox.Show(exc.Message)
