@@ -81,13 +81,14 @@ Partial Public Class frmWMB101_ConfigR
     ''' </summary>
     Private Function FunBlnInicializaWMB101() As Boolean
 
+        Dim curRecordset As OleDb.OleDbDataReader = Nothing
+        Dim conTmp As New OleDb.OleDbConnection
+        Dim comTmp As New OleDb.OleDbCommand
+
         Try
 
             Dim auxStr As String = GetStrings(392 + gintLanguage)
-            Dim curRecordset As OleDb.OleDbDataReader
             Dim strSql As String = Nothing
-            Dim conTmp As New OleDb.OleDbConnection
-            Dim comTmp As New OleDb.OleDbCommand
 
             With conTmp
                 '
@@ -179,6 +180,10 @@ Partial Public Class frmWMB101_ConfigR
         Catch ex As Exception
             Exit Function
 
+        Finally
+            If curRecordset IsNot Nothing Then curRecordset.Close()
+            comTmp.Dispose()
+            conTmp.Dispose()
         End Try
 
     End Function
@@ -534,8 +539,7 @@ Partial Public Class frmWMB101_ConfigR
             Else
                 optVSegComRampa.Checked = True
                 nUDVSegComRampa.Enabled = True
-                auxSingle = auxSingle / 100
-                nUDVSegComRampa.Value = auxSingle
+                nUDVSegComRampa.Value = nUDVSegComRampa.Minimum
             End If
 
             'SEG Valor de Segurança
@@ -940,6 +944,7 @@ Partial Public Class frmWMB101_ConfigR
         ' FunBlnUpdateControlsWMB101.
         If optReleSaidaOU.Checked Then
             'pode ser um misto de condições, onde as condições podem ser somadas nas configurações a seguir
+            auxSingle = -1
 
             If chkSaidaRele_EntDig.Checked Then
                 auxSingle = 0
@@ -991,7 +996,9 @@ Partial Public Class frmWMB101_ConfigR
             End If
         End If
 
-        If Not MDBFunInt_UpdateConfigWMB101("FRA", auxSingle) > 0 Then
+        If auxSingle = -1 Then
+            blnTudoOK = False
+        ElseIf Not MDBFunInt_UpdateConfigWMB101("FRA", auxSingle) > 0 Then
             blnTudoOK = False
         End If
 
