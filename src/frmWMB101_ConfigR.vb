@@ -46,7 +46,7 @@ Public Class frmWMB101_ConfigR
 		fUpDowSetPoint(1) = nUpDowSetPoint1
 		
 		Call FunBlnInicializaWMB101()
-		Call FunBlnUpdateControlsWMB101()
+		If FunBlnUpdateControlsWMB101() = False Then MsgBox("Não foi possível carregar a configuração!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
 	End Sub
 	
 	''' <summary>
@@ -69,6 +69,9 @@ Public Class frmWMB101_ConfigR
 	End Sub
 	
 	Private Function FunBlnInicializaWMB101() As Boolean
+		Dim oleDBConstConnection As New System.Data.OleDb.OleDbConnection
+		Dim oleDBConstCommand As New System.Data.OleDb.OleDbCommand
+		Dim oleDBConstReader As System.Data.OleDb.OleDbDataReader = Nothing
 		Try
 			Dim strMnemonico As String
 			Dim strSQLConst As String
@@ -76,9 +79,6 @@ Public Class frmWMB101_ConfigR
 			Dim strLigacao As String
 			Dim strId As String
 			Dim oleDataAdapter As OleDbDataAdapter
-			Dim oleDBConstConnection As New System.Data.OleDb.OleDbConnection
-			Dim oleDBConstCommand As New System.Data.OleDb.OleDbCommand
-			Dim oleDBConstReader As System.Data.OleDb.OleDbDataReader
 			Dim oleDbCOnstState As System.Data.ConnectionState
 			Dim strLanguage As String
 			
@@ -168,6 +168,11 @@ Public Class frmWMB101_ConfigR
 			
 		Catch ex As Exception
 			Debug.Print("Erro: " & ex.Message)
+			If oleDBConstReader IsNot Nothing Then oleDBConstReader.Close()
+			oleDBConstConnection.Close()
+			oleDBConstConnection.Dispose()
+			oleDBConstCommand.Dispose()
+			MsgBox("Erro: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
 		End Try
 	End Function
 	
@@ -454,7 +459,7 @@ Public Class frmWMB101_ConfigR
 				optVSegComRampa.Checked = True
 				nUDVSegComRampa.Enabled = True
 				sngValor = sngValor / 100
-				nUDVSegComRampa.Value = sngValor
+				nUDVSegComRampa.Value = nUDVSegComRampa.Minimum
 			End If
 			
 			strSQL = "SELECT * FROM [WMB101_Config] WHERE Mnemonico = 'SEG' ;"
@@ -731,7 +736,7 @@ Public Class frmWMB101_ConfigR
 		End If
 		
 		sngValor = CSng(Math.Round(fUpDowSetPoint(1).Value, intIndPDecEN))
-		If (fUpDowSetPoint(1).Value < 0) Then sngValor = CSng(65536 - (fUpDowSetPoint(1).Value * -1))
+		If (sngValor < 0) Then sngValor = 65536 - (sngValor * -1)
 		intret = MDBFunInt_UpdateConfigWMB101("SPA", sngValor)
 		If (intret > 0) Then
 		Else
