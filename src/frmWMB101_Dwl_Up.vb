@@ -11,10 +11,11 @@ Public Class frmWMB101_Dwl_Up
             ' Any open configuration form is saved and refreshed before the command is queued.
             If MGE_CheckIsFormOpened("frmWMB101_ConfigR") Then
                 blnSalvo = frmWMB101_ConfigR.FunBlnSalvarConfigDB_WMB101()
-                blnSalvo = frmWMB101_ConfigR.FunBlnUpdateControlsWMB101()
+                frmWMB101_ConfigR.FunBlnUpdateControlsWMB101()
                 frmWMB101_ConfigR.Show()
                 If blnSalvo = False Then
                     MsgBox("Não foi possível salvar os dados da configuração.", MsgBoxStyle.Critical)
+                    Exit Sub
 
                 End If
             End If
