@@ -104,6 +104,12 @@ Public Class frmWMB101_MonitoraStatus
 
             intParam = 1
 
+            intParamOffset = MDBFunInt_GetOffsetWMB101("REL")
+            If intParamOffset < 0 Then
+                MsgBox("Erro ao processar o comando.", vbCritical)
+                Exit Sub
+            End If
+
             ' The relay value is saved before anything is queued, so a failed save queues nothing.
             If Not MDBFunInt_UpdateConfigWMB101("REL", intParam) > 0 Then
                 MsgBox("Não foi possível processar o comando.", vbCritical)
@@ -112,7 +118,6 @@ Public Class frmWMB101_MonitoraStatus
                 ' Grows the send queue by one and fills the new last slot.
                 lngQntCmmdSerSend = UBound(gAsyncCmmdSend) + 1
                 ReDim Preserve gAsyncCmmdSend(lngQntCmmdSerSend)
-                intParamOffset = MDBFunInt_GetOffsetWMB101("REL")
                 If intParamOffset > -1 Then
                     ' Six bytes: gbytID, byte 6, then register offset and value, each high byte
                     ' first. Offset 300 with value 1 gives Chr(1) Chr(44) Chr(0) Chr(1).
@@ -139,13 +144,18 @@ Public Class frmWMB101_MonitoraStatus
             ' 0 stores the relay as Reset.
             intParam = 0
 
+            intParamOffset = MDBFunInt_GetOffsetWMB101("REL")
+            If intParamOffset < 0 Then
+                MsgBox("Erro ao processar o comando.", vbCritical)
+                Exit Sub
+            End If
+
             If Not MDBFunInt_UpdateConfigWMB101("REL", intParam) > 0 Then
                 MsgBox("Não foi possível processar o comando.", vbCritical)
                 Exit Sub
             Else
                 lngQntCmmdSerSend = UBound(gAsyncCmmdSend) + 1
                 ReDim Preserve gAsyncCmmdSend(lngQntCmmdSerSend)
-                intParamOffset = MDBFunInt_GetOffsetWMB101("REL")
                 If intParamOffset > -1 Then
                     gAsyncCmmdSend(lngQntCmmdSerSend).Buffer = Chr(gbytID) & Chr(6) & _
                     Chr(intParamOffset \ 256) & Chr(intParamOffset Mod 256) & Chr(intParam \ 256) & Chr(intParam Mod 256)
