@@ -109,8 +109,13 @@ Public Class frmWMB101_MonitoraStatus
         If (gintOnLineStatus And 1) <> 0 Then
             Dim lint_ValtoSend As Integer = 0
             lint_ValtoSend = 1
-            ' The stored relay value is written first. If that fails, the click ends before
-            ' anything is queued.
+            Dim lint_offsetPosition As Integer = MDBFunInt_GetOffsetWMB101("REL")
+            If lint_offsetPosition < 0 Then
+                MsgBox("Erro ao processar o comando.", MsgBoxStyle.Critical)
+                Exit Sub
+            End If
+            ' The stored relay value is written before anything is queued. If that fails, the
+            ' click ends before anything is queued.
             If MDBFunInt_UpdateConfigWMB101("REL", lint_ValtoSend) > 0 Then
             Else
                 MsgBox("Não foi possível processar o comando.", MsgBoxStyle.Critical)
@@ -127,7 +132,6 @@ Public Class frmWMB101_MonitoraStatus
             ReDim Preserve gAsyncCmmdSend(0 To lint_NumCommands)
 
             'Carga Fixa baseada no offset de cada variável
-            Dim lint_offsetPosition As Integer = MDBFunInt_GetOffsetWMB101("REL")
             If lint_offsetPosition > -1 Then
                 ' Frame layout: device ID, function code 6, then the register offset and the
                 ' value, each split into a high byte and a low byte. For example, offset 300 with
@@ -148,6 +152,11 @@ Public Class frmWMB101_MonitoraStatus
         If (gintOnLineStatus And 1) <> 0 Then
             Dim lint_ValtoSend As Integer = 0
             lint_ValtoSend = 0
+            Dim lint_offsetPosition As Integer = MDBFunInt_GetOffsetWMB101("REL")
+            If lint_offsetPosition < 0 Then
+                MsgBox("Erro ao processar o comando.", MsgBoxStyle.Critical)
+                Exit Sub
+            End If
             If MDBFunInt_UpdateConfigWMB101("REL", lint_ValtoSend) > 0 Then
             Else
                 MsgBox("Não foi possível processar o comando.", MsgBoxStyle.Critical)
@@ -163,7 +172,6 @@ Public Class frmWMB101_MonitoraStatus
             ReDim Preserve gAsyncCmmdSend(0 To lint_NumCommands)
 
             'Carga Fixa baseada no offset de cada variável
-            Dim lint_offsetPosition As Integer = MDBFunInt_GetOffsetWMB101("REL")
             If lint_offsetPosition > -1 Then
                 gAsyncCmmdSend(lint_NumCommands).Buffer = Chr(gbytID) & Chr(&H6) & Chr(lint_offsetPosition \ &H100) & Chr(lint_offsetPosition Mod &H100) & Chr(lint_ValtoSend \ &H100) & Chr(lint_ValtoSend Mod &H100)
                 gAsyncCmmdSend(lint_NumCommands).TimeOut = 1 * 1000
