@@ -449,8 +449,9 @@ err_Renamed:
         If Not txtAlarme1SP.Text.Length = 0 Then
             SubSetValue(21, txtAlarme1SP.Text)
         End If
-        txtHistereseAlarme1.Text = FunIntGetValue(22)
-        SubSetValue(22, txtHistereseAlarme1.Text)
+        If Not txtHistereseAlarme1.Text.Length = 0 Then
+            SubSetValue(22, txtHistereseAlarme1.Text)
+        End If
 
         If optAlarme2_Off.Checked Then
             SubSetValue(23, 0)
@@ -621,9 +622,8 @@ err_Renamed:
             Else
                 FunIntGetValue = 0
             End If
-        Else
-            rsTrab511.Close()
         End If
+        rsTrab511.Close()
 
     End Function
 
