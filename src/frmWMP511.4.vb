@@ -265,7 +265,8 @@ Partial Public Class frmWMP511
 
         Debug.WriteLine(intNumRecord)
 
-        rsDBWinSCADA.MoveFirst()
+        rsDBWinSCADA.Close()
+        rsDBWinSCADA = Nothing
 
         strComando = vbNullString
 
@@ -371,10 +372,10 @@ Partial Public Class frmWMP511
                                 intInicio = 1
                                 While rsDBWinSCADA.EOF = False
                                     rsDBWinSCADA.Edit()
-                                    ' valor is recomputed only when the data is longer than two
+                                    ' valor is recomputed only when the data holds at least two
                                     ' bytes; otherwise each row gets the value left from before,
                                     ' which is 0 at first.
-                                    If Len(strRCVRead) > 2 Then
+                                    If Len(strRCVRead) >= 2 Then
                                         strFromModbus = Asc(Mid(strRCVRead, intInicio, 1)) * 256 + Asc(Mid(strRCVRead, intInicio + 1, 1))
                                         'Caso seja complemento de 2
                                         If (strFromModbus And 32768) <> 0 Then
@@ -391,6 +392,7 @@ Partial Public Class frmWMP511
                                 End While
                             End If
                             rsDBWinSCADA.Close()
+                            rsDBWinSCADA = Nothing
                             ' A good block ends the retry loop, and the outer loop moves on to the
                             ' next block.
                             Exit For
@@ -455,6 +457,10 @@ Partial Public Class frmWMP511
 ' This is the same stop sequence as the other failure paths, with the generic communication error
 ' text.
 ErroMSCOMM_WMP511:
+        If rsDBWinSCADA IsNot Nothing Then
+            rsDBWinSCADA.Close()
+            rsDBWinSCADA = Nothing
+        End If
         tmrComm.Enabled = False
         MsgBox(GetStrings(99 + gintLanguage))
         gblnStopCyclicRead = True
