@@ -201,6 +201,8 @@ Partial Public Class frmWMP511
 			rs.MoveFirst()
 		End If
 		rs.MoveFirst()
+		rs.Close()
+		rs = Nothing
 		strLine = vbNullString
         'Acha numero de blocos de 100 valores(READ FOR 100 VAL)
 
@@ -320,7 +322,7 @@ Partial Public Class frmWMP511
                                     Dim Cont2 As Integer = 1
                                     Do While Not rs.EOF
                                         rs.Edit()
-                                        If Len(strMessage) > 2 Then
+                                        If Len(strMessage) >= 2 Then
                                             ' Each register arrives high byte first and is read as
                                             ' signed 16-bit two's complement, so bytes FF FE give
                                             ' &HFFFE = 65534 and are stored as -2.
@@ -340,6 +342,7 @@ Partial Public Class frmWMP511
                                     Loop
                                 End If
                                 rs.Close()
+                                rs = Nothing
                                 Exit For
                             End If
                         Else 'Erro de CRC
@@ -386,6 +389,7 @@ Partial Public Class frmWMP511
 ' Any runtime error, including database errors, ends in the same reset as a timeout and shows
 ' message 99.
 err_handler:
+        If Not rs Is Nothing Then rs.Close()
         tmrComm.Enabled = False
         MsgBox(GetStrings(99 + gintLanguage))
         gblnStopCyclicRead = True
