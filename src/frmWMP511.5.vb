@@ -72,6 +72,8 @@ Partial Public Class frmWMP511
             ' Null in either field raises a conversion error, which jumps to L0.
             val_Offset = rs.Fields("Offset").Value
             val_Valor = rs.Fields("Valor").Value
+            rs.Close()
+            rs = Nothing
             vlS1 = val_Valor
 
             strDadosTX = vbNullString
@@ -143,6 +145,7 @@ Partial Public Class frmWMP511
                 End If
             Next
         Else
+            rs.Close()
             Application.UseWaitCursor = False
             frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
@@ -168,6 +171,7 @@ Partial Public Class frmWMP511
 ' The user sees a message and the wait cursor and status bar are reset. The return value stays
 ' False.
 L0:
+        If rs IsNot Nothing Then rs.Close()
         Call MsgBox(GetStrings(99 + gintLanguage))
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
@@ -236,6 +240,8 @@ L0:
             Dim vlINPUT_Sel As Integer
             val_Offset = rs.Fields("Offset").Value
             val_Valor = rs.Fields("Valor").Value
+            rs.Close()
+            rs = Nothing
 
 
             ' The buffer is cleared before the frame is built, so no earlier content is sent.
@@ -292,6 +298,7 @@ L0:
                 End If
             Next
         Else
+            rs.Close()
             Application.UseWaitCursor = False
             frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
@@ -305,6 +312,7 @@ L0:
 
         Exit Function
 L0:
+        If rs IsNot Nothing Then rs.Close()
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False
@@ -372,6 +380,8 @@ L0:
 
             val_Offset = rs.Fields("Offset").Value
             val_Valor = rs.Fields("Valor").Value
+            rs.Close()
+            rs = Nothing
 
             strDadosTX = vbNullString
 
@@ -433,6 +443,7 @@ L0:
                 End If
             Next
         Else
+            rs.Close()
             Application.UseWaitCursor = False
             frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
@@ -460,6 +471,7 @@ L0:
         Exit Function
 ' Errors here skip the table update and the relay group enabling. The method returns False.
 L0:
+        If rs IsNot Nothing Then rs.Close()
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False
@@ -530,6 +542,8 @@ L0:
 
             val_Offset = rs.Fields("Offset").Value
             val_Valor = rs.Fields("Valor").Value
+            rs.Close()
+            rs = Nothing
 
             strDadosTX = vbNullString
 
@@ -590,6 +604,7 @@ L0:
                 End If
             Next
         Else
+            rs.Close()
             Application.UseWaitCursor = False
             frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
@@ -604,6 +619,7 @@ L0:
         Exit Function
 ' The error path shows no message. The result stays False and the relay group is left unchanged.
 L0:
+        If rs IsNot Nothing Then rs.Close()
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False
