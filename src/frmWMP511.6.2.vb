@@ -75,6 +75,8 @@ Partial Public Class frmWMP511
             ' Retira os Valores do campo
             Dim intOff As Integer = CInt(RegAtual.Value)
             Dim intVal As Integer = CInt(RegAtual2.Value)
+            orcConfig.Close()
+            orcConfig = Nothing
 
             Reles = intVal
 
@@ -157,6 +159,7 @@ Partial Public Class frmWMP511
                 End If
             Next icont
         Else
+            orcConfig.Close()
             Application.UseWaitCursor = False
             frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
@@ -183,6 +186,7 @@ Partial Public Class frmWMP511
 ' Any runtime error in the steps above lands here, for example a Valor that CInt cannot convert.
 ' The function then returns False after the message.
 ErrorHandle:
+        If orcConfig IsNot Nothing Then orcConfig.Close()
         MsgBox(GetStrings(99 + gintLanguage))
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
@@ -259,6 +263,8 @@ ErrorHandle:
             ' Retira os Valores do campo
             Dim intOff As Integer = CInt(RegAtual.Value)
             Dim intVal As Integer = CInt(RegAtual2.Value)
+            orcConfig.Close()
+            orcConfig = Nothing
 
             sTx = Nothing
 
@@ -318,6 +324,7 @@ ErrorHandle:
                 End If
             Next icont
         Else
+            orcConfig.Close()
             Application.UseWaitCursor = False
             frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
@@ -333,6 +340,7 @@ ErrorHandle:
         Exit Function
 ' Errors here return False silently, like every other failure path in this function.
 ErrorHandle:
+        If orcConfig IsNot Nothing Then orcConfig.Close()
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False
@@ -404,6 +412,8 @@ ErrorHandle:
             ' Retira os Valores do campo
             Dim intOff As Integer = CInt(RegAtual.Value)
             Dim intVal As Integer = CInt(RegAtual2.Value)
+            orcConfig.Close()
+            orcConfig = Nothing
 
             sTx_1 = Nothing
 
@@ -466,6 +476,7 @@ ErrorHandle:
                 End If
             Next icont
         Else
+            orcConfig.Close()
             Application.UseWaitCursor = False
             frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
@@ -489,6 +500,7 @@ ErrorHandle:
 
         Exit Function
 ErrorHandle:
+        If orcConfig IsNot Nothing Then orcConfig.Close()
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False
@@ -560,6 +572,8 @@ ErrorHandle:
             ' Retira os Valores do campo
             Dim intOff As Integer = CInt(RegAtual.Value)
             Dim intVal As Integer = CInt(RegAtual2.Value)
+            orcConfig.Close()
+            orcConfig = Nothing
 
             sTx_1 = Nothing
 
@@ -622,6 +636,7 @@ ErrorHandle:
                 End If
             Next icont
         Else
+            orcConfig.Close()
             Application.UseWaitCursor = False
             frmPrgBar.Close()
             frmMain.sbStatusBar_Panel3.Visible = False
@@ -639,6 +654,7 @@ ErrorHandle:
         Exit Function
 
 ErrorHandle:
+        If orcConfig IsNot Nothing Then orcConfig.Close()
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False
