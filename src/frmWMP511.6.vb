@@ -34,9 +34,11 @@ Partial Public Class frmWMP511
         last = 0
         strSQL = "SELECT * FROM WMP511_Config Where Offset = " & CStr(pintRegister) & "; "
         rsConfig = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Dim blnTemConfig As Boolean = (rsConfig.EOF = False)
+        rsConfig.Close()
         ' A register with no row in WMP511_Config sends nothing and returns False without a
         ' message.
-        If rsConfig.EOF = False Then
+        If blnTemConfig Then
 
             Sub_RxTxImg(False)
             last += 1
@@ -453,13 +455,14 @@ ErroSai:
                 ' Without a 'Senha' row the password is written to offset 28.
                 intOffset = 28
             End If
+            rsSenha.Close()
 
             Dim Senhainteiro As Integer = 0
             Dim Senhachar As String = CStr(0)
 
-            ' Non-numeric text leaves Senhachar as "0", so the frame then carries one character
-            ' instead of two.
-            If IsNumeric(txtSenha.Text) Then
+            ' Text that is not a number from 0 to 65535 leaves Senhachar as "0", so the frame
+            ' then carries one character instead of two.
+            If IsNumeric(txtSenha.Text) AndAlso CDbl(txtSenha.Text) >= 0 AndAlso CDbl(txtSenha.Text) <= 65535 Then
                 Senhainteiro = CInt(txtSenha.Text)
                 ' The password goes out high byte first, so 1234 gives Chr(4) & Chr(210). Only
                 ' values from 0 to 65535 fit the two bytes.
