@@ -330,6 +330,15 @@ Public Class frmWBT306_Explorer
                             frmmonitoracao.Focus()
                         End If
                     ElseIf ntAtual.Name = "nGrafico" Then
+                        If Not MGE_CheckIsFormOpened("frmWBT306_Chart") Then
+                            If gintOnLineStatus And 1 Then
+                                gblnShowFormGrafico = True
+                            Else
+                                frmWBT306_Chart.Show()
+                            End If
+                        Else
+                            frmWBT306_Chart.Focus()
+                        End If
                     ElseIf ntAtual.Name = "nCommunication" Then
                         If Not MGE_CheckIsFormOpened("frmWBT306_Dwl_Up") Then
                             If gintOnLineStatus And 1 Then
@@ -553,9 +562,9 @@ Public Class frmWBT306_Explorer
 
                 For i As Int16 = 0 To gstrucPropTela.Length - 1 Step 1
                     gstrucPropTela(i) = .GetValue(i)
-                    ' Open windows are renamed so that Name keeps matching the new index. Edit
-                    ' looks screens up by this name.
-                    If gstrucPropTela(i).frmTela.Visible() Then
+                    ' Every window is renamed, closed ones included, so that Name keeps matching
+                    ' the new index. Edit looks screens up by this name.
+                    If Not gstrucPropTela(i).frmTela Is Nothing Then
                         gstrucPropTela(i).frmTela.Name = "Tela_" & i
 
                     End If
