@@ -408,6 +408,16 @@ Public Class frmWBT306_Explorer
 
                         ElseIf noCurrent.Name = "nGrafico" Then
 
+                            If Not MGE_CheckIsFormOpened("frmWBT306_Chart") Then
+                                If gintOnLineStatus And CLng(2 ^ 0) Then
+                                    gblnShowFormGrafico = True
+                                Else
+                                    frmWBT306_Chart.Show()
+                                End If
+                            Else
+                                frmWBT306_Chart.Focus()
+                            End If
+
                         ElseIf noCurrent.Name = "nCommunication" Then
 
                             If Not MGE_CheckIsFormOpened("frmWBT306_Dwl_Up") Then
