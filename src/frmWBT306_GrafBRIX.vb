@@ -237,7 +237,7 @@ Partial Public Class frmWBT306_GrafBRIX
             End Try
 
         Catch ex As Exception
-            MsgBox("Error internal!", MsgBoxStyle.Critical)
+            MsgBox("Error internal!" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
