@@ -77,6 +77,7 @@ Public Class frmWBT306_GrafBRIX
             da.SelectCommand = olecmd
 
             mdtbHistorico = New DataTable
+            Try
             ' Fill opens and closes the connection itself when it is closed.
             da.Fill(mdtbHistorico)
 
@@ -94,10 +95,12 @@ Public Class frmWBT306_GrafBRIX
 
             m_Chart.Refresh()
 
-            moleconn.Dispose()
-            olecmd.Dispose()
-            da.Dispose()
-            mdtbHistorico.Dispose()
+            Finally
+                moleconn.Dispose()
+                olecmd.Dispose()
+                da.Dispose()
+                mdtbHistorico.Dispose()
+            End Try
 
         Catch ex As Exception
             MsgBox("Error internal!" & vbCrLf & ex.Message, vbCritical)
