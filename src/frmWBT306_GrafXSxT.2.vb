@@ -93,7 +93,7 @@ Public Class frmWBT306_GrafXSxT
 
             End With
 
-            m_Chart.Axis(StandardAxis.SecondaryY).ScaleConfigurator = bottomDateTimeScaleConfigurator1
+            m_Chart.Axis(StandardAxis.PrimaryX).ScaleConfigurator = bottomDateTimeScaleConfigurator1
 
             '* Creazione e caricamento delle series da visualizzare sul grafico
             '* Creation and loading of series to be displayed on the graph
@@ -108,9 +108,9 @@ Public Class frmWBT306_GrafXSxT
             testTable.Dispose()
 
         Catch ex As Exception
-            ' Any failure, such as a missing file, table or column, ends here with one generic
-            ' message and no detail.
-            MsgBox("Error internal!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            ' Any failure, such as a missing file, table or column, ends here with one message
+            ' that includes the exception detail.
+            MsgBox("Error internal!" & Environment.NewLine & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
         End Try
 
     End Sub
