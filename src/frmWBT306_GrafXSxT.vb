@@ -81,7 +81,7 @@ Public Class frmWBT306_GrafXSxT
                 .RoundToTickMin = False
 
                 ' Set the configurator
-                m_Chart.Axis(CType(2, StandardAxis)).ScaleConfigurator = m_DateTimeScaleConfigurator_XS
+                m_Chart.Axis(StandardAxis.PrimaryX).ScaleConfigurator = m_DateTimeScaleConfigurator_XS
 
             End With
 
@@ -95,9 +95,9 @@ Public Class frmWBT306_GrafXSxT
             dt.Dispose()
 
         Catch ex As Exception
-            ' Any failure, such as a missing log file, table or column, shows only this message
-            ' and leaves the chart as it was.
-            MsgBox("Error internal!", MsgBoxStyle.Critical)
+            ' Any failure, such as a missing log file, table or column, shows this message with
+            ' the exception detail and leaves the chart as it was.
+            MsgBox("Error internal!" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Exit Sub
         End Try
 
