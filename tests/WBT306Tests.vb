@@ -720,4 +720,49 @@ Public Class WBT306Tests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The communication screen's Download with a linearization cell still being edited on the
+    ''' configuration screen saves the edited value before the command is queued.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_PelaTelaDeComunicacaoLevaACelulaEmEdicao()
+        AbreWBT306()
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Mod_Comm.gintOnLineStatus = 1
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWBT306_Dwl_Up.Show()))
+            frm.dgViewLinXS.CurrentCell = frm.dgViewLinXS.Rows(1).Cells(2)
+            frm.dgViewLinXS.BeginEdit(True)
+            frm.dgViewLinXS.EditingControl.Text = "300"
+            Forms.frmWBT306_Dwl_Up.cmdDownload.PerformClick()
+            Assert.Equal(501, FamaApoio.UltimoComando().CommandIndex)
+            Assert.Equal(300.0!, FamaApoio.Valor("WBT306_Config", "LINOXS02"))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
+            Fecha("frmWBT306_Dwl_Up", "frmWBT306_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Force Rele 1 with no RSA row in _Modbus warns and leaves the send queue as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub Status_ForcaReleSemRegistroRSANaoEnfileira()
+        AbreWBT306()
+        gdbTrab.Execute("DELETE FROM WBT306_Modbus WHERE Mnemonico = 'RSA'")
+        Dim frm As frmWBT306_MonitoraStatus = Forms.frmWBT306_MonitoraStatus
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Mod_Comm.gintOnLineStatus = 1
+            Assert.Single(ProgramaTeste.FechaCaixas(Sub() frm.cmdForceRele1.PerformClick()))
+            Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
+            Fecha("frmWBT306_MonitoraStatus")
+        End Try
+    End Sub
+
 End Class
