@@ -495,6 +495,7 @@ Partial Public Class frmWCC201_Config
             strSql = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'PINSTA' ;"
             sngValorSNG = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
             If sngValorSNG <> -1 Then
+                If sngValorSNG > 32768 Then sngValorSNG = -1 * (65536 - sngValorSNG)
                 nUDPesoInstavel.Value = sngValorSNG
             Else
                 nUDPesoInstavel.Value = 1
