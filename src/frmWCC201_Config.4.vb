@@ -404,9 +404,10 @@ Partial Public Class frmWCC201_Config
 
         strBuff = ""
 
-        If (gintOnLineStatus And 1) Then
+        If (gintOnLineStatus And 1) <> 0 AndAlso cmbResetPeso.SelectedIndex >= 0 Then
 
-            ' The slot is queued only while bit 0 of the online status is set.
+            ' The slot is queued only while bit 0 of the online status is set and a reset option
+            ' is selected.
             Command = UBound(gAsyncCmmdSend) + 1
             ReDim Preserve gAsyncCmmdSend(Command)
 
