@@ -100,8 +100,9 @@ Partial Public Class frmWCC201_Config
         Dim lstrSQl As String = ""
         Dim lrstSql As DAO.Recordset
 
-        ' Bit 0 of gintOnLineStatus is the online flag; when it is clear the click queues nothing.
-        If gintOnLineStatus And 1 Then
+        ' Bit 0 of gintOnLineStatus is the online flag; when it is clear, or no action is selected,
+        ' the click queues nothing.
+        If (gintOnLineStatus And 1) <> 0 AndAlso cmbTaraDestara.SelectedIndex >= 0 Then
 
             ' The queue slot is added here, before the register lookup, and is filled at the end
             ' of this handler.
@@ -146,7 +147,7 @@ Partial Public Class frmWCC201_Config
         Dim lstrSQl As String = ""
         Dim lrstSql As DAO.Recordset
 
-        If gintOnLineStatus And 1 Then
+        If (gintOnLineStatus And 1) <> 0 AndAlso cmbResetPeso.SelectedIndex >= 0 Then
 
             i = UBound(gAsyncCmmdSend) + 1
             ReDim Preserve gAsyncCmmdSend(i)
