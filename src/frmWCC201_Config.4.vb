@@ -17,8 +17,8 @@ Partial Public Class frmWCC201_Config
         Dim intIndex As Integer
         Dim rstWC_Config As DAO.Recordset
         Dim strCmd As String
-        Dim MaxIndValue As Integer
-        Dim MinIndValue As Integer
+        Dim MaxIndValue As Decimal
+        Dim MinIndValue As Decimal
         Dim auxMaxIndValue As Integer
         Dim ValueIncremnt As Single
         Dim DecPlaceNumber As Integer
@@ -70,9 +70,9 @@ Partial Public Class frmWCC201_Config
 
             ' The stored IndMax and IndMin are in raw counts. They are divided by 10^decimals, and
             ' the step becomes 1/10^decimals. For example, IndMax 30000 with 2 decimals gives a
-            ' maximum of 300 and a step of 0.01. The limits are Integer, so a quotient is rounded
-            ' to a whole number: 12345 with 2 decimals gives 123. Any other value keeps the
-            ' unscaled limits, a zero step and no decimals.
+            ' maximum of 300 and a step of 0.01. The quotient keeps its fractional part: 12345
+            ' with 2 decimals gives 123.45. Any other value keeps the unscaled limits, a zero
+            ' step and no decimals.
             Select Case gintENGDP_WCC201
                 Case 0
                     auxMaxIndValue = 1
