@@ -698,6 +698,7 @@ Partial Public Class frmWCC201_Config
             ' An out-of-range value is reset to the maximum, not to the nearer bound, so a value
             ' below IndMin also becomes IndMax.
             If Me.nUpDwnLHigh1.Value > intIndMax Or Me.nUpDwnLHigh1.Value < intIndMin Then
+                Me.nUpDwnLHigh1.Maximum = intIndMax
                 Me.nUpDwnLHigh1.Value = intIndMax
             End If
             Me.nUpDwnLHigh1.Maximum = intIndMax
@@ -706,6 +707,7 @@ Partial Public Class frmWCC201_Config
             Me.nUpDwnLHigh1.DecimalPlaces = intMultiplicador
 
             If Me.nUpDwnLLow1.Value > intIndMax Or Me.nUpDwnLLow1.Value < intIndMin Then
+                Me.nUpDwnLLow1.Maximum = intIndMax
                 Me.nUpDwnLLow1.Value = intIndMax
             End If
             Me.nUpDwnLLow1.Maximum = intIndMax
@@ -714,6 +716,7 @@ Partial Public Class frmWCC201_Config
             Me.nUpDwnLLow1.DecimalPlaces = intMultiplicador
 
             If Me.nUDPesoInstavel.Value > intIndMax Or Me.nUDPesoInstavel.Value < intIndMin Then
+                Me.nUDPesoInstavel.Maximum = intIndMax
                 Me.nUDPesoInstavel.Value = intIndMax
             End If
             Me.nUDPesoInstavel.Maximum = intIndMax
@@ -724,6 +727,7 @@ Partial Public Class frmWCC201_Config
             For intLoop = 1 To 16 Step 1
 
                 If Me.fUpDowHisterese(intLoop).Value > intIndMax Or Me.fUpDowHisterese(intLoop).Value < intIndMin Then
+                    Me.fUpDowHisterese(intLoop).Maximum = intIndMax
                     Me.fUpDowHisterese(intLoop).Value = intIndMax
                 End If
                 Me.fUpDowHisterese(intLoop).Maximum = intIndMax
