@@ -556,7 +556,7 @@ Partial Public Class frmWCC201_Config
                 sngValue = 1
         End Select
 
-        If MDBFunInt_UpdateConfigWCC201("SOSTR", sngValue) <= 0 Then
+        If cmbSSR.SelectedIndex >= 0 AndAlso MDBFunInt_UpdateConfigWCC201("SOSTR", sngValue) <= 0 Then
             blnGravarBD = False
         End If
         ''Configuracao Resolução ADC
@@ -566,7 +566,7 @@ Partial Public Class frmWCC201_Config
             sngValue = 0
         End If
 
-        If MDBFunInt_UpdateConfigWCC201("SPSAD", sngValue) <= 0 Then
+        If (opt16bits.Checked Or opt18bits.Checked) AndAlso MDBFunInt_UpdateConfigWCC201("SPSAD", sngValue) <= 0 Then
             blnGravarBD = False
         End If
 
