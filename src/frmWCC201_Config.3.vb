@@ -79,8 +79,9 @@ Partial Public Class frmWCC201_Config
     End Function
     '
     Public Sub SubUpdateCtrlRetrans()
-        ' Loads RTTYP1, RTMAX1 and RTMIN1 into the retransmission controls. Any exception only
-        ' prints to the debug output and leaves the remaining controls unchanged.
+        ' Loads RTTYP1, RTMAX1 and RTMIN1 into the retransmission controls. An RTMAX1 outside the
+        ' control's range is shown in a message and RTMIN1 is still loaded. Any other exception
+        ' only prints to the debug output and leaves the remaining controls unchanged.
         Try
             Dim intIdEqui As Integer = 0
             Dim strNomeEqui As String = ""
@@ -121,11 +122,15 @@ Partial Public Class frmWCC201_Config
                     intNum = CInt(sngValorSNG)
                 End If
                 '
-                If (intNum And 32768) = 32768 Then
-                    nUpDwnLHigh1.Value = (-1 * (65536 - sngValorSNG))
-                Else
-                    nUpDwnLHigh1.Value = sngValorSNG
-                End If
+                Try
+                    If (intNum And 32768) = 32768 Then
+                        nUpDwnLHigh1.Value = (-1 * (65536 - sngValorSNG))
+                    Else
+                        nUpDwnLHigh1.Value = sngValorSNG
+                    End If
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
             Else
             End If
             '
@@ -296,7 +301,7 @@ Partial Public Class frmWCC201_Config
             cnn.Dispose()
             cmd.Dispose()
         Catch ex As Exception
-            Debug.Print("Erro: " & ex.Message)
+            MsgBox("Erro: " & ex.Message)
         Finally
             cnn.Close()
             cnn.Dispose()
