@@ -72,6 +72,45 @@ Public Class WCC201Tests
     End Sub
 
     ''' <summary>
+    ''' Config: a negative unstable-weight band, saved as its 16-bit word, is shown again on reload
+    ''' and the settings after it still load.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_NegativeUnstableBandIsShownAgain()
+        Dim objTela As frmWCC201_Config = Garravel.My.MyProject.Forms.frmWCC201_Config
+        objTela.Show()
+        objTela.nUDPesoInstavel.Value = -5
+        objTela.FunBlnSalvarConfigDB_WCC201()
+        Assert.Equal(65531.0!, Valor("WCC201_Config", "PINSTA"))
+
+        objTela.nUDPesoInstavel.Value = 1
+        Dim blnCarregou As Boolean = objTela.FunBlnUpdateControlsWCC201()
+        Dim decValor As Decimal = objTela.nUDPesoInstavel.Value
+        FechaTelas()
+        Assert.True(blnCarregou)
+        Assert.Equal(-5D, decValor)
+    End Sub
+
+    ''' <summary>
+    ''' Tare online with no action chosen: the click queues nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_Tare_NoActionChosenQueuesNothing()
+        Dim objTela As frmWCC201_Config = Garravel.My.MyProject.Forms.frmWCC201_Config
+        objTela.Show()
+        objTela.tabWCC201.SelectedTab = objTela.tabTara
+        objTela.cmbTaraDestara.SelectedIndex = -1
+        Mod_Comm.gintOnLineStatus = 1
+        Try
+            objTela.cmdEnviarTara.PerformClick()
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            FechaTelas()
+        End Try
+        Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+    End Sub
+
+    ''' <summary>
     ''' Reset of the max/min weight: the choice goes to the device as a function 6 write at
     ''' RMAMI's register, online only.
     ''' </summary>
