@@ -411,7 +411,7 @@ trata_erro:
 
             Else
                 rsWUI211.Close()
-                Return Not funbln_GetStatusAlarm
+                Return False
             End If
 
             rsWUI211.Close()
