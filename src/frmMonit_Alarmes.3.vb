@@ -523,10 +523,8 @@ TheError:
                     rst.MoveNext()
                 Loop
             Else
-                ' The function's own value is still False here, so this returns True and leaves
-                ' the ByRef values as passed in.
                 rst.Close()
-                Return Not funbln_GetStatusAlarm
+                Return False
 
             End If
             rst.Close()
@@ -572,8 +570,6 @@ TheError:
     End Sub
 
     Public Function funblnUpdateStatusALarm() As Boolean
-        ' The values start at zero, so when the database has no matching rows,
-        ' funbln_GetStatusAlarm still returns True and every bulb is switched off.
         Dim pintVlrMSA1 As Integer = 0
         Dim pintVlrMSA2 As Integer = 0
         Dim pintSR01 As Integer = 0
