@@ -99,7 +99,8 @@ Public Class frmWTC211_MonitoraStatus
                     rstTabela.MoveNext()
                 Loop
             Else
-                Return Not (funbln_GetStatusAlarm)
+                rstTabela.Close()
+                Return False
             End If
 
             rstTabela.Close()
