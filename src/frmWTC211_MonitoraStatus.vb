@@ -95,10 +95,8 @@ Public Class frmWTC211_MonitoraStatus
                     rsADO.MoveNext()
                 Loop
             Else
-                ' The return value is still its default False here, so this yields True. An empty
-                ' result therefore counts as success, and the caller paints every indicator off
-                ' using the zeros it passed in.
-                funbln_GetStatusAlarm = Not funbln_GetStatusAlarm
+                rsADO.Close()
+                funbln_GetStatusAlarm = False
                 Exit Function
             End If
 
