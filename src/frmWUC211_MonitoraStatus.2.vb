@@ -83,7 +83,8 @@ Public Class frmWUC211_MonitoraStatus
                     lrstConfigEqui.MoveNext()
                 End While
             Else
-                funbln_GetStatusAlarm = Not funbln_GetStatusAlarm
+                lrstConfigEqui.Close()
+                funbln_GetStatusAlarm = False
                 Exit Function
             End If
             lrstConfigEqui.Close()
