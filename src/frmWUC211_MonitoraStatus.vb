@@ -94,7 +94,8 @@ Public Class frmWUC211_MonitoraStatus
                     rst.MoveNext()
                 Loop
             Else
-                funbln_GetStatusAlarm = Not funbln_GetStatusAlarm
+                rst.Close()
+                funbln_GetStatusAlarm = False
                 Exit Function
             End If
             rst.Close()
