@@ -69,10 +69,8 @@ Public Class frmWUI101_MonitoraStatus
                     rstPrinc.MoveNext()
                 Loop
             Else
-                ' The function's return value still holds its default False here, so this returns
-                ' True and leaves the ByRef values as the caller passed them. With all zeros,
-                ' every lamp goes off.
-                funbln_GetStatusAlarm = Not funbln_GetStatusAlarm
+                rstPrinc.Close()
+                funbln_GetStatusAlarm = False
                 Exit Function
             End If
 
