@@ -74,9 +74,8 @@ Public Class frmWUI101_MonitoraStatus
                     lrec_Modbus.MoveNext()
                 Loop
             Else
-                ' No return value has been set yet, so this yields True. With no matching rows the
-                ' caller still gets True and all flags stay at the zeros it passed in.
-                funbln_GetStatusAlarm = Not (funbln_GetStatusAlarm)
+                lrec_Modbus.Close()
+                funbln_GetStatusAlarm = False
                 Exit Function
             End If
 
