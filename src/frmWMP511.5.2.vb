@@ -194,13 +194,11 @@ Partial Public Class frmWMP511
 		rs = gdbTrab.OpenRecordset(strMsg, DAO.RecordsetTypeEnum.dbOpenDynaset)
 		If rs.EOF = False Then
 			' DAO fills RecordCount only up to the rows already visited, so MoveLast is needed to
-			' get the full count. On an empty result the MoveFirst below raises an error and
-			' control goes to err_handler.
+			' get the full count.
 			rs.MoveLast(0)
 			iCounter = rs.RecordCount
 			rs.MoveFirst()
 		End If
-		rs.MoveFirst()
 		rs.Close()
 		rs = Nothing
 		strLine = vbNullString
