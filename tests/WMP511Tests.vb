@@ -219,6 +219,22 @@ Public Class WMP511Tests
     End Sub
 
     ''' <summary>
+    ''' Calibration: a password above 65535, pressed Confirm online, is queued without raising.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibration_PasswordAbove65535DoesNotRaise()
+        Mod_Comm.gintOnLineStatus = 1
+        Dim objTela As frmWMP511 = Tela()
+        objTela.tabWMP511Config.SelectedTab = objTela.tabCalibracao
+        objTela.txtSenha.Text = "70000"
+        Assert.Null(Record.Exception(Sub() objTela.cmdConfSenha.PerformClick()))
+        Assert.Equal(7, UltimoComando().CommandIndex)
+        ReDim Mod_Comm.gAsyncCmmdSend(0)
+        Mod_Comm.gintOnLineStatus = 0
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
     ''' AD log: with a log database chosen, a calibration step asks whether it succeeded and records
     ''' the six AD and PWM values under the serial number in WMP511Log.
     ''' </summary>
