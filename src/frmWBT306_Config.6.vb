@@ -559,13 +559,17 @@ JumpHere:
         yLin = dgViewLinXS.CurrentCellAddress.Y 'get LastSelected Row
         xColu = dgViewLinXS.CurrentCellAddress.X
 
+        If yLin < 0 OrElse Not IsNumeric(txtCalReg40003XS.Text) Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+
         R = MsgBox(GetStrings(533 + gintLanguage) & " " & txtCalReg40003XS.Text & " " & GetStrings(534 + gintLanguage) & " " & yLin + 1 & " " & _
                    GetStrings(535 + gintLanguage) & " " & dgViewLinXS.Columns(1).HeaderText & ". " & GetStrings(536 + gintLanguage), _
                    MsgBoxStyle.Question Or vbYesNo)
 
         If R = MsgBoxResult.No Then Exit Sub
-        ' This needs a current cell, because CurrentCellAddress.Y is -1 without one. The text must
-        ' also convert to Integer. CInt rounds, so 12.6 is stored as 13.
+        ' CInt rounds, so 12.6 is stored as 13.
         dgViewLinXS.Rows(yLin).Cells(1).Value = CInt(txtCalReg40003XS.Text)
     End Sub
 
