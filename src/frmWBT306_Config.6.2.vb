@@ -509,11 +509,15 @@ Partial Public Class frmWBT306_Config
 
     ''' <summary>
     ''' Writes the value of txtCalReg40003XS into the input column of the current row after
-    ''' confirmation. CInt rounds halves to even (2.5 becomes 2) and throws on non-numeric text.
+    ''' confirmation. CInt rounds halves to even (2.5 becomes 2).
     ''' </summary>
     Private Sub MnuAddValorXS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuAddValorXS.Click, cmdAddValorXS.Click
         Dim i As Integer = dgViewLinXS.CurrentCellAddress.Y
         Dim j As Integer = dgViewLinXS.CurrentCellAddress.X
+        If i < 0 OrElse Not IsNumeric(txtCalReg40003XS.Text) Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         If MsgBox(GetStrings(533 + gintLanguage) & " " & txtCalReg40003XS.Text & " " & GetStrings(534 + gintLanguage) & " " & i + 1 & " " & GetStrings(535 + gintLanguage) & " " & dgViewLinXS.Columns(1).HeaderText & ". " & GetStrings(536 + gintLanguage), MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
             Exit Sub
         Else
