@@ -257,7 +257,7 @@ Partial Public Class frmWBT306_Config
         sintLinPos = dgViewLinXS.CurrentCellAddress.Y
         sintCollPos = dgViewLinXS.CurrentCellAddress.X
         'Altera a seleção da linha correspondente a celula selecionada.
-        dgViewLinXS.Rows(sintLinPos).Selected = True
+        If sintLinPos <> -1 Then dgViewLinXS.Rows(sintLinPos).Selected = True
         ' Nothing happens on the first row or when there is no current cell.
         If sintLinPos = 0 Or sintLinPos = -1 Then
         Else
@@ -294,7 +294,7 @@ Partial Public Class frmWBT306_Config
         sintLinPos = dgViewLinXS.CurrentCellAddress.Y
         sintCollPos = dgViewLinXS.CurrentCellAddress.X
         'Altera a seleção da linha correspondente a celula selecionada.
-        dgViewLinXS.Rows(sintLinPos).Selected = True
+        If sintLinPos <> -1 Then dgViewLinXS.Rows(sintLinPos).Selected = True
         ' Row 49 is treated as the last row, so this assumes a grid of 50 rows. Nothing happens on
         ' that row or when there is no current cell.
         If sintLinPos = 49 Or sintLinPos = -1 Then
@@ -466,6 +466,10 @@ Partial Public Class frmWBT306_Config
         Dim intIfor As Integer
         sintLinPos = dgViewLinRS.CurrentCellAddress.Y
         sintCollPos = dgViewLinRS.CurrentCellAddress.X
+        If sintLinPos = -1 OrElse Not IsNumeric(txtCalReg40004RS.Text) Then
+            MsgBox("Valor não válido! Não é possível executar a operação.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         ' sintLinPos + 1 is added before the string concatenation, so the prompt shows the
         ' one-based row number.
         If MsgBox(GetStrings(533 + gintLanguage) & " " &
@@ -475,8 +479,7 @@ Partial Public Class frmWBT306_Config
                   dgViewLinRS.Columns(1).HeaderText & ". " &
                   GetStrings(536 + gintLanguage), MsgBoxStyle.Question Or
                   MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
-        ' Only column 1 of the current row is written. Text that cannot convert to Integer makes
-        ' CInt throw after the user has confirmed.
+        ' Only column 1 of the current row is written.
         dgViewLinRS.Rows(sintLinPos).Cells(1).Value = CInt(txtCalReg40004RS.Text)
     End Sub
 
