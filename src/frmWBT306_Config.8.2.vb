@@ -343,10 +343,6 @@ Partial Public Class frmWBT306_Config
         Dim strTxBuffer As String = ""
         'liga saida 1
         If (gintOnLineStatus And 1) <> 0 Then
-            'Coloca comando na fila
-            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
-
             Dim curGbytID As Integer = 0
             Dim strNomeEqui As String = ""
             Dim sqlMSSENSA As String = ""
@@ -366,6 +362,9 @@ Partial Public Class frmWBT306_Config
                 Exit Sub
             End If
             rstMSSENSA.Close()
+            'Coloca comando na fila
+            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
             'Parametros de comando.
             strTxBuffer = Chr(gbytID) & Chr(&H6) & Chr(OffsetR \ 256) & Chr(OffsetR Mod 256) & Chr(&H0) & Chr(&H8)
 
@@ -382,9 +381,6 @@ Partial Public Class frmWBT306_Config
         Dim strTxBuffer As String = ""
 
         If (gintOnLineStatus And 1) <> 0 Then
-            'Coloca comando na fila
-            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
             Dim curGbytID As Integer = 0
             Dim strNomeEqui As String = ""
             Dim sqlMSSENSA As String = ""
@@ -402,6 +398,9 @@ Partial Public Class frmWBT306_Config
                 Exit Sub
             End If
             rstMSSENSA.Close()
+            'Coloca comando na fila
+            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
             'Parametros de comando.
             strTxBuffer = Chr(gbytID) & Chr(&H6) & Chr(OffsetR \ 256) & Chr(OffsetR Mod 256) & Chr(&H0) & Chr(&H2)
 
@@ -492,7 +491,7 @@ Partial Public Class frmWBT306_Config
                 End While
             Else
                 rst.Close()
-                Return Not funbln_GetStatusTimer
+                Return False
             End If
             rst.Close()
 
@@ -531,10 +530,6 @@ Partial Public Class frmWBT306_Config
         Dim strTxBuffer As String = ""
 
         If (gintOnLineStatus And 1) <> 0 Then
-            'Coloca comando na fila
-            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
-
             Dim curGbytID As Integer = 0
             Dim strNomeEqui As String = ""
             Dim sqlSRET As String = ""
@@ -550,10 +545,14 @@ Partial Public Class frmWBT306_Config
                 OffsetSRET = rstSRET.Fields("Offset").Value
                 intValueSRET = Me.trbRetVal.Value
             Else
+                rstSRET.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
             rstSRET.Close()
+            'Coloca comando na fila
+            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
             'Parametros de comando.
             strTxBuffer = Chr(gbytID) & Chr(&H6) & _
                             Chr(OffsetSRET \ 256) & Chr(OffsetSRET Mod 256) & _
