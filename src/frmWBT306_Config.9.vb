@@ -8,10 +8,6 @@ Partial Public Class frmWBT306_Config
         ' Only when bit 0 of the online status is set is anything queued; otherwise the click does
         ' nothing.
         If gintOnLineStatus And &H1 Then
-            ' Grows the async queue by one slot; the new command is written at the last index.
-            i_qtdComandos = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(CInt(i_qtdComandos))
-
             Sub_GetIDandNomeEqui(intNumtbl, strAux)
 
             'Get Offset
@@ -28,6 +24,9 @@ Partial Public Class frmWBT306_Config
                 trb = trbRetVal.Value
             End If
             Table.Close()
+            ' Grows the async queue by one slot; the new command is written at the last index.
+            i_qtdComandos = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(CInt(i_qtdComandos))
 
             ' Modbus function 6 frame with address and value split high byte first: offset 300
             ' gives Chr(1) Chr(44), value 1000 gives Chr(3) Chr(232).
