@@ -229,6 +229,7 @@ Public Class frmWBT306_DataLog
             End If
 
             rsDAO_Log.Close()
+            dbDAO_Log.Close()
 
             Me.txtFilePath.Text = gstrFilePathLOG
 
@@ -660,6 +661,7 @@ Public Class frmWBT306_DataLog
             End If
 
         Catch ex As Exception
+            If dbDAO IsNot Nothing Then dbDAO.Close()
             ' The error message is chosen by the selected format; the cause itself is not shown.
             Select Case SaveFileDialog1.FilterIndex
                 Case 1
@@ -748,6 +750,7 @@ Public Class frmWBT306_DataLog
 
 
                 Dim blnFlagAnyFieldIsMissing As Boolean = False
+                Dim blnAdded(6) As Boolean
 
 
                 For intIndex = 1 To 6
@@ -784,10 +787,10 @@ Public Class frmWBT306_DataLog
                             objDefaultValue = 0
                     End Select
 
-                    ' The flag is reassigned on every pass, so after the loop it reflects only
-                    ' CanalCorrente. Each missing field is still added on the pass that finds it.
-                    blnFlagAnyFieldIsMissing = (MOD_FunBool_CampoExistente(dbDAO, strEquidt_Mnemonico & "_Log", strField) = False)
-                    If blnFlagAnyFieldIsMissing Then Call Mod_SubAdicionaCampo(dbDAO, strEquidt_Mnemonico & "_Log", strField, intFieldType, DataTypeEnum.dbByte, False, False, False)
+                    ' Each missing field is added on the pass that finds it and noted in blnAdded.
+                    blnAdded(intIndex) = (MOD_FunBool_CampoExistente(dbDAO, strEquidt_Mnemonico & "_Log", strField) = False)
+                    If blnAdded(intIndex) Then Call Mod_SubAdicionaCampo(dbDAO, strEquidt_Mnemonico & "_Log", strField, intFieldType, DataTypeEnum.dbByte, False, False, False)
+                    blnFlagAnyFieldIsMissing = blnFlagAnyFieldIsMissing Or blnAdded(intIndex)
 
                 Next
 
@@ -801,16 +804,16 @@ Public Class frmWBT306_DataLog
 
                         'Fill up fields collection with available data in current datalog 
                         With rsDAO
-                            ' Every row gets the defaults for all six fields, including fields
-                            ' that already existed and held data.
+                            ' Every row gets the defaults of the fields just added; fields that
+                            ' already existed keep their data.
                             Do Until .EOF
                                 .Edit()
-                                .Fields.Item("Selecionado").Value = True
-                                .Fields.Item("BrixEstimado").Value = 0
-                                .Fields.Item("Nivel").Value = 0
-                                .Fields.Item("XSLin").Value = 0
-                                .Fields.Item("RSLin").Value = 0
-                                .Fields.Item("CanalCorrente").Value = 0
+                                If blnAdded(1) Then .Fields.Item("Selecionado").Value = True
+                                If blnAdded(2) Then .Fields.Item("BrixEstimado").Value = 0
+                                If blnAdded(3) Then .Fields.Item("Nivel").Value = 0
+                                If blnAdded(4) Then .Fields.Item("XSLin").Value = 0
+                                If blnAdded(5) Then .Fields.Item("RSLin").Value = 0
+                                If blnAdded(6) Then .Fields.Item("CanalCorrente").Value = 0
                                 .Update()
                                 .MoveNext()
                             Loop
@@ -820,6 +823,8 @@ Public Class frmWBT306_DataLog
                     rsDAO.Close()
 
                 End If 'blnFlagAnyFieldIsMissing
+                dbDAO.Close()
+                dbDAO = Nothing
 
                 ' The path is stored only after the columns are in place, so a failed open leaves
                 ' the previous log active.
@@ -830,6 +835,7 @@ Public Class frmWBT306_DataLog
             End If 'If openFileChoose.ShowDialog() = Windows.Forms.DialogResult.OK Then  
 
         Catch ex As Exception
+            If dbDAO IsNot Nothing Then dbDAO.Close()
             ' Any failure, including a file that cannot be opened as a database, shows the same
             ' no-datalog message.
             MsgBox(GetStrings(269 + gintLanguage), MsgBoxStyle.Information) 'Database does not have a table with Datalog!
@@ -1063,11 +1069,11 @@ Public Class frmWBT306_DataLog
             Dim dbUserData As DAO.Database
             dbUserData = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstrFilePathLOG)
 
-            dbUserData.Execute("DELETE * FROM " + strEquidt_Mnemonico + "_Log WHERE Index = " & intRow & "; ")
+            dbUserData.Execute("DELETE * FROM " + strEquidt_Mnemonico + "_Log WHERE [Index] = " & intRow & "; ")
 
             ' Closes the gap left by the deleted record so Index stays contiguous: deleting 2 from
             ' 0..4 turns 3 and 4 into 2 and 3, and the next Registrar gets 4.
-            dbUserData.Execute("UPDATE " + strEquidt_Mnemonico + "_Log SET Index = Index - 1 WHERE Index > " & intRow & "; ")
+            dbUserData.Execute("UPDATE " + strEquidt_Mnemonico + "_Log SET [Index] = [Index] - 1 WHERE [Index] > " & intRow & "; ")
 
             dbUserData.Close()
 
@@ -1180,6 +1186,7 @@ Public Class frmWBT306_DataLog
             End If
 
             rsDAO_DATALOG.Close()
+            dbDAO_IN.Close()
 
             'index input array to zero. fill all indexes, up to the last one, with zeros 
             intIndexTo = intIndexTo + 1
@@ -1248,9 +1255,8 @@ Public Class frmWBT306_DataLog
 
             dbDAO_IN = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Me.txtFilePath.Text)
 
-            ' This query has no Selecionado filter, so every logged row is sent whatever the Sel
-            ' column shows.
-            Dim strSQL As String = "SELECT * FROM [" + strEquidt_Mnemonico + "_Log]" & " ORDER BY [Index] ASC " & " ; "
+            ' As in the XS transfer, only rows with the Sel box checked are sent.
+            Dim strSQL As String = "SELECT * FROM [" + strEquidt_Mnemonico + "_Log] WHERE Selecionado = -1" & " ORDER BY [Index] ASC " & " ; "
             rsDAO_DATALOG = dbDAO_IN.OpenRecordset(strSQL, RecordsetTypeEnum.dbOpenDynaset)
 
             If rsDAO_DATALOG.EOF = False Then
@@ -1305,6 +1311,7 @@ Public Class frmWBT306_DataLog
             End If
 
             rsDAO_DATALOG.Close()
+            dbDAO_IN.Close()
 
             'index input array to zero. fill all indexes, up to the last one, with zeros 
             intIndexTo = intIndexTo + 1
