@@ -551,7 +551,9 @@ Public Class frmWBT306_RepGrafLin
 
                 If val < m_maxData_RS Then
                     'intervalo diminuir
-                    dgViewLinRS.Rows.RemoveAt(CInt(m_maxData_RS - m_minData_RS))
+                    For k As Integer = CInt(m_maxData_RS - m_minData_RS) To CInt(val - m_minData_RS) + 1 Step -1
+                        dgViewLinRS.Rows.RemoveAt(k)
+                    Next
                     m_maxData_RS = val
                     ChangeData_RS()
                 ElseIf val > m_maxData_RS Then
@@ -584,21 +586,24 @@ Public Class frmWBT306_RepGrafLin
         'verificar se é maior que o final
         If val <= Me.nUDNumFinalRegRS.Value Then
             If m_bInitOk = True Then
-                ' Raising the start drops the first row, which is the lowest point. This again
-                ' assumes a single step.
+                ' Raising the start drops the first rows, one per point below the new start.
                 If val > m_minData_RS Then
                     'intervalo diminuiu
-                    dgViewLinRS.Rows.RemoveAt(0)
+                    For k As Integer = 1 To CInt(val - m_minData_RS)
+                        dgViewLinRS.Rows.RemoveAt(0)
+                    Next
                     m_minData_RS = val
                     ChangeData_RS()
                 ElseIf val < m_minData_RS Then
                     'intervalo aumentou
                     With frmWBT306_Config.dgViewLinRS
                         Dim row0 As String()
-                        row0 = New String() {.Rows(CInt(val - 1)).Cells(0).Value, .Rows(CInt(val - 1)).Cells(1).Value, .Rows(CInt(val - 1)).Cells(2).Value}
-                        ' The new lowest point is appended at the end first, then moved to the
+                        ' The new lowest points are appended at the end first, then moved to the
                         ' front by the rotation below.
-                        dgViewLinRS.Rows.Add(row0)
+                        For k As Integer = CInt(val - 1) To CInt(m_minData_RS - 2)
+                            row0 = New String() {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                            dgViewLinRS.Rows.Add(row0)
+                        Next
                         With dgViewLinRS
                             ' The loop runs once per old row (Final - m_min + 1 times), and i
                             ' itself is not used. Each pass moves the first row to the end.
@@ -635,7 +640,9 @@ Public Class frmWBT306_RepGrafLin
             If m_bInitOk = True Then
                 If val > m_minData_XS Then
                     'intervalo diminuiu
-                    dgViewLinXS.Rows.RemoveAt(0)
+                    For k As Integer = 1 To CInt(val - m_minData_XS)
+                        dgViewLinXS.Rows.RemoveAt(0)
+                    Next
                     m_minData_XS = val
                     ChangeData_XS()
                 ElseIf val < m_minData_XS Then
