@@ -340,7 +340,6 @@ Public Class frmWBT306_RepGrafLin
 
         dataPoint = New NDataPoint
 
-        series.AddDataPoint(dataPoint)
         'Exibir Dados in series
         Dim i As Short = 0
         Dim j As Single = 0
@@ -397,7 +396,6 @@ Public Class frmWBT306_RepGrafLin
 
         dataPoint = New NDataPoint
 
-        series.AddDataPoint(dataPoint)
         'Exibir Dados in series
         Dim i As Short = 0
         Dim j As Single = 0
@@ -564,18 +562,21 @@ Public Class frmWBT306_RepGrafLin
         If m_bInitOk Then
             If nUD < m_maxData_XS Then
                 ' Index m_max - m_min is the last grid row. With a range of 1 to 10 that is index
-                ' 9. Exactly one row is removed per event.
-                dgViewLinXS.Rows.RemoveAt(m_maxData_XS - m_minData_XS)
+                ' 9. The rows after point nUD are removed, last first.
+                For k As Integer = m_maxData_XS - m_minData_XS To nUD - m_minData_XS + 1 Step -1
+                    dgViewLinXS.Rows.RemoveAt(k)
+                Next
                 m_maxData_XS = nUD
                 ChangeData_XS()
                 '===========================================
                 '==== valor > maximo da serie
             ElseIf nUD > m_maxData_XS Then
                 With My.Forms.frmWBT306_Config.dgViewLinXS
-                    ' Only configuration row nUD - 1 is appended. This keeps the grid in step when
-                    ' the value rises one step at a time.
-                    sRow = {.Rows(nUD - 1).Cells(0).Value, .Rows(nUD - 1).Cells(1).Value, .Rows(nUD - 1).Cells(2).Value}
-                    mblnAddingRow = True : dgViewLinXS.Rows.Add(sRow) : mblnAddingRow = False
+                    ' Configuration rows m_max to nUD - 1 are appended, one per new point.
+                    For k As Integer = m_maxData_XS To nUD - 1
+                        sRow = {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                        mblnAddingRow = True : dgViewLinXS.Rows.Add(sRow) : mblnAddingRow = False
+                    Next
                     m_maxData_XS = nUD
                     ChangeData_XS()
                 End With
@@ -602,16 +603,20 @@ Public Class frmWBT306_RepGrafLin
         '==== valor < maximo da serie
         If m_bInitOk Then
             If nUD < m_maxData_RS Then
-                ' Removes the last grid row, as in the XS handler.
-                dgViewLinRS.Rows.RemoveAt(m_maxData_RS - m_minData_RS)
+                ' Removes the last grid rows, as in the XS handler.
+                For k As Integer = m_maxData_RS - m_minData_RS To nUD - m_minData_RS + 1 Step -1
+                    dgViewLinRS.Rows.RemoveAt(k)
+                Next
                 m_maxData_RS = nUD
                 ChangeData_RS()
                 '===========================================
                 '==== valor > maximo da serie
             ElseIf nUD > m_maxData_RS Then
                 With My.Forms.frmWBT306_Config.dgViewLinRS
-                    sRow = {.Rows(nUD - 1).Cells(0).Value, .Rows(nUD - 1).Cells(1).Value, .Rows(nUD - 1).Cells(2).Value}
-                    mblnAddingRow = True : dgViewLinRS.Rows.Add(sRow) : mblnAddingRow = False
+                    For k As Integer = m_maxData_RS To nUD - 1
+                        sRow = {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                        mblnAddingRow = True : dgViewLinRS.Rows.Add(sRow) : mblnAddingRow = False
+                    Next
                     m_maxData_RS = nUD
                     ChangeData_RS()
                 End With
@@ -645,17 +650,21 @@ Public Class frmWBT306_RepGrafLin
         '==== valor < maximo da serie
         If m_bInitOk Then
             If nUD > m_minData_RS Then
-                ' Raising the initial point drops the first grid row, one row per event.
-                dgViewLinRS.Rows.RemoveAt(0)
+                ' Raising the initial point drops the first grid rows, one per point below it.
+                For k As Integer = 1 To nUD - m_minData_RS
+                    dgViewLinRS.Rows.RemoveAt(0)
+                Next
                 m_minData_RS = nUD
                 ChangeData_RS()
                 '===========================================
                 '==== valor > maximo da serie
             ElseIf nUD < m_minData_RS Then
                 With My.Forms.frmWBT306_Config.dgViewLinRS
-                    sRow = {.Rows(nUD - 1).Cells(0).Value, .Rows(nUD - 1).Cells(1).Value, .Rows(nUD - 1).Cells(2).Value}
-                    ' The new lower point is first appended at the end of the grid.
-                    mblnAddingRow = True : dgViewLinRS.Rows.Add(sRow) : mblnAddingRow = False
+                    ' The new lower points are first appended at the end of the grid.
+                    For k As Integer = nUD - 1 To m_minData_RS - 2
+                        sRow = {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                        mblnAddingRow = True : dgViewLinRS.Rows.Add(sRow) : mblnAddingRow = False
+                    Next
 
                     With dgViewLinRS
                         ' Each pass moves the first row to the end. The pass count equals the
@@ -690,15 +699,19 @@ Public Class frmWBT306_RepGrafLin
         '==== valor < maximo da serie
         If m_bInitOk Then
             If nUD > m_minData_XS Then
-                dgViewLinXS.Rows.RemoveAt(0)
+                For k As Integer = 1 To nUD - m_minData_XS
+                    dgViewLinXS.Rows.RemoveAt(0)
+                Next
                 m_minData_XS = nUD
                 ChangeData_XS()
                 '===========================================
                 '==== valor > maximo da serie
             ElseIf nUD < m_minData_XS Then
                 With My.Forms.frmWBT306_Config.dgViewLinXS
-                    sRow = {.Rows(nUD - 1).Cells(0).Value, .Rows(nUD - 1).Cells(1).Value, .Rows(nUD - 1).Cells(2).Value}
-                    mblnAddingRow = True : dgViewLinXS.Rows.Add(sRow) : mblnAddingRow = False
+                    For k As Integer = nUD - 1 To m_minData_XS - 2
+                        sRow = {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                        mblnAddingRow = True : dgViewLinXS.Rows.Add(sRow) : mblnAddingRow = False
+                    Next
 
                     With dgViewLinXS
                         ' The same rotation as in the RS handler puts the new lower point at the
