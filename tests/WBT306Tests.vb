@@ -681,6 +681,35 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' Linearization chart (issue 41): the final and initial points typed several steps away bring
+    ''' in or drop all the points between, in order, from the configuration screen's XS table.
+    ''' </summary>
+    <Fact>
+    Public Sub Linearizacao_GraficoMudaAFaixaDeVariosPontos()
+        AbreWBT306()
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            For i As Integer = 0 To 19
+                frm.dgViewLinXS.Rows(i).Cells(1).Value = 10 * (i + 1)
+            Next
+            Dim objGraf As frmWBT306_RepGrafLin = Forms.frmWBT306_RepGrafLin
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objGraf.Show()))
+            Dim objXS As System.Windows.Forms.DataGridView = objGraf.dgViewLinXS
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objGraf.nUDNumFinalRegXS.Value = 15))
+            Assert.Equal({15, 150}, {objXS.Rows.Count, CInt(objXS.Rows(14).Cells(1).Value)})
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objGraf.nUDNumFinalRegXS.Value = 12))
+            Assert.Equal({12, 120}, {objXS.Rows.Count, CInt(objXS.Rows(11).Cells(1).Value)})
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objGraf.nUDNumInicialRegXS.Value = 4))
+            Assert.Equal({9, 40}, {objXS.Rows.Count, CInt(objXS.Rows(0).Cells(1).Value)})
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objGraf.nUDNumInicialRegXS.Value = 2))
+            Assert.Equal({11, 20, 30, 40}, {objXS.Rows.Count, CInt(objXS.Rows(0).Cells(1).Value), CInt(objXS.Rows(1).Cells(1).Value), CInt(objXS.Rows(2).Cells(1).Value)})
+        Finally
+            FamaApoio.FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' WBT306A (id 34) configuration, online: in manual mode the cleaning relay's on and off write 8
     ''' and 2 into RSA, and with "Sensores" retransmitted the simulated value goes into SRET, each by
     ''' function 6 through the executor to the device. Offline a click queues nothing.
