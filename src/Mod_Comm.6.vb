@@ -143,8 +143,6 @@ Partial Module Mod_Comm
                 ' needed before reading it.
                 intY = rst.RecordCount 'Baixa 100 registros
             End If
-            ' On an empty table this MoveFirst raises, and the Catch reports error type 1.
-            rst.MoveFirst()
             rst.Close()
             strOL = vbNullString ' Zera String
             ' Registers are read in blocks of 100 (&H64). For example, 250 rows give 3 blocks: two
@@ -456,7 +454,6 @@ Partial Module Mod_Comm
                 intY = rst.RecordCount 'Baixa 100 registros
                 rst.MoveFirst()
             End If
-            rst.MoveFirst()
             rst.Close()
             strOL = vbNullString ' Zera String
             intCycle = (intY \ gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13) + 1 'Quantidade de Ciclos de 100 registros
