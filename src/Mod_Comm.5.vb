@@ -346,10 +346,8 @@ Partial Module Mod_Comm
                                 Do Until TabMod.EOF
                                     TabMod.Edit()
                                     ' strresp does not shrink as rows advance, so this test is
-                                    ' about the whole packet. A packet of a single register is
-                                    ' never decoded, and its row stores the 0 that v_str_resp was
-                                    ' reset to for the packet.
-                                    If Len(strresp) > 2 Then
+                                    ' about the whole packet: a single register is two bytes.
+                                    If Len(strresp) >= 2 Then
                                         intValor = Asc(Mid(strresp, intCont2, 1)) * gcstOLWUC401_Meter + Asc(Mid(strresp, intCont2 + 1, 1))
 
                                         ' A word with the gcstOLMonitAllWTC211 bit set is read as
