@@ -604,7 +604,7 @@ error_handler:
                                     byte_cnt = 1
                                     While rsTrab.EOF = False 'criado para caminhar dentro dos endereços mnemônicos do DB
                                         rsTrab.Edit()
-                                        If Len(Buffer) > 2 Then
+                                        If Len(Buffer) >= 2 Then
 
                                             ' Registers arrive as big-endian byte pairs. Bit
                                             ' 0x8000 marks a negative two's-complement value, so
