@@ -573,7 +573,7 @@ err_Routine:
                                 Do While rstMonit.EOF = False
 
                                     rstMonit.Edit()
-                                    If Len(strStringReceive) > 2 Then
+                                    If Len(strStringReceive) >= 2 Then
                                         varValorHigh = Asc(Mid(strStringReceive, intCount, 1)) * 256
                                         varValorLow = Asc(Mid(strStringReceive, intCount + 1, 1))
                                         varValor = varValorHigh + varValorLow
