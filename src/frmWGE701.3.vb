@@ -106,9 +106,9 @@ Partial Friend Class frmWGE701
                             intOffsetComm(0) = (Asc(Mid(str_data, 36, 1)) * 256) + Asc(Mid(str_data, 37, 1))
                         End If
 
-                        ' Type 21 with revision >= 25 carries the bypass flag at 35 and the
+                        ' Type 21 with firmware 1.0.25 or newer carries the bypass flag at 35 and the
                         ' keep-alive value at 36.
-                        If byt_TipoEq = 21 And intFirmV_major(0) >= 1 And intFirmV_revision(0) >= 25 Then
+                        If byt_TipoEq = 21 And (intFirmV_major(0) > 1 Or (intFirmV_major(0) = 1 And (intFirmV_minor(0) > 0 Or intFirmV_revision(0) >= 25))) Then
                             ReDim intFlagByPass(0)
                             intFlagByPass(0) = Asc(Mid(str_data, 35, 1))
                             ReDim intKeepAlive(0)
@@ -232,7 +232,7 @@ Partial Friend Class frmWGE701
                         If (byt_TipoEq <> 21 And intFirmV_minor(0) >= 2) Or byt_TipoEq = 35 Then 'V1.3C or newer SE10 gateway
                             ReDim intFlagByPass(0)
                             intFlagByPass(0) = Asc(Mid(str_data, 36, 1))
-                        ElseIf byt_TipoEq = 21 And intFirmV_revision(0) >= 25 Then
+                        ElseIf byt_TipoEq = 21 And (intFirmV_major(0) > 1 Or (intFirmV_major(0) = 1 And (intFirmV_minor(0) > 0 Or intFirmV_revision(0) >= 25))) Then
                             ReDim intFlagByPass(0)
                             intFlagByPass(0) = Asc(Mid(str_data, 36, 1))
                             ReDim intKeepAlive(0)
@@ -381,7 +381,7 @@ Partial Friend Class frmWGE701
                             ReDim intOffsetComm(0)
                             intOffsetComm(0) = (Asc(Mid(str_data, 41, 1)) * 256) + Asc(Mid(str_data, 42, 1))
                         End If
-                        If byt_TipoEq = 21 And intFirmV_major(0) >= 1 And intFirmV_revision(0) >= 25 Then
+                        If byt_TipoEq = 21 And (intFirmV_major(0) > 1 Or (intFirmV_major(0) = 1 And (intFirmV_minor(0) > 0 Or intFirmV_revision(0) >= 25))) Then
                             ReDim intFlagByPass(0)
                             intFlagByPass(0) = Asc(Mid(str_data, 40, 1))
                             ReDim intKeepAlive(0)
@@ -720,7 +720,7 @@ Partial Friend Class frmWGE701
                         typDataCurrent(I, total_nodes).OffsetCmd = intOffsetComm(I)
                     End If
 
-                    If byt_TipoEq = 21 And intFirmV_major(0) >= 1 And intFirmV_revision(0) >= 25 Then
+                    If byt_TipoEq = 21 And (intFirmV_major(0) > 1 Or (intFirmV_major(0) = 1 And (intFirmV_minor(0) > 0 Or intFirmV_revision(0) >= 25))) Then
                         typDataCurrent(I, total_nodes).FlagByPass = intFlagByPass(I)
                         ' The keep-alive value is always read from index 0, because only one is
                         ' sent.
@@ -810,7 +810,7 @@ Partial Friend Class frmWGE701
 
                     If (byt_TipoEq <> 21 And intFirmV_minor(0) >= 2) Or byt_TipoEq = 33 Or byt_TipoEq = 35 Then  'V1.3C or newer for SE10 gateway
                         fcmbFlagByPass(I).SelectedIndex = typDataCurrent(I, total_nodes).FlagByPass
-                    ElseIf byt_TipoEq = 21 And intFirmV_revision(0) >= 25 Then
+                    ElseIf byt_TipoEq = 21 And (intFirmV_major(0) > 1 Or (intFirmV_major(0) = 1 And (intFirmV_minor(0) > 0 Or intFirmV_revision(0) >= 25))) Then
                         fcmbFlagByPass(I).SelectedIndex = typDataCurrent(I, total_nodes).FlagByPass
                         fnUDKeepAlive(I).Value = typDataCurrent(I, total_nodes).KeepAlive
                     End If

@@ -120,9 +120,9 @@ Public Class Gateway
             b.AddRange(Device.Latin1.GetBytes("2RequestIP"))
             b.Add(0) : b.Add(26)
             b.AddRange(mIp) : b.AddRange(mMac) : b.AddRange(mMask)
-            b.AddRange(If(major >= 2 AndAlso minor >= 3, mGatewayIp, New Byte() {0, 0, 0, 0}))
+            b.AddRange(If(major > 2 OrElse (major = 2 AndAlso minor >= 3), mGatewayIp, New Byte() {0, 0, 0, 0}))
             b.AddRange(serial) : b.AddRange(firmware)
-            If Not (major >= 2 AndAlso minor >= 3) Then b.Add(0) : b.AddRange(mGatewayIp)
+            If Not (major > 2 OrElse (major = 2 AndAlso minor >= 3)) Then b.Add(0) : b.AddRange(mGatewayIp)
             Return b.ToArray()
         End If
         b.AddRange(Device.Latin1.GetBytes(" RequestIP"))
@@ -138,7 +138,7 @@ Public Class Gateway
             b.Add(mByPass)
             If mType = 33 Then b.Add(0)
         ElseIf mType = 21 Then
-            If major >= 1 AndAlso revision >= 25 Then b.Add(mByPass) : b.Add(mKeepAlive)
+            If major > 1 OrElse (major = 1 AndAlso (minor > 0 OrElse revision >= 25)) Then b.Add(mByPass) : b.Add(mKeepAlive)
         Else
             If minor >= 2 OrElse mType = 35 Then b.Add(mByPass)
             If mType = 35 Then b.Add(0) : b.Add(0)
