@@ -78,9 +78,9 @@ Partial Friend Class frmWGE701
                     nValorSwitch = nValorSwitch + CInt(fcmbFlagByPass(intCount).SelectedIndex * 2 ^ intCount)
                 End If
 
-                ' Only ID 21 with Major >= 1 And Revision >= 25 sends the bypass byte and
+                ' Only ID 21 with firmware 1.0.25 or newer sends the bypass byte and
                 ' keep-alive in the single-channel layout below.
-                If typDataCurrent(0, gintIndexNode).ID = 21 And typDataCurrent(0, gintIndexNode).FirmV.Major >= 1 And typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25 Then
+                If typDataCurrent(0, gintIndexNode).ID = 21 And (typDataCurrent(0, gintIndexNode).FirmV.Major > 1 Or (typDataCurrent(0, gintIndexNode).FirmV.Major = 1 And (typDataCurrent(0, gintIndexNode).FirmV.Minor > 0 Or typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25))) Then
                     nValorSwitch = nValorSwitch + CInt(fcmbFlagByPass(intCount).SelectedIndex * 2 ^ intCount)
                     nValorKeepAlive = CInt(nUD_KeepAlive.Value)
                 End If
@@ -102,8 +102,8 @@ Partial Friend Class frmWGE701
                                     ArraycmbParidade(intCountChn) & strSerial & strfabrica & ArrayFlagByPass(0)
                         Else
                             'rev 2.3
-                            If typDataCurrent(0, gintIndexNode).ID = 26 And typDataCurrent(0, gintIndexNode).FirmV.Major >= 2 And typDataCurrent(0, gintIndexNode).FirmV.Minor >= 3 Then
-                                ' Only ID 26 with Major >= 2 And Minor >= 3 uses the "2ChangeALL"
+                            If typDataCurrent(0, gintIndexNode).ID = 26 And (typDataCurrent(0, gintIndexNode).FirmV.Major > 2 Or (typDataCurrent(0, gintIndexNode).FirmV.Major = 2 And typDataCurrent(0, gintIndexNode).FirmV.Minor >= 3)) Then
+                                ' Only ID 26 with firmware 2.3 or newer uses the "2ChangeALL"
                                 ' prefix. This layout has no serial-channel fields and puts the
                                 ' gateway before the serial number and firmware bytes.
                                 strcmpar = "2ChangeALL" & strVinage & strIPAdd & strMac & strMask & strGW & strSerial & strfabrica
@@ -141,7 +141,7 @@ Partial Friend Class frmWGE701
                     ArrayFlagByPass(0) = Chr(nValorSwitch)
                     arrayKeepAlive(0) = Chr(nValorKeepAlive)
 
-                    If typDataCurrent(0, gintIndexNode).ID = 21 And typDataCurrent(0, gintIndexNode).FirmV.Major >= 1 And typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25 Then
+                    If typDataCurrent(0, gintIndexNode).ID = 21 And (typDataCurrent(0, gintIndexNode).FirmV.Major > 1 Or (typDataCurrent(0, gintIndexNode).FirmV.Major = 1 And (typDataCurrent(0, gintIndexNode).FirmV.Minor > 0 Or typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25))) Then
                         strcmpar = " ChangeALL" & strVinage & strIPAdd & strMac & strMask & ArraycmbBR(intCountChn) & ArrayTimeOut(intCountChn) &
                                 ArraycmbParidade(intCountChn) & strSerial & strfabrica & ArrayFlagByPass(0) & arrayKeepAlive(0)
                     Else
@@ -170,10 +170,11 @@ Partial Friend Class frmWGE701
 
 
         Catch ex As Exception
-            ' 10049 is the Winsock "address not available" error. The next run of this handler
-            ' then binds one local port lower. Any other failure, including a field that does not
-            ' parse, ends the handler without sending and without a message.
-            If Err.Number = 10049 Then
+            ' 10048 is the Winsock "address in use" error and 10049 "address not available". The
+            ' next run of this handler then binds one local port lower. Any other failure,
+            ' including a field that does not parse, ends the handler without sending and without
+            ' a message.
+            If Err.Number = 10048 Or Err.Number = 10049 Then
                 DiscoveryPort = DiscoveryPort - 1
             End If
 
