@@ -15,7 +15,9 @@ Public Class frmWGE701_Interfaces
             fintIndexRow = row.Index
             Exit For
         Next
-        gstrIP_InterfaceSel = Me.dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+        If fintIndexRow < Me.dgViewInterfaces.Rows.Count Then
+            gstrIP_InterfaceSel = Me.dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+        End If
 
     End Sub
 
@@ -42,8 +44,10 @@ Public Class frmWGE701_Interfaces
                 arP = {ar(0).ToString(), mo("MacAddress").ToString(), mo("Description").ToString()}
                 Me.dgViewInterfaces.Rows.Add(arP)
             End If
-
+            mo.Dispose()
         Next
+        moc.Dispose()
+        mc.Dispose()
 
         ' An empty value means nothing was chosen before, so the first row is taken. Under Option
         ' Compare Text the match ignores case.
@@ -89,14 +93,18 @@ Public Class frmWGE701_Interfaces
                 arP = {ar(0).ToString(), mo("MacAddress").ToString(), mo("Description").ToString()}
                 Me.dgViewInterfaces.Rows.Add(arP)
             End If
-
+            mo.Dispose()
         Next
+        moc.Dispose()
+        mc.Dispose()
 
         ' A refresh drops the earlier choice and always falls back to the first row, unlike Load.
         fintIndexRow = 0
-        Me.dgViewInterfaces.Rows(fintIndexRow).Selected = True
-        gstrIP_InterfaceSel = Me.dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
-        Me.lblIPSelecionado.Text = gstrIP_InterfaceSel
+        If Me.dgViewInterfaces.Rows.Count > 0 Then
+            Me.dgViewInterfaces.Rows(fintIndexRow).Selected = True
+            gstrIP_InterfaceSel = Me.dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+            Me.lblIPSelecionado.Text = gstrIP_InterfaceSel
+        End If
 
     End Sub
 
@@ -105,7 +113,9 @@ Public Class frmWGE701_Interfaces
             fintIndexRow = row.Index
             Exit For
         Next
-        gstrIP_InterfaceSel = Me.dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+        If fintIndexRow < Me.dgViewInterfaces.Rows.Count Then
+            gstrIP_InterfaceSel = Me.dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+        End If
         frmWGE701.TSL_InterfaceCard.Text = "Interface Card Selected: " & gstrIP_InterfaceSel
         Me.Close()
     End Sub
@@ -134,8 +144,10 @@ Public Class frmWGE701_Interfaces
             fintIndexRow = row.Index
             Exit For
         Next
-        gstrIP_InterfaceSel = Me.dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
-        Me.lblIPSelecionado.Text = gstrIP_InterfaceSel
+        If fintIndexRow < Me.dgViewInterfaces.Rows.Count Then
+            gstrIP_InterfaceSel = Me.dgViewInterfaces.Rows(fintIndexRow).Cells(0).Value
+            Me.lblIPSelecionado.Text = gstrIP_InterfaceSel
+        End If
     End Sub
 
 End Class
