@@ -491,6 +491,22 @@ Public Class WGE701Tests
         End Using
     End Sub
 
+    ''' <summary>Stop ends a send even when a field was changed to a wrong value meanwhile.</summary>
+    <Fact>
+    Public Sub Send_StopsWithAWrongField()
+        Using objDevice As DispositivoStandIn = Gateway(16)
+            Dim objTela As frmWGE701 = Localiza()
+            Seleciona(objTela, "C1")
+            RodaEvento(objTela, "cmdEnviar_Click")
+            Assert.Equal("Stop", objTela.cmdEnviar.Text)
+            objTela.txtTimeOut_C1.Text = "70000"
+            Assert.Empty(RodaEvento(objTela, "cmdEnviar_Click"))
+            Assert.Equal("Send", objTela.cmdEnviar.Text)
+            Assert.False(objTela.tmrCmdChangePrm.Enabled)
+            Fecha(objTela)
+        End Using
+    End Sub
+
     ''' <summary>The MAC and the serial number open for editing with the password only.</summary>
     <Fact>
     Public Sub Password_UnlocksMacAndSerial()
