@@ -190,7 +190,7 @@ FunBln_WMB101_SendSenhaCalibrar_Error:
         If (gintOnLineStatus And 1) Then
             lngCounter = UBound(gAsyncCmmdSend) + 1
             ReDim Preserve gAsyncCmmdSend(CInt(lngCounter))
-            strBuffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMB101 \ 256) & Chr(gintSenhaCalibWMB101 Mod 256) & Chr(20) & Chr(0) & Chr(0)
+            strBuffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMB101 \ 256) & Chr(gintSenhaCalibWMB101 Mod 256) & Chr(20) & Chr(0) & Chr(0) & Chr(0)
             gAsyncCmmdSend(CInt(lngCounter)).Buffer = strBuffer
             gAsyncCmmdSend(CInt(lngCounter)).TimeOut = 1000
             gAsyncCmmdSend(CInt(lngCounter)).CommandIndex = 205 'Tabela 4.2 - 221 Envia calibração
