@@ -26,7 +26,7 @@ Partial Public Class frmWMB101Chart_teste
     '/-----------------------------------------------------------------
     Public Function FunblnUpdateChartWMB101(ByVal pblnErrorLeitura As Boolean) As Boolean
 
-        ' Any runtime error jumps to RotErro, which only prints the message and returns. The chart
+        ' Any runtime error jumps to RotErro, which prints the message, closes the database and returns. The chart
         ' refresh and the pending form-show flags below are then skipped until the next call. The
         ' Boolean result is never assigned, so the function returns False on every path.
         On Error GoTo RotErro
@@ -169,6 +169,11 @@ Partial Public Class frmWMB101Chart_teste
         Exit Function
 RotErro:
         Debug.Print(Err.Description)
+        Resume RotFechar
+RotFechar:
+        On Error Resume Next
+        rs.Close()
+        ldbEvent.Close()
         Exit Function
     End Function
     Public Function FunBln_GetDataFromModbusTable_WMB101() As Boolean
@@ -201,8 +206,8 @@ RotErro:
             '/--------------------------------------------------------------------
             '/Pega a diferença de tempo entre o primeiro registro e o último.
             '/--------------------------------------------------------------------
-            Dim DeltaTime As TimeSpan = CDate(pDT_Inicial.Rows(pDT_Inicial.Rows.Count - 1).Item("Date_Time")) - CDate(pDT_Inicial.Rows(1).Item("Date_Time"))
-            Dim DeltaMin As Double = DeltaTime.Minutes
+            Dim DeltaTime As TimeSpan = CDate(pDT_Inicial.Rows(pDT_Inicial.Rows.Count - 1).Item("Date_Time")) - CDate(pDT_Inicial.Rows(0).Item("Date_Time"))
+            Dim DeltaMin As Double = DeltaTime.TotalMinutes
 
             Dim viewBottomAxis As NDateTimeAxisPagingView
             ' Under a minute of data and fewer than 60 rows, the page size counts seconds;
@@ -229,10 +234,16 @@ RotErro:
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
             ' add a scroll bar tool to the chart
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            Dim lblnScrollTool As Boolean = False
+            For Each ltool As Object In chartControl.Controller.Tools
+                If TypeOf ltool Is NAxisScrollTool Then lblnScrollTool = True
+            Next
+            If Not lblnScrollTool Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             chartControl.Refresh()
         Catch ex As IndexOutOfRangeException
+            Debug.Print(ex.Message)
+        Catch ex As NullReferenceException
             Debug.Print(ex.Message)
         End Try
     End Sub
