@@ -148,6 +148,12 @@ Partial Public Class frmWMB101Chart_teste
         End If
 
 Fun_UpdateChartWMB101_Err:
+        If Err.Number <> 0 Then
+            On Error GoTo -1
+            On Error Resume Next
+            rs.Close()
+            dbAccess.Close()
+        End If
 
     End Function
     ' Fim FunblnUpdateChartWMB101
@@ -191,10 +197,10 @@ Fun_UpdateChartWMB101_Err:
                 Dim delta As TimeSpan = fDateTimeFinal - fDateTimeInit
 
                 Dim pagingView As Nevron.Chart.NDateTimeAxisPagingView
-                ' delta.Minutes is the minute part (0 to 59) of the span, not the total. When it
+                ' delta.TotalMinutes is the whole span in minutes. When it
                 ' is below 1 and there are under 60 rows, the page size counts seconds; otherwise
                 ' it counts minutes.
-                If delta.Minutes < 1 And pDT_Inicial.Rows.Count < 60 Then
+                If delta.TotalMinutes < 1 And pDT_Inicial.Rows.Count < 60 Then
                     ' (Count - 1) / 2 is a floating division converted to an Integer index with
                     ' banker's rounding. For example, 4 rows gives 1.5, which becomes 2; 6 rows
                     ' gives 2.5, which also becomes 2.
@@ -439,7 +445,9 @@ Fun_UpdateChartWMB101_Err:
         NlineEntrada.XValues.Clear()
         NlineEntrada.XValues.FillFromDataTable(fD, "Date_Time")
 
+        NlineSaida.Values.Clear()
         NlineSaida.Values.FillFromDataTable(fD, "Saida")
+        NlineSaida.XValues.Clear()
         NlineSaida.XValues.FillFromDataTable(fD, "Date_Time")
 
         AjusteScalaEixos()
