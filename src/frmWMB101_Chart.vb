@@ -184,11 +184,9 @@ Public Class frmWMB101_Chart
 
                 txtAxisX.Text = Data.ToString
             End If
-
-
-            rstWMB101.Close()
-            dbWMB101.Close()
         End If
+        rstWMB101.Close()
+        dbWMB101.Close()
 
         XAxisTextBox.Text = Date.FromOADate(m_HorizontalAxisCursor.Value)
         YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString
@@ -242,6 +240,7 @@ Public Class frmWMB101_Chart
     End Sub
     Private Sub SubUpdateScalaTempoX()
         Try
+            If fblnCameFromScroll Then Exit Sub
             Dim Final, Inicial As Date
             Dim ts As TimeSpan
 
@@ -673,6 +672,10 @@ Public Class frmWMB101_Chart
 ' Any error jumps here and is only written to the debug output; the operator sees no message.
 Erro:
         Debug.Print(Err.Description)
+        On Error GoTo -1
+        On Error Resume Next
+        rstWMB101.Close()
+        dbWMB101.Close()
     End Function
     ''' <summary>
     ''' Clears the shared history path, so logging cannot start again until a file is chosen through
@@ -718,7 +721,9 @@ Erro:
         NlineEntrada.XValues.FillFromDataTable(DT, "Date_Time")
 
 
+        NlineSaida.Values.Clear()
         NlineSaida.Values.FillFromDataTable(DT, "Saida")
+        NlineSaida.XValues.Clear()
         NlineSaida.XValues.FillFromDataTable(DT, "Date_Time")
 
 
@@ -811,7 +816,9 @@ Erro:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(DT, "Date_Time")
 
+            NlineSaida.Values.Clear()
             NlineSaida.Values.FillFromDataTable(DT, "Saida")
+            NlineSaida.XValues.Clear()
             NlineSaida.XValues.FillFromDataTable(DT, "Date_Time")
 
 
@@ -1148,8 +1155,8 @@ Erro:
                 End If
 
                 rstWMB101.Close()
-                dbWMB101.Close()
             End If
+            dbWMB101.Close()
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
@@ -1535,7 +1542,7 @@ Erro:
     Private Sub NButton1_Click(sender As System.Object, e As System.EventArgs) Handles NButton1.Click
         Try
 
-            Dim pageSetup As New PageSetupDialog
+            Using pageSetup As New PageSetupDialog
             pageSetup.PrinterSettings = m_PrintDocument.PrinterSettings
             pageSetup.PageSettings = m_PrintDocument.DefaultPageSettings
             ' Settings are copied back only on OK, so Cancel keeps the previous printer and page.
@@ -1544,10 +1551,12 @@ Erro:
 
             m_PrintDocument.PrinterSettings = pageSetup.PrinterSettings
             m_PrintDocument.DefaultPageSettings = pageSetup.PageSettings
+            End Using
 
-            Dim printPreview As New PrintPreviewDialog
+            Using printPreview As New PrintPreviewDialog
             printPreview.Document = m_PrintDocument
             printPreview.ShowDialog()
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
