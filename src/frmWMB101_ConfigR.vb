@@ -811,6 +811,7 @@ Public Class frmWMB101_ConfigR
 		' and ModManual pass through 0, 1, 2, 4, 5 and 7 and end at 10. Keep the tests in this
 		' order.
 		If (optReleSaidaOU.Checked = True) Then
+			sngValor = -1
 			If (chkSaidaRele_EntDig.Checked = True) Then sngValor = 0 ' Apenas EntDig
 			If (chkReleSaida_ValSeg.Checked = True) Then sngValor = 1 ' Apenas ValSeg
 			If (chkReleSaida_ModManual.Checked = True) Then sngValor = 2 ' Apenas modo manual
@@ -827,7 +828,8 @@ Public Class frmWMB101_ConfigR
 			If (chkReleSaida_ValSeg.Checked = True And (chkReleSaida_ModManual.Checked = True And chkReleSaida_VSetPoint.Checked = True)) Then sngValor = 13 ' Val Seg, Modo Manual e Val Set Point
 			If (chkSaidaRele_EntDig.Checked = True And (chkReleSaida_ValSeg.Checked = True And (chkReleSaida_ModManual.Checked = True And chkReleSaida_VSetPoint.Checked = True))) Then sngValor = 14 ' EntDig, ValSeg, ModMan e ValSetp
 		End If
-		intret = MDBFunInt_UpdateConfigWMB101("FRA", sngValor)
+		intret = 0
+		If (sngValor <> -1) Then intret = MDBFunInt_UpdateConfigWMB101("FRA", sngValor)
 		If (intret > 0) Then
 		Else
 			blnok = False
