@@ -46,7 +46,7 @@ Partial Public Class frmWMB101_ConfigR
         ' Lists must be filled from Constante.mdb before the stored values are selected from
         ' Trab.mdb, because SelectedIndex needs the items present.
         Call FunBlnInicializaWMB101()
-        Call FunBlnUpdateControlsWMB101()
+        If FunBlnUpdateControlsWMB101() = False Then MsgBox("Não foi possível carregar a configuração!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
 
     End Sub
 
@@ -178,6 +178,7 @@ Partial Public Class frmWMB101_ConfigR
             comTmp.Dispose()
 
         Catch ex As Exception
+            MsgBox("Erro: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
             Exit Function
 
         Finally
@@ -854,7 +855,7 @@ Partial Public Class frmWMB101_ConfigR
         'Send setpoint Alarme
 
         auxSingle = Math.Round(fUpDowSetPoint(1).Value, intEnn)
-        If fUpDowSetPoint(1).Value < 0 Then auxSingle = 65536 - (fUpDowSetPoint(1).Value * -1)
+        If auxSingle < 0 Then auxSingle = 65536 - (auxSingle * -1)
 
         If Not MDBFunInt_UpdateConfigWMB101("SPA", auxSingle) > 0 Then
             blnTudoOK = False
