@@ -7,13 +7,14 @@ Public Class frmWMB101_Dwl_Up
         If (gintOnLineStatus And 1) Then
 
             If MGE_CheckIsFormOpened("frmWMB101_ConfigR") Then
-                frmWMB101_ConfigR.FunBlnSalvarConfigDB_WMB101()
-                Dim blnUpdated As Boolean = frmWMB101_ConfigR.FunBlnUpdateControlsWMB101()
+                Dim blnSalvo As Boolean = frmWMB101_ConfigR.FunBlnSalvarConfigDB_WMB101()
+                frmWMB101_ConfigR.FunBlnUpdateControlsWMB101()
                 'Exibi frmWMB101_Config após upload
                 frmWMB101_ConfigR.Show()
-                ' The config form is shown even when the update failed.
-                If Not blnUpdated Then
+                ' The config form is shown even when the save failed.
+                If Not blnSalvo Then
                     MsgBox("Não foi possível salvar os dados da configuração.", MsgBoxStyle.Critical)
+                    Exit Sub
                 End If
             End If
 
