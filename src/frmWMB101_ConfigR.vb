@@ -1149,9 +1149,10 @@ Public Class frmWMB101_ConfigR
 			Dim addr As Integer = 0
 			Dim nameEquip As String = ""
 			' Define o indice da matriz que guarda os comandos com erro de comunicação
+			Dim setDecimal As Short = MDBFunInt_GetOffsetWMB101("AMR")
+			If (setDecimal < 0) Then MsgBox("Erro ao processar o comando.", MsgBoxStyle.Critical) : Exit Sub
 			intIndex = UBound(gAsyncCmmdSend) + 1
 			ReDim Preserve gAsyncCmmdSend(intIndex)
-			Dim setDecimal As Short = MDBFunInt_GetOffsetWMB101("AMR")
 			Dim setint2Send As Short = 0
 			
 			If optManual.Checked Then
@@ -1398,9 +1399,10 @@ Public Class frmWMB101_ConfigR
 			Dim addr As Integer = 0
 			Dim nameEquip As String = ""
 			' Define o indice da matriz que guarda os comandos com erro de comunicação
+			Dim setDecimal As Short = MDBFunInt_GetOffsetWMB101("VSAR")
+			If (setDecimal < 0) Then MsgBox("Erro ao processar o comando.", MsgBoxStyle.Critical) : Exit Sub
 			intIndex = UBound(gAsyncCmmdSend) + 1
 			ReDim Preserve gAsyncCmmdSend(intIndex)
-			Dim setDecimal As Short = MDBFunInt_GetOffsetWMB101("VSAR")
 			' The control allows 0 to 1000, so the value fits in a Short and is sent unscaled. For
 			' example, 1000 becomes the bytes 3 and 232.
 			Dim setint2Send As Short = CShort(nUDValorSaidaAnalogica.Value)
