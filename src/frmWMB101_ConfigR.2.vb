@@ -1366,6 +1366,8 @@ Partial Public Class frmWMB101_ConfigR
 
         'Check if the port has been opened
         If gintOnLineStatus And &H1 Then
+            Dim intID As Short = MDBFunInt_GetOffsetWMB101("AMR")
+            If intID < 0 Then MsgBox("Erro ao processar o comando.", vbCritical) : Exit Sub
             'Verifica o tamanho do gAsyncCmmdSend para incrementar ou não a variável com o número de comandos a serem enviados
             intCont = UBound(gAsyncCmmdSend) + 1
             'Adjust the size of the buffers array for the next command
@@ -1373,7 +1375,6 @@ Partial Public Class frmWMB101_ConfigR
 
             ' gAsyncCmmdSend has just grown by one slot, and this command fills the new last slot.
             ' When bit 0 of gintOnLineStatus is clear, the click queues nothing.
-            Dim intID As Short = MDBFunInt_GetOffsetWMB101("AMR")
             Dim intIDValAT As Short = 0
 
 
@@ -1674,13 +1675,14 @@ Partial Public Class frmWMB101_ConfigR
         Dim intCont As Long = 0
         'Check if the port has been opened
         If gintOnLineStatus And &H1 Then
+            'offset de registro do valor da saída analógica
+            Dim intID As Short = MDBFunInt_GetOffsetWMB101("VSAR")
+            If intID < 0 Then MsgBox("Erro ao processar o comando.", vbCritical) : Exit Sub
             'Verifica o tamanho do gAsyncCmmdSend para incrementar ou não a variável com o número de comandos a serem enviados
             intCont = UBound(gAsyncCmmdSend) + 1
             'Adjust the size of the buffers array for the next command
             ReDim Preserve gAsyncCmmdSend(intCont)
 
-            'offset de registro do valor da saída analógica
-            Dim intID As Short = MDBFunInt_GetOffsetWMB101("VSAR")
             ' The Decimal is rounded to the nearest Short. The designer limits it to 0 to 1000, so
             ' the high byte is at most 3.
             Dim intvSAnalogico As Short = nUDValorSaidaAnalogica.Value
