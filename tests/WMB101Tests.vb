@@ -439,4 +439,50 @@ Public Class WMB101Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Calibration: the voltage output step, answered with the nominal 10.00 V (1000), shows it as
+    ''' right.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibration_OutputVoltageAtNominalIsOK()
+        Mod_Comm.gintOnLineStatus = 1
+        Dim objTela As frmWMB101_Calibracao = Garravel.My.MyProject.Forms.frmWMB101_Calibracao
+        objTela.Show()
+        objTela.gbCalibracao.Visible = True
+        objTela.tabCalibracao.SelectedTab = objTela.tabGeral
+        objTela.cmdCalibrarSaidaTensao.PerformClick()
+        Dim objDispositivo As New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 1000, 0))
+        Try
+            ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer)
+        Finally
+            objDispositivo.Para()
+        End Try
+        Assert.Equal(Mod_General.DefColorOK, objTela.txtCalibrarSaidaTensao.BackColor)
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Chart: after two readings the output (Saida) line holds as many points as the input line.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_TwoReadingsGiveTwoOutputPoints()
+        Dim strArquivo As String = Mod_General.gstrAppPathDB & "TesteWMB101b.his"
+        If IO.File.Exists(strArquivo) Then IO.File.Delete(strArquivo)
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
+        Mod_DataBase.ModSub_CopiaTabela("WMB101_Grafico", gdbTrab, objHistorico, Mod_General.gstrAppPathDB, "TesteWMB101b.his", "WMB101_Grafico")
+        objHistorico.Close()
+        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
+
+        Dim objTela As frmWMB101_Chart = Garravel.My.MyProject.Forms.frmWMB101_Chart
+        objTela.Show()
+        objTela.FunblnUpdateChartWMB101(False)
+        objTela.FunblnUpdateChartWMB101(False)
+        Dim objEntrada As Nevron.Chart.NSeries = objTela.chartControl.Charts(0).Series.Find(Function(s) s.Name = "Entrada")
+        Dim objSaida As Nevron.Chart.NSeries = objTela.chartControl.Charts(0).Series.Find(Function(s) s.Name = "Saida")
+        objTela.Close()
+        Assert.Equal(2, objEntrada.Values.Count)
+        Assert.Equal(objEntrada.Values.Count, objSaida.Values.Count)
+        Assert.Equal(objEntrada.Values.Count, objSaida.XValues.Count)
+    End Sub
+
 End Class
