@@ -499,6 +499,18 @@ Public Class frmWMT305_Explorer
                     End If
 
                 ElseIf tNodeAtual.Name = "nGrafico" Then
+                    If Not (MGE_CheckIsFormOpened("frmWMT305_Chart")) Then
+                        If (gintOnLineStatus And 1) Then
+
+                            gblnShowFormGrafico = True
+                            Exit Sub
+                        Else
+                            frmWMT305_Chart.Show()
+                        End If
+
+                    Else
+                        frmWMT305_Chart.Focus()
+                    End If
 
                 ElseIf tNodeAtual.Name = "nCommunication" Then
                     If Not (MGE_CheckIsFormOpened("frmWMT305_Dwl_Up")) Then
@@ -819,9 +831,9 @@ Public Class frmWMT305_Explorer
 
                 gstrucPropTela(b) = tmpTelas(b)
 
-                ' Only visible screen forms are renamed to their new position, keeping the "Tela_"
-                ' & index naming that MnuEditar_Click looks up.
-                If gstrucPropTela(b).frmTela.Visible Then
+                ' Every screen form, closed ones included, is renamed to its new position, keeping
+                ' the "Tela_" & index naming that MnuEditar_Click looks up.
+                If Not gstrucPropTela(b).frmTela Is Nothing Then
                     gstrucPropTela(b).frmTela.Name = "Tela_" & b
                 End If
 
