@@ -396,7 +396,7 @@ Public Class frmWMT305_Explorer
         If (e.Button = Windows.Forms.MouseButtons.Left) Then
             ' Left clicks act only when the clicked node is also the selected node. A second click
             ' on a node that is already selected raises no AfterSelect, so this path covers that
-            ' case. The "nGrafico" branch below does nothing.
+            ' case.
             If (noAtual.Name = noAux.Name) Then
 
                 If frmWMT305_Config Is Nothing Then
@@ -465,7 +465,15 @@ Public Class frmWMT305_Explorer
                         End If
 
                     ElseIf noAux.Name = "nGrafico" Then
-
+                        If MGE_CheckIsFormOpened("frmWMT305_Chart") = False Then
+                            If (gintOnLineStatus And 1) <> 0 Then
+                                gblnShowFormGrafico = True
+                            Else
+                                frmWMT305_Chart.Show()
+                            End If
+                        Else
+                            frmWMT305_Chart.Focus()
+                        End If
 
                     ElseIf noAux.Name = "nCommunication" Then
                         If MGE_CheckIsFormOpened("frmWMT305_Dwl_Up") = False Then
@@ -726,9 +734,9 @@ Public Class frmWMT305_Explorer
 
             For t = 0 To gstrucPropTela.Length - 1
                 gstrucPropTela(t) = obj(t)
-                If (gstrucPropTela(t).frmTela.Visible = True) Then
-                    ' Visible screen forms are renamed to their new positions so name lookups such
-                    ' as the one in Edit keep working.
+                If Not gstrucPropTela(t).frmTela Is Nothing Then
+                    ' Every screen form, closed ones included, is renamed to its new position so
+                    ' name lookups such as the one in Edit keep working.
                     gstrucPropTela(t).frmTela.Name = "Tela_" & t
 
                 End If
