@@ -314,6 +314,15 @@ Public Class frmWBT301_Explorer
                         End If
 
                     ElseIf objNode.Name = "nGrafico" Then
+                        If MGE_CheckIsFormOpened("frmWBT301_Chart") = False Then
+                            If gintOnLineStatus And 1 Then
+                                gblnShowFormGrafico = True
+                            Else
+                                frmWBT301_Chart.Show()
+                            End If
+                        Else
+                            frmWBT301_Chart.Focus()
+                        End If
 
                     ElseIf objNode.Name = "nCommunication" Then
 
@@ -542,8 +551,8 @@ Public Class frmWBT301_Explorer
             ReDim gstrucPropTela(intCount2)
             For intCount = 0 To gstrucPropTela.Length - 1
                 gstrucPropTela(intCount) = objItemStruc(intCount)
-                ' Only visible screen forms are renamed to their new Tela_n index.
-                If gstrucPropTela(intCount).frmTela.Visible = True Then
+                ' Every screen form, closed ones included, is renamed to its new Tela_n index.
+                If Not gstrucPropTela(intCount).frmTela Is Nothing Then
                     gstrucPropTela(intCount).frmTela.Name = "Tela_" & CStr(intCount)
                 End If
             Next
