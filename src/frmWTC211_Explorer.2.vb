@@ -545,10 +545,10 @@ Public Class frmWTC211_Explorer
             ' empty array.
             ReDim Preserve gstrucPropTela(gstrucPropTela.Length() - 2)
 
-            ' Visible screen forms get their Name renumbered to their new array position, so
-            ' "Tela_" & i matches the index again.
+            ' Every screen form, closed ones included, gets its Name renumbered to its new array
+            ' position, so "Tela_" & i matches the index again.
             For i = 0 To gstrucPropTela.Length() - 1
-                If gstrucPropTela(i).frmTela.Visible Then
+                If Not gstrucPropTela(i).frmTela Is Nothing Then
                     gstrucPropTela(i).frmTela.Name = "Tela_" & i
                 End If
             Next
