@@ -648,9 +648,9 @@ Public Class frmWTC211_Explorer
             For intindex As Int16 = 0 To gstrucPropTela.Length - 1
                 gstrucPropTela(intindex) = objTelas(intindex)
 
-                ' Only visible screen forms get their Name set to the new position. The form Name
-                ' is what MnuEditar checks to decide whether to reopen a screen.
-                If gstrucPropTela(intindex).frmTela.Visible = True Then
+                ' Every screen form, closed ones included, gets its Name set to the new position.
+                ' The form Name is what MnuEditar checks to decide whether to reopen a screen.
+                If Not gstrucPropTela(intindex).frmTela Is Nothing Then
                     gstrucPropTela(intindex).frmTela.Name = "Tela_" & CInt(intindex)
                 End If
             Next
