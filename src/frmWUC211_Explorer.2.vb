@@ -614,9 +614,9 @@ Public Class frmWUC211_Explorer
                 ReDim Preserve gstrucPropTela(.Length - 2)
                 For intVarCount = 0 To gstrucPropTela.Length - 1
                     gstrucPropTela(intVarCount) = gstrucPropTela(intVarCount)
-                    ' Only visible windows are renamed, so their "Tela_n" names follow the new
-                    ' positions.
-                    If gstrucPropTela(intVarCount).frmTela.Visible Then gstrucPropTela(intVarCount).frmTela.Name = "Tela_" & intVarCount
+                    ' Every window, closed ones included, is renamed, so its "Tela_n" name follows
+                    ' the new position.
+                    If Not gstrucPropTela(intVarCount).frmTela Is Nothing Then gstrucPropTela(intVarCount).frmTela.Name = "Tela_" & intVarCount
                 Next
             End With
 
