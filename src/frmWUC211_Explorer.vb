@@ -594,10 +594,10 @@ Public Class frmWUC211_Explorer
                 ReDim gstrucPropTela(shtNew)
                 For sisindice2 As Short = 0 To gstrucPropTela.Length - 1
                     gstrucPropTela(sisindice2) = objTelas(sisindice2)
-                    If gstrucPropTela(sisindice2).frmTela.Visible Then
+                    If Not gstrucPropTela(sisindice2).frmTela Is Nothing Then
 
-                        ' Open screen windows are renamed to their new position so lookups by
-                        ' "Tela_" & index still find them.
+                        ' Screen windows, closed ones included, are renamed to their new position
+                        ' so lookups by "Tela_" & index still find them.
                         gstrucPropTela(sisindice2).frmTela.Name = "Tela_" & sisindice2
                     End If
 
