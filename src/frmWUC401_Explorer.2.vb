@@ -585,9 +585,9 @@ Public Class frmWUC401_Explorer
             ReDim gstrucPropTela(pshUltimoIndice)
             For pintIndex = 0 To gstrucPropTela.Length - 1
                 gstrucPropTela(pintIndex) = pobjArrayTela(pintIndex)
-                ' Open screen windows are renamed to their new index because MnuEditar_Click finds
-                ' a window by frmTela.Name.
-                If gstrucPropTela(pintIndex).frmTela.Visible = True Then
+                ' Screen windows, closed ones included, are renamed to their new index because
+                ' MnuEditar_Click finds a window by frmTela.Name.
+                If Not gstrucPropTela(pintIndex).frmTela Is Nothing Then
                     gstrucPropTela(pintIndex).frmTela.Name = "Tela_" & pintIndex
                 End If
             Next
