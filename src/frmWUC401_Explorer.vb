@@ -730,9 +730,9 @@ Public Class frmWUC401_Explorer
             For I = 0 To UBound(gstrucPropTela)
                 gstrucPropTela(I) = taux(I)
 
-                ' Only visible windows get a new Name, so it matches "Tela_" & the node's new
-                ' index after the shift.
-                If gstrucPropTela(I).frmTela.Visible = True Then
+                ' Every window, closed ones included, gets a new Name, so it matches "Tela_" & the
+                ' node's new index after the shift.
+                If Not gstrucPropTela(I).frmTela Is Nothing Then
                     gstrucPropTela(I).frmTela.Name = "Tela_" & I
                 End If
 
