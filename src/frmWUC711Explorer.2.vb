@@ -1131,8 +1131,8 @@ Public Class frmWUC711Explorer
             For l = 0 To gstrucPropTela.Length - 1
                 gstrucPropTela(l) = gstrucPropTela(l)
 
-                ' Visible screen forms take the "Tela_" name of their new slot.
-                If gstrucPropTela(l).frmTela.Visible = True Then
+                ' Every screen form, closed ones included, takes the "Tela_" name of its new slot.
+                If Not gstrucPropTela(l).frmTela Is Nothing Then
                     gstrucPropTela(l).frmTela.Name = "Tela_" & l
                 End If
             Next
