@@ -1100,10 +1100,11 @@ Public Class frmWUC711Explorer
                 Dim intNewLen As Short = gstrucPropTela.Length - 2
                 ReDim Preserve gstrucPropTela(intNewLen)
                 Dim j As Short
-                ' Visible screen windows are renamed Tela_j to match their new position.
+                ' Screen windows, closed ones included, are renamed Tela_j to match their new
+                ' position.
                 For j = 0 To gstrucPropTela.Length - 1 Step 1
                     gstrucPropTela(j) = gstrucPropTela(j)
-                    If gstrucPropTela(j).frmTela.Visible Then
+                    If Not gstrucPropTela(j).frmTela Is Nothing Then
                         gstrucPropTela(j).frmTela.Name = "Tela_" & j
                     End If
                 Next
