@@ -1296,10 +1296,9 @@ Public Class frmWUC712Explorer
         For i = 0 To gstrucPropTela.Length - 1
             gstrucPropTela(i) = pTelasAnt(i)
 
-            ' Each remaining entry's frmTela is read here, so every entry must hold a form object.
-            ' Visible forms are renamed to "Tela_" plus their new index, because forms are looked
-            ' up by that name.
-            If gstrucPropTela(i).frmTela.Visible Then
+            ' Every form, closed ones included, is renamed to "Tela_" plus its new index, because
+            ' forms are looked up by that name.
+            If Not gstrucPropTela(i).frmTela Is Nothing Then
                 gstrucPropTela(i).frmTela.Name = "Tela_" & i
             End If
         Next
