@@ -1388,11 +1388,11 @@ Abortando:
             gstrucPropTela = Nothing
             ReDim gstrucPropTela(fintTamanhoReduzido)
 
-            ' Screen forms still shown get their Name renumbered to "Tela_" plus the new index,
-            ' because MnuEditar_Click finds an open screen by that name.
+            ' Every screen form, closed ones included, gets its Name renumbered to "Tela_" plus
+            ' the new index, because MnuEditar_Click finds an open screen by that name.
             For i As Short = 0 To gstrucPropTela.Length - 1
                 gstrucPropTela(i) = fobjTelas(i)
-                If gstrucPropTela(i).frmTela.Visible = True Then
+                If Not gstrucPropTela(i).frmTela Is Nothing Then
                     gstrucPropTela(i).frmTela.Name = "Tela_" & i
                 End If
             Next
