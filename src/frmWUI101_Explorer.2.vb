@@ -581,10 +581,10 @@ Public Class frmWUI101_Explorer
                 For i = 0 To (gstrucPropTela.Length - 1)
                     gstrucPropTela(i) = gstrucPropTela(i)
 
-                    If gstrucPropTela(i).frmTela.Visible Then
-                        ' Only visible windows are renamed to their new slot number. Tree node
-                        ' names keep their old numbers, but the handlers here go by Index, not
-                        ' Name.
+                    If Not gstrucPropTela(i).frmTela Is Nothing Then
+                        ' Every window, closed ones included, is renamed to its new slot number.
+                        ' Tree node names keep their old numbers, but the handlers here go by
+                        ' Index, not Name.
                         gstrucPropTela(i).frmTela.Name = "Tela_" & CStr(i)
                     End If
                 Next i
