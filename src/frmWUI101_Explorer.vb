@@ -547,9 +547,9 @@ Public Class frmWUI101_Explorer
             ReDim gstrucPropTela(tmp)
             For index As Short = 0 To gstrucPropTela.Length - 1
                 gstrucPropTela(index) = tmpArray(index)
-                If gstrucPropTela(index).frmTela.Visible Then
-                    ' Visible screen windows are renamed to their new position so their Name stays
-                    ' "Tela_" plus their index.
+                If Not gstrucPropTela(index).frmTela Is Nothing Then
+                    ' Screen windows, closed ones included, are renamed to their new position so
+                    ' their Name stays "Tela_" plus their index.
                     gstrucPropTela(index).frmTela.Name = "Tela_" & index
                 End If
             Next
