@@ -5,20 +5,20 @@ Public Class frmWMT305_Dwl_Up
         ' Only bit 0 of gintOnLineStatus is tested. When it is clear, nothing is queued.
         If gintOnLineStatus And 1 Then
             If MGE_CheckIsFormOpened("frmWMT305_Config") = True Then
-                ' If saving the configuration fails, the download is cancelled before any command
-                ' is queued.
-                Dim rslt As Boolean = frmWMT305_Config.FunBlnSalvarConfigDB_WMT305
-                If rslt = False Then
-                    MsgBox(GetStrings(571 + gintLanguage) + " Download cancelado.", vbCritical)
-                    Exit Sub
-                End If
-
                 'save cell before exit...
                 If frmWMT305_Config.dgViewLinDefasagem_RF1.IsCurrentCellInEditMode = True Then
                     frmWMT305_Config.dgViewLinDefasagem_RF1.EndEdit()
                 End If
                 If frmWMT305_Config.dgViewAtenuacao_RF1.IsCurrentCellInEditMode = True Then
                     frmWMT305_Config.dgViewAtenuacao_RF1.EndEdit()
+                End If
+
+                ' If saving the configuration fails, the download is cancelled before any command
+                ' is queued.
+                Dim rslt As Boolean = frmWMT305_Config.FunBlnSalvarConfigDB_WMT305
+                If rslt = False Then
+                    MsgBox(GetStrings(571 + gintLanguage) + " Download cancelado.", vbCritical)
+                    Exit Sub
                 End If
             End If
 
