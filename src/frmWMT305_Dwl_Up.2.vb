@@ -10,11 +10,6 @@ Public Class frmWMT305_Dwl_Up
 
             'verifica se o form frmWMT305_Config está aberto, se estiver, salva a configuração
             If MGE_CheckIsFormOpened("frmWMT305_Config") = True Then
-                If frmWMT305_Config.FunBlnSalvarConfigDB_WMT305() = False Then
-                    ' A failed save is only reported; the download command below is still queued.
-                    MsgBox(GetStrings(571 + gintLanguage), MsgBoxStyle.Critical)
-                End If
-
                 If frmWMT305_Config.dgViewLinDefasagem_RF1.IsCurrentCellInEditMode Then 'tinha um volatil aqui, tava atrapalhando a conexão
                     ' EndEdit commits the value still being typed in the cell.
                     frmWMT305_Config.dgViewLinDefasagem_RF1.EndEdit()
@@ -22,6 +17,12 @@ Public Class frmWMT305_Dwl_Up
 
                 If frmWMT305_Config.dgViewAtenuacao_RF1.IsCurrentCellInEditMode Then 'tinha um volatil aqui, tava atrapalhando a conexão
                     frmWMT305_Config.dgViewAtenuacao_RF1.EndEdit()
+                End If
+
+                If frmWMT305_Config.FunBlnSalvarConfigDB_WMT305() = False Then
+                    ' A failed save is reported and the download command is not queued.
+                    MsgBox(GetStrings(571 + gintLanguage), MsgBoxStyle.Critical)
+                    Exit Sub
                 End If
             End If
 
