@@ -37,12 +37,13 @@ Public Class frmWTC211_Dwl_Up
 
         ' Bit 0 of gintOnLineStatus must be set; otherwise the click queues nothing.
         If (gintOnLineStatus And 1) = 0 Then Exit Sub
-        ' Any open configuration is saved first; a failed save only shows a message, and the
-        ' command is still queued.
+        ' Any open configuration is saved first; a failed save shows a message, and the
+        ' command is not queued.
         If MGE_CheckIsFormOpened("frmWTC211_Config") Then
             frmWTC211_Config.Focus()
             If Not frmWTC211_Config.FunBlnSalvarConfigDB_WTC211 Then
                 MsgBox("Não foi possível salvar os dados da configuração.", MsgBoxStyle.Critical)
+                Exit Sub
             End If
         End If
 
