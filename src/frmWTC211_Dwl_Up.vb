@@ -77,11 +77,12 @@ Public Class frmWTC211_Dwl_Up
 
             frmWTC211_Config.Focus()
 
-            ' A failed save only shows a message; the download command is still queued.
+            ' A failed save shows a message and the download command is not queued.
             ret = frmWTC211_Config.FunBlnSalvarConfigDB_WTC211()
 
             If ret = False Then
                 MsgBox("Não foi possível salvar os dados da configuração.", MsgBoxStyle.Critical)
+                Exit Sub
             End If
         End If
 
