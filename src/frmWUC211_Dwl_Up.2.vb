@@ -44,6 +44,7 @@ Public Class frmWUC211_Dwl_Up
             'Change the 'on line' properties:
             If (frmWUC211_Config.FunBlnSalvarConfigDB_WUC211() = False) Then
                 MsgBox("Não foi possível salvar os dados da configuração.", MsgBoxStyle.Critical)
+                Exit Sub
             End If
         End If
 
