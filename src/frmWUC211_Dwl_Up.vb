@@ -64,10 +64,10 @@ Public Class frmWUC211_Dwl_Up
             'Logicamente no banco de dados são salvos ID e Nome do equipamento.
             If MGE_CheckIsFormOpened("frmWUC211_Config") Then
                 frmWUC211_Config.Focus()
-                ' A failed save only shows the message; the download command is still queued
-                ' afterwards.
+                ' A failed save shows the message and the download command is not queued.
                 If Not frmWUC211_Config.FunBlnSalvarConfigDB_WUC211 Then
                     MsgBox("Não foi possível salvar os dados da configuração.", MsgBoxStyle.Critical)
+                    Exit Sub
                 End If
             End If
 
