@@ -53,11 +53,14 @@ Public Class frmWUC401_Dwl_Up
         If (gintOnLineStatus And 1) <> 0 Then
 
             ' The open configuration is saved first so the queued command works from current table
-            ' values; if saving fails, a message is shown and the command is still queued.
+            ' values; if saving fails, a message is shown and the command is not queued.
             If MGE_CheckIsFormOpened("frmWUC401_Config") = True Then
 
                 'SE O FORMULÀRIO frmWUC401_Config ESTIVER ABERTO PRECISA SALVAR PARA PODER FAZER A REFERÊNCIA AOS VALORES DA TABELA DE DADOS
-                If frmWUC401_Config.FunBlnSalvarConfigDB_WUC401() = False Then MsgBox("Não foi possível salvar os dados da configuração.", vbCritical)
+                If frmWUC401_Config.FunBlnSalvarConfigDB_WUC401() = False Then
+                    MsgBox("Não foi possível salvar os dados da configuração.", vbCritical)
+                    Exit Sub
+                End If
 
             End If
 
