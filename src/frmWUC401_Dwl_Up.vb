@@ -54,6 +54,7 @@ Public Class frmWUC401_Dwl_Up
                 'Save current configurations on config form on the database
                 If Not frmWUC401_Config.FunBlnSalvarConfigDB_WUC401() Then
                     MsgBox("Não foi possível salvar os dados da configuração.", MsgBoxStyle.Critical)
+                    Exit Sub
                 End If
             End If
             '-----------------------------------------------------------------------------------------
