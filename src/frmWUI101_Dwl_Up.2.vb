@@ -47,9 +47,10 @@ Public Class frmWUI101_Dwl_Up
         If (gintOnLineStatus And 1) Then
             If MGE_CheckIsFormOpened("frmWUI101_Config") Then
                 frmWUI101_Config.Focus()
-                ' A failed save only shows a message; the command below is still queued.
+                ' A failed save shows a message and the command below is not queued.
                 If frmWUI101_Config.FunBlnSalvarConfigDB_WUI101 = False Then
                     MsgBox("Não foi possível salvar os dados da configuração.", MsgBoxStyle.Critical)
+                    Exit Sub
                 End If
             End If
             ' Each click appends one entry at the end, so commands go out in click order.
