@@ -32,9 +32,10 @@ Public Class frmWUI101_Dwl_Up
         If ((gintOnLineStatus And 1) = 1) Then
             If Mod_General.MGE_CheckIsFormOpened("frmWUI101_Config") = True Then
                 Call frmWUI101_Config.Focus()
-                ' A failed save only warns; the command is still queued.
+                ' A failed save warns and the command is not queued.
                 If frmWUI101_Config.FunBlnSalvarConfigDB_WUI101() = False Then
                     MsgBox("Não foi possível salvar os dados da configuração.", MsgBoxStyle.Critical)
+                    Exit Sub
                 End If
             End If
             Dim intIndexExeOrder As Integer = 0
