@@ -459,6 +459,32 @@ Public Class WMT305TelasTests
         Assert.Equal(12.5!, Valor("WMT305_Config", "SPAL1"))
     End Sub
 
+    ''' <summary>
+    ''' Communication screen, Download with the configuration screen open: a phase-shift grid cell
+    ''' still being edited is saved with the configuration before the command is queued.
+    ''' </summary>
+    <Fact>
+    Public Sub Comunicacao_DownloadLevaACelulaEmEdicao()
+        DefineValor("WMT305_Config", "DEFV01", 100)
+        Dim objConfig As frmWMT305_Config = Garravel.My.MyProject.Forms.frmWMT305_Config
+        Dim objTela As frmWMT305_Dwl_Up = Garravel.My.MyProject.Forms.frmWMT305_Dwl_Up
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objConfig.Show()))
+            objConfig.dgViewLinDefasagem_RF1.CurrentCell = objConfig.dgViewLinDefasagem_RF1.Rows(0).Cells(1)
+            objConfig.dgViewLinDefasagem_RF1.BeginEdit(True)
+            objConfig.dgViewLinDefasagem_RF1.EditingControl.Text = "300"
+            Mod_Comm.gintOnLineStatus = 1
+            objTela.Show()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdDownload.PerformClick()))
+            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWMT305, UltimoComando().CommandIndex)
+            Assert.Equal(300.0!, Valor("WMT305_Config", "DEFV01"))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
+            FechaTelas()
+        End Try
+    End Sub
+
     ''' <summary>(reading, Brix) of the first rows of a calibration grid, as "100/10 300/30".</summary>
     Private Shared Function Pontos(ByVal dgvGrade As DataGridView, ByVal pintLinhas As Integer) As String
         Return String.Join(" ", Enumerable.Range(0, pintLinhas).Select(Function(i) Val(CStr(dgvGrade.Rows(i).Cells(1).Value)) & "/" & Val(CStr(dgvGrade.Rows(i).Cells(2).Value))))
