@@ -968,18 +968,26 @@ L0:
       NlineEntrada.XValues.FillFromDataTable(table, "Date_Time")
 
 
+      NlineSaida.Values.Clear()
       NlineSaida.Values.FillFromDataTable(table, "Saida")
+      NlineSaida.XValues.Clear()
       NlineSaida.XValues.FillFromDataTable(table, "Date_Time")
 
+      NlineTemperatura.Values.Clear()
       NlineTemperatura.Values.FillFromDataTable(table, "Temperatura")
+      NlineTemperatura.XValues.Clear()
       NlineTemperatura.XValues.FillFromDataTable(table, "Date_Time")
 
       If intEquipID = 40 Then
 
+        NlineTotParcial.Values.Clear()
         NlineTotParcial.Values.FillFromDataTable(table, "TotParcial")
+        NlineTotParcial.XValues.Clear()
         NlineTotParcial.XValues.FillFromDataTable(table, "Date_Time")
 
+        NlineTotTotal.Values.Clear()
         NlineTotTotal.Values.FillFromDataTable(table, "TotTotal")
+        NlineTotTotal.XValues.Clear()
         NlineTotTotal.XValues.FillFromDataTable(table, "Date_Time")
 
       End If
@@ -1125,18 +1133,26 @@ L0:
       NlineEntrada.XValues.Clear()
       NlineEntrada.XValues.FillFromDataTable(table, "Date_Time")
 
+      NlineSaida.Values.Clear()
       NlineSaida.Values.FillFromDataTable(table, "Saida")
+      NlineSaida.XValues.Clear()
       NlineSaida.XValues.FillFromDataTable(table, "Date_Time")
 
+      NlineTemperatura.Values.Clear()
       NlineTemperatura.Values.FillFromDataTable(table, "Temperatura")
+      NlineTemperatura.XValues.Clear()
       NlineTemperatura.XValues.FillFromDataTable(table, "Date_Time")
 
 
       ' Unlike the live path, the totalizer series are filled here regardless of equipment ID.
+      NlineTotParcial.Values.Clear()
       NlineTotParcial.Values.FillFromDataTable(table, "TotParcial")
+      NlineTotParcial.XValues.Clear()
       NlineTotParcial.XValues.FillFromDataTable(table, "Date_Time")
 
+      NlineTotTotal.Values.Clear()
       NlineTotTotal.Values.FillFromDataTable(table, "TotTotal")
+      NlineTotTotal.XValues.Clear()
       NlineTotTotal.XValues.FillFromDataTable(table, "Date_Time")
 
 
