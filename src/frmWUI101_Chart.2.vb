@@ -954,19 +954,27 @@ Handle_Error:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(DT_Inicial, "Date_Time")
 
+            NlineSaida.Values.Clear()
             NlineSaida.Values.FillFromDataTable(DT_Inicial, "Saida")
+            NlineSaida.XValues.Clear()
             NlineSaida.XValues.FillFromDataTable(DT_Inicial, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(DT_Inicial, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(DT_Inicial, "Date_Time")
 
             ' TotParcial and TotTotal columns are read only for type 40, matching the rows
             ' FunblnUpdateChartWUI101 writes.
             If intTipoEquip = 40 Then
+                NlineTotParcial.Values.Clear()
                 NlineTotParcial.Values.FillFromDataTable(DT_Inicial, "TotParcial")
+                NlineTotParcial.XValues.Clear()
                 NlineTotParcial.XValues.FillFromDataTable(DT_Inicial, "Date_Time")
 
+                NlineTotTotal.Values.Clear()
                 NlineTotTotal.Values.FillFromDataTable(DT_Inicial, "TotTotal")
+                NlineTotTotal.XValues.Clear()
                 NlineTotTotal.XValues.FillFromDataTable(DT_Inicial, "Date_Time")
             End If
 
@@ -1113,16 +1121,24 @@ Handle_Error:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(DT_Inicial, "Date_Time")
 
+            NlineSaida.Values.Clear()
             NlineSaida.Values.FillFromDataTable(DT_Inicial, "Saida")
+            NlineSaida.XValues.Clear()
             NlineSaida.XValues.FillFromDataTable(DT_Inicial, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(DT_Inicial, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(DT_Inicial, "Date_Time")
 
+            NlineTotParcial.Values.Clear()
             NlineTotParcial.Values.FillFromDataTable(DT_Inicial, "TotParcial")
+            NlineTotParcial.XValues.Clear()
             NlineTotParcial.XValues.FillFromDataTable(DT_Inicial, "Date_Time")
 
+            NlineTotTotal.Values.Clear()
             NlineTotTotal.Values.FillFromDataTable(DT_Inicial, "TotTotal")
+            NlineTotTotal.XValues.Clear()
             NlineTotTotal.XValues.FillFromDataTable(DT_Inicial, "Date_Time")
 
             AjusteScalaEixos()
