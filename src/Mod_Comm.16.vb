@@ -176,8 +176,9 @@ Dim sSql As String = ""
 				Call ModSub_CopiaTabela(strTabModbus, gdbConst, gdbTrab, gstrAppPathDB, "Trab.mdb", strTabModbus)
 				Call ModSub_CopiaTabela(strTabConfigIO, gdbConst, gdbTrab, gstrAppPathDB, "Trab.mdb", strTabConfigIO)
 
-				' Rules 1 to 4 of the copied Config get today as both dates, now as the start time
-				' and now plus 5 hours as the end time. The Config copy above must run first.
+				' Rules 1 to 4 of the copied Config get today as the start date, now as the start time,
+				' now plus 5 hours as the end time and that time's date as the end date. The Config
+				' copy above must run first.
 				Dim tsIni As TimeSpan = New TimeSpan(5, 0, 0)
 
 				For shtn = 1 To 4
@@ -187,7 +188,7 @@ Dim sSql As String = ""
 						rst1.Edit()
 						rst1.Fields("Data_Inicial").Value = System.DateTime.Today()
 						rst1.Fields("Hora_Inicial").Value = Now
-						rst1.Fields("Data_Final").Value = System.DateTime.Today()
+						rst1.Fields("Data_Final").Value = (Now + tsIni).Date
 						rst1.Fields("Hora_Final").Value = Now + tsIni
 						rst1.Update()
 					End If
