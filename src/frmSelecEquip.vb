@@ -227,7 +227,7 @@ Friend Class frmSelecEquip
                             'UPGRADE_WARNING: Couldn't resolve default property of object rc2().Fields(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                             rc2.Fields("Hora_Inicial").Value = Now
                             'UPGRADE_WARNING: Couldn't resolve default property of object rc2().Fields(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                            rc2.Fields("Data_Final").Value = Date.Today
+                            rc2.Fields("Data_Final").Value = (Now + mTS).Date
                             'UPGRADE_WARNING: Couldn't resolve default property of object rc2().Fields(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                             rc2.Fields("Hora_Final").Value = Now + mTS
                             rc2.Update()
