@@ -80,8 +80,8 @@ Public Class frmWCC201_Chart
 
         Initialize()
         'update time with current
-        lblTimeInicial.Text = Format(System.DateTime.Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(System.DateTime.Now, "hh:mm:ss")
+        lblTimeInicial.Text = Format(System.DateTime.Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(System.DateTime.Now, "HH:mm:ss")
 
         'create the tools
         m_DataCursorTool = New NDataCursorTool
@@ -205,6 +205,8 @@ Public Class frmWCC201_Chart
     End Sub
 
     Private Sub ScrollBar_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim db As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
         Try
             ' While this is set, SubUpdateScalaTempoXFromDateTimePicker ignores the picker changes
             ' that UpdatePreviewChart makes, so the page being scrolled is not rebuilt from them.
@@ -226,12 +228,11 @@ Public Class frmWCC201_Chart
             Data1 = Date.FromOADate(axis.ScrollBar.Value)
 
             'access data               
-            Dim db As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend, Missing.Value, Missing.Value, Missing.Value)
+            db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend, Missing.Value, Missing.Value, Missing.Value)
             ' The row is found by an exact text match on date_Time_Text within the sequence being
             ' viewed. Date.ToString shows whole seconds, so a scroll value inside the same second
             ' as a stored sample matches it. Any other value leaves the read-outs unchanged.
             Dim strSQL As Object = "SELECT * FROM [" & strNomeEquipamento & "_grafico] WHERE Sequencia = " & CStr(gstructDadosTrend.sintHistoricoSequencia) & " AND date_Time_Text = '" & CStr(Data1.ToString) & "'" & ";"
-            Dim rs As DAO.Recordset
             rs = db.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset, Missing.Value, Missing.Value)
             ' The read-outs follow the scroll position only while the Scroll Bar tool, index 3, is
             ' selected.
@@ -257,8 +258,6 @@ Public Class frmWCC201_Chart
                     txtAxisX.Text = Data1.ToString
                 End If
 
-                rs.Close()
-                db.Close()
             End If
 
             XAxisTextBox.Text = Date.FromOADate(m_HorizontalAxisCursor.Value)
@@ -266,6 +265,9 @@ Public Class frmWCC201_Chart
 
             fblnCameFromScroll = False
         Catch exp As Exception
+            fblnCameFromScroll = False
+        Finally
+            Call SubFechaHistorico(rs, db)
         End Try
     End Sub
 
@@ -297,8 +299,8 @@ Public Class frmWCC201_Chart
             ' dropped, so 1 day 0:30 appears as 0:30.
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
             '
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             Dim SpanTime As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
@@ -371,8 +373,8 @@ Public Class frmWCC201_Chart
             dtpTimeFinal.Value = pagingView.Begin + pagingViewTimeSpan
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
             '
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
             ' [ Refresh the chart
             chartControl.Refresh()
 
@@ -433,10 +435,10 @@ Public Class frmWCC201_Chart
             '
             chartControl.Controller.Tools.Add(New NAxisScrollTool)
             MaskedTextBox1.Text = TimeSerial((dtFinal - dtInicial).Hours, (dtFinal - dtInicial).Minutes, (dtFinal - dtInicial).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim SpanTime As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim SpanTime As TimeSpan = tsTimeInicialXFinal
 
             ' Setting the radio buttons and numeric boxes here fires their change handlers, which
             ' call SubUpdateScalaTempoX. Those calls are not blocked by fblnControlChart or
@@ -618,13 +620,13 @@ Public Class frmWCC201_Chart
                 ' [ Update the chart
                 fblnControlChart = True
 
-                lblTimeInicial.Text = Format(dataFinal - axisTimeSpan, "hh:mm:ss")
+                lblTimeInicial.Text = Format(dataFinal - axisTimeSpan, "HH:mm:ss")
                 dtpTimeInicial.Value = CType(dataFinal - axisTimeSpan, DateTime)
                 dtpDataInicial.Value = CType(dataFinal - axisTimeSpan, DateTime)
 
                 Dim dtInicial = CType(dataFinal - axisTimeSpan, DateTime)
 
-                lblTimeFinal.Text = Format(dataFinal, "hh:mm:ss")
+                lblTimeFinal.Text = Format(dataFinal, "HH:mm:ss")
                 dtpTimeFinal.Value = dataFinal
                 dtpDataFinal.Value = dataFinal
                 ' The differences are taken per component, so 09:34:02 to 10:34:02 gives (1, 0,
@@ -747,8 +749,9 @@ Public Class frmWCC201_Chart
 
         End If
         '
-        rs.Fields("Date_Time").Value = System.DateTime.Now
-        rs.Fields("date_Time_Text").Value = System.DateTime.Now.ToString
+        Dim dtAgora As Date = System.DateTime.Now
+        rs.Fields("Date_Time").Value = dtAgora
+        rs.Fields("date_Time_Text").Value = dtAgora.ToString
         rs.Fields("Tipo_Equip").Value = lngIDEquipamento
         rs.Update()
         rs.Close()
@@ -831,10 +834,23 @@ Public Class frmWCC201_Chart
             frmMain.tmrFormShow.Enabled = True
         End If
 
+        FunblnUpdateChartWCC201 = True
         Exit Function
         '
 ErrorHandler:
+        Call SubFechaHistorico(rs, db)
     End Function
+
+    Private Sub SubFechaHistorico(ByVal rs As DAO.Recordset, ByVal db As DAO.Database)
+        Try
+            If rs IsNot Nothing Then rs.Close()
+        Catch ex As Exception
+        End Try
+        Try
+            If db IsNot Nothing Then db.Close()
+        Catch ex As Exception
+        End Try
+    End Sub
 
     Private Sub frmWCC201_Chart_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         frmMain.sub_AjustaMenuToolBar(frmMain.mnuGrafico, Nothing, True, False, frmMain._tbToolBar_Grafico, Nothing, True, False)
@@ -882,17 +898,21 @@ ErrorHandler:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(objDT_Ole, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(objDT_Ole, "PesoLiquido")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(objDT_Ole, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(objDT_Ole, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(objDT_Ole, "Date_Time")
 
             Call Me.AjusteScalaEixos()
 
 
             Dim dateTimeConfig As New NDateTimeScaleConfigurator
-            ' Turned off so the fixed "dd/MM/yy hh:mm:ss" pattern is used for every label.
+            ' Turned off so the fixed "dd/MM/yy HH:mm:ss" pattern is used for every label.
             dateTimeConfig.EnableUnitSensitiveFormatting = False
             dateTimeConfig.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With dateTimeConfig
@@ -1013,10 +1033,14 @@ ErrorHandler:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(objDT_Ole, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(objDT_Ole, "PesoLiquido")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(objDT_Ole, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(objDT_Ole, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(objDT_Ole, "Date_Time")
             '
             '
@@ -1096,14 +1120,14 @@ ErrorHandler:
             '
             chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
-            lblTimeInicial.Text = Format(dtInicial, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtInicial, "HH:mm:ss")
             dtpTimeInicial.Value = dtInicial
             dtpDataInicial.Value = dtInicial
 
 
             Dim dtInicial2 As Date = CType(dtFinal - tsTimeInicialXFinal, DateTime)
 
-            lblTimeFinal.Text = Format(dtFinal, "hh:mm:ss")
+            lblTimeFinal.Text = Format(dtFinal, "HH:mm:ss")
             dtpTimeFinal.Value = dtFinal
             dtpDataFinal.Value = dtFinal
             MaskedTextBox1.Text = TimeSerial((dtFinal - dtInicial2).Hours, (dtFinal - dtInicial2).Minutes, (dtFinal - dtInicial2).Seconds)
@@ -1479,10 +1503,10 @@ ErrorHandler:
             db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend, Missing.Value, Missing.Value, Missing.Value)
             ' The column is added and backfilled only when Date_Time_Text is missing. Otherwise
             ' the file is left as it is.
-            If MOD_FunBool_CampoExistente(db, "[" & strNomeEquipamento & "Grafico]", "Date_Time_Text") = False Then
-                Call Mod_SubAdicionaCampo(db, "[" & strNomeEquipamento & "Grafico]", "Date_Time_Text", DataTypeEnum.dbText, 255, False, False, False)
+            If MOD_FunBool_CampoExistente(db, "[" & strNomeEquipamento & "_Grafico]", "Date_Time_Text") = False Then
+                Call Mod_SubAdicionaCampo(db, "[" & strNomeEquipamento & "_Grafico]", "Date_Time_Text", DataTypeEnum.dbText, 255, False, False, False)
                 '
-                strSQL = "SELECT * FROM [" & strNomeEquipamento & "Grafico] ORDER BY IndexTotal ASC;"
+                strSQL = "SELECT * FROM [" & strNomeEquipamento & "_Grafico] ORDER BY IndexTotal ASC;"
                 rs = db.OpenRecordset(strSQL, RecordsetTypeEnum.dbOpenDynaset, Missing.Value, Missing.Value)
                 '
                 If Not rs.EOF Then
@@ -1498,7 +1522,6 @@ ErrorHandler:
                 End If
                 '
                 rs.Close()
-                db.Close()
             End If
             Application.UseWaitCursor = False
             Exit Sub
@@ -1506,6 +1529,8 @@ ErrorHandler:
         Catch ex As Exception
             Application.UseWaitCursor = False
 
+        Finally
+            Call SubFechaHistorico(rs, db)
         End Try
 
 
@@ -1992,6 +2017,9 @@ ErrorHandler:
     End Sub
 
     Private Sub nUDDias_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nUDDias.ValueChanged
+        ' [ Update thhe scale
+        SubUpdateScalaTempoX()
+        ' ] Update thhe scale
     End Sub
 
     Private Sub optHoras_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optHoras.CheckedChanged
