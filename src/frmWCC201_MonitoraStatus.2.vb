@@ -64,9 +64,9 @@ Public Class frmWCC201_MonitoraStatus
     ''' </summary>
     Public Function funbln_GetStatusAlarm(ByRef pintVlrSALAR As Integer, ByRef pintSRELE As Integer, ByRef pintSGERA As Integer) As Boolean
 
+        Dim recTemp As Recordset = Nothing
         Try
             Dim strSQL As String = ""
-            Dim recTemp As Recordset
             Dim lintIDEQP As Integer = 0
             Dim strNAMEQP As String = ""
 
@@ -99,6 +99,7 @@ Public Class frmWCC201_MonitoraStatus
             funbln_GetStatusAlarm = True
 
         Catch ex As Exception
+            If Not recTemp Is Nothing Then recTemp.Close()
             funbln_GetStatusAlarm = False
 
         End Try
