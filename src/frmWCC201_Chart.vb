@@ -97,10 +97,8 @@ Public Class frmWCC201_Chart
         ' Add any initialization after the InitializeComponent() call.
         Initialize()
 
-        ' "hh" is the 12-hour hour in .NET format strings, so 14:05:09 is shown as 02:05:09. The
-        ' same applies to the other time labels and to the X axis label format.
-        lblTimeInicial.Text = Format(Date.Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(Date.Now, "hh:mm:ss")
+        lblTimeInicial.Text = Format(Date.Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(Date.Now, "HH:mm:ss")
 
         m_DataCursorTool = New Nevron.Chart.WinForm.NDataCursorTool
         m_DataZoomTool = New Nevron.Chart.WinForm.NDataZoomTool
@@ -339,8 +337,8 @@ Public Class frmWCC201_Chart
             ' hours 30 minutes becomes TimeSerial(2, 30, 0).
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             ' Only the hour, minute and second parts of the difference are used, so span.Days is
             ' always 0 and the Days branch is never taken here. A range of 2 days and 3 hours
@@ -424,8 +422,8 @@ Public Class frmWCC201_Chart
 
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             chartControl.Refresh()
 
@@ -485,8 +483,8 @@ Public Class frmWCC201_Chart
 
             MaskedTextBox1.Text = TimeSerial((final - inicial).Hours, (final - inicial).Minutes, (final - inicial).Seconds)
 
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             Dim span As System.TimeSpan = final - inicial
 
@@ -669,7 +667,7 @@ Public Class frmWCC201_Chart
             ' paging view in place.
             fblnControlChart = True
 
-            lblTimeInicial.Text = Format(final - span, "hh:mm:ss")
+            lblTimeInicial.Text = Format(final - span, "HH:mm:ss")
             dtpTimeInicial.Value = final - span
             dtpDataInicial.Value = final - span
 
@@ -677,7 +675,7 @@ Public Class frmWCC201_Chart
             ' here.
             Dim dtDataInicial As Date = final - span
 
-            lblTimeFinal.Text = Format(final, "hh:mm:ss")
+            lblTimeFinal.Text = Format(final, "HH:mm:ss")
             dtpTimeFinal.Value = final
             dtpDataFinal.Value = final
 
@@ -1209,7 +1207,7 @@ Fechar:
             Dim dtDataInicial As Date
 
 
-            lblTimeInicial.Text = Format(inicial, "hh:mm:ss")
+            lblTimeInicial.Text = Format(inicial, "HH:mm:ss")
             dtpTimeInicial.Value = inicial
             dtpDataInicial.Value = inicial
 
@@ -1217,7 +1215,7 @@ Fechar:
             ' days.
             dtDataInicial = final - myTimeSpan
 
-            lblTimeFinal.Text = Format(final, "hh:mm:ss")
+            lblTimeFinal.Text = Format(final, "HH:mm:ss")
             dtpTimeFinal.Value = final
             dtpDataFinal.Value = final
 
@@ -2131,6 +2129,8 @@ Fechar:
     End Sub
 
     Private Sub nUDDias_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nUDDias.ValueChanged
+
+        SubUpdateScalaTempoX()
 
     End Sub
 
