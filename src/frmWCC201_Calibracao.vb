@@ -1017,11 +1017,8 @@ deu_erro:
         Dim boolFuncao As Boolean = False
 
         boolFuncao = FunBln_WCC201_CalibrarFloat(strBufferString, dSABuffer, pintTimeOut)
-        ' Neither the exchange result nor dSABuffer is used. The function returns True whenever no
-        ' runtime error occurs.
-        If boolFuncao = True Then
-            'não tratar nada
-        End If
+        ' dSABuffer is not used; a failed exchange returns False.
+        If boolFuncao = False Then GoTo deu_erro
 
         ' FunBln_WCC201_CalibrarFloat shows and closes frmPrgBar itself, so this Close follows one
         ' already made.
