@@ -257,4 +257,72 @@ Public Class WCC201Tests
         Assert.Equal(1200.0!, UltimaLeitura(strHistorico, "WCC201", "PesoLiquido"))
     End Sub
 
+    ''' <summary>
+    ''' Chart: each reading reloads the run, so after two readings every series holds its two
+    ''' rows once, and the update reports success.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_TwoReadingsShowEachRowOnceInEverySeries()
+        NovoHistorico("WCC201")
+        Dim objTela As frmWCC201_Chart = Garravel.My.MyProject.Forms.frmWCC201_Chart
+        Dim blnOk As Boolean = False
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.FunblnUpdateChartWCC201(False)))
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() blnOk = objTela.FunblnUpdateChartWCC201(False)))
+        Dim lstPontos As List(Of Integer) = objTela.chartControl.Charts(0).Series.Cast(Of Nevron.Chart.NSeries)().Select(Function(s) s.Values.Count).ToList()
+        FechaTelas()
+        Assert.True(blnOk)
+        Assert.Equal({2, 2, 2}, lstPontos)
+    End Sub
+
+    ''' <summary>
+    ''' Chart: a picker range of three days and some hours pages by days, three of them.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_PickerRangeOfDaysAndHoursPagesByDays()
+        Dim strHistorico As String = NovoHistorico("WCC201")
+        Dim dbHist As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
+        Dim rs As DAO.Recordset = dbHist.OpenRecordset("WCC201_Grafico", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        For Each datLinha As Date In {#3/1/2024 9:00:00 AM#, #3/3/2024 2:30:00 PM#}
+            rs.AddNew()
+            rs.Fields("Sequencia").Value = 1
+            rs.Fields("IndexTotal").Value = datLinha.Day
+            rs.Fields("Date_Time").Value = datLinha
+            rs.Update()
+        Next
+        rs.Close()
+        dbHist.Close()
+        Dim intSequenciaAntes As Integer = gstructDadosTrend.sintHistoricoSequencia
+        gstructDadosTrend.sintHistoricoSequencia = 1
+        Dim objTela As frmWCC201_Chart = Garravel.My.MyProject.Forms.frmWCC201_Chart
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            Dim btnResetar As Object = objTela.Controls.Find("ResetAxesButton", True)(0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() btnResetar.PerformClick()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.dtpDataInicial.Value = #2/29/2024#))
+            Assert.True(objTela.optDias.Checked)
+            Assert.Equal(3D, objTela.nUDDias.Value)
+        Finally
+            gstructDadosTrend.sintHistoricoSequencia = intSequenciaAntes
+            FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Status: Force on relay 1 (online) without an LDREL row shows the message and leaves no
+    ''' empty command in the queue.
+    ''' </summary>
+    <Fact>
+    Public Sub Status_ForceRelay1WithoutLdrelQueuesNothing()
+        gdbTrab.Execute("DELETE FROM [WCC201_Modbus] WHERE Mnemonico = 'LDREL'")
+        Dim objTela As frmWCC201_MonitoraStatus = Garravel.My.MyProject.Forms.frmWCC201_MonitoraStatus
+        objTela.Show()
+        Mod_Comm.gintOnLineStatus = 1
+        Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(Sub() objTela.cmdForceRele1.PerformClick())
+        Mod_Comm.gintOnLineStatus = 0
+        FechaTelas()
+        Assert.Single(lstCaixas)
+        Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+    End Sub
+
 End Class
