@@ -45,7 +45,7 @@ Partial Friend Module Mod_Comm
         '        rodar config do programa pelo write2dev
 
         ldatAgora = Now
-        VB6.Format(ldatAgora, "dd/mm/yy hh:mm:ss")
+        VB6.Format(ldatAgora, "dd/mm/yy HH:mm:ss")
 
         ' DataDwl is overwritten on every call, while DataInicial below is set only while it is
         ' still null, so it keeps the first download date.

@@ -229,7 +229,7 @@ Partial Module Mod_Comm
                                 ' January of the following year instead of raising an error.
                                 dateDATE = (DateSerial(strYear, strMonth, strDay) & " " & TimeSerial(strHour, strMinute, strSecond))
 
-                                Strings.Format(dateDATE, "d/mm/yy hh:mm:ss")
+                                Strings.Format(dateDATE, "d/mm/yy HH:mm:ss")
 
                                 If IsDate(dateDATE) Then
                                     ' Both fields receive the same device time.

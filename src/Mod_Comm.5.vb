@@ -570,7 +570,7 @@ Partial Module Mod_Comm
 
                                     ' Stored as day-first text, with no leading zeros on day and
                                     ' month and a two-digit year.
-                                    TabMod.Fields("Timestamp").Value = VB6.Format(Date.Now(), "d/M/yy hh:mm:ss")
+                                    TabMod.Fields("Timestamp").Value = VB6.Format(Date.Now(), "d/M/yy HH:mm:ss")
 
                                     If TabMod.Fields("Mnemonico").Value = "TAMB" Then
                                         ' This division runs after the rounding to three places,

@@ -268,7 +268,7 @@ Partial Module Mod_Comm
                                         rst.Fields("Valor").Value = Math.Round(vlrSinal, 3)              '---- Faz replace do arquivo modbus
                                         ' The timestamp is stored as text with the day first, not
                                         ' as a date value.
-                                        rst.Fields("Timestamp").Value = VB6.Format(Now, "d/M/yy hh:mm:ss")
+                                        rst.Fields("Timestamp").Value = VB6.Format(Now, "d/M/yy HH:mm:ss")
 
                                         ' TAMB is divided by 10 on top of any decimal scaling, so
                                         ' raw 253 with no decimal point is stored as 25.3.
@@ -548,7 +548,7 @@ Partial Module Mod_Comm
 
                                         intInc = intInc + 2
                                         intTextoOffset = rst.Fields("offset").Value
-                                        rst.Fields("Timestamp").Value = VB6.Format(Now, "d/M/yy hh:mm:ss")
+                                        rst.Fields("Timestamp").Value = VB6.Format(Now, "d/M/yy HH:mm:ss")
                                         rst.Update(1, False)                                            ' Update do arquivo
                                         rst.MoveNext()
 

@@ -593,13 +593,13 @@ E_Handler:
                             strDataReadout = DateSerial(intYear, intMonth, intDay) & " " & TimeSerial(intHour, intMinute, intSecond)
                             Try
                                 strDataHoraAux = strDataReadout
-                                VB6.Format(strDataHoraAux, "dd/mm/yy hh:mm:ss")
+                                VB6.Format(strDataHoraAux, "dd/mm/yy HH:mm:ss")
                             Catch ex As Exception
                                 pstrDataHora = "00:00:00 00:00:00"
                             End Try
 
                             If IsDate(strDataHoraAux) Then
-                                pstrDataHora = VB6.Format(strDataHoraAux, "dd/mm/yy hh:mm:ss")
+                                pstrDataHora = VB6.Format(strDataHoraAux, "dd/mm/yy HH:mm:ss")
                             Else
                                 pstrDataHora = ""
                             End If

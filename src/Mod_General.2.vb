@@ -1073,7 +1073,7 @@ Sub_CriaDBTrabError:
 
                 ' Only action 2 puts a timestamp in the title, formatted day/month/two-digit year
                 ' followed by the time.
-                frmMessageError.Text = GetStrings(408 + gintLanguage) & " " & VB6.Format(DateTime.Now, "d/M/yy hh:mm:ss")
+                frmMessageError.Text = GetStrings(408 + gintLanguage) & " " & VB6.Format(DateTime.Now, "d/M/yy HH:mm:ss")
 
             Case 3
 

@@ -720,7 +720,7 @@ ErrorHandler:
         frmMessageError.cmdOffline.Visible = True
         Select Case pintTipoAction
             Case CStr(2)
-                frmMessageError.Text = GetStrings(408 + gintLanguage) & " " & Compatibility.VB6.Support.Format(System.DateTime.Now, "d/M/yy hh:mm:ss", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+                frmMessageError.Text = GetStrings(408 + gintLanguage) & " " & Compatibility.VB6.Support.Format(System.DateTime.Now, "d/M/yy HH:mm:ss", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
             Case CStr(3)
                 frmMessageError.Text = "Configuração WMB101 "
                 frmMessageError.cmdOffline.Visible = False

@@ -248,7 +248,7 @@ Partial Public Class frmMain
                 If rsTemp.EOF <> True Then
                     rsTemp.Edit()
                     ' The timestamp uses day and month without leading zeros and a two-digit year.
-                    rsTemp.Fields("DataFinal").Value = VB6.Format(System.DateTime.Now, "d/M/yy hh:mm:ss")
+                    rsTemp.Fields("DataFinal").Value = VB6.Format(System.DateTime.Now, "d/M/yy HH:mm:ss")
 
                     Dim fm As Form
                     ' The label is updated only when frmSelecEquip is already open. Referencing

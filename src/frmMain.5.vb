@@ -596,7 +596,7 @@ TratarErro:
             Dim rs As DAO.Recordset = gdbTrab.OpenRecordset("Equipamento", DAO.RecordsetTypeEnum.dbOpenDynaset)
             If Not rs.EOF Then
                 rs.Edit()
-                rs.Fields("DataFinal").Value = VB6.Format(Date.Now(), "d/M/yy hh:mm:ss")
+                rs.Fields("DataFinal").Value = VB6.Format(Date.Now(), "d/M/yy HH:mm:ss")
                 rs.Update()
             End If
             rs.Close()

@@ -466,7 +466,7 @@ Partial Public Class frmMain
                     rs.Edit()
 
                     'Alterado para gravar a data/hora de finalização da monitoração
-                    rs.Fields("DataFinal").Value = VB6.Format(Date.Now(), "d/M/yy hh:mm:ss")
+                    rs.Fields("DataFinal").Value = VB6.Format(Date.Now(), "d/M/yy HH:mm:ss")
 
                     For Each frm As Form In My.Application.OpenForms
                         Select Case frm.Name

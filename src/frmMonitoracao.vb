@@ -645,7 +645,7 @@ error_handler:
                                         intOffset = rsTrab.Fields("offset").Value
                                         ' Timestamp is written as formatted text, not as a date
                                         ' value.
-                                        rsTrab.Fields("Timestamp").Value = VB6.Format(Date.Now, "d/M/yy hh:mm:ss")
+                                        rsTrab.Fields("Timestamp").Value = VB6.Format(Date.Now, "d/M/yy HH:mm:ss")
                                         ' TAMB is divided by 10 after the rounding and any
                                         ' decimal-point scaling, so this division comes on top of
                                         ' them.
@@ -938,7 +938,7 @@ error_handler:
             DataGridView1.Columns(1).Name = GetStrings(154 + gintLanguage)
             DataGridView1.Columns(2).Width = intNewWidth
             DataGridView1.Columns(2).Name = "TimeStamp"
-            DataGridView1.Columns(2).DefaultCellStyle.Format = "d/M/yy hh:mm:ss"
+            DataGridView1.Columns(2).DefaultCellStyle.Format = "d/M/yy HH:mm:ss"
             DataGridView1.Columns(3).Width = intNewWidth
             DataGridView1.Columns(3).Name = GetStrings(155 + gintLanguage)
             DataGridView1.Columns(4).Width = intNewWidth * 3 - 40

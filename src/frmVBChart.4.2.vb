@@ -202,9 +202,9 @@ Partial Public Class frmVBChart
                             If pblnError = True Then
                                 ' Column 0 holds the timestamp text. A leading " **" marks a
                                 ' sample taken with a read error; a single space marks a good one.
-                                sArray(fintQtdPontos, 0) = " **" & VB6.Format(Date.Now, "d/M/yy hh:mm:ss")
+                                sArray(fintQtdPontos, 0) = " **" & VB6.Format(Date.Now, "d/M/yy HH:mm:ss")
                             Else
-                                sArray(fintQtdPontos, 0) = " " & VB6.Format(Date.Now, "d/M/yy hh:mm:ss")
+                                sArray(fintQtdPontos, 0) = " " & VB6.Format(Date.Now, "d/M/yy HH:mm:ss")
                             End If
 
                         Else

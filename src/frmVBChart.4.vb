@@ -230,9 +230,9 @@ Partial Public Class frmVBChart
                 If ErroLeitura Then
                     ' A leading " **" instead of a single space marks a scan taken with a read
                     ' error. This string becomes the X axis label for the point.
-                    sArray(fintQtdPontos, 0) = " **" & VB6.Format(Date.Now, "d/M/yy hh:mm:ss", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+                    sArray(fintQtdPontos, 0) = " **" & VB6.Format(Date.Now, "d/M/yy HH:mm:ss", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
                 Else
-                    sArray(fintQtdPontos, 0) = " " & VB6.Format(Date.Now, "d/M/yy hh:mm:ss", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+                    sArray(fintQtdPontos, 0) = " " & VB6.Format(Date.Now, "d/M/yy HH:mm:ss", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
                 End If
             Else
                 '1

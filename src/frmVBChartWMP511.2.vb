@@ -785,9 +785,9 @@ Public Class frmVBChartWMP511
                 ' the channel values are stored as 0.
                 If (blnErrorLeitura = True) Then 'não atualiza dados com erro
                     'Ultima leitura no array para exibição no grafico
-                    sArray(fintQtdPontos, i_sub) = " **" & VB6.Format(Now, "d/M/yy hh:mm:ss", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+                    sArray(fintQtdPontos, i_sub) = " **" & VB6.Format(Now, "d/M/yy HH:mm:ss", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
                 Else
-                    sArray(fintQtdPontos, i_sub) = " " & VB6.Format(Now, "d/M/yy hh:mm:ss", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+                    sArray(fintQtdPontos, i_sub) = " " & VB6.Format(Now, "d/M/yy HH:mm:ss", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
                 End If
 
             ElseIf chkPV.Checked = True And (Not funblnChecaSPOuPV(1)) Then

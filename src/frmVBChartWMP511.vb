@@ -915,9 +915,9 @@ Public Class frmVBChartWMP511
                 If xErrorLeitura Then
                     ' Rows from a failed read get " **" before the timestamp, other rows a single
                     ' space; this text becomes the X label.
-                    sArray(fintQtdPontos, CType(0, Integer)) = " **" & VB6.Format(Now, "d/M/yy hh:mm:ss")
+                    sArray(fintQtdPontos, CType(0, Integer)) = " **" & VB6.Format(Now, "d/M/yy HH:mm:ss")
                 Else
-                    sArray(fintQtdPontos, CType(0, Integer)) = " " & VB6.Format(Now, "d/M/yy hh:mm:ss")
+                    sArray(fintQtdPontos, CType(0, Integer)) = " " & VB6.Format(Now, "d/M/yy HH:mm:ss")
 
                 End If
             Else

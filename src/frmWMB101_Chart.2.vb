@@ -60,9 +60,9 @@ Public Class frmWMB101_Chart
         Me.MdiParent = frmMain
         frmMain.Show()
         Me.Initialize()
-        ' "hh" gives a 12-hour clock without AM/PM, so 14:05:09 shows as 02:05:09.
-        Me.lblTimeInicial.Text = Format(Date.Now, "hh:mm:ss")
-        Me.lblTimeFinal.Text = Format(Date.Now, "hh:mm:ss")
+        ' "HH" is the 24-hour clock, so 14:05:09 shows as 14:05:09.
+        Me.lblTimeInicial.Text = Format(Date.Now, "HH:mm:ss")
+        Me.lblTimeFinal.Text = Format(Date.Now, "HH:mm:ss")
 
         ' Kept in fields so choosing Data Zoom or Data Cursor again reuses the same tool.
         m_DataCursorTool = New NDataCursorTool()
@@ -259,8 +259,8 @@ Public Class frmWMB101_Chart
             ' gives the same text as a 2-hour one.
             Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
 
-            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
             ' objetos para realizar a transferencia do time span para 
             ' os conts dos radiobuttons e do times spans
@@ -343,8 +343,8 @@ Public Class frmWMB101_Chart
             Me.dtpDataFinal.Value = pagingView.Begin + tsAxis
             Me.dtpTimeFinal.Value = pagingView.Begin + tsAxis
             Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
-            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
             Me.chartControl.Refresh()
 
@@ -408,8 +408,8 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
             ' Days are not included here: a 26-hour span shows as 2 hours.
             Me.MaskedTextBox1.Text = TimeSerial((logging_End - logging_Begin).Hours, (logging_End - logging_Begin).Minutes, (logging_End - logging_Begin).Seconds)
 
-            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
             ' objetos para realizar a transferencia do time span para 
             ' os conts dos radiobuttons e do times spans
@@ -527,11 +527,11 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
             ' Blocks SubUpdateScalaTempoXFromDateTimePicker while the pickers are written one at a
             ' time below.
             fblnControlChart = True
-            lblTimeInicial.Text = Format(logging_End - tsPeriodo, "hh:mm:ss")
+            lblTimeInicial.Text = Format(logging_End - tsPeriodo, "HH:mm:ss")
             Me.dtpTimeInicial.Value = logging_End - tsPeriodo
             Me.dtpDataInicial.Value = logging_End - tsPeriodo
             Dim tsInicial As DateTime = logging_End - tsPeriodo
-            lblTimeFinal.Text = Format(logging_End, "hh:mm:ss")
+            lblTimeFinal.Text = Format(logging_End, "HH:mm:ss")
             Me.dtpTimeFinal.Value = logging_End
             Me.dtpDataFinal.Value = logging_End
             Me.MaskedTextBox1.Text = TimeSerial((logging_End - tsInicial).Hours, (logging_End - tsInicial).Minutes, (logging_End - tsInicial).Seconds)
@@ -954,11 +954,11 @@ err_Proc:
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
-            Me.lblTimeInicial.Text = Format(logging_Begin, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(logging_Begin, "HH:mm:ss")
             Me.dtpTimeInicial.Value = logging_Begin
             Me.dtpDataInicial.Value = logging_Begin
             Dim tsInicial As DateTime = logging_End - TS
-            Me.lblTimeFinal.Text = Format(logging_End, "hh:mm:ss")
+            Me.lblTimeFinal.Text = Format(logging_End, "HH:mm:ss")
             Me.dtpTimeFinal.Value = logging_End
             Me.dtpDataFinal.Value = logging_End
             Me.MaskedTextBox1.Text = TimeSerial((logging_End - tsInicial).Hours, (logging_End - tsInicial).Minutes, (logging_End - tsInicial).Seconds)

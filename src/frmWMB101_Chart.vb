@@ -49,10 +49,10 @@ Public Class frmWMB101_Chart
         Me.MdiParent = frmMain
         frmMain.Show()
         Call Initialize()
-        ' hh is the 12-hour clock without a marker, so 14:05:00 shows as 02:05:00. The same
+        ' HH is the 24-hour clock, so 14:05:00 shows as 14:05:00. The same
         ' pattern is used for the other time labels and the axis labels.
-        lblTimeInicial.Text = Format(DateTime.Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(DateTime.Now, "hh:mm:ss")
+        lblTimeInicial.Text = Format(DateTime.Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(DateTime.Now, "HH:mm:ss")
 
         m_DataCursorTool = New NDataCursorTool
         m_DataZoomTool = New NDataZoomTool
@@ -216,8 +216,8 @@ Public Class frmWMB101_Chart
 
             ' CALCULA AS HORAS
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             ' MARCA DE SELEÇÃO
             Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
@@ -297,8 +297,8 @@ Public Class frmWMB101_Chart
 
             ' CALCULA AS HORAS
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             chartControl.Refresh()
         Catch ex As Exception
@@ -357,8 +357,8 @@ Public Class frmWMB101_Chart
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             MaskedTextBox1.Text = TimeSerial((Final - Inicial).Hours, (Final - Inicial).Minutes, (Final - Inicial).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
 
             ' MARCA DE SELEÇÃO
@@ -486,11 +486,11 @@ Public Class frmWMB101_Chart
             ' While fblnControlChart is True, each picker assignment below still raises
             ' ValueChanged. SubUpdateScalaTempoXFromDateTimePicker then returns at once, so the
             ' paging view built above is not rebuilt from pickers that are only half updated.
-            lblTimeInicial.Text = Format((Final - MovePaging), "hh:mm:ss")
+            lblTimeInicial.Text = Format((Final - MovePaging), "HH:mm:ss")
             dtpTimeInicial.Value = Final - MovePaging
             dtpDataInicial.Value = Final - MovePaging
 
-            lblTimeFinal.Text = Format(Final, "hh:mm:ss")
+            lblTimeFinal.Text = Format(Final, "HH:mm:ss")
             dtpTimeFinal.Value = Final
             dtpDataFinal.Value = Final
 
@@ -892,7 +892,7 @@ Erro:
 
             ' ATUALIZA DATA INICIAL E FINAL
 
-            lblTimeInicial.Text = Format(Inicial, "hh:mm:ss")
+            lblTimeInicial.Text = Format(Inicial, "HH:mm:ss")
             dtpTimeInicial.Value = Inicial
             dtpDataInicial.Value = Inicial
 
@@ -900,7 +900,7 @@ Erro:
             ' Hours, Minutes and Seconds parts are passed, so whole days do not appear. Example:
             ' 08:00:00 to 10:30:15 gives 02:30:15.
             Dim dtTempo_Inicio As Date = (Final - ts)
-            lblTimeFinal.Text = Format(Final, "hh:mm:ss")
+            lblTimeFinal.Text = Format(Final, "HH:mm:ss")
             dtpTimeFinal.Value = Final
             dtpDataFinal.Value = Final
 

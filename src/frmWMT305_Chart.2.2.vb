@@ -27,9 +27,9 @@ Partial Public Class frmWMT305_Chart
 
         Initialize()
 
-        ' The "hh" format is a 12-hour clock with no AM/PM marker, so 14:05:00 shows as 02:05:00.
-        lblTimeInicial.Text = Format(Date.Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(Date.Now, "hh:mm:ss")
+        ' The "HH" format is the 24-hour clock, so 14:05:00 shows as 14:05:00.
+        lblTimeInicial.Text = Format(Date.Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(Date.Now, "HH:mm:ss")
         m_DataCursorTool = New NDataCursorTool
         m_DataZoomTool = New NDataZoomTool
 

@@ -56,10 +56,10 @@ Partial Public Class frmWMT305_Chart
 
         Initialize()
 
-        ' Both labels start at the same moment until the first page update. "hh" is a 12-hour
+        ' Both labels start at the same moment until the first page update. "HH" is a 24-hour
         ' hour.
-        lblTimeInicial.Text = Format(DateTime.Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(DateTime.Now, "hh:mm:ss")
+        lblTimeInicial.Text = Format(DateTime.Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(DateTime.Now, "HH:mm:ss")
 
         m_DataCursorTool = New NDataCursorTool()
         m_DataZoomTool = New NDataZoomTool()
@@ -533,9 +533,9 @@ Partial Public Class frmWMT305_Chart
             ' 01:30:00 and any whole days are not shown.
             Me.MaskedTextBox1.Text = CStr(TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds))
 
-            ' "hh" is the 12-hour hour with no AM/PM marker, so 14:05:09 shows as 02:05:09.
-            lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+            ' "HH" is the 24-hour hour, so 14:05:09 shows as 14:05:09.
+            lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
 
             ' Only the hours, minutes and seconds of the difference are kept, and whole days are

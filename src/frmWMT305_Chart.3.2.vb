@@ -34,9 +34,9 @@ Partial Public Class frmWMT305_Chart
                 ' appear in MaskedTextBox1.
                 Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
 
-                ' "hh" is the 12-hour clock, so 14:05:00 is shown as 02:05:00.
-                Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-                Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+                ' "HH" is the 24-hour clock, so 14:05:00 is shown as 14:05:00.
+                Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+                Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
                 ' ts is rebuilt from only the hours, minutes and seconds of the span, so its Days
                 ' is always 0. A span of 1 day 2 h becomes 2 h here.
@@ -115,8 +115,8 @@ Partial Public Class frmWMT305_Chart
                     Me.dtpTimeFinal.Value = ObjPagingView.Begin + tsLength
                     Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
 
-                    Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-                    Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+                    Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+                    Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
                 End With
                 Me.chartControl.Refresh()
 
@@ -169,8 +169,8 @@ Partial Public Class frmWMT305_Chart
                 chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
                 Me.MaskedTextBox1.Text = TimeSerial((dT - dT1).Hours, (dT - dT1).Minutes, (dT - dT1).Seconds)
-                Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-                Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+                Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+                Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
                 Dim ts1 As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
 
@@ -463,11 +463,11 @@ Error_Handler:
                 ' While fblnControlChart is True, SubUpdateScalaTempoXFromDateTimePicker returns
                 ' at once. This stops the picker assignments below from rebuilding the view.
                 Me.fblnControlChart = True
-                Me.lblTimeInicial.Text = Format(dT - vTimeSpan, "hh:mm:ss")
+                Me.lblTimeInicial.Text = Format(dT - vTimeSpan, "HH:mm:ss")
                 Me.dtpTimeInicial.Value = dT - vTimeSpan
                 Me.dtpDataInicial.Value = dT - vTimeSpan
                 Dim data_Inicial As Date = (dT - vTimeSpan)
-                Me.lblTimeFinal.Text = Format(dT, "hh:mm:ss")
+                Me.lblTimeFinal.Text = Format(dT, "HH:mm:ss")
                 Me.dtpTimeFinal.Value = dT
                 Me.dtpDataFinal.Value = dT
                 Me.MaskedTextBox1.Text = TimeSerial((dT - data_Inicial).Hours, (dT - data_Inicial).Minutes, (dT - data_Inicial).Seconds)

@@ -66,9 +66,9 @@ Partial Public Class frmWMT305_Chart
             ' Only hours, minutes and seconds are shown, so a window of 1 day 2 hours shows
             ' 02:00:00.
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            ' "hh" is the 12-hour clock with no AM/PM mark, so 14:05:00 shows as 02:05:00.
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            ' "HH" is the 24-hour clock, so 14:05:00 shows as 14:05:00.
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             chartControl.Refresh()
         Catch ex As Exception
@@ -122,8 +122,8 @@ Partial Public Class frmWMT305_Chart
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             MaskedTextBox1.Text = TimeSerial((dataFim - dataInicio).Hours, (dataFim - dataInicio).Minutes, (dataFim - dataInicio).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
             ' This uses the time pickers only, so it ignores the dates and can be negative when
             ' the end clock time is earlier than the start; hence Math.Abs below.
             Dim difTempo As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
@@ -406,13 +406,13 @@ err_handler:
             ' While this flag is set, SubUpdateScalaTempoXFromDateTimePicker exits at once, so
             ' writing the pickers below does not rebuild the window from them.
             fblnControlChart = True
-            lblTimeInicial.Text = Format(dataStart - tempo, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dataStart - tempo, "HH:mm:ss")
             ' The pickers cover the whole loaded range, first row to last row, while the labels
             ' show only the visible window.
             dtpTimeInicial.Value = pDT_Inicial.Rows(0)("Date_Time")
             dtpDataInicial.Value = pDT_Inicial.Rows(0)("Date_Time")
             Dim dataFim As Date = dataStart - tempo
-            lblTimeFinal.Text = Format(dataStart, "hh:mm:ss")
+            lblTimeFinal.Text = Format(dataStart, "HH:mm:ss")
             dtpTimeFinal.Value = pDT_Inicial.Rows(pDT_Inicial.Rows.Count - 1)("Date_Time")
             dtpDataFinal.Value = pDT_Inicial.Rows(pDT_Inicial.Rows.Count - 1)("Date_Time")
             ' dataStart - dataFim equals tempo, so the box shows the span's hours, minutes and

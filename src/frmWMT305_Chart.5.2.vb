@@ -152,16 +152,16 @@ Partial Public Class frmWMT305_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-            ' "hh" is the 12-hour clock with no AM/PM marker, so 13:05:00 shows as 01:05:00. The
+            ' "HH" is the 24-hour clock, so 13:05:00 shows as 13:05:00. The
             ' axis format above uses the same pattern.
-            Me.lblTimeInicial.Text = Format(dt_min, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(dt_min, "HH:mm:ss")
             Me.dtpTimeInicial.Value = dt_min
             Me.dtpDataInicial.Value = dt_min
 
             ' data_ant equals dt_min, so the box shows the run length. TimeSerial keeps only
             ' hours, minutes and seconds, so 1 day 2:03:04 shows as 02:03:04.
             Dim data_ant As Date = dt_max - tspan_data
-            Me.lblTimeFinal.Text = Format(dt_max, "hh:mm:ss")
+            Me.lblTimeFinal.Text = Format(dt_max, "HH:mm:ss")
             Me.dtpTimeFinal.Value = dt_max
             Me.dtpDataFinal.Value = dt_max
             Me.MaskedTextBox1.Text = TimeSerial((dt_max - data_ant).Hours, (dt_max - data_ant).Minutes, (dt_max - data_ant).Seconds)

@@ -198,7 +198,7 @@ Partial Public Class frmWMT305_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-            lblTimeInicial.Text = dtPrimeiroRegistro.ToString("hh:mm:ss")
+            lblTimeInicial.Text = dtPrimeiroRegistro.ToString("HH:mm:ss")
             dtpTimeInicial.Value = dtPrimeiroRegistro
 
             dtpDataInicial.Value = dtPrimeiroRegistro
@@ -210,7 +210,7 @@ Partial Public Class frmWMT305_Chart
 
 
             'Setando o tempo final (hora)
-            lblTimeFinal.Text = dtUltimoRegistro.ToString("hh:mm:ss")
+            lblTimeFinal.Text = dtUltimoRegistro.ToString("HH:mm:ss")
             dtpTimeFinal.Value = dtUltimoRegistro
             dtpDataFinal.Value = dtUltimoRegistro
             ' Only the hour, minute and second components are shown, so days drop out. A span of 1

@@ -37,8 +37,8 @@ Partial Public Class frmWTC211_Chart
 
 		Initialize()
 
-		lblTimeInicial.Text = Format(DateTime.Now, "hh:mm:ss")
-		lblTimeFinal.Text = Format(DateTime.Now, "hh:mm:ss")
+		lblTimeInicial.Text = Format(DateTime.Now, "HH:mm:ss")
+		lblTimeFinal.Text = Format(DateTime.Now, "HH:mm:ss")
 
 		' New functions to control the chart
 		m_DataCursorTool = New NDataCursorTool()
@@ -342,9 +342,9 @@ Partial Public Class frmWTC211_Chart
 			' Only the Hours, Minutes and Seconds parts of the span are used, so whole days are
 			' dropped: a 1 day 3 h span shows as 03:00:00.
 			Me.MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-			' hh is the 12-hour clock with no AM/PM marker, so 14:05:00 shows as 02:05:00.
-			lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-			lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+			' HH is the 24-hour clock, so 14:05:00 shows as 14:05:00.
+			lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+			lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
 
 			'' Check
@@ -440,8 +440,8 @@ Partial Public Class frmWTC211_Chart
 			dtpDataFinal.Value = dtAxisX.Begin + tsAxisX
 			dtpTimeFinal.Value = dtAxisX.Begin + tsAxisX
 			Me.MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-			lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-			lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+			lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+			lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
 			chartControl.Refresh()
 
@@ -509,8 +509,8 @@ Partial Public Class frmWTC211_Chart
 
 			' As above, whole days are dropped from this display.
 			Me.MaskedTextBox1.Text = TimeSerial((dtDataFinal - dtDataInicial).Hours, (dtDataFinal - dtDataInicial).Minutes, (dtDataFinal - dtDataInicial).Seconds)
-			lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-			lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+			lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+			lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
 			'' Check
 			Dim tspn As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)

@@ -171,12 +171,12 @@ Partial Public Class frmWTC211_Chart
             ' fblnControlChart is True only while the labels and date pickers below are written
             ' from code.
             fblnControlChart = True
-            ' "hh" is the 12-hour clock with no AM/PM, so 14:15:00 shows as 02:15:00.
-            lblTimeInicial.Text = Format(ldatTimeFinal - lDtime, "hh:mm:ss")
+            ' "HH" is the 24-hour clock, so 14:15:00 shows as 14:15:00.
+            lblTimeInicial.Text = Format(ldatTimeFinal - lDtime, "HH:mm:ss")
             Me.dtpTimeInicial.Value = ldatTimeFinal - lDtime
             Me.dtpDataInicial.Value = ldatTimeFinal - lDtime
             Dim lDatTimeInicialZero As Date = ldatTimeFinal - lDtime
-            lblTimeFinal.Text = Format(ldatTimeFinal, "hh:mm:ss")
+            lblTimeFinal.Text = Format(ldatTimeFinal, "HH:mm:ss")
 
             Me.dtpTimeFinal.Value = ldatTimeFinal
             Me.dtpDataFinal.Value = ldatTimeFinal

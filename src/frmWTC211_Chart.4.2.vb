@@ -91,9 +91,9 @@ Partial Public Class frmWTC211_Chart
             ' h 3 min shows as 02:03:00.
             Me.MaskedTextBox1.Text = TimeSerial((fData_AxisFinal - fData_AxisInicial).Hours, (fData_AxisFinal - fData_AxisInicial).Minutes, (fData_AxisFinal - fData_AxisInicial).Seconds)
 
-            Me.lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
 
-            Me.lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            Me.lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
 
             Dim lTimeSpan_Hora As TimeSpan
@@ -348,14 +348,14 @@ Partial Public Class frmWTC211_Chart
                 ' cleared after all pickers are written.
                 fblnControlChart = True
 
-                Me.lblTimeInicial.Text = Format((FDate_FinalDoTrend - FTimeSpan_PagingView), "hh:mm:ss")
+                Me.lblTimeInicial.Text = Format((FDate_FinalDoTrend - FTimeSpan_PagingView), "HH:mm:ss")
                 Me.dtpTimeInicial.Value = FDate_FinalDoTrend - FTimeSpan_PagingView
                 Me.dtpDataInicial.Value = FDate_FinalDoTrend - FTimeSpan_PagingView
 
 
                 Dim fDataInicial As Date = FDate_FinalDoTrend - FTimeSpan_PagingView
 
-                Me.lblTimeFinal.Text = Format(FDate_FinalDoTrend, "hh:mm:ss")
+                Me.lblTimeFinal.Text = Format(FDate_FinalDoTrend, "HH:mm:ss")
                 Me.dtpTimeFinal.Value = FDate_FinalDoTrend
                 Me.dtpDataFinal.Value = FDate_FinalDoTrend
 

@@ -62,9 +62,9 @@ Partial Public Class frmWTC211_Chart
 
             '== Ajuste dos Valores Eixo do tempo ==
             Dim scaleConfigurator As New NDateTimeScaleConfigurator()
-            scaleConfigurator.EnableUnitSensitiveFormatting = False 'permite formatar a data do modo que deseja ex:("dd/MM/yy hh:mm:ss")
+            scaleConfigurator.EnableUnitSensitiveFormatting = False 'permite formatar a data do modo que deseja ex:("dd/MM/yy HH:mm:ss")
 
-            ' In this format string "hh" is a 12-hour clock with no AM/PM marker. "MM" is the
+            ' In this format string "HH" is the 24-hour clock. "MM" is the
             ' month.
             scaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With scaleConfigurator
@@ -225,7 +225,7 @@ Partial Public Class frmWTC211_Chart
             '== Ajuste dos Valores Eixo do tempo ==
             Dim scaleConfigurator As New NDateTimeScaleConfigurator()
 
-            scaleConfigurator.EnableUnitSensitiveFormatting = False 'permite formatar a data do modo que deseja ex:("dd/MM/yy hh:mm:ss")
+            scaleConfigurator.EnableUnitSensitiveFormatting = False 'permite formatar a data do modo que deseja ex:("dd/MM/yy HH:mm:ss")
 
             scaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             With scaleConfigurator
@@ -307,12 +307,12 @@ Partial Public Class frmWTC211_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
-            lblTimeInicial.Text = Format(dt2, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dt2, "HH:mm:ss")
             dtpTimeInicial.Value = dt2
             dtpDataInicial.Value = dt2
             ' dt1 - dif equals dt2, so the next line shows the session length.
             Dim diftime As DateTime = dt1 - dif
-            lblTimeFinal.Text = Format(dt1, "hh:mm:ss")
+            lblTimeFinal.Text = Format(dt1, "HH:mm:ss")
             dtpTimeFinal.Value = dt1
             dtpDataFinal.Value = dt1
             ' Only the hours, minutes and seconds of the span appear; whole days are dropped.

@@ -296,7 +296,7 @@ Partial Public Class frmWTC211_Chart
             'Enable the axis scroll tool which is used for scrolling and zooming the axis
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-            lblTimeInicial.Text = Format(loDateTime2, "hh:mm:ss")
+            lblTimeInicial.Text = Format(loDateTime2, "HH:mm:ss")
             dtpTimeInicial.Value = loDateTime2
             dtpDataInicial.Value = loDateTime2
 
@@ -304,7 +304,7 @@ Partial Public Class frmWTC211_Chart
             ' loTempo itself.
             Dim loDateMinimum As Date = loDateTime1 - loTempo
 
-            lblTimeFinal.Text = Format(loDateTime1, "hh:mm:ss")
+            lblTimeFinal.Text = Format(loDateTime1, "HH:mm:ss")
             dtpTimeFinal.Value = loDateTime1
             dtpDataFinal.Value = loDateTime1
 

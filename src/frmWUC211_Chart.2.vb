@@ -79,10 +79,10 @@ Public Class frmWUC211_Chart
         frmMain.Show()
         Me.Initialize()
 
-        ' "hh" is the 12-hour clock, so 14:05:09 is shown as 02:05:09. The same pattern is used
+        ' "HH" is the 24-hour clock, so 14:05:09 is shown as 14:05:09. The same pattern is used
         ' for every time label on this form.
-        lblTimeInicial.Text = Format(Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(Now, "hh:mm:ss")
+        lblTimeInicial.Text = Format(Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(Now, "HH:mm:ss")
 
         ' These tool objects are reused each time Data Zoom or Data Cursor is picked.
         m_DataCursorTool = New NDataCursorTool()
@@ -377,8 +377,8 @@ Public Class frmWUC211_Chart
             ' are not shown. A 1 day 2 h 5 min window carries only 02:05:00.
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
@@ -468,8 +468,8 @@ Public Class frmWUC211_Chart
 
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             chartControl.Refresh()
             Exit Sub
@@ -538,8 +538,8 @@ Public Class frmWUC211_Chart
 
             MaskedTextBox1.Text = TimeSerial((ldtFinal - ldtInicial).Hours, (ldtFinal - ldtInicial).Minutes, (ldtFinal - ldtInicial).Seconds)
 
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
@@ -728,12 +728,12 @@ Public Class frmWUC211_Chart
             ' The guard flag is set while the pickers are written, so their ValueChanged handlers
             ' skip rebuilding the view.
             fblnControlChart = True
-            lblTimeInicial.Text = Format(ldtDataFinal - ts, "hh:mm:ss")
+            lblTimeInicial.Text = Format(ldtDataFinal - ts, "HH:mm:ss")
             dtpTimeInicial.Value = ldtDataFinal - ts
             dtpDataInicial.Value = ldtDataFinal - ts
             Dim ldtDataIniCalc As Date = ldtDataFinal - ts
 
-            lblTimeFinal.Text = Format(ldtDataFinal, "hh:mm:ss")
+            lblTimeFinal.Text = Format(ldtDataFinal, "HH:mm:ss")
             dtpTimeFinal.Value = ldtDataFinal
             dtpDataFinal.Value = ldtDataFinal
 
@@ -1248,7 +1248,7 @@ Public Class frmWUC211_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
-            lblTimeInicial.Text = Format(ldtDataInicial, "hh:mm:ss")
+            lblTimeInicial.Text = Format(ldtDataInicial, "HH:mm:ss")
             dtpTimeInicial.Value = ldtDataInicial
             dtpDataInicial.Value = ldtDataInicial
 
@@ -1256,7 +1256,7 @@ Public Class frmWUC211_Chart
             ' and second parts, with days dropped.
             Dim ldtDataIniCalc As Date = ldtDataFinal - ldtDiff
 
-            lblTimeFinal.Text = Format(ldtDataFinal, "hh:mm:ss")
+            lblTimeFinal.Text = Format(ldtDataFinal, "HH:mm:ss")
             dtpTimeFinal.Value = ldtDataFinal
             dtpDataFinal.Value = ldtDataFinal
             MaskedTextBox1.Text = TimeSerial((ldtDataFinal - ldtDataIniCalc).Hours, (ldtDataFinal - ldtDataIniCalc).Minutes, (ldtDataFinal - ldtDataIniCalc).Seconds)

@@ -75,8 +75,8 @@ Public Class frmWUC211_Chart
         Me.MdiParent = frmMain
         frmMain.Show()
         Initialize()
-        Me.lblTimeInicial.Text = Format(Date.Now, "hh:mm:ss")
-        Me.lblTimeFinal.Text = Format(Date.Now, "hh:mm:ss")
+        Me.lblTimeInicial.Text = Format(Date.Now, "HH:mm:ss")
+        Me.lblTimeFinal.Text = Format(Date.Now, "HH:mm:ss")
         ' Both tools are built before Load sets InteractivityToolComboBox.SelectedIndex, so the
         ' Data Zoom and Data Cursor choices find them.
         m_DataCursorTool = New NDataCursorTool()
@@ -318,8 +318,8 @@ Public Class frmWUC211_Chart
             ' dropped. For example, 26 h shows as 2 h.
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
            (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             ' Built from the Hours, Minutes and Seconds parts only, ts never exceeds 23:59:59.
             Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
@@ -397,8 +397,8 @@ Public Class frmWUC211_Chart
             dtpTimeFinal.Value = pagingView.Begin + tsLength
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
            (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
 
             Me.chartControl.Refresh()
@@ -460,8 +460,8 @@ Public Class frmWUC211_Chart
 
             ' The duration field uses the full picker difference, not the truncated window length.
             MaskedTextBox1.Text = TimeSerial((dtDataFinal - dtDataInicial).Hours, (dtDataFinal - dtDataInicial).Minutes, (dtDataFinal - dtDataInicial).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
            (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
@@ -621,13 +621,13 @@ Public Class frmWUC211_Chart
             ' set.
             fblnControlChart = True
             'carrega campo de horario
-            Me.lblTimeInicial.Text = Format(dtDataFinal - tsTime, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(dtDataFinal - tsTime, "HH:mm:ss")
             Me.dtpTimeInicial.Value = dtDataFinal - tsTime
             Me.dtpDataInicial.Value = dtDataFinal - tsTime
 
             Dim dt1 As DateTime = dtDataFinal - tsTime
             'carrega campo de horario
-            Me.lblTimeFinal.Text = Format(dtDataFinal, "hh:mm:ss")
+            Me.lblTimeFinal.Text = Format(dtDataFinal, "HH:mm:ss")
             Me.dtpTimeFinal.Value = dtDataFinal
             Me.dtpDataFinal.Value = dtDataFinal
 
@@ -912,7 +912,7 @@ l0:
             AjusteScalaEixos()
 
             ' RoundToTickMax and RoundToTickMin off make the X axis end at the data extremes, not
-            ' at rounded ticks. "hh" is the 12-hour field, so 14:05 is labelled 02:05.
+            ' at rounded ticks. "HH" is the 24-hour field, so 14:05 is labelled 14:05.
             Dim datetimeConfigurator As New NDateTimeScaleConfigurator()
 
             datetimeConfigurator.EnableUnitSensitiveFormatting = False
@@ -1125,7 +1125,7 @@ l0:
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             'carrega campo de horario
-            Me.lblTimeInicial.Text = Format(dtDataInicial, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(dtDataInicial, "HH:mm:ss")
             Me.dtpTimeInicial.Value = dtDataInicial
             Me.dtpDataInicial.Value = dtDataInicial
 
@@ -1133,7 +1133,7 @@ l0:
             ' dropped by TimeSerial.
             Dim dt1 As DateTime = dtDataFinal - tsDuracao
             'carrega campo de horario
-            Me.lblTimeFinal.Text = Format(dtDataFinal, "hh:mm:ss")
+            Me.lblTimeFinal.Text = Format(dtDataFinal, "HH:mm:ss")
             Me.dtpTimeFinal.Value = dtDataFinal
             Me.dtpDataFinal.Value = dtDataFinal
 

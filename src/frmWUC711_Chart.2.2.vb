@@ -41,10 +41,10 @@ Partial Public Class frmWUC711_Chart
         ' throws an ArgumentException.
         frmMain.Show()
         Call Initialize()
-        ' Start and end get the same moment here. "hh" is the 12-hour clock with no AM/PM mark, so
-        ' 14:05:09 shows as 02:05:09.
-        lblTimeInicial.Text = Format(DateTime.Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(DateTime.Now, "hh:mm:ss")
+        ' Start and end get the same moment here. "HH" is the 24-hour clock, so
+        ' 14:05:09 shows as 14:05:09.
+        lblTimeInicial.Text = Format(DateTime.Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(DateTime.Now, "HH:mm:ss")
         ' The two tools are created only after Initialize returns, so while Initialize runs,
         ' m_DataCursorTool and m_DataZoomTool are still Nothing.
         m_DataCursorTool = New NDataCursorTool()

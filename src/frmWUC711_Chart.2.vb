@@ -19,10 +19,10 @@ Partial Public Class frmWUC711_Chart
         frmMain.Show()
         ' Runs while m_DataCursorTool and m_DataZoomTool are still Nothing, so it cannot use them.
         Initialize()
-        ' "hh" is a 12-hour clock with no AM/PM marker: 13:05:09 shows as 01:05:09. Both labels
+        ' "HH" is the 24-hour clock: 13:05:09 shows as 13:05:09. Both labels
         ' start with the same time.
-        Me.lblTimeInicial.Text = Format(DateTime.Now, "hh:mm:ss")
-        Me.lblTimeFinal.Text = Format(DateTime.Now, "hh:mm:ss")
+        Me.lblTimeInicial.Text = Format(DateTime.Now, "HH:mm:ss")
+        Me.lblTimeFinal.Text = Format(DateTime.Now, "HH:mm:ss")
 
         m_DataCursorTool = New Nevron.Chart.WinForm.NDataCursorTool()
         m_DataZoomTool = New Nevron.Chart.WinForm.NDataZoomTool()

@@ -119,8 +119,8 @@ Partial Public Class frmWUC711_Chart
             Me.dtpDataFinal.Value = scale.Begin + lengthdiff
             Me.dtpTimeFinal.Value = scale.Begin + lengthdiff
             Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
-            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
             Dim interval As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
 
             ' Only the largest non-zero unit is kept. For example, a window of 2 h 15 min selects
@@ -195,8 +195,8 @@ Partial Public Class frmWUC711_Chart
             Me.dtpDataFinal.Value = newScale.Begin + lengthdiff
             Me.dtpTimeFinal.Value = newScale.Begin + lengthdiff
             Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
-            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
             Me.chartControl.Refresh()
 
@@ -256,8 +256,8 @@ Partial Public Class frmWUC711_Chart
             Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
             Me.MaskedTextBox1.Text = TimeSerial((NewDateTimeEnd - NewDateTimeStart).Hours, (NewDateTimeEnd - NewDateTimeStart).Minutes, (NewDateTimeEnd - NewDateTimeStart).Seconds)
-            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
             ' The step controls are synchronised with the same largest-unit rule used in
             ' UpdatePreviewChart.

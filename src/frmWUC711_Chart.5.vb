@@ -305,14 +305,14 @@ Partial Public Class frmWUC711_Chart
             ' fblnControlChart is set for the duration of the label and picker writes below and is
             ' cleared after them.
             fblnControlChart = True
-            ' The "hh" format is a 12-hour clock with no AM/PM marker, so a start of 13:05:00
-            ' shows as 01:05:00.
-            Me.lblTimeInicial.Text = Format(dtFinal - tsPeriodo, "hh:mm:ss")
+            ' The "HH" format is the 24-hour clock, so a start of 13:05:00
+            ' shows as 13:05:00.
+            Me.lblTimeInicial.Text = Format(dtFinal - tsPeriodo, "HH:mm:ss")
 
             Me.dtpTimeInicial.Value = dtFinal - tsPeriodo
             Me.dtpDataInicial.Value = dtFinal - tsPeriodo
             Dim dtInicial2 As Date = dtFinal - tsPeriodo
-            Me.lblTimeFinal.Text = Format(dtFinal, "hh:mm:ss")
+            Me.lblTimeFinal.Text = Format(dtFinal, "HH:mm:ss")
             Me.dtpTimeFinal.Value = dtFinal
             Me.dtpDataFinal.Value = dtFinal
             fblnControlChart = False

@@ -244,13 +244,13 @@ Partial Public Class frmWUC711_Chart
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             'Primeiro horario
-            Me.lblTimeInicial.Text = Format(datetimeinicial, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(datetimeinicial, "HH:mm:ss")
             dtpTimeInicial.Value = datetimeinicial
             dtpDataInicial.Value = datetimeinicial
 
             ' ultimo horario
             Dim datebaseTemp As Date = datetimeFinal - timespanBase
-            Me.lblTimeFinal.Text = Format(datetimeFinal, "hh:mm:ss")
+            Me.lblTimeFinal.Text = Format(datetimeFinal, "HH:mm:ss")
             dtpTimeFinal.Value = datetimeFinal
             dtpDataFinal.Value = datetimeFinal
 

@@ -99,7 +99,7 @@ Partial Public Class frmWUC711_Chart
             'configuring the date/time scale
             Dim scaleConfigurator As New Nevron.Chart.NDateTimeScaleConfigurator()
             scaleConfigurator.EnableUnitSensitiveFormatting = False
-            ' The same 12-hour "hh" applies to the axis labels.
+            ' The same 24-hour "HH" applies to the axis labels.
             scaleConfigurator.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             scaleConfigurator.LabelStyle.Angle = New Nevron.Chart.NScaleLabelAngle(Nevron.Chart.ScaleLabelAngleMode.View, 45)
             scaleConfigurator.LabelStyle.TextStyle.FontStyle = New Nevron.GraphicsCore.NFontStyle("Arial", 8, Drawing.FontStyle.Bold)
@@ -229,15 +229,15 @@ Partial Public Class frmWUC711_Chart
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.Visible = True
             chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool())
 
-            ' "hh" is the 12-hour clock with no AM/PM marker, so 14:05:00 shows as 02:05:00.
-            lblTimeInicial.Text = Format(DataFinal, "hh:mm:ss")
+            ' "HH" is the 24-hour clock, so 14:05:00 shows as 14:05:00.
+            lblTimeInicial.Text = Format(DataFinal, "HH:mm:ss")
             dtpTimeInicial.Value = DataFinal
             dtpDataInicial.Value = DataFinal
 
             ' timeinicialSub works out to DataFinal, because dataInicial - diff undoes the
             ' subtraction above.
             Dim timeinicialSub As Date = dataInicial - diff
-            lblTimeFinal.Text = Format(dataInicial, "hh:mm:ss")
+            lblTimeFinal.Text = Format(dataInicial, "HH:mm:ss")
             dtpTimeFinal.Value = dataInicial
             dtpDataFinal.Value = dataInicial
 

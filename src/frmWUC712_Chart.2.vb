@@ -31,8 +31,8 @@ Partial Public Class frmWUC712_Chart
         ' Add any initialization after the InitializeComponent() call.
         Me.Initialize()
         ' Start and end labels both begin at the moment of construction.
-        Me.lblTimeInicial.Text = Format(Date.Now, "hh:mm:ss")
-        Me.lblTimeFinal.Text = Format(Date.Now, "hh:mm:ss")
+        Me.lblTimeInicial.Text = Format(Date.Now, "HH:mm:ss")
+        Me.lblTimeFinal.Text = Format(Date.Now, "HH:mm:ss")
         m_DataCursorTool = New NDataCursorTool
         m_DataZoomTool = New NDataZoomTool
     End Sub

@@ -143,9 +143,9 @@ Partial Public Class frmWUC712_Chart
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
                                              (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
-            ' hh is the 12-hour clock, so 14:05:00 shows as 02:05:00.
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            ' HH is the 24-hour clock, so 14:05:00 shows as 14:05:00.
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             ' Only hours, minutes and seconds of the difference are kept, so Days is always 0
             ' here. A span of 1 day 3 h selects hours with 3, and a span of exactly whole days
@@ -240,8 +240,8 @@ Partial Public Class frmWUC712_Chart
                 MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
                                                  (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
-                lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-                lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+                lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+                lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
                 chartControl.Refresh()
             End If
@@ -322,8 +322,8 @@ Partial Public Class frmWUC712_Chart
                 MaskedTextBox1.Text = TimeSerial((fdtpFinal - fdtpInicial).Hours, _
                                                  (fdtpFinal - fdtpInicial).Minutes, (fdtpFinal - fdtpInicial).Seconds)
 
-                lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-                lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+                lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+                lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
                 'Mostrar a diferenca nas optionButtons
 
                 ftsResultadoSecundario = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)

@@ -344,7 +344,7 @@ Partial Public Class frmWUC712_Chart
             ' This flag is True only while the start and end labels and pickers are written. It is
             ' cleared again before the masked text box is set.
             fblnControlChart = True
-            lblTimeInicial.Text = Format(DataTimeInicial - dblTiSpan, "hh:mm:ss")
+            lblTimeInicial.Text = Format(DataTimeInicial - dblTiSpan, "HH:mm:ss")
             dtpTimeInicial.Value = DataTimeInicial - dblTiSpan
             dtpDataInicial.Value = DataTimeInicial - dblTiSpan
 
@@ -352,7 +352,7 @@ Partial Public Class frmWUC712_Chart
             tspInicial = (DataTimeInicial - dblTiSpan)
 
 
-            lblTimeFinal.Text = Format(DataTimeInicial, "hh:mm:ss")
+            lblTimeFinal.Text = Format(DataTimeInicial, "HH:mm:ss")
             dtpTimeFinal.Value = DataTimeInicial
             dtpDataFinal.Value = DataTimeInicial
             fblnControlChart = False

@@ -101,8 +101,8 @@ Partial Public Class frmWUC712_Chart
             '
             Dim DateTimeScaleConfigurator As NDateTimeScaleConfigurator = New NDateTimeScaleConfigurator
             DateTimeScaleConfigurator.EnableUnitSensitiveFormatting = False
-            ' "hh" is the 12-hour clock and the format has no AM/PM marker, so 13:05:00 and
-            ' 01:05:00 show the same label.
+            ' "HH" is the 24-hour clock, so 13:05:00 and
+            ' 01:05:00 show different labels.
             DateTimeScaleConfigurator.LabelValueFormatter = New NDateTimeValueFormatter("dd/MM/yy HH:mm:ss")
             DateTimeScaleConfigurator.LabelStyle.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 45)
             DateTimeScaleConfigurator.LabelStyle.TextStyle.FontStyle = New NFontStyle("Arial", 8, System.Drawing.FontStyle.Bold)
@@ -244,7 +244,7 @@ Partial Public Class frmWUC712_Chart
             '
             ' Actualizes the values Time and Date Time Picker
             '
-            lblTimeInicial.Text = Format(startTime, "hh:mm:ss")
+            lblTimeInicial.Text = Format(startTime, "HH:mm:ss")
             ' The date picker and the time picker both get the full DateTime. Each one shows only
             ' its own part.
             dtpTimeInicial.Value = startTime
@@ -252,7 +252,7 @@ Partial Public Class frmWUC712_Chart
 
             ' endTime - diff gives back startTime.
             Dim StartTime1 As DateTime = endTime - diff
-            lblTimeFinal.Text = Format(endTime, "hh:mm:ss")
+            lblTimeFinal.Text = Format(endTime, "HH:mm:ss")
             dtpTimeFinal.Value = endTime
             dtpDataFinal.Value = endTime
 

@@ -64,9 +64,9 @@ Public Class frmWUI101_Chart
 
         Initialize()
 
-        ' hh is the 12-hour hour, so both labels read 02:05:00 at 14:05:00.
-        Me.lblTimeInicial.Text = Format(Now, "hh:mm:ss")
-        Me.lblTimeFinal.Text = Format(Now, "hh:mm:ss")
+        ' HH is the 24-hour hour, so both labels read 14:05:00 at 14:05:00.
+        Me.lblTimeInicial.Text = Format(Now, "HH:mm:ss")
+        Me.lblTimeFinal.Text = Format(Now, "HH:mm:ss")
 
         m_DataCursorTool = New Nevron.Chart.WinForm.NDataCursorTool()
         m_DataZoomTool = New Nevron.Chart.WinForm.NDataZoomTool()
@@ -331,9 +331,9 @@ Public Class frmWUI101_Chart
             ' TimeSerial takes only hours, minutes and seconds, so whole days of the span do not
             ' appear in the duration box.
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            ' The hh pattern is the 12-hour hour, so 14:05:00 shows as 02:05:00.
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            ' The HH pattern is the 24-hour hour, so 14:05:00 shows as 14:05:00.
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             Dim adifDate As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
@@ -402,8 +402,8 @@ Public Class frmWUI101_Chart
 
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             chartControl.Refresh()
         Catch ex As Exception
@@ -457,8 +457,8 @@ Public Class frmWUI101_Chart
 
             MaskedTextBox1.Text = TimeSerial((dtFinal - dtInicial).Hours, (dtFinal - dtInicial).Minutes, (dtFinal - dtInicial).Seconds)
 
-            lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
 
             Dim adifDate2 As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
@@ -632,13 +632,13 @@ Public Class frmWUI101_Chart
                 ' pickers are set to match it.
                 fblnControlChart = True
 
-                lblTimeInicial.Text = Format(timeFinal - endDate, "hh:mm:ss")
+                lblTimeInicial.Text = Format(timeFinal - endDate, "HH:mm:ss")
                 dtpTimeInicial.Value = timeFinal - endDate
                 dtpDataInicial.Value = timeFinal - endDate
 
                 Dim dtInicial As Date
                 dtInicial = timeFinal - endDate
-                lblTimeFinal.Text = Format(timeFinal, "hh:mm:ss")
+                lblTimeFinal.Text = Format(timeFinal, "HH:mm:ss")
                 dtpTimeFinal.Value = timeFinal
                 dtpDataFinal.Value = timeFinal
 
@@ -1217,7 +1217,7 @@ Handle_Error:
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-            lblTimeInicial.Text = Format(timeInicial, "hh:mm:ss")
+            lblTimeInicial.Text = Format(timeInicial, "HH:mm:ss")
             dtpTimeInicial.Value = timeInicial
             dtpDataInicial.Value = timeInicial
 
@@ -1225,7 +1225,7 @@ Handle_Error:
             ' timeFinal minus the full span is the first reading's time, so the duration box shows
             ' the whole recorded span.
             dtInicial = timeFinal - diftime
-            lblTimeFinal.Text = Format(timeFinal, "hh:mm:ss")
+            lblTimeFinal.Text = Format(timeFinal, "HH:mm:ss")
             dtpTimeFinal.Value = timeFinal
             dtpDataFinal.Value = timeFinal
 

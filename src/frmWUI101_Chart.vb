@@ -58,8 +58,8 @@ Public Class frmWUI101_Chart
 
     ' Initialize the chart
     Initialize()
-    lblTimeInicial.Text = Format(Now, "hh:mm:ss")
-    lblTimeFinal.Text = Format(Now, "hh:mm:ss")
+    lblTimeInicial.Text = Format(Now, "HH:mm:ss")
+    lblTimeFinal.Text = Format(Now, "HH:mm:ss")
 
     m_DataCursorTool = New NDataCursorTool
     m_DataZoomTool = New NDataZoomTool
@@ -292,8 +292,8 @@ Public Class frmWUI101_Chart
       dtpTimeFinal.Value = axisPagingView.Begin + length
       MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
-      lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-      lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+      lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+      lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
       Dim differece As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
@@ -379,8 +379,8 @@ Public Class frmWUI101_Chart
       dtpDataFinal.Value = axisPagingView.Begin + length
       dtpTimeFinal.Value = axisPagingView.Begin + length
       MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-      lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-      lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+      lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+      lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
       Me.chartControl.Refresh()
 
@@ -444,8 +444,8 @@ Public Class frmWUI101_Chart
       chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
       chartControl.Controller.Tools.Add(New NAxisScrollTool())
       MaskedTextBox1.Text = TimeSerial(CInt((datDataFinal - datDatainicial).Hours), CInt((datDataFinal - datDatainicial).Minutes), CInt((datDataFinal - datDatainicial).Seconds))
-      lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-      lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+      lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+      lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
       Dim differece As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
@@ -625,12 +625,12 @@ Public Class frmWUI101_Chart
       ' then return at once instead of building a second paging view from partly updated values.
       fblnControlChart = True
 
-      lblTimeInicial.Text = Format(dtDatainicial - tsPeriodo, "hh:mm:ss")
+      lblTimeInicial.Text = Format(dtDatainicial - tsPeriodo, "HH:mm:ss")
       dtpTimeInicial.Value = dtDatainicial - tsPeriodo
       dtpDataInicial.Value = dtDatainicial - tsPeriodo
 
       Dim dtinicialConfig As DateTime = dtDatainicial - tsPeriodo
-      lblTimeFinal.Text = Format(dtDatainicial, "hh:mm:ss")
+      lblTimeFinal.Text = Format(dtDatainicial, "HH:mm:ss")
       dtpTimeFinal.Value = dtDatainicial
       dtpDataFinal.Value = dtDatainicial
 
@@ -1246,13 +1246,13 @@ L0:
       m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
       Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-      lblTimeInicial.Text = Format(datDataFinal, "hh:mm:ss")
+      lblTimeInicial.Text = Format(datDataFinal, "HH:mm:ss")
       dtpTimeInicial.Value = datDataFinal
       dtpDataInicial.Value = datDataFinal
 
       ' dtTempo equals datDataFinal, so the duration box shows the span with days dropped.
       Dim dtTempo As DateTime = dtDatainicial - DiffTempo
-      lblTimeFinal.Text = Format(dtDatainicial, "hh:mm:ss")
+      lblTimeFinal.Text = Format(dtDatainicial, "HH:mm:ss")
       dtpTimeFinal.Value = dtDatainicial
       dtpDataFinal.Value = dtDatainicial
       MaskedTextBox1.Text = TimeSerial(CInt((dtDatainicial - dtTempo).Hours), CInt((dtDatainicial - dtTempo).Minutes), CInt((dtDatainicial - dtTempo).Seconds))

@@ -27,10 +27,10 @@ Partial Public Class frmWUI211_Chart
         frmMain.Show()
         Initialize()
 
-        ' "hh" is the 12-hour clock with no AM/PM marker, so 13:05:09 shows as 01:05:09. Both
+        ' "HH" is the 24-hour clock, so 13:05:09 shows as 13:05:09. Both
         ' labels start with the same moment.
-        lblTimeInicial.Text = Format(Date.Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(Date.Now, "hh:mm:ss")
+        lblTimeInicial.Text = Format(Date.Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(Date.Now, "HH:mm:ss")
 
         ' Agregue cualquier inicialización después de la llamada a InitializeComponent().
         m_DataCursorTool = New NDataCursorTool()

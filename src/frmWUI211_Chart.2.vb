@@ -35,9 +35,9 @@ Partial Class frmWUI211_Chart
         '---------------------------------------------------
         ' Actualiza las horas
         '---------------------------------------------------
-        lblTimeInicial.Text = Format(Date.Now, "hh:mm:ss")
+        lblTimeInicial.Text = Format(Date.Now, "HH:mm:ss")
         ' Both labels get the same current time, so the shown span starts with zero length.
-        lblTimeFinal.Text = Format(Date.Now, "hh:mm:ss")
+        lblTimeFinal.Text = Format(Date.Now, "HH:mm:ss")
 
         ' Initialize runs before this point, so from there both tool fields are still Nothing.
         m_DataCursorTool = New Nevron.Chart.WinForm.NDataCursorTool

@@ -113,9 +113,9 @@ Partial Public Class frmWUI211_Chart
             ' Only the hours, minutes and seconds parts are used, so whole days are dropped. A
             ' 26-hour window shows 02:00:00.
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            ' "hh" is the 12-hour clock, so 14:05:00 shows as 02:05:00.
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            ' "HH" is the 24-hour clock, so 14:05:00 shows as 14:05:00.
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             Dim tp As TimeSpan = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
@@ -201,8 +201,8 @@ Partial Public Class frmWUI211_Chart
             dtpDataFinal.Value = dTpaging.Begin + ts
             dtpTimeFinal.Value = dTpaging.Begin + ts
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             chartControl.Refresh()
         Catch ex As Exception
@@ -261,8 +261,8 @@ Partial Public Class frmWUI211_Chart
             chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             MaskedTextBox1.Text = TimeSerial((dtEscolhidoFinal - dtEscolhidoInicio).Hours, (dtEscolhidoFinal - dtEscolhidoInicio).Minutes, (dtEscolhidoFinal - dtEscolhidoInicio).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             Dim tp As TimeSpan = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 

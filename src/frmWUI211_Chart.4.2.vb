@@ -362,8 +362,8 @@ Partial Public Class frmWUI211_Chart
                 fblnControlChart = True
 
 
-                ' For a DateTime, "hh" is the 12-hour clock, so 14:05:09 shows as "02:05:09".
-                lblTimeInicial.Text = Format((dtFinal - tsSpanTime), "hh:mm:ss")
+                ' For a DateTime, "HH" is the 24-hour clock, so 14:05:09 shows as "14:05:09".
+                lblTimeInicial.Text = Format((dtFinal - tsSpanTime), "HH:mm:ss")
                 ' Both pickers get the full date and time; each shows only the part its own format
                 ' selects. A Value outside a picker's MinDate/MaxDate throws
                 ' ArgumentOutOfRangeException, which ends up in the general catch after some
@@ -373,7 +373,7 @@ Partial Public Class frmWUI211_Chart
 
                 Dim vdateInicio As DateTime = dtFinal - tsSpanTime
 
-                lblTimeFinal.Text = Format((dtFinal), "hh:mm:ss")
+                lblTimeFinal.Text = Format((dtFinal), "HH:mm:ss")
                 dtpTimeFinal.Value = dtFinal
                 dtpDataFinal.Value = dtFinal
 

@@ -391,7 +391,7 @@ Partial Public Class frmWUI211_Chart
             fblnControlChart = True
 
             ' Update TimeInicio
-            Me.lblTimeInicial.Text = Format(pDataFinal - aSpan, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(pDataFinal - aSpan, "HH:mm:ss")
 
             ' The start picker values are the window start, not the first row of the table.
             Me.dtpTimeInicial.Value = pDataFinal - aSpan
@@ -404,7 +404,7 @@ Partial Public Class frmWUI211_Chart
             Dim d As Date = pDataFinal - aSpan
 
             'Data final
-            Me.lblTimeFinal.Text = Format(pDataFinal, "hh:mm:ss")
+            Me.lblTimeFinal.Text = Format(pDataFinal, "HH:mm:ss")
 
             Me.dtpTimeFinal.Value = pDataFinal
             Me.dtpDataFinal.Value = pDataFinal

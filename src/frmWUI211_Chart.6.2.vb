@@ -207,7 +207,7 @@ Partial Public Class frmWUI211_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-            lblTimeInicial.Text = Format(dtTimeInicial, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtTimeInicial, "HH:mm:ss")
             dtpTimeInicial.Value = dtTimeInicial
             dtpDataInicial.Value = dtTimeInicial
 
@@ -215,7 +215,7 @@ Partial Public Class frmWUI211_Chart
             ' dtTimeInicial. The text below is therefore the session length without its whole
             ' days. For example, 1 day 02:05:10 is shown as 02:05:10.
             Dim dtTimeUltime24hrs As Date = dtTimeFinal - timeSpan
-            lblTimeFinal.Text = Format(dtTimeFinal, "hh:mm:ss")
+            lblTimeFinal.Text = Format(dtTimeFinal, "HH:mm:ss")
             dtpTimeFinal.Value = dtTimeFinal
             dtpDataFinal.Value = dtTimeFinal
             MaskedTextBox1.Text = CStr(TimeSerial((dtTimeFinal - dtTimeUltime24hrs).Hours, _

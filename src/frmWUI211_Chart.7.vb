@@ -211,7 +211,7 @@ Partial Public Class frmWUI211_Chart
                 chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
                 'pegando a hora que o evento inicial será iniciado e setando no dateTimePicker (timeInicio)
-                lblTimeInicial.Text = Format(dateInicial, "hh:mm:ss")
+                lblTimeInicial.Text = Format(dateInicial, "HH:mm:ss")
                 ' The pickers get the first and last sample times, which are the limits that
                 ' Sub_CheckFieldDate_Time_Text then checks.
                 dtpTimeInicial.Value = dateInicial
@@ -222,7 +222,7 @@ Partial Public Class frmWUI211_Chart
                 ' This gives back dateInicial, so the duration below is the span between the first
                 ' and last rows.
                 startDateTimeChart = dateFinal - time
-                lblTimeFinal.Text = Format(dateFinal, "hh:mm:ss")
+                lblTimeFinal.Text = Format(dateFinal, "HH:mm:ss")
                 dtpTimeFinal.Value = dateFinal
                 dtpDataFinal.Value = dateFinal
                 ' Only the hour, minute and second parts go into the duration, so whole days are

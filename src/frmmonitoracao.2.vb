@@ -618,7 +618,7 @@ err_Routine:
 
                                     ' Stored as text in the same pattern that column 2 is
                                     ' formatted with at 1145.
-                                    rstMonit.Fields("Timestamp").Value = Format(DateTime.Now, "d/M/yy hh:mm:ss")
+                                    rstMonit.Fields("Timestamp").Value = Format(DateTime.Now, "d/M/yy HH:mm:ss")
 
                                     ' Applied after rounding and decimal scaling, so TAMB gets a
                                     ' further division by 10.
@@ -957,7 +957,7 @@ err_Routine:
         DataGridView1.Columns(1).Name = GetStrings(154 + gintLanguage)
         DataGridView1.Columns(2).Width = Largura_coluna
         DataGridView1.Columns(2).Name = "TimeStamp"
-        DataGridView1.Columns(2).DefaultCellStyle.Format = "d/M/yy hh:mm:ss"
+        DataGridView1.Columns(2).DefaultCellStyle.Format = "d/M/yy HH:mm:ss"
         DataGridView1.Columns(3).Width = Largura_coluna
         DataGridView1.Columns(3).Name = GetStrings(155 + gintLanguage)
         DataGridView1.Columns(4).Width = Largura_coluna * 3 - 40
