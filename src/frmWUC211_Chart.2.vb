@@ -1621,13 +1621,13 @@ Public Class frmWUC211_Chart
 
             Dim dbNewFile As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
-            If MOD_FunBool_CampoExistente(dbNewFile, "[" & lstrNome & "Grafico]", "Date_Time_Text") = False Then
+            If MOD_FunBool_CampoExistente(dbNewFile, "[" & lstrNome & "_Grafico]", "Date_Time_Text") = False Then
 
-                Mod_SubAdicionaCampo(dbNewFile, "[" & lstrNome & "Grafico]", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
+                Mod_SubAdicionaCampo(dbNewFile, "[" & lstrNome & "_Grafico]", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
                 Dim rs As DAO.Recordset
                 Dim lstrSelect
 
-                lstrSelect = "SELECT * FROM " & "[" & lstrNome & "Grafico]"
+                lstrSelect = "SELECT * FROM " & "[" & lstrNome & "_Grafico]"
                 lstrSelect = lstrSelect & " ORDER BY IndexTotal ASC;"
 
                 rs = dbNewFile.OpenRecordset(lstrSelect, DAO.RecordsetTypeEnum.dbOpenDynaset)
