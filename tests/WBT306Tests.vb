@@ -421,6 +421,47 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' Data log: opening an older log that lacks CanalCorrente adds that field and keeps what the rows
+    ''' already hold in the fields they had (Nivel, Sel).
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_AbreLogAntigoMantemOsValores()
+        AbreWBT306()
+        Dim strArquivo As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strArquivo)
+        Mod_DataBase.ModSub_CriaBancoDeDados(strArquivo & "\", "antigo.log", True, False, ".log")
+        strArquivo = Path.Combine(strArquivo, "antigo.log")
+        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
+        Mod_DataBase.ModSub_CopiaTabela("WBT306_Log", gdbTrab, dbLog, Path.GetDirectoryName(strArquivo) & "\", "antigo.log", "WBT306_Log")
+        Dim rs As DAO.Recordset = dbLog.OpenRecordset("WBT306_Log")
+        rs.AddNew()
+        For Each strCampo As String In {"Index", "XS", "RS", "TempInterna", "Nivel"}
+            rs.Fields(strCampo).Value = 7
+        Next
+        rs.Fields("Date_Time").Value = #3/1/2024 9:00:00 AM#
+        rs.Fields("Selecionado").Value = False
+        rs.Update()
+        rs.Close()
+        Mod_DataBase.ModSub_DeletaCampo(dbLog, "WBT306_Log", "CanalCorrente")
+        dbLog.Close()
+
+        Dim frm As frmWBT306_DataLog = Forms.frmWBT306_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdExistente.PerformClick(), strArquivo))
+            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
+            rs = dbLog.OpenRecordset("SELECT * FROM [WBT306_Log]")
+            Assert.Equal({7.0, 0.0}, {CDbl(rs.Fields("Nivel").Value), CDbl(rs.Fields("CanalCorrente").Value)})
+            Assert.False(CBool(rs.Fields("Selecionado").Value))
+            rs.Close()
+            dbLog.Close()
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            Fecha("frmWBT306_DataLog")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Data log chart, opened by the log screen's RSxT button: the end of the window shows on the
     ''' 24-hour clock, and after a scroll a start picked two days back selects a span of two days and
     ''' keeps it.
