@@ -26,6 +26,11 @@ Partial Friend Class frmWED701_Config
     ''' labels. A new start beside the old end could otherwise overwrite the end being loaded.
     ''' </summary>
     Public fblnFlagNaoChecarRegistros As Boolean = False
+    ''' <summary>
+    ''' False after a load that did not complete, so closing the form does not save partly loaded
+    ''' values.
+    ''' </summary>
+    Private fblnRegraCarregada As Boolean = True
 
     ''' <summary>
     ''' Writes the form values into the existing row for the rule. It never inserts a row: if the
@@ -293,11 +298,13 @@ Partial Friend Class frmWED701_Config
             rs.Close()
 
             blnRetorno = True
+            fblnRegraCarregada = True
 
             Return blnRetorno
 
         Catch ex As Exception
             If rs IsNot Nothing Then rs.Close()
+            fblnRegraCarregada = False
             Return False
         End Try
     End Function
@@ -389,8 +396,10 @@ Partial Friend Class frmWED701_Config
 
     Private Sub frmWED701_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Call frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, True, False, frmMain._tbToolBar_Configuracao, Nothing, True, False)
-        ' Closing the form always saves the current rule; there is no cancel path here.
-        Dim blnPronto As Boolean = FunBlnSalvarBDDadosCanal(fintCanal)
+        ' Closing the form saves the current rule, unless its load did not complete.
+        If fblnRegraCarregada Then
+            Dim blnPronto As Boolean = FunBlnSalvarBDDadosCanal(fintCanal)
+        End If
 
     End Sub
     Private Sub frmWork_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -579,11 +588,12 @@ InvalidAddress:
                 MsgBox("A quantidade de registros excedeu 127. A quantidade de registros deve estar entre 0 a 127.", MsgBoxStyle.Information)
                 nUDREndFinal.Value = nUDREndIni.Value
             End If
-            ' Averaging and Max/Min allow a gap of at most 40. Only the Max/Min choice is reset
-            ' here.
+            ' Averaging and Max/Min allow a gap of at most 40. Max/Min is reset and sampling is
+            ' selected here.
             If Math.Abs(nUDREndIni.Value - nUDREndFinal.Value) > 40 And (cmbMaxMin.SelectedIndex = 1 Or optMedia.Checked = True) Then
                 MsgBox("As funções Média e/ou Max Min permitem no máximo 40 registros modbus.", MsgBoxStyle.Exclamation)
                 cmbMaxMin.SelectedIndex = 0
+                optAmostragem.Checked = True
             End If
             Call funbln_CalcTamanhoArquivo()
             Select Case cmbFuncao.SelectedIndex
@@ -653,6 +663,7 @@ InvalidAddress:
             If Math.Abs(nUDREndIni.Value - nUDREndFinal.Value) > 40 And (cmbMaxMin.SelectedIndex = 1 Or optMedia.Checked = True) Then
                 MsgBox("As funções Média e/ou Max Min permitem no máximo 40 registros modbus.", MsgBoxStyle.Exclamation)
                 cmbMaxMin.SelectedIndex = 0
+                optAmostragem.Checked = True
             End If
             Call funbln_CalcTamanhoArquivo()
             Select Case cmbFuncao.SelectedIndex
