@@ -479,7 +479,7 @@ Public Class frmWED701_Explorer
                 MnuColar.CheckState = CheckState.Unchecked
                 Exit Sub
             Else
-                If frmWED701_Config.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC711) = False Then
+                If frmWED701_Config.FunBlnGetBDDadosCanal(CShort(trwWED701Config.SelectedNode.Index + 1)) = False Then
                     MsgBox("Não foi possível salvar os dados do canal: " & fintCanalCopiadoWUC711, MsgBoxStyle.Critical)
                 End If
                 Dim pintCanalCopiado As Short = (trwWED701Config.SelectedNode.Index)
@@ -517,10 +517,10 @@ Public Class frmWED701_Explorer
         If MnuColarTodos.CheckState = CheckState.Checked Then
             Dim pblncanalcolado As Boolean
             pblncanalcolado = FunBlnColarTodosCanais()
-            pblncanalcolado = frmWED701_Config.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC711)
+            If pblncanalcolado Then pblncanalcolado = frmWED701_Config.FunBlnGetBDDadosCanal(CShort(trwWED701Config.SelectedNode.Index + 1))
             If pblncanalcolado = False Then
                 MsgBox("Não foi possível concluir a operação.", MsgBoxStyle.Critical)
-                MnuColar.CheckState = CheckState.Unchecked
+                MnuColarTodos.CheckState = CheckState.Unchecked
                 Exit Sub
             Else
                 If pblncanalcolado = False Then
