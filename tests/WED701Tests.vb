@@ -224,6 +224,65 @@ Public Class WED701Tests
     End Sub
 
     ''' <summary>
+    ''' Rules: "LOG_A" and "LOG_B" both go to the device as "LOG", so Download refuses them and
+    ''' sends no rule.
+    ''' </summary>
+    <Fact>
+    Public Sub Rules_NamesAlikeBeforeTheUnderscoreAreRefused()
+        DefineRegra(1, "NomeArquivo", "LOG_A")
+        DefineRegra(2, "NomeArquivo", "LOG_B")
+        Dim objTela As frmWED701_Comm = Tela()
+        objTela.tabComm.SelectedTab = objTela.tabDownUpl
+        Using objDevice As DispositivoStandIn = Logger(PastaNova())
+            objTela.chkRegra1.Checked = True
+            objTela.chkRegra2.Checked = True
+            objTela.cmdDownload.PerformClick()
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdDwlRegras, UltimoComando().CommandIndex)
+            Assert.Equal({"Existem nomes de arquivos repetidos. Este download não pode continuar. Por favor escolha outro nome para as regras repetidas!"}, ExecutaFila())
+            Assert.DoesNotContain("|DL200 CONF", objDevice.Registro())
+        End Using
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Rules: a rule whose end address is empty goes out with end 000, not with the end of the rule
+    ''' sent before it (rule 1's 009).
+    ''' </summary>
+    <Fact>
+    Public Sub Rules_AnEmptyFieldIsNotTakenFromTheRuleBefore()
+        DefineRegra(2, "EndFinal", DBNull.Value)
+        Dim objTela As frmWED701_Comm = Tela()
+        objTela.tabComm.SelectedTab = objTela.tabDownUpl
+        Using objDevice As DispositivoStandIn = Logger(PastaNova())
+            objTela.chkRegra1.Checked = True
+            objTela.chkRegra2.Checked = True
+            objTela.chkRegra3.Checked = False
+            objTela.chkRegra4.Checked = False
+            objTela.cmdDownload.PerformClick()
+            Assert.Empty(ExecutaFila())
+            Assert.Contains("|DL200 CONF1 001 000 009 001 ", objDevice.Registro())
+            Assert.Contains("|DL200 CONF2 001 000 000 001 ", objDevice.Registro())
+        End Using
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Explorer: a right click on a rule while the tree's root is selected (a right click does not
+    ''' move the selection) is taken without an error.
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_RightClickOnARuleWithTheRootSelected()
+        Mod_Comm.gintOnLineStatus = 0
+        Dim objExplorer As frmWED701_Explorer = Garravel.My.MyProject.Forms.frmWED701_Explorer
+        objExplorer.Show()
+        objExplorer.trwWED701Config.SelectedNode = objExplorer.trwWED701Config.Nodes(0)
+        Dim objRegra As TreeNode = objExplorer.trwWED701Config.Nodes(0).Nodes(0).Nodes(1)
+        Assert.Empty(RodaEvento(objExplorer, "trwWED701Config_NodeMouseClick", New TreeNodeMouseClickEventArgs(objRegra, MouseButtons.Right, 1, 0, 0), objExplorer.trwWED701Config))
+        Garravel.My.MyProject.Forms.frmWED701_Config.Close()
+        objExplorer.Close()
+    End Sub
+
+    ''' <summary>
     ''' Acquisition: rule 4's Start and Stop queue rule 4's commands, and the executor sends
     ''' "DL200 CAPTURE4" and "DL200 STOP4".
     ''' </summary>
