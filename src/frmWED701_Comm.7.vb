@@ -28,7 +28,6 @@ Partial Public Class frmWED701_Comm
             Dim blnArquivoBaixadoComSucesso As Boolean = False
 
             shtTimeOut = 512
-            Application.UseWaitCursor = False
             Sub_CtrlExpMem(False)
 
             Dim strBufferEnvio_WED701 As String = ""
