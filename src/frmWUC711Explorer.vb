@@ -652,7 +652,7 @@ Public Class frmWUC711Explorer
                 MnuColar.CheckState = CheckState.Unchecked
                 Exit Sub
             End If
-            blnResult = frmWUC711AlarmeConfig.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC711)
+            blnResult = frmWUC711AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC711Config.SelectedNode.Index + 1))
             If blnResult = False Then
                 MsgBox("Não foi possível salvar os dados do canal: " & fintCanalCopiadoWUC711, MsgBoxStyle.Critical)
             End If
@@ -690,7 +690,7 @@ Public Class frmWUC711Explorer
     Private Sub MnuColarTodos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuColarTodos.Click
         If MnuColarTodos.CheckState = CheckState.Checked Then
             Dim blnResult As Boolean = FunBlnColarTodosCanais()
-            blnResult = frmWUC711AlarmeConfig.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC711)
+            If blnResult Then blnResult = frmWUC711AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC711Config.SelectedNode.Index + 1))
             If blnResult = False Then
                 MsgBox("Não foi possível concluir a operação.", MsgBoxStyle.Critical)
                 MnuColarTodos.CheckState = CheckState.Unchecked
