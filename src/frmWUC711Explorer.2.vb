@@ -662,9 +662,9 @@ Public Class frmWUC711Explorer
                 Exit Sub
             End If
 
-            ' The config form is reloaded with the source channel's record and then titled with
-            ' the selected channel.
-            If frmWUC711AlarmeConfig.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC711) = False Then
+            ' The config form is reloaded with the selected channel's record, the paste target, and
+            ' titled with it.
+            If frmWUC711AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC711Config.SelectedNode.Index + 1)) = False Then
                 MsgBox("Não foi possível salvar os dados do canal: " & fintCanalCopiadoWUC711, MsgBoxStyle.Critical)
             End If
 
@@ -708,7 +708,7 @@ Public Class frmWUC711Explorer
             Dim lblnOk As Boolean
             lblnOk = FunBlnColarTodosCanais()
 
-            lblnOk = frmWUC711AlarmeConfig.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC711)
+            If lblnOk Then lblnOk = frmWUC711AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC711Config.SelectedNode.Index + 1))
 
             If lblnOk = False Then
                 MsgBox("Não foi possível concluir a operação.", MsgBoxStyle.Critical)
