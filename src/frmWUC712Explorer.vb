@@ -811,7 +811,7 @@ Partial Public Class frmWUC712Explorer
                 Exit Sub
             End If
 
-            fblnColarCanal = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC712)
+            fblnColarCanal = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC712Config.SelectedNode.Index + 1))
 
             If fblnColarCanal = False Then
                 MsgBox("Não foi possível salvar os dados do canal: " & fintCanalCopiadoWUC712, MsgBoxStyle.Critical)
@@ -859,7 +859,7 @@ Partial Public Class frmWUC712Explorer
             Dim fblnColarTodosCanais As Boolean
 
             fblnColarTodosCanais = FunBlnColarTodosCanais()
-            fblnColarTodosCanais = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC712)
+            If fblnColarTodosCanais Then fblnColarTodosCanais = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC712Config.SelectedNode.Index + 1))
             If fblnColarTodosCanais = False Then
                 MsgBox("Não foi possível concluir a operação.", MsgBoxStyle.Critical)
                 Me.MnuColarTodos.CheckState = CheckState.Unchecked
