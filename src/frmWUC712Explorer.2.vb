@@ -800,7 +800,7 @@ Public Class frmWUC712Explorer
                 MsgBox("Não foi possível concluir a operação.", MsgBoxStyle.Critical)
                 Me.MnuColar.CheckState = CheckState.Unchecked
             Else
-                If Not frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(Me.fintCanalCopiadoWUC712) Then
+                If Not frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC712Config.SelectedNode.Index + 1)) Then
                     MsgBox("Não foi possível salvar os dados do canal: " & Me.fintCanalCopiadoWUC712, MsgBoxStyle.Critical)
                 End If
                 pchLastCan = trwWUC712Config.SelectedNode.Index
@@ -837,17 +837,17 @@ Public Class frmWUC712Explorer
     End Sub
 
     ''' <summary>
-    ''' Pastes the copied channel to all channels while the item is checked, then reloads the copied
+    ''' Pastes the copied channel to all channels while the item is checked, then reloads the selected
     ''' channel and clears the check.
     ''' </summary>
     Private Sub MnuColarTodos_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuColarTodos.Click
         If Me.MnuColarTodos.CheckState = CheckState.Checked Then
             Dim pblnres As Boolean
             pblnres = FunBlnColarTodosCanais()
-            pblnres = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC712)
+            If pblnres Then pblnres = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC712Config.SelectedNode.Index + 1))
             If pblnres = False Then
                 MsgBox("Não foi possível concluir a operação.", MsgBoxStyle.Critical)
-                Me.MnuColar.CheckState = CheckState.Unchecked
+                Me.MnuColarTodos.CheckState = CheckState.Unchecked
                 Exit Sub
             End If
             If pblnres = False Then
