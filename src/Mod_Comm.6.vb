@@ -143,8 +143,6 @@ Partial Module Mod_Comm
                 ' needed before reading it.
                 intY = rst.RecordCount 'Baixa 100 registros
             End If
-            ' On an empty table this MoveFirst raises, and the Catch reports error type 1.
-            rst.MoveFirst()
             rst.Close()
             strOL = vbNullString ' Zera String
             ' Registers are read in blocks of 100 (&H64). For example, 250 rows give 3 blocks: two
@@ -270,7 +268,7 @@ Partial Module Mod_Comm
                                         rst.Fields("Valor").Value = Math.Round(vlrSinal, 3)              '---- Faz replace do arquivo modbus
                                         ' The timestamp is stored as text with the day first, not
                                         ' as a date value.
-                                        rst.Fields("Timestamp").Value = VB6.Format(Now, "d/M/yy hh:mm:ss")
+                                        rst.Fields("Timestamp").Value = VB6.Format(Now, "d/M/yy HH:mm:ss")
 
                                         ' TAMB is divided by 10 on top of any decimal scaling, so
                                         ' raw 253 with no decimal point is stored as 25.3.
@@ -456,7 +454,6 @@ Partial Module Mod_Comm
                 intY = rst.RecordCount 'Baixa 100 registros
                 rst.MoveFirst()
             End If
-            rst.MoveFirst()
             rst.Close()
             strOL = vbNullString ' Zera String
             intCycle = (intY \ gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13) + 1 'Quantidade de Ciclos de 100 registros
@@ -551,7 +548,7 @@ Partial Module Mod_Comm
 
                                         intInc = intInc + 2
                                         intTextoOffset = rst.Fields("offset").Value
-                                        rst.Fields("Timestamp").Value = VB6.Format(Now, "d/M/yy hh:mm:ss")
+                                        rst.Fields("Timestamp").Value = VB6.Format(Now, "d/M/yy HH:mm:ss")
                                         rst.Update(1, False)                                            ' Update do arquivo
                                         rst.MoveNext()
 

@@ -343,10 +343,6 @@ Partial Public Class frmWBT306_Config
         Dim strTxBuffer As String = ""
         'liga saida 1
         If (gintOnLineStatus And 1) <> 0 Then
-            'Coloca comando na fila
-            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
-
             Dim curGbytID As Integer = 0
             Dim strNomeEqui As String = ""
             Dim sqlMSSENSA As String = ""
@@ -361,10 +357,14 @@ Partial Public Class frmWBT306_Config
                 ' missing, a message is shown and nothing is sent.
                 OffsetR = rstMSSENSA.Fields("Offset").Value
             Else
+                rstMSSENSA.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
             rstMSSENSA.Close()
+            'Coloca comando na fila
+            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
             'Parametros de comando.
             strTxBuffer = Chr(gbytID) & Chr(&H6) & Chr(OffsetR \ 256) & Chr(OffsetR Mod 256) & Chr(&H0) & Chr(&H8)
 
@@ -381,9 +381,6 @@ Partial Public Class frmWBT306_Config
         Dim strTxBuffer As String = ""
 
         If (gintOnLineStatus And 1) <> 0 Then
-            'Coloca comando na fila
-            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
             Dim curGbytID As Integer = 0
             Dim strNomeEqui As String = ""
             Dim sqlMSSENSA As String = ""
@@ -396,10 +393,14 @@ Partial Public Class frmWBT306_Config
             If (rstMSSENSA.EOF <> True) Then
                 OffsetR = rstMSSENSA.Fields("Offset").Value
             Else
+                rstMSSENSA.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
             rstMSSENSA.Close()
+            'Coloca comando na fila
+            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
             'Parametros de comando.
             strTxBuffer = Chr(gbytID) & Chr(&H6) & Chr(OffsetR \ 256) & Chr(OffsetR Mod 256) & Chr(&H0) & Chr(&H2)
 
@@ -489,7 +490,8 @@ Partial Public Class frmWBT306_Config
                     rst.MoveNext()
                 End While
             Else
-                Return Not funbln_GetStatusTimer
+                rst.Close()
+                Return False
             End If
             rst.Close()
 
@@ -528,10 +530,6 @@ Partial Public Class frmWBT306_Config
         Dim strTxBuffer As String = ""
 
         If (gintOnLineStatus And 1) <> 0 Then
-            'Coloca comando na fila
-            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
-
             Dim curGbytID As Integer = 0
             Dim strNomeEqui As String = ""
             Dim sqlSRET As String = ""
@@ -547,10 +545,14 @@ Partial Public Class frmWBT306_Config
                 OffsetSRET = rstSRET.Fields("Offset").Value
                 intValueSRET = Me.trbRetVal.Value
             Else
+                rstSRET.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
             rstSRET.Close()
+            'Coloca comando na fila
+            lngSizeCmd = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngSizeCmd)
             'Parametros de comando.
             strTxBuffer = Chr(gbytID) & Chr(&H6) & _
                             Chr(OffsetSRET \ 256) & Chr(OffsetSRET Mod 256) & _

@@ -77,6 +77,7 @@ Public Class frmWBT306_GrafBRIX
             da.SelectCommand = olecmd
 
             mdtbHistorico = New DataTable
+            Try
             ' Fill opens and closes the connection itself when it is closed.
             da.Fill(mdtbHistorico)
 
@@ -94,13 +95,15 @@ Public Class frmWBT306_GrafBRIX
 
             m_Chart.Refresh()
 
-            moleconn.Dispose()
-            olecmd.Dispose()
-            da.Dispose()
-            mdtbHistorico.Dispose()
+            Finally
+                moleconn.Dispose()
+                olecmd.Dispose()
+                da.Dispose()
+                mdtbHistorico.Dispose()
+            End Try
 
         Catch ex As Exception
-            MsgBox("Error internal!", vbCritical)
+            MsgBox("Error internal!" & vbCrLf & ex.Message, vbCritical)
         End Try
 
     End Sub
@@ -267,7 +270,9 @@ Public Class frmWBT306_GrafBRIX
 
         'linha de Canal Nb
         NlineCanalXS = CreateLineSeries(Color.Blue, Color.DarkBlue)
+        NlineCanalXS.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanalXS.DisplayOnAxis(StandardAxis.SecondaryY, True)
+        m_Chart.Axis(StandardAxis.SecondaryY).Visible = True
         NlineCanalXS.Name = "Canal XS"
 
         Dim chart As NChart = ChartControl.Charts(0)

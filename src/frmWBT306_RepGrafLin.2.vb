@@ -294,8 +294,6 @@ Public Class frmWBT306_RepGrafLin
         Dim serieSelecionada As NSeries = CType(m_ChartControlXS.Charts(0).Series(0), NSeries)
         Dim pointup As NDataPoint = New NDataPoint
 
-        serieSelecionada.AddDataPoint(pointup)
-
         Dim solidSeries As NLineSeries = CType(serieSelecionada, NLineSeries)
         Dim y As Single
 
@@ -343,8 +341,6 @@ Public Class frmWBT306_RepGrafLin
 
         Dim serieSelecionada As NSeries = CType(m_ChartControlRS.Charts(0).Series(0), NSeries)
         Dim pointup As NDataPoint = New NDataPoint
-
-        serieSelecionada.AddDataPoint(pointup)
 
         Dim solidSeries As NLineSeries = CType(serieSelecionada, NLineSeries)
         Dim y As Single
@@ -509,11 +505,13 @@ Public Class frmWBT306_RepGrafLin
             ' Ignored until Load has stored the starting bounds.
             If m_bInitOk = True Then
 
-                ' Shrinking removes only the last row, at index max - min (range 1..10 removes
-                ' index 9). One row per event assumes the value moved by a single step.
+                ' Shrinking removes the last rows, from index max - min down to val - min + 1
+                ' (range 1..10 set to 1..8 removes indexes 9 and 8).
                 If val < m_maxData_XS Then
                     'intervalo diminuir
-                    dgViewLinXS.Rows.RemoveAt(CInt(m_maxData_XS - m_minData_XS))
+                    For k As Integer = CInt(m_maxData_XS - m_minData_XS) To CInt(val - m_minData_XS) + 1 Step -1
+                        dgViewLinXS.Rows.RemoveAt(k)
+                    Next
                     m_maxData_XS = val
                     ChangeData_XS()
                 ElseIf val > m_maxData_XS Then
@@ -521,10 +519,12 @@ Public Class frmWBT306_RepGrafLin
                     With frmWBT306_Config.dgViewLinXS
 
                         Dim row0 As String()
-                        ' Growing appends config row val - 1. Going from 10 to 11 appends point 11
+                        ' Growing appends config rows max .. val - 1. Going from 10 to 11 appends point 11
                         ' from config row 10, so the config grid must have at least val rows.
-                        row0 = New String() {.Rows(CInt(val - 1)).Cells(0).Value, .Rows(CInt(val - 1)).Cells(1).Value, .Rows(CInt(val - 1)).Cells(2).Value}
-                        dgViewLinXS.Rows.Add(row0)
+                        For k As Integer = CInt(m_maxData_XS) To CInt(val - 1)
+                            row0 = New String() {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                            dgViewLinXS.Rows.Add(row0)
+                        Next
                         m_maxData_XS = val
                         ChangeData_XS()
                     End With
@@ -551,7 +551,9 @@ Public Class frmWBT306_RepGrafLin
 
                 If val < m_maxData_RS Then
                     'intervalo diminuir
-                    dgViewLinRS.Rows.RemoveAt(CInt(m_maxData_RS - m_minData_RS))
+                    For k As Integer = CInt(m_maxData_RS - m_minData_RS) To CInt(val - m_minData_RS) + 1 Step -1
+                        dgViewLinRS.Rows.RemoveAt(k)
+                    Next
                     m_maxData_RS = val
                     ChangeData_RS()
                 ElseIf val > m_maxData_RS Then
@@ -559,8 +561,10 @@ Public Class frmWBT306_RepGrafLin
                     With frmWBT306_Config.dgViewLinRS
 
                         Dim row0 As String()
-                        row0 = New String() {.Rows(CInt(val - 1)).Cells(0).Value, .Rows(CInt(val - 1)).Cells(1).Value, .Rows(CInt(val - 1)).Cells(2).Value}
-                        dgViewLinRS.Rows.Add(row0)
+                        For k As Integer = CInt(m_maxData_RS) To CInt(val - 1)
+                            row0 = New String() {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                            dgViewLinRS.Rows.Add(row0)
+                        Next
                         m_maxData_RS = val
                         ChangeData_RS()
                     End With
@@ -582,21 +586,24 @@ Public Class frmWBT306_RepGrafLin
         'verificar se é maior que o final
         If val <= Me.nUDNumFinalRegRS.Value Then
             If m_bInitOk = True Then
-                ' Raising the start drops the first row, which is the lowest point. This again
-                ' assumes a single step.
+                ' Raising the start drops the first rows, one per point below the new start.
                 If val > m_minData_RS Then
                     'intervalo diminuiu
-                    dgViewLinRS.Rows.RemoveAt(0)
+                    For k As Integer = 1 To CInt(val - m_minData_RS)
+                        dgViewLinRS.Rows.RemoveAt(0)
+                    Next
                     m_minData_RS = val
                     ChangeData_RS()
                 ElseIf val < m_minData_RS Then
                     'intervalo aumentou
                     With frmWBT306_Config.dgViewLinRS
                         Dim row0 As String()
-                        row0 = New String() {.Rows(CInt(val - 1)).Cells(0).Value, .Rows(CInt(val - 1)).Cells(1).Value, .Rows(CInt(val - 1)).Cells(2).Value}
-                        ' The new lowest point is appended at the end first, then moved to the
+                        ' The new lowest points are appended at the end first, then moved to the
                         ' front by the rotation below.
-                        dgViewLinRS.Rows.Add(row0)
+                        For k As Integer = CInt(val - 1) To CInt(m_minData_RS - 2)
+                            row0 = New String() {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                            dgViewLinRS.Rows.Add(row0)
+                        Next
                         With dgViewLinRS
                             ' The loop runs once per old row (Final - m_min + 1 times), and i
                             ' itself is not used. Each pass moves the first row to the end.
@@ -633,18 +640,22 @@ Public Class frmWBT306_RepGrafLin
             If m_bInitOk = True Then
                 If val > m_minData_XS Then
                     'intervalo diminuiu
-                    dgViewLinXS.Rows.RemoveAt(0)
+                    For k As Integer = 1 To CInt(val - m_minData_XS)
+                        dgViewLinXS.Rows.RemoveAt(0)
+                    Next
                     m_minData_XS = val
                     ChangeData_XS()
                 ElseIf val < m_minData_XS Then
                     'intervalo aumentou
                     With frmWBT306_Config.dgViewLinXS
                         Dim row0 As String()
-                        row0 = New String() {.Rows(CInt(val - 1)).Cells(0).Value, .Rows(CInt(val - 1)).Cells(1).Value, .Rows(CInt(val - 1)).Cells(2).Value}
-                        dgViewLinXS.Rows.Add(row0)
+                        For k As Integer = CInt(val - 1) To CInt(m_minData_XS - 2)
+                            row0 = New String() {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                            dgViewLinXS.Rows.Add(row0)
+                        Next
                         With dgViewLinXS
                             ' Same rotation as the RS grid: one pass per row that was there before
-                            ' the new point was appended.
+                            ' the new points were appended.
                             For i As Integer = CInt(m_minData_XS - 1) To CInt(Me.nUDNumFinalRegXS.Value - 1)
                                 row0 = New String() {.Rows(0).Cells(0).Value, .Rows(0).Cells(1).Value, .Rows(0).Cells(2).Value}
                                 dgViewLinXS.Rows.Add(row0)

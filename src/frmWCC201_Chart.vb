@@ -97,10 +97,8 @@ Public Class frmWCC201_Chart
         ' Add any initialization after the InitializeComponent() call.
         Initialize()
 
-        ' "hh" is the 12-hour hour in .NET format strings, so 14:05:09 is shown as 02:05:09. The
-        ' same applies to the other time labels and to the X axis label format.
-        lblTimeInicial.Text = Format(Date.Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(Date.Now, "hh:mm:ss")
+        lblTimeInicial.Text = Format(Date.Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(Date.Now, "HH:mm:ss")
 
         m_DataCursorTool = New Nevron.Chart.WinForm.NDataCursorTool
         m_DataZoomTool = New Nevron.Chart.WinForm.NDataZoomTool
@@ -231,6 +229,9 @@ Public Class frmWCC201_Chart
 
     Private Sub ScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
+        Dim db As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
+
         Try
 
             ' While this flag is True, the picker ValueChanged handlers return early when
@@ -250,8 +251,6 @@ Public Class frmWCC201_Chart
             ' where a fraction of 0.5 is noon.
             Dim datadelet As Date = DateTime.FromOADate(axis.ScrollBar.Value)
 
-            Dim db As DAO.Database
-            Dim rs As DAO.Recordset
             Dim qdf As DAO.QueryDef
 
             db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
@@ -294,9 +293,6 @@ Public Class frmWCC201_Chart
 
                 End If
 
-                rs.Close()
-                db.Close()
-
             End If
 
             ' The horizontal cursor value is an OLE Automation date.
@@ -307,6 +303,10 @@ Public Class frmWCC201_Chart
 
         Catch ex As Exception
             Debug.Print("Error: ScrollBar_ValueChanged ")
+        Finally
+            fblnCameFromScroll = False
+            If rs IsNot Nothing Then rs.Close()
+            If db IsNot Nothing Then db.Close()
         End Try
 
     End Sub
@@ -337,8 +337,8 @@ Public Class frmWCC201_Chart
             ' hours 30 minutes becomes TimeSerial(2, 30, 0).
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             ' Only the hour, minute and second parts of the difference are used, so span.Days is
             ' always 0 and the Days branch is never taken here. A range of 2 days and 3 hours
@@ -422,8 +422,8 @@ Public Class frmWCC201_Chart
 
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             chartControl.Refresh()
 
@@ -483,16 +483,16 @@ Public Class frmWCC201_Chart
 
             MaskedTextBox1.Text = TimeSerial((final - inicial).Hours, (final - inicial).Minutes, (final - inicial).Seconds)
 
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim span As New System.TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim span As System.TimeSpan = final - inicial
 
-            ' The rule in UpdatePreviewChart applies here too: Days is always 0, and changing the
-            ' option or counter rebuilds the view through SubUpdateScalaTempoX.
+            ' Unlike UpdatePreviewChart, the whole range is used here, so Days can be set;
+            ' changing the option or counter rebuilds the view through SubUpdateScalaTempoX.
             If Math.Abs(span.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = span.Days
+                nUDDias.Value = Math.Min(span.Days, nUDDias.Maximum)
             ElseIf Math.Abs(span.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = span.Hours
@@ -667,7 +667,7 @@ Public Class frmWCC201_Chart
             ' paging view in place.
             fblnControlChart = True
 
-            lblTimeInicial.Text = Format(final - span, "hh:mm:ss")
+            lblTimeInicial.Text = Format(final - span, "HH:mm:ss")
             dtpTimeInicial.Value = final - span
             dtpDataInicial.Value = final - span
 
@@ -675,7 +675,7 @@ Public Class frmWCC201_Chart
             ' here.
             Dim dtDataInicial As Date = final - span
 
-            lblTimeFinal.Text = Format(final, "hh:mm:ss")
+            lblTimeFinal.Text = Format(final, "HH:mm:ss")
             dtpTimeFinal.Value = final
             dtpDataFinal.Value = final
 
@@ -791,11 +791,11 @@ Public Class frmWCC201_Chart
 
         End If
 
-        rs.Fields("Date_Time").Value = Date.Now
+        Dim ldtAgora As Date = Date.Now
+        rs.Fields("Date_Time").Value = ldtAgora
         ' ScrollBar_ValueChanged compares against this text column, so it must keep the same
-        ' ToString format used there. Date.Now is read a second time here, so the text can fall in
-        ' the next second after the Date_Time value.
-        rs.Fields("date_Time_Text").Value = Date.Now.ToString
+        ' ToString format used there. Both columns take the same Date.Now reading.
+        rs.Fields("date_Time_Text").Value = ldtAgora.ToString
 
         rs.Fields("Tipo_Equip").Value = lintEquipamento
 
@@ -917,12 +917,20 @@ Public Class frmWCC201_Chart
 
         End If
 
+        FunblnUpdateChartWCC201 = True
+
 Retorno:
         Exit Function
 
 ErrHandler:
         Debug.Print(Err.Description)
 
+        Resume Fechar
+
+Fechar:
+        On Error Resume Next
+        rs.Close()
+        db.Close()
         GoTo Retorno
 
     End Function
@@ -976,10 +984,14 @@ ErrHandler:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(DTDtSet, "PesoLiquido")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(DTDtSet, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
             AjusteScalaEixos()
@@ -1111,10 +1123,14 @@ ErrHandler:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(DTDtSet, "PesoLiquido")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(DTDtSet, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(DTDtSet, "Date_Time")
 
 
@@ -1191,7 +1207,7 @@ ErrHandler:
             Dim dtDataInicial As Date
 
 
-            lblTimeInicial.Text = Format(inicial, "hh:mm:ss")
+            lblTimeInicial.Text = Format(inicial, "HH:mm:ss")
             dtpTimeInicial.Value = inicial
             dtpDataInicial.Value = inicial
 
@@ -1199,7 +1215,7 @@ ErrHandler:
             ' days.
             dtDataInicial = final - myTimeSpan
 
-            lblTimeFinal.Text = Format(final, "hh:mm:ss")
+            lblTimeFinal.Text = Format(final, "HH:mm:ss")
             dtpTimeFinal.Value = final
             dtpDataFinal.Value = final
 
@@ -1575,10 +1591,10 @@ ErrHandler:
 
             db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
-            If Not MOD_FunBool_CampoExistente(db, "[" & lstr_NomeEqui & "Grafico]", "Date_Time_Text") Then
-                Mod_SubAdicionaCampo(db, "[" & lstr_NomeEqui & "Grafico]", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
+            If Not MOD_FunBool_CampoExistente(db, "[" & lstr_NomeEqui & "_Grafico]", "Date_Time_Text") Then
+                Mod_SubAdicionaCampo(db, "[" & lstr_NomeEqui & "_Grafico]", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
 
-                strSQL = "SELECT * FROM [" & lstr_NomeEqui & "Grafico] ORDER BY IndexTotal ASC;"
+                strSQL = "SELECT * FROM [" & lstr_NomeEqui & "_Grafico] ORDER BY IndexTotal ASC;"
 
                 rs = db.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
@@ -1596,14 +1612,15 @@ ErrHandler:
 
                 End If
                 rs.Close()
-                db.Close()
 
             End If
+            db.Close()
 
             Application.UseWaitCursor = False
 
         Catch ex As Exception
             Application.UseWaitCursor = False
+            If db IsNot Nothing Then db.Close()
         End Try
 
     End Sub
@@ -2112,6 +2129,8 @@ ErrHandler:
     End Sub
 
     Private Sub nUDDias_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nUDDias.ValueChanged
+
+        SubUpdateScalaTempoX()
 
     End Sub
 

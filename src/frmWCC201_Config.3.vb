@@ -79,8 +79,9 @@ Partial Public Class frmWCC201_Config
     End Function
     '
     Public Sub SubUpdateCtrlRetrans()
-        ' Loads RTTYP1, RTMAX1 and RTMIN1 into the retransmission controls. Any exception only
-        ' prints to the debug output and leaves the remaining controls unchanged.
+        ' Loads RTTYP1, RTMAX1 and RTMIN1 into the retransmission controls. An RTMAX1 outside the
+        ' control's range is shown in a message and RTMIN1 is still loaded. Any other exception
+        ' only prints to the debug output and leaves the remaining controls unchanged.
         Try
             Dim intIdEqui As Integer = 0
             Dim strNomeEqui As String = ""
@@ -121,11 +122,15 @@ Partial Public Class frmWCC201_Config
                     intNum = CInt(sngValorSNG)
                 End If
                 '
-                If (intNum And 32768) = 32768 Then
-                    nUpDwnLHigh1.Value = (-1 * (65536 - sngValorSNG))
-                Else
-                    nUpDwnLHigh1.Value = sngValorSNG
-                End If
+                Try
+                    If (intNum And 32768) = 32768 Then
+                        nUpDwnLHigh1.Value = (-1 * (65536 - sngValorSNG))
+                    Else
+                        nUpDwnLHigh1.Value = sngValorSNG
+                    End If
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
             Else
             End If
             '
@@ -159,6 +164,8 @@ Partial Public Class frmWCC201_Config
         ' Fills the item lists of the combos. It must run before FunBlnUpdateControlsWCC201, which
         ' sets SelectedIndex on these combos and would throw on an empty list. The menu and
         ' toolbar calls after the Try still run if any step fails.
+        Dim cnn As New OleDb.OleDbConnection
+        Dim cmd As New OleDb.OleDbCommand
         Try
             Dim i As Int16
             '
@@ -168,8 +175,6 @@ Partial Public Class frmWCC201_Config
             strGetStr = GetStrings(392 + gintLanguage)
             '
             Dim strSQL As String = Nothing
-            Dim cnn As New OleDb.OleDbConnection
-            Dim cmd As New OleDb.OleDbCommand
             With cnn
                 ' The Jet 4.0 OLE DB provider is only available to 32-bit processes.
                 .ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
@@ -296,7 +301,11 @@ Partial Public Class frmWCC201_Config
             cnn.Dispose()
             cmd.Dispose()
         Catch ex As Exception
-            Debug.Print("Erro: " & ex.Message)
+            MsgBox("Erro: " & ex.Message)
+        Finally
+            cnn.Close()
+            cnn.Dispose()
+            cmd.Dispose()
         End Try
         '
         Call frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, False, True, _
@@ -491,6 +500,7 @@ Partial Public Class frmWCC201_Config
             strSql = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'PINSTA' ;"
             sngValorSNG = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
             If sngValorSNG <> -1 Then
+                If sngValorSNG > 32768 Then sngValorSNG = -1 * (65536 - sngValorSNG)
                 nUDPesoInstavel.Value = sngValorSNG
             Else
                 nUDPesoInstavel.Value = 1
@@ -675,7 +685,7 @@ Partial Public Class frmWCC201_Config
             blnErro = False
         End If
         '
-        blnErro = FunblnSaveDBCtrlRetrans(intInteiro)
+        If Not FunblnSaveDBCtrlRetrans(intInteiro) Then blnErro = False
         '
         If optTempC.Checked Then
             sngValor = 0
@@ -695,7 +705,7 @@ Partial Public Class frmWCC201_Config
         ElseIf intInteiro = 1 Then
             sngValor = 1
         End If
-        If MDBFunInt_UpdateConfigWCC201("SOSTR", sngValor) > 0 Then
+        If (intInteiro <> 0 AndAlso intInteiro <> 1) OrElse MDBFunInt_UpdateConfigWCC201("SOSTR", sngValor) > 0 Then
         Else
             blnErro = False
         End If
@@ -705,7 +715,7 @@ Partial Public Class frmWCC201_Config
         ElseIf opt18bits.Checked Then
             sngValor = 0
         End If
-        If MDBFunInt_UpdateConfigWCC201("SPSAD", sngValor) > 0 Then
+        If Not (opt16bits.Checked Or opt18bits.Checked) OrElse MDBFunInt_UpdateConfigWCC201("SPSAD", sngValor) > 0 Then
         Else
             blnErro = False
         End If

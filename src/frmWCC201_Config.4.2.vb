@@ -306,6 +306,7 @@ Partial Public Class frmWCC201_Config
             sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
 
             If ((sngValue <> -1)) Then ''Testa se achou e se nao deu erro
+                If (sngValue > (65536 / 2)) Then sngValue = -1 * (65536 - sngValue)
                 nUDPesoInstavel.Value = sngValue
 
             Else
@@ -529,7 +530,9 @@ Partial Public Class frmWCC201_Config
 
         '------------------------
         ''Retransmissao 
-        blnGravarBD = FunblnSaveDBCtrlRetrans(j)
+        If Not FunblnSaveDBCtrlRetrans(j) Then
+            blnGravarBD = False
+        End If
 
 
         ''Configuracao de Temperatura
@@ -553,7 +556,7 @@ Partial Public Class frmWCC201_Config
                 sngValue = 1
         End Select
 
-        If MDBFunInt_UpdateConfigWCC201("SOSTR", sngValue) <= 0 Then
+        If cmbSSR.SelectedIndex >= 0 AndAlso MDBFunInt_UpdateConfigWCC201("SOSTR", sngValue) <= 0 Then
             blnGravarBD = False
         End If
         ''Configuracao Resolução ADC
@@ -563,7 +566,7 @@ Partial Public Class frmWCC201_Config
             sngValue = 0
         End If
 
-        If MDBFunInt_UpdateConfigWCC201("SPSAD", sngValue) <= 0 Then
+        If (opt16bits.Checked Or opt18bits.Checked) AndAlso MDBFunInt_UpdateConfigWCC201("SPSAD", sngValue) <= 0 Then
             blnGravarBD = False
         End If
 
@@ -621,8 +624,8 @@ Partial Public Class frmWCC201_Config
         Dim objRec As DAO.Recordset
         Dim strQuery As String = ""
 
-        Dim intIndMax As Integer = 0
-        Dim intIndMin As Integer = 0
+        Dim intIndMax As Decimal = 0
+        Dim intIndMin As Decimal = 0
         Dim dblsngFatorAumento As Single = 0
         Dim intDiv As Integer = 0
         Dim intMultiplicador As Integer = 0
@@ -665,9 +668,8 @@ Partial Public Class frmWCC201_Config
             Select Case gintENGDP_WCC201
                 Case 0
                     intDiv = 1
-                    ' The quotient is a Double assigned to an Integer, so the limits become whole
-                    ' numbers, rounded half to even. IndMax 12345 with two decimals gives 123.45,
-                    ' which becomes 123; 12350 gives 123.5, which becomes 124.
+                    ' The quotient keeps its fractional part, so IndMax 12345 with two decimals
+                    ' gives 123.45.
                     intIndMax = intIndMax / intDiv
                     intIndMin = intIndMin / intDiv
                     dblsngFatorAumento = (1 / intDiv)
@@ -696,6 +698,7 @@ Partial Public Class frmWCC201_Config
             ' An out-of-range value is reset to the maximum, not to the nearer bound, so a value
             ' below IndMin also becomes IndMax.
             If Me.nUpDwnLHigh1.Value > intIndMax Or Me.nUpDwnLHigh1.Value < intIndMin Then
+                Me.nUpDwnLHigh1.Maximum = intIndMax
                 Me.nUpDwnLHigh1.Value = intIndMax
             End If
             Me.nUpDwnLHigh1.Maximum = intIndMax
@@ -704,6 +707,7 @@ Partial Public Class frmWCC201_Config
             Me.nUpDwnLHigh1.DecimalPlaces = intMultiplicador
 
             If Me.nUpDwnLLow1.Value > intIndMax Or Me.nUpDwnLLow1.Value < intIndMin Then
+                Me.nUpDwnLLow1.Maximum = intIndMax
                 Me.nUpDwnLLow1.Value = intIndMax
             End If
             Me.nUpDwnLLow1.Maximum = intIndMax
@@ -712,6 +716,7 @@ Partial Public Class frmWCC201_Config
             Me.nUpDwnLLow1.DecimalPlaces = intMultiplicador
 
             If Me.nUDPesoInstavel.Value > intIndMax Or Me.nUDPesoInstavel.Value < intIndMin Then
+                Me.nUDPesoInstavel.Maximum = intIndMax
                 Me.nUDPesoInstavel.Value = intIndMax
             End If
             Me.nUDPesoInstavel.Maximum = intIndMax
@@ -722,6 +727,7 @@ Partial Public Class frmWCC201_Config
             For intLoop = 1 To 16 Step 1
 
                 If Me.fUpDowHisterese(intLoop).Value > intIndMax Or Me.fUpDowHisterese(intLoop).Value < intIndMin Then
+                    Me.fUpDowHisterese(intLoop).Maximum = intIndMax
                     Me.fUpDowHisterese(intLoop).Value = intIndMax
                 End If
                 Me.fUpDowHisterese(intLoop).Maximum = intIndMax

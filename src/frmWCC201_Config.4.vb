@@ -17,14 +17,15 @@ Partial Public Class frmWCC201_Config
         Dim intIndex As Integer
         Dim rstWC_Config As DAO.Recordset
         Dim strCmd As String
-        Dim MaxIndValue As Integer
-        Dim MinIndValue As Integer
+        Dim MaxIndValue As Decimal
+        Dim MinIndValue As Decimal
         Dim auxMaxIndValue As Integer
         Dim ValueIncremnt As Single
         Dim DecPlaceNumber As Integer
         Dim intNumEqui As Integer
         Dim Item As Integer
         Dim StrNomeEqui As String
+        Dim blnFora As Boolean
 
         Try
             intNumEqui = 0
@@ -69,9 +70,9 @@ Partial Public Class frmWCC201_Config
 
             ' The stored IndMax and IndMin are in raw counts. They are divided by 10^decimals, and
             ' the step becomes 1/10^decimals. For example, IndMax 30000 with 2 decimals gives a
-            ' maximum of 300 and a step of 0.01. The limits are Integer, so a quotient is rounded
-            ' to a whole number: 12345 with 2 decimals gives 123. Any other value keeps the
-            ' unscaled limits, a zero step and no decimals.
+            ' maximum of 300 and a step of 0.01. The quotient keeps its fractional part: 12345
+            ' with 2 decimals gives 123.45. Any other value keeps the unscaled limits, a zero
+            ' step and no decimals.
             Select Case gintENGDP_WCC201
                 Case 0
                     auxMaxIndValue = 1
@@ -100,31 +101,35 @@ Partial Public Class frmWCC201_Config
             End Select
 
             ' An out-of-range value is moved to the new maximum, not the nearest limit. This
-            ' happens before the limits change, while the old range still applies.
-            If (nUpDwnLHigh1.Value > MaxIndValue Or nUpDwnLHigh1.Value < MinIndValue) Then nUpDwnLHigh1.Value = MaxIndValue
+            ' check is made before the limits change, and the value is set once the new range applies.
+            blnFora = (nUpDwnLHigh1.Value > MaxIndValue Or nUpDwnLHigh1.Value < MinIndValue)
             nUpDwnLHigh1.Maximum = MaxIndValue
             nUpDwnLHigh1.Minimum = MinIndValue
+            If blnFora Then nUpDwnLHigh1.Value = MaxIndValue
             nUpDwnLHigh1.Increment = ValueIncremnt
             nUpDwnLHigh1.DecimalPlaces = DecPlaceNumber
 
-            If (nUpDwnLLow1.Value > MaxIndValue Or nUpDwnLLow1.Value < MinIndValue) Then nUpDwnLLow1.Value = MaxIndValue
+            blnFora = (nUpDwnLLow1.Value > MaxIndValue Or nUpDwnLLow1.Value < MinIndValue)
             nUpDwnLLow1.Maximum = MaxIndValue
             nUpDwnLLow1.Minimum = MinIndValue
+            If blnFora Then nUpDwnLLow1.Value = MaxIndValue
             nUpDwnLLow1.Increment = ValueIncremnt
             nUpDwnLLow1.DecimalPlaces = DecPlaceNumber
 
-            If (nUDPesoInstavel.Value > MaxIndValue Or nUDPesoInstavel.Value < MinIndValue) Then nUDPesoInstavel.Value = MaxIndValue
+            blnFora = (nUDPesoInstavel.Value > MaxIndValue Or nUDPesoInstavel.Value < MinIndValue)
             nUDPesoInstavel.Maximum = MaxIndValue
             nUDPesoInstavel.Minimum = MinIndValue
+            If blnFora Then nUDPesoInstavel.Value = MaxIndValue
             nUDPesoInstavel.Increment = ValueIncremnt
             nUDPesoInstavel.DecimalPlaces = DecPlaceNumber
 
             ' Elements 1 to 16 are used, so each array needs at least 17 entries and index 0 is
             ' not touched here.
             For intIndex = 1 To 16
-                If (fUpDowHisterese(intIndex).Value > MaxIndValue Or fUpDowHisterese(intIndex).Value < MinIndValue) Then fUpDowHisterese(intIndex).Value = MaxIndValue
+                blnFora = (fUpDowHisterese(intIndex).Value > MaxIndValue Or fUpDowHisterese(intIndex).Value < MinIndValue)
                 fUpDowHisterese(intIndex).Maximum = MaxIndValue
                 fUpDowHisterese(intIndex).Minimum = MinIndValue
+                If blnFora Then fUpDowHisterese(intIndex).Value = MaxIndValue
                 fUpDowHisterese(intIndex).Increment = ValueIncremnt
                 fUpDowHisterese(intIndex).DecimalPlaces = DecPlaceNumber
 
@@ -348,9 +353,9 @@ Partial Public Class frmWCC201_Config
         Dim strBuff As String
         strBuff = ""
 
-        ' The command is queued only while bit 0 of the online status is set. Otherwise the click
-        ' does nothing.
-        If (gintOnLineStatus And 1) Then
+        ' The command is queued only while bit 0 of the online status is set and a tare option is
+        ' selected. Otherwise the click does nothing.
+        If (gintOnLineStatus And 1) <> 0 AndAlso cmbTaraDestara.SelectedIndex >= 0 Then
 
             ' A slot is appended to the shared send queue, and the queue sends the command
             ' asynchronously.
@@ -373,6 +378,7 @@ Partial Public Class frmWCC201_Config
             If (rstTabelaModbusAir.EOF = False) Then
                 Offset = rstTabelaModbusAir.Fields("Offset").Value
             Else
+                rstTabelaModbusAir.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -381,7 +387,7 @@ Partial Public Class frmWCC201_Config
             ' This frame is a Modbus write-single-register (function 6): slave ID, register
             ' address high and low bytes, then value high byte 0 and the selected index as low
             ' byte. For example, offset 300 gives address bytes 1 and 44. The offset must fit in 0
-            ' to 65535. With no selection, SelectedIndex is -1 and Chr raises an error.
+            ' to 65535. This runs only when a tare option is selected.
             strBuff = Chr(gbytID) & Chr(6) & Chr(Offset \ 256) & Chr(Offset Mod 256) & Chr(0) & Chr(cmbTaraDestara.SelectedIndex)
 
             gAsyncCmmdSend(Command).Buffer = strBuff
@@ -398,9 +404,10 @@ Partial Public Class frmWCC201_Config
 
         strBuff = ""
 
-        If (gintOnLineStatus And 1) Then
+        If (gintOnLineStatus And 1) <> 0 AndAlso cmbResetPeso.SelectedIndex >= 0 Then
 
-            ' The slot is queued only while bit 0 of the online status is set.
+            ' The slot is queued only while bit 0 of the online status is set and a reset option
+            ' is selected.
             Command = UBound(gAsyncCmmdSend) + 1
             ReDim Preserve gAsyncCmmdSend(Command)
 
@@ -420,6 +427,7 @@ Partial Public Class frmWCC201_Config
             If (rstTabelaModbusReset.EOF = False) Then
                 Offset = rstTabelaModbusReset.Fields("Offset").Value
             Else
+                rstTabelaModbusReset.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -530,7 +538,8 @@ Partial Public Class frmWCC201_Config
                 End While
 
             Else
-                funbln_GetStatusAlarm = Not funbln_GetStatusAlarm
+                rstTabelaModbus.Close()
+                funbln_GetStatusAlarm = False
 
                 Exit Function
             End If
@@ -542,6 +551,7 @@ Partial Public Class frmWCC201_Config
             funbln_GetStatusAlarm = True
 
         Catch excp As Exception
+            If Not rstTabelaModbus Is Nothing Then rstTabelaModbus.Close()
             funbln_GetStatusAlarm = False
         End Try
 

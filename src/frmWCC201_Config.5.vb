@@ -79,7 +79,8 @@ Partial Public Class frmWCC201_Config
                     lrstSql1.MoveNext()
                 Loop
             Else
-                Return Not funbln_GetStatusAlarm
+                lrstSql1.Close()
+                Return False
             End If
 
             lrstSql1.Close()
@@ -99,8 +100,9 @@ Partial Public Class frmWCC201_Config
         Dim lstrSQl As String = ""
         Dim lrstSql As DAO.Recordset
 
-        ' Bit 0 of gintOnLineStatus is the online flag; when it is clear the click queues nothing.
-        If gintOnLineStatus And 1 Then
+        ' Bit 0 of gintOnLineStatus is the online flag; when it is clear, or no action is selected,
+        ' the click queues nothing.
+        If (gintOnLineStatus And 1) <> 0 AndAlso cmbTaraDestara.SelectedIndex >= 0 Then
 
             ' The queue slot is added here, before the register lookup, and is filled at the end
             ' of this handler.
@@ -117,6 +119,7 @@ Partial Public Class frmWCC201_Config
             If Not lrstSql.EOF Then
                 lint_Off = CInt(lrstSql.Fields("Offset").Value)
             Else
+                lrstSql.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -144,7 +147,7 @@ Partial Public Class frmWCC201_Config
         Dim lstrSQl As String = ""
         Dim lrstSql As DAO.Recordset
 
-        If gintOnLineStatus And 1 Then
+        If (gintOnLineStatus And 1) <> 0 AndAlso cmbResetPeso.SelectedIndex >= 0 Then
 
             i = UBound(gAsyncCmmdSend) + 1
             ReDim Preserve gAsyncCmmdSend(i)
@@ -159,6 +162,7 @@ Partial Public Class frmWCC201_Config
             If Not lrstSql.EOF Then
                 lint_Off = CInt(lrstSql.Fields("Offset").Value)
             Else
+                lrstSql.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If

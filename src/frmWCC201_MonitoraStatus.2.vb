@@ -64,9 +64,9 @@ Public Class frmWCC201_MonitoraStatus
     ''' </summary>
     Public Function funbln_GetStatusAlarm(ByRef pintVlrSALAR As Integer, ByRef pintSRELE As Integer, ByRef pintSGERA As Integer) As Boolean
 
+        Dim recTemp As Recordset = Nothing
         Try
             Dim strSQL As String = ""
-            Dim recTemp As Recordset
             Dim lintIDEQP As Integer = 0
             Dim strNAMEQP As String = ""
 
@@ -91,6 +91,7 @@ Public Class frmWCC201_MonitoraStatus
                 ' The function's return value is still False at this point, so this line returns
                 ' True.
                 funbln_GetStatusAlarm = Not funbln_GetStatusAlarm
+                recTemp.Close()
                 Exit Function
             End If
 
@@ -98,6 +99,7 @@ Public Class frmWCC201_MonitoraStatus
             funbln_GetStatusAlarm = True
 
         Catch ex As Exception
+            If Not recTemp Is Nothing Then recTemp.Close()
             funbln_GetStatusAlarm = False
 
         End Try
@@ -315,6 +317,8 @@ Public Class frmWCC201_MonitoraStatus
             Else
                 ' The language index is added to the base message number to pick the translated
                 ' text.
+                recTemp.Close()
+                ReDim Preserve gAsyncCmmdSend(lngIndex4GenRele - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -357,6 +361,8 @@ Public Class frmWCC201_MonitoraStatus
                 If Not recTemp.EOF Then
                     lngAddressCommand = recTemp.Fields("Offset").Value
                 Else
+                    recTemp.Close()
+                    ReDim Preserve gAsyncCmmdSend(lngIndex4GenRele - 1)
                     MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If

@@ -28,7 +28,6 @@ Partial Public Class frmWED701_Comm
             Dim blnArquivoBaixadoComSucesso As Boolean = False
 
             shtTimeOut = 512
-            Application.UseWaitCursor = False
             Sub_CtrlExpMem(False)
 
             Dim strBufferEnvio_WED701 As String = ""
@@ -241,6 +240,7 @@ Partial Public Class frmWED701_Comm
             FunMsgBoxTela("Erro ao enviar/receber dados do equipamento. Transferência do arquivo abortada!", MsgBoxStyle.Critical)
             gblnBaixarArquivoWED701 = False
             Application.UseWaitCursor = False
+            Sub_CtrlExpMem(True)
         End Try
     End Sub
     ''' <summary>

@@ -26,6 +26,11 @@ Partial Friend Class frmWED701_Config
     ''' labels. A new start beside the old end could otherwise overwrite the end being loaded.
     ''' </summary>
     Public fblnFlagNaoChecarRegistros As Boolean = False
+    ''' <summary>
+    ''' False after a load that did not complete, so closing the form does not save partly loaded
+    ''' values.
+    ''' </summary>
+    Private fblnRegraCarregada As Boolean = True
 
     ''' <summary>
     ''' Writes the form values into the existing row for the rule. It never inserts a row: if the
@@ -111,6 +116,7 @@ Partial Friend Class frmWED701_Config
     ''' </summary>
     Public Function _
         FunBlnGetBDDadosCanal(ByVal pintCanal As Short) As Boolean
+        Dim rs As DAO.Recordset = Nothing
         Try
             Dim blnRetorno As Boolean = False
             Dim intID As Integer
@@ -140,7 +146,6 @@ Partial Friend Class frmWED701_Config
 
             strSQL = "SELECT * FROM " & nomeEqui & "_Config WHERE Regra = " & CInt(pintCanal) & " ;"
 
-            Dim rs As DAO.Recordset
             rs = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             If Not rs.EOF Then
@@ -293,10 +298,13 @@ Partial Friend Class frmWED701_Config
             rs.Close()
 
             blnRetorno = True
+            fblnRegraCarregada = True
 
             Return blnRetorno
 
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
+            fblnRegraCarregada = False
             Return False
         End Try
     End Function
@@ -322,16 +330,21 @@ Partial Friend Class frmWED701_Config
         Dim rs As DAO.Recordset
         rs = qdfConsulta.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset)
 
-        If Not rs.EOF Then
-            If rs.Fields("Regra").Value <> pintCanal Then
-                pintRegra = rs.Fields("Regra").Value
-                Return True
+        Try
+            If Not rs.EOF Then
+                If rs.Fields("Regra").Value <> pintCanal Then
+                    pintRegra = rs.Fields("Regra").Value
+                    Return True
+                Else
+                    Return False
+                End If
             Else
                 Return False
             End If
-        Else
-            Return False
-        End If
+        Finally
+            rs.Close()
+            qdfConsulta.Close()
+        End Try
 
     End Function
     Public Function _
@@ -348,12 +361,16 @@ Partial Friend Class frmWED701_Config
         Dim rs As DAO.Recordset
         rs = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
-        If Not rs.EOF Then
-            pstrNomeRegra = rs.Fields("NomeArquivo").Value
-            Return True
-        Else
-            Return False
-        End If
+        Try
+            If Not rs.EOF Then
+                pstrNomeRegra = rs.Fields("NomeArquivo").Value
+                Return True
+            Else
+                Return False
+            End If
+        Finally
+            rs.Close()
+        End Try
 
     End Function
 
@@ -379,8 +396,10 @@ Partial Friend Class frmWED701_Config
 
     Private Sub frmWED701_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Call frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, True, False, frmMain._tbToolBar_Configuracao, Nothing, True, False)
-        ' Closing the form always saves the current rule; there is no cancel path here.
-        Dim blnPronto As Boolean = FunBlnSalvarBDDadosCanal(fintCanal)
+        ' Closing the form saves the current rule, unless its load did not complete.
+        If fblnRegraCarregada Then
+            Dim blnPronto As Boolean = FunBlnSalvarBDDadosCanal(fintCanal)
+        End If
 
     End Sub
     Private Sub frmWork_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -569,12 +588,12 @@ InvalidAddress:
                 MsgBox("A quantidade de registros excedeu 127. A quantidade de registros deve estar entre 0 a 127.", MsgBoxStyle.Information)
                 nUDREndFinal.Value = nUDREndIni.Value
             End If
-            ' Averaging and Max/Min allow a gap of at most 40. Only the Max/Min choice is reset
-            ' here.
+            ' Averaging and Max/Min allow a gap of at most 40. Max/Min is reset and sampling is
+            ' selected here.
             If Math.Abs(nUDREndIni.Value - nUDREndFinal.Value) > 40 And (cmbMaxMin.SelectedIndex = 1 Or optMedia.Checked = True) Then
                 MsgBox("As funções Média e/ou Max Min permitem no máximo 40 registros modbus.", MsgBoxStyle.Exclamation)
                 cmbMaxMin.SelectedIndex = 0
-                Exit Sub
+                optAmostragem.Checked = True
             End If
             Call funbln_CalcTamanhoArquivo()
             Select Case cmbFuncao.SelectedIndex
@@ -644,6 +663,7 @@ InvalidAddress:
             If Math.Abs(nUDREndIni.Value - nUDREndFinal.Value) > 40 And (cmbMaxMin.SelectedIndex = 1 Or optMedia.Checked = True) Then
                 MsgBox("As funções Média e/ou Max Min permitem no máximo 40 registros modbus.", MsgBoxStyle.Exclamation)
                 cmbMaxMin.SelectedIndex = 0
+                optAmostragem.Checked = True
             End If
             Call funbln_CalcTamanhoArquivo()
             Select Case cmbFuncao.SelectedIndex
@@ -698,13 +718,13 @@ InvalidAddress:
 
     Private Sub dtpRDataTermino_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpRDataTermino.ValueChanged
         If fblnFlagNaoChecarDataHora = False Then
-            ' The date and time pickers are compared separately. Each Value is a full DateTime, so
-            ' the whole value takes part in the comparison, not only the part shown. Correcting a
-            ' picker raises its own handler again, which then passes.
+            ' The date and time pickers are compared separately. Each date Value is a full DateTime,
+            ' so the whole date value takes part; the time pickers compare only the time of day
+            ' shown. Correcting a picker raises its own handler again, which then passes.
             If dtpRDataTermino.Value < dtpRDataInicio.Value Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRDataTermino.Value = dtpRDataInicio.Value
-            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRTimeTermino.Value = dtpRTimeInicio.Value
             End If
@@ -716,7 +736,7 @@ InvalidAddress:
             If dtpRDataTermino.Value < dtpRDataInicio.Value Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRDataTermino.Value = dtpRDataInicio.Value
-            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRTimeTermino.Value = dtpRTimeInicio.Value
             End If
@@ -729,7 +749,7 @@ InvalidAddress:
             If dtpRDataTermino.Value < dtpRDataInicio.Value Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRDataTermino.Value = dtpRDataInicio.Value
-            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRTimeTermino.Value = dtpRTimeInicio.Value
             End If
@@ -741,7 +761,7 @@ InvalidAddress:
             If dtpRDataTermino.Value < dtpRDataInicio.Value Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRDataTermino.Value = dtpRDataInicio.Value
-            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value < dtpRTimeInicio.Value Then
+            ElseIf dtpRDataTermino.Value = dtpRDataInicio.Value And dtpRTimeTermino.Value.TimeOfDay < dtpRTimeInicio.Value.TimeOfDay Then
                 MsgBox("A data/hora final deve ser maior ou igual a data inicial.", MsgBoxStyle.Exclamation)
                 dtpRTimeTermino.Value = dtpRTimeInicio.Value
             End If

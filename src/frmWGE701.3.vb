@@ -106,9 +106,9 @@ Partial Friend Class frmWGE701
                             intOffsetComm(0) = (Asc(Mid(str_data, 36, 1)) * 256) + Asc(Mid(str_data, 37, 1))
                         End If
 
-                        ' Type 21 with revision >= 25 carries the bypass flag at 35 and the
+                        ' Type 21 with firmware 1.0.25 or newer carries the bypass flag at 35 and the
                         ' keep-alive value at 36.
-                        If byt_TipoEq = 21 And intFirmV_major(0) >= 1 And intFirmV_revision(0) >= 25 Then
+                        If byt_TipoEq = 21 And (intFirmV_major(0) > 1 Or (intFirmV_major(0) = 1 And (intFirmV_minor(0) > 0 Or intFirmV_revision(0) >= 25))) Then
                             ReDim intFlagByPass(0)
                             intFlagByPass(0) = Asc(Mid(str_data, 35, 1))
                             ReDim intKeepAlive(0)
@@ -232,7 +232,7 @@ Partial Friend Class frmWGE701
                         If (byt_TipoEq <> 21 And intFirmV_minor(0) >= 2) Or byt_TipoEq = 35 Then 'V1.3C or newer SE10 gateway
                             ReDim intFlagByPass(0)
                             intFlagByPass(0) = Asc(Mid(str_data, 36, 1))
-                        ElseIf byt_TipoEq = 21 And intFirmV_revision(0) >= 25 Then
+                        ElseIf byt_TipoEq = 21 And (intFirmV_major(0) > 1 Or (intFirmV_major(0) = 1 And (intFirmV_minor(0) > 0 Or intFirmV_revision(0) >= 25))) Then
                             ReDim intFlagByPass(0)
                             intFlagByPass(0) = Asc(Mid(str_data, 36, 1))
                             ReDim intKeepAlive(0)
@@ -295,8 +295,8 @@ Partial Friend Class frmWGE701
                         End If
                     ElseIf byt_TipoEq = 26 Then
                         ' Type 26 carries only the serial number and firmware (31 to 35) plus a
-                        ' 4-byte gateway address. The gateway sits at 27 for firmware with major
-                        ' >= 2 and minor >= 3, and at 37 otherwise.
+                        ' 4-byte gateway address. The gateway sits at 27 for firmware 2.3 or
+                        ' newer, and at 37 otherwise.
                         Device_IP = Mid(str_data, 13, 4)
                         Device_MAC = Mid(str_data, 17, 6)
                         Device_Mask = Mid(str_data, 23, 4)
@@ -312,7 +312,7 @@ Partial Friend Class frmWGE701
                         intFirmV_revision(0) = Asc(Mid(str_data, 35, 1))
 
 
-                        If (intFirmV_major(0) >= 2 And intFirmV_minor(0) >= 3) Then
+                        If (intFirmV_major(0) > 2 Or (intFirmV_major(0) = 2 And intFirmV_minor(0) >= 3)) Then
                             Str_Gateway = Mid(str_data, 27, 4)
                         Else
                             Str_Gateway = Mid(str_data, 37, 4)
@@ -381,7 +381,7 @@ Partial Friend Class frmWGE701
                             ReDim intOffsetComm(0)
                             intOffsetComm(0) = (Asc(Mid(str_data, 41, 1)) * 256) + Asc(Mid(str_data, 42, 1))
                         End If
-                        If byt_TipoEq = 21 And intFirmV_major(0) >= 1 And intFirmV_revision(0) >= 25 Then
+                        If byt_TipoEq = 21 And (intFirmV_major(0) > 1 Or (intFirmV_major(0) = 1 And (intFirmV_minor(0) > 0 Or intFirmV_revision(0) >= 25))) Then
                             ReDim intFlagByPass(0)
                             intFlagByPass(0) = Asc(Mid(str_data, 40, 1))
                             ReDim intKeepAlive(0)
@@ -669,7 +669,7 @@ Partial Friend Class frmWGE701
 
             End If
             '-------------------------------------------------------------
-            If byt_TipoEq = 26 And intFirmV_major(0) >= 2 And intFirmV_minor(0) >= 3 Then  'SE10 V2.3 or newer
+            If byt_TipoEq = 26 And (intFirmV_major(0) > 2 Or (intFirmV_major(0) = 2 And intFirmV_minor(0) >= 3)) Then  'SE10 V2.3 or newer
                 ' Type 26 with firmware of at least this level stores zero serial settings and its
                 ' gateway. Older type 26 replies go through the loop below with the zero
                 ' placeholders made above.
@@ -720,7 +720,7 @@ Partial Friend Class frmWGE701
                         typDataCurrent(I, total_nodes).OffsetCmd = intOffsetComm(I)
                     End If
 
-                    If byt_TipoEq = 21 And intFirmV_major(0) >= 1 And intFirmV_revision(0) >= 25 Then
+                    If byt_TipoEq = 21 And (intFirmV_major(0) > 1 Or (intFirmV_major(0) = 1 And (intFirmV_minor(0) > 0 Or intFirmV_revision(0) >= 25))) Then
                         typDataCurrent(I, total_nodes).FlagByPass = intFlagByPass(I)
                         ' The keep-alive value is always read from index 0, because only one is
                         ' sent.
@@ -810,7 +810,7 @@ Partial Friend Class frmWGE701
 
                     If (byt_TipoEq <> 21 And intFirmV_minor(0) >= 2) Or byt_TipoEq = 33 Or byt_TipoEq = 35 Then  'V1.3C or newer for SE10 gateway
                         fcmbFlagByPass(I).SelectedIndex = typDataCurrent(I, total_nodes).FlagByPass
-                    ElseIf byt_TipoEq = 21 And intFirmV_revision(0) >= 25 Then
+                    ElseIf byt_TipoEq = 21 And (intFirmV_major(0) > 1 Or (intFirmV_major(0) = 1 And (intFirmV_minor(0) > 0 Or intFirmV_revision(0) >= 25))) Then
                         fcmbFlagByPass(I).SelectedIndex = typDataCurrent(I, total_nodes).FlagByPass
                         fnUDKeepAlive(I).Value = typDataCurrent(I, total_nodes).KeepAlive
                     End If

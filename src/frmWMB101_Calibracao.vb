@@ -190,7 +190,7 @@ FunBln_WMB101_SendSenhaCalibrar_Error:
         If (gintOnLineStatus And 1) Then
             lngCounter = UBound(gAsyncCmmdSend) + 1
             ReDim Preserve gAsyncCmmdSend(CInt(lngCounter))
-            strBuffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMB101 \ 256) & Chr(gintSenhaCalibWMB101 Mod 256) & Chr(20) & Chr(0) & Chr(0)
+            strBuffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMB101 \ 256) & Chr(gintSenhaCalibWMB101 Mod 256) & Chr(20) & Chr(0) & Chr(0) & Chr(0)
             gAsyncCmmdSend(CInt(lngCounter)).Buffer = strBuffer
             gAsyncCmmdSend(CInt(lngCounter)).TimeOut = 1000
             gAsyncCmmdSend(CInt(lngCounter)).CommandIndex = 205 'Tabela 4.2 - 221 Envia calibração
@@ -518,7 +518,7 @@ eFunBln_WMB101_Calibrar_Error:
 
                 TelaCal = (1000 - pintValor) / 100
 
-                If ((TelaCal > 10) Or (TelaCal < 10)) Then
+                If ((TelaCal > 0) Or (TelaCal < 0)) Then
                     txtCalibrarSaidaTensao.BackColor = DefColorError
                 Else
                     txtCalibrarSaidaTensao.BackColor = DefColorOK
@@ -531,7 +531,7 @@ eFunBln_WMB101_Calibrar_Error:
                 '20mA
                 TelaCal = (2000 - pintValor) / 100
 
-                If ((TelaCal > 20) Or (TelaCal < 20)) Then
+                If ((TelaCal > 0) Or (TelaCal < 0)) Then
                     txtCaliSaidaCorrente.BackColor = DefColorError
                 Else
                     txtCaliSaidaCorrente.BackColor = DefColorOK

@@ -60,9 +60,9 @@ Public Class frmWMB101_Chart
         Me.MdiParent = frmMain
         frmMain.Show()
         Me.Initialize()
-        ' "hh" gives a 12-hour clock without AM/PM, so 14:05:09 shows as 02:05:09.
-        Me.lblTimeInicial.Text = Format(Date.Now, "hh:mm:ss")
-        Me.lblTimeFinal.Text = Format(Date.Now, "hh:mm:ss")
+        ' "HH" is the 24-hour clock, so 14:05:09 shows as 14:05:09.
+        Me.lblTimeInicial.Text = Format(Date.Now, "HH:mm:ss")
+        Me.lblTimeFinal.Text = Format(Date.Now, "HH:mm:ss")
 
         ' Kept in fields so choosing Data Zoom or Data Cursor again reuses the same tool.
         m_DataCursorTool = New NDataCursorTool()
@@ -233,9 +233,9 @@ Public Class frmWMB101_Chart
                 End If
                 Me.txtAxisX.Text = dtpData.ToString
             End If
-            rs.Close()
-            db.Close()
         End If
+        rs.Close()
+        db.Close()
         Me.XAxisTextBox.Text = CStr(Date.FromOADate(m_HorizontalAxisCursor.Value))
         Me.YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString()
         Me.fblnCameFromScroll = False
@@ -259,8 +259,8 @@ Public Class frmWMB101_Chart
             ' gives the same text as a 2-hour one.
             Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
 
-            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
             ' objetos para realizar a transferencia do time span para 
             ' os conts dos radiobuttons e do times spans
@@ -291,6 +291,9 @@ Public Class frmWMB101_Chart
         Dim logging_End As DateTime
         Dim logging_Begin As DateTime
         Try
+            If Me.fblnCameFromScroll Then
+                Exit Sub
+            End If
             ' Update the DateTime scale within the current date/times intervals
 
             ' Determine the selected unit size
@@ -340,8 +343,8 @@ Public Class frmWMB101_Chart
             Me.dtpDataFinal.Value = pagingView.Begin + tsAxis
             Me.dtpTimeFinal.Value = pagingView.Begin + tsAxis
             Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
-            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
             Me.chartControl.Refresh()
 
@@ -405,8 +408,8 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
             ' Days are not included here: a 26-hour span shows as 2 hours.
             Me.MaskedTextBox1.Text = TimeSerial((logging_End - logging_Begin).Hours, (logging_End - logging_Begin).Minutes, (logging_End - logging_Begin).Seconds)
 
-            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "hh:mm:ss")
-            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
+            Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
             ' objetos para realizar a transferencia do time span para 
             ' os conts dos radiobuttons e do times spans
@@ -524,11 +527,11 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
             ' Blocks SubUpdateScalaTempoXFromDateTimePicker while the pickers are written one at a
             ' time below.
             fblnControlChart = True
-            lblTimeInicial.Text = Format(logging_End - tsPeriodo, "hh:mm:ss")
+            lblTimeInicial.Text = Format(logging_End - tsPeriodo, "HH:mm:ss")
             Me.dtpTimeInicial.Value = logging_End - tsPeriodo
             Me.dtpDataInicial.Value = logging_End - tsPeriodo
             Dim tsInicial As DateTime = logging_End - tsPeriodo
-            lblTimeFinal.Text = Format(logging_End, "hh:mm:ss")
+            lblTimeFinal.Text = Format(logging_End, "HH:mm:ss")
             Me.dtpTimeFinal.Value = logging_End
             Me.dtpDataFinal.Value = logging_End
             Me.MaskedTextBox1.Text = TimeSerial((logging_End - tsInicial).Hours, (logging_End - tsInicial).Minutes, (logging_End - tsInicial).Seconds)
@@ -748,6 +751,10 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
         End If
         Exit Function 'Para não entrar na area de erro
 err_Proc:
+        On Error GoTo -1
+        On Error Resume Next
+        If Not rs Is Nothing Then rs.Close()
+        If Not db Is Nothing Then db.Close()
     End Function
     ''' <summary>
     ''' Clearing the path stops FunblnUpdateChartWMB101 from logging and makes cmdIniciar ask for a
@@ -794,7 +801,9 @@ err_Proc:
         NlineEntrada.XValues.Clear()
         NlineEntrada.XValues.FillFromDataTable(TabelaTemp, "Date_Time")
 
+        NlineSaida.Values.Clear()
         NlineSaida.Values.FillFromDataTable(TabelaTemp, "Saida")
+        NlineSaida.XValues.Clear()
         NlineSaida.XValues.FillFromDataTable(TabelaTemp, "Date_Time")
         Call Me.AjusteScalaEixos()
 
@@ -876,7 +885,9 @@ err_Proc:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(TabelaTemp, "Date_Time")
 
+            NlineSaida.Values.Clear()
             NlineSaida.Values.FillFromDataTable(TabelaTemp, "Saida")
+            NlineSaida.XValues.Clear()
             NlineSaida.XValues.FillFromDataTable(TabelaTemp, "Date_Time")
             Call Me.AjusteScalaEixos()
 
@@ -943,11 +954,11 @@ err_Proc:
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
-            Me.lblTimeInicial.Text = Format(logging_Begin, "hh:mm:ss")
+            Me.lblTimeInicial.Text = Format(logging_Begin, "HH:mm:ss")
             Me.dtpTimeInicial.Value = logging_Begin
             Me.dtpDataInicial.Value = logging_Begin
             Dim tsInicial As DateTime = logging_End - TS
-            Me.lblTimeFinal.Text = Format(logging_End, "hh:mm:ss")
+            Me.lblTimeFinal.Text = Format(logging_End, "HH:mm:ss")
             Me.dtpTimeFinal.Value = logging_End
             Me.dtpDataFinal.Value = logging_End
             Me.MaskedTextBox1.Text = TimeSerial((logging_End - tsInicial).Hours, (logging_End - tsInicial).Minutes, (logging_End - tsInicial).Seconds)
@@ -1218,8 +1229,8 @@ err_Proc:
                     rs.MoveLast()
                 End If
                 rs.Close()
-                db.Close()
             End If
+            db.Close()
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
@@ -1619,21 +1630,23 @@ err_Proc:
     ''' </summary>
     Private Sub NButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NButton1.Click
         Try
-            Dim pageSetup As New System.Windows.Forms.PageSetupDialog()
-            pageSetup.PrinterSettings = Me.m_PrintDocument.PrinterSettings
-            pageSetup.PageSettings = Me.m_PrintDocument.DefaultPageSettings
-            If (pageSetup.ShowDialog() = System.Windows.Forms.DialogResult.Cancel) Then
-                Return
-            End If
+            Using pageSetup As New System.Windows.Forms.PageSetupDialog()
+                pageSetup.PrinterSettings = Me.m_PrintDocument.PrinterSettings
+                pageSetup.PageSettings = Me.m_PrintDocument.DefaultPageSettings
+                If (pageSetup.ShowDialog() = System.Windows.Forms.DialogResult.Cancel) Then
+                    Return
+                End If
 
-            ' the user clicked Ok - so set the settings chosen 
-            ' in the page setup dialog
-            Me.m_PrintDocument.PrinterSettings = pageSetup.PrinterSettings
-            Me.m_PrintDocument.DefaultPageSettings = pageSetup.PageSettings
+                ' the user clicked Ok - so set the settings chosen 
+                ' in the page setup dialog
+                Me.m_PrintDocument.PrinterSettings = pageSetup.PrinterSettings
+                Me.m_PrintDocument.DefaultPageSettings = pageSetup.PageSettings
+            End Using
 
-            Dim printPreviewDialog As New System.Windows.Forms.PrintPreviewDialog()
-            printPreviewDialog.Document = Me.m_PrintDocument
-            printPreviewDialog.ShowDialog()
+            Using printPreviewDialog As New System.Windows.Forms.PrintPreviewDialog()
+                printPreviewDialog.Document = Me.m_PrintDocument
+                printPreviewDialog.ShowDialog()
+            End Using
         Catch exc As Exception
 
             System.Windows.Forms.MessageBox.Show(exc.Message)

@@ -49,10 +49,10 @@ Public Class frmWMB101_Chart
         Me.MdiParent = frmMain
         frmMain.Show()
         Call Initialize()
-        ' hh is the 12-hour clock without a marker, so 14:05:00 shows as 02:05:00. The same
+        ' HH is the 24-hour clock, so 14:05:00 shows as 14:05:00. The same
         ' pattern is used for the other time labels and the axis labels.
-        lblTimeInicial.Text = Format(DateTime.Now, "hh:mm:ss")
-        lblTimeFinal.Text = Format(DateTime.Now, "hh:mm:ss")
+        lblTimeInicial.Text = Format(DateTime.Now, "HH:mm:ss")
+        lblTimeFinal.Text = Format(DateTime.Now, "HH:mm:ss")
 
         m_DataCursorTool = New NDataCursorTool
         m_DataZoomTool = New NDataZoomTool
@@ -184,11 +184,9 @@ Public Class frmWMB101_Chart
 
                 txtAxisX.Text = Data.ToString
             End If
-
-
-            rstWMB101.Close()
-            dbWMB101.Close()
         End If
+        rstWMB101.Close()
+        dbWMB101.Close()
 
         XAxisTextBox.Text = Date.FromOADate(m_HorizontalAxisCursor.Value)
         YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString
@@ -218,8 +216,8 @@ Public Class frmWMB101_Chart
 
             ' CALCULA AS HORAS
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             ' MARCA DE SELEÇÃO
             Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
@@ -242,6 +240,7 @@ Public Class frmWMB101_Chart
     End Sub
     Private Sub SubUpdateScalaTempoX()
         Try
+            If fblnCameFromScroll Then Exit Sub
             Dim Final, Inicial As Date
             Dim ts As TimeSpan
 
@@ -298,8 +297,8 @@ Public Class frmWMB101_Chart
 
             ' CALCULA AS HORAS
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             chartControl.Refresh()
         Catch ex As Exception
@@ -358,8 +357,8 @@ Public Class frmWMB101_Chart
             chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             MaskedTextBox1.Text = TimeSerial((Final - Inicial).Hours, (Final - Inicial).Minutes, (Final - Inicial).Seconds)
-            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "hh:mm:ss")
-            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "hh:mm:ss")
+            lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
+            lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
 
             ' MARCA DE SELEÇÃO
@@ -487,11 +486,11 @@ Public Class frmWMB101_Chart
             ' While fblnControlChart is True, each picker assignment below still raises
             ' ValueChanged. SubUpdateScalaTempoXFromDateTimePicker then returns at once, so the
             ' paging view built above is not rebuilt from pickers that are only half updated.
-            lblTimeInicial.Text = Format((Final - MovePaging), "hh:mm:ss")
+            lblTimeInicial.Text = Format((Final - MovePaging), "HH:mm:ss")
             dtpTimeInicial.Value = Final - MovePaging
             dtpDataInicial.Value = Final - MovePaging
 
-            lblTimeFinal.Text = Format(Final, "hh:mm:ss")
+            lblTimeFinal.Text = Format(Final, "HH:mm:ss")
             dtpTimeFinal.Value = Final
             dtpDataFinal.Value = Final
 
@@ -673,6 +672,10 @@ Public Class frmWMB101_Chart
 ' Any error jumps here and is only written to the debug output; the operator sees no message.
 Erro:
         Debug.Print(Err.Description)
+        On Error GoTo -1
+        On Error Resume Next
+        rstWMB101.Close()
+        dbWMB101.Close()
     End Function
     ''' <summary>
     ''' Clears the shared history path, so logging cannot start again until a file is chosen through
@@ -718,7 +721,9 @@ Erro:
         NlineEntrada.XValues.FillFromDataTable(DT, "Date_Time")
 
 
+        NlineSaida.Values.Clear()
         NlineSaida.Values.FillFromDataTable(DT, "Saida")
+        NlineSaida.XValues.Clear()
         NlineSaida.XValues.FillFromDataTable(DT, "Date_Time")
 
 
@@ -811,7 +816,9 @@ Erro:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(DT, "Date_Time")
 
+            NlineSaida.Values.Clear()
             NlineSaida.Values.FillFromDataTable(DT, "Saida")
+            NlineSaida.XValues.Clear()
             NlineSaida.XValues.FillFromDataTable(DT, "Date_Time")
 
 
@@ -885,7 +892,7 @@ Erro:
 
             ' ATUALIZA DATA INICIAL E FINAL
 
-            lblTimeInicial.Text = Format(Inicial, "hh:mm:ss")
+            lblTimeInicial.Text = Format(Inicial, "HH:mm:ss")
             dtpTimeInicial.Value = Inicial
             dtpDataInicial.Value = Inicial
 
@@ -893,7 +900,7 @@ Erro:
             ' Hours, Minutes and Seconds parts are passed, so whole days do not appear. Example:
             ' 08:00:00 to 10:30:15 gives 02:30:15.
             Dim dtTempo_Inicio As Date = (Final - ts)
-            lblTimeFinal.Text = Format(Final, "hh:mm:ss")
+            lblTimeFinal.Text = Format(Final, "HH:mm:ss")
             dtpTimeFinal.Value = Final
             dtpDataFinal.Value = Final
 
@@ -1148,8 +1155,8 @@ Erro:
                 End If
 
                 rstWMB101.Close()
-                dbWMB101.Close()
             End If
+            dbWMB101.Close()
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
@@ -1535,7 +1542,7 @@ Erro:
     Private Sub NButton1_Click(sender As System.Object, e As System.EventArgs) Handles NButton1.Click
         Try
 
-            Dim pageSetup As New PageSetupDialog
+            Using pageSetup As New PageSetupDialog
             pageSetup.PrinterSettings = m_PrintDocument.PrinterSettings
             pageSetup.PageSettings = m_PrintDocument.DefaultPageSettings
             ' Settings are copied back only on OK, so Cancel keeps the previous printer and page.
@@ -1544,10 +1551,12 @@ Erro:
 
             m_PrintDocument.PrinterSettings = pageSetup.PrinterSettings
             m_PrintDocument.DefaultPageSettings = pageSetup.PageSettings
+            End Using
 
-            Dim printPreview As New PrintPreviewDialog
+            Using printPreview As New PrintPreviewDialog
             printPreview.Document = m_PrintDocument
             printPreview.ShowDialog()
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -46,7 +46,7 @@ Partial Public Class frmWMB101_ConfigR
         ' Lists must be filled from Constante.mdb before the stored values are selected from
         ' Trab.mdb, because SelectedIndex needs the items present.
         Call FunBlnInicializaWMB101()
-        Call FunBlnUpdateControlsWMB101()
+        If FunBlnUpdateControlsWMB101() = False Then MsgBox("Não foi possível carregar a configuração!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
 
     End Sub
 
@@ -81,13 +81,14 @@ Partial Public Class frmWMB101_ConfigR
     ''' </summary>
     Private Function FunBlnInicializaWMB101() As Boolean
 
+        Dim curRecordset As OleDb.OleDbDataReader = Nothing
+        Dim conTmp As New OleDb.OleDbConnection
+        Dim comTmp As New OleDb.OleDbCommand
+
         Try
 
             Dim auxStr As String = GetStrings(392 + gintLanguage)
-            Dim curRecordset As OleDb.OleDbDataReader
             Dim strSql As String = Nothing
-            Dim conTmp As New OleDb.OleDbConnection
-            Dim comTmp As New OleDb.OleDbCommand
 
             With conTmp
                 '
@@ -177,8 +178,13 @@ Partial Public Class frmWMB101_ConfigR
             comTmp.Dispose()
 
         Catch ex As Exception
+            MsgBox("Erro: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
             Exit Function
 
+        Finally
+            If curRecordset IsNot Nothing Then curRecordset.Close()
+            comTmp.Dispose()
+            conTmp.Dispose()
         End Try
 
     End Function
@@ -534,8 +540,7 @@ Partial Public Class frmWMB101_ConfigR
             Else
                 optVSegComRampa.Checked = True
                 nUDVSegComRampa.Enabled = True
-                auxSingle = auxSingle / 100
-                nUDVSegComRampa.Value = auxSingle
+                nUDVSegComRampa.Value = nUDVSegComRampa.Minimum
             End If
 
             'SEG Valor de Segurança
@@ -850,7 +855,7 @@ Partial Public Class frmWMB101_ConfigR
         'Send setpoint Alarme
 
         auxSingle = Math.Round(fUpDowSetPoint(1).Value, intEnn)
-        If fUpDowSetPoint(1).Value < 0 Then auxSingle = 65536 - (fUpDowSetPoint(1).Value * -1)
+        If auxSingle < 0 Then auxSingle = 65536 - (auxSingle * -1)
 
         If Not MDBFunInt_UpdateConfigWMB101("SPA", auxSingle) > 0 Then
             blnTudoOK = False
@@ -940,6 +945,7 @@ Partial Public Class frmWMB101_ConfigR
         ' FunBlnUpdateControlsWMB101.
         If optReleSaidaOU.Checked Then
             'pode ser um misto de condições, onde as condições podem ser somadas nas configurações a seguir
+            auxSingle = -1
 
             If chkSaidaRele_EntDig.Checked Then
                 auxSingle = 0
@@ -991,7 +997,9 @@ Partial Public Class frmWMB101_ConfigR
             End If
         End If
 
-        If Not MDBFunInt_UpdateConfigWMB101("FRA", auxSingle) > 0 Then
+        If auxSingle = -1 Then
+            blnTudoOK = False
+        ElseIf Not MDBFunInt_UpdateConfigWMB101("FRA", auxSingle) > 0 Then
             blnTudoOK = False
         End If
 
@@ -1358,6 +1366,8 @@ Partial Public Class frmWMB101_ConfigR
 
         'Check if the port has been opened
         If gintOnLineStatus And &H1 Then
+            Dim intID As Short = MDBFunInt_GetOffsetWMB101("AMR")
+            If intID < 0 Then MsgBox("Erro ao processar o comando.", vbCritical) : Exit Sub
             'Verifica o tamanho do gAsyncCmmdSend para incrementar ou não a variável com o número de comandos a serem enviados
             intCont = UBound(gAsyncCmmdSend) + 1
             'Adjust the size of the buffers array for the next command
@@ -1365,7 +1375,6 @@ Partial Public Class frmWMB101_ConfigR
 
             ' gAsyncCmmdSend has just grown by one slot, and this command fills the new last slot.
             ' When bit 0 of gintOnLineStatus is clear, the click queues nothing.
-            Dim intID As Short = MDBFunInt_GetOffsetWMB101("AMR")
             Dim intIDValAT As Short = 0
 
 
@@ -1666,13 +1675,14 @@ Partial Public Class frmWMB101_ConfigR
         Dim intCont As Long = 0
         'Check if the port has been opened
         If gintOnLineStatus And &H1 Then
+            'offset de registro do valor da saída analógica
+            Dim intID As Short = MDBFunInt_GetOffsetWMB101("VSAR")
+            If intID < 0 Then MsgBox("Erro ao processar o comando.", vbCritical) : Exit Sub
             'Verifica o tamanho do gAsyncCmmdSend para incrementar ou não a variável com o número de comandos a serem enviados
             intCont = UBound(gAsyncCmmdSend) + 1
             'Adjust the size of the buffers array for the next command
             ReDim Preserve gAsyncCmmdSend(intCont)
 
-            'offset de registro do valor da saída analógica
-            Dim intID As Short = MDBFunInt_GetOffsetWMB101("VSAR")
             ' The Decimal is rounded to the nearest Short. The designer limits it to 0 to 1000, so
             ' the high byte is at most 3.
             Dim intvSAnalogico As Short = nUDValorSaidaAnalogica.Value

@@ -46,7 +46,7 @@ Public Class frmWMB101_ConfigR
 		fUpDowSetPoint(1) = nUpDowSetPoint1
 		
 		Call FunBlnInicializaWMB101()
-		Call FunBlnUpdateControlsWMB101()
+		If FunBlnUpdateControlsWMB101() = False Then MsgBox("Não foi possível carregar a configuração!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
 	End Sub
 	
 	''' <summary>
@@ -69,6 +69,9 @@ Public Class frmWMB101_ConfigR
 	End Sub
 	
 	Private Function FunBlnInicializaWMB101() As Boolean
+		Dim oleDBConstConnection As New System.Data.OleDb.OleDbConnection
+		Dim oleDBConstCommand As New System.Data.OleDb.OleDbCommand
+		Dim oleDBConstReader As System.Data.OleDb.OleDbDataReader = Nothing
 		Try
 			Dim strMnemonico As String
 			Dim strSQLConst As String
@@ -76,9 +79,6 @@ Public Class frmWMB101_ConfigR
 			Dim strLigacao As String
 			Dim strId As String
 			Dim oleDataAdapter As OleDbDataAdapter
-			Dim oleDBConstConnection As New System.Data.OleDb.OleDbConnection
-			Dim oleDBConstCommand As New System.Data.OleDb.OleDbCommand
-			Dim oleDBConstReader As System.Data.OleDb.OleDbDataReader
 			Dim oleDbCOnstState As System.Data.ConnectionState
 			Dim strLanguage As String
 			
@@ -168,6 +168,11 @@ Public Class frmWMB101_ConfigR
 			
 		Catch ex As Exception
 			Debug.Print("Erro: " & ex.Message)
+			If oleDBConstReader IsNot Nothing Then oleDBConstReader.Close()
+			oleDBConstConnection.Close()
+			oleDBConstConnection.Dispose()
+			oleDBConstCommand.Dispose()
+			MsgBox("Erro: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
 		End Try
 	End Function
 	
@@ -454,7 +459,7 @@ Public Class frmWMB101_ConfigR
 				optVSegComRampa.Checked = True
 				nUDVSegComRampa.Enabled = True
 				sngValor = sngValor / 100
-				nUDVSegComRampa.Value = sngValor
+				nUDVSegComRampa.Value = nUDVSegComRampa.Minimum
 			End If
 			
 			strSQL = "SELECT * FROM [WMB101_Config] WHERE Mnemonico = 'SEG' ;"
@@ -731,7 +736,7 @@ Public Class frmWMB101_ConfigR
 		End If
 		
 		sngValor = CSng(Math.Round(fUpDowSetPoint(1).Value, intIndPDecEN))
-		If (fUpDowSetPoint(1).Value < 0) Then sngValor = CSng(65536 - (fUpDowSetPoint(1).Value * -1))
+		If (sngValor < 0) Then sngValor = 65536 - (sngValor * -1)
 		intret = MDBFunInt_UpdateConfigWMB101("SPA", sngValor)
 		If (intret > 0) Then
 		Else
@@ -806,6 +811,7 @@ Public Class frmWMB101_ConfigR
 		' and ModManual pass through 0, 1, 2, 4, 5 and 7 and end at 10. Keep the tests in this
 		' order.
 		If (optReleSaidaOU.Checked = True) Then
+			sngValor = -1
 			If (chkSaidaRele_EntDig.Checked = True) Then sngValor = 0 ' Apenas EntDig
 			If (chkReleSaida_ValSeg.Checked = True) Then sngValor = 1 ' Apenas ValSeg
 			If (chkReleSaida_ModManual.Checked = True) Then sngValor = 2 ' Apenas modo manual
@@ -822,7 +828,8 @@ Public Class frmWMB101_ConfigR
 			If (chkReleSaida_ValSeg.Checked = True And (chkReleSaida_ModManual.Checked = True And chkReleSaida_VSetPoint.Checked = True)) Then sngValor = 13 ' Val Seg, Modo Manual e Val Set Point
 			If (chkSaidaRele_EntDig.Checked = True And (chkReleSaida_ValSeg.Checked = True And (chkReleSaida_ModManual.Checked = True And chkReleSaida_VSetPoint.Checked = True))) Then sngValor = 14 ' EntDig, ValSeg, ModMan e ValSetp
 		End If
-		intret = MDBFunInt_UpdateConfigWMB101("FRA", sngValor)
+		intret = 0
+		If (sngValor <> -1) Then intret = MDBFunInt_UpdateConfigWMB101("FRA", sngValor)
 		If (intret > 0) Then
 		Else
 			blnok = False
@@ -1142,9 +1149,10 @@ Public Class frmWMB101_ConfigR
 			Dim addr As Integer = 0
 			Dim nameEquip As String = ""
 			' Define o indice da matriz que guarda os comandos com erro de comunicação
+			Dim setDecimal As Short = MDBFunInt_GetOffsetWMB101("AMR")
+			If (setDecimal < 0) Then MsgBox("Erro ao processar o comando.", MsgBoxStyle.Critical) : Exit Sub
 			intIndex = UBound(gAsyncCmmdSend) + 1
 			ReDim Preserve gAsyncCmmdSend(intIndex)
-			Dim setDecimal As Short = MDBFunInt_GetOffsetWMB101("AMR")
 			Dim setint2Send As Short = 0
 			
 			If optManual.Checked Then
@@ -1391,9 +1399,10 @@ Public Class frmWMB101_ConfigR
 			Dim addr As Integer = 0
 			Dim nameEquip As String = ""
 			' Define o indice da matriz que guarda os comandos com erro de comunicação
+			Dim setDecimal As Short = MDBFunInt_GetOffsetWMB101("VSAR")
+			If (setDecimal < 0) Then MsgBox("Erro ao processar o comando.", MsgBoxStyle.Critical) : Exit Sub
 			intIndex = UBound(gAsyncCmmdSend) + 1
 			ReDim Preserve gAsyncCmmdSend(intIndex)
-			Dim setDecimal As Short = MDBFunInt_GetOffsetWMB101("VSAR")
 			' The control allows 0 to 1000, so the value fits in a Short and is sent unscaled. For
 			' example, 1000 becomes the bytes 3 and 232.
 			Dim setint2Send As Short = CShort(nUDValorSaidaAnalogica.Value)

@@ -811,7 +811,7 @@ Partial Public Class frmWUC712Explorer
                 Exit Sub
             End If
 
-            fblnColarCanal = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC712)
+            fblnColarCanal = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC712Config.SelectedNode.Index + 1))
 
             If fblnColarCanal = False Then
                 MsgBox("Não foi possível salvar os dados do canal: " & fintCanalCopiadoWUC712, MsgBoxStyle.Critical)
@@ -859,7 +859,7 @@ Partial Public Class frmWUC712Explorer
             Dim fblnColarTodosCanais As Boolean
 
             fblnColarTodosCanais = FunBlnColarTodosCanais()
-            fblnColarTodosCanais = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(fintCanalCopiadoWUC712)
+            If fblnColarTodosCanais Then fblnColarTodosCanais = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC712Config.SelectedNode.Index + 1))
             If fblnColarTodosCanais = False Then
                 MsgBox("Não foi possível concluir a operação.", MsgBoxStyle.Critical)
                 Me.MnuColarTodos.CheckState = CheckState.Unchecked
@@ -1388,11 +1388,11 @@ Abortando:
             gstrucPropTela = Nothing
             ReDim gstrucPropTela(fintTamanhoReduzido)
 
-            ' Screen forms still shown get their Name renumbered to "Tela_" plus the new index,
-            ' because MnuEditar_Click finds an open screen by that name.
+            ' Every screen form, closed ones included, gets its Name renumbered to "Tela_" plus
+            ' the new index, because MnuEditar_Click finds an open screen by that name.
             For i As Short = 0 To gstrucPropTela.Length - 1
                 gstrucPropTela(i) = fobjTelas(i)
-                If gstrucPropTela(i).frmTela.Visible = True Then
+                If Not gstrucPropTela(i).frmTela Is Nothing Then
                     gstrucPropTela(i).frmTela.Name = "Tela_" & i
                 End If
             Next

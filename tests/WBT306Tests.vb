@@ -421,6 +421,47 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' Data log: opening an older log that lacks CanalCorrente adds that field and keeps what the rows
+    ''' already hold in the fields they had (Nivel, Sel).
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_AbreLogAntigoMantemOsValores()
+        AbreWBT306()
+        Dim strArquivo As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strArquivo)
+        Mod_DataBase.ModSub_CriaBancoDeDados(strArquivo & "\", "antigo.log", True, False, ".log")
+        strArquivo = Path.Combine(strArquivo, "antigo.log")
+        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
+        Mod_DataBase.ModSub_CopiaTabela("WBT306_Log", gdbTrab, dbLog, Path.GetDirectoryName(strArquivo) & "\", "antigo.log", "WBT306_Log")
+        Dim rs As DAO.Recordset = dbLog.OpenRecordset("WBT306_Log")
+        rs.AddNew()
+        For Each strCampo As String In {"Index", "XS", "RS", "TempInterna", "Nivel"}
+            rs.Fields(strCampo).Value = 7
+        Next
+        rs.Fields("Date_Time").Value = #3/1/2024 9:00:00 AM#
+        rs.Fields("Selecionado").Value = False
+        rs.Update()
+        rs.Close()
+        Mod_DataBase.ModSub_DeletaCampo(dbLog, "WBT306_Log", "CanalCorrente")
+        dbLog.Close()
+
+        Dim frm As frmWBT306_DataLog = Forms.frmWBT306_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdExistente.PerformClick(), strArquivo))
+            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
+            rs = dbLog.OpenRecordset("SELECT * FROM [WBT306_Log]")
+            Assert.Equal({7.0, 0.0}, {CDbl(rs.Fields("Nivel").Value), CDbl(rs.Fields("CanalCorrente").Value)})
+            Assert.False(CBool(rs.Fields("Selecionado").Value))
+            rs.Close()
+            dbLog.Close()
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            Fecha("frmWBT306_DataLog")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Data log chart, opened by the log screen's RSxT button: the end of the window shows on the
     ''' 24-hour clock, and after a scroll a start picked two days back selects a span of two days and
     ''' keeps it.
@@ -681,6 +722,35 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' Linearization chart (issue 41): the final and initial points typed several steps away bring
+    ''' in or drop all the points between, in order, from the configuration screen's XS table.
+    ''' </summary>
+    <Fact>
+    Public Sub Linearizacao_GraficoMudaAFaixaDeVariosPontos()
+        AbreWBT306()
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            For i As Integer = 0 To 19
+                frm.dgViewLinXS.Rows(i).Cells(1).Value = 10 * (i + 1)
+            Next
+            Dim objGraf As frmWBT306_RepGrafLin = Forms.frmWBT306_RepGrafLin
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objGraf.Show()))
+            Dim objXS As System.Windows.Forms.DataGridView = objGraf.dgViewLinXS
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objGraf.nUDNumFinalRegXS.Value = 15))
+            Assert.Equal({15, 150}, {objXS.Rows.Count, CInt(objXS.Rows(14).Cells(1).Value)})
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objGraf.nUDNumFinalRegXS.Value = 12))
+            Assert.Equal({12, 120}, {objXS.Rows.Count, CInt(objXS.Rows(11).Cells(1).Value)})
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objGraf.nUDNumInicialRegXS.Value = 4))
+            Assert.Equal({9, 40}, {objXS.Rows.Count, CInt(objXS.Rows(0).Cells(1).Value)})
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objGraf.nUDNumInicialRegXS.Value = 2))
+            Assert.Equal({11, 20, 30, 40}, {objXS.Rows.Count, CInt(objXS.Rows(0).Cells(1).Value), CInt(objXS.Rows(1).Cells(1).Value), CInt(objXS.Rows(2).Cells(1).Value)})
+        Finally
+            FamaApoio.FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' WBT306A (id 34) configuration, online: in manual mode the cleaning relay's on and off write 8
     ''' and 2 into RSA, and with "Sensores" retransmitted the simulated value goes into SRET, each by
     ''' function 6 through the executor to the device. Offline a click queues nothing.
@@ -718,6 +788,51 @@ Public Class WBT306Tests
                 FamaApoio.FechaTelas()
             End Try
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The communication screen's Download with a linearization cell still being edited on the
+    ''' configuration screen saves the edited value before the command is queued.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_PelaTelaDeComunicacaoLevaACelulaEmEdicao()
+        AbreWBT306()
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Mod_Comm.gintOnLineStatus = 1
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Forms.frmWBT306_Dwl_Up.Show()))
+            frm.dgViewLinXS.CurrentCell = frm.dgViewLinXS.Rows(1).Cells(2)
+            frm.dgViewLinXS.BeginEdit(True)
+            frm.dgViewLinXS.EditingControl.Text = "300"
+            Forms.frmWBT306_Dwl_Up.cmdDownload.PerformClick()
+            Assert.Equal(501, FamaApoio.UltimoComando().CommandIndex)
+            Assert.Equal(300.0!, FamaApoio.Valor("WBT306_Config", "LINOXS02"))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
+            Fecha("frmWBT306_Dwl_Up", "frmWBT306_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Force Rele 1 with no RSA row in _Modbus warns and leaves the send queue as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub Status_ForcaReleSemRegistroRSANaoEnfileira()
+        AbreWBT306()
+        gdbTrab.Execute("DELETE FROM WBT306_Modbus WHERE Mnemonico = 'RSA'")
+        Dim frm As frmWBT306_MonitoraStatus = Forms.frmWBT306_MonitoraStatus
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Mod_Comm.gintOnLineStatus = 1
+            Assert.Single(ProgramaTeste.FechaCaixas(Sub() frm.cmdForceRele1.PerformClick()))
+            Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
+            Fecha("frmWBT306_MonitoraStatus")
+        End Try
     End Sub
 
 End Class
