@@ -485,8 +485,6 @@ Partial Public Class frmWMP511
         Dim strWrite As String
         Dim intOffset As Integer
         If (gintOnLineStatus And 1) Then
-            lngIndex = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngIndex)
             ' The address comes from the WMP511_Config row for "Zero_pwm". A result of 0 means the
             ' row or its Offset is missing, so address 0 can never be written through this
             ' control.
@@ -495,6 +493,8 @@ Partial Public Class frmWMP511
                 MsgBox(GetStrings(348 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
+            lngIndex = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngIndex)
             ' Bytes: ID, code 6, address high/low, value high/low. For example, offset 300 and
             ' value 1000 give 1, 44, 3, 232. The value must stay within 0–65535 so each half fits
             ' in one byte.
@@ -542,9 +542,9 @@ Partial Public Class frmWMP511
             Else
                 FunIntGetOffset = 0
             End If
-        Else
-            objRsTemp.Close()
         End If
+        objRsTemp.Close()
+        objQdTemp.Close()
     End Function
 
     ''' <summary>
@@ -556,8 +556,6 @@ Partial Public Class frmWMP511
         Dim strWrite As String
         Dim intOffset As Integer
         If (gintOnLineStatus And 1) Then
-            lngIndex = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngIndex)
             ' An offset of 0 is treated the same way as for the zero value: a message is shown and
             ' no frame is built.
             intOffset = FunIntGetOffset("Span_pwm")
@@ -565,6 +563,8 @@ Partial Public Class frmWMP511
                 MsgBox(GetStrings(348 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
+            lngIndex = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngIndex)
             strWrite = (Chr(gbytID) & Chr(6) & Chr(intOffset \ 256) & Chr(intOffset Mod 256) _
                            & Chr(nUDSpansAna.Value \ 256) _
                            & Chr(nUDSpansAna.Value Mod 256))
