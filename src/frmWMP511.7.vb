@@ -528,6 +528,7 @@ Partial Public Class frmWMP511
             If intOffset = 0 Then
                 ' The language index is added to the message number to pick the text for the
                 ' current language.
+                ReDim Preserve gAsyncCmmdSend(lngUboundAsynccMD - 1)
                 MsgBox(GetStrings(348 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -580,9 +581,8 @@ Partial Public Class frmWMP511
             Else
                 intRet = 0
             End If
-        Else
-            rs.Close()
         End If
+        rs.Close()
 
         FunIntGetOffset = intRet
 
@@ -610,6 +610,7 @@ Partial Public Class frmWMP511
             intOffset = Me.FunIntGetOffset("Span_pwm")
 
             If intOffset = 0 Then
+                ReDim Preserve gAsyncCmmdSend(lngUboundAsynccMD - 1)
                 MsgBox(GetStrings(348 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
