@@ -11,7 +11,10 @@ Partial Class frmWMT305_Calibracao
             Dim intID As Integer = 0
             Dim strNomeEqui As String = ""
             Sub_GetIDandNomeEqui(intID, strNomeEqui)
-            Funbl_UpdateControls()
+            Try
+                Funbl_UpdateControls()
+            Catch exUpd As Exception
+            End Try
             ' Models 36 and 37 lose the second analog output, the automatic compensation page and
             ' the data logger tab. Every other model only loses the frequency tab.
             If intID = 36 Or intID = 37 Then
@@ -31,9 +34,9 @@ Partial Class frmWMT305_Calibracao
             Dim vRevision As Integer = 0
             FunGetFirmwareVersion(vMainVersion, vMinorVersion, vRevision)
             ' The online test masks IsOnline out of the status flags, so any nonzero result counts
-            ' as online. Major and minor are compared separately: 2.3 and 2.5 pass, while 2.2 and
+            ' as online. Versions from 2.3 up pass: 2.3, 2.5 and 3.0 pass, while 2.2 and
             ' 1.9 do not. Offline, the manual coefficient and reference boxes always show.
-            If (gintOnLineStatus And enumCommStatus.IsOnline) And (vMainVersion >= 2 And vMinorVersion >= 3) Then
+            If (gintOnLineStatus And enumCommStatus.IsOnline) And (vMainVersion > 2 Or (vMainVersion = 2 And vMinorVersion >= 3)) Then
                 gbCoefCompTemp_1.Visible = False
                 gbTempReferencia.Visible = False
                 lblTempCompAviso.Visible = True
@@ -67,14 +70,17 @@ Partial Class frmWMT305_Calibracao
             Dim rec_Sensor As DAO.Recordset = gdbTrab.OpenRecordset(LocStrSQL3, DAO.RecordsetTypeEnum.dbOpenDynaset)
             With rec_Sensor
                 ' Only the first row is read. An empty table leaves both controls unchanged.
-                If (.EOF = False) Then
-                    .MoveFirst()
-                    ' NumericUpDown.Value throws if the stored value is outside the control's
-                    ' Minimum..Maximum range. A null field fails the conversion the same way.
-                    Me.nUDSendTempRef.Value = .Fields("TEMPCOMP").Value
-                    Me.nUDCoefCompTemp_1.Value = .Fields("COEFCOMP").Value
-                End If
-                .Close()
+                Try
+                    If (.EOF = False) Then
+                        .MoveFirst()
+                        ' NumericUpDown.Value throws if the stored value is outside the control's
+                        ' Minimum..Maximum range. A null field fails the conversion the same way.
+                        Me.nUDSendTempRef.Value = .Fields("TEMPCOMP").Value
+                        Me.nUDCoefCompTemp_1.Value = .Fields("COEFCOMP").Value
+                    End If
+                Finally
+                    .Close()
+                End Try
             End With
         End If
 
