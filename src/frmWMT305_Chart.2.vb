@@ -188,7 +188,7 @@ Partial Public Class frmWMT305_Chart
         NlineAtenuacao.DisplayOnAxis(StandardAxis.SecondaryY, False)
 
         ' Attenuation is scaled against the orange axis, not the primary Y.
-        NlineAtenuacao.DisplayOnAxis(m_OrangeAxis.AxisId, False)
+        NlineAtenuacao.DisplayOnAxis(m_OrangeAxis.AxisId, True)
 
         NlineAtenuacao.Name = "ATENUAÇÃO"
 
@@ -197,7 +197,7 @@ Partial Public Class frmWMT305_Chart
         NlineTempAmostra = CreateLineSeries(Color.Blue, Color.Blue)
         NlineTempAmostra.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTempAmostra.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineTempAmostra.DisplayOnAxis(m_BlueAxis.AxisId, False)
+        NlineTempAmostra.DisplayOnAxis(m_BlueAxis.AxisId, True)
 
         NlineTempAmostra.Name = "Temp Amostra"
 
@@ -206,7 +206,7 @@ Partial Public Class frmWMT305_Chart
         NlineTempInterna.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTempInterna.DisplayOnAxis(StandardAxis.SecondaryY, False)
 
-        NlineTempInterna.DisplayOnAxis(m_VioletAxis.AxisId, False)
+        NlineTempInterna.DisplayOnAxis(m_VioletAxis.AxisId, True)
 
         NlineTempInterna.Name = "Temp Interna"
 
@@ -214,7 +214,7 @@ Partial Public Class frmWMT305_Chart
         NlineSaidaAnalog = CreateLineSeries(Color.Turquoise, Color.Turquoise)
         NlineSaidaAnalog.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineSaidaAnalog.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineSaidaAnalog.DisplayOnAxis(m_TurquoiseAxis.AxisId, False)
+        NlineSaidaAnalog.DisplayOnAxis(m_TurquoiseAxis.AxisId, True)
 
         NlineSaidaAnalog.Name = "S Analogica"
 
@@ -415,11 +415,12 @@ Partial Public Class frmWMT305_Chart
                 ' time of day in the fraction. For example, 0.5 is 12:00.
                 dtAux = Date.FromOADate(axis.ScrollBar.Value)
 
-                Dim RecordSetAux As DAO.Recordset
-                Dim DBEsaidasdecarga As DAO.Database
+                Dim RecordSetAux As DAO.Recordset = Nothing
+                Dim DBEsaidasdecarga As DAO.Database = Nothing
 
                 Dim QueryString As Object
 
+                Try
                 DBEsaidasdecarga = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
                 ' The match is on the exact second, split into year, month, day, hour, minute and
                 ' second columns. The table is the selected equipment name plus "_grafico",
@@ -477,10 +478,12 @@ Partial Public Class frmWMT305_Chart
 
                     txtAxisX.Text = dtAux.ToString
                 End If
+                Finally
                 ' The recordset is closed before the database it came from. Both are opened again
                 ' on every scroll change.
-                RecordSetAux.Close()
-                DBEsaidasdecarga.Close()
+                If RecordSetAux IsNot Nothing Then RecordSetAux.Close()
+                If DBEsaidasdecarga IsNot Nothing Then DBEsaidasdecarga.Close()
+                End Try
             End If
 
             'atulaliza X
@@ -538,9 +541,9 @@ Partial Public Class frmWMT305_Chart
             lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
 
-            ' Only the hours, minutes and seconds of the difference are kept, and whole days are
-            ' dropped. A span of 1 day 2 h 30 min therefore gives 2:30:00 here.
-            Dim tempTspan As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            ' The days, hours, minutes and seconds of the difference are kept. A span of 1 day
+            ' 2 h 30 min therefore gives 1.02:30:00 here.
+            Dim tempTspan As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Days, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
 
             ' The coarsest non-zero unit wins and the finer units are discarded, so 2 h 45 min
             ' selects hours with a value of 2. A span under one minute changes no option.
