@@ -115,6 +115,9 @@ Partial Public Class frmWMT305_Chart
             ElseIf dif.Minutes > 0 Then
                 pagingView = New NDateTimeAxisPagingView(dataInicio, New NDateTimeSpan(Convert.ToInt32(Fix(dif.Minutes)), NDateTimeUnit.Minute))
                 pagingView.Enabled = True
+            Else
+                pagingView = New NDateTimeAxisPagingView(dataInicio, New NDateTimeSpan(Convert.ToInt32(Fix(dif.Seconds)), NDateTimeUnit.Second))
+                pagingView.Enabled = True
             End If
 
             Me.chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
@@ -124,9 +127,9 @@ Partial Public Class frmWMT305_Chart
             MaskedTextBox1.Text = TimeSerial((dataFim - dataInicio).Hours, (dataFim - dataInicio).Minutes, (dataFim - dataInicio).Seconds)
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
-            ' This uses the time pickers only, so it ignores the dates and can be negative when
-            ' the end clock time is earlier than the start; hence Math.Abs below.
-            Dim difTempo As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' This is the full range between the two instants, dates included, and it is
+            ' positive here because zero and reversed ranges exit above.
+            Dim difTempo As TimeSpan = dif
 
             If Math.Abs(difTempo.Days) > 0 Then
                 Me.optDias.Checked = True
@@ -242,6 +245,10 @@ Partial Public Class frmWMT305_Chart
         Exit Function
 err_handler:
         Debug.Print(Err.Description)
+        On Error GoTo -1
+        On Error Resume Next
+        If myrs IsNot Nothing Then myrs.Close()
+        If myDS IsNot Nothing Then myDS.Close()
     End Function
 
     Private Sub UpdateAxisAnchors()
