@@ -35,6 +35,8 @@ Partial Public Class frmWMT305_Chart
 
                     db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
+                    Try
+
                     vlongAux = m_HorizontalAxisCursor.Value
 
 
@@ -99,8 +101,10 @@ Partial Public Class frmWMT305_Chart
 
                     End If
 
-                        rst.Close()
+                    Finally
+                        If rst IsNot Nothing Then rst.Close()
                         db.Close()
+                    End Try
 
                 End With
 
@@ -262,10 +266,10 @@ Partial Public Class frmWMT305_Chart
                 End If
 
                 rstGrafTemp.Close()
-                db.Close()
 
             End If
 
+            db.Close()
 
             Application.UseWaitCursor = False
 
@@ -284,11 +288,12 @@ Partial Public Class frmWMT305_Chart
     ''' </summary>
     Private Sub Sub_CheckFields_Ano_Mes_Dia_Hora_Min_Seg()
 
+        Dim db As DAO.Database = Nothing
+
         Try
 
             '@ Variaveis que Serão Utilizadas
 
-            Dim db As DAO.Database
             Dim strSQL As Object
             Dim rstGrafTemp As DAO.Recordset
             Dim strNomeEquip As String
@@ -522,7 +527,10 @@ Partial Public Class frmWMT305_Chart
     
         Catch ex As Exception
 
+            ' Closing the database also closes any recordset still open on it.
+            If db IsNot Nothing Then db.Close()
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
@@ -612,6 +620,7 @@ Partial Public Class frmWMT305_Chart
             ' Each pen index moves the shared value cursor onto that channel's own Y axis. In that
             ' way the vertical readout is in the units of the selected channel. The time cursor
             ' always stays on the primary X axis.
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             Select Case CursorPen.SelectedIndex
                 Case 0
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
