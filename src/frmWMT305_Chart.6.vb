@@ -21,6 +21,8 @@ Partial Public Class frmWMT305_Chart
         XAxisTextBox.Text = DateTime.FromOADate(m_HorizontalAxisCursor.Value)
         YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString()
         '------------------------BÚSCA DE DADOS DE ACORDO COM A SETA DO CURSOR----------------------------
+        Dim Objdb As DAO.Database = Nothing
+        Dim Rsdb As DAO.Recordset = Nothing
         Try
             Dim intID As Integer
             Dim NomeEqui As String = ""
@@ -31,8 +33,7 @@ Partial Public Class frmWMT305_Chart
                 ' time used to match a logged row.
                 Dim Data As Date = DateTime.FromOADate(m_HorizontalAxisCursor.Value)
                 '****************************BUSCAR Sequencia TREND
-                Dim Objdb As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-                Dim Rsdb As DAO.Recordset
+                Objdb = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
                 Dim varData As Double
                 Dim varS As Object
                 varData = m_HorizontalAxisCursor.Value
@@ -65,7 +66,19 @@ Partial Public Class frmWMT305_Chart
         Catch ex As Exception
             Dim lngErrorNumber As String
             lngErrorNumber = Err.Description
+            CloseDao(Rsdb, Objdb)
             Exit Sub
+        End Try
+    End Sub
+
+    Private Sub CloseDao(ByVal rs As DAO.Recordset, ByVal db As DAO.Database)
+        Try
+            If rs IsNot Nothing Then rs.Close()
+        Catch
+        End Try
+        Try
+            If db IsNot Nothing Then db.Close()
+        Catch
         End Try
     End Sub
 
@@ -159,8 +172,8 @@ Partial Public Class frmWMT305_Chart
                     Rs.MoveLast()
                 End If
                 Rs.Close()
-                db.Close()
             End If
+            db.Close()
             Application.UseWaitCursor = False
         Catch ex As Exception
             ' The wait cursor is reset on both the normal path and the error path, so a failed
@@ -176,12 +189,13 @@ Partial Public Class frmWMT305_Chart
     ''' missing column makes its lookup fail.
     ''' </summary>
     Private Sub Sub_CheckFields_Ano_Mes_Dia_Hora_Min_Seg()
+        Dim db As DAO.Database = Nothing
         Try
             Dim intID As Integer
             Dim NomeEqui As String = ""
             Call Sub_GetIDandNomeEqui(intID, NomeEqui)
             Application.UseWaitCursor = True
-            Dim db As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
             ''''''''''''''''''''''''''''''''''''''''''''''''''''Ajuste GF1642'''''''''''''''''''''''''''''''''''''''''''''''''''
             If MOD_FunBool_CampoExistente(db, NomeEqui & "_Grafico", "Ano") = False Then
                 ' dbInteger is a 16-bit field. It holds a year value as well as the month, day,
@@ -323,6 +337,8 @@ Partial Public Class frmWMT305_Chart
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
+            CloseDao(Nothing, db)
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
             Exit Sub
         End Try
     End Sub
@@ -389,6 +405,7 @@ Partial Public Class frmWMT305_Chart
             ' Sub_LoadControls.
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             Select Case CursorPen.SelectedIndex
                 Case 0
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
