@@ -48,7 +48,7 @@ Partial Public Class frmWMT305_Chart
                     myTool = New NAxisScrollTool()
 
                     chartControl.Controller.Tools.Add(myTool)
-                    chartControl.Charts(0)
+                    Dim firstChart As Object = chartControl.Charts(0)
                     tool = m_DataZoomTool
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
@@ -317,7 +317,7 @@ Partial Public Class frmWMT305_Chart
     ''' </summary>
     Private Sub NButton1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdImprimir.Click
         Try
-            Dim setupDlg As PageSetupDialog = New PageSetupDialog()
+            Using setupDlg As PageSetupDialog = New PageSetupDialog()
             setupDlg.PrinterSettings = m_PrintDocument.PrinterSettings
             setupDlg.PageSettings = m_PrintDocument.DefaultPageSettings
 
@@ -326,10 +326,12 @@ Partial Public Class frmWMT305_Chart
             End If
             m_PrintDocument.PrinterSettings = setupDlg.PrinterSettings
             m_PrintDocument.DefaultPageSettings = setupDlg.PageSettings
+            End Using
 
-            Dim previewDlg As PrintPreviewDialog = New PrintPreviewDialog()
+            Using previewDlg As PrintPreviewDialog = New PrintPreviewDialog()
             previewDlg.Document = m_PrintDocument
             previewDlg.ShowDialog()
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
