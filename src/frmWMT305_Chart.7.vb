@@ -310,7 +310,7 @@ Partial Public Class frmWMT305_Chart
 
     Private Sub NButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdImprimir.Click
         Try
-            Dim PrintSetDlg As New PageSetupDialog
+            Using PrintSetDlg As New PageSetupDialog
             PrintSetDlg.PrinterSettings = m_PrintDocument.PrinterSettings
             PrintSetDlg.PageSettings = m_PrintDocument.DefaultPageSettings
             ' Cancelling exits before any settings change. Otherwise the chosen printer and page
@@ -319,10 +319,12 @@ Partial Public Class frmWMT305_Chart
             m_PrintDocument.PrinterSettings = PrintSetDlg.PrinterSettings
             m_PrintDocument.DefaultPageSettings = PrintSetDlg.PageSettings
 
-            Dim MyPrintPreview As New PrintPreviewDialog
+            Using MyPrintPreview As New PrintPreviewDialog
             MyPrintPreview.Document = m_PrintDocument
 
             MyPrintPreview.ShowDialog()
+            End Using
+            End Using
         Catch Ex As Exception
             MessageBox.Show(Ex.Message())
         End Try
