@@ -66,6 +66,15 @@ Partial Public Class frmWMT305_Config
     Public Sub Sub_SalvaCoeficientesATEN()
         Dim ArrayConvert() As Byte
 
+        ' Every coefficient the chosen degree needs is parsed before anything is stored, so text
+        ' that does not parse throws here and the saved RF1 equation stays as it was.
+        Dim sngCoefTeste As Single
+        sngCoefTeste = CSng(txtCoef_a_Aten.Text)
+        sngCoefTeste = CSng(txtCoef_b_Aten.Text)
+        If cmbTipoEqLinear_ATEN.SelectedIndex >= 1 And cmbTipoEqLinear_ATEN.SelectedIndex <= 3 Then sngCoefTeste = CSng(txtCoef_c_Aten.Text)
+        If cmbTipoEqLinear_ATEN.SelectedIndex >= 2 And cmbTipoEqLinear_ATEN.SelectedIndex <= 3 Then sngCoefTeste = CSng(txtCoef_d_Aten.Text)
+        If cmbTipoEqLinear_ATEN.SelectedIndex = 3 Then sngCoefTeste = CSng(txtCoef_e_Aten.Text)
+
         ' All ten RF1 words are reset to zero first. Coefficients that the chosen degree does not
         ' write therefore read back as zero, not as values left from an earlier, higher degree.
         MDBFunInt_UpdateConfigWMT305("COA1H", 0) : MDBFunInt_UpdateConfigWMT305("COA1L", 0)
@@ -121,9 +130,8 @@ Partial Public Class frmWMT305_Config
         ' adds c, index 2 adds d, and index 3 adds e.
         If iComboCurrentIndex_TipoEq = 0 Then      '   Linear / equação do 1 grau
 
-            ' CSng parses the text using the current culture. Empty or non-numeric text throws
-            ' here, so any words written before the throw keep their new values and the rest keep
-            ' the zero from the reset. FunBln_Convert_FloatTo4Bytes must fill at least four bytes,
+            ' CSng parses the text using the current culture. The text was already parsed once
+            ' before the reset, so it does not throw here. FunBln_Convert_FloatTo4Bytes must fill at least four bytes,
             ' or the indexing below fails.
             FunBln_Convert_FloatTo4Bytes(CSng(txtCoef_b_Aten.Text), ArrayConvert)
             ' The high word comes from bytes 3 and 2. Byte times 256 is computed as Integer, so
@@ -294,6 +302,13 @@ Partial Public Class frmWMT305_Config
     ''' </summary>
     Public Sub Sub_SalvaCoeficientesATEN_RF2()
         Dim ArrayConvert() As Byte
+        ' As for RF1, the needed RF2 coefficients are parsed before anything is stored.
+        Dim sngCoefTeste As Single
+        sngCoefTeste = CSng(txtCoef_a_Aten_RF2.Text)
+        sngCoefTeste = CSng(txtCoef_b_Aten_RF2.Text)
+        If cmbTipoEqLinear_ATEN_RF2.SelectedIndex >= 1 And cmbTipoEqLinear_ATEN_RF2.SelectedIndex <= 3 Then sngCoefTeste = CSng(txtCoef_c_Aten_RF2.Text)
+        If cmbTipoEqLinear_ATEN_RF2.SelectedIndex >= 2 And cmbTipoEqLinear_ATEN_RF2.SelectedIndex <= 3 Then sngCoefTeste = CSng(txtCoef_d_Aten_RF2.Text)
+        If cmbTipoEqLinear_ATEN_RF2.SelectedIndex = 3 Then sngCoefTeste = CSng(txtCoef_e_Aten_RF2.Text)
         ' All ten RF2 words are reset first, so the coefficients that the chosen degree leaves out
         ' read back as zero.
         MDBFunInt_UpdateConfigWMT305("COA2H", 0) : MDBFunInt_UpdateConfigWMT305("COA2L", 0)
@@ -343,7 +358,7 @@ Partial Public Class frmWMT305_Config
         Dim ValorConvertido2 As Integer = 0
         If iComboCurrentIndex_TipoEq = 0 Then      '   Linear / equação do 1 grau
 
-            ' A parse failure here leaves the RF2 words partly written, just as for RF1. The high
+            ' The text was already parsed before the reset, just as for RF1. The high
             ' word is bytes 3 and 2 and the low word is bytes 1 and 0, each in the range 0 to
             ' 65535.
             FunBln_Convert_FloatTo4Bytes(CSng(txtCoef_b_Aten_RF2.Text), ArrayConvert)
