@@ -63,6 +63,7 @@ Partial Public Class frmWMT305_Config
 
 
         Catch ex As Exception
+            System.Diagnostics.Trace.WriteLine("sub_UpdateLanguage_frmWMT305_Config: " & ex.ToString())
 
         End Try
     End Sub
