@@ -188,9 +188,10 @@ Partial Public Class frmWMT305_Config
                 lintConfiguracao = 1 '"4a 20mA/2a 10V"
             End If
 
-            ' The update result is not checked here, so this returns False only when an exception
-            ' is thrown.
-            MDBFunInt_UpdateConfigWMT305("RTTYP2", lintConfiguracao)
+            ' A result of zero or less counts as a failed update, as does an exception.
+            If MDBFunInt_UpdateConfigWMT305("RTTYP2", lintConfiguracao) <= 0 Then
+                lblnError = False
+            End If
 
         Catch ex As Exception
             lblnError = False
@@ -294,13 +295,13 @@ Partial Public Class frmWMT305_Config
     '--------------------------------------------------------------------
 
     Sub Sub_InicializaWMT305()
+        Dim lcnnDB As OleDbConnection = Nothing
+        Dim lcmdDB As OleDbCommand = Nothing
         Try
 
             'Comboboxes
             Dim lstrNenhum As String
             Dim lstrSql As String
-            Dim lcnnDB As OleDbConnection
-            Dim lcmdDB As OleDbCommand
 
             lstrNenhum = GetStrings(392 + gintLanguage)
             lstrSql = Nothing
@@ -462,12 +463,15 @@ Partial Public Class frmWMT305_Config
             cmbAl1Rele.Visible = True
             lblAl1Rele.Visible = True
 
-            ' The connection and command are released here only on the success path.
+            ' The connection and command are released here, and also in Finally on any path.
             lcnnDB.Close()
             lcnnDB.Dispose()
             lcmdDB.Dispose()
 
         Catch ex As Exception
+        Finally
+            If lcmdDB IsNot Nothing Then lcmdDB.Dispose()
+            If lcnnDB IsNot Nothing Then lcnnDB.Dispose()
         End Try
 
         'Atualizar a tabela de alarme
