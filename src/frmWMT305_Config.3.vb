@@ -389,6 +389,10 @@ fim:
             dbComando.Dispose()
         Catch ex As Exception
             Debug.Print("Erro: " & ex.Message)
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            If dbComando IsNot Nothing Then dbComando.Dispose()
+            If dbConexao IsNot Nothing Then dbConexao.Dispose()
         End Try
 
         Call Sub_AtualizaGridAlarmeWMT305()
