@@ -47,8 +47,8 @@ Partial Public Class frmWMT305_Config
                 cmbPontoDecimal.SelectedIndex = msngControleConfig
                 fintPDecimal = msngControleConfig
             Else
-                ' A missing decimal point falls back to index 0 but is the only lookup here that
-                ' does not clear the result flag.
+                ' A missing decimal point falls back to index 0 and clears the result flag.
+                FunBlnUpdateControlsWMT305 = False
                 cmbPontoDecimal.SelectedIndex = 0
                 fintPDecimal = 0
             End If
@@ -248,10 +248,9 @@ Partial Public Class frmWMT305_Config
                 End If
             Else
                 nUpDowSetPoint2.Value = 0
-                ' A missing SPAL2 throws instead of clearing the flag. The outer Catch then shows
-                ' the error, and none of the advanced settings, temperature unit, grids or safety
-                ' value below are loaded.
-                Throw New Exception("An exception has occurred.")
+                ' A missing SPAL2 clears the flag, and the load continues with the advanced
+                ' settings, temperature unit, grids and safety value below.
+                FunBlnUpdateControlsWMT305 = False
             End If
 
             '//////////////////////////////////////////////////////////////////////////////////////////
@@ -341,9 +340,8 @@ Partial Public Class frmWMT305_Config
                 End If
             Else
                 FunBlnUpdateControlsWMT305 = False
-                ' On a missing ALIN this clears the checkbox, and the optDesabilitaCompTemp-style
-                ' radio optEntradaDigital keeps its previous state.
-                chkEntradaDigital.Checked = False
+                ' On a missing ALIN the digital input option optEntradaDigital is cleared.
+                optEntradaDigital.Checked = False
             End If
 
             ' Only codes 36 and 37 load FRE1 and FRE2. For other codes these controls keep
