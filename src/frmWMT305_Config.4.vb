@@ -260,7 +260,7 @@ Partial Public Class frmWMT305_Config
                 End If
             Else
                 nUpDowSetPoint2.Value = 0.0#
-                Throw New Exception("An exception has occurred.")
+                FunBlnUpdateControlsWMT305 = False
             End If
 
 
@@ -508,7 +508,7 @@ Partial Public Class frmWMT305_Config
       
             End If
 
-            If intIDDispositivo = 38 Or intIDDispositivo = 39 Then
+            If intIDDispositivo = 38 Or intIDDispositivo = 39 Or intIDDispositivo = 41 Or intIDDispositivo = 42 Then
                 '' Pacotes no LOG   
                 strSQL = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'PLOG' ;"
                 sngTemp = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
@@ -980,17 +980,17 @@ Partial Public Class frmWMT305_Config
                 Sub_SalvaCoeficientesDEFA_RF2()
             End If
 
-            blnSucesso = FunBln_SaveDBGridValueLinDEF(i)
-            blnSucesso = FunBln_SaveDBGridValueLinDEF_RF2(i)
+            blnSucesso = FunBln_SaveDBGridValueLinDEF(i) And blnSucesso
+            blnSucesso = FunBln_SaveDBGridValueLinDEF_RF2(i) And blnSucesso
 
-            blnSucesso = FunBln_SaveDBGridValueLinATEN(i)
-            blnSucesso = FunBln_SaveDBGridValueLinATEN_RF2(i)
+            blnSucesso = FunBln_SaveDBGridValueLinATEN(i) And blnSucesso
+            blnSucesso = FunBln_SaveDBGridValueLinATEN_RF2(i) And blnSucesso
 
             ''Salva Retransmissao
-            blnSucesso = FunblnSaveDBCtrlRetrans(i)
+            blnSucesso = FunblnSaveDBCtrlRetrans(i) And blnSucesso
 
             If intIDDispositivo = 38 Or intIDDispositivo = 39 Or intIDDispositivo = 41 Or intIDDispositivo = 42 Then
-                blnSucesso = FunblnSaveDBCtrlRetrans_2(i)
+                blnSucesso = FunblnSaveDBCtrlRetrans_2(i) And blnSucesso
             End If
 
             ''Valor de seguranca
