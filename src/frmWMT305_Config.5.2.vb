@@ -293,17 +293,17 @@ Partial Public Class frmWMT305_Config
 
         End If
 
-        fblnresult = FunBln_SaveDBGridValueLinDEF(fintPontoDecimal)
-        fblnresult = FunBln_SaveDBGridValueLinDEF_RF2(fintPontoDecimal)
-        fblnresult = FunBln_SaveDBGridValueLinATEN(fintPontoDecimal)
-        fblnresult = FunBln_SaveDBGridValueLinATEN_RF2(fintPontoDecimal)
+        If Not FunBln_SaveDBGridValueLinDEF(fintPontoDecimal) Then fblnresult = False
+        If Not FunBln_SaveDBGridValueLinDEF_RF2(fintPontoDecimal) Then fblnresult = False
+        If Not FunBln_SaveDBGridValueLinATEN(fintPontoDecimal) Then fblnresult = False
+        If Not FunBln_SaveDBGridValueLinATEN_RF2(fintPontoDecimal) Then fblnresult = False
 
         'Update Ctrl Retrans rf 1
-        fblnresult = FunblnSaveDBCtrlRetrans(fintPontoDecimal)
+        If Not FunblnSaveDBCtrlRetrans(fintPontoDecimal) Then fblnresult = False
 
         If fintIdEqui = 38 Or fintIdEqui = 39 Or fintIdEqui = 41 Or fintIdEqui = 42 Then
             'Update Ctrl Retrans rf 2
-            fblnresult = FunblnSaveDBCtrlRetrans_2(fintPontoDecimal)
+            If Not FunblnSaveDBCtrlRetrans_2(fintPontoDecimal) Then fblnresult = False
         End If
    
         'Update Valor de segurança
@@ -454,6 +454,13 @@ Partial Public Class frmWMT305_Config
         Me.Refresh()
     End Sub
 
+    Private Sub Sub_SetFonteAutoLimpante(ByVal pStyle As FontStyle)
+        Dim fontAnterior As Font = lblAutoLimpante.Font
+        If fontAnterior.Style = pStyle Then Return
+        lblAutoLimpante.Font = New Font(fontAnterior, pStyle)
+        If lblAutoLimpante.Parent IsNot Nothing AndAlso fontAnterior IsNot lblAutoLimpante.Parent.Font Then fontAnterior.Dispose()
+    End Sub
+
     Public Function funblnUpdateStatusALarm() As Boolean
         Dim fintSRF, fintSALAR, fintSSINT, fintSGERA As Integer
 
@@ -485,12 +492,12 @@ Partial Public Class frmWMT305_Config
         If (pintVlrSGERA And &H8) = &H8 Then
             ' Item checked
             Me.lblAutoLimpante.Text = "Sistema Ligado"
-            lblAutoLimpante.Font = New Font(lblAutoLimpante.Font, FontStyle.Bold)
+            Call Sub_SetFonteAutoLimpante(FontStyle.Bold)
             bulbTest.IsActive = True
         Else
             ' Item unchecked
             Me.lblAutoLimpante.Text = "Sistema Desligado"
-            lblAutoLimpante.Font = New Font(lblAutoLimpante.Font, FontStyle.Regular)
+            Call Sub_SetFonteAutoLimpante(FontStyle.Regular)
             bulbTest.IsActive = False
         End If
 
