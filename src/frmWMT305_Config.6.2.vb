@@ -250,7 +250,7 @@ Partial Public Class frmWMT305_Config
 
         Point_Defasagem_RF2.UseXValues = True
 
-        If optSinalDefasagem_RF1.Checked Then
+        If optSinalDefasagem_RF2.Checked Then
             RegressaoDefasagem_RF2()
         End If
 
@@ -343,8 +343,8 @@ Partial Public Class frmWMT305_Config
 
             ' Each pass grows ffase and fbrix_fase with ReDim Preserve, so after the loop they
             ' hold exactly one entry per grid row, shrinking if the grid lost rows. With zero rows
-            ' they keep their previous contents, or stay Nothing on the first run, and
-            ' ffase.Length below then throws.
+            ' they stay Nothing after the Erase below, and the fit below then throws.
+            Erase ffase, fbrix_fase
             For r = 0 To dgViewLinDefasagem_RF1.Rows.Count - 1
                 ReDim Preserve ffase(r)
                 ' Column 1 is the phase reading and column 2 the measured Brix. A cell value that
@@ -427,7 +427,7 @@ Partial Public Class frmWMT305_Config
             txtCoefR2_Def.Text = Math.Round(ff2, 5)
 
         Catch ex As Exception
-
+            VB.MsgBox(ex.Message)
         End Try
 
     End Sub
