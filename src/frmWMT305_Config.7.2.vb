@@ -139,7 +139,7 @@ Partial Public Class frmWMT305_Config
                 ' strictly larger rounded value, so ties keep the lower degree. If no degree beats
                 ' 0, melhorOrdemPoli stays 0 and the index set below is -1.
                 If CSng(Math.Round(CDbl(r2), 5)) > melhorR2 Then
-                    melhorR2 = CSng(r2)
+                    melhorR2 = CSng(Math.Round(CDbl(r2), 5))
                     melhorOrdemPoli = CurDeg
                 End If
 
@@ -254,7 +254,7 @@ Partial Public Class frmWMT305_Config
 
                 ' Rounded, strictly greater R² wins; ties keep the lower degree.
                 If CSng(Math.Round(CDbl(r2), 5)) > melhorR2 Then
-                    melhorR2 = CSng(r2)
+                    melhorR2 = CSng(Math.Round(CDbl(r2), 5))
                     melhorOrdemPoli = CurDeg
                 End If
 
@@ -315,7 +315,7 @@ Partial Public Class frmWMT305_Config
 
 
             ' The point series is rebuilt from the grid, so earlier points are cleared first.
-            Point_Defasagem.Values.Clear()
+            Point_Defasagem.ClearDataPoints()
             For i = 0 To numrow
                 ReDim Preserve ffase(i)
                 ffase(i) = dgViewLinDefasagem_RF1.Rows(i).Cells(1).Value
