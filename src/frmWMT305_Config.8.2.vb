@@ -158,8 +158,8 @@ Partial Public Class frmWMT305_Config
             MsgBox("Será alterada a ordem do polinômio para ordem: " & lngRowPosUntil, MsgBoxStyle.Information)
             ' Falls back to order lngRowPosUntil, the number of data rows minus one, which is the
             ' highest order those points can fix. For example, 3 data rows give index 1, which is
-            ' order 2. The message shows that same order.
-            Me.cmbTipoEqLinear_DEF_RF2.SelectedIndex = lngRowPosUntil - 1
+            ' order 2. The index is kept within the combo's entries; the message shows the uncapped order.
+            Me.cmbTipoEqLinear_DEF_RF2.SelectedIndex = Math.Max(-1, Math.Min(lngRowPosUntil - 1, Me.cmbTipoEqLinear_DEF_RF2.Items.Count - 1))
         End Try
     End Sub
 
@@ -265,7 +265,7 @@ Partial Public Class frmWMT305_Config
                     ' a tie the lower order is kept. fR2Max starts at 0, so if no order gives a
                     ' rounded R² above 0, flngIndice stays 0 and the combo is set to index -1.
                     If CSng(Math.Round(fR2, 5)) > fR2Max Then
-                        fR2Max = CSng(fR2)
+                        fR2Max = CSng(Math.Round(fR2, 5))
                         flngIndice = value
                     End If
                 Next
@@ -286,7 +286,7 @@ Partial Public Class frmWMT305_Config
         Catch ex As Exception
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & lngRowPosUntil, MsgBoxStyle.Information)
-            Me.cmbTipoEqLinear_ATEN_RF2.SelectedIndex = lngRowPosUntil - 1
+            Me.cmbTipoEqLinear_ATEN_RF2.SelectedIndex = Math.Max(-1, Math.Min(lngRowPosUntil - 1, Me.cmbTipoEqLinear_ATEN_RF2.Items.Count - 1))
         End Try
 
         Return fbln_CurvaAtenuacao_RF2
@@ -381,7 +381,7 @@ Partial Public Class frmWMT305_Config
                     ' Same tie rule as the RF2 search: a higher order wins only if its rounded R²
                     ' is strictly greater.
                     If CSng(Math.Round(fR2, 5)) > fR2Max Then
-                        fR2Max = CSng(fR2)
+                        fR2Max = CSng(Math.Round(fR2, 5))
                         flngIndice = value
                     End If
                 Next
@@ -399,7 +399,7 @@ Partial Public Class frmWMT305_Config
         Catch ex As Exception
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & lngRowPosUntil, MsgBoxStyle.Information)
-            Me.cmbTipoEqLinear_ATEN.SelectedIndex = lngRowPosUntil - 1
+            Me.cmbTipoEqLinear_ATEN.SelectedIndex = Math.Max(-1, Math.Min(lngRowPosUntil - 1, Me.cmbTipoEqLinear_ATEN.Items.Count - 1))
         End Try
 
 
