@@ -332,6 +332,17 @@ Partial Public Class frmWMT305_Config
     ''' checked.
     ''' </summary>
     Public Sub Sub_SalvaCoeficientesATEN()
+        ' Confere as caixas lidas para o grau escolhido antes de zerar os coeficientes
+        Dim grauATEN As Integer = Me.cmbTipoEqLinear_ATEN.SelectedIndex
+        If grauATEN < 0 Or grauATEN > 3 Then grauATEN = 0
+        Dim caixasATEN() As System.Windows.Forms.Control = {Me.txtCoef_a_Aten, Me.txtCoef_b_Aten, Me.txtCoef_c_Aten, Me.txtCoef_d_Aten, Me.txtCoef_e_Aten}
+        For k As Integer = 0 To grauATEN + 1
+            If Not IsNumeric(caixasATEN(k).Text) Then
+                MsgBox("Coeficiente inválido: """ & caixasATEN(k).Text & """. Os coeficientes não foram gravados.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+        Next k
+
         'inicilaisa a linha a sr gravada
         If MDBFunInt_UpdateConfigWMT305("COA1H", 0) > 0 Then
         Else
