@@ -36,7 +36,7 @@ Partial Public Class frmWMT305_Config
             If cmbTipoEqLinear_ATEN.SelectedIndex = -1 Then Exit Sub
 
             ' The points are cleared first so that repeated calls do not pile up old points.
-            Point_Atenuacao.Values.Clear()
+            Point_Atenuacao.ClearDataPoints()
             i = 0
             ' ReDim Preserve at each index leaves the arrays exactly aux + 1 long, which drops
             ' values left over from an earlier, longer grid.
@@ -156,10 +156,10 @@ Partial Public Class frmWMT305_Config
         Catch ex As Exception
             ' Every exception in the Try lands here, chart errors included. The degree is then
             ' forced to aux, the number of points minus one. For example, three data rows give aux
-            ' = 2, which sets SelectedIndex to 1 (degree 2).
+            ' = 2, which sets SelectedIndex to 1 (degree 2), capped at the last combo entry.
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & aux, MsgBoxStyle.Information)
-            cmbTipoEqLinear_ATEN.SelectedIndex = aux - 1
+            If aux >= 0 Then cmbTipoEqLinear_ATEN.SelectedIndex = Math.Min(aux - 1, cmbTipoEqLinear_ATEN.Items.Count - 1)
         End Try
     End Sub
 
@@ -187,7 +187,7 @@ Partial Public Class frmWMT305_Config
             If (aux = -1) Or (aux = 0) Then Exit Sub
             If cmbTipoEqLinear_ATEN_RF2.SelectedIndex = -1 Then Exit Sub
 
-            Point_Atenuacao_RF2.Values.Clear()
+            Point_Atenuacao_RF2.ClearDataPoints()
             i = 0
             For i = 0 To aux
                 ReDim Preserve fAten_RF2(i)
@@ -289,7 +289,7 @@ Partial Public Class frmWMT305_Config
             ' Any exception forces the RF2 degree to the number of points minus one.
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & aux, MsgBoxStyle.Information)
-            cmbTipoEqLinear_ATEN_RF2.SelectedIndex = aux - 1
+            If aux >= 0 Then cmbTipoEqLinear_ATEN_RF2.SelectedIndex = Math.Min(aux - 1, cmbTipoEqLinear_ATEN_RF2.Items.Count - 1)
         End Try
     End Sub
 
