@@ -36,6 +36,7 @@ Public Class frmWMT305_Explorer
     Private Sub frmWMT305_Explorer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim Id As Integer = 0
+        Dim rs4 As DAO.Recordset = Nothing
         Dim Nome As String = ""
 
         Try
@@ -85,7 +86,7 @@ Public Class frmWMT305_Explorer
 
             If Not IsNothing(tAnimation) Then
                 Dim sSQL4 As String = "SELECT * FROM TelasDef Order by Indice ASC ;"
-                Dim rs4 As DAO.Recordset = gdbTrab.OpenRecordset(sSQL4, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                rs4 = gdbTrab.OpenRecordset(sSQL4, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
                 If Not rs4.EOF Then
                     Dim strNomeSCR As String
@@ -108,6 +109,7 @@ Public Class frmWMT305_Explorer
                 End If
 
                 rs4.Close()
+                rs4 = Nothing
                 tAnimation.ExpandAll()
 
             End If
@@ -119,6 +121,8 @@ Public Class frmWMT305_Explorer
         Catch ex As Exception
             Dim e2 As String
             e2 = Err.Description
+            If Not IsNothing(rs4) Then rs4.Close()
+            MsgBox(e2, MsgBoxStyle.Critical)
         End Try
 
     End Sub
