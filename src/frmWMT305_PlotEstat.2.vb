@@ -41,12 +41,12 @@ Public Class frmWMT305_PlotEstat
 
         Dim timeScaleConfig As NStandardScaleConfigurator = Chart_Validacao.Axis(StandardAxis.PrimaryY).ScaleConfigurator
         timeScaleConfig.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.ScaleAligned, 270)
-        timeScaleConfig.Title.Text = "BRIX MEDIDO (BM)"
+        timeScaleConfig.Title.Text = "BRIX ESTIMADO (BE)"
         ' sets label formatter for each label value in the axis 
         timeScaleConfig.LabelValueFormatter = New Dom.NNumericValueFormatter("#0.##")
         Dim timeScaleConfig1 As NStandardScaleConfigurator = Chart_Validacao.Axis(StandardAxis.PrimaryX).ScaleConfigurator
         timeScaleConfig1.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.ScaleAligned, 0)
-        timeScaleConfig1.Title.Text = "BRIX ESTIMADO (BE)"
+        timeScaleConfig1.Title.Text = "BRIX MEDIDO (BM)"
 
 
         ' make the content panel fill the chart rectangle 
@@ -182,7 +182,7 @@ Public Class frmWMT305_PlotEstat
             ' the axis ranges (Y-Axis) - then set this property to true
             line_Validacao.DisplayOnAxis(StandardAxis.PrimaryY, True)
             ' add a header label
-            Dim label As NLabel = m_ChartControl_Validacao.Labels.AddHeader("BM = " & (Math.Round(Param(1), 2) & " * BE + " & Math.Round(Param(0), 2)) & "     R^2 = " & Math.Round(GoF_R2, 2))
+            Dim label As NLabel = m_ChartControl_Validacao.Labels.AddHeader("BE = " & (Math.Round(Param(1), 2) & " * BM + " & Math.Round(Param(0), 2)) & "     R^2 = " & Math.Round(GoF_R2, 2))
             ' set text style of the label
 
             label.TextStyle.FontStyle = New GraphicsCore.NFontStyle("Palatino Linotype", 13, FontStyle.Regular)
