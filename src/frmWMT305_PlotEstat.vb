@@ -175,8 +175,8 @@ Public Class frmWMT305_PlotEstat
             Me.line_Validacao.DisplayOnAxis(StandardAxis.PrimaryX, True)
 
             ' Slope and intercept are rounded to 2 decimals in the header, and so is R².
-            Dim coef_linear As NLabel = Me.m_ChartControl_Validacao.Labels.AddHeader("BM = " &
-                                                                                     Math.Round(p(1), 2) & " * BE + " &
+            Dim coef_linear As NLabel = Me.m_ChartControl_Validacao.Labels.AddHeader("BE = " &
+                                                                                     Math.Round(p(1), 2) & " * BM + " &
                                                                                      Math.Round(p(0), 2) & "     R^2 = " &
                                                                                      Math.Round(R_Estimado, 2))
             coef_linear.TextStyle.FontStyle = New NFontStyle("Palatino Linotype", 13, FontStyle.Regular)
