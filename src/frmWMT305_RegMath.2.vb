@@ -337,15 +337,13 @@ Public Class frmWMT305_RegMath
 
         Dim indice As Short
 
-        If m_ChartControlXS.Controller.Selection.SelectedObjects.Count = 1 Then
+        If m_ChartControlXS.Controller.Selection.SelectedObjects.Count = 1 AndAlso TypeOf m_ChartControlXS.Controller.Selection.SelectedObjects(0) Is NDataPoint Then
             'Get the index of the selected Data Point
             indice = CType(m_ChartControlXS.Controller.Selection.SelectedObjects(0), NDataPoint).IndexInSeries
         End If
 
         Dim series As NSeries = CType(m_ChartControlXS.Charts(0).Series(0), NSeries)
         Dim dataPoint As NDataPoint = New NDataPoint()
-
-        series.AddDataPoint(dataPoint)
 
         Dim valorY As Single
         For j As Short = 0 To CShort(series.GetDataPointCount() - 1) Step 1
@@ -382,15 +380,13 @@ Public Class frmWMT305_RegMath
         MousePos = Cursor.Position.X
         Dim indice As Short
 
-        If m_ChartControlRS.Controller.Selection.SelectedObjects.Count = 1 Then
+        If m_ChartControlRS.Controller.Selection.SelectedObjects.Count = 1 AndAlso TypeOf m_ChartControlRS.Controller.Selection.SelectedObjects(0) Is NDataPoint Then
             'Get the index of the selected Data Point
             indice = CType(m_ChartControlRS.Controller.Selection.SelectedObjects(0), NDataPoint).IndexInSeries
         End If
 
         Dim series As NSeries = CType(m_ChartControlRS.Charts(0).Series(0), NSeries)
         Dim dataPoint As NDataPoint = New NDataPoint()
-
-        series.AddDataPoint(dataPoint)
 
         Dim valorY As Single
         For j As Short = 0 To CShort(series.GetDataPointCount() - 1) Step 1
@@ -571,10 +567,11 @@ Public Class frmWMT305_RegMath
             ' Grid rows are changed first, then the stored end, then the chart. ChangeData_XS
             ' reads its row count from the spin boxes.
             If maxParam_recente < m_maxData_XS Then
-                ' Removes the last grid row, whose index is max - min; e.g. 3..7 has rows 0..4.
-                ' Only one row is removed, so grid and bounds stay in step only when the value
-                ' moves by one.
-                dgViewLinXS.Rows.RemoveAt((m_maxData_XS - m_minData_XS))
+                ' Removes grid rows from the last, whose index is max - min (e.g. 3..7 has rows
+                ' 0..4), down to the row just after the new end.
+                For r As Integer = CInt(m_maxData_XS - m_minData_XS) To CInt(maxParam_recente - m_minData_XS + 1) Step -1
+                    dgViewLinXS.Rows.RemoveAt(r)
+                Next
                 m_maxData_XS = maxParam_recente
                 ChangeData_XS()
 
@@ -587,10 +584,12 @@ Public Class frmWMT305_RegMath
                 Dim gdViewParamTemp As DataGridView
 
                 gdViewParamTemp = frmWBT306_Config.dgViewLinXS
-                ' Appends point maxParam_recente, read from config row maxParam_recente - 1, to
-                ' the end of the grid. Like removal, this adds one row per change.
-                stf = {gdViewParamTemp.Rows((maxParam_recente - 1)).Cells(0).Value, gdViewParamTemp.Rows((maxParam_recente - 1)).Cells(1).Value, gdViewParamTemp.Rows((maxParam_recente - 1)).Cells(2).Value}
-                dgViewLinXS.Rows.Add(stf)
+                ' Appends each point after the old end up to maxParam_recente, read from config
+                ' row point - 1, to the end of the grid.
+                For p As Integer = CInt(m_maxData_XS + 1) To CInt(maxParam_recente)
+                    stf = {gdViewParamTemp.Rows((p - 1)).Cells(0).Value, gdViewParamTemp.Rows((p - 1)).Cells(1).Value, gdViewParamTemp.Rows((p - 1)).Cells(2).Value}
+                    dgViewLinXS.Rows.Add(stf)
+                Next
 
                 m_maxData_XS = maxParam_recente
                 ChangeData_XS()
@@ -618,7 +617,9 @@ Public Class frmWMT305_RegMath
 
             If maxParam_recente < m_maxData_RS Then
 
-                dgViewLinRS.Rows.RemoveAt((m_maxData_RS - m_minData_RS))
+                For r As Integer = CInt(m_maxData_RS - m_minData_RS) To CInt(maxParam_recente - m_minData_RS + 1) Step -1
+                    dgViewLinRS.Rows.RemoveAt(r)
+                Next
                 m_maxData_RS = maxParam_recente
                 ChangeData_RS()
                 Exit Sub
@@ -630,8 +631,10 @@ Public Class frmWMT305_RegMath
                 Dim gdViewParamTemp As DataGridView
 
                 gdViewParamTemp = frmWBT306_Config.dgViewLinRS
-                stf = {gdViewParamTemp.Rows((maxParam_recente - 1)).Cells(0).Value, gdViewParamTemp.Rows((maxParam_recente - 1)).Cells(1).Value, gdViewParamTemp.Rows((maxParam_recente - 1)).Cells(2).Value}
-                dgViewLinRS.Rows.Add(stf)
+                For p As Integer = CInt(m_maxData_RS + 1) To CInt(maxParam_recente)
+                    stf = {gdViewParamTemp.Rows((p - 1)).Cells(0).Value, gdViewParamTemp.Rows((p - 1)).Cells(1).Value, gdViewParamTemp.Rows((p - 1)).Cells(2).Value}
+                    dgViewLinRS.Rows.Add(stf)
+                Next
                 m_maxData_RS = maxParam_recente
                 ChangeData_RS()
 
@@ -660,8 +663,11 @@ Public Class frmWMT305_RegMath
 
             If minParam_recente > m_minData_RS Then
 
-                ' Raising the start by one drops the first row, which holds the old lowest point.
-                dgViewLinRS.Rows.RemoveAt(0)
+                ' Raising the start drops the first row once per step, which holds the old lowest
+                ' point.
+                For r As Integer = CInt(m_minData_RS) To CInt(minParam_recente - 1)
+                    dgViewLinRS.Rows.RemoveAt(0)
+                Next
                 m_minData_RS = minParam_recente
                 ChangeData_RS()
 
@@ -673,10 +679,13 @@ Public Class frmWMT305_RegMath
                 Dim gdViewParamTemp As DataGridView
                 gdViewParamTemp = frmWBT306_Config.dgViewLinRS
 
-                Dim stf() As String = {gdViewParamTemp.Rows((minParam_recente - 1)).Cells(0).Value, gdViewParamTemp.Rows((minParam_recente - 1)).Cells(1).Value, gdViewParamTemp.Rows((minParam_recente - 1)).Cells(2).Value}
-                ' The new lowest point is appended at the bottom and then moved to the top by
-                ' rotating the older rows past it.
-                dgViewLinRS.Rows.Add(stf)
+                Dim stf() As String
+                ' The new lowest points are appended at the bottom in order and then moved to the
+                ' top by rotating the older rows past them.
+                For p As Integer = CInt(minParam_recente) To CInt(m_minData_RS - 1)
+                    stf = {gdViewParamTemp.Rows((p - 1)).Cells(0).Value, gdViewParamTemp.Rows((p - 1)).Cells(1).Value, gdViewParamTemp.Rows((p - 1)).Cells(2).Value}
+                    dgViewLinRS.Rows.Add(stf)
+                Next
 
                 With dgViewLinRS
                     ' The loop runs max - old min + 1 times, once per older row, and each pass
@@ -716,21 +725,26 @@ Public Class frmWMT305_RegMath
 
             If minParam_recente > m_minData_XS Then
 
-                dgViewLinXS.Rows.RemoveAt(0)
+                For r As Integer = CInt(m_minData_XS) To CInt(minParam_recente - 1)
+                    dgViewLinXS.Rows.RemoveAt(0)
+                Next
                 m_minData_XS = minParam_recente
                 ChangeData_XS()
                 Exit Sub
             End If
 
-            ' Same rotation as the RS start handler. A typed drop of more than one adds only one
-            ' row.
+            ' Same rotation as the RS start handler, after every new lower point has been
+            ' appended in order.
             If minParam_recente < m_minData_XS Then
 
                 Dim gdViewParamTemp As DataGridView
                 gdViewParamTemp = frmWBT306_Config.dgViewLinXS
 
-                Dim stf() As String = {gdViewParamTemp.Rows((minParam_recente - 1)).Cells(0).Value, gdViewParamTemp.Rows((minParam_recente - 1)).Cells(1).Value, gdViewParamTemp.Rows((minParam_recente - 1)).Cells(2).Value}
-                dgViewLinXS.Rows.Add(stf)
+                Dim stf() As String
+                For p As Integer = CInt(minParam_recente) To CInt(m_minData_XS - 1)
+                    stf = {gdViewParamTemp.Rows((p - 1)).Cells(0).Value, gdViewParamTemp.Rows((p - 1)).Cells(1).Value, gdViewParamTemp.Rows((p - 1)).Cells(2).Value}
+                    dgViewLinXS.Rows.Add(stf)
+                Next
 
                 With dgViewLinXS
                     For k As Integer = CInt(m_minData_XS - 1) To CInt(nUDNumFinalRegXS.Value - 1) Step 1
