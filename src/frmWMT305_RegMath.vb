@@ -313,7 +313,7 @@ Public Class frmWMT305_RegMath
         Dim scattersrs As NDataSeriesCollection
         Dim graphser As NLineSeries
 
-        If m_ChartControlXS.Controller.Selection.SelectedObjects.Count = 1 Then
+        If m_ChartControlXS.Controller.Selection.SelectedObjects.Count = 1 AndAlso TypeOf m_ChartControlXS.Controller.Selection.SelectedObjects(0) Is NDataPoint Then
             Dim selectedDataPoint As NDataPoint = CType(m_ChartControlXS.Controller.Selection.SelectedObjects(0), NDataPoint)
             Dim selectedDataPointIndex As Short = selectedDataPoint.IndexInSeries
             System.Diagnostics.Debug.WriteLine(String.Format("X:{0} Y:{1}", selectedDataPoint(DataPointValue.X), _
@@ -322,7 +322,6 @@ Public Class frmWMT305_RegMath
 
         series = m_ChartControlXS.Charts(0).Series(0)
         datapoint = New NDataPoint()
-        series.AddDataPoint(datapoint)
         Dim k As Single
         For j As Short = 0 To series.GetDataPointCount - 1
             k = series.Values(j)
@@ -368,7 +367,7 @@ Public Class frmWMT305_RegMath
         Dim scattersrs As NDataSeriesCollection
         Dim graphser As NLineSeries
 
-        If m_ChartControlRS.Controller.Selection.SelectedObjects.Count = 1 Then
+        If m_ChartControlRS.Controller.Selection.SelectedObjects.Count = 1 AndAlso TypeOf m_ChartControlRS.Controller.Selection.SelectedObjects(0) Is NDataPoint Then
             Dim selectedDataPoint As NDataPoint = CType(m_ChartControlRS.Controller.Selection.SelectedObjects(0), NDataPoint)
             Dim selectedDataPointIndex As Short = selectedDataPoint.IndexInSeries
             System.Diagnostics.Debug.WriteLine(String.Format("X:{0} Y:{1}", selectedDataPoint(DataPointValue.X), _
@@ -377,7 +376,6 @@ Public Class frmWMT305_RegMath
 
         series = m_ChartControlRS.Charts(0).Series(0)
         datapoint = New NDataPoint()
-        series.AddDataPoint(datapoint)
         Dim k As Single
         For j As Short = 0 To series.GetDataPointCount - 1
             k = series.Values(j)
@@ -539,25 +537,29 @@ Public Class frmWMT305_RegMath
         If val >= nUDNumInicialRegXS.Value Then
             If m_bInitOk Then
                 If val < m_maxData_XS Then
-                    ' The row removed is the last one. Its index is m_maxData_XS - m_minData_XS,
+                    ' Each row removed is the last one. Its index is m_maxData_XS - m_minData_XS,
                     ' because the grid holds points m_minData_XS..m_maxData_XS. Example: 1..10
-                    ' removes index 9. Each change adds or removes exactly one row.
-                    dgViewLinXS.Rows.RemoveAt(Convert.ToInt32(m_maxData_XS - m_minData_XS))
-                    m_maxData_XS = val
+                    ' removes index 9. A change may add or remove several rows.
+                    Do While m_maxData_XS > val
+                        dgViewLinXS.Rows.RemoveAt(Convert.ToInt32(m_maxData_XS - m_minData_XS))
+                        m_maxData_XS -= 1
+                    Loop
                     ChangeData_XS()
                 ElseIf val > m_maxData_XS Then
 
-                    ' The added row is copied from the config grid at row val - 1, since the spin
+                    ' Each added row is copied from the config grid at the new point - 1, since the spin
                     ' box is 1-based. Example: going to 11 copies config row 10 to the end of the
                     ' local grid.
                     With frmWBT306_Config.dgViewLinXS()
-                        Dim row = New String() {
-                            .Rows(Convert.ToInt32(val - 1)).Cells(0).Value,
-                            .Rows(Convert.ToInt32(val - 1)).Cells(1).Value,
-                            .Rows(Convert.ToInt32(val - 1)).Cells(2).Value
-                        }
-                        dgViewLinXS.Rows.Add(row)
-                        m_maxData_XS = val
+                        Do While m_maxData_XS < val
+                            Dim row = New String() {
+                                .Rows(Convert.ToInt32(m_maxData_XS)).Cells(0).Value,
+                                .Rows(Convert.ToInt32(m_maxData_XS)).Cells(1).Value,
+                                .Rows(Convert.ToInt32(m_maxData_XS)).Cells(2).Value
+                            }
+                            dgViewLinXS.Rows.Add(row)
+                            m_maxData_XS += 1
+                        Loop
                         ChangeData_XS()
                     End With
                 End If
@@ -575,19 +577,23 @@ Public Class frmWMT305_RegMath
         If val >= nUDNumInicialRegRS.Value Then
             If m_bInitOk Then
                 If val < m_maxData_RS Then
-                    dgViewLinRS.Rows.RemoveAt(Convert.ToInt32(m_maxData_RS - m_minData_RS))
-                    m_maxData_RS = val
+                    Do While m_maxData_RS > val
+                        dgViewLinRS.Rows.RemoveAt(Convert.ToInt32(m_maxData_RS - m_minData_RS))
+                        m_maxData_RS -= 1
+                    Loop
                     ChangeData_RS()
                 ElseIf val > m_maxData_RS Then
 
                     With frmWBT306_Config.dgViewLinRS()
-                        Dim row = New String() {
-                            .Rows(Convert.ToInt32(val - 1)).Cells(0).Value,
-                            .Rows(Convert.ToInt32(val - 1)).Cells(1).Value,
-                            .Rows(Convert.ToInt32(val - 1)).Cells(2).Value
-                        }
-                        dgViewLinRS.Rows.Add(row)
-                        m_maxData_RS = val
+                        Do While m_maxData_RS < val
+                            Dim row = New String() {
+                                .Rows(Convert.ToInt32(m_maxData_RS)).Cells(0).Value,
+                                .Rows(Convert.ToInt32(m_maxData_RS)).Cells(1).Value,
+                                .Rows(Convert.ToInt32(m_maxData_RS)).Cells(2).Value
+                            }
+                            dgViewLinRS.Rows.Add(row)
+                            m_maxData_RS += 1
+                        Loop
                         ChangeData_RS()
                     End With
                 End If
@@ -605,22 +611,28 @@ Public Class frmWMT305_RegMath
         If val <= nUDNumFinalRegRS.Value Then
             If m_bInitOk Then
                 If val > m_minData_RS Then
-                    ' Raising "De" by one drops the first row, which holds the lowest shown point.
-                    dgViewLinRS.Rows.RemoveAt(0)
-                    m_minData_RS = val
+                    ' Raising "De" drops the first row once per step, which holds the lowest shown
+                    ' point.
+                    Do While m_minData_RS < val
+                        dgViewLinRS.Rows.RemoveAt(0)
+                        m_minData_RS += 1
+                    Loop
                     ChangeData_RS()
 
                 ElseIf val < m_minData_RS Then
                     With frmWBT306_Config.dgViewLinRS()
-                        Dim row = New String() {
-                            .Rows(Convert.ToInt32(val - 1)).Cells(0).Value,
-                            .Rows(Convert.ToInt32(val - 1)).Cells(1).Value,
-                            .Rows(Convert.ToInt32(val - 1)).Cells(2).Value
-                        }
-                        dgViewLinRS.Rows.Add(row)
+                        Dim row As String()
+                        For n As Integer = Convert.ToInt32(val - 1) To Convert.ToInt32(m_minData_RS - 2)
+                            row = New String() {
+                                .Rows(n).Cells(0).Value,
+                                .Rows(n).Cells(1).Value,
+                                .Rows(n).Cells(2).Value
+                            }
+                            dgViewLinRS.Rows.Add(row)
+                        Next n
 
-                        ' Same rotation as the XS handler. The row for the new first point is
-                        ' appended, then the old rows 3..7 (for example) are cycled behind it so
+                        ' Same rotation as the XS handler. The rows for the new first points are
+                        ' appended, then the old rows 3..7 (for example) are cycled behind them so
                         ' the grid stays in point order.
                         For k As Integer = Convert.ToInt32(m_minData_RS - 1) To Convert.ToInt32(nUDNumFinalRegRS.Value - 1)
                             row = New String() {
@@ -652,24 +664,29 @@ Public Class frmWMT305_RegMath
 
             If m_bInitOk Then
                 If val > m_minData_XS Then
-                    ' Raising "De" by one drops the first row, which always holds the lowest shown
-                    ' point.
-                    dgViewLinXS.Rows.RemoveAt(0)
-                    m_minData_XS = val
+                    ' Raising "De" drops the first row once per step, which always holds the lowest
+                    ' shown point.
+                    Do While m_minData_XS < val
+                        dgViewLinXS.Rows.RemoveAt(0)
+                        m_minData_XS += 1
+                    Loop
                     ChangeData_XS()
 
                 ElseIf val < m_minData_XS Then
                     With frmWBT306_Config.dgViewLinXS()
-                        Dim row = New String() {
-                            .Rows(Convert.ToInt32(val - 1)).Cells(0).Value,
-                            .Rows(Convert.ToInt32(val - 1)).Cells(1).Value,
-                            .Rows(Convert.ToInt32(val - 1)).Cells(2).Value
-                        }
-                        dgViewLinXS.Rows.Add(row)
+                        Dim row As String()
+                        For n As Integer = Convert.ToInt32(val - 1) To Convert.ToInt32(m_minData_XS - 2)
+                            row = New String() {
+                                .Rows(n).Cells(0).Value,
+                                .Rows(n).Cells(1).Value,
+                                .Rows(n).Cells(2).Value
+                            }
+                            dgViewLinXS.Rows.Add(row)
+                        Next n
 
-                        ' Lowering "De" adds one row. The new point's row is first appended at the
-                        ' end, then each pass moves row 0 to the end. That is Final - oldMin + 1
-                        ' passes, which brings the new row to the front. Example: rows 3..7 with
+                        ' Lowering "De" adds one row per step. The new points' rows are first appended
+                        ' at the end in order, then each pass moves row 0 to the end. That is Final - oldMin + 1
+                        ' passes, which brings the new rows to the front. Example: rows 3..7 with
                         ' De going 3→2 gives [3,4,5,6,7,2], and passes k=2..6 yield [2,3,4,5,6,7].
                         For k As Integer = Convert.ToInt32(m_minData_XS - 1) To Convert.ToInt32(nUDNumFinalRegXS.Value - 1)
                             row = New String() {
