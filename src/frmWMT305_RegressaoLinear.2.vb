@@ -176,12 +176,14 @@ Public Class frmWMT305_RegressaoLinear
         Dim rGen As New Random
 
         series.Values.Clear()
+        CType(series, NXYScatterSeries).XValues.Clear()
         Dim i As Integer = 0
 
         ' Adds nCount - 1 values; for nCount = 8 that is 7 values, indices 0 to 6.
         While (i < (nCount - 1))
             ' NextDouble is in [0, 1), so the values fall in [0, 20).
             series.Values.Add(rGen.NextDouble() * 20)
+            CType(series, NXYScatterSeries).XValues.Add(i)
             ' add interactivity style
             series.InteractivityStyles.Add(i, New NInteractivityStyle("Valor " & series.Values.GetValueForIndex(i), CursorType.Default))
 
@@ -267,6 +269,7 @@ Public Class frmWMT305_RegressaoLinear
         ' Exemplo Brixmetro
 
         Point.Values.Clear()
+        Point.XValues.Clear()
 
         Dim i As Integer
         For i = 0 To dgViewLinXS.Rows.Count - 1
@@ -458,6 +461,8 @@ Public Class frmWMT305_RegressaoLinear
     ''' </summary>
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Chart = m_ChartControl.Charts(0)
+        Chart.Series.Remove(Me.line)
+        Chart.Series.Remove(Me.Point)
 
         m_ChartControl.Settings.RenderDevice = RenderDevice.GDI
         Me.m_ChartControl.BackgroundStyle.FillStyle = New NGradientFillStyle(GradientStyle.Horizontal, GradientVariant.Variant2, _
