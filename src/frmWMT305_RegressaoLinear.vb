@@ -207,6 +207,7 @@ Public Class frmWMT305_RegressaoLinear
         Dim rSquared As Double = MathNet.Numerics.GoodnessOfFit.CoefficientOfDetermination(x7, y7)
         ' put together the scatter chart for the data    
         Point.Values.Clear()
+        Point.XValues.Clear()
         For cont = 0 To dgViewLinXS.Rows.Count - 1
             ' Grows the array by one per row; ReDim Preserve keeps earlier values. With no rows
             ' the loop does not run and the arrays keep the previous run's contents, or Nothing on
