@@ -57,7 +57,8 @@ Public Class frmWMT305_SelecionarProcesso
 
       Me.Close()
     Catch ex As Exception
-
+      Me.DialogResult = System.Windows.Forms.DialogResult.None
+      MsgBox("Não foi possível abrir o processo selecionado.", MsgBoxStyle.Critical)
     End Try
 
   End Sub
