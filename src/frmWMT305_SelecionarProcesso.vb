@@ -54,6 +54,8 @@ Public Class frmWMT305_SelecionarProcesso
 
             Me.Close()
         Catch ex As Exception
+            Me.DialogResult = System.Windows.Forms.DialogResult.None
+            MsgBox("Não foi possível carregar a configuração selecionada.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
         End Try
     End Sub
 
