@@ -141,7 +141,12 @@ Partial Public Class frmWTC211_Calibracao
 
         'call wtc211 AD Value function
         If strADLogDBPath <> "" Then
+            On Error Resume Next
             Call passDataADLogger()
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description, vbExclamation)
+                Err.Clear()
+            End If
         End If
 
         Exit Function
