@@ -229,6 +229,7 @@ Partial Public Class frmWTC211_Chart
 		' Stays set for the whole handler so SubUpdateScalaTempoXFromDateTimePicker returns early
 		' while UpdatePreviewChart rewrites the pickers; it is cleared at the end.
 		fblnCameFromScroll = True
+		Try
 
 		ShowSeriesChart()
 
@@ -304,15 +305,16 @@ Partial Public Class frmWTC211_Chart
 
 		End If
 
-		rs.Close()
-		dtb.Close()
-
 		' The horizontal cursor value is also an OLE Automation date.
 		Me.XAxisTextBox.Text = CType(System.DateTime.FromOADate(Me.m_HorizontalAxisCursor.Value), String)
 		' Rounded to three decimals, so 12.34567 shows as 12.346.
 		Me.YAxisTextBox.Text = Math.Round(Me.m_VerticalAxisCursor.Value, 3).ToString
 
-		fblnCameFromScroll = False
+		Finally
+			If rs IsNot Nothing Then rs.Close()
+			If dtb IsNot Nothing Then dtb.Close()
+			fblnCameFromScroll = False
+		End Try
 
 	End Sub
 
@@ -348,13 +350,13 @@ Partial Public Class frmWTC211_Chart
 
 
 			'' Check
-			Dim tspn As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+			Dim tspn As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
 			' Checks units from largest to smallest and selects the first non-zero one; a span
 			' under one minute changes no option.
 			If Math.Abs(tspn.Days) > 0 Then
 				optDias.Checked = True
-				nUDDias.Value = tspn.Days
+				nUDDias.Value = Math.Min(tspn.Days, nUDDias.Maximum)
 			ElseIf Math.Abs(tspn.Hours) > 0 Then
 				optHoras.Checked = True
 				nUDHoras.Value = tspn.Hours
@@ -513,11 +515,11 @@ Partial Public Class frmWTC211_Chart
 			lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
 			'' Check
-			Dim tspn As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+			Dim tspn As TimeSpan = dtDataFinal - dtDataInicial
 
 			If Math.Abs(tspn.Days) > 0 Then
 				optDias.Checked = True
-				nUDDias.Value = tspn.Days
+				nUDDias.Value = Math.Min(tspn.Days, nUDDias.Maximum)
 			ElseIf Math.Abs(tspn.Hours) > 0 Then
 				optHoras.Checked = True
 				nUDHoras.Value = tspn.Hours
