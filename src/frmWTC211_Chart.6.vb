@@ -4,7 +4,7 @@ Partial Public Class frmWTC211_Chart
 
     Private Sub NButton1_Click(sender As System.Object, e As System.EventArgs) Handles NButton1.Click
         Try
-            Dim s As New PageSetupDialog
+            Using s As New PageSetupDialog
             s.PrinterSettings = m_PrintDocument.PrinterSettings
             s.PageSettings = m_PrintDocument.DefaultPageSettings
             ' On Cancel, leave the document's settings unchanged and show no preview.
@@ -14,12 +14,14 @@ Partial Public Class frmWTC211_Chart
             ' Copy the chosen settings back so the preview uses them.
             m_PrintDocument.PrinterSettings = s.PrinterSettings
             m_PrintDocument.DefaultPageSettings = s.PageSettings
+            End Using
 
             ''''''''''''''''''''' Print Preview ''''''''''''''''''
-            Dim pdg As New PrintPreviewDialog
+            Using pdg As New PrintPreviewDialog
 
             pdg.Document = m_PrintDocument
             pdg.ShowDialog()
+            End Using
         Catch ex As Exception
             ' Errors from setup or preview are shown to the user, not rethrown.
             MessageBox.Show(ex.Message)
