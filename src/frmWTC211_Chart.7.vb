@@ -17,7 +17,9 @@ Partial Public Class frmWTC211_Chart
                 Dim ppd As New PrintPreviewDialog()
                 ppd.Document = m_PrintDocument
                 ppd.ShowDialog()
+                ppd.Dispose()
             End If
+            psd.Dispose()
 
         Catch ex As Exception
             ' Errors from either dialog or the preview are only shown to the user, never rethrown.
