@@ -42,7 +42,7 @@ Partial Public Class frmWTC211_Config
         frmMain.Show()
 
         ' These arrays must be filled before Sub_InicializaWTC211 runs, because it walks them. A
-        ' slot left Nothing raises an error there that its empty Catch hides, leaving the lists
+        ' slot left Nothing raises an error there that its Catch reports, leaving the lists
         ' half loaded.
         fcmbCondAlarme(1, 0) = cmbAlarme1_C1
         fcmbCondAlarme(2, 0) = cmbAlarme2_C1
@@ -247,7 +247,7 @@ Partial Public Class frmWTC211_Config
     ''' <summary>
     ''' Loads the equipment name and version from Trab.mdb, copies the equipment's Modbus table when
     ''' offline, and fills the sensor, decimal-format, alarm-condition and burn-out lists. Any error
-    ''' inside the Try is swallowed, but the menu and toolbar calls after it run either way.
+    ''' inside the Try is reported, but the menu and toolbar calls after it run either way.
     ''' </summary>
     Public Sub Sub_InicializaWTC211()
         Dim strTranslation As String
@@ -394,7 +394,14 @@ Partial Public Class frmWTC211_Config
             objcn.Dispose()
             objcm.Dispose()
         Catch ex As Exception
-
+            MsgBox("Error unexpected.", MsgBoxStyle.Critical)
+        Finally
+            If retornoEquip IsNot Nothing Then retornoEquip.Close()
+            If retiparyDataReader IsNot Nothing Then retiparyDataReader.Close()
+            If retPontoDecymalDataReader IsNot Nothing Then retPontoDecymalDataReader.Close()
+            If retCalarme IsNot Nothing Then retCalarme.Close()
+            If objcn IsNot Nothing Then objcn.Dispose()
+            If objcm IsNot Nothing Then objcm.Dispose()
         End Try
         ' These calls sit outside the Try, so the configuration menu and toolbar are adjusted even
         ' when loading failed.
