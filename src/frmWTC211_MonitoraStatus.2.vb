@@ -61,9 +61,9 @@ Public Class frmWTC211_MonitoraStatus
     ''' returns False.
     ''' </summary>
     Public Function funbln_GetStatusAlarm(ByRef pintVlrSTALR As Integer, ByRef pintSBRCH As Integer, ByRef pintSRL As Integer, ByRef pintSGER As Integer) As Boolean
+        Dim rstTabela As DAO.Recordset = Nothing
         Try
             Dim strComando As String = ""
-            Dim rstTabela As DAO.Recordset
 
             Dim intIDEqui As Integer = 0
             Dim strNomeEqui As String = ""
@@ -99,14 +99,16 @@ Public Class frmWTC211_MonitoraStatus
                     rstTabela.MoveNext()
                 Loop
             Else
-                rstTabela.Close()
                 Return False
             End If
 
             rstTabela.Close()
+            rstTabela = Nothing
             funbln_GetStatusAlarm = True
         Catch ex As Exception
             funbln_GetStatusAlarm = False
+        Finally
+            If rstTabela IsNot Nothing Then rstTabela.Close()
         End Try
     End Function
     ''' <summary>
@@ -227,31 +229,31 @@ Public Class frmWTC211_MonitoraStatus
         bulWSBOLowC4 = CType(Me.VbWSBOLowC4.Widget.DeviceList(0), GraphicsServer.GSNet.Widgets.StopLight).BulbList.GetBulb(0)
 
 
-        If (sintVlrSTALR And 1) = 1 Then
+        If (sintSBRCH And 1) = 1 Then
             bulWSBOLowC0.IsActive = True
         Else
             bulWSBOLowC0.IsActive = False
         End If
 
-        If (sintVlrSTALR And 2) = 2 Then
+        If (sintSBRCH And 2) = 2 Then
             bulWSBOLowC1.IsActive = True
         Else
             bulWSBOLowC1.IsActive = False
         End If
 
-        If (sintVlrSTALR And 4) = 4 Then
+        If (sintSBRCH And 4) = 4 Then
             bulWSBOLowC2.IsActive = True
         Else
             bulWSBOLowC2.IsActive = False
         End If
 
-        If (sintVlrSTALR And 8) = 8 Then
+        If (sintSBRCH And 8) = 8 Then
             bulWSBOLowC3.IsActive = True
         Else
             bulWSBOLowC3.IsActive = False
         End If
 
-        If (sintVlrSTALR And 16) = 16 Then
+        If (sintSBRCH And 16) = 16 Then
             bulWSBOLowC4.IsActive = True
         Else
             bulWSBOLowC4.IsActive = False
@@ -270,31 +272,31 @@ Public Class frmWTC211_MonitoraStatus
         bulWSBOAHighC3 = CType(Me.VbWSBOHighC3.Widget.DeviceList(0), GraphicsServer.GSNet.Widgets.StopLight).BulbList.GetBulb(0)
         bulWSBOAHighC4 = CType(Me.VbWSBOHighC4.Widget.DeviceList(0), GraphicsServer.GSNet.Widgets.StopLight).BulbList.GetBulb(0)
 
-        If (sintVlrSTALR And 32) = 32 Then
+        If (sintSBRCH And 32) = 32 Then
             bulWSBOAHighC0.IsActive = True
         Else
             bulWSBOAHighC0.IsActive = False
         End If
 
-        If (sintVlrSTALR And 64) = 64 Then
+        If (sintSBRCH And 64) = 64 Then
             bulWSBOAHighC1.IsActive = True
         Else
             bulWSBOAHighC1.IsActive = False
         End If
 
-        If (sintVlrSTALR And 128) = 128 Then
+        If (sintSBRCH And 128) = 128 Then
             bulWSBOAHighC2.IsActive = True
         Else
             bulWSBOAHighC2.IsActive = False
         End If
 
-        If (sintVlrSTALR And 256) = 256 Then
+        If (sintSBRCH And 256) = 256 Then
             bulWSBOAHighC3.IsActive = True
         Else
             bulWSBOAHighC3.IsActive = False
         End If
 
-        If (sintVlrSTALR And 512) = 512 Then
+        If (sintSBRCH And 512) = 512 Then
             bulWSBOAHighC4.IsActive = True
         Else
             bulWSBOAHighC4.IsActive = False
@@ -386,6 +388,8 @@ Public Class frmWTC211_MonitoraStatus
                 ' Only the value written differs between them.
                 long_Offset = objrst.Fields("Offset").Value
             Else
+                objrst.Close()
+                ReDim Preserve gAsyncCmmdSend(ArrayIndex - 1)
                 ' Adding gintLanguage to the message index picks the text for the current
                 ' language.
                 MsgBox(GetStrings(233 + gintLanguage), vbExclamation)
@@ -437,6 +441,8 @@ Public Class frmWTC211_MonitoraStatus
             If Not objrst.EOF Then
                 long_Offset = objrst.Fields("Offset").Value
             Else
+                objrst.Close()
+                ReDim Preserve gAsyncCmmdSend(ArrayIndex - 1)
                 MsgBox(GetStrings(233 + gintLanguage), vbExclamation)
                 Exit Sub
             End If
@@ -479,6 +485,8 @@ Public Class frmWTC211_MonitoraStatus
             If Not objrst.EOF Then
                 long_Offset = objrst.Fields("Offset").Value
             Else
+                objrst.Close()
+                ReDim Preserve gAsyncCmmdSend(ArrayIndex - 1)
                 MsgBox(GetStrings(233 + gintLanguage), vbExclamation)
                 Exit Sub
             End If
@@ -522,6 +530,8 @@ Public Class frmWTC211_MonitoraStatus
             If Not objrst.EOF Then
                 long_Offset = objrst.Fields("Offset").Value
             Else
+                objrst.Close()
+                ReDim Preserve gAsyncCmmdSend(ArrayIndex - 1)
                 MsgBox(GetStrings(233 + gintLanguage), vbExclamation)
                 Exit Sub
             End If
