@@ -78,8 +78,8 @@ Partial Public Class frmWUC211_Calibracao
                 ' Compara primeiro checksum para saber se foi recebido corretamente
                 If MCO_funbool_ComparaCRC(strBufferRx) Then
                     ' A second reply byte of 192 returns False without reading the counters. A
-                    ' reply of two characters or fewer skips every check here, so the function
-                    ' returns True and leaves both ByRef outputs as they were.
+                    ' reply of two characters or fewer skips every check here and is treated
+                    ' below as a failed transmission, so the function returns False.
                     If Asc(Mid(strBufferRx, 2, 1)) <> 192 Then
                         ' Bytes 6-7 and 8-9 are big-endian 16-bit values. For example, bytes 1 and
                         ' 44 give 1*256+44 = 300. Reading them needs at least nine characters; a
@@ -105,6 +105,8 @@ Partial Public Class frmWUC211_Calibracao
                     Exit Function
                 End If
                 'fim - verificacao do checksum do primeiro comando
+            Else
+                intRetries = intRetries + 1
             End If
             'fim da verificacao - tamanho do buffer
 
