@@ -158,6 +158,7 @@ ErrorHandler:
             ' Only queued commands with index 1205 are sent. If none is queued the result stays
             ' False and nothing is shown. Each matching entry is sent in turn.
             If gAsyncCmmdSend(i).CommandIndex = 1205 Then
+                FunBln_WUC211_SendSenhaCalibrar = False
                 cmdSalvar.Enabled = False
                 cmdResetCalib.Enabled = False
                 Application.UseWaitCursor = True
