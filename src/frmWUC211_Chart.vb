@@ -234,9 +234,11 @@ Public Class frmWUC211_Chart
 
     End Sub
     Private Sub ScrollBar_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Dim db As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
         Try
             ' This flag stops the picker writes in UpdatePreviewChart from re-entering
-            ' SubUpdateScalaTempoXFromDateTimePicker. It is cleared at the end of the Try.
+            ' SubUpdateScalaTempoXFromDateTimePicker. It is cleared in the Finally block.
             fblnCameFromScroll = True
             Dim pintCodEquip As Integer = 0
             Dim pstrNomeEquip As String = ""
@@ -247,14 +249,12 @@ Public Class frmWUC211_Chart
             ' fraction is the time of day, so .5 is noon.
             Dim dtValue As Date = Date.FromOADate(axis.ScrollBar.Value)
             'buscar dados do banco
-            Dim db As DAO.Database
-            Dim rs As DAO.Recordset
             Dim stringConexao As String
             db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
             ' The row is matched by text equality with dtValue.ToString, in the same
             ' current-culture format used when rows were written. A row is found only when the
             ' scroll position lands exactly on a stored second.
-            stringConexao = "SELECT * FROM [" + pstrNomeEquip + "_grafico] WHERE Sequencia = " + gstructDadosTrend.sintHistoricoSequencia & " AND date_Time_Text = '" & dtValue.ToString & "';"
+            stringConexao = "SELECT * FROM [" + pstrNomeEquip + "_grafico] WHERE Sequencia = " & gstructDadosTrend.sintHistoricoSequencia & " AND date_Time_Text = '" & dtValue.ToString & "';"
 
             rs = db.OpenRecordset(stringConexao, RecordsetTypeEnum.dbOpenDynaset)
             ' The value boxes are refreshed only while the Scroll Bar tool (index 3) is active.
@@ -284,9 +284,6 @@ Public Class frmWUC211_Chart
                     End If
                     txtAxisX.Text = dtValue.ToString
                 End If
-
-                rs.Close()
-                db.Close()
             End If
 
             XAxisTextBox.Text = CStr(DateTime.FromOADate(m_HorizontalAxisCursor.Value))
@@ -295,6 +292,10 @@ Public Class frmWUC211_Chart
             fblnCameFromScroll = False
         Catch ex As Exception
             Debug.Print("Error: ScrollBar_ValueChanged ")
+        Finally
+            fblnCameFromScroll = False
+            If rs IsNot Nothing Then rs.Close()
+            If db IsNot Nothing Then db.Close()
         End Try
     End Sub
     ''' <summary>
@@ -659,9 +660,9 @@ Public Class frmWUC211_Chart
         Dim pstrNomeEquip As String = ""
         Call Sub_GetIDandNomeEqui(pintCodEquipamento, pstrNomeEquip)
         Dim plngSeqIndexTotal As Integer = 0
-        Dim db As DAO.Database
+        Dim db As DAO.Database = Nothing
 
-        Dim rs As DAO.Recordset
+        Dim rs As DAO.Recordset = Nothing
         db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
         pstrQuaryString = "SELECT * FROM [" + pstrNomeEquip + "_grafico] ORDER BY IndexTotal ASC;"
         rs = db.OpenRecordset(pstrQuaryString, RecordsetTypeEnum.dbOpenDynaset)
@@ -745,16 +746,19 @@ Public Class frmWUC211_Chart
             End If
 
         End If
-        ' Date_Time and date_Time_Text come from two separate Date.Now calls.
+        ' Date_Time and date_Time_Text come from one Date.Now reading.
         ' ScrollBar_ValueChanged matches rows on the text column.
-        rs.Fields("Date_Time").Value = Date.Now
-        rs.Fields("date_Time_Text").Value = Date.Now.ToString()
+        Dim pdtAgora As Date = Date.Now
+        rs.Fields("Date_Time").Value = pdtAgora
+        rs.Fields("date_Time_Text").Value = pdtAgora.ToString()
         rs.Fields("Tipo_Equip").Value = pintCodEquipamento
 
         rs.Update()
 
         rs.Close()
+        rs = Nothing
         db.Close()
+        db = Nothing
         ' In Scroll Bar mode (index 3) the row is still logged, but the chart is not reloaded.
         ' This matches the warning shown when that tool is picked.
         If InteractivityToolComboBox.SelectedIndex = 3 Then
@@ -851,9 +855,11 @@ Public Class frmWUC211_Chart
             End If
         End If
         Exit Function
-' Any error lands here and is only printed. No return value is assigned on any path.
+' Any error lands here, is printed, and any open recordset and database are closed. No return value is assigned on any path.
 l0:
         Debug.Print(Err.Description)
+        If Not rs Is Nothing Then rs.Close()
+        If Not db Is Nothing Then db.Close()
     End Function
 
     ''' <summary>
@@ -896,15 +902,21 @@ l0:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(table, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(table, "Saida1")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(table, "Date_Time")
 
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(table, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(table, "Date_Time")
 
             If pintCodEquip = 25 Then
+                NlineSaida2.Values.Clear()
                 NlineSaida2.Values.FillFromDataTable(table, "Saida2")
+                NlineSaida2.XValues.Clear()
                 NlineSaida2.XValues.FillFromDataTable(table, "Date_Time")
 
             End If
@@ -1031,14 +1043,20 @@ l0:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(table, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(table, "Saida1")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(table, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(table, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(table, "Date_Time")
 
             If pintCodEquip = 25 Then
+                NlineSaida2.Values.Clear()
                 NlineSaida2.Values.FillFromDataTable(table, "Saida2")
+                NlineSaida2.XValues.Clear()
                 NlineSaida2.XValues.FillFromDataTable(table, "Date_Time")
 
             End If
@@ -1482,8 +1500,8 @@ l0:
                 End If
 
                 rs.Close()
-                db.Close()
             End If
+            db.Close()
 
             Application.UseWaitCursor = False
 
