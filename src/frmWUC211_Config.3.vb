@@ -21,8 +21,7 @@ Partial Public Class frmWUC211_Config
 
         ' sngValor is reused for every key. The output type code is the range index times 2 plus
         ' the reference index, giving 0..3, the same mapping SubUpdateCtrlRetrans decodes. If
-        ' either combo has no selection, no branch matches and whatever sngValor already holds is
-        ' written.
+        ' either combo has no selection, no branch matches and 0 is written.
         Dim sngValor As Single = 0
         Dim blnErro As Boolean
         Try
@@ -83,7 +82,7 @@ Partial Public Class frmWUC211_Config
             If MDBFunInt_UpdateConfigWUC211("OUTSPADJ1", sngValor) > 0 Then Else blnErro = True
 
             'Configuracao Transdutor 2
-            sngValor = CSng(Math.Round(Me.nUpDwnVSeg1Low.Value, pintPDecimal))
+            sngValor = 0
             ' Only equipment id 25 has a second output. For any other id, no output 2 keys are
             ' written.
             If intId = 25 Then
@@ -479,12 +478,12 @@ Partial Public Class frmWUC211_Config
     ''' </summary>
     ''' --------------------------------------------------------
     Public Sub Sub_InicializaWUC211()
+        Dim cnConnection As New OleDbConnection
         Try
             ' This picks the language-specific column suffix for the alarm text, which is read as
             ' "CondAlarme" followed by this suffix.
             Dim strLingua As String = GetStrings((390 + gintLanguage) + 2)
             Dim strComando As String = Nothing
-            Dim cnConnection As New OleDbConnection
             Dim cdCommand As New OleDbCommand
             Dim csConnectionState As ConnectionState
             Dim drDatareader As OleDbDataReader
@@ -655,6 +654,7 @@ Partial Public Class frmWUC211_Config
             ' Any error skips the remaining setup, but the menu adjustment after the Try still
             ' runs.
             Debug.Print("Erro: " & ex.Message)
+            cnConnection.Dispose()
         End Try
         ' habilita menu baseado nas credenciais do usuario
         frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, False, True, frmMain._tbToolBar_Configuracao, Nothing, False, True)
