@@ -117,6 +117,7 @@ Partial Public Class frmWUC211_Config
             ' The channel 2 rows are only written for equipment id 25. For other ids they keep
             ' whatever the database already holds.
             If lintEqId = 25 Then
+                lflValue = 0
                 If (cmbTRFaixa2.SelectedIndex = 0 And cmbTRReferencia2.SelectedIndex = 0) Then
                     lflValue = 0
                 ElseIf (cmbTRFaixa2.SelectedIndex = 0 And cmbTRReferencia2.SelectedIndex = 1) Then
@@ -583,7 +584,7 @@ Partial Public Class frmWUC211_Config
 
     ''' <summary>
     ''' Fills the combo lists and copies the Modbus table for the current equipment. Any exception
-    ''' skips the rest of the loading silently. The menu and toolbar adjustments at the end always
+    ''' skips the rest of the loading and is shown in a message box. The menu and toolbar adjustments at the end always
     ''' run.
     ''' </summary>
     Public Sub Sub_InicializaWUC211()
@@ -591,14 +592,14 @@ Partial Public Class frmWUC211_Config
         '= FUNÇAO: Carrega determinadas variáveis e combos                                    =
         '======================================================================================
 
+        Dim dbConst As New OleDb.OleDbConnection
+        Dim cmdConst As New OleDb.OleDbCommand
+
         Try
             Dim lstrTxt As String = GetStrings(392 + gintLanguage)
 
 
             Dim lstrSql As String = Nothing
-
-            Dim dbConst As New OleDb.OleDbConnection
-            Dim cmdConst As New OleDb.OleDbCommand
 
             Dim rdr As OleDb.OleDbDataReader
 
@@ -774,7 +775,10 @@ Partial Public Class frmWUC211_Config
             cmdConst.Dispose()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            dbConst.Dispose()
+            cmdConst.Dispose()
         End Try
 
         ' This sits outside the Try, so the menu and toolbar are adjusted even if loading failed.
