@@ -579,10 +579,10 @@ Partial Public Class frmWUC211_Config
 
 
         'IDLIN
-        lblnOk = FunBln_SaveDBGridValueLin(lintPdecimal)
+        lblnOk = FunBln_SaveDBGridValueLin(lintPdecimal) And lblnOk
 
         ' Salva valores da configuração de retransmissão
-        lblnOk = FunblnSaveDBCtrlRetrans(lintPdecimal)
+        lblnOk = FunblnSaveDBCtrlRetrans(lintPdecimal) And lblnOk
 
         'UNTMP
         If optTempC.Checked = True Then
