@@ -699,10 +699,14 @@ Partial Public Class frmWUC211_Config
         End If
 
         'CONFIGURAÇÕES DE INDICAÇÃO DE SAÍDA LINEARIZADA. *******************************************************************************************
-        blnSuccess = FunBln_SaveDBGridValueLin(decimais)
+        If (Not FunBln_SaveDBGridValueLin(decimais)) Then
+            blnSuccess = False
+        End If
 
         ' RETRANSMISSÃO CLÁSSICA .**********************************************************************************************************
-        blnSuccess = FunblnSaveDBCtrlRetrans(decimais)
+        If (Not FunblnSaveDBCtrlRetrans(decimais)) Then
+            blnSuccess = False
+        End If
         'CONFIGURAÇÕES DO WUC.*********************************************************************************************************
         If (optTempC.Checked) Then
             ' Must match the reading in FunBlnUpdateControlsWUC211: 0 Celsius, 1 Fahrenheit, 2
