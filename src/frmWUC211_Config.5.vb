@@ -106,7 +106,7 @@ Partial Public Class frmWUC211_Config
                     End If
                 Else
 
-                    If (rs.Fields("ValorMaximo").Value And 32768) = 32768 Then
+                    If (sObjBussinesWUC211.GetIndMax(j) And 32768) = 32768 Then
                         ' A raw 16-bit word with bit 15 set is read as negative. 65535 gives -1,
                         ' and 32768 gives -32768.
                         nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUC211.GetIndMax(j))
@@ -126,7 +126,7 @@ Partial Public Class frmWUC211_Config
                         nUpDowIndMin.Value = sngRes
                     End If
                 Else
-                    If (rs.Fields("ValorMinimo").Value And 32768) = 32768 Then
+                    If (sObjBussinesWUC211.GetIndMin(j) And 32768) = 32768 Then
                         nUpDowIndMin.Value = -1 * (65536 - sObjBussinesWUC211.GetIndMin(j))
                     Else
                         nUpDowIndMin.Value = sObjBussinesWUC211.GetIndMin(j)
@@ -220,6 +220,8 @@ Partial Public Class frmWUC211_Config
             End If
 
         End If
+
+        rs.Close()
 
     End Sub
 
