@@ -119,7 +119,7 @@ Partial Public Class frmWUC211_Config
                         nUpDowIndMax.Value = CType(sngValor, Decimal)
                     End If
                 Else
-                    If (lrecAuxEquip.Fields("ValorMaximo").Value And &H8000) = &H8000 Then
+                    If (sObjBussinesWUC211.GetIndMax(fintCanal) And &H8000) = &H8000 Then
                         ' A 16-bit value with bit 15 set is read as negative in two's complement:
                         ' 65436 becomes -(65536 - 65436) = -100.
                         nUpDowIndMax.Value = CType(-1 * (65536 - sObjBussinesWUC211.GetIndMax(fintCanal)), Decimal)
@@ -140,7 +140,7 @@ Partial Public Class frmWUC211_Config
                         nUpDowIndMin.Value = CType(sngValor, Decimal)
                     End If
                 Else
-                    If (lrecAuxEquip.Fields("ValorMinimo").Value And &H8000) = &H8000 Then
+                    If (sObjBussinesWUC211.GetIndMin(fintCanal) And &H8000) = &H8000 Then
                         nUpDowIndMin.Value = CType(-1 * (65536 - sObjBussinesWUC211.GetIndMin(fintCanal)), Decimal)
                     Else
                         nUpDowIndMin.Value = CType(sObjBussinesWUC211.GetIndMin(fintCanal), Decimal)
@@ -248,6 +248,7 @@ Partial Public Class frmWUC211_Config
             End If
         End If
 
+        lrecAuxEquip.Close()
 
     End Sub
 #End Region
