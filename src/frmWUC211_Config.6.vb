@@ -411,29 +411,31 @@ Partial Public Class frmWUC211_Config
             TableDef4.Name = "LIN_Temp"
             Dim Field16 As DAO.Field = New DAO.FieldClass
             Field16.Name = "LININ"
-            ' dbInteger is a 16-bit whole number from -32768 to 32767. Points pass through it as
-            ' whole numbers, and the ±30000 range fits inside it.
-            Field16.Type = DAO.DataTypeEnum.dbInteger
-            Field16.Size = 2
+            ' dbSingle is a 4-byte floating-point number. Points pass through it with their
+            ' decimal places, and the ±30000 range fits inside it.
+            Field16.Type = DAO.DataTypeEnum.dbSingle
+            Field16.Size = 4
             TableDef4.Fields.Append(Field16)
             Field16 = New DAO.FieldClass
             Field16.Name = "LINOUT"
-            Field16.Type = DAO.DataTypeEnum.dbInteger
-            Field16.Size = 2
+            Field16.Type = DAO.DataTypeEnum.dbSingle
+            Field16.Size = 4
             TableDef4.Fields.Append(Field16)
             gdbTrab.TableDefs.Append(TableDef4)
             Dim rsTrab2 As DAO.Recordset
             rsTrab2 = gdbTrab.OpenRecordset("LIN_Temp", DAO.RecordsetTypeEnum.dbOpenDynaset)
-            For r As Integer = 0 To bytLigLInUltimoPontoPreenchido
-                rsTrab2.AddNew()
-                ' Each In/Out pair is stored as one record, so the sort moves both values
-                ' together.
-                rsTrab2.Fields("LININ").Value = Me.dgViewLin.Rows(r).Cells(1).Value   'LIN In
-                rsTrab2.Fields("LINOUT").Value = Me.dgViewLin.Rows(r).Cells(2).Value   'LIN Out
-                rsTrab2.Update(DAO.UpdateCriteriaEnum.dbCriteriaKey, False)
-            Next
-
-            rsTrab2.Close()
+            Try
+                For r As Integer = 0 To bytLigLInUltimoPontoPreenchido
+                    rsTrab2.AddNew()
+                    ' Each In/Out pair is stored as one record, so the sort moves both values
+                    ' together.
+                    rsTrab2.Fields("LININ").Value = Me.dgViewLin.Rows(r).Cells(1).Value   'LIN In
+                    rsTrab2.Fields("LINOUT").Value = Me.dgViewLin.Rows(r).Cells(2).Value   'LIN Out
+                    rsTrab2.Update(DAO.UpdateCriteriaEnum.dbCriteriaKey, False)
+                Next
+            Finally
+                rsTrab2.Close()
+            End Try
             Dim strSqlConsultaValor As String = ""
             strSqlConsultaValor = "SELECT * FROM LIN_Temp ORDER BY LININ ASC ;"
             rsTrab2 = gdbTrab.OpenRecordset(strSqlConsultaValor, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -475,27 +477,28 @@ Partial Public Class frmWUC211_Config
             TableDef4.Name = "LIN_Temp"
             Dim Field16 As DAO.Field = New DAO.FieldClass
             Field16.Name = "LININ"
-            Field16.Type = DAO.DataTypeEnum.dbInteger
-            Field16.Size = 2
+            Field16.Type = DAO.DataTypeEnum.dbSingle
+            Field16.Size = 4
             TableDef4.Fields.Append(Field16)
             Field16 = New DAO.FieldClass
             Field16.Name = "LINOUT"
-            Field16.Type = DAO.DataTypeEnum.dbInteger
-            Field16.Size = 2
+            Field16.Type = DAO.DataTypeEnum.dbSingle
+            Field16.Size = 4
             TableDef4.Fields.Append(Field16)
             gdbTrab.TableDefs.Append(TableDef4)
             Dim rsTrab2 As DAO.Recordset
             rsTrab2 = gdbTrab.OpenRecordset("LIN_Temp", DAO.RecordsetTypeEnum.dbOpenDynaset)
-            For r As Integer = 0 To bytLigLInUltimoPontoPreenchido
-                rsTrab2.AddNew()
-                rsTrab2.Fields("LININ").Value = Me.dgViewLin.Rows(r).Cells(1).Value   'LIN In
-                rsTrab2.Fields("LINOUT").Value = Me.dgViewLin.Rows(r).Cells(2).Value   'LIN Out
-                rsTrab2.Update(DAO.UpdateCriteriaEnum.dbCriteriaKey, False)
+            Try
+                For r As Integer = 0 To bytLigLInUltimoPontoPreenchido
+                    rsTrab2.AddNew()
+                    rsTrab2.Fields("LININ").Value = Me.dgViewLin.Rows(r).Cells(1).Value   'LIN In
+                    rsTrab2.Fields("LINOUT").Value = Me.dgViewLin.Rows(r).Cells(2).Value   'LIN Out
+                    rsTrab2.Update(DAO.UpdateCriteriaEnum.dbCriteriaKey, False)
 
-            Next
-
-
-            rsTrab2.Close()
+                Next
+            Finally
+                rsTrab2.Close()
+            End Try
             Dim strSqlConsultaValor As String = ""
             ' Same procedure as the ascending sort, with the records ordered by In from highest to
             ' lowest.
@@ -536,29 +539,30 @@ Partial Public Class frmWUC211_Config
             TableDef3.Name = "LIN_Temp"
             Dim Field15 As DAO.Field = New DAO.FieldClass
             Field15.Name = "LININ"
-            Field15.Type = DAO.DataTypeEnum.dbInteger
-            Field15.Size = 2
+            Field15.Type = DAO.DataTypeEnum.dbSingle
+            Field15.Size = 4
 
             TableDef3.Fields.Append(Field15)
 
             Field15 = New DAO.FieldClass
             Field15.Name = "LINOUT"
-            Field15.Type = DAO.DataTypeEnum.dbInteger
-            Field15.Size = 2
+            Field15.Type = DAO.DataTypeEnum.dbSingle
+            Field15.Size = 4
             TableDef3.Fields.Append(Field15)
             gdbTrab.TableDefs.Append(TableDef3)
             Dim rsTrab2 As DAO.Recordset
             rsTrab2 = gdbTrab.OpenRecordset("LIN_Temp", DAO.RecordsetTypeEnum.dbOpenDynaset)
-            For r As Integer = 0 To bytLigLInUltimoPontoPreenchido
-                rsTrab2.AddNew()
-                rsTrab2.Fields("LININ").Value = Me.dgViewLin.Rows(r).Cells(1).Value   'LIN In
-                rsTrab2.Fields("LINOUT").Value = Me.dgViewLin.Rows(r).Cells(2).Value   'LIN Out
-                rsTrab2.Update(DAO.UpdateCriteriaEnum.dbCriteriaKey, False)
+            Try
+                For r As Integer = 0 To bytLigLInUltimoPontoPreenchido
+                    rsTrab2.AddNew()
+                    rsTrab2.Fields("LININ").Value = Me.dgViewLin.Rows(r).Cells(1).Value   'LIN In
+                    rsTrab2.Fields("LINOUT").Value = Me.dgViewLin.Rows(r).Cells(2).Value   'LIN Out
+                    rsTrab2.Update(DAO.UpdateCriteriaEnum.dbCriteriaKey, False)
 
-            Next
-
-
-            rsTrab2.Close()
+                Next
+            Finally
+                rsTrab2.Close()
+            End Try
             Dim strSqlConsultaValor As String = ""
             ' The sort key here is the Out column. The In values follow their paired Out values.
             strSqlConsultaValor = "SELECT * FROM LIN_Temp ORDER BY LINOUT ASC ;"
