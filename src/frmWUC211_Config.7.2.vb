@@ -444,7 +444,10 @@ Partial Public Class frmWUC211_Config
             Next lIntAux
 
             For lIntAux = 0 To dgViewLin.Rows.Count - 1
-                If lIntAux >= lIntRow Then
+                If lIntAux = dgViewLin.Rows.Count - 1 Then
+                    dgViewLin.Rows(lIntAux).Cells(1).Value = 0
+                    dgViewLin.Rows(lIntAux).Cells(2).Value = 0
+                ElseIf lIntAux >= lIntRow Then
                     dgViewLin.Rows(lIntAux).Cells(1).Value = fdgvAuxLin(lIntAux + 1).sintLinIn
                     dgViewLin.Rows(lIntAux).Cells(2).Value = fdgvAuxLin(lIntAux + 1).sintLinOut
                 Else
@@ -496,16 +499,15 @@ Partial Public Class frmWUC211_Config
             ' Create the fields.
             lfldTemp = New DAO.Field()
             lfldTemp.Name = "LININ"
-            ' dbInteger is a 16-bit field (-32768 to 32767), wide enough for the ±30000 grid
-            ' range. Fractional values come back as whole numbers.
-            lfldTemp.Type = DAO.DataTypeEnum.dbInteger
-            lfldTemp.Size = 2
+            ' dbSingle holds the ±30000 grid range together with the decimal places.
+            lfldTemp.Type = DAO.DataTypeEnum.dbSingle
+            lfldTemp.Size = 4
             ldbTemp.Fields.Append(lfldTemp)
 
             lfldTemp = New DAO.Field()
             lfldTemp.Name = "LINOUT"
-            lfldTemp.Type = DAO.DataTypeEnum.dbInteger
-            lfldTemp.Size = 2
+            lfldTemp.Type = DAO.DataTypeEnum.dbSingle
+            lfldTemp.Size = 4
             ldbTemp.Fields.Append(lfldTemp)
 
             gdbTrab.TableDefs.Append(ldbTemp)
@@ -513,13 +515,16 @@ Partial Public Class frmWUC211_Config
             lrstTemp = gdbTrab.OpenRecordset("LIN_Temp", RecordsetTypeEnum.dbOpenDynaset)
             ' A count larger than the grid's row count fails in this loop and ends in the generic
             ' error message.
-            For lintPontoAtual = 0 To lintPontoFinal
-                lrstTemp.AddNew()
-                lrstTemp.Fields("LININ").Value = dgViewLin.Rows(lintPontoAtual).Cells(1).Value
-                lrstTemp.Fields("LINOUT").Value = dgViewLin.Rows(lintPontoAtual).Cells(2).Value
-                lrstTemp.Update()
-            Next lintPontoAtual
-            lrstTemp.Close()
+            Try
+                For lintPontoAtual = 0 To lintPontoFinal
+                    lrstTemp.AddNew()
+                    lrstTemp.Fields("LININ").Value = dgViewLin.Rows(lintPontoAtual).Cells(1).Value
+                    lrstTemp.Fields("LINOUT").Value = dgViewLin.Rows(lintPontoAtual).Cells(2).Value
+                    lrstTemp.Update()
+                Next lintPontoAtual
+            Finally
+                lrstTemp.Close()
+            End Try
 
             ' faz a consulta
             lstrSQL = "SELECT * FROM LIN_Temp ORDER BY LININ ASC ;"
@@ -582,26 +587,29 @@ Partial Public Class frmWUC211_Config
             ' Create the fields.
             lfldTemp = New DAO.Field()
             lfldTemp.Name = "LININ"
-            lfldTemp.Type = DAO.DataTypeEnum.dbInteger
-            lfldTemp.Size = 2
+            lfldTemp.Type = DAO.DataTypeEnum.dbSingle
+            lfldTemp.Size = 4
             ldbTemp.Fields.Append(lfldTemp)
 
             lfldTemp = New DAO.Field()
             lfldTemp.Name = "LINOUT"
-            lfldTemp.Type = DAO.DataTypeEnum.dbInteger
-            lfldTemp.Size = 2
+            lfldTemp.Type = DAO.DataTypeEnum.dbSingle
+            lfldTemp.Size = 4
             ldbTemp.Fields.Append(lfldTemp)
 
             gdbTrab.TableDefs.Append(ldbTemp)
 
             lrstTemp = gdbTrab.OpenRecordset("LIN_Temp", RecordsetTypeEnum.dbOpenDynaset)
-            For lintPontoAtual = 0 To lintPontoFinal
-                lrstTemp.AddNew()
-                lrstTemp.Fields("LININ").Value = dgViewLin.Rows(lintPontoAtual).Cells(1).Value
-                lrstTemp.Fields("LINOUT").Value = dgViewLin.Rows(lintPontoAtual).Cells(2).Value
-                lrstTemp.Update()
-            Next lintPontoAtual
-            lrstTemp.Close()
+            Try
+                For lintPontoAtual = 0 To lintPontoFinal
+                    lrstTemp.AddNew()
+                    lrstTemp.Fields("LININ").Value = dgViewLin.Rows(lintPontoAtual).Cells(1).Value
+                    lrstTemp.Fields("LINOUT").Value = dgViewLin.Rows(lintPontoAtual).Cells(2).Value
+                    lrstTemp.Update()
+                Next lintPontoAtual
+            Finally
+                lrstTemp.Close()
+            End Try
 
             ' faz a consulta
             lstrSQL = "SELECT * FROM LIN_Temp ORDER BY LININ DESC ;"
