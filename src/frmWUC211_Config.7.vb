@@ -70,14 +70,17 @@ Partial Public Class frmWUC211_Config
             rsLin = gdbTrab.OpenRecordset("LIN_Temp", RecordsetTypeEnum.dbOpenDynaset)
 
             ' An end point past the last grid row throws here and also ends in the outer catch.
-            For index = InicioVetor To FimVetor
-                rsLin.AddNew()
+            Try
+                For index = InicioVetor To FimVetor
+                    rsLin.AddNew()
 
-                rsLin.Fields("LININ").value = dgViewLin.Rows(index).Cells(1).Value
-                rsLin.Fields("LINOUT").value = dgViewLin.Rows(index).Cells(2).Value
-                rsLin.Update()
-            Next
-            rsLin.Close()
+                    rsLin.Fields("LININ").value = dgViewLin.Rows(index).Cells(1).Value
+                    rsLin.Fields("LINOUT").value = dgViewLin.Rows(index).Cells(2).Value
+                    rsLin.Update()
+                Next
+            Finally
+                rsLin.Close()
+            End Try
 
             ' Ordena a tabela pela linha de saída
             Dim rsLin1 As DAO.Recordset
