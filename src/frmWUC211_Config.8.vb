@@ -70,13 +70,16 @@ Partial Public Class frmWUC211_Config
             rs = gdbTrab.OpenRecordset("LIN_Temp", DAO.RecordsetTypeEnum.dbOpenDynaset)
             ' If the chosen point is past the last grid row, Rows(i) throws and the outer handler
             ' reports it. The rows copied so far stay in the table.
-            For i As Integer = 0 To intPontoFinal
-                rs.AddNew()
-                rs.Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
-                rs.Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
-                rs.Update(, False)
-            Next
-            rs.Close()
+            Try
+                For i As Integer = 0 To intPontoFinal
+                    rs.AddNew()
+                    rs.Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
+                    rs.Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
+                    rs.Update(, False)
+                Next
+            Finally
+                rs.Close()
+            End Try
 
 
             Dim strSQL As String
@@ -151,13 +154,16 @@ Partial Public Class frmWUC211_Config
             Dim rs As DAO.Recordset
             rs = gdbTrab.OpenRecordset("LIN_Temp", DAO.RecordsetTypeEnum.dbOpenDynaset)
 
-            For i As Integer = 0 To intPontoFinal
-                rs.AddNew()
-                rs.Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
-                rs.Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
-                rs.Update(, False)
-            Next
-            rs.Close()
+            Try
+                For i As Integer = 0 To intPontoFinal
+                    rs.AddNew()
+                    rs.Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
+                    rs.Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
+                    rs.Update(, False)
+                Next
+            Finally
+                rs.Close()
+            End Try
 
 
             Dim strSQL As String
