@@ -171,7 +171,7 @@ Public Class frmWUC211_RepGrafLin
         Dim p As New NDataPoint()
         series.AddDataPoint(p)
 
-        For nIndex As Int16 = 0 To series.GetDataPointCount() - 1
+        For nIndex As Int16 = 0 To series.GetDataPointCount() - 2
             Dim aa As Single = CSng(series.Values(nIndex))
         Next
 
@@ -182,7 +182,7 @@ Public Class frmWUC211_RepGrafLin
         data.Add(tiposeries.Labels, DataSeriesMask.Label)
 
         dgViewLin.Rows.Clear()
-        For i As Int16 = 0 To tiposeries.GetDataPointCount() - 1
+        For i As Int16 = 0 To tiposeries.GetDataPointCount() - 2
             ' Math.Round uses round-half-to-even by default, so 2.5 becomes 2 and 3.5 becomes 4.
             Dim xx As Single = Math.Round(tiposeries.XValues(i), 0)
             Dim yy As Single = Math.Round(tiposeries.Values(i), 0)
@@ -274,9 +274,11 @@ Public Class frmWUC211_RepGrafLin
 
                 If nCurrent < m_maxData Then
                     ' Index m_maxData - m_minData is the last row. Example: window 1..10 removes
-                    ' row 9. Only one row is removed, so each change is taken as a single step.
-                    dgViewLin.Rows.RemoveAt(Convert.ToInt32(m_maxData - m_minData))
-                    m_maxData = nCurrent
+                    ' row 9. One row is removed per step down to the new final point.
+                    Do While nCurrent < m_maxData
+                        dgViewLin.Rows.RemoveAt(Convert.ToInt32(m_maxData - m_minData))
+                        m_maxData -= 1
+                    Loop
                     ChangeData()
                 Else
                     If nCurrent > m_maxData Then
@@ -285,10 +287,15 @@ Public Class frmWUC211_RepGrafLin
                         Dim lin(2) As String
 
                         ' The new final point N comes from config row N - 1.
-                        lin(0) = dgView.Rows(Convert.ToInt32(nCurrent - 1)).Cells(0).Value
-                        lin(1) = dgView.Rows(Convert.ToInt32(nCurrent - 1)).Cells(1).Value
-                        lin(2) = dgView.Rows(Convert.ToInt32(nCurrent - 1)).Cells(2).Value
-                        dgViewLin.Rows.Add(lin)
+                        ' Mono raises CellValueChanged for each added row; the chart is redrawn once all are in.
+                        RemoveHandler dgViewLin.CellValueChanged, AddressOf dgViewLin_CellValueChanged
+                        For k As Integer = Convert.ToInt32(m_maxData) To Convert.ToInt32(nCurrent - 1)
+                            lin(0) = dgView.Rows(k).Cells(0).Value
+                            lin(1) = dgView.Rows(k).Cells(1).Value
+                            lin(2) = dgView.Rows(k).Cells(2).Value
+                            dgViewLin.Rows.Add(lin)
+                        Next
+                        AddHandler dgViewLin.CellValueChanged, AddressOf dgViewLin_CellValueChanged
                         m_maxData = nCurrent
                         ChangeData()
                         dgView = Nothing
@@ -306,9 +313,11 @@ Public Class frmWUC211_RepGrafLin
             If m_bInitOk Then
 
                 If nCurrent > m_minData Then
-                    ' Raising the start point drops the first row, which is the lowest point.
-                    dgViewLin.Rows.RemoveAt(0)
-                    m_minData = nCurrent
+                    ' Raising the start point drops the first rows, the lowest points.
+                    Do While nCurrent > m_minData
+                        dgViewLin.Rows.RemoveAt(0)
+                        m_minData += 1
+                    Loop
                     ChangeData()
                 Else
                     If nCurrent < m_minData Then
@@ -316,10 +325,15 @@ Public Class frmWUC211_RepGrafLin
                         Dim dgView As DataGridView = frmWUC211_Config.dgViewLin
                         Dim lin(2) As String
 
-                        lin(0) = dgView.Rows(Convert.ToInt32(nCurrent - 1)).Cells(0).Value
-                        lin(1) = dgView.Rows(Convert.ToInt32(nCurrent - 1)).Cells(1).Value
-                        lin(2) = dgView.Rows(Convert.ToInt32(nCurrent - 1)).Cells(2).Value
-                        dgViewLin.Rows.Add(lin)
+                        ' Mono raises CellValueChanged for each added row; the chart is redrawn once all are in.
+                        RemoveHandler dgViewLin.CellValueChanged, AddressOf dgViewLin_CellValueChanged
+                        For k As Integer = Convert.ToInt32(nCurrent - 1) To Convert.ToInt32(m_minData - 2)
+                            lin(0) = dgView.Rows(k).Cells(0).Value
+                            lin(1) = dgView.Rows(k).Cells(1).Value
+                            lin(2) = dgView.Rows(k).Cells(2).Value
+                            dgViewLin.Rows.Add(lin)
+                        Next
+                        AddHandler dgViewLin.CellValueChanged, AddressOf dgViewLin_CellValueChanged
 
                         With dgViewLin
                             ' Moves each old row from the front to the end once, so the new lower
