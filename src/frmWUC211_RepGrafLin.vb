@@ -155,15 +155,13 @@ Partial Public Class frmWUC211_RepGrafLin
     Public Sub NovoXY()
 
         Dim y As Int32 = Windows.Forms.Cursor.Position.X
-        If m_ChartControl.Controller.Selection.SelectedObjects.Count = 1 Then
+        If m_ChartControl.Controller.Selection.SelectedObjects.Count = 1 AndAlso TypeOf m_ChartControl.Controller.Selection.SelectedObjects(0) Is Nevron.Chart.NDataPoint Then
             Dim dtPt As Nevron.Chart.NDataPoint = CType(m_ChartControl.Controller.Selection.SelectedObjects(0), Nevron.Chart.NDataPoint)  'Seleciona apenas 1 registro
 
             Dim dtPtIdx As Int16 = dtPt.IndexInSeries
             System.Diagnostics.Debug.WriteLine(String.Format("X:{0} Y:{1}", dtPt(Nevron.Chart.DataPointValue.XValue), dtPt(Nevron.Chart.DataPointValue.Value)))
         End If
         Dim series As NSeries = m_ChartControl.Charts(0).Series(0)
-        Dim dp As New NDataPoint
-        series.AddDataPoint(dp)
 
         Dim maxData As Int32 = series.GetDataPointCount - 1
         For j As Int16 = 0 To maxData
@@ -259,8 +257,8 @@ Partial Public Class frmWUC211_RepGrafLin
     End Sub
 
     ''' <summary>
-    ''' Handles only a change of one step at a time: it either removes the last row (index m_maxData
-    ''' - m_minData) or appends config row NumValue. For example, in range 1..10, lowering the final
+    ''' Handles a change of any size: it removes last rows (index m_maxData - m_minData) one at a
+    ''' time, or appends config rows up to NumValue. For example, in range 1..10, lowering the final
     ''' value to 9 removes grid row 9.
     ''' </summary>
     Private Sub nUDNumReg_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nUDNumFinalReg.ValueChanged
@@ -275,14 +273,22 @@ Partial Public Class frmWUC211_RepGrafLin
             If m_bInitOk Then
                 If NumValue < m_maxData Then
 
-                    Me.dgViewLin.Rows.RemoveAt(m_maxData - m_minData)
-                    m_maxData = NumValue
+                    Do While NumValue < m_maxData
+                        Me.dgViewLin.Rows.RemoveAt(m_maxData - m_minData)
+                        m_maxData -= 1
+                    Loop
                     ChangeData()
                 ElseIf NumValue > m_maxData Then
                     With frmWUC211_Config.dgViewLin
-                        Dim parm As String() = {.Rows(NumValue - 1).Cells(0).Value, .Rows(NumValue - 1).Cells(1).Value, .Rows(NumValue - 1).Cells(2).Value}
-                        dgViewLin.Rows.Add(parm)
-                        m_maxData = NumValue
+                        ' Mono raises CellValueChanged for each added row, so the chart is redrawn
+                        ' once every row is in.
+                        m_bInitOk = False
+                        Do While NumValue > m_maxData
+                            m_maxData += 1
+                            Dim parm As String() = {.Rows(m_maxData - 1).Cells(0).Value, .Rows(m_maxData - 1).Cells(1).Value, .Rows(m_maxData - 1).Cells(2).Value}
+                            dgViewLin.Rows.Add(parm)
+                        Loop
+                        m_bInitOk = True
                         ChangeData()
 
                     End With
