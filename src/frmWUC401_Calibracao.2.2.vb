@@ -208,9 +208,9 @@ Partial Public Class frmWUC401_Calibracao
                                     idata = Asc(Mid(CmdRcvDado, 8, 1)) * 256 + Asc(Mid(CmdRcvDado, 9, 1))
                                     Dim iMaxValue As Integer = 0
                                     ' The upper limit for this channel follows the firmware read
-                                    ' at the start: 135 when iFirmVersion >= 1 and iRevision >= 2,
-                                    ' otherwise 35. The lower limit stays at -100.
-                                    If iFirmVersion >= 1 And iRevision >= 2 Then
+                                    ' at the start: 135 when iFirmVersion > 1, or iFirmVersion = 1
+                                    ' and iRevision >= 2, otherwise 35. The lower limit stays at -100.
+                                    If (iFirmVersion > 1) Or (iFirmVersion = 1 And iRevision >= 2) Then
                                         iMaxValue = 135
                                     Else
                                         iMaxValue = 35
