@@ -51,6 +51,7 @@ Partial Public Class frmWUC401_Calibracao
             Loop
         Else
             ' An empty result returns False with the grid already cleared.
+            rdoSaidas.Close()
             GoTo quit_funBlnUpdateRegCalib
         End If
 
