@@ -220,10 +220,10 @@ Partial Public Class frmWUC401_Calibracao
                                 Case 5
                                     bytVAlorConverter = Asc(Mid(strResposta, 8, 1)) * 256 + Asc(Mid(strResposta, 9, 1))
                                     Dim bytFundoEscala As Integer = 00
-                                    ' Both parts must hold. Version 1.2 allows up to 135, while
+                                    ' Version 1.2 and later allow up to 135, while
                                     ' 1.1 allows only 35. The lower limit stays at -100 whatever
                                     ' the version.
-                                    If intMajor2 >= 1 And intMinor2 >= 2 Then
+                                    If intMajor2 > 1 Or (intMajor2 = 1 And intMinor2 >= 2) Then
                                         bytFundoEscala = 135
                                     Else
                                         bytFundoEscala = 35
