@@ -193,12 +193,12 @@ Partial Public Class frmWUC401_Calibracao
             'redimensiona a estrutura
             ReDim Preserve gAsyncCmmdSend(lintAux)
             'monta comando salvar calibração
-            lstrAux = Chr(gbytID) & "@" & Chr(gintSenhaCalibWUC401 \ 256) & Chr(gintSenhaCalibWUC401 Mod 256) & Chr(20) & vbNullChar & vbNullChar
+            lstrAux = Chr(gbytID) & "@" & Chr(gintSenhaCalibWUC401 \ 256) & Chr(gintSenhaCalibWUC401 Mod 256) & Chr(20) & vbNullChar & vbNullChar & vbNullChar
             'recupera o comando
             gAsyncCmmdSend(lintAux).Buffer = lstrAux
             gAsyncCmmdSend(lintAux).TimeOut = 1000
-            ' The save frame ends with two null bytes instead of three, so its buffer is seven
-            ' characters long against eight for the other commands.
+            ' The save frame ends with three null bytes, so its buffer is eight characters long,
+            ' the same as the other commands.
             gAsyncCmmdSend(lintAux).CommandIndex = 316
         End If
     End Sub
