@@ -98,9 +98,6 @@ Partial Public Class frmWUC401_Calibracao
         Dim intTemp As Integer = 0
 
         If gintOnLineStatus And 1 Then
-            lngARRCount = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngARRCount)
-
             ' An empty or non-numeric entry shows the same message and returns without setting the
             ' command.
             If Me.txtPT100_1Temp_In.Text.Length > 0 Then
@@ -119,6 +116,8 @@ Partial Public Class frmWUC401_Calibracao
 
             ' One null, then the two temperature bytes, keeping the eight-character frame of the
             ' span commands.
+            lngARRCount = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngARRCount)
             strMsg = Chr(gbytID) & "@" & Chr(gintSenhaCalibWUC401 \ 256) & Chr(gintSenhaCalibWUC401 Mod 256) & Chr(37) & vbNullChar & strTemp
 
             gAsyncCmmdSend(lngARRCount).Buffer = strMsg
