@@ -91,9 +91,6 @@ Partial Public Class frmWUC401_Calibracao
         strBuffer = ""
 
         If (gintOnLineStatus And 1) Then
-            lngIndex = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngIndex)
-
             sngValuePT100_1Temp = 0
             Dim strBufferPt100_1 As String = ""
             Dim lngVarLong1 As Integer = 0
@@ -118,6 +115,9 @@ Partial Public Class frmWUC401_Calibracao
                 MsgBox(GetStrings(250 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
+
+            lngIndex = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngIndex)
 
             ' Same header as the span commands, with subcommand 37, one zero byte, then the two
             ' temperature bytes, high byte first.
