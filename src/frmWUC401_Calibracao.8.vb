@@ -32,6 +32,7 @@ Partial Public Class frmWUC401_Calibracao
         strsql = "SELECT * FROM [" & strNameDataBase & "_Modbus] WHERE Pertence = -1 Order by Offset ASC; "
         resultset = gdbTrab.OpenRecordset(strsql, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
+        Try
         ' With no matching rows the grid stays empty and the function returns False.
         If resultset.EOF = False Then
             i = 0
@@ -48,10 +49,12 @@ Partial Public Class frmWUC401_Calibracao
                 resultset.MoveNext()
                 i = i + 1
             Loop
-            resultset.Close()
             dgCalibSaidas.Refresh()
             funBlnUpdateRegCalib = True
         End If
+        Finally
+            resultset.Close()
+        End Try
     End Function
 
     Private Sub frmWUC401_Calibration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -108,6 +111,9 @@ Partial Public Class frmWUC401_Calibracao
         ' Every queued entry with CommandIndex 304 is sent in turn, not just the first.
         For J = 0 To UBound(gAsyncCmmdSend)
             If gAsyncCmmdSend(J).CommandIndex = 304 Then
+                ' Each queued entry must be acknowledged before success is reported again.
+                If FunBln_WUC401_SendSenhaCalibrar Then gintOnLineStatus = gintOnLineStatus And (Not 8)
+                FunBln_WUC401_SendSenhaCalibrar = False
 
                 'aqui irei controlar os diversos botoes de Commando Com que podem existir na tela
                 cmdSalvar.Enabled = False
