@@ -52,8 +52,9 @@ Partial Public Class frmWMT305_Config
                 cmbPontoDecimal.SelectedIndex = sngTemp
                 fintPDecimal = sngTemp
             Else
-                ' If the decimal point is missing, it falls back to no decimals and, unlike the
-                ' other settings, does not clear the result.
+                ' If the decimal point is missing, it falls back to no decimals and clears the
+                ' result.
+                FunBlnUpdateControlsWMT305 = False
                 cmbPontoDecimal.SelectedIndex = 0
                 fintPDecimal = 0
             End If
@@ -350,7 +351,7 @@ Partial Public Class frmWMT305_Config
 
             Else
                 FunBlnUpdateControlsWMT305 = False
-                chkEntradaDigital.Checked = False
+                optEntradaDigital.Checked = False
             End If
 
             ''Frequência
