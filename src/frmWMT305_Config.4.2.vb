@@ -485,8 +485,8 @@ Partial Public Class frmWMT305_Config
                 FunBlnUpdateControlsWMT305 = False
             End If
 
-            ' Only codes 38 and 39 load the data-logger packet count and interval.
-            If mintCodEqui = 38 Or mintCodEqui = 39 Then
+            ' Codes 38, 39, 41 and 42, which keep the data-logger tab, load its packet count and interval.
+            If mintCodEqui = 38 Or mintCodEqui = 39 Or mintCodEqui = 41 Or mintCodEqui = 42 Then
                 'QUANTIDADE DE DADOS PARA O REGISTRO NO DATALOGGER
                 mstrSQL = "SELECT * FROM [" & mstrNomeEqui & "_Config] WHERE Mnemonico = " & "'PLOG'" & " ;"
                 msngControleConfig = Mod_DataBase.MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", mstrSQL, "Mnemonico")
