@@ -73,7 +73,7 @@ fim:
 
     ''' <summary>
     ''' Saves the second output range as RTTYP2, where index 1 stores 1 and anything else stores 0.
-    ''' It returns False only when an exception is thrown.
+    ''' It returns False when the update fails or an exception is thrown.
     ''' </summary>
     Public Function FunblnSaveDBCtrlRetrans_2(ByVal pintPDecimal As Integer) As Boolean
 
@@ -93,7 +93,7 @@ fim:
 
             If (MDBFunInt_UpdateConfigWMT305("RTTYP2", byAuxMax) > 0) Then
             Else
-                blnError = True
+                blnRetorno = False
             End If
 
         Catch ex As Exception
