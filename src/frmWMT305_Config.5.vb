@@ -251,12 +251,13 @@ Partial Public Class frmWMT305_Config
         If (pintVlrSGERA And CLng(2 ^ 3)) = CByte(CLng(2 ^ 3)) Then
             picStatusAutoLimpante.BackColor = Color.Lime
             lblAutoLimpante.Text = "Sistema Ligado"
-            ' Builds a new Font from the current one so only the style changes.
-            lblAutoLimpante.Font = New Drawing.Font(lblAutoLimpante.Font, FontStyle.Bold)
+            ' Builds a new Font from the current one so only the style changes, and only when the
+            ' style changes, so that repeated polls do not make a font each time.
+            If lblAutoLimpante.Font.Style <> FontStyle.Bold Then lblAutoLimpante.Font = New Drawing.Font(lblAutoLimpante.Font, FontStyle.Bold)
         Else
             picStatusAutoLimpante.BackColor = SystemColors.Control
             lblAutoLimpante.Text = "Sistema Desligado"
-            lblAutoLimpante.Font = New Drawing.Font(lblAutoLimpante.Font, FontStyle.Regular)
+            If lblAutoLimpante.Font.Style <> FontStyle.Regular Then lblAutoLimpante.Font = New Drawing.Font(lblAutoLimpante.Font, FontStyle.Regular)
         End If
 
         Me.Refresh()
