@@ -75,8 +75,8 @@ Partial Public Class frmWMT305_Config
         Point_Defasagem_RF2.BorderStyle.Color = Color.DarkBlue
         Point_Defasagem_RF2.DataLabelStyle.Visible = False
         Point_Defasagem_RF2.UseXValues = True
-        ' The fit runs at load only while optSinalDefasagem_RF1 is checked.
-        If optSinalDefasagem_RF1.Checked = True Then RegressaoDefasagem_RF2()
+        ' The fit runs at load only while optSinalDefasagem_RF2 is checked.
+        If optSinalDefasagem_RF2.Checked = True Then RegressaoDefasagem_RF2()
         ChartControl_Defasagem_RF2.Controller.Tools.Add(New NTooltipTool)
     End Sub
 
