@@ -287,7 +287,7 @@ Partial Public Class frmWMT305_Config
                 'Valor atual de R² é maior que o valor anterior
                 If R2_RF2 > R2_Max_RF2 Then
                     'Atualiza o maior valor de R²
-                    R2_Max_RF2 = CType(R22_RF2, Single)
+                    R2_Max_RF2 = R2_RF2
                     'Atualiza o ID do tipo de Curva correspondente ao maior R², obtido na iteração atual
                     EqSucesso_RF2 = ix3_RF2
                 End If
@@ -308,8 +308,8 @@ Partial Public Class frmWMT305_Config
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & Eq_SelecRF2, MsgBoxStyle.Information)
             ' The fallback index Eq_SelecRF2 - 1 stands for order Eq_SelecRF2, the point count
-            ' minus one.
-            cmbTipoEqLinear_DEF_RF2.SelectedIndex = Eq_SelecRF2 - 1
+            ' minus one, kept within the combo's entries.
+            cmbTipoEqLinear_DEF_RF2.SelectedIndex = Math.Max(-1, Math.Min(Eq_SelecRF2 - 1, cmbTipoEqLinear_DEF_RF2.Items.Count - 1))
         End Try
         Return bln_sucesso
     End Function
