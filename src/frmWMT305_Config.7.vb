@@ -125,14 +125,13 @@ Partial Public Class frmWMT305_Config
                 sSquared = GoodnessOfFit.CoefficientOfDetermination(fbrix_atenEstimado, fbrix_Aten)
                 flo_CoefR2 = Math.Round(sSquared, 5)
 
-                ' flo_CoefR2 is rounded to five places, but the stored best is the unrounded value
-                ' and the test is strict, so a higher order must beat it by a margin. Example:
-                ' order 1 at 0.999991 and order 2 at 0.999994, which rounds to 0.99999, is not
-                ' greater, so order 1 stays. An order equal to the point count minus one passes
-                ' through every point, so with three or four points the highest tested order
-                ' normally reaches 1.
+                ' flo_CoefR2 is rounded to five places and so is the stored best, and the test is
+                ' strict, so on a tie the lower order stays. Example: order 1 at 0.999991 and
+                ' order 2 at 0.999994 both round to 0.99999, so order 1 stays. An order equal to
+                ' the point count minus one passes through every point, so with three or four
+                ' points the highest tested order normally reaches 1.
                 If flo_CoefR2 > flo_CoefR2_MelhorCurva Then
-                    flo_CoefR2_MelhorCurva = sSquared
+                    flo_CoefR2_MelhorCurva = flo_CoefR2
                     flo_R2_MelhorCurva = iIteradaoCurva
                 End If
             Next iIteradaoCurva
@@ -148,10 +147,10 @@ Partial Public Class frmWMT305_Config
         Catch ex As Exception
             Dim strErro As String = ""
             ' On any exception the function returns False and the combo is moved to index iSeeCur1
-            ' - 1, that is order iSeeCur1.
+            ' - 1, that is order iSeeCur1, kept within the combo's entries.
             MsgBox(Err.Description, vbExclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & iSeeCur1, vbInformation)
-            cmbTipoEqLinear_ATEN.SelectedIndex = iSeeCur1 - 1
+            cmbTipoEqLinear_ATEN.SelectedIndex = Math.Max(-1, Math.Min(iSeeCur1 - 1, cmbTipoEqLinear_ATEN.Items.Count - 1))
         End Try
 
     End Function
@@ -177,6 +176,7 @@ Partial Public Class frmWMT305_Config
 
             'Limpar o array
             Point_Atenuacao.Values.Clear()
+            Point_Atenuacao.XValues.Clear()
 
             For i As Integer = 0 To iSeeCur1
                 ReDim Preserve fAten(i)
@@ -315,7 +315,7 @@ Partial Public Class frmWMT305_Config
             MsgBox(Err.Description, vbExclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & iSeeCur1, vbInformation)
             ' Same fallback as in the best-curve search: index iSeeCur1 - 1.
-            cmbTipoEqLinear_ATEN.SelectedIndex = iSeeCur1 - 1
+            cmbTipoEqLinear_ATEN.SelectedIndex = Math.Max(-1, Math.Min(iSeeCur1 - 1, cmbTipoEqLinear_ATEN.Items.Count - 1))
         End Try
     End Sub
 
@@ -339,6 +339,7 @@ Partial Public Class frmWMT305_Config
 
             'Limpar o array
             Point_Atenuacao_RF2.Values.Clear()
+            Point_Atenuacao_RF2.XValues.Clear()
 
             For i As Integer = 0 To iSeeCur1
                 ReDim Preserve fAten_RF2(i)
@@ -467,7 +468,7 @@ Partial Public Class frmWMT305_Config
             Dim strErro As String = ""
             MsgBox(Err.Description, vbExclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & iSeeCur1, vbInformation)
-            cmbTipoEqLinear_ATEN_RF2.SelectedIndex = iSeeCur1 - 1
+            cmbTipoEqLinear_ATEN_RF2.SelectedIndex = Math.Max(-1, Math.Min(iSeeCur1 - 1, cmbTipoEqLinear_ATEN_RF2.Items.Count - 1))
         End Try
     End Sub
 
