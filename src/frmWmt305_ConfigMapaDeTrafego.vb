@@ -77,6 +77,7 @@ Partial Public Class frmWMT305_Config
             End If
 
             Me.Point_Defasagem.Values.Clear()
+            Me.Point_Defasagem.XValues.Clear()
 
             'Determino os arrays que serão utilizados para regressão e cálculo de r2
             For i = 0 To ordemPolinomial
@@ -210,7 +211,7 @@ Partial Public Class frmWMT305_Config
 
             ' This picks the highest order the points fix exactly. With 3 data rows
             ' ordemPolinomial is 2, and index 1 selects order 2.
-            Me.cmbTipoEqLinear_DEF.SelectedIndex = ordemPolinomial - 1
+            Me.cmbTipoEqLinear_DEF.SelectedIndex = Math.Max(-1, Math.Min(ordemPolinomial - 1, Me.cmbTipoEqLinear_DEF.Items.Count - 1))
 
         End Try
 
@@ -267,6 +268,7 @@ Partial Public Class frmWMT305_Config
 
             ''Limpando pontos
             Me.Point_Defasagem_RF2.Values.Clear()
+            Me.Point_Defasagem_RF2.XValues.Clear()
 
             'Determino os arrays que serão utilizados para regressão e cálculo de r2
             For i = 0 To ordemPolinomial
@@ -387,7 +389,7 @@ Partial Public Class frmWMT305_Config
             MsgBox("Será alterada a ordem do polinômio para ordem: " & ordemPolinomial, MsgBoxStyle.Information)
 
 
-            Me.cmbTipoEqLinear_DEF_RF2.SelectedIndex = ordemPolinomial - 1
+            Me.cmbTipoEqLinear_DEF_RF2.SelectedIndex = Math.Max(-1, Math.Min(ordemPolinomial - 1, Me.cmbTipoEqLinear_DEF_RF2.Items.Count - 1))
 
         End Try
 
@@ -499,7 +501,7 @@ Partial Public Class frmWMT305_Config
 
                 'Armazeno maior R2
                 If (r2Correlation > r2) Then
-                    r2 = r
+                    r2 = r2Correlation
                     ordemFit_R2maior = ordemFit
                 End If
 
@@ -529,7 +531,7 @@ Partial Public Class frmWMT305_Config
 
             ' Points the combo at order ordemPolinomial, the highest the data rows fix exactly;
             ' the function still returns False.
-            Me.cmbTipoEqLinear_ATEN_RF2.SelectedIndex = ordemPolinomial - 1
+            Me.cmbTipoEqLinear_ATEN_RF2.SelectedIndex = Math.Max(-1, Math.Min(ordemPolinomial - 1, Me.cmbTipoEqLinear_ATEN_RF2.Items.Count - 1))
 
         End Try
 
