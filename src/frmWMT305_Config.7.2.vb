@@ -162,7 +162,7 @@ Partial Public Class frmWMT305_Config
             ' index numrow - 1.
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & numrow, MsgBoxStyle.Information)
-            cmbTipoEqLinear_DEF_RF2.SelectedIndex = numrow - 1
+            cmbTipoEqLinear_DEF_RF2.SelectedIndex = Math.Max(-1, Math.Min(numrow - 1, cmbTipoEqLinear_DEF_RF2.Items.Count - 1))
         End Try
 
     End Function
@@ -273,7 +273,7 @@ Partial Public Class frmWMT305_Config
 
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & numrow, MsgBoxStyle.Information)
-            cmbTipoEqLinear_DEF.SelectedIndex = numrow - 1
+            cmbTipoEqLinear_DEF.SelectedIndex = Math.Max(-1, Math.Min(numrow - 1, cmbTipoEqLinear_DEF.Items.Count - 1))
         End Try
     End Function
 
@@ -432,7 +432,7 @@ Partial Public Class frmWMT305_Config
 
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & numrow, MsgBoxStyle.Information)
-            cmbTipoEqLinear_DEF.SelectedIndex = numrow - 1
+            cmbTipoEqLinear_DEF.SelectedIndex = Math.Max(-1, Math.Min(numrow - 1, cmbTipoEqLinear_DEF.Items.Count - 1))
 
         End Try
 
