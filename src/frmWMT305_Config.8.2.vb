@@ -48,7 +48,7 @@ Partial Public Class frmWMT305_Config
                 value = 4
             End If
 
-            Me.Point_Defasagem_RF2.Values.Clear()
+            Me.Point_Defasagem_RF2.ClearDataPoints()
 
             'Setando os novos valores
             For i = 0 To lngRowPosUntil
