@@ -30,6 +30,16 @@ Partial Public Class frmWMT305_Config
     ''' after it.
     ''' </summary>
     Public Sub Sub_SalvaCoeficientesATEN_RF2()
+        ' Confere as caixas lidas para o grau escolhido antes de zerar os coeficientes
+        Dim grauATEN_RF2 As Integer = Me.cmbTipoEqLinear_ATEN_RF2.SelectedIndex
+        If grauATEN_RF2 < 0 Or grauATEN_RF2 > 3 Then grauATEN_RF2 = 0
+        Dim caixasATEN_RF2() As System.Windows.Forms.Control = {Me.txtCoef_a_Aten_RF2, Me.txtCoef_b_Aten_RF2, Me.txtCoef_c_Aten_RF2, Me.txtCoef_d_Aten_RF2, Me.txtCoef_e_Aten_RF2}
+        For k As Integer = 0 To grauATEN_RF2 + 1
+            If Not IsNumeric(caixasATEN_RF2(k).Text) Then
+                MsgBox("Coeficiente inválido: """ & caixasATEN_RF2(k).Text & """. Os coeficientes não foram gravados.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+        Next k
 
         'Atualiza os valores de Offset do grafico
         '*******************************************************
@@ -130,8 +140,8 @@ Partial Public Class frmWMT305_Config
 
 
         ' Each text box is turned into a Single by Visual Basic's implicit string conversion,
-        ' which uses the current culture. Empty or non-numeric text throws, and any words written
-        ' before that point stay as written. Order 0 writes b and a. Order 1 adds c, order 2 adds
+        ' which uses the current culture. The boxes were checked as numeric before the reset,
+        ' so empty or non-numeric text leaves the stored words unchanged. Order 0 writes b and a. Order 1 adds c, order 2 adds
         ' d, and order 3 adds e. The words of an unused coefficient keep the zero from the reset
         ' at the top.
         If (ValorTempCoef = 0) Then
@@ -516,6 +526,16 @@ Partial Public Class frmWMT305_Config
     ''' value from an earlier save. No write result is checked.
     ''' </summary>
     Public Sub Sub_SalvaCoeficientesDEFA()
+        ' Confere as caixas lidas para o grau escolhido antes de zerar os coeficientes
+        Dim grauDEFA As Integer = Me.cmbTipoEqLinear_DEF.SelectedIndex
+        If grauDEFA < 0 Or grauDEFA > 3 Then grauDEFA = 0
+        Dim caixasDEFA() As System.Windows.Forms.Control = {Me.txtCoef_a_Def, Me.txtCoef_b_Def, Me.txtCoef_c_Def, Me.txtCoef_d_Def, Me.txtCoef_e_Def}
+        For k As Integer = 0 To grauDEFA + 1
+            If Not IsNumeric(caixasDEFA(k).Text) Then
+                MsgBox("Coeficiente inválido: """ & caixasDEFA(k).Text & """. Os coeficientes não foram gravados.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+        Next k
 
         'Atualiza os valores de Offset do grafico
         '*******************************************************
@@ -612,8 +632,8 @@ Partial Public Class frmWMT305_Config
         Dim ByteRealTemp() As Byte
         Dim valueHB As Integer = 0, valueLB As Integer = 0
 
-        ' Text from the _Def boxes converts to Single with the current culture and throws on empty
-        ' or non-numeric input, leaving earlier writes in place. Order 0 writes b and a, and each
+        ' Text from the _Def boxes converts to Single with the current culture; it was checked as
+        ' numeric before the reset, so nothing is written for bad input. Order 0 writes b and a, and each
         ' higher order adds one more coefficient, up to e at order 3.
         If (ValorTempCoef = 0) Then
 
