@@ -13,12 +13,21 @@ Partial Public Class frmWMT305_Config
     ''' Saves the phase-lag equalization type under TEQ2 and its coefficients as high/low word pairs
     ''' under COx2H/COx2L. All ten coefficient words are zeroed first, so words the chosen type does
     ''' not use stay 0 and nothing from an earlier, higher-order save is left behind. The zeroing
-    ''' and the TEQ2 write come before any check, so they persist even when the method returns early
-    ''' or throws. There is no Try here. CSng parses with the current culture and throws
-    ''' InvalidCastException on empty or non-numeric text. The words written up to that point stay
-    ''' in place and the error passes to the caller.
+    ''' and the TEQ2 write come before the grid check, so they persist even when the method returns
+    ''' early there. The boxes the type reads are checked as numeric first, so empty or
+    ''' non-numeric text shows a message and leaves every stored word as it was.
     ''' </summary>
     Public Sub Sub_SalvaCoeficientesDEFA_RF2()
+        ' Confere as caixas lidas para o grau escolhido antes de zerar os coeficientes
+        Dim grauDEFA_RF2 As Integer = Me.cmbTipoEqLinear_DEF_RF2.SelectedIndex
+        If grauDEFA_RF2 < 0 Or grauDEFA_RF2 > 3 Then grauDEFA_RF2 = 0
+        Dim caixasDEFA_RF2() As System.Windows.Forms.Control = {Me.txtCoef_a_Def_RF2, Me.txtCoef_b_Def_RF2, Me.txtCoef_c_Def_RF2, Me.txtCoef_d_Def_RF2, Me.txtCoef_e_Def_RF2}
+        For k As Integer = 0 To grauDEFA_RF2 + 1
+            If Not IsNumeric(caixasDEFA_RF2(k).Text) Then
+                MsgBox("Coeficiente inválido: """ & caixasDEFA_RF2(k).Text & """. Os coeficientes não foram gravados.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+        Next k
 
         '.........................................................................
         'FAZ O RESET DOS COEFICIENTES DE DEFASAGEM
