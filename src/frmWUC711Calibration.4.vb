@@ -292,9 +292,8 @@ Partial Public Class frmWUC711Calibration
 
         blnVerOK = FunGetFirmwareVersion(intVerMajor, intVerMinor, intVerRevision)
 
-        ' Major and minor are compared separately, so both must pass. A version such as 2.0 or 2.1
-        ' gets the 35 mV label.
-        If (intVerMajor >= 1) And (intVerMinor >= 2) Then
+        ' The version is compared as a whole: 1.2 and above, 2.0 included, get the 150 mV label.
+        If (intVerMajor > 1) Or ((intVerMajor = 1) And (intVerMinor >= 2)) Then
             gbSpanPT100Linha.Text = "Escala PT-100 150 mV - Linha"
         Else
             gbSpanPT100Linha.Text = "Escala PT-100 35 mV - Linha"
