@@ -12,6 +12,12 @@ Public Class frmWMT305_Dwl_Up
                 If frmWMT305_Config.dgViewAtenuacao_RF1.IsCurrentCellInEditMode = True Then
                     frmWMT305_Config.dgViewAtenuacao_RF1.EndEdit()
                 End If
+                If frmWMT305_Config.dgViewLinDefasagem_RF2.IsCurrentCellInEditMode = True Then
+                    frmWMT305_Config.dgViewLinDefasagem_RF2.EndEdit()
+                End If
+                If frmWMT305_Config.dgViewAtenuacao_RF2.IsCurrentCellInEditMode = True Then
+                    frmWMT305_Config.dgViewAtenuacao_RF2.EndEdit()
+                End If
 
                 ' If saving the configuration fails, the download is cancelled before any command
                 ' is queued.
