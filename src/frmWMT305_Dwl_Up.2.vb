@@ -19,6 +19,14 @@ Public Class frmWMT305_Dwl_Up
                     frmWMT305_Config.dgViewAtenuacao_RF1.EndEdit()
                 End If
 
+                If frmWMT305_Config.dgViewLinDefasagem_RF2.IsCurrentCellInEditMode Then
+                    frmWMT305_Config.dgViewLinDefasagem_RF2.EndEdit()
+                End If
+
+                If frmWMT305_Config.dgViewAtenuacao_RF2.IsCurrentCellInEditMode Then
+                    frmWMT305_Config.dgViewAtenuacao_RF2.EndEdit()
+                End If
+
                 If frmWMT305_Config.FunBlnSalvarConfigDB_WMT305() = False Then
                     ' A failed save is reported and the download command is not queued.
                     MsgBox(GetStrings(571 + gintLanguage), MsgBoxStyle.Critical)
