@@ -83,7 +83,11 @@ Module Mod_WMT305
                         frmWMT305_Dwl_Up.Show()
                     End If
                 End If
-                'salva dados de config
+                'salva dados de config, com a célula em edição dos grids já gravada
+                frmWMT305_Config.dgViewLinDefasagem_RF1.EndEdit()
+                frmWMT305_Config.dgViewAtenuacao_RF1.EndEdit()
+                frmWMT305_Config.dgViewLinDefasagem_RF2.EndEdit()
+                frmWMT305_Config.dgViewAtenuacao_RF2.EndEdit()
                 frmWMT305_Config.FunBlnSalvarConfigDB_WMT305()
                 Exit For
             End If
