@@ -999,7 +999,9 @@ Module Mod_WBT306
                             End If
                         End If
 
-                        'salva dados de config
+                        'salva dados de config, com a célula em edição dos grids já gravada
+                        .dgViewLinXS.EndEdit()
+                        .dgViewLinRS.EndEdit()
                         .FunBlnSalvarConfigDB_WBT306()
                     End With
                     ' The loop is left right after handling the form. Close and Show above change
