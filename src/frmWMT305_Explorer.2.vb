@@ -27,7 +27,7 @@ Public Class frmWMT305_Explorer
 
     ''' <summary>
     ''' The tree, the screen list and gstrucPropTela are all built from the TelasDef rows here. Any
-    ''' exception ends the method quietly and skips the remaining steps, including
+    ''' exception ends the method with an error message and skips the remaining steps, including
     ''' Sub_AtualizaArray.
     ''' </summary>
     Private Sub frmWMT305_Explorer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -115,6 +115,7 @@ Public Class frmWMT305_Explorer
 
         Catch ex As Exception
             Dim strError As String = Err.Description
+            MsgBox(strError, MsgBoxStyle.OKOnly + MsgBoxStyle.Critical)
 
         End Try
 
