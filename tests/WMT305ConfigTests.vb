@@ -109,4 +109,52 @@ Public Class WMT305ConfigTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Data logger of a WMT305 V3 (id 41): the screen shows the stored packet count and interval,
+    ''' and saving writes the edited count and keeps the interval.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLogger_V3MostraEGravaPacotesEIntervalo()
+        FechaTelas()
+        AbreModelo(41, "WMT305", 3)
+        DefineValor("WMT305_Config", "PLOG", 500)
+        DefineValor("WMT305_Config", "ILOG", 30)
+        Dim objTela As frmWMT305_Config = Garravel.My.MyProject.Forms.frmWMT305_Config
+        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+        Assert.Equal(500D, objTela.nUD_QtdePacotes.Value)
+        Assert.Equal(30D, objTela.nUDDataLoggerIntervalo.Value)
+
+        objTela.nUD_QtdePacotes.Value = 600
+        Assert.True(objTela.FunBlnSalvarConfigDB_WMT305())
+        Assert.Equal(600.0!, Valor("WMT305_Config", "PLOG"))
+        Assert.Equal(30.0!, Valor("WMT305_Config", "ILOG"))
+    End Sub
+
+    ''' <summary>
+    ''' RF1 attenuation curve: a reading edited in the grid refits the curve, and the chart's
+    ''' measured points stand at the grid's readings, the edited one included.
+    ''' </summary>
+    <Fact>
+    Public Sub Atenuacao_PontoEditadoRedesenhaNaLeituraNova()
+        Dim dgvGrade As DataGridView = mobjTela.dgViewAtenuacao_RF1
+        mobjTela.tabWMT305.SelectedTab = mobjTela.tabCalibration
+        mobjTela.tabLinPrm_RF1.SelectedTab = mobjTela.tabAtenuacao_RF1
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                mobjTela.cmbTipoEqLinear_ATEN.SelectedIndex = 0
+                For i As Integer = 0 To 2
+                    dgvGrade.Rows(i).Cells(1).Value = i + 1
+                    dgvGrade.Rows(i).Cells(2).Value = 2 * (i + 1)
+                Next
+                dgvGrade.Rows(0).Cells(1).Value = 5
+            End Sub))
+
+        Dim objPontos As Object = Nothing
+        For Each objSerie As Object In mobjTela.ChartControl_Atenuacao.Charts(0).Series
+            If objSerie.Name = "Brix medido" Then objPontos = objSerie
+        Next
+        Assert.Equal(3, objPontos.Values.Count)
+        Assert.Equal("5 2 3", String.Join(" ", Enumerable.Range(0, 3).Select(Function(i) CStr(objPontos.XValues(i)))))
+    End Sub
+
 End Class
