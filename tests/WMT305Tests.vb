@@ -763,6 +763,28 @@ Public Class WMT305TelasTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Temperature compensation, online with firmware 3.0: the automatic-compensation notice is
+    ''' shown in place of the manual coefficient box.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_Firmware3MostraOAvisoDeCompensacaoAutomatica()
+        Dim strVersao As String = Mod_Comm.gtypCmdLook.strFirmwareVersion
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "3.0.0"
+        Try
+            Using objDevice As New DispositivoStandIn(38, "--firmware 3.0.0")
+                NaCalibracao(0, Sub(objTela)
+                                    objTela.tabCalibracao.SelectedTab = objTela.tabCompTemp
+                                    objTela.tabCompTempAutoManual.SelectedTab = objTela.tabTempCompManual
+                                    Assert.True(objTela.lblTempCompAviso.Visible)
+                                    Assert.False(objTela.gbCoefCompTemp_1.Visible)
+                                End Sub)
+            End Using
+        Finally
+            Mod_Comm.gtypCmdLook.strFirmwareVersion = strVersao
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>
