@@ -327,10 +327,10 @@ Public Class frmWUC211_Chart
 
                 End If
 
-                rs.Close()
-                dbNewFile.Close()
-
             End If
+
+            rs.Close()
+            dbNewFile.Close()
 
             ' X is shown as a date from the OA value, and Y is rounded to three decimals, e.g.
             ' 12.34567 becomes 12.346.
@@ -340,6 +340,8 @@ Public Class frmWUC211_Chart
             fblnCameFromScroll = False
 
         Catch ex As Exception
+
+            fblnCameFromScroll = False
 
 
         End Try
@@ -380,7 +382,7 @@ Public Class frmWUC211_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ts As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             ' Checking an option or setting a counter here can raise its CheckedChanged or
             ' ValueChanged handler, which calls SubUpdateScalaTempoX and rebuilds the paging view.
@@ -541,7 +543,7 @@ Public Class frmWUC211_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ts As TimeSpan = ldtFinal - ldtInicial
 
             If Abs(ts.Days) > 0 Then
                 optDias.Checked = True
@@ -762,6 +764,8 @@ Public Class frmWUC211_Chart
         Dim lstrSQL As String = ""
         Dim lsngNewValor As Single = 0
         Err.Clear()
+        Dim dbNewFile As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
 
         Try
 
@@ -771,9 +775,8 @@ Public Class frmWUC211_Chart
 
             Dim lintIndexTotal As Integer = 0
 
-            Dim dbNewFile As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            dbNewFile = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
             lstrSQL = "SELECT * FROM " & "[" & lstrNome & "_grafico]" & " ORDER BY IndexTotal ASC;"
-            Dim rs As DAO.Recordset
             rs = dbNewFile.OpenRecordset(lstrSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             If rs.EOF = False Then
@@ -872,11 +875,12 @@ Public Class frmWUC211_Chart
 
             End If
 
-            rs.Fields("Date_Time").Value = Date.Now
+            Dim ldtAgora As Date = Date.Now
+            rs.Fields("Date_Time").Value = ldtAgora
             ' ScrollBar_ValueChanged matches this text copy of the timestamp against
             ' Date.ToString. Both sides must format dates the same way, in the same culture and to
             ' whole seconds, or the scroll readout finds no row.
-            rs.Fields("date_Time_Text").Value = Date.Now.ToString
+            rs.Fields("date_Time_Text").Value = ldtAgora.ToString
             rs.Fields("Tipo_Equip").Value = lintEquipType
 
             rs.Update()
@@ -954,7 +958,17 @@ Public Class frmWUC211_Chart
 
             End If
 
-        Catch
+        Catch ex As Exception
+
+            Try
+                If rs IsNot Nothing Then rs.Close()
+            Catch
+            End Try
+            Try
+                If dbNewFile IsNot Nothing Then dbNewFile.Close()
+            Catch
+            End Try
+            System.Diagnostics.Trace.WriteLine(ex.Message)
 
         End Try
 
@@ -1005,15 +1019,21 @@ Public Class frmWUC211_Chart
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(dt, "Saida1")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(dt, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(dt, "Date_Time")
 
 
             If lintEquipType = cintEquipWUC221 Then
+                NlineSaida2.Values.Clear()
                 NlineSaida2.Values.FillFromDataTable(dt, "Saida2")
+                NlineSaida2.XValues.Clear()
                 NlineSaida2.XValues.FillFromDataTable(dt, "Date_Time")
             End If
 
@@ -1158,14 +1178,20 @@ Public Class frmWUC211_Chart
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(dt, "Saida1")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(dt, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(dt, "Date_Time")
 
             If lintEquipType = cintEquipWUC221 Then
+                NlineSaida2.Values.Clear()
                 NlineSaida2.Values.FillFromDataTable(dt, "Saida2")
+                NlineSaida2.XValues.Clear()
                 NlineSaida2.XValues.FillFromDataTable(dt, "Date_Time")
             End If
 
@@ -1610,6 +1636,8 @@ Public Class frmWUC211_Chart
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
 
+        Dim dbNewFile As DAO.Database = Nothing
+
         Try
 
             Application.UseWaitCursor = True
@@ -1619,7 +1647,7 @@ Public Class frmWUC211_Chart
             Call Sub_GetIDandNomeEqui(lintEquipType, lstrNome)
 
 
-            Dim dbNewFile As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            dbNewFile = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
             If MOD_FunBool_CampoExistente(dbNewFile, "[" & lstrNome & "_Grafico]", "Date_Time_Text") = False Then
 
@@ -1646,15 +1674,20 @@ Public Class frmWUC211_Chart
 
 
                 rs.Close()
-                dbNewFile.Close()
 
             End If
+
+            dbNewFile.Close()
 
             Application.UseWaitCursor = False
 
             Exit Sub
         Catch ex As Exception
             Application.UseWaitCursor = False
+            Try
+                If dbNewFile IsNot Nothing Then dbNewFile.Close()
+            Catch
+            End Try
 
 
         End Try
@@ -2116,13 +2149,13 @@ Public Class frmWUC211_Chart
     End Sub
 
     Private Sub optHoras_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optHoras.CheckedChanged
-        Call SubUpdateScalaTempoX()
+        Call optMinutos_CheckedChanged(sender, e)
     End Sub
 
 
 
     Private Sub optDias_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDias.CheckedChanged
-        Call SubUpdateScalaTempoX()
+        Call optMinutos_CheckedChanged(sender, e)
     End Sub
 
     Private Sub dtpDataFinal_CausesValidationChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpDataFinal.CausesValidationChanged
@@ -2177,20 +2210,22 @@ Public Class frmWUC211_Chart
         Try
 
 
-            Dim pageDlg As New PageSetupDialog()
-            pageDlg.PrinterSettings = Me.m_PrintDocument.PrinterSettings
-            pageDlg.PageSettings = Me.m_PrintDocument.DefaultPageSettings
+            Using pageDlg As New PageSetupDialog()
+                pageDlg.PrinterSettings = Me.m_PrintDocument.PrinterSettings
+                pageDlg.PageSettings = Me.m_PrintDocument.DefaultPageSettings
 
-            If pageDlg.ShowDialog() = DialogResult.Cancel Then
-                Return
-            End If
+                If pageDlg.ShowDialog() = DialogResult.Cancel Then
+                    Return
+                End If
 
-            Me.m_PrintDocument.PrinterSettings = pageDlg.PrinterSettings
-            Me.m_PrintDocument.DefaultPageSettings = pageDlg.PageSettings
+                Me.m_PrintDocument.PrinterSettings = pageDlg.PrinterSettings
+                Me.m_PrintDocument.DefaultPageSettings = pageDlg.PageSettings
+            End Using
 
-            Dim ppvDlg As New System.Windows.Forms.PrintPreviewDialog()
-            ppvDlg.Document = Me.m_PrintDocument
-            ppvDlg.ShowDialog()
+            Using ppvDlg As New System.Windows.Forms.PrintPreviewDialog()
+                ppvDlg.Document = Me.m_PrintDocument
+                ppvDlg.ShowDialog()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
