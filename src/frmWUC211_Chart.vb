@@ -322,9 +322,7 @@ Public Class frmWUC211_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            ' Built from the Hours, Minutes and Seconds parts only, ts never exceeds 23:59:59.
-            Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
-               (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ts As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             ' Checking a radio button or setting an up-down raises its handler. That handler calls
             ' SubUpdateScalaTempoX, which has no flag guard and rebuilds the paging view from the
@@ -464,8 +462,7 @@ Public Class frmWUC211_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
-           (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ts As TimeSpan = dtDataFinal - dtDataInicial
 
             If (System.Math.Abs(ts.Days) > 0) Then
                 optDias.Checked = True
@@ -1958,11 +1955,11 @@ l0:
     End Sub
 
     Private Sub optHoras_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optHoras.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
 
     Private Sub optDias_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDias.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
 
     Private Sub dtpDataFinal_CausesValidationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpDataFinal.CausesValidationChanged
@@ -2019,22 +2016,24 @@ l0:
         Try
 
 
-            Dim setupDlg As New System.Windows.Forms.PageSetupDialog()
-            setupDlg.PrinterSettings = m_PrintDocument.PrinterSettings
-            setupDlg.PageSettings = m_PrintDocument.DefaultPageSettings
+            Using setupDlg As New System.Windows.Forms.PageSetupDialog()
+                setupDlg.PrinterSettings = m_PrintDocument.PrinterSettings
+                setupDlg.PageSettings = m_PrintDocument.DefaultPageSettings
 
-            Dim dlgResult As DialogResult = setupDlg.ShowDialog()
-            If dlgResult = Windows.Forms.DialogResult.Cancel Then
-                Exit Sub
-            End If
+                Dim dlgResult As DialogResult = setupDlg.ShowDialog()
+                If dlgResult = Windows.Forms.DialogResult.Cancel Then
+                    Exit Sub
+                End If
 
-            ' Settings are stored on the shared document, so later prints start from them.
-            m_PrintDocument.PrinterSettings = setupDlg.PrinterSettings
-            m_PrintDocument.DefaultPageSettings = setupDlg.PageSettings
+                ' Settings are stored on the shared document, so later prints start from them.
+                m_PrintDocument.PrinterSettings = setupDlg.PrinterSettings
+                m_PrintDocument.DefaultPageSettings = setupDlg.PageSettings
+            End Using
 
-            Dim previewDlg As New PrintPreviewDialog()
-            previewDlg.Document = m_PrintDocument
-            previewDlg.ShowDialog()
+            Using previewDlg As New PrintPreviewDialog()
+                previewDlg.Document = m_PrintDocument
+                previewDlg.ShowDialog()
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
