@@ -63,10 +63,10 @@ Public Class frmWUC211_MonitoraStatus
         '       bit0:  Led Falha de Memória
         '       bit1:  Led Falha de Sensor
 
+        Dim rst As Recordset = Nothing
         Try
 
             Dim strSQLAux As String = ""
-            Dim rst As Recordset
 
             Dim intIDEqpto As Integer = 0
             Dim strNomeEquip As String = ""
@@ -102,6 +102,7 @@ Public Class frmWUC211_MonitoraStatus
             funbln_GetStatusAlarm = True
 
         Catch ex As Exception
+            If rst IsNot Nothing Then rst.Close()
             funbln_GetStatusAlarm = False
         End Try
 
@@ -168,11 +169,6 @@ Public Class frmWUC211_MonitoraStatus
         ' Only bit 0 of the online status is tested. When the unit is offline the click does
         ' nothing and gives no message.
         If gintOnLineStatus And 1 Then
-            'Pega o tamanho do vetor de buffers  e acrescenta uma posicao mais
-            intBuffer_len = UBound(gAsyncCmmdSend) + 1
-            'Adiciona 1 elemento no buffer de saida de comandos
-            ReDim Preserve gAsyncCmmdSend(0 To intBuffer_len)
-
             Dim intIDEqpto As Integer = 0
             Dim strNomeEquip As String = ""
             Call Sub_GetIDandNomeEqui(intIDEqpto, strNomeEquip)
@@ -185,10 +181,16 @@ Public Class frmWUC211_MonitoraStatus
             If Not rst.EOF Then
                 intOffSet = rst.Fields("Offset").Value
             Else
+                rst.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
             rst.Close()
+
+            'Pega o tamanho do vetor de buffers  e acrescenta uma posicao mais
+            intBuffer_len = UBound(gAsyncCmmdSend) + 1
+            'Adiciona 1 elemento no buffer de saida de comandos
+            ReDim Preserve gAsyncCmmdSend(0 To intBuffer_len)
 
             'Montando o pacote para o comando de force do rele 1 
             strCommandSend = Chr(gbytID) & Chr(&H6) & Chr(intOffSet \ 256) & Chr(intOffSet Mod 256) & Chr(0) & Chr(&H4)
@@ -209,11 +211,6 @@ Public Class frmWUC211_MonitoraStatus
         Dim strCommandSend As String = ""   'String a ser enviada p/ a porta serial para resetar o rele 1
 
         If gintOnLineStatus And 1 Then
-            'Pega o tamanho do vetor de buffers  e acrescenta uma posicao mais
-            intBuffer_len = UBound(gAsyncCmmdSend) + 1
-            'Adiciona 1 elemento no buffer de saida de comandos
-            ReDim Preserve gAsyncCmmdSend(0 To intBuffer_len)
-
             Dim intIDEqpto As Integer = 0
             Dim strNomeEquip As String = ""
             Call Sub_GetIDandNomeEqui(intIDEqpto, strNomeEquip)
@@ -227,10 +224,16 @@ Public Class frmWUC211_MonitoraStatus
             If Not rst.EOF Then
                 intOffSet = rst.Fields("Offset").Value
             Else
+                rst.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
             rst.Close()
+
+            'Pega o tamanho do vetor de buffers  e acrescenta uma posicao mais
+            intBuffer_len = UBound(gAsyncCmmdSend) + 1
+            'Adiciona 1 elemento no buffer de saida de comandos
+            ReDim Preserve gAsyncCmmdSend(0 To intBuffer_len)
 
             'Montando o pacote para o comando de reset do rele 1 
             strCommandSend = Chr(gbytID) & Chr(&H6) & Chr(intOffSet \ 256) & Chr(intOffSet Mod 256) & Chr(0) & Chr(&H1)
