@@ -90,6 +90,7 @@ Public Class frmWUC211_MonitoraStatus
             lrstConfigEqui.Close()
             funbln_GetStatusAlarm = True
         Catch ex As Exception
+            If lrstConfigEqui IsNot Nothing Then lrstConfigEqui.Close()
             funbln_GetStatusAlarm = False
         End Try
     End Function
@@ -152,11 +153,6 @@ Public Class frmWUC211_MonitoraStatus
         ' shows no message.
         If (gintOnLineStatus And 1) <> 0 Then
 
-            ' Appends one slot to the shared command queue. UBound throws if gAsyncCmmdSend was
-            ' never dimensioned, so the array must already exist.
-            lngIndexBuffer = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(0 To lngIndexBuffer)
-
             Dim lintIDEqui As Integer = 0
             Dim lstrNomeEqui As String = ""
             Dim lstrSql As String = ""
@@ -167,10 +163,16 @@ Public Class frmWUC211_MonitoraStatus
             If lrstConfigEqui.EOF = False Then
                 offstReleLig = lrstConfigEqui.Fields!Offset.Value
             Else
+                lrstConfigEqui.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
             lrstConfigEqui.Close()
+
+            ' Appends one slot to the shared command queue. UBound throws if gAsyncCmmdSend was
+            ' never dimensioned, so the array must already exist.
+            lngIndexBuffer = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(0 To lngIndexBuffer)
             ' Builds a Modbus function 6 (write single register) frame: device ID, function code,
             ' register offset high byte then low byte, then the value 4 as two bytes. For example,
             ' offset 300 gives the bytes 1 and 44.
@@ -188,8 +190,6 @@ Public Class frmWUC211_MonitoraStatus
         Dim lstrSendBuffA1 As String = ""
         If (gintOnLineStatus And 1) <> 0 Then
 
-            lngIndexBuffer = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(0 To lngIndexBuffer)
             Dim lintIDEqui As Integer = 0
             Dim lstrNomeEqui As String = ""
             Dim lstrSql As String = ""
@@ -200,10 +200,13 @@ Public Class frmWUC211_MonitoraStatus
             If lrstConfigEqui.EOF = False Then
                 offstReleLig = lrstConfigEqui.Fields!Offset.Value
             Else
+                lrstConfigEqui.Close()
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
             lrstConfigEqui.Close()
+            lngIndexBuffer = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(0 To lngIndexBuffer)
             ' Same frame as the force button, but it writes the value 1 and is tagged
             ' SHORT_OFF_ON_COMD instead of SHORT_ON_OFF_COMD.
             lstrSendBuffA1 = Chr(gbytID) & Chr(6) & Chr(offstReleLig \ 256) & Chr(offstReleLig Mod 256) & Chr(0) & Chr(1)
