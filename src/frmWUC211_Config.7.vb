@@ -50,17 +50,16 @@ Partial Public Class frmWUC211_Config
 
             fld = New Field()
             fld.Name = "LININ"
-            ' dbInteger is a 16-bit field, so values outside -32768 to 32767 fail on Update and
-            ' end in the outer catch.
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            ' dbSingle keeps the decimal places of the points.
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
 
             TDF.Fields.Append(fld)
 
             fld = New Field()
             fld.Name = "LINOUT"
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
 
             TDF.Fields.Append(fld)
 
