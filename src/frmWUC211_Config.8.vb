@@ -51,17 +51,16 @@ Partial Public Class frmWUC211_Config
             Dim pdbfLinIn As DAO.Field
             pdbfLinIn = New DAO.Field
             pdbfLinIn.Name = "LININ"
-            ' dbInteger is a 16-bit field. A grid value outside -32768..32767 fails on Update and
-            ' falls to the outer handler.
-            pdbfLinIn.Type = DAO.DataTypeEnum.dbInteger
-            pdbfLinIn.Size = 2
+            ' dbSingle keeps the decimal places of the points.
+            pdbfLinIn.Type = DAO.DataTypeEnum.dbSingle
+            pdbfLinIn.Size = 4
             sdbTemp.Fields.Append(pdbfLinIn)
 
             Dim pdbfLinOut As DAO.Field
             pdbfLinOut = New DAO.Field
             pdbfLinOut.Name = "LINOUT"
-            pdbfLinOut.Type = DAO.DataTypeEnum.dbInteger
-            pdbfLinOut.Size = 2
+            pdbfLinOut.Type = DAO.DataTypeEnum.dbSingle
+            pdbfLinOut.Size = 4
             sdbTemp.Fields.Append(pdbfLinOut)
 
             gdbTrab.TableDefs.Append(sdbTemp)
@@ -138,15 +137,15 @@ Partial Public Class frmWUC211_Config
             Dim pdbfLinIn As DAO.Field
             pdbfLinIn = New DAO.Field
             pdbfLinIn.Name = "LININ"
-            pdbfLinIn.Type = DAO.DataTypeEnum.dbInteger
-            pdbfLinIn.Size = 2
+            pdbfLinIn.Type = DAO.DataTypeEnum.dbSingle
+            pdbfLinIn.Size = 4
             sdbTemp.Fields.Append(pdbfLinIn)
 
             Dim pdbfLinOut As DAO.Field
             pdbfLinOut = New DAO.Field
             pdbfLinOut.Name = "LINOUT"
-            pdbfLinOut.Type = DAO.DataTypeEnum.dbInteger
-            pdbfLinOut.Size = 2
+            pdbfLinOut.Type = DAO.DataTypeEnum.dbSingle
+            pdbfLinOut.Size = 4
             sdbTemp.Fields.Append(pdbfLinOut)
 
             gdbTrab.TableDefs.Append(sdbTemp)
