@@ -162,7 +162,7 @@ Public Class frmWUC211_RepGrafLin
 
         Dim nSelected As Int16
 
-        If m_ChartControl.Controller.Selection.SelectedObjects.Count = 1 Then
+        If m_ChartControl.Controller.Selection.SelectedObjects.Count = 1 AndAlso TypeOf m_ChartControl.Controller.Selection.SelectedObjects(0) Is NDataPoint Then
             nSelected = CType(m_ChartControl.Controller.Selection.SelectedObjects(0), NDataPoint).IndexInSeries
         End If
         Dim series As NSeries = CType(m_ChartControl.Charts(0).Series(0), NSeries)
