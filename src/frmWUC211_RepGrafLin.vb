@@ -305,19 +305,25 @@ Partial Public Class frmWUC211_RepGrafLin
             Me.nUDNumInicialReg.Value = m_minData
         Else
             If m_bInitOk Then
-                ' Raising the start by one drops the first row.
+                ' Raising the start drops one first row per step.
                 If NumValue > m_minData Then
-                    Me.dgViewLin.Rows.RemoveAt(0)
-                    m_minData = NumValue
+                    Do While NumValue > m_minData
+                        Me.dgViewLin.Rows.RemoveAt(0)
+                        m_minData += 1
+                    Loop
                     ChangeData()
                 ElseIf NumValue < m_minData Then
                     With frmWUC211_Config.dgViewLin
-                        Dim parm As String() = {.Rows(NumValue - 1).Cells(0).Value, .Rows(NumValue - 1).Cells(1).Value, .Rows(NumValue - 1).Cells(2).Value}
-                        ' The new first point is appended at the end. The loop then moves each old
+                        ' The new first points are appended at the end. The loop then moves each old
                         ' row from the front to the back, once per old row, which leaves the new
-                        ' row on top. For example, going from range 3..10 down to 2 adds the new
+                        ' rows on top. For example, going from range 3..10 down to 2 adds the new
                         ' row and then makes 8 moves.
-                        Me.dgViewLin.Rows.Add(parm)
+                        m_bInitOk = False
+                        For k As Integer = NumValue - 1 To m_minData - 2
+                            Dim parm As String() = {.Rows(k).Cells(0).Value, .Rows(k).Cells(1).Value, .Rows(k).Cells(2).Value}
+                            Me.dgViewLin.Rows.Add(parm)
+                        Next
+                        m_bInitOk = True
 
                         With Me.dgViewLin
                             For k As Integer = m_minData - 1 To nUDNumFinalReg.Value - 1
