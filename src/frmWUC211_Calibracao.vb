@@ -180,6 +180,7 @@ Trata_Erro_LeCalibracao523:
         ' If no entry has CommandIndex 1205, nothing is sent and the result stays False.
         For x = 0 To gAsyncCmmdSend.Length - 1
             If gAsyncCmmdSend(x).CommandIndex = 1205 Then
+                FunBln_WUC211_SendSenhaCalibrar = False
                 Me.cmdSalvar.Enabled = False
                 Me.cmdResetCalib.Enabled = False
                 System.Windows.Forms.Application.UseWaitCursor = True
