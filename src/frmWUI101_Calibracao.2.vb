@@ -169,6 +169,7 @@ ErrorHandler:
         For intAsync = 0 To UBound(gAsyncCmmdSend)
 
             If gAsyncCmmdSend(intAsync).CommandIndex = 808 Then
+                FunBln_WUI101_SendSenhaCalibrar = False
                 'Flag para liberar a calibração
                 cmdSalvar.Enabled = False
                 cmdResetCalib.Enabled = False
