@@ -214,6 +214,7 @@ L0:
             'Sends command(decimal) if presentes in the Communication Structure
 
             If gAsyncCmmdSend(i).CommandIndex = 808 Then 'Command(808 or 0x328)
+                FunBln_WUI101_SendSenhaCalibrar = False
 
                 cmdSalvar.Enabled = False
                 cmdResetCalib.Enabled = False
