@@ -49,6 +49,7 @@ Public Class frmWMB101_Calibracao
 
         For intIndex = 0 To UBound(gAsyncCmmdSend)
             If gAsyncCmmdSend(intIndex).CommandIndex = 204 Then 'Enviar senha do equi 
+                FunBln_WMB101_SendSenhaCalibrar = False
 
                 ' Locks the screen before sending, so any early exit leaves calibration hidden and
                 ' Save/Reset disabled.
