@@ -228,6 +228,7 @@ LblErrorHandler:
         ' and the unlock.
         For lngItem = 0 To gAsyncCmmdSend.Length - 1
             If gAsyncCmmdSend(lngItem).CommandIndex = 1505 Then
+                FunBln_WCC201_SendSenhaCalibrar = False
                 cmdSalvar.Enabled = False
                 Application.UseWaitCursor = True
                 ' The calibration group stays hidden while the password is checked.
