@@ -334,6 +334,7 @@ deu_erro:
         For lngCmdInc = 0 To gAsyncCmmdSend.Length - 1
 
             If gAsyncCmmdSend(lngCmdInc).CommandIndex = 1505 Then
+                FunBln_WCC201_SendSenhaCalibrar = False
 
                 ' The controls are locked before the exchange and are restored only through
                 ' liberarCalibração on success. Every early exit below leaves them locked.
