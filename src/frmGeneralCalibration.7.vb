@@ -29,6 +29,7 @@ Partial Public Class frmGeneralCalibration
             Select Case gAsyncCmmdSend(i).CommandIndex
 
                 Case Is = enumCommandIndex.DesbloquearCalibração
+                    FunBln_WUI211_SendSenhaCalibrar = False
 
                     Call Sub_RemovePrgBtn()
                     cmdSalvar.Enabled = False
