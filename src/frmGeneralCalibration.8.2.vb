@@ -27,6 +27,7 @@ Partial Public Class frmGeneralCalibration
         For lngLoop = 0 To UBound(gAsyncCmmdSend)
 
             If gAsyncCmmdSend(lngLoop).CommandIndex = 16 Then
+                FunBln_WUI211_SendSenhaCalibrar = False
 
                 cmdSalvar.Enabled = False
                 cmdResetCalib.Enabled = False
