@@ -21,6 +21,7 @@ Partial Public Class frmWUC711Calibration
         ' False. Entries are left in the queue after sending.
         For intRcvRtnCount = 0 To UBound(gAsyncCmmdSend)
             If gAsyncCmmdSend(intRcvRtnCount).CommandIndex = 16 Then
+                FunBln_WUI211_SendSenhaCalibrar = False
 
                 cmdSalvar.Enabled = False
                 cmdResetCalib.Enabled = False
