@@ -33,6 +33,7 @@ Partial Public Class frmWUC711Calibration
         For contTask = 0 To (UBound(gAsyncCmmdSend))
 
             If gAsyncCmmdSend(contTask).CommandIndex = Mod_Comm.eTabCommand.WUI211_senhaCalibrar Then
+                FunBln_WUI211_SendSenhaCalibrar = False
 
                 cmdSalvar.Enabled = False
                 cmdResetCalib.Enabled = False
