@@ -367,6 +367,34 @@ Public Class WUC211Tests
     End Sub
 
     ''' <summary>
+    ''' Linearization graph: a final or start point typed several steps away brings in or drops
+    ''' every point between (range 1..10 raised to 13 shows 13 points, then started at 4 shows 4..13,
+    ''' then started at 1 again shows 1..13).
+    ''' </summary>
+    <Fact>
+    Public Sub Config_LinearizationGraphRangeMovedSeveralSteps()
+        Dim objConfig As frmWUC211_Config = Garravel.My.MyProject.Forms.frmWUC211_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objConfig.Show()))
+            Dim objGrafico As frmWUC211_RepGrafLin = Garravel.My.MyProject.Forms.frmWUC211_RepGrafLin
+            objGrafico.Show()
+            Dim strPontos As New List(Of String)
+            Assert.Empty(ProgramaTeste.FechaCaixas(
+                Sub()
+                    For Each intPonto() As Integer In {New Integer() {1, 13}, New Integer() {4, 13}, New Integer() {1, 13}}
+                        objGrafico.nUDNumFinalReg.Value = intPonto(1)
+                        objGrafico.nUDNumInicialReg.Value = intPonto(0)
+                        Dim objLin As System.Windows.Forms.DataGridView = objGrafico.dgViewLin
+                        strPontos.Add(CStr(objLin.Rows(0).Cells(0).Value) & ".." & CStr(objLin.Rows(objLin.RowCount - 1).Cells(0).Value) & "/" & objLin.RowCount)
+                    Next
+                End Sub))
+            Assert.Equal({"1..13/13", "4..13/10", "1..13/13"}, strPontos)
+        Finally
+            FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Config: the alarm (condition and relay packed in TPAL1, a negative set point as its 16-bit
     ''' word) and both retransmission outputs (range and reference packed in RTTYP1/RTTYP2) are
     ''' shown from WUC211_Config, saved by Fechar and shown again when the screen opens anew.
@@ -466,6 +494,32 @@ Public Class WUC211Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Config, linearization table at 0.00: sorting the points by their input or by their output
+    ''' keeps their decimal places.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_LinearizationSortKeepsTheDecimalPlaces()
+        DefineValor("WUC211_Config", "ENGDP", 2)
+        Dim objTela As frmWUC211_Config = Garravel.My.MyProject.Forms.frmWUC211_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            objTela.tabWUI101.SelectedTab = objTela.tabLin
+            Dim objLin As System.Windows.Forms.DataGridView = objTela.dgViewLin
+            Dim sngPontos(,) As Single = {{2.5!, 0.75!}, {1.25!, 1.5!}, {0.5!, 0.25!}}
+            For i As Integer = 0 To 2
+                objLin.Rows(i).Cells(1).Value = sngPontos(i, 0)
+                objLin.Rows(i).Cells(2).Value = sngPontos(i, 1)
+            Next
+            Assert.Empty(Responde(Sub() objTela.cmdOrdenarCrescenteLININ.PerformClick(), "3"))
+            Assert.Equal({0.5!, 0.25!, 1.25!, 1.5!, 2.5!, 0.75!}, Enumerable.Range(0, 6).Select(Function(i) CSng(objLin.Rows(i \ 2).Cells(1 + i Mod 2).Value)).ToArray())
+            Assert.Empty(Responde(Sub() objTela.cmdOrdenarCrescenteLINOUT.PerformClick(), "3"))
+            Assert.Equal({0.5!, 0.25!, 2.5!, 0.75!, 1.25!, 1.5!}, Enumerable.Range(0, 6).Select(Function(i) CSng(objLin.Rows(i \ 2).Cells(1 + i Mod 2).Value)).ToArray())
+        Finally
+            FechaTelas()
+        End Try
+    End Sub
+
     ''' <summary>The first rows of the linearization table as "in/out".</summary>
     Private Shared Function Celulas(ByVal objGrid As System.Windows.Forms.DataGridView, ByVal pintLinhas As Integer) As String()
         Return Enumerable.Range(0, pintLinhas).Select(Function(i) CDbl(objGrid.Rows(i).Cells(1).Value) & "/" & CDbl(objGrid.Rows(i).Cells(2).Value)).ToArray()
@@ -507,6 +561,23 @@ Public Class WUC211Tests
 
         Assert.Equal(250.0!, UltimaLeitura(strHistorico, "WUC211", "Entrada"))
         Assert.Equal(12.0!, UltimaLeitura(strHistorico, "WUC211", "Saida2"))
+    End Sub
+
+    ''' <summary>
+    ''' Chart: each reading redraws every line from the history file, one point per row (after two
+    ''' readings each line holds two points).
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_EachReadingRedrawsEveryLineOnce()
+        NovoHistorico("WUC211")
+        Dim objTela As frmWUC211_Chart = Garravel.My.MyProject.Forms.frmWUC211_Chart
+        objTela.Show()
+        objTela.FunblnUpdateChartWUC211(False)
+        objTela.FunblnUpdateChartWUC211(False)
+        Dim strPontos() As String = objTela.chartControl.Charts(0).Series.Select(Function(objSerie) objSerie.Name & "=" & objSerie.Values.Count).ToArray()
+        FechaTelas()
+
+        Assert.Equal({"Entrada=2", "Saida1=2", "Temperatura=2", "Saida2=2"}, strPontos)
     End Sub
 
     ''' <summary>
