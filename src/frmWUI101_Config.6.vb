@@ -142,16 +142,15 @@ Partial Public Class frmWUI101_Config
 
             fCampo = New Field
             fCampo.Name = "LININ"
-            ' dbInteger is a 16-bit field. A grid value outside that range fails on Update and
-            ' ends in the outer catch, before any row is written back.
-            fCampo.Type = DataTypeEnum.dbInteger
-            fCampo.Size = 2
+            ' dbSingle keeps the decimal places of the points.
+            fCampo.Type = DataTypeEnum.dbSingle
+            fCampo.Size = 4
             tdTabela.Fields.Append(fCampo)
 
             fCampo = New Field
             fCampo.Name = "LINOUT"
-            fCampo.Type = DataTypeEnum.dbInteger
-            fCampo.Size = 2
+            fCampo.Type = DataTypeEnum.dbSingle
+            fCampo.Size = 4
             tdTabela.Fields.Append(fCampo)
 
             gdbTrab.TableDefs.Append(tdTabela)
@@ -161,15 +160,18 @@ Partial Public Class frmWUI101_Config
             rclAux = gdbTrab.OpenRecordset("LIN_Temp", RecordsetTypeEnum.dbOpenDynaset)
 
             ' An end point past the last grid row throws here, and the grid is left unchanged.
-            For i As Integer = 0 To x
-                With rclAux
-                    .AddNew()
-                    .Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
-                    .Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
-                    .Update()
-                End With
-            Next ''i
-            rclAux.Close()
+            Try
+                For i As Integer = 0 To x
+                    With rclAux
+                        .AddNew()
+                        .Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
+                        .Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
+                        .Update()
+                    End With
+                Next ''i
+            Finally
+                rclAux.Close()
+            End Try
 
             Dim strQuery As String = "SELECT * FROM LIN_Temp ORDER BY LININ ASC ;"
             rclAux = gdbTrab.OpenRecordset(strQuery, RecordsetTypeEnum.dbOpenDynaset)
@@ -222,14 +224,14 @@ Partial Public Class frmWUI101_Config
 
             fCampo = New Field
             fCampo.Name = "LININ"
-            fCampo.Type = DataTypeEnum.dbInteger
-            fCampo.Size = 2
+            fCampo.Type = DataTypeEnum.dbSingle
+            fCampo.Size = 4
             tdTabela.Fields.Append(fCampo)
 
             fCampo = New Field
             fCampo.Name = "LINOUT"
-            fCampo.Type = DataTypeEnum.dbInteger
-            fCampo.Size = 2
+            fCampo.Type = DataTypeEnum.dbSingle
+            fCampo.Size = 4
             tdTabela.Fields.Append(fCampo)
 
             gdbTrab.TableDefs.Append(tdTabela)
@@ -238,15 +240,18 @@ Partial Public Class frmWUI101_Config
 
             rclAux = gdbTrab.OpenRecordset("LIN_Temp", RecordsetTypeEnum.dbOpenDynaset)
 
-            For i As Integer = 0 To x
-                With rclAux
-                    .AddNew()
-                    .Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
-                    .Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
-                    .Update()
-                End With
-            Next ''i
-            rclAux.Close()
+            Try
+                For i As Integer = 0 To x
+                    With rclAux
+                        .AddNew()
+                        .Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
+                        .Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
+                        .Update()
+                    End With
+                Next ''i
+            Finally
+                rclAux.Close()
+            End Try
 
             Dim strQuery As String = "SELECT * FROM LIN_Temp ORDER BY LININ DESC ;"
 
@@ -298,14 +303,14 @@ Partial Public Class frmWUI101_Config
 
             fCampo = New Field
             fCampo.Name = "LININ"
-            fCampo.Type = DataTypeEnum.dbInteger
-            fCampo.Size = 2
+            fCampo.Type = DataTypeEnum.dbSingle
+            fCampo.Size = 4
             tdTabela.Fields.Append(fCampo)
 
             fCampo = New Field
             fCampo.Name = "LINOUT"
-            fCampo.Type = DataTypeEnum.dbInteger
-            fCampo.Size = 2
+            fCampo.Type = DataTypeEnum.dbSingle
+            fCampo.Size = 4
             tdTabela.Fields.Append(fCampo)
 
             gdbTrab.TableDefs.Append(tdTabela)
@@ -314,15 +319,18 @@ Partial Public Class frmWUI101_Config
 
             rclAux = gdbTrab.OpenRecordset("LIN_Temp", RecordsetTypeEnum.dbOpenDynaset)
 
-            For i As Integer = 0 To x
-                With rclAux
-                    .AddNew()
-                    .Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
-                    .Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
-                    .Update()
-                End With
-            Next ''i
-            rclAux.Close()
+            Try
+                For i As Integer = 0 To x
+                    With rclAux
+                        .AddNew()
+                        .Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
+                        .Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
+                        .Update()
+                    End With
+                Next ''i
+            Finally
+                rclAux.Close()
+            End Try
 
             Dim strQuery As String = "SELECT * FROM LIN_Temp ORDER BY LINOUT ASC ;"
             rclAux = gdbTrab.OpenRecordset(strQuery, RecordsetTypeEnum.dbOpenDynaset)
@@ -374,14 +382,14 @@ Partial Public Class frmWUI101_Config
 
             fCampo = New Field
             fCampo.Name = "LININ"
-            fCampo.Type = DataTypeEnum.dbInteger
-            fCampo.Size = 2
+            fCampo.Type = DataTypeEnum.dbSingle
+            fCampo.Size = 4
             tdTabela.Fields.Append(fCampo)
 
             fCampo = New Field
             fCampo.Name = "LINOUT"
-            fCampo.Type = DataTypeEnum.dbInteger
-            fCampo.Size = 2
+            fCampo.Type = DataTypeEnum.dbSingle
+            fCampo.Size = 4
             tdTabela.Fields.Append(fCampo)
 
             gdbTrab.TableDefs.Append(tdTabela)
@@ -390,15 +398,18 @@ Partial Public Class frmWUI101_Config
 
             rclAux = gdbTrab.OpenRecordset("LIN_Temp", RecordsetTypeEnum.dbOpenDynaset)
 
-            For i As Integer = 0 To x
-                With rclAux
-                    .AddNew()
-                    .Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
-                    .Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
-                    .Update()
-                End With
-            Next ''i
-            rclAux.Close()
+            Try
+                For i As Integer = 0 To x
+                    With rclAux
+                        .AddNew()
+                        .Fields("LININ").Value = dgViewLin.Rows(i).Cells(1).Value
+                        .Fields("LINOUT").Value = dgViewLin.Rows(i).Cells(2).Value
+                        .Update()
+                    End With
+                Next ''i
+            Finally
+                rclAux.Close()
+            End Try
 
             Dim strQuery As String = "SELECT * FROM LIN_Temp ORDER BY LINOUT DESC ;"
             rclAux = gdbTrab.OpenRecordset(strQuery, RecordsetTypeEnum.dbOpenDynaset)
