@@ -155,29 +155,31 @@ Partial Public Class frmWUI101_Config
             ' Cria campo LININ.
             fld = New DAO.Field
             fld.Name = "LININ"
-            ' dbInteger is a 16-bit field. Grid values outside -32768 to 32767 cannot be stored,
-            ' and the failure lands in the outer handler after the table is already partly filled.
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            ' dbSingle keeps the decimal places of the points.
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
             tdf.Fields.Append(fld)
             fld = New DAO.Field
             fld.Name = "LINOUT"
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
             tdf.Fields.Append(fld)
             gdbTrab.TableDefs.Append(tdf)
             rs = gdbTrab.OpenRecordset("LIN_Temp", DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             ' Adiciona valores de linearização.
-            For iTemp = 0 To iNumPoint
-                ' An end point past the last grid row throws on Rows.Item. The outer handler then
-                ' resets the cursor and shows the generic message.
-                rs.AddNew()
-                rs.Fields("LININ").Value = dgViewLin.Rows.Item(iTemp).Cells(1).Value
-                rs.Fields("LINOUT").Value = dgViewLin.Rows.Item(iTemp).Cells(2).Value
-                rs.Update(DAO.UpdateCriteriaEnum.dbUpdateRegular, False)
-            Next
-            rs.Close()
+            Try
+                For iTemp = 0 To iNumPoint
+                    ' An end point past the last grid row throws on Rows.Item. The outer handler then
+                    ' resets the cursor and shows the generic message.
+                    rs.AddNew()
+                    rs.Fields("LININ").Value = dgViewLin.Rows.Item(iTemp).Cells(1).Value
+                    rs.Fields("LINOUT").Value = dgViewLin.Rows.Item(iTemp).Cells(2).Value
+                    rs.Update(DAO.UpdateCriteriaEnum.dbUpdateRegular, False)
+                Next
+            Finally
+                rs.Close()
+            End Try
 
             ' Inicia a geração de tabelas temporárias para exibição dos dados ordenados.        
             sQry = "SELECT * FROM LIN_Temp ORDER BY LININ ASC ;"
@@ -237,25 +239,28 @@ Partial Public Class frmWUI101_Config
             ' Cria campo LININ.
             fld = New DAO.Field
             fld.Name = "LININ"
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
             tdf.Fields.Append(fld)
             fld = New DAO.Field
             fld.Name = "LINOUT"
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
             tdf.Fields.Append(fld)
             gdbTrab.TableDefs.Append(tdf)
             rs = gdbTrab.OpenRecordset("LIN_Temp", DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             ' Adiciona valores de linearização.
-            For iTemp = 0 To iNumPoint
-                rs.AddNew()
-                rs.Fields("LININ").Value = dgViewLin.Rows.Item(iTemp).Cells(1).Value
-                rs.Fields("LINOUT").Value = dgViewLin.Rows.Item(iTemp).Cells(2).Value
-                rs.Update(DAO.UpdateCriteriaEnum.dbUpdateRegular, False)
-            Next
-            rs.Close()
+            Try
+                For iTemp = 0 To iNumPoint
+                    rs.AddNew()
+                    rs.Fields("LININ").Value = dgViewLin.Rows.Item(iTemp).Cells(1).Value
+                    rs.Fields("LINOUT").Value = dgViewLin.Rows.Item(iTemp).Cells(2).Value
+                    rs.Update(DAO.UpdateCriteriaEnum.dbUpdateRegular, False)
+                Next
+            Finally
+                rs.Close()
+            End Try
 
             ' Inicia a geração de tabelas temporárias para exibição dos dados ordenados.        
             sQry = "SELECT * FROM LIN_Temp ORDER BY LININ DESC ;"
@@ -313,25 +318,28 @@ Partial Public Class frmWUI101_Config
             ' Cria campo LININ.
             fld = New DAO.Field
             fld.Name = "LININ"
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
             tdf.Fields.Append(fld)
             fld = New DAO.Field
             fld.Name = "LINOUT"
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
             tdf.Fields.Append(fld)
             gdbTrab.TableDefs.Append(tdf)
             rs = gdbTrab.OpenRecordset("LIN_Temp", DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             ' Adiciona valores de linearização.
-            For iTemp = 0 To iNumPoint
-                rs.AddNew()
-                rs.Fields("LININ").Value = dgViewLin.Rows.Item(iTemp).Cells(1).Value
-                rs.Fields("LINOUT").Value = dgViewLin.Rows.Item(iTemp).Cells(2).Value
-                rs.Update(DAO.UpdateCriteriaEnum.dbUpdateRegular, False)
-            Next
-            rs.Close()
+            Try
+                For iTemp = 0 To iNumPoint
+                    rs.AddNew()
+                    rs.Fields("LININ").Value = dgViewLin.Rows.Item(iTemp).Cells(1).Value
+                    rs.Fields("LINOUT").Value = dgViewLin.Rows.Item(iTemp).Cells(2).Value
+                    rs.Update(DAO.UpdateCriteriaEnum.dbUpdateRegular, False)
+                Next
+            Finally
+                rs.Close()
+            End Try
 
             ' Inicia a geração de tabelas temporárias para exibição dos dados ordenados.        
             sQry = "SELECT * FROM LIN_Temp ORDER BY LINOUT ASC ;"
@@ -389,25 +397,28 @@ Partial Public Class frmWUI101_Config
             ' Cria campo LININ.
             fld = New DAO.Field
             fld.Name = "LININ"
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
             tdf.Fields.Append(fld)
             fld = New DAO.Field
             fld.Name = "LINOUT"
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
             tdf.Fields.Append(fld)
             gdbTrab.TableDefs.Append(tdf)
             rs = gdbTrab.OpenRecordset("LIN_Temp", DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             ' Adiciona valores de linearização.
-            For iTemp = 0 To iNumPoint
-                rs.AddNew()
-                rs.Fields("LININ").Value = dgViewLin.Rows.Item(iTemp).Cells(1).Value
-                rs.Fields("LINOUT").Value = dgViewLin.Rows.Item(iTemp).Cells(2).Value
-                rs.Update(DAO.UpdateCriteriaEnum.dbUpdateRegular, False)
-            Next
-            rs.Close()
+            Try
+                For iTemp = 0 To iNumPoint
+                    rs.AddNew()
+                    rs.Fields("LININ").Value = dgViewLin.Rows.Item(iTemp).Cells(1).Value
+                    rs.Fields("LINOUT").Value = dgViewLin.Rows.Item(iTemp).Cells(2).Value
+                    rs.Update(DAO.UpdateCriteriaEnum.dbUpdateRegular, False)
+                Next
+            Finally
+                rs.Close()
+            End Try
 
             ' Inicia a geração de tabelas temporárias para exibição dos dados ordenados.        
             sQry = "SELECT * FROM LIN_Temp ORDER BY LINOUT DESC ;"
