@@ -313,67 +313,99 @@ L_Erro:
         NlineCanal1.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_2
+        NlineCanal2.Values.Clear()
         NlineCanal2.Values.FillFromDataTable(mmDataTable, "Canal_2")
+        NlineCanal2.XValues.Clear()
         NlineCanal2.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_3
+        NlineCanal3.Values.Clear()
         NlineCanal3.Values.FillFromDataTable(mmDataTable, "Canal_3")
+        NlineCanal3.XValues.Clear()
         NlineCanal3.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_4
+        NlineCanal4.Values.Clear()
         NlineCanal4.Values.FillFromDataTable(mmDataTable, "Canal_4")
+        NlineCanal4.XValues.Clear()
         NlineCanal4.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_5
+        NlineCanal5.Values.Clear()
         NlineCanal5.Values.FillFromDataTable(mmDataTable, "Canal_5")
+        NlineCanal5.XValues.Clear()
         NlineCanal5.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_6
+        NlineCanal6.Values.Clear()
         NlineCanal6.Values.FillFromDataTable(mmDataTable, "Canal_6")
+        NlineCanal6.XValues.Clear()
         NlineCanal6.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_7
+        NlineCanal7.Values.Clear()
         NlineCanal7.Values.FillFromDataTable(mmDataTable, "Canal_7")
+        NlineCanal7.XValues.Clear()
         NlineCanal7.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_8
+        NlineCanal8.Values.Clear()
         NlineCanal8.Values.FillFromDataTable(mmDataTable, "Canal_8")
+        NlineCanal8.XValues.Clear()
         NlineCanal8.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_9
+        NlineCanal9.Values.Clear()
         NlineCanal9.Values.FillFromDataTable(mmDataTable, "Canal_9")
+        NlineCanal9.XValues.Clear()
         NlineCanal9.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_10
+        NlineCanal10.Values.Clear()
         NlineCanal10.Values.FillFromDataTable(mmDataTable, "Canal_10")
+        NlineCanal10.XValues.Clear()
         NlineCanal10.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_11
+        NlineCanal11.Values.Clear()
         NlineCanal11.Values.FillFromDataTable(mmDataTable, "Canal_11")
+        NlineCanal11.XValues.Clear()
         NlineCanal11.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_12
+        NlineCanal12.Values.Clear()
         NlineCanal12.Values.FillFromDataTable(mmDataTable, "Canal_12")
+        NlineCanal12.XValues.Clear()
         NlineCanal12.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_13
+        NlineCanal13.Values.Clear()
         NlineCanal13.Values.FillFromDataTable(mmDataTable, "Canal_13")
+        NlineCanal13.XValues.Clear()
         NlineCanal13.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_14
+        NlineCanal14.Values.Clear()
         NlineCanal14.Values.FillFromDataTable(mmDataTable, "Canal_14")
+        NlineCanal14.XValues.Clear()
         NlineCanal14.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_15
+        NlineCanal15.Values.Clear()
         NlineCanal15.Values.FillFromDataTable(mmDataTable, "Canal_15")
+        NlineCanal15.XValues.Clear()
         NlineCanal15.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'CANAL_16
+        NlineCanal16.Values.Clear()
         NlineCanal16.Values.FillFromDataTable(mmDataTable, "Canal_16")
+        NlineCanal16.XValues.Clear()
         NlineCanal16.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
         'Temperatura Ambiente
+        NlineTempAmb.Values.Clear()
         NlineTempAmb.Values.FillFromDataTable(mmDataTable, "TempAmbiente")
+        NlineTempAmb.XValues.Clear()
         NlineTempAmb.XValues.FillFromDataTable(mmDataTable, "Date_Time")
 
 
