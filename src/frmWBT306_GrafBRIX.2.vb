@@ -83,12 +83,18 @@ Public Class frmWBT306_GrafBRIX
 
             ' With X values in use, points are joined in Index order, not sorted by BrixMassa. The
             ' RS, XS, BrixMassa and TAG columns must exist.
+            NlineCanalRS.Values.Clear()
             NlineCanalRS.Values.FillFromDataTable(mdtbHistorico, "RS")
+            NlineCanalRS.XValues.Clear()
             NlineCanalRS.XValues.FillFromDataTable(mdtbHistorico, "BrixMassa")
+            NlineCanalRS.Labels.Clear()
             NlineCanalRS.Labels.FillFromDataTable(mdtbHistorico, "TAG")
 
+            NlineCanalXS.Values.Clear()
             NlineCanalXS.Values.FillFromDataTable(mdtbHistorico, "XS")
+            NlineCanalXS.XValues.Clear()
             NlineCanalXS.XValues.FillFromDataTable(mdtbHistorico, "BrixMassa")
+            NlineCanalXS.Labels.Clear()
             NlineCanalXS.Labels.FillFromDataTable(mdtbHistorico, "TAG")
 
             ShowSeriesChart()
