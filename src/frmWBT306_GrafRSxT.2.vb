@@ -57,8 +57,11 @@ Public Class frmWBT306_GrafRSxT
             Dim TableSelect1 As New Data.DataTable
             daAdapter.Fill(TableSelect1) 'Armazena em DS
             'Fill X and Y Axis
+            NlineCanalRS.Values.Clear()
             NlineCanalRS.Values.FillFromDataTable(TableSelect1, "RS")
+            NlineCanalRS.XValues.Clear()
             NlineCanalRS.XValues.FillFromDataTable(TableSelect1, "Date_Time")
+            NlineCanalRS.Labels.Clear()
             NlineCanalRS.Labels.FillFromDataTable(TableSelect1, "TAG")
 
             Dim datetimeConfigurator As New NDateTimeScaleConfigurator()
