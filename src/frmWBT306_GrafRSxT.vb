@@ -44,8 +44,11 @@ Public Class frmWBT306_GrafRSxT
             oleAdapter.Fill(dt)
             ' The log table must have RS, Date_Time and TAG columns. Values, X values and labels
             ' are filled row by row, so the point at position n uses all three from row n.
+            NlineCanalRS.Values.Clear()
             NlineCanalRS.Values.FillFromDataTable(dt, "RS")
+            NlineCanalRS.XValues.Clear()
             NlineCanalRS.XValues.FillFromDataTable(dt, "Date_Time")
+            NlineCanalRS.Labels.Clear()
             NlineCanalRS.Labels.FillFromDataTable(dt, "TAG")
 
             'Configurações Gráfico.
