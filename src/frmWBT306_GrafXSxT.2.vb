@@ -67,12 +67,15 @@ Public Class frmWBT306_GrafXSxT
 
 
             'Binding your Data with Nevron chart
+            NlineCanalXS.Values.Clear()
             NlineCanalXS.Values.FillFromDataTable(testTable, "XS")
             ' CreateLineSeries turns UseXValues on, so points are placed by Date_Time rather than
             ' by row position.
+            NlineCanalXS.XValues.Clear()
             NlineCanalXS.XValues.FillFromDataTable(testTable, "Date_Time")
 
             ' TAG fills the <label> part of the data label format "<value> <label>".
+            NlineCanalXS.Labels.Clear()
             NlineCanalXS.Labels.FillFromDataTable(testTable, "TAG")
 
             Dim bottomDateTimeScaleConfigurator1 As New NDateTimeScaleConfigurator
