@@ -56,8 +56,11 @@ Public Class frmWBT306_GrafXSxT
 
             ' All three fills read the same table, so values, X dates and labels stay aligned row
             ' by row. The columns XS, Date_Time and TAG must exist, or the Catch below runs.
+            NlineCanalXS.Values.Clear()
             NlineCanalXS.Values.FillFromDataTable(dt, "XS")
+            NlineCanalXS.XValues.Clear()
             NlineCanalXS.XValues.FillFromDataTable(dt, "Date_Time")
+            NlineCanalXS.Labels.Clear()
             NlineCanalXS.Labels.FillFromDataTable(dt, "TAG")
 
             ' Configuração o canal XS 
