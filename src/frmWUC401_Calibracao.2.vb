@@ -34,6 +34,7 @@ Partial Public Class frmWUC401_Calibracao
         sSQL = "SELECT * FROM [" & strEquipName & "_Modbus] WHERE Pertence = -1 Order by Offset ASC; "
 		rdoSaidas = gdbTrab.OpenRecordset(sSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
+        Try
         If Not rdoSaidas.EOF Then
             lngLoopSaidas = 0
             Do While Not rdoSaidas.EOF
@@ -51,11 +52,11 @@ Partial Public Class frmWUC401_Calibracao
             Loop
         Else
             ' An empty result returns False with the grid already cleared.
-            rdoSaidas.Close()
             GoTo quit_funBlnUpdateRegCalib
         End If
-
+        Finally
 		rdoSaidas.Close()
+        End Try
 
 		dgCalibSaidas.Refresh()
 		funBlnUpdateRegCalib = True
@@ -124,7 +125,9 @@ quit_funBlnUpdateRegCalib:
 		For X = 0 To UBound(gAsyncCmmdSend)
 
 			If gAsyncCmmdSend(X).CommandIndex = 304 Then
-
+				' Each queued entry must be acknowledged before success is reported again.
+				If FunBln_WUC401_SendSenhaCalibrar Then gintOnLineStatus = gintOnLineStatus And (Not 8)
+				FunBln_WUC401_SendSenhaCalibrar = False
 
 				' Save stays disabled and the calibration group hidden while the command is
 				' exchanged.
