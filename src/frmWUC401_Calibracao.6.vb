@@ -169,10 +169,9 @@ Partial Public Class frmWUC401_Calibracao
             alngIndice = UBound(gAsyncCmmdSend) + 1
             ReDim Preserve gAsyncCmmdSend(alngIndice)
 
-            ' This frame carries a single zero data byte instead of two, so it is one character
-            ' shorter than the other calibration frames.
+            ' Three zero data bytes, the same length as the other calibration frames.
             strEnviaBuffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWUC401 \ 256) & Chr(gintSenhaCalibWUC401 Mod 256) & _
-                                                    Chr(&H14) & Chr(&H0) & Chr(&H0)
+                                                    Chr(&H14) & Chr(&H0) & Chr(&H0) & Chr(&H0)
             gAsyncCmmdSend(alngIndice).Buffer = strEnviaBuffer
             gAsyncCmmdSend(alngIndice).TimeOut = 1000
             gAsyncCmmdSend(alngIndice).CommandIndex = 316
