@@ -426,9 +426,6 @@ Partial Public Class frmWUC711Calibration
         'se o equipamento não estiver on line, abandona a rotina (não executa a atualização)
         If (gintOnLineStatus And 1) = 0 Then Exit Sub
 
-        plngPacketCount = UBound(gAsyncCmmdSend) + 1
-        ReDim Preserve gAsyncCmmdSend(0 To plngPacketCount)
-
         'Código da Frase
         Dim mintTemp As Integer = 0
         If txtPT100_1Temp_In.Text.Length > 0 Then
@@ -444,6 +441,9 @@ Partial Public Class frmWUC711Calibration
             MsgBox(GetStrings(250 + gintLanguage), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
+
+        plngPacketCount = UBound(gAsyncCmmdSend) + 1
+        ReDim Preserve gAsyncCmmdSend(0 To plngPacketCount)
 
         mstrFrame = Chr(gbytID) & "@" & Chr(gintSenhaCalibWUI211 \ 256) & Chr(gintSenhaCalibWUI211 Mod 256)
         mstrFrame += Chr(23) & ChrW(0) & mstrCode
