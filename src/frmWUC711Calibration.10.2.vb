@@ -564,9 +564,6 @@ Partial Public Class frmWUC711Calibration
 
         If (gintOnLineStatus And 1) <> 0 Then
 
-            lngTemp = UBound(gAsyncCmmdSend) + 1
-            ReDim Preserve gAsyncCmmdSend(lngTemp)
-
             Dim entrada As String = ""
             Dim entDM As Integer = 0
 
@@ -590,6 +587,9 @@ Partial Public Class frmWUC711Calibration
                 MsgBox(GetStrings(&HFA + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
+
+            lngTemp = UBound(gAsyncCmmdSend) + 1
+            ReDim Preserve gAsyncCmmdSend(lngTemp)
 
             ' Unlike the per-channel frames, the sixth character here is always zero and the last
             ' two characters carry the setpoint instead of zeros.
