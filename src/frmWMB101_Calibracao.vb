@@ -51,6 +51,7 @@ Public Class frmWMB101_Calibracao
         ' Every queued 204 entry is sent in turn. Entries are not removed here.
         For intOnLineCount = 0 To gAsyncCmmdSend.Length - 1
             If (CInt(gAsyncCmmdSend(intOnLineCount).CommandIndex) = 204) Then 'Tabela 4.2 - 219 uso interno de comunicação
+                blnReturn = False
 
                 cmdSalvar.Enabled = False
                 cmdResetCalib.Enabled = False
