@@ -325,9 +325,8 @@ Partial Public Class frmWUC711Calibration
 
         Call FunGetFirmwareVersion(auxVersion, auxRevision, auxBuild)
 
-        ' Both parts must pass separately. Version 2, revision 0 fails the revision test and gets
-        ' the 35 mV caption.
-        If auxVersion >= 1 And auxRevision >= 2 Then
+        ' Version 1.2 and later get the 150 mV caption.
+        If auxVersion > 1 Or (auxVersion = 1 And auxRevision >= 2) Then
 
             Me.gbSpanPT100Linha.Text = "Escala PT-100 150 mV - Linha"
         Else
