@@ -738,10 +738,10 @@ Partial Public Class frmWUC711Calibration
                 txtZeroPT100AD_C1_Linha.Text = pintValorAD
 
             Case 33
-                ' The target follows the firmware version: 150 when the version is at least 1 and
-                ' the subversion at least 2, otherwise 35. Example: version 1 and subversion 2
-                ' with pintValor 15003 give an error of -0.03, which passes.
-                If pintVersion >= 1 And pintSubVersion >= 2 Then
+                ' The target follows the firmware version: 150 from version 1.2 on, otherwise 35.
+                ' Example: version 1 and subversion 2 with pintValor 15003 give an error of -0.03,
+                ' which passes.
+                If pintVersion > 1 Or (pintVersion = 1 And pintSubVersion >= 2) Then
                     sngErro = 150 - pintValor / 100
                 Else
                     sngErro = 35 - pintValor / 100
