@@ -745,10 +745,9 @@ Partial Public Class frmWUC711Calibration
 
             Case 33  'Span PT100  85mV
 
-                ' The 150 target applies only when the version is at least 1 and the build is at
-                ' least 2, with each number tested on its own. Every other pair, including the 0
+                ' The 150 target applies from version 1.2 on. Every other pair, including the 0
                 ' and 0 the locals start with, is checked against 35.
-                If intVersionNumber >= 1 And intBuildNumber >= 2 Then
+                If intVersionNumber > 1 Or (intVersionNumber = 1 And intBuildNumber >= 2) Then
                     dblSpan = 150 - (pintValor / 100.0)
                 Else
                     dblSpan = 35 - (pintValor / 100.0)
