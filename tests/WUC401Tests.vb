@@ -298,6 +298,77 @@ Public Class WUC401Tests
     End Sub
 
     ''' <summary>
+    ''' Calibration on firmware 2.0: a login pressed twice, whose second password frame the device
+    ''' refuses, leaves calibration locked and bit 8 clear; after a login that both frames pass, the
+    ''' zero step accepts 100 on the 35 mV channel (limit 135 from firmware 1.2 on) and Save queues
+    ''' the eight-byte frame, three null bytes after the command 20.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibration_Firmware2_LoginZeroAndSave()
+        Dim strUsers As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb")
+        Dim objUsers As DAO.Database = New DAO.DBEngine().OpenDatabase(strUsers)
+        objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Teste401'")
+        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Teste401', 'WUC', 'wuc401', '1234', 0)")
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "2.0.0"
+        Dim objTela As frmWUC401_Calibracao = Garravel.My.MyProject.Forms.frmWUC401_Calibracao
+        Try
+            objTela.Show()
+            Mod_Comm.gintOnLineStatus = 1
+            objTela.txtUsuario.Text = "wuc401"
+            objTela.txtSenha.Text = "1234"
+            objTela.btnLogin.PerformClick()
+            objTela.btnLogin.PerformClick()
+            Dim objSenha As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
+            Dim intPedidos As Integer = 0
+            Dim objDispositivo As New DispositivoResposta(
+                Function(p)
+                    intPedidos += 1
+                    If intPedidos = 1 Then Return DispositivoResposta.Calibracao(p, 0, 0)
+                    Return New Byte() {p(0), &HC0, 0, 0, 0, 0, 0, 0, 0}
+                End Function)
+            Try
+                ProgramaTeste.Executa(objSenha.CommandIndex, objSenha.Buffer)
+            Finally
+                objDispositivo.Para()
+            End Try
+            Assert.False(objTela.gbCalibracao.Visible)
+            Assert.Equal(0, Mod_Comm.gintOnLineStatus And 8)
+
+            objDispositivo = New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 0, 0))
+            Try
+                ProgramaTeste.Executa(objSenha.CommandIndex, objSenha.Buffer)
+            Finally
+                objDispositivo.Para()
+            End Try
+            Assert.True(objTela.gbCalibracao.Visible)
+
+            objTela.tabCalibracao.SelectedTab = objTela.tabGeral
+            objTela.cmdZero.PerformClick()
+            Dim objZero As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWUC401Zero, objZero.CommandIndex)
+            objDispositivo = New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 0, 100))
+            Try
+                ProgramaTeste.Executa(objZero.CommandIndex, objZero.Buffer)
+            Finally
+                objDispositivo.Para()
+            End Try
+            Assert.Equal("100", objTela.txtZero35mV.Text)
+            Assert.Equal(Mod_General.DefColorOK, objTela.txtZero35mV.BackColor)
+
+            objTela.cmdSalvar.PerformClick()
+            Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWUC401Salvar, UltimoComando().CommandIndex)
+            Assert.Equal(Chr(Mod_Comm.gbytID) & "@" & Chr(Mod_General.gintSenhaCalibWUC401 \ 256) & Chr(Mod_General.gintSenhaCalibWUC401 Mod 256) & Chr(20) & Chr(0) & Chr(0) & Chr(0), UltimoComando().Buffer)
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            Mod_Comm.gtypCmdLook.strFirmwareVersion = Nothing
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
+            objTela.Close()
+            objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Teste401'")
+            objUsers.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Chart: a reading adds a row to the history file with EAI1 to EAI7 and TAMB.
     ''' </summary>
     <Fact>
