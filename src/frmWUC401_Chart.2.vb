@@ -770,16 +770,24 @@ Public Class frmWUC401_Chart
             NlineEAI1.XValues.Clear()
             NlineEAI1.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI2.Values.Clear()
             NlineEAI2.Values.FillFromDataTable(dataTable, "EAI2")
+            NlineEAI2.XValues.Clear()
             NlineEAI2.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI3.Values.Clear()
             NlineEAI3.Values.FillFromDataTable(dataTable, "EAI3")
+            NlineEAI3.XValues.Clear()
             NlineEAI3.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI7.Values.Clear()
             NlineEAI7.Values.FillFromDataTable(dataTable, "EAI7")
+            NlineEAI7.XValues.Clear()
             NlineEAI7.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineTAMB.Values.Clear()
             NlineTAMB.Values.FillFromDataTable(dataTable, "TAMB")
+            NlineTAMB.XValues.Clear()
             NlineTAMB.XValues.FillFromDataTable(dataTable, "Date_Time")
 
             Dim m_scale As New NDateTimeScaleConfigurator()
@@ -885,13 +893,19 @@ Public Class frmWUC401_Chart
             NlineEAI1.XValues.Clear()
             NlineEAI1.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI2.Values.Clear()
             NlineEAI2.Values.FillFromDataTable(dataTable, "EAI2")
+            NlineEAI2.XValues.Clear()
             NlineEAI2.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI3.Values.Clear()
             NlineEAI3.Values.FillFromDataTable(dataTable, "EAI3")
+            NlineEAI3.XValues.Clear()
             NlineEAI3.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineTAMB.Values.Clear()
             NlineTAMB.Values.FillFromDataTable(dataTable, "TAMB")
+            NlineTAMB.XValues.Clear()
             NlineTAMB.XValues.FillFromDataTable(dataTable, "Date_Time")
 
             AjusteScalaEixos()
