@@ -59,10 +59,10 @@ Public Class frmWTC211_MonitoraStatus
                                           ByRef pintSRL As Integer, _
                                           ByRef pintSGER As Integer) _
                                           As Boolean
+        Dim rsADO As DAO.Recordset = Nothing
         Try
 
             Dim strSQL As String = ""
-            Dim rsADO As DAO.Recordset
             Dim intIDequip As Integer = 0
             Dim strNomeEqui As String = ""
 
@@ -106,6 +106,7 @@ Public Class frmWTC211_MonitoraStatus
             funbln_GetStatusAlarm = True
 
         Catch ex As Exception
+            If rsADO IsNot Nothing Then rsADO.Close()
             funbln_GetStatusAlarm = False
         End Try
     End Function
@@ -481,6 +482,8 @@ Public Class frmWTC211_MonitoraStatus
             If Not rsADO.EOF Then
                 intoffset = rsADO.Fields("Offset").Value
             Else
+                rsADO.Close()
+                ReDim Preserve gAsyncCmmdSend(lngArraySize - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -535,6 +538,8 @@ Public Class frmWTC211_MonitoraStatus
             If Not rsADO.EOF Then
                 intoffset = rsADO.Fields("Offset").Value
             Else
+                rsADO.Close()
+                ReDim Preserve gAsyncCmmdSend(lngArraySize - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -585,6 +590,8 @@ Public Class frmWTC211_MonitoraStatus
             If Not rsADO.EOF Then
                 intoffset = rsADO.Fields("Offset").Value
             Else
+                rsADO.Close()
+                ReDim Preserve gAsyncCmmdSend(lngArraySize - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -635,6 +642,8 @@ Public Class frmWTC211_MonitoraStatus
             If Not rsADO.EOF Then
                 intoffset = rsADO.Fields("Offset").Value
             Else
+                rsADO.Close()
+                ReDim Preserve gAsyncCmmdSend(lngArraySize - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
