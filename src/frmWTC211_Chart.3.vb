@@ -167,7 +167,7 @@ Partial Public Class frmWTC211_Chart
             lNChartDateTimePagingView.Enabled = True
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = lNChartDateTimePagingView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
             ' fblnControlChart is True only while the labels and date pickers below are written
             ' from code.
             fblnControlChart = True
@@ -197,7 +197,7 @@ Partial Public Class frmWTC211_Chart
     ''' <summary>
     ''' Appends one reading per call to WTC211_grafico in the history database, updates the channel
     ''' text boxes, redraws or scrolls the chart, then hands control to at most one waiting screen.
-    ''' Any runtime error jumps to Erro and only prints the description.
+    ''' Any runtime error jumps to Erro, prints the description and closes the history file.
     ''' </summary>
     Public Function FunblnUpdateChartWTC211(ByVal pblnErrorLeitura As Boolean) As Boolean
         Dim lintIndex As Integer = 0
@@ -417,11 +417,17 @@ Partial Public Class frmWTC211_Chart
             End If
         End If
 
+        FunblnUpdateChartWTC211 = True
         Exit Function
 
 
 Erro:
         Debug.Print(Err.Description)
+        Resume Fecha
+Fecha:
+        On Error Resume Next
+        If Not rs Is Nothing Then rs.Close()
+        If Not ldb Is Nothing Then ldb.Close()
 
 
     End Function
