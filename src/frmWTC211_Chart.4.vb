@@ -146,14 +146,19 @@ Partial Public Class frmWTC211_Chart
             m_Brown.Visible = pblnShow
             m_Gray.Visible = pblnShow
 
-            ' Only True calls are made here, so no series is detached from an axis. With scales
+            ' With scales shown, every series except channel 0 is taken off PrimaryY. With scales
             ' hidden, every series is also placed on PrimaryY so they share one visible scale.
             If pblnShow = True Then
                 NlineCanal0.DisplayOnAxis(StandardAxis.PrimaryY, True)
+                NlineCanal1.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal1.DisplayOnAxis(m_GreenAxis.AxisId, True)
+                NlineCanal2.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal2.DisplayOnAxis(m_Gray.AxisId, True)
+                NlineCanal3.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal3.DisplayOnAxis(m_Brown.AxisId, True)
+                NlineCanal4.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal4.DisplayOnAxis(m_Black.AxisId, True)
+                NlineTemperatura.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, True)
             Else
                 NlineCanal0.DisplayOnAxis(StandardAxis.PrimaryY, True)
@@ -306,7 +311,7 @@ Partial Public Class frmWTC211_Chart
             ' The scroll bar and reset button act on the paging view set just above.
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
             lblTimeInicial.Text = Format(dt2, "HH:mm:ss")
             dtpTimeInicial.Value = dt2
             dtpDataInicial.Value = dt2
@@ -342,9 +347,10 @@ Partial Public Class frmWTC211_Chart
             Debug.Print(ex.Message)
             fblnControlChart = False
         Catch ex As Exception
-            ' Errors are only written to the debug output, so the user sees no message.
+            ' Errors are written to the debug output and reported with a generic message.
             Debug.Print(ex.Message)
             fblnControlChart = False
+            MsgBox("Error internal!", MsgBoxStyle.Critical)
         End Try
 
 
