@@ -314,12 +314,13 @@ Partial Public Class frmWTC211_Chart
             System.Windows.Forms.Application.UseWaitCursor = False
         Catch ex As Exception
             ' The wait cursor is restored on failure too, so an error does not leave the
-            ' application showing busy.
+            ' application showing busy, and the failure is reported.
             System.Windows.Forms.Application.UseWaitCursor = False
             Try
                 If DBO IsNot Nothing Then DBO.Close()
             Catch
             End Try
+            MsgBox("Não foi possível atualizar o campo Date_Time_Text do arquivo de histórico." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
 
@@ -523,9 +524,9 @@ Partial Public Class frmWTC211_Chart
 
 #Region "optMinutos_Checked_Changed"
 
-    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
-        ' This handler covers all three radio buttons' states. It fires both when optMinutos is
-        ' checked and when it is unchecked, and enables only the field for the active unit.
+    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+        ' This handler covers all three radio buttons' states. It fires whenever any of them is
+        ' checked or unchecked, and enables only the field for the active unit.
         If optMinutos.Checked Then
             nUDMinutos.Enabled = True
             nUDHoras.Enabled = False
