@@ -96,37 +96,37 @@ Partial Public Class frmWTC211_Chart
 		'Setup series
 		NlineCanal0 = CreateLineSeries(System.Drawing.Color.Red, System.Drawing.Color.DarkRed)
 		NlineCanal0.DisplayOnAxis(StandardAxis.PrimaryY, False)
-		NlineCanal0.DisplayOnAxis(m_RedAxis.AxisId, False)
+		NlineCanal0.DisplayOnAxis(m_RedAxis.AxisId, True)
 		NlineCanal0.Name = "Canal 0"
 
 		NlineCanal1 = CreateLineSeries(Color.Green, Color.DarkGreen)
 		NlineCanal1.DisplayOnAxis(StandardAxis.PrimaryY, False)
 		NlineCanal1.DisplayOnAxis(StandardAxis.SecondaryY, False)
-		NlineCanal1.DisplayOnAxis(m_GreenAxis.AxisId, False)
+		NlineCanal1.DisplayOnAxis(m_GreenAxis.AxisId, True)
 		NlineCanal1.Name = "Canal 1"
 
 		NlineTemperatura = CreateLineSeries(Color.Blue, Color.DarkBlue)
 		NlineTemperatura.DisplayOnAxis(StandardAxis.PrimaryY, False)
 		NlineTemperatura.DisplayOnAxis(StandardAxis.SecondaryY, False)
-		NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, False)
+		NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, True)
 		NlineTemperatura.Name = "TAMB"
 
 		NlineCanal2 = CreateLineSeries(Color.Gray, Color.DarkGray)
 		NlineCanal2.DisplayOnAxis(StandardAxis.PrimaryY, False)
 		NlineCanal2.DisplayOnAxis(StandardAxis.SecondaryY, False)
-		NlineCanal2.DisplayOnAxis(m_Gray.AxisId, False)
+		NlineCanal2.DisplayOnAxis(m_Gray.AxisId, True)
 		NlineCanal2.Name = "Canal 2"
 
 		NlineCanal3 = CreateLineSeries(Color.Brown, Color.Brown)
 		NlineCanal3.DisplayOnAxis(StandardAxis.PrimaryY, False)
 		NlineCanal3.DisplayOnAxis(StandardAxis.SecondaryY, False)
-		NlineCanal3.DisplayOnAxis(m_Brown.AxisId, False)
+		NlineCanal3.DisplayOnAxis(m_Brown.AxisId, True)
 		NlineCanal3.Name = "Canal 3"
 
 		NlineCanal4 = CreateLineSeries(Color.Black, Color.Black)
 		NlineCanal4.DisplayOnAxis(StandardAxis.PrimaryY, False)
 		NlineCanal4.DisplayOnAxis(StandardAxis.SecondaryY, False)
-		NlineCanal4.DisplayOnAxis(m_Black.AxisId, False)
+		NlineCanal4.DisplayOnAxis(m_Black.AxisId, True)
 		NlineCanal4.Name = "Canal 4"
 
 
@@ -425,7 +425,7 @@ Partial Public Class frmWTC211_Chart
 			m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pNumericAxisPagingView
 			m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-			chartControl.Controller.Tools.Add(New NAxisScrollTool())
+			If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 			' The pickers are rewritten from the new view, so the initial pickers now show the
 			' final time minus the interval rather than what was entered.
@@ -500,6 +500,10 @@ Partial Public Class frmWTC211_Chart
 					pNumericAxisPagingView = New Nevron.Chart.NDateTimeAxisPagingView(dtDataInicial, _
 						New Nevron.NDateTimeSpan(CInt(Fix(tfTS.Minutes)), Nevron.NDateTimeUnit.Minute))
 					pNumericAxisPagingView.Enabled = True
+				Else
+					pNumericAxisPagingView = New Nevron.Chart.NDateTimeAxisPagingView(dtDataInicial, _
+						New Nevron.NDateTimeSpan(CInt(Fix(tfTS.Seconds)), Nevron.NDateTimeUnit.Second))
+					pNumericAxisPagingView.Enabled = True
 				End If
 
 			End If
@@ -507,7 +511,7 @@ Partial Public Class frmWTC211_Chart
 			chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pNumericAxisPagingView
 			chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-			chartControl.Controller.Tools.Add(New NAxisScrollTool())
+			If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 			' As above, whole days are dropped from this display.
 			Me.MaskedTextBox1.Text = TimeSerial((dtDataFinal - dtDataInicial).Hours, (dtDataFinal - dtDataInicial).Minutes, (dtDataFinal - dtDataInicial).Seconds)
