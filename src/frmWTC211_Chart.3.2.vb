@@ -92,7 +92,7 @@ Partial Public Class frmWTC211_Chart
         NlineCanal0 = CreateLineSeries(Color.Red, Color.DarkRed)
         ' first line series is by default linked with the left axis
         NlineCanal0.DisplayOnAxis(StandardAxis.PrimaryY, False)
-        NlineCanal0.DisplayOnAxis(m_RedAxis.AxisId, False)
+        NlineCanal0.DisplayOnAxis(m_RedAxis.AxisId, True)
 
         NlineCanal0.Name = "Canal 0"
 
@@ -100,7 +100,7 @@ Partial Public Class frmWTC211_Chart
         ' second series is by default linked with the rigth axis
         NlineCanal1.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanal1.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanal1.DisplayOnAxis(m_GreenAxis.AxisId, False)
+        NlineCanal1.DisplayOnAxis(m_GreenAxis.AxisId, True)
 
         NlineCanal1.Name = "Canal 1"
 
@@ -108,20 +108,20 @@ Partial Public Class frmWTC211_Chart
         NlineTemperatura = CreateLineSeries(Color.Blue, Color.DarkBlue)
         NlineTemperatura.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTemperatura.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, False)
+        NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, True)
 
         NlineTemperatura.Name = "TAMB"
         NlineCanal2 = CreateLineSeries(Color.Gray, Color.DarkGray)
         NlineCanal2.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanal2.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanal2.DisplayOnAxis(m_Gray.AxisId, False)
+        NlineCanal2.DisplayOnAxis(m_Gray.AxisId, True)
 
         NlineCanal2.Name = "Canal 2"
 
         NlineCanal3 = CreateLineSeries(Color.Brown, Color.Brown)
         NlineCanal3.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanal3.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanal3.DisplayOnAxis(m_Brown.AxisId, False)
+        NlineCanal3.DisplayOnAxis(m_Brown.AxisId, True)
 
         NlineCanal3.Name = "Canal 3"
 
@@ -129,7 +129,7 @@ Partial Public Class frmWTC211_Chart
         NlineCanal4 = CreateLineSeries(Color.Black, Color.Black)
         NlineCanal4.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanal4.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanal4.DisplayOnAxis(m_Black.AxisId, False)
+        NlineCanal4.DisplayOnAxis(m_Black.AxisId, True)
 
         NlineCanal4.Name = "Canal 4"
 
@@ -255,12 +255,15 @@ Partial Public Class frmWTC211_Chart
         ' The history file is opened on every scroll change and closed again at the end of the
         ' handler.
         datDataBase = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+        Dim qdfConsulta As DAO.QueryDef = Nothing
+        rsdRecordSet = Nothing
+        Try
 
         ' date_Time_Text is compared as text, so a row is found only when the stored text equals
         ' dtmDate.ToString in the current culture's format and the scroll value falls exactly on a
         ' recorded second.
         strSQL = "PARAMETERS prmSequencia Long, prmDateTimeText Text; SELECT * FROM WTC211_grafico WHERE Sequencia = [prmSequencia] AND date_Time_Text = [prmDateTimeText];"
-        Dim qdfConsulta As DAO.QueryDef = datDataBase.CreateQueryDef("", strSQL)
+        qdfConsulta = datDataBase.CreateQueryDef("", strSQL)
         qdfConsulta.Parameters("prmSequencia").Value = gstructDadosTrend.sintHistoricoSequencia
         ' The query is parameterized, so the date text is passed as a value and never spliced into
         ' the SQL string.
@@ -316,16 +319,17 @@ Partial Public Class frmWTC211_Chart
 
         End If
 
+        Finally
         ' Closed in the reverse order of opening: recordset, then query, then database.
-        rsdRecordSet.Close()
-        qdfConsulta.Close()
+        If rsdRecordSet IsNot Nothing Then rsdRecordSet.Close()
+        If qdfConsulta IsNot Nothing Then qdfConsulta.Close()
         datDataBase.Close()
+        fblnCameFromScroll = False
+        End Try
 
         XAxisTextBox.Text = Date.FromOADate(m_HorizontalAxisCursor.Value)
         ' Rounded to three decimals, so 12.34567 shows as 12.346.
         YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString()
-
-        fblnCameFromScroll = False
     End Sub
 
 
@@ -425,7 +429,7 @@ Partial Public Class frmWTC211_Chart
             ' allow the user to reset view range of the scroll bar
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            ChartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then ChartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             Dim dataMin As Date = datePaging.Begin
             Dim timeMin As Date = datePaging.Begin
