@@ -79,13 +79,16 @@ Partial Public Class frmWTC211_Chart
             ElseIf fTimeSpan_Data.Minutes > 0 Then
                 lAxisView = New NDateTimeAxisPagingView(fData_AxisInicial, New NDateTimeSpan(CLng(Fix(fTimeSpan_Data.Minutes)), NDateTimeUnit.Minute))
                 lAxisView.Enabled = True
+            Else
+                lAxisView = New NDateTimeAxisPagingView(fData_AxisInicial, New NDateTimeSpan(CLng(Fix(fTimeSpan_Data.Seconds)), NDateTimeUnit.Second))
+                lAxisView.Enabled = True
             End If
 
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = lAxisView
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             ' Only the hours, minutes and seconds of the span are shown, so days drop out: 1 day 2
             ' h 3 min shows as 02:03:00.
@@ -99,11 +102,11 @@ Partial Public Class frmWTC211_Chart
             Dim lTimeSpan_Hora As TimeSpan
 
             'TimeSpan
-            lTimeSpan_Hora = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            lTimeSpan_Hora = fData_AxisFinal - fData_AxisInicial
 
             If Math.Abs(lTimeSpan_Hora.Days) > 0 Then
                 Me.optDias.Checked = True
-                Me.nUDDias.Value = lTimeSpan_Hora.Days
+                Me.nUDDias.Value = Math.Min(lTimeSpan_Hora.Days, Me.nUDDias.Maximum)
             ElseIf Math.Abs(lTimeSpan_Hora.Hours) > 0 Then
                 Me.optHoras.Checked = True
                 Me.nUDHoras.Value = lTimeSpan_Hora.Hours
@@ -341,7 +344,7 @@ Partial Public Class frmWTC211_Chart
 
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-                chartControl.Controller.Tools.Add(New NAxisScrollTool)
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
                 ' While this flag is True, SubUpdateScalaTempoXFromDateTimePicker returns at once,
                 ' so writing the pickers below does not rebuild the view from them. The flag is
@@ -385,8 +388,9 @@ Partial Public Class frmWTC211_Chart
         Dim lngLastIndexGRAFICO As Integer = 0
         Dim lstrSQL As String = ""
         Dim lsngValor As Single = 0
-        ' Any run-time error jumps to the end without a message. The row is then not saved, and
-        ' neither the chart update nor the window request below runs for that reading.
+        ' Any run-time error jumps to the end without a message, where the history file is
+        ' closed. The row is then not saved, and neither the chart update nor the window request
+        ' below runs for that reading.
         On Error GoTo LABEL_ERROR
 
         Dim lngLastIndexGRAFICOTotal As Integer = 0
@@ -643,6 +647,11 @@ Partial Public Class frmWTC211_Chart
 
         Exit Function
 LABEL_ERROR:
+        Resume LABEL_CLEANUP
+LABEL_CLEANUP:
+        On Error Resume Next
+        If Not ldats_HISTORICO Is Nothing Then ldats_HISTORICO.Close()
+        If Not fdats_HISTORICO Is Nothing Then fdats_HISTORICO.Close()
 
     End Function
 #End Region
