@@ -129,14 +129,19 @@ Partial Public Class frmWTC211_Chart
             m_Brown.Visible = pblnShow
             m_Gray.Visible = pblnShow
 
-            ' Showing the scales puts each series back on its own axis. Nothing here removes a
-            ' series from PrimaryY.
+            ' Showing the scales puts each series back on its own axis and takes every series
+            ' except channel 0 off PrimaryY.
             If pblnShow = True Then
                 NlineCanal0.DisplayOnAxis(StandardAxis.PrimaryY, True)
+                NlineCanal1.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal1.DisplayOnAxis(m_GreenAxis.AxisId, True)
+                NlineCanal2.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal2.DisplayOnAxis(m_Gray.AxisId, True)
+                NlineCanal3.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal3.DisplayOnAxis(m_Brown.AxisId, True)
+                NlineCanal4.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal4.DisplayOnAxis(m_Black.AxisId, True)
+                NlineTemperatura.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, True)
             Else
                 ' With the extra axes hidden, every series is also put on PrimaryY so that it
@@ -294,7 +299,7 @@ Partial Public Class frmWTC211_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
             'Enable the axis scroll tool which is used for scrolling and zooming the axis
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format(loDateTime2, "HH:mm:ss")
             dtpTimeInicial.Value = loDateTime2
