@@ -243,8 +243,8 @@ Partial Public Class frmWTC211_Chart
             Application.UseWaitCursor = False
 
         Catch ex As Exception
-            ' This restores the cursor so a failing database does not leave the wait cursor on.
-            ' The error itself is not reported.
+            ' This restores the cursor so a failing database does not leave the wait cursor on,
+            ' and reports the error.
             Application.UseWaitCursor = False
             Try
                 If rs IsNot Nothing Then rs.Close()
@@ -254,6 +254,7 @@ Partial Public Class frmWTC211_Chart
                 If dbs IsNot Nothing Then dbs.Close()
             Catch
             End Try
+            MsgBox("Não foi possível atualizar o campo Date_Time_Text do arquivo de histórico." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
 
@@ -427,12 +428,11 @@ Partial Public Class frmWTC211_Chart
         End Try
     End Sub
 
-    Private Sub optMinutos_CheckedChanged(sender As Object, e As EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(sender As Object, e As EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
         'Atualiza condição do ctrl nO de Minutos
 
         If optMinutos.Checked Then
-            ' Enabled states are set only here. The optHoras and optDias handlers recompute the
-            ' scale without touching them.
+            ' Enabled states are set only here, whichever of the three options changed.
             nUDMinutos.Enabled = True
             nUDHoras.Enabled = False
             nUDDias.Enabled = False
