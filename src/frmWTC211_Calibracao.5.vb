@@ -118,9 +118,15 @@ Partial Public Class frmWTC211_Calibracao
         FunBln_WTC211_CalibrarFloat = True
         System.Windows.Forms.Application.UseWaitCursor = False
 
-        ' The result is already True, so an error raised while logging still returns True.
+        ' The result is already True, so an error raised while logging still returns True; it is
+        ' shown to the user.
         If strADLogDBPath = "" Then Exit Function
+        On Error Resume Next
         passDataADLogger()
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, vbExclamation)
+            Err.Clear()
+        End If
 
         Exit Function
 
