@@ -225,4 +225,60 @@ Public Class WTC211Tests
         Assert.Equal(24.0!, UltimaLeitura(strHistorico, "WTC211", "TAMB"))
     End Sub
 
+    ''' <summary>
+    ''' Status: Force on relay 1 (online) with no SRRL row in WTC211_Modbus warns and leaves the
+    ''' command queue as it was, with no empty command for the executor.
+    ''' </summary>
+    <Fact>
+    Public Sub Status_ForceRelayWithoutItsRegister_QueuesNothing()
+        gdbTrab.Execute("DELETE FROM WTC211_Modbus WHERE Mnemonico = 'SRRL'")
+        Dim objTela As frmWTC211_MonitoraStatus = Garravel.My.MyProject.Forms.frmWTC211_MonitoraStatus
+        objTela.Show()
+        Mod_Comm.gintOnLineStatus = 1
+        Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(Sub() objTela.cmdForceRele1.PerformClick())
+        Mod_Comm.gintOnLineStatus = 0
+        FechaTelas()
+        Assert.Equal({GetStrings(233 + gintLanguage)}, lstCaixas)
+        Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+    End Sub
+
+    ''' <summary>
+    ''' Chart: scales hidden then shown again put channel 2 back on its own axis only, so channel 0's
+    ''' axis spans channel 0's readings alone.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_ScalesShownAgain_KeepChannel0AloneOnItsAxis()
+        DefineValor("WTC211_Modbus", "EAI0", 10)
+        DefineValor("WTC211_Modbus", "EAI2", 125)
+        NovoHistorico("WTC211")
+        Dim objTela As frmWTC211_Chart = Garravel.My.MyProject.Forms.frmWTC211_Chart
+        objTela.Show()
+        objTela.FunblnUpdateChartWTC211(False)
+        objTela.chkShowScale.Checked = False
+        objTela.chkShowScale.Checked = True
+        Dim dblMaximo As Double = objTela.chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryY).SeriesRange.End
+        FechaTelas()
+        Assert.Equal(10.0, dblMaximo)
+    End Sub
+
+    ''' <summary>
+    ''' Chart: dates two days apart select the days unit; Hours chosen then enables the hours field
+    ''' only.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WindowOfDaysSelectsDays_ThenHoursEnablesItsOwnField()
+        NovoHistorico("WTC211")
+        Dim objTela As frmWTC211_Chart = Garravel.My.MyProject.Forms.frmWTC211_Chart
+        objTela.Show()
+        ProgramaTeste.FechaCaixas(Sub() objTela.dtpDataInicial.Value = objTela.dtpDataFinal.Value.AddDays(-2))
+        Dim blnDias As Boolean = objTela.optDias.Checked
+        ProgramaTeste.FechaCaixas(Sub() objTela.optHoras.PerformClick())
+        Dim blnCampoHoras As Boolean = objTela.nUDHoras.Enabled
+        Dim blnCampoDias As Boolean = objTela.nUDDias.Enabled
+        FechaTelas()
+        Assert.True(blnDias)
+        Assert.True(blnCampoHoras)
+        Assert.False(blnCampoDias)
+    End Sub
+
 End Class
