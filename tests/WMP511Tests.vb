@@ -235,6 +235,23 @@ Public Class WMP511Tests
     End Sub
 
     ''' <summary>
+    ''' Calibration: the analog zero changed online with no Zero_pwm row in WMP511_Config warns and
+    ''' leaves the command queue as it was, with no empty command for the executor.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibration_ZeroWithoutItsRegister_QueuesNothing()
+        gdbTrab.Execute("DELETE FROM WMP511_Config WHERE Mnemonico = 'Zero_pwm'")
+        Dim objTela As frmWMP511 = Tela()
+        objTela.tabWMP511Config.SelectedTab = objTela.tabCalibracao
+        Mod_Comm.gintOnLineStatus = 1
+        Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(Sub() objTela.nUDZerosAna.UpButton())
+        Mod_Comm.gintOnLineStatus = 0
+        objTela.Close()
+        Assert.Equal({GetStrings(348 + gintLanguage)}, lstCaixas)
+        Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+    End Sub
+
+    ''' <summary>
     ''' AD log: with a log database chosen, a calibration step asks whether it succeeded and records
     ''' the six AD and PWM values under the serial number in WMP511Log.
     ''' </summary>
