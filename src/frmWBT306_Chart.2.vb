@@ -197,7 +197,7 @@ Partial Public Class frmWBT306_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
             ' Enable interactivity
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             ' The pickers are rewritten from the pager so they show the range actually applied.
@@ -265,7 +265,7 @@ Partial Public Class frmWBT306_Chart
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
             ' Enable interactivity
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             MaskedTextBox1.Text = TimeSerial((dataFinalHistorico - dataInicialHistorico).Hours, (dataFinalHistorico - dataInicialHistorico).Minutes, (dataFinalHistorico - dataInicialHistorico).Seconds)
