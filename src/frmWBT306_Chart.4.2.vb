@@ -51,7 +51,7 @@ Partial Public Class frmWBT306_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pv
             '
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
             '   pega viewport e converte para data
             Dim vpbegin As DateTime = pv.Begin
             Dim vplen As System.TimeSpan
@@ -118,7 +118,7 @@ Partial Public Class frmWBT306_Chart
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pv
             '
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
             '
             MaskedTextBox1.Text = TimeSerial((Data1 - Data2).Hours, (Data1 - Data2).Minutes, (Data1 - Data2).Seconds)
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
