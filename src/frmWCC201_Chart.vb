@@ -403,9 +403,8 @@ Public Class frmWCC201_Chart
             ' set the new paging view
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = dateTimePagingView
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            ' Tools.Add appends, so each call leaves one more NAxisScrollTool in the controller.
-            ' Only InteractivityToolComboBox_SelectedIndexChanged empties the list.
-            chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            ' A scroll tool is added only when the controller has none yet.
+            If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
             Dim begindate As Date = dateTimePagingView.Begin
 
             ' No guard flag is set here, so each picker write below raises its ValueChanged
@@ -479,7 +478,7 @@ Public Class frmWCC201_Chart
             ' set the new paging view
             chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = dateTimePagingView
             chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
             MaskedTextBox1.Text = TimeSerial((final - inicial).Hours, (final - inicial).Minutes, (final - inicial).Seconds)
 
@@ -661,7 +660,7 @@ Public Class frmWCC201_Chart
             ' set the new paging view
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = dateTimePagingView
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
             ' Set while the pickers are written, so their ValueChanged handlers leave the new
             ' paging view in place.
@@ -1202,7 +1201,7 @@ Fechar:
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = dateTimePagingView
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
             Dim dtDataInicial As Date
 
