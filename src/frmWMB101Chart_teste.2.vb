@@ -225,7 +225,7 @@ Fun_UpdateChartWMB101_Err:
                 m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
                 ' Coloca esta ferramenta para evitar o uso da ferramenta de zoom
-                chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool())
+                If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool())
 
                 chartControl.Refresh()
 
