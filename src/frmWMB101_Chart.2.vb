@@ -331,9 +331,8 @@ Public Class frmWMB101_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            ' Each call adds another scroll tool. The tool list is cleared only when the
-            ' interactivity tool changes.
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            ' A scroll tool is added only when the controller has none yet.
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             Dim dtpBegin As Date = pagingView.Begin
             Me.dtpDataInicial.Value = pagingView.Begin
@@ -403,7 +402,7 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
             Me.chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
             ' Need to show the scrollbar !!!
             Me.chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' Days are not included here: a 26-hour span shows as 2 hours.
             Me.MaskedTextBox1.Text = TimeSerial((logging_End - logging_Begin).Hours, (logging_End - logging_Begin).Minutes, (logging_End - logging_Begin).Seconds)
@@ -522,7 +521,7 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
 
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' Blocks SubUpdateScalaTempoXFromDateTimePicker while the pickers are written one at a
             ' time below.
@@ -951,7 +950,7 @@ err_Proc:
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             Me.lblTimeInicial.Text = Format(logging_Begin, "HH:mm:ss")
