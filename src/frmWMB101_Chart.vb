@@ -283,7 +283,7 @@ Public Class frmWMB101_Chart
 
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             'Adiciona o scroll
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' ATUALIZA DATA INICIAL E FINAL
             Dim Start As Date = asd.Begin
@@ -354,7 +354,7 @@ Public Class frmWMB101_Chart
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             'Adiciona o scroll
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             MaskedTextBox1.Text = TimeSerial((Final - Inicial).Hours, (Final - Inicial).Minutes, (Final - Inicial).Seconds)
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
@@ -478,7 +478,7 @@ Public Class frmWMB101_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
             'Adiciona o scroll
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             ' ATUALIZA DATA INICIAL E FINAL
@@ -888,7 +888,7 @@ Erro:
             'mostra o botão de reset do scroll
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             ' cria a ferramenta de scroll
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' ATUALIZA DATA INICIAL E FINAL
 
