@@ -170,7 +170,7 @@ Partial Public Class frmWUC711_Chart
 
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' The pickers are rewritten from the view that was applied.
             InicialDateTime = pagingView.Begin
@@ -234,7 +234,7 @@ Partial Public Class frmWUC711_Chart
             End If
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' Labels show the picked range, not the rounded page length set above.
             MaskedTextBox1.Text = TimeSerial((FinalDateTime - InicialDateTime).Hours, (FinalDateTime - InicialDateTime).Minutes, (FinalDateTime - InicialDateTime).Seconds)
