@@ -181,7 +181,7 @@ Partial Public Class frmWUC711_Chart
             Me.m_Chart.Axis(StandardAxis.Bottom).PagingView = newScale
 
             ' Add the axis scroll tool to the chart
-            Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            If Not Me.chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
             ' get a reference to the chart's categorical data scale
             Dim beginDateTime As Date = newScale.Begin
@@ -253,7 +253,7 @@ Partial Public Class frmWUC711_Chart
             Me.chartControl.Charts(0).Axis(StandardAxis.Bottom).PagingView = newScale
 
             ' Add the axis scroll tool to the chart
-            Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            If Not Me.chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
             Me.MaskedTextBox1.Text = TimeSerial((NewDateTimeEnd - NewDateTimeStart).Hours, (NewDateTimeEnd - NewDateTimeStart).Minutes, (NewDateTimeEnd - NewDateTimeStart).Seconds)
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
