@@ -310,7 +310,7 @@ Partial Public Class frmWUC711_Chart
                 ' Set Horizontal (X) Axis.
                 m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
                 ' The scroll tool lets the user move the paged window along the full data range.
-                chartControl.Controller.Tools.Add(New NAxisScrollTool())
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
                 ' Raised before the pickers are written, and lowered again once they are all set.
                 fblnControlChart = True
