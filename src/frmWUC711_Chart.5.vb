@@ -299,7 +299,7 @@ Partial Public Class frmWUC711_Chart
             ' The paging view goes on the depth axis. The scroll tool added next lets the user
             ' move that page along the axis.
             m_Chart.Axis(StandardAxis.Depth).PagingView = DTPaging
-            Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            If Not Me.chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
 
             ' fblnControlChart is set for the duration of the label and picker writes below and is
