@@ -241,7 +241,7 @@ Partial Public Class frmWUC711_Chart
             ' The visible window always starts at the first sample of the session.
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = dateDuskPagingView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             'Primeiro horario
             Me.lblTimeInicial.Text = Format(datetimeinicial, "HH:mm:ss")
