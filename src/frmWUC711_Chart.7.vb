@@ -227,7 +227,7 @@ Partial Public Class frmWUC711_Chart
 
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.Visible = True
-            chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool())
 
             ' "HH" is the 24-hour clock, so 14:05:00 shows as 14:05:00.
             lblTimeInicial.Text = Format(DataFinal, "HH:mm:ss")
