@@ -223,7 +223,7 @@ Partial Public Class frmWUC712_Chart
                 m_Chart.Axis(StandardAxis.PrimaryX).PagingView = fsbPagingView
 
                 ' add scroll/zoom interactivity to the chart
-                chartControl.Controller.Tools.Add(New NAxisScrollTool)
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
                 'Update das datatimepicker
                 Dim fdtpBegin As DateTime = fsbPagingView.Begin
@@ -316,7 +316,7 @@ Partial Public Class frmWUC712_Chart
 
 
                 ' add scroll/zoom interactivity to the chart
-                chartControl.Controller.Tools.Add(New NAxisScrollTool)
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
                 'Definir As Time Pickers
                 MaskedTextBox1.Text = TimeSerial((fdtpFinal - fdtpInicial).Hours, _
