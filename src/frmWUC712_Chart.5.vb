@@ -339,7 +339,7 @@ Partial Public Class frmWUC712_Chart
             ' latest option and up-down values.
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = nNDateTimeAxisPagingView
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             ' This flag is True only while the start and end labels and pickers are written. It is
             ' cleared again before the masked text box is set.
