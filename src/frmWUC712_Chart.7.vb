@@ -272,7 +272,7 @@ Partial Public Class frmWUC712_Chart
             '   
             '   Addes the scroll bar axis in the chart control
             '
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
             '
             ' Actualizes the values Time and Date Time Picker
             '
