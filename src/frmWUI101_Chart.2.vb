@@ -389,7 +389,7 @@ Public Class frmWUI101_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
 
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             Dim originalBegin As Date = pagingView.Begin
             dtpDataInicial.Value = pagingView.Begin
@@ -453,7 +453,7 @@ Public Class frmWUI101_Chart
             ' assigned as the paging view.
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             MaskedTextBox1.Text = TimeSerial((dtFinal - dtInicial).Hours, (dtFinal - dtInicial).Minutes, (dtFinal - dtInicial).Seconds)
 
@@ -626,7 +626,7 @@ Public Class frmWUI101_Chart
 
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-                chartControl.Controller.Tools.Add(New NAxisScrollTool())
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
                 ' Keeps the picker ValueChanged handlers from rebuilding the page while the
                 ' pickers are set to match it.
@@ -1215,7 +1215,7 @@ Handle_Error:
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format(timeInicial, "HH:mm:ss")
             dtpTimeInicial.Value = timeInicial
