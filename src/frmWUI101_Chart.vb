@@ -365,7 +365,7 @@ Public Class frmWUI101_Chart
 
       m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-      Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
+      If Not Me.chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
       ' Mostrar todos os dados contidos no eixo com os valores visiveis encontrados
       Dim begin As DateTime = axisPagingView.Begin
@@ -442,7 +442,7 @@ Public Class frmWUI101_Chart
 
       chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingview
       chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-      chartControl.Controller.Tools.Add(New NAxisScrollTool())
+      If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
       MaskedTextBox1.Text = TimeSerial(CInt((datDataFinal - datDatainicial).Hours), CInt((datDataFinal - datDatainicial).Minutes), CInt((datDataFinal - datDatainicial).Seconds))
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -620,7 +620,7 @@ Public Class frmWUI101_Chart
       m_Chart.Axis(StandardAxis.PrimaryX).PagingView = axisPagingView
 
       m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-      Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
+      If Not Me.chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
       ' fblnControlChart stays True while the pickers are written. Their ValueChanged handlers
       ' then return at once instead of building a second paging view from partly updated values.
       fblnControlChart = True
@@ -1244,7 +1244,7 @@ L0:
       m_Chart.Axis(StandardAxis.PrimaryX).PagingView = axisPagingView
       m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
       m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-      Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
+      If Not Me.chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
       lblTimeInicial.Text = Format(datDataFinal, "HH:mm:ss")
       dtpTimeInicial.Value = datDataFinal
