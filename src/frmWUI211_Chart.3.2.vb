@@ -189,7 +189,7 @@ Partial Public Class frmWUI211_Chart
 
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = dTpaging
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             'setando o time interval
             Dim begin As DateTime = dTpaging.Begin
@@ -258,7 +258,7 @@ Partial Public Class frmWUI211_Chart
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = dTpaging
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             MaskedTextBox1.Text = TimeSerial((dtEscolhidoFinal - dtEscolhidoInicio).Hours, (dtEscolhidoFinal - dtEscolhidoInicio).Minutes, (dtEscolhidoFinal - dtEscolhidoInicio).Seconds)
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
