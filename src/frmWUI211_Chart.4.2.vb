@@ -356,7 +356,7 @@ Partial Public Class frmWUI211_Chart
                 ' Paging limits the x axis to the span computed above, and the scroll tool lets
                 ' the user move that window along the data.
                 m_Chart.Axis(StandardAxis.PrimaryX).PagingView = dtAxisView
-                chartControl.Controller.Tools.Add(New NAxisScrollTool)
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
                 'Atribui uma variável para identificar que o MASKTEXTBOX veio do Gráfico 
                 fblnControlChart = True
