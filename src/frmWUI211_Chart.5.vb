@@ -385,7 +385,7 @@ Partial Public Class frmWUI211_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = aStartView
 
             ' Add an NAxisScrollTool to provide a mechanism to pan the axis
-            Me.chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not Me.chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             'uiSetting isChartControl True
             fblnControlChart = True
