@@ -237,7 +237,7 @@ Partial Public Class frmWUI211_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
 
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format(dtTimeInicial, "HH:mm:ss")
             dtpTimeInicial.Value = dtTimeInicial
