@@ -240,7 +240,7 @@ Partial Public Class frmWUI211_Chart
                 m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = NewView
 
                 m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.Visible = True
-                chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+                If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
                 'pegando a hora que o evento inicial será iniciado e setando no dateTimePicker (timeInicio)
                 lblTimeInicial.Text = Format(dateInicial, "HH:mm:ss")
