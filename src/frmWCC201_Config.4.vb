@@ -379,6 +379,7 @@ Partial Public Class frmWCC201_Config
                 Offset = rstTabelaModbusAir.Fields("Offset").Value
             Else
                 rstTabelaModbusAir.Close()
+                ReDim Preserve gAsyncCmmdSend(Command - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -428,6 +429,7 @@ Partial Public Class frmWCC201_Config
                 Offset = rstTabelaModbusReset.Fields("Offset").Value
             Else
                 rstTabelaModbusReset.Close()
+                ReDim Preserve gAsyncCmmdSend(Command - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
