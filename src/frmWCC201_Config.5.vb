@@ -105,7 +105,7 @@ Partial Public Class frmWCC201_Config
         If (gintOnLineStatus And 1) <> 0 AndAlso cmbTaraDestara.SelectedIndex >= 0 Then
 
             ' The queue slot is added here, before the register lookup, and is filled at the end
-            ' of this handler.
+            ' of this handler, or taken back when the register is missing.
             i = UBound(gAsyncCmmdSend) + 1
             ReDim Preserve gAsyncCmmdSend(i)
             Call Sub_GetIDandNomeEqui(lint_ID, lstr_NomeEqui)
@@ -120,6 +120,7 @@ Partial Public Class frmWCC201_Config
                 lint_Off = CInt(lrstSql.Fields("Offset").Value)
             Else
                 lrstSql.Close()
+                ReDim Preserve gAsyncCmmdSend(i - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -163,6 +164,7 @@ Partial Public Class frmWCC201_Config
                 lint_Off = CInt(lrstSql.Fields("Offset").Value)
             Else
                 lrstSql.Close()
+                ReDim Preserve gAsyncCmmdSend(i - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
