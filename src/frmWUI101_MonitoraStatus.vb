@@ -196,7 +196,7 @@ Public Class frmWUI101_MonitoraStatus
         'Seleciona os itens selecionados do reles
         Dim lstrSQL As String = ""
         ' The relay command register's offset comes from the LDREL row. Without that row a message
-        ' is shown and nothing is filled into the new slot.
+        ' is shown and the new slot is taken back.
         lstrSQL = "SELECT * FROM [" & Replace(pstr_Mnemonico, "]", "") & "_Modbus] Where Mnemonico = 'LDREL' ; "
 
         Dim lrec_Modbus As DAO.Recordset 'Cursor
@@ -207,6 +207,8 @@ Public Class frmWUI101_MonitoraStatus
         If Not lrec_Modbus.EOF Then
             lintOffSet = lrec_Modbus.Fields("Offset").Value
         Else
+            lrec_Modbus.Close()
+            ReDim Preserve gAsyncCmmdSend(lngNum_Buffer - 1)
             MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -254,6 +256,8 @@ Public Class frmWUI101_MonitoraStatus
         If Not lrec_Modbus.EOF Then
             lintOffSet = lrec_Modbus.Fields("Offset").Value
         Else
+            lrec_Modbus.Close()
+            ReDim Preserve gAsyncCmmdSend(lngNum_Buffer - 1)
             MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -298,6 +302,8 @@ Public Class frmWUI101_MonitoraStatus
         If Not lrec_Modbus.EOF Then
             lintOffSet = lrec_Modbus.Fields("Offset").Value
         Else
+            lrec_Modbus.Close()
+            ReDim Preserve gAsyncCmmdSend(lngNum_Buffer - 1)
             MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -340,6 +346,8 @@ Public Class frmWUI101_MonitoraStatus
         If Not lrec_Modbus.EOF Then
             lintOffSet = lrec_Modbus.Fields("Offset").Value
         Else
+            lrec_Modbus.Close()
+            ReDim Preserve gAsyncCmmdSend(lngNum_Buffer - 1)
             MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
