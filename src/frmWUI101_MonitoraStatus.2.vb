@@ -188,6 +188,8 @@ Public Class frmWUI101_MonitoraStatus
             If Not rstPrinc.EOF Then
                 intAddress = rstPrinc.Fields("Offset").Value
             Else
+                rstPrinc.Close()
+                ReDim Preserve gAsyncCmmdSend(intCmmds - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -233,6 +235,8 @@ Public Class frmWUI101_MonitoraStatus
             If Not rstPrinc.EOF Then
                 intAddress = rstPrinc.Fields("Offset").Value
             Else
+                rstPrinc.Close()
+                ReDim Preserve gAsyncCmmdSend(intCmmds - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -276,6 +280,8 @@ Public Class frmWUI101_MonitoraStatus
             If Not rstPrinc.EOF Then
                 intAddress = rstPrinc.Fields("Offset").Value
             Else
+                rstPrinc.Close()
+                ReDim Preserve gAsyncCmmdSend(intCmmds - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -319,6 +325,8 @@ Public Class frmWUI101_MonitoraStatus
             If Not rstPrinc.EOF Then
                 intAddress = rstPrinc.Fields("Offset").Value
             Else
+                rstPrinc.Close()
+                ReDim Preserve gAsyncCmmdSend(intCmmds - 1)
                 MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
