@@ -1528,6 +1528,7 @@ ErrorHandler:
             '
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         Finally
             Call SubFechaHistorico(rs, db)
