@@ -1620,6 +1620,7 @@ Fechar:
         Catch ex As Exception
             Application.UseWaitCursor = False
             If db IsNot Nothing Then db.Close()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
