@@ -1199,7 +1199,7 @@ err_Proc:
     End Sub
     ''' <summary>
     ''' Adds and fills Date_Time_Text in trend files that lack it, copying each row's Date_Time. The
-    ''' backfill runs only once per file, since afterwards the column exists. Errors are swallowed
+    ''' backfill runs only once per file, since afterwards the column exists. Errors are shown
     ''' after the wait cursor is cleared.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
@@ -1233,6 +1233,7 @@ err_Proc:
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
     ''' <summary>
