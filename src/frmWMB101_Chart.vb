@@ -1160,6 +1160,7 @@ Erro:
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
     Private Sub Sub_LoadControls()
