@@ -70,6 +70,7 @@ Partial Public Class frmWUC711_Chart
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
