@@ -52,7 +52,7 @@ Partial Public Class frmWUC711_Chart
         ' Upgrades the history database. Only when WUC711_Grafico lacks Date_Time_Text, it adds
         ' that column as text of 255 and copies Date_Time into it for every row, in IndexTotal
         ' order. Once the column exists nothing is done, so later rows are not filled here. Any
-        ' error is swallowed.
+        ' error is shown.
         Try
 
             '============================================================================================
@@ -125,6 +125,7 @@ Partial Public Class frmWUC711_Chart
         Catch ex As Exception
 
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
