@@ -115,9 +115,10 @@ Partial Public Class frmWUC712_Chart
 
 
         Catch ex As Exception
-            ' Errors are swallowed. If one happens mid-copy, the column already exists, so later
+            ' Errors are reported. If one happens mid-copy, the column already exists, so later
             ' calls pass the check above and leave the remaining rows as they are.
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
