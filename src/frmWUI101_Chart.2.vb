@@ -1596,6 +1596,7 @@ Handle_Error:
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
