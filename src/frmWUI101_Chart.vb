@@ -1644,6 +1644,7 @@ L0:
     Catch ex As Exception
 
       System.Windows.Forms.Application.UseWaitCursor = False
+      MsgBox(ex.Message, MsgBoxStyle.Critical)
 
     End Try
 
