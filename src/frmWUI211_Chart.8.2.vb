@@ -93,6 +93,7 @@ Partial Public Class frmWUI211_Chart
       System.Windows.Forms.Application.UseWaitCursor = False
     Catch ex As Exception
       System.Windows.Forms.Application.UseWaitCursor = False
+      MsgBox(ex.Message, MsgBoxStyle.Critical)
     End Try
   End Sub
 
