@@ -53,7 +53,7 @@ Partial Public Class frmWUI211_Chart
 
     ''' <summary>
     ''' Adds Date_Time_Text to this equipment's _Grafico table when it is missing, then copies
-    ''' Date_Time into it for every row. Any error is swallowed, and only the wait cursor is reset.
+    ''' Date_Time into it for every row. Any error resets the wait cursor and is shown.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
         'Esta subrotina verifica e atualiza o campo DATA_TIME_TEXT na tabela de Grafico
@@ -115,6 +115,7 @@ Partial Public Class frmWUI211_Chart
         Catch ex As Exception
             'desativa icone de processo no maoudse
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
