@@ -1763,7 +1763,7 @@ ErrorHandler:
     ''' <summary>
     ''' Enables only the numeric box of the checked unit, then rebuilds the view.
     ''' </summary>
-    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
         ' [ Update the scale controls
         If optMinutos.Checked = True Then
             Me.nUDMinutos.Enabled = True
