@@ -1842,7 +1842,7 @@ Fechar:
     ''' CheckedChanged also fires on the button being unchecked. Choosing Horas therefore runs this
     ''' handler and optHoras_CheckedChanged, so SubUpdateScalaTempoX runs twice.
     ''' </summary>
-    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
 
         If optMinutos.Checked Then
 
