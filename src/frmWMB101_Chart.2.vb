@@ -1375,7 +1375,7 @@ err_Proc:
     ''' CheckedChanged fires both for the radio being checked and for the one being cleared, so one
     ''' change can run SubUpdateScalaTempoX twice.
     ''' </summary>
-    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
         If Me.optMinutos.Checked Then
             Me.nUDMinutos.Enabled = True
             Me.nUDHoras.Enabled = False
