@@ -1300,7 +1300,7 @@ Erro:
         End Try
     End Sub
 
-    Private Sub optMinutos_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
         If optMinutos.Checked Then
             nUDMinutos.Enabled = True
             nUDHoras.Enabled = False
