@@ -310,8 +310,8 @@ Partial Public Class frmWUC711_Chart
         End Try
     End Sub
 
-    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
-        ' This handler fires both when optMinutos is checked and when it is unchecked, so its
+    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+        ' This handler fires when any of the three options is checked or unchecked, so its
         ' branches also set the enabled state for the hour and day options.
         If (optMinutos.Checked = True) Then
             nUDMinutos.Enabled = True
