@@ -454,9 +454,9 @@ Partial Public Class frmWUC711_Chart
         End Try
     End Sub
 
-    Private Sub optMinutos_CheckedChanged(sender As Object, e As EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(sender As Object, e As EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
 
-        ' This also runs when optMinutos becomes unchecked, so it tests the other options and
+        ' This runs when any of the three options changes, so it tests the other options and
         ' enables only the box for the checked unit.
         If optMinutos.Checked = True Then
             nUDMinutos.Enabled = True
