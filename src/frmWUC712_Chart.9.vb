@@ -407,10 +407,10 @@ Partial Public Class frmWUC712_Chart
 #Region "Controls Events"
 
     ' Handles the change of the time scale.
-    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
 
-        ' This runs when optMinutos is checked and when it is unchecked, so the other options are
-        ' tested to enable the matching counter.
+        ' This runs when any of the three options is checked or unchecked, so the other options
+        ' are tested to enable the matching counter.
         If optMinutos.Checked Then
 
             nUDMinutos.Enabled = True
