@@ -1743,10 +1743,10 @@ Handle_Error:
     End Sub
 
     ''' <summary>
-    ''' Also runs when Minutos loses its check. It then enables the up-down box of whichever option
+    ''' Runs when any of the three options changes. It enables the up-down box of whichever option
     ''' is now checked and disables the others.
     ''' </summary>
-    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
         If optMinutos.Checked Then
             nUDMinutos.Enabled = True
             nUDHoras.Enabled = False
