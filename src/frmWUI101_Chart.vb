@@ -1803,7 +1803,7 @@ L0:
     End Try
   End Sub
 
-  Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+  Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
 
     If optMinutos.Checked Then
       nUDMinutos.Enabled = True
