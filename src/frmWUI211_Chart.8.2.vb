@@ -438,11 +438,10 @@ Partial Public Class frmWUI211_Chart
   End Sub
 
   ''' <summary>
-  ''' Only this handler is bound, but CheckedChanged fires on both check and uncheck. Selecting
-  ''' Hours or Days in the same group therefore also runs this handler, and the ElseIf branches
-  ''' cover that case.
+  ''' Bound to all three options, so choosing Hours or Days runs this handler too, and the
+  ''' ElseIf branches cover that case.
   ''' </summary>
-  Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+  Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
     ' Exactly one of the three spin boxes is enabled, matching the selected time unit.
     If optMinutos.Checked = True Then
       nUDMinutos.Enabled = True
