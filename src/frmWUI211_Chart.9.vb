@@ -578,11 +578,10 @@ Partial Public Class frmWUI211_Chart
 
 
     REM-----------verifica dos campos da tela----------------
-    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
 
-        ' Radio buttons raise CheckedChanged when they gain and when they lose the check. This
-        ' single handler therefore also runs when optHoras or the third option is picked, provided
-        ' they share a group with optMinutos.
+        ' Bound to all three options, so this handler also runs when optHoras or the third option
+        ' is picked.
         If optMinutos.Checked Then
             nUDMinutos.Enabled = True
             nUDHoras.Enabled = False
