@@ -302,13 +302,13 @@ Public Class frmWCC201_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim SpanTime As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim SpanTime As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             ' Setting the radio buttons and numeric boxes fires their handlers, which call
             ' SubUpdateScalaTempoX. That method does not check fblnCameFromScroll.
             If Math.Abs(SpanTime.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = SpanTime.Days
+                nUDDias.Value = Math.Min(SpanTime.Days, nUDDias.Maximum)
             ElseIf Math.Abs(SpanTime.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = SpanTime.Hours
