@@ -220,13 +220,13 @@ Public Class frmWMB101_Chart
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             ' MARCA DE SELEÇÃO
-            Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ts As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
             ' Same rule as in SubUpdateScalaTempoXFromDateTimePicker: setting these raises the
             ' option and up-down handlers, and the greater-than-zero tests respect the Minimum of
             ' 1.
             If Math.Abs(ts.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = ts.Days
+                nUDDias.Value = Math.Min(ts.Days, nUDDias.Maximum)
             ElseIf Math.Abs(ts.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = ts.Hours
@@ -362,13 +362,13 @@ Public Class frmWMB101_Chart
 
 
             ' MARCA DE SELEÇÃO
-            Dim ts2 As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ts2 As TimeSpan = Final - Inicial
             ' Assigning Checked and Value raises the option and up-down handlers, which call
             ' SubUpdateScalaTempoX. The greater-than-zero tests keep zero away from nUDHoras and
             ' nUDDias, whose Minimum is 1. Example: a 2 hour 15 minute range selects Horas with 2.
             If Math.Abs(ts2.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = ts2.Days
+                nUDDias.Value = Math.Min(ts2.Days, nUDDias.Maximum)
             ElseIf Math.Abs(ts2.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = ts2.Hours
