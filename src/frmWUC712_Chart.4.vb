@@ -147,14 +147,12 @@ Partial Public Class frmWUC712_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            ' Only hours, minutes and seconds of the difference are kept, so Days is always 0
-            ' here. A span of 1 day 3 h selects hours with 3, and a span of exactly whole days
-            ' changes no option.
-            Dim ftsResultado As TimeSpan = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' The largest non-zero unit of the span is selected: 1 day 3 h selects days with 1.
+            Dim ftsResultado As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             If Math.Abs(ftsResultado.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = ftsResultado.Days
+                nUDDias.Value = Math.Min(ftsResultado.Days, nUDDias.Maximum)
             ElseIf Math.Abs(ftsResultado.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = ftsResultado.Hours
@@ -326,13 +324,12 @@ Partial Public Class frmWUC712_Chart
                 lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
                 'Mostrar a diferenca nas optionButtons
 
-                ftsResultadoSecundario = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+                ftsResultadoSecundario = fdtpFinal - fdtpInicial
 
-                ' Days is always 0 here for the same reason as in UpdatePreviewChart, so only
-                ' hours or minutes can be selected.
+                ' The largest non-zero unit of the span is selected, days included.
                 If Math.Abs(ftsResultadoSecundario.Days) > 0 Then
                     optDias.Checked = True
-                    nUDDias.Value = ftsResultadoSecundario.Days
+                    nUDDias.Value = Math.Min(ftsResultadoSecundario.Days, nUDDias.Maximum)
                 ElseIf Math.Abs(ftsResultadoSecundario.Hours) > 0 Then
                     optHoras.Checked = True
                     nUDHoras.Value = ftsResultadoSecundario.Hours
