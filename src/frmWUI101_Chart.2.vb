@@ -335,12 +335,12 @@ Public Class frmWUI101_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim adifDate As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim adifDate As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             'Dias
             If Math.Abs(adifDate.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = adifDate.Days
+                nUDDias.Value = Math.Min(adifDate.Days, nUDDias.Maximum)
                 'Horas
             ElseIf Math.Abs(adifDate.Hours) > 0 Then
                 optHoras.Checked = True
@@ -461,12 +461,12 @@ Public Class frmWUI101_Chart
             lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
 
-            Dim adifDate2 As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim adifDate2 As TimeSpan = dtFinal - dtInicial
 
             'Dias
             If Math.Abs(adifDate2.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = adifDate2.Days
+                nUDDias.Value = Math.Min(adifDate2.Days, nUDDias.Maximum)
                 'Horas
             ElseIf Math.Abs(adifDate2.Hours) > 0 Then
                 optHoras.Checked = True
