@@ -295,14 +295,14 @@ Public Class frmWUI101_Chart
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-      Dim differece As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+      Dim differece As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
       ' The unit option is taken from the largest nonzero part of the span, so 2 h 15 min selects
       ' Horas with a value of 2. Checking an option or changing a spinner raises its handler,
       ' which runs SubUpdateScalaTempoX.
       If Math.Abs(differece.Days) > 0 Then
         optDias.Checked = True
-        nUDDias.Value = differece.Days
+        nUDDias.Value = Math.Min(differece.Days, nUDDias.Maximum)
       ElseIf Math.Abs(differece.Hours) > 0 Then
         optHoras.Checked = True
         nUDHoras.Value = differece.Hours
@@ -447,11 +447,11 @@ Public Class frmWUI101_Chart
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-      Dim differece As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+      Dim differece As TimeSpan = datDataFinal - datDatainicial
 
       If Math.Abs(differece.Days) > 0 Then
         optDias.Checked = True
-        nUDDias.Value = differece.Days
+        nUDDias.Value = Math.Min(differece.Days, nUDDias.Maximum)
       ElseIf Math.Abs(differece.Hours) > 0 Then
         optHoras.Checked = True
         nUDHoras.Value = differece.Hours
