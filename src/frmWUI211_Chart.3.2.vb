@@ -117,13 +117,13 @@ Partial Public Class frmWUI211_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim tp As TimeSpan = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim tp As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             ' Selects the largest non-zero unit. When all are zero the radio buttons and spinners
             ' stay as they were.
             If (Abs(tp.Days) > 0) Then
                 optDias.Checked = True
-                nUDDias.Value = tp.Days
+                nUDDias.Value = Math.Min(tp.Days, nUDDias.Maximum)
             ElseIf (Abs(tp.Hours) > 0) Then
                 optHoras.Checked = True
                 nUDHoras.Value = tp.Hours
@@ -264,11 +264,11 @@ Partial Public Class frmWUI211_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim tp As TimeSpan = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim tp As TimeSpan = dtEscolhidoFinal - dtEscolhidoInicio
 
             If (Abs(tp.Days) > 0) Then
                 optDias.Checked = True
-                nUDDias.Value = tp.Days
+                nUDDias.Value = Math.Min(tp.Days, nUDDias.Maximum)
             ElseIf (Abs(tp.Hours) > 0) Then
                 optHoras.Checked = True
                 nUDHoras.Value = tp.Hours
