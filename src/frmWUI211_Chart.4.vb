@@ -160,10 +160,10 @@ Partial Public Class frmWUI211_Chart
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             'Define as opções do gráfico: Dias, Horas ou minutos: 
-            Dim tsParcial As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim tsParcial As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
             If Math.Abs(tsParcial.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = tsParcial.Days
+                nUDDias.Value = Math.Min(tsParcial.Days, nUDDias.Maximum)
             ElseIf Math.Abs(tsParcial.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = tsParcial.Hours
@@ -276,10 +276,10 @@ Partial Public Class frmWUI211_Chart
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             'Define as opções do gráfico: Dias, Horas ou minutos: 
-            Dim tsParcial As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim tsParcial As TimeSpan = dtDateFinal - dtDateInicial
             If Math.Abs(tsParcial.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = tsParcial.Days
+                nUDDias.Value = Math.Min(tsParcial.Days, nUDDias.Maximum)
             ElseIf Math.Abs(tsParcial.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = tsParcial.Hours
