@@ -329,7 +329,7 @@ Public Class frmWUC211_Chart
             ' pickers.
             If (System.Math.Abs(ts.Days) > 0) Then
                 optDias.Checked = True
-                nUDDias.Value = ts.Days
+                nUDDias.Value = Math.Min(ts.Days, nUDDias.Maximum)
             Else
                 If (System.Math.Abs(ts.Hours) > 0) Then
                     optHoras.Checked = True
@@ -382,9 +382,7 @@ Public Class frmWUC211_Chart
 
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            ' Scroll tools accumulate across calls. Only
-            ' InteractivityToolComboBox_SelectedIndexChanged clears the tool list.
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             Dim time As DateTime = pagingView.Begin
             ' Writing the pickers raises their ValueChanged handlers. Unless a flag is set, each
@@ -454,7 +452,7 @@ Public Class frmWUC211_Chart
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             ' The duration field uses the full picker difference, not the truncated window length.
@@ -466,7 +464,7 @@ Public Class frmWUC211_Chart
 
             If (System.Math.Abs(ts.Days) > 0) Then
                 optDias.Checked = True
-                nUDDias.Value = ts.Days
+                nUDDias.Value = Math.Min(ts.Days, nUDDias.Maximum)
             Else
                 If (System.Math.Abs(ts.Hours) > 0) Then
                     optHoras.Checked = True
@@ -613,7 +611,7 @@ Public Class frmWUC211_Chart
 
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' The flag covers the picker writes so their handlers do not rebuild the view just
             ' set.
@@ -1137,7 +1135,7 @@ l0:
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             'carrega campo de horario
             Me.lblTimeInicial.Text = Format(dtDataInicial, "HH:mm:ss")
@@ -1504,6 +1502,7 @@ l0:
 
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
