@@ -388,7 +388,7 @@ Public Class frmWUC211_Chart
             ' ValueChanged handler, which calls SubUpdateScalaTempoX and rebuilds the paging view.
             If Abs(ts.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = ts.Days
+                nUDDias.Value = Math.Min(ts.Days, nUDDias.Maximum)
             ElseIf Abs(ts.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = ts.Hours
@@ -452,9 +452,7 @@ Public Class frmWUC211_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = dateTimeAxisPagingView7
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            ' Scroll tools added here accumulate in Controller.Tools. The list is cleared only by
-            ' InteractivityToolComboBox_SelectedIndexChanged.
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             'da select
             Dim t As Date = dateTimeAxisPagingView7.Begin
@@ -536,7 +534,7 @@ Public Class frmWUC211_Chart
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = dateTimeAxisPagingView7
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             MaskedTextBox1.Text = TimeSerial((ldtFinal - ldtInicial).Hours, (ldtFinal - ldtInicial).Minutes, (ldtFinal - ldtInicial).Seconds)
 
@@ -547,7 +545,7 @@ Public Class frmWUC211_Chart
 
             If Abs(ts.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = ts.Days
+                nUDDias.Value = Math.Min(ts.Days, nUDDias.Maximum)
             ElseIf Abs(ts.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = ts.Hours
@@ -725,7 +723,7 @@ Public Class frmWUC211_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = dateTimeAxisPagingView1
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             ' The guard flag is set while the pickers are written, so their ValueChanged handlers
             ' skip rebuilding the view.
@@ -1272,7 +1270,7 @@ Public Class frmWUC211_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = dateTimeAxisPagingView2
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             lblTimeInicial.Text = Format(ldtDataInicial, "HH:mm:ss")
             dtpTimeInicial.Value = ldtDataInicial
@@ -1632,7 +1630,7 @@ Public Class frmWUC211_Chart
 
     ''' <summary>
     ''' When the text column is missing, it is added and filled row by row from Date_Time, converted
-    ''' by DAO. The wait cursor is restored on both paths; errors are otherwise ignored.
+    ''' by DAO. The wait cursor is restored on both paths; an error is shown.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
 
@@ -1688,7 +1686,7 @@ Public Class frmWUC211_Chart
                 If dbNewFile IsNot Nothing Then dbNewFile.Close()
             Catch
             End Try
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
