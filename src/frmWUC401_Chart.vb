@@ -440,7 +440,7 @@ Public Class frmWUC401_Chart
 
             ' Add the new visual tool to the controller's tools collection
             ' This will add, show and connect it to the container
-            ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format((dataTimeFinal - newtimespan), "HH:mm:ss")
             dtpTimeInicial.Value = dataTimeFinal - newtimespan
@@ -880,7 +880,7 @@ ErrorHandler:
 
             ' Add the new visual tool to the controller's tools collection
             ' This will add, show and connect it to the container
-            ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format(dataTimeInicial, "HH:mm:ss")
             dtpTimeInicial.Value = dataTimeInicial
@@ -959,7 +959,7 @@ ErrorHandler:
 
             ' Add the new visual tool to the controller's tools collection
             ' This will add, show and connect it to the container
-            ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format(dataTimeInicial, "HH:mm:ss")
             dtpTimeInicial.Value = dataTimeInicial
