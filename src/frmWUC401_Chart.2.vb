@@ -470,7 +470,7 @@ Public Class frmWUC401_Chart
                 m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-                Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+                If Not Me.ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
                 lblTimeInicial.Text = Format(datmdatafinal - ts, "HH:mm:ss")
                 dtpTimeInicial.Value = datmdatafinal - ts
@@ -982,7 +982,7 @@ Public Class frmWUC401_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not Me.ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             lblTimeInicial.Text = Format(datmdatainicial, "HH:mm:ss")
@@ -1058,7 +1058,7 @@ Public Class frmWUC401_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not Me.ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format(datmdatainicial, "HH:mm:ss")
             dtpTimeInicial.Value = datmdatainicial
