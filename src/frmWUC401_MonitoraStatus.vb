@@ -249,6 +249,7 @@ Public Class frmWUC401_MonitoraStatus
                 gAsyncCmmdSend(lngNumEvents).TimeOut = 1000
                 gAsyncCmmdSend(lngNumEvents).CommandIndex = 303
             Else
+                ReDim Preserve gAsyncCmmdSend(lngNumEvents - 1)
                 MsgBox("Erro ao processar o comando.", MsgBoxStyle.Critical)
             End If
 
@@ -288,6 +289,7 @@ Public Class frmWUC401_MonitoraStatus
                 gAsyncCmmdSend(lngNumEvents).TimeOut = 1000
                 gAsyncCmmdSend(lngNumEvents).CommandIndex = 303
             Else
+                ReDim Preserve gAsyncCmmdSend(lngNumEvents - 1)
                 MsgBox("Erro ao processar o comando.", MsgBoxStyle.Critical)
             End If
 
