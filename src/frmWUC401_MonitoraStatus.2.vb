@@ -221,6 +221,7 @@ Public Class frmWUC401_MonitoraStatus
         Dim lngOffset As Integer = MDBFunInt_GetOffsetWUC401("R101")
 
         If lngOffset <= -1 Then
+            ReDim Preserve gAsyncCmmdSend(lngCommadIndex - 1)
             MsgBox("Erro ao processar o comando.", MsgBoxStyle.Critical)
             Exit Sub
         End If
@@ -261,6 +262,7 @@ Public Class frmWUC401_MonitoraStatus
         Dim lngOffset As Integer = MDBFunInt_GetOffsetWUC401("R101")
 
         If lngOffset <= -1 Then
+            ReDim Preserve gAsyncCmmdSend(lngCommadIndex - 1)
             MsgBox("Erro ao processar o comando.", MsgBoxStyle.Critical)
             Exit Sub
         End If
