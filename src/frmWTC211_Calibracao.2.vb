@@ -24,9 +24,10 @@ Partial Public Class frmWTC211_Calibracao
         FunBln_WTC211_SendSenhaCalibrar = False
 
         ' Every queued entry with CommandIndex 1701 is sent in turn, and the entries stay in the
-        ' array. Once one of them succeeds the result stays True, even if a later one exits early.
+        ' array. Each one starts from False, so a later one that exits early returns False.
         For intI = 0 To UBound(gAsyncCmmdSend)
             If gAsyncCmmdSend(intI).CommandIndex = 1701 Then
+                FunBln_WTC211_SendSenhaCalibrar = False
 
                 cmdSalvar.Enabled = False
                 cmdResetCalib.Enabled = False
