@@ -198,6 +198,7 @@ Partial Public Class frmWTC211_Calibracao
         ' returns False and changes nothing on screen.
         For pintI = 0 To gAsyncCmmdSend.Length - 1
             If gAsyncCmmdSend(pintI).CommandIndex = 1701 Then
+                FunBln_WTC211_SendSenhaCalibrar = False
 
                 ' The buttons are disabled and the group is hidden while the exchange runs, so no
                 ' second command is queued during it.
