@@ -498,6 +498,7 @@ Partial Public Class frmWMT305_Chart
 
         Catch objectException As Exception
             Dim objectName As String = CStr(0)
+            fblnCameFromScroll = False
 
         End Try
 
