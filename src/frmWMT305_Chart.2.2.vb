@@ -138,25 +138,25 @@ Partial Public Class frmWMT305_Chart
         NlineAtenuacao.DisplayOnAxis(StandardAxis.PrimaryX, False)
         ' Each measurement series is taken off the primary axes and put on its own coloured custom
         ' axis, so every curve keeps its own scale.
-        NlineAtenuacao.DisplayOnAxis(m_OrangeAxis.AxisId, False)
+        NlineAtenuacao.DisplayOnAxis(m_OrangeAxis.AxisId, True)
         NlineAtenuacao.Name = "ATENUAÇÃO"
 
         NlineTempAmostra = CreateLineSeries(Color.Blue, Color.Blue)
         NlineTempAmostra.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTempAmostra.DisplayOnAxis(StandardAxis.PrimaryX, False)
-        NlineTempAmostra.DisplayOnAxis(m_BlueAxis.AxisId, False)
+        NlineTempAmostra.DisplayOnAxis(m_BlueAxis.AxisId, True)
         NlineTempAmostra.Name = "Temp Amostra"
 
         NlineTempInterna = CreateLineSeries(Color.Violet, Color.Violet)
         NlineTempInterna.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTempInterna.DisplayOnAxis(StandardAxis.PrimaryX, False)
-        NlineTempInterna.DisplayOnAxis(m_VioletAxis.AxisId, False)
+        NlineTempInterna.DisplayOnAxis(m_VioletAxis.AxisId, True)
         NlineTempInterna.Name = "Temp Interna"
 
         NlineSaidaAnalog = CreateLineSeries(Color.Turquoise, Color.Turquoise)
         NlineSaidaAnalog.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineSaidaAnalog.DisplayOnAxis(StandardAxis.PrimaryX, False)
-        NlineSaidaAnalog.DisplayOnAxis(m_TurquoiseAxis.AxisId, False)
+        NlineSaidaAnalog.DisplayOnAxis(m_TurquoiseAxis.AxisId, True)
         NlineSaidaAnalog.Name = "S Analogica"
 
         Dim linearScaleConfigurator As NLinearScaleConfigurator
@@ -298,13 +298,14 @@ Partial Public Class frmWMT305_Chart
                 ' 0.5 as 12:00:00.
                 Dim dateTime2 As DateTime = Date.FromOADate(Me.axis.ScrollBar.Value)
 
-                Dim rs As DAO.Recordset
+                Dim rs As DAO.Recordset = Nothing
                 Dim DB As DAO.Database
                 Dim strSql
 
                 ' The history file is opened again on every scroll event and closed before leaving
                 ' the If block.
                 DB = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+                Try
 
                 ' Only one sample matches, the one stored at exactly the same second as the scroll
                 ' position. Any closing bracket is removed from the equipment name so it cannot
@@ -358,9 +359,11 @@ Partial Public Class frmWMT305_Chart
 
                 End If
 
+                Finally
                 ' The recordset is closed before the database it was opened from.
-                rs.Close()
+                If rs IsNot Nothing Then rs.Close()
                 DB.Close()
+                End Try
 
             End If
 
@@ -374,6 +377,7 @@ Partial Public Class frmWMT305_Chart
             fblnCameFromScroll = False
 
         Catch ex As Exception
+            fblnCameFromScroll = False
         End Try
 
     End Sub
