@@ -242,6 +242,7 @@ Partial Public Class frmWMT305_Chart
         myrs.Update(1, False)
         myrs.Close()
         myDS.Close()
+        FunblnUpdateWithZeroWhenStopEnd = True
         Exit Function
 err_handler:
         Debug.Print(Err.Description)
