@@ -38,9 +38,8 @@ Partial Public Class frmWMT305_Chart
                 Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
                 Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
-                ' ts is rebuilt from only the hours, minutes and seconds of the span, so its Days
-                ' is always 0. A span of 1 day 2 h becomes 2 h here.
-                Dim ts As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+                ' ts is the whole span, days included. A span of 1 day 2 h selects the day unit.
+                Dim ts As TimeSpan = Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value
 
                 If Math.Abs(ts.Days) > 0 Then
                     Me.optDias.Checked = True
@@ -162,6 +161,9 @@ Partial Public Class frmWMT305_Chart
                 ElseIf ts.Minutes > 0 Then
                     objAxisPVBottom = New NDateTimeAxisPagingView(dT1, New NDateTimeSpan(Fix(ts.Minutes), NDateTimeUnit.Minute))
                     objAxisPVBottom.Enabled = True
+                Else
+                    objAxisPVBottom = New NDateTimeAxisPagingView(dT1, New NDateTimeSpan(Fix(ts.Seconds), NDateTimeUnit.Second))
+                    objAxisPVBottom.Enabled = True
                 End If
 
                 Me.chartControl.Charts(0).Axis(StandardAxis.Bottom).PagingView = objAxisPVBottom
@@ -172,7 +174,7 @@ Partial Public Class frmWMT305_Chart
                 Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
                 Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
-                Dim ts1 As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+                Dim ts1 As TimeSpan = dT - dT1
 
                 If Math.Abs(ts1.Days) > 0 Then
                     Me.optDias.Checked = True
@@ -196,7 +198,7 @@ Partial Public Class frmWMT305_Chart
 
     ''' <summary>
     ''' Appends one record with all six channels at zero, marking the point where the trend stopped.
-    ''' The result is never assigned, so the caller receives False in every case.
+    ''' The result is True when the record is written and False otherwise.
     ''' </summary>
     Public Function FunblnUpdateWithZeroWhenStopEnd() As Boolean
 
@@ -204,8 +206,8 @@ Partial Public Class frmWMT305_Chart
         Dim intIndex As Integer = 0
         Dim strQuery As String = ""
 
-        ' Any error jumps to the end label and skips the rest, including the Update and the Close
-        ' calls.
+        ' Any error jumps to the end label and skips the rest, including the Update. The end
+        ' label closes what is still open.
         On Error GoTo Error_Handler
 
         Dim intTipoEquip As Integer = 0
@@ -281,8 +283,14 @@ Partial Public Class frmWMT305_Chart
         rst.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
         rst.Close()
         dbDatabase.Close()
+        FunblnUpdateWithZeroWhenStopEnd = True
+        Exit Function
 
 Error_Handler:
+        On Error GoTo -1
+        On Error Resume Next
+        If rst IsNot Nothing Then rst.Close()
+        If dbDatabase IsNot Nothing Then dbDatabase.Close()
 
     End Function
 
