@@ -268,9 +268,13 @@ Partial Public Class frmWMT305_Chart
 
         Exit Function
 ' Every failure above lands here and is only printed to debug output, so the caller sees no
-' exception.
+' exception. The trend file is closed if it is still open.
 Erro:
         Debug.Print(Err.Description)
+        On Error GoTo -1
+        On Error Resume Next
+        If lrDBQuery IsNot Nothing Then lrDBQuery.Close()
+        If db IsNot Nothing Then db.Close()
     End Function
 
     '============================================================================================
@@ -337,28 +341,38 @@ Erro:
         Me.NlineDefasagem.XValues.FillFromDataTable(dt, "Date_Time")
 
         'Preenche o valor do eixo y da serie com o campo tot  do datatable
+        Me.NlineAtenuacao.Values.Clear()
         Me.NlineAtenuacao.Values.FillFromDataTable(dt, "ATEN")
         'Preenche o valor do eixo x da serie com o campo date_time do datatable
+        Me.NlineAtenuacao.XValues.Clear()
         Me.NlineAtenuacao.XValues.FillFromDataTable(dt, "Date_Time")
 
         'Preenche o valor do eixo y da serie com o campo tot  do datatable
+        Me.NlineBRIX.Values.Clear()
         Me.NlineBRIX.Values.FillFromDataTable(dt, "BRIX")
         'Preenche o valor do eixo x da serie com o campo date_time do datatable
+        Me.NlineBRIX.XValues.Clear()
         Me.NlineBRIX.XValues.FillFromDataTable(dt, "Date_Time")
 
         'Preenche o valor do eixo y da serie com o campo tot  do datatable
+        Me.NlineTempAmostra.Values.Clear()
         Me.NlineTempAmostra.Values.FillFromDataTable(dt, "TAMO")
         'Preenche o valor do eixo x da serie com o campo date_time do datatable
+        Me.NlineTempAmostra.XValues.Clear()
         Me.NlineTempAmostra.XValues.FillFromDataTable(dt, "Date_Time")
 
         'Preenche o valor do eixo y da serie com o campo tot  do datatable
+        Me.NlineTempInterna.Values.Clear()
         Me.NlineTempInterna.Values.FillFromDataTable(dt, "TINT")
         'Preenche o valor do eixo x da serie com o campo date_time do datatable
+        Me.NlineTempInterna.XValues.Clear()
         Me.NlineTempInterna.XValues.FillFromDataTable(dt, "Date_Time")
 
         'Preenche o valor do eixo y da serie com o campo tot  do datatable
+        Me.NlineSaidaAnalog.Values.Clear()
         Me.NlineSaidaAnalog.Values.FillFromDataTable(dt, "VOUT")
         'Preenche o valor do eixo x da serie com o campo date_time do datatable
+        Me.NlineSaidaAnalog.XValues.Clear()
         Me.NlineSaidaAnalog.XValues.FillFromDataTable(dt, "Date_Time")
 
         Call AjusteScalaEixos()
