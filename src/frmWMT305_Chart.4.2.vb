@@ -226,9 +226,13 @@ Partial Public Class frmWMT305_Chart
 
         Exit Function
 
-' Any error lands here. No screen request is started, the recordset and database stay open, and a
-' row added but not yet updated is not written.
+' Any error lands here. No screen request is started, the recordset and database are closed, and
+' a row added but not yet updated is not written.
 ErrorHandler:
+        On Error GoTo -1
+        On Error Resume Next
+        If rs IsNot Nothing Then rs.Close()
+        If db IsNot Nothing Then db.Close()
         Exit Function
 
     End Function
@@ -285,19 +289,29 @@ ErrorHandler:
 
             ' Every series takes Date_Time as its own X values, so all six lines share one time
             ' base on the bottom axis.
+            Me.NlineAtenuacao.Values.Clear()
             Me.NlineAtenuacao.Values.FillFromDataTable(dt, "ATEN")
+            Me.NlineAtenuacao.XValues.Clear()
             Me.NlineAtenuacao.XValues.FillFromDataTable(dt, "Date_Time")
 
+            Me.NlineBRIX.Values.Clear()
             Me.NlineBRIX.Values.FillFromDataTable(dt, "BRIX")
+            Me.NlineBRIX.XValues.Clear()
             Me.NlineBRIX.XValues.FillFromDataTable(dt, "Date_Time")
 
+            Me.NlineTempAmostra.Values.Clear()
             Me.NlineTempAmostra.Values.FillFromDataTable(dt, "TAMO")
+            Me.NlineTempAmostra.XValues.Clear()
             Me.NlineTempAmostra.XValues.FillFromDataTable(dt, "Date_Time")
 
+            Me.NlineTempInterna.Values.Clear()
             Me.NlineTempInterna.Values.FillFromDataTable(dt, "TINT")
+            Me.NlineTempInterna.XValues.Clear()
             Me.NlineTempInterna.XValues.FillFromDataTable(dt, "Date_Time")
 
+            Me.NlineSaidaAnalog.Values.Clear()
             Me.NlineSaidaAnalog.Values.FillFromDataTable(dt, "VOUT")
+            Me.NlineSaidaAnalog.XValues.Clear()
             Me.NlineSaidaAnalog.XValues.FillFromDataTable(dt, "Date_Time")
             AjusteScalaEixos()
 
