@@ -62,19 +62,29 @@ Partial Public Class frmWMT305_Chart
             Me.NlineDefasagem.XValues.Clear()
             Me.NlineDefasagem.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            Me.NlineAtenuacao.Values.Clear()
             Me.NlineAtenuacao.Values.FillFromDataTable(Dt, "ATEN")
+            Me.NlineAtenuacao.XValues.Clear()
             Me.NlineAtenuacao.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            Me.NlineBRIX.Values.Clear()
             Me.NlineBRIX.Values.FillFromDataTable(Dt, "BRIX")
+            Me.NlineBRIX.XValues.Clear()
             Me.NlineBRIX.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            Me.NlineTempAmostra.Values.Clear()
             Me.NlineTempAmostra.Values.FillFromDataTable(Dt, "TAMO")
+            Me.NlineTempAmostra.XValues.Clear()
             Me.NlineTempAmostra.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            Me.NlineTempInterna.Values.Clear()
             Me.NlineTempInterna.Values.FillFromDataTable(Dt, "TINT")
+            Me.NlineTempInterna.XValues.Clear()
             Me.NlineTempInterna.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            Me.NlineSaidaAnalog.Values.Clear()
             Me.NlineSaidaAnalog.Values.FillFromDataTable(Dt, "VOUT")
+            Me.NlineSaidaAnalog.XValues.Clear()
             Me.NlineSaidaAnalog.XValues.FillFromDataTable(Dt, "Date_Time")
             AjusteScalaEixos()
 
@@ -191,12 +201,15 @@ Partial Public Class frmWMT305_Chart
                 axisPagingView.SmallChange = New NDateTimeSpan(Fix(dtDifferenceDateTime.Minutes * 60 / Interval_Marker), NDateTimeUnit.Second)
                 axisPagingView.Enabled = True
                 axisPagingView.AutoSmallChange = True
+            Else
+                axisPagingView = New NDateTimeAxisPagingView(dtPrimeiroRegistro, New NDateTimeSpan(Fix(dtDifferenceDateTime.Seconds), NDateTimeUnit.Second))
+                axisPagingView.Enabled = False
             End If
 
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = axisPagingView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = dtPrimeiroRegistro.ToString("HH:mm:ss")
             dtpTimeInicial.Value = dtPrimeiroRegistro
@@ -237,6 +250,7 @@ Partial Public Class frmWMT305_Chart
             fblnControlChart = False
         Catch ex As Exception
             Debug.Print(ex.Message)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             fblnControlChart = False
         End Try
 
