@@ -40,19 +40,29 @@ Partial Public Class frmWMT305_Chart
             NlineDefasagem.XValues.Clear()
             NlineDefasagem.XValues.FillFromDataTable(mydatatable, "Date_Time")
 
+            NlineAtenuacao.Values.Clear()
             NlineAtenuacao.Values.FillFromDataTable(mydatatable, "ATEN")
+            NlineAtenuacao.XValues.Clear()
             NlineAtenuacao.XValues.FillFromDataTable(mydatatable, "Date_Time")
 
+            NlineBRIX.Values.Clear()
             NlineBRIX.Values.FillFromDataTable(mydatatable, "BRIX")
+            NlineBRIX.XValues.Clear()
             NlineBRIX.XValues.FillFromDataTable(mydatatable, "Date_Time")
 
+            NlineTempAmostra.Values.Clear()
             NlineTempAmostra.Values.FillFromDataTable(mydatatable, "TAMO")
+            NlineTempAmostra.XValues.Clear()
             NlineTempAmostra.XValues.FillFromDataTable(mydatatable, "Date_Time")
 
+            NlineTempInterna.Values.Clear()
             NlineTempInterna.Values.FillFromDataTable(mydatatable, "TINT")
+            NlineTempInterna.XValues.Clear()
             NlineTempInterna.XValues.FillFromDataTable(mydatatable, "Date_Time")
 
+            NlineSaidaAnalog.Values.Clear()
             NlineSaidaAnalog.Values.FillFromDataTable(mydatatable, "VOUT")
+            NlineSaidaAnalog.XValues.Clear()
             NlineSaidaAnalog.XValues.FillFromDataTable(mydatatable, "Date_Time")
 
 
@@ -121,7 +131,7 @@ Partial Public Class frmWMT305_Chart
             ' The page length is the largest non-zero unit of the span, and smaller components are
             ' dropped. For example, 2 days 5 hours gives a 2-day page with a step of Fix(48 / 20)
             ' = 2 hours, 3 hours gives a step of Fix(180 / 20) = 9 minutes, and 10 minutes gives a
-            ' step of 30 seconds. A span under one minute leaves paging_view as Nothing.
+            ' step of 30 seconds. A span under one minute gets a page of its seconds, not enabled.
             If (tspan_data.Days > 0) Then
                 dtspan_max = New TimeSpan(0, tspan_data.Days, 0)
                 paging_view = New NDateTimeAxisPagingView(dt_min, New NDateTimeSpan(Fix(tspan_data.Days), NDateTimeUnit.Day))
@@ -144,13 +154,16 @@ Partial Public Class frmWMT305_Chart
                 paging_view.Enabled = True
                 paging_view.AutoSmallChange = True
                 'TimeSpan mit Minuten
+            Else
+                paging_view = New NDateTimeAxisPagingView(dt_min, New NDateTimeSpan(Fix(tspan_data.Seconds), NDateTimeUnit.Second))
+                paging_view.Enabled = False
             End If
 
 
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = paging_view
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not Me.chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' "HH" is the 24-hour clock, so 13:05:00 shows as 13:05:00. The
             ' axis format above uses the same pattern.
@@ -180,6 +193,7 @@ Partial Public Class frmWMT305_Chart
             fblnControlChart = False
         Catch ex As Exception
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
         End Try
     End Sub
 
