@@ -144,11 +144,13 @@ Public Class frmWMT305_RegressaoLinear
 
         Dim random As New Random()
         series.Values.Clear()
+        CType(series, NXYScatterSeries).XValues.Clear()
         Dim i As Integer = 0
         ' Adds nCount - 1 values, indices 0 to nCount - 2.
         Do While i < (nCount - 1)
             series.Values.Add( _
                random.NextDouble() * 20)
+            CType(series, NXYScatterSeries).XValues.Add(i)
             series.InteractivityStyles.Add(i, New GraphicsCore.NInteractivityStyle("Valor " & _
                  series.Values.GetValueForIndex(i), GraphicsCore.CursorType.Default))
             i += 1
@@ -365,9 +367,11 @@ Public Class frmWMT305_RegressaoLinear
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        ' Repeats the Load setup; line and Point are rebound to newly added series, so later
-        ' regressions draw on these and the earlier ones stay in the chart.
+        ' Repeats the Load setup; the earlier line and Point are removed and both are rebound to
+        ' newly added series.
         Chart = m_ChartControl.Charts(0)
+        Chart.Series.Remove(Me.line)
+        Chart.Series.Remove(Me.Point)
         ' Disable any rendering settings you have set
         Me.m_ChartControl.Settings.RenderDevice = Nevron.GraphicsCore.RenderDevice.GDIPlus
         Me.m_ChartControl.BackgroundStyle.FillStyle = New Nevron.GraphicsCore.NGradientFillStyle(Nevron.GraphicsCore.GradientStyle.Horizontal, Nevron.GraphicsCore.GradientVariant.Variant2, Color.White, Color.FromArgb(234, 234, 244))
