@@ -336,6 +336,41 @@ Public Class WMT305TelasTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Chart: each reading, the history and Reset Axes redraw every curve from the run's rows only,
+    ''' so no curve shows its earlier points twice.
+    ''' </summary>
+    <Fact>
+    Public Sub Grafico_CadaCurvaRedesenhadaSoComAsLinhasDaSequencia()
+        DefineValor("WMT305_Modbus", "BRIX", 12)
+        NovoHistorico("WMT305")
+        Dim objTela As frmWMT305_Chart = Garravel.My.MyProject.Forms.frmWMT305_Chart
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            Mod_Comm.gintOnLineStatus = 1
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.cmdIniciar.PerformClick()
+                                                       objTela.FunblnUpdateChartWMT305(False)
+                                                   End Sub))
+            Dim objBrix As Nevron.Chart.NSeries = objTela.chartControl.Charts(0).Series.First(Function(s) s.Name = "BRIX")
+            Assert.Equal(New Double() {0, 12}, Valores(objBrix))
+
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdParar.PerformClick()))
+            objTela.cmdHistorico.PerformClick()
+            Dim objHistorico As frmHistorico = Garravel.My.MyProject.Forms.frmHistorico
+            objHistorico.dgridHistorico.CurrentCell = objHistorico.dgridHistorico.Rows(0).Cells(0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objHistorico.cmdOk.PerformClick()))
+            Assert.Equal(New Double() {0, 12, 0, 0, 0}, Valores(objBrix))
+
+            Dim btnReset As Button = objTela.Controls.Find("ResetAxesButton", True)(0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() btnReset.PerformClick()))
+            Assert.Equal(New Double() {0, 12, 0, 0, 0}, Valores(objBrix))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            FechaTelas()
+        End Try
+    End Sub
+
     Private Shared Function Valores(ByVal objSerie As Nevron.Chart.NSeries) As Double()
         Return Enumerable.Range(0, objSerie.Values.Count).Select(Function(i) objSerie.Values(i)).ToArray()
     End Function
