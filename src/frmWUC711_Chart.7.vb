@@ -44,53 +44,85 @@ Partial Public Class frmWUC711_Chart
             NlineCanal1.XValues.Clear()
             CType(NlineCanal1, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 2
+            NlineCanal2.Values.Clear()
             CType(NlineCanal2, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_2")
+            NlineCanal2.XValues.Clear()
             CType(NlineCanal2, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 3
+            NlineCanal3.Values.Clear()
             CType(NlineCanal3, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_3")
+            NlineCanal3.XValues.Clear()
             CType(NlineCanal3, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 4
+            NlineCanal4.Values.Clear()
             CType(NlineCanal4, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_4")
+            NlineCanal4.XValues.Clear()
             CType(NlineCanal4, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 5
+            NlineCanal5.Values.Clear()
             CType(NlineCanal5, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_5")
+            NlineCanal5.XValues.Clear()
             CType(NlineCanal5, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 6
+            NlineCanal6.Values.Clear()
             CType(NlineCanal6, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_6")
+            NlineCanal6.XValues.Clear()
             CType(NlineCanal6, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 7
+            NlineCanal7.Values.Clear()
             CType(NlineCanal7, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_7")
+            NlineCanal7.XValues.Clear()
             CType(NlineCanal7, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 8
+            NlineCanal8.Values.Clear()
             CType(NlineCanal8, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_8")
+            NlineCanal8.XValues.Clear()
             CType(NlineCanal8, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 9
+            NlineCanal9.Values.Clear()
             CType(NlineCanal9, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_9")
+            NlineCanal9.XValues.Clear()
             CType(NlineCanal9, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 10
+            NlineCanal10.Values.Clear()
             CType(NlineCanal10, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_10")
+            NlineCanal10.XValues.Clear()
             CType(NlineCanal10, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 11
+            NlineCanal11.Values.Clear()
             CType(NlineCanal11, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_11")
+            NlineCanal11.XValues.Clear()
             CType(NlineCanal11, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 12
+            NlineCanal12.Values.Clear()
             CType(NlineCanal12, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_12")
+            NlineCanal12.XValues.Clear()
             CType(NlineCanal12, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 13
+            NlineCanal13.Values.Clear()
             CType(NlineCanal13, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_13")
+            NlineCanal13.XValues.Clear()
             CType(NlineCanal13, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 14
+            NlineCanal14.Values.Clear()
             CType(NlineCanal14, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_14")
+            NlineCanal14.XValues.Clear()
             CType(NlineCanal14, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 15
+            NlineCanal15.Values.Clear()
             CType(NlineCanal15, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_15")
+            NlineCanal15.XValues.Clear()
             CType(NlineCanal15, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
             'Dados Canal 16
+            NlineCanal16.Values.Clear()
             CType(NlineCanal16, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "Canal_16")
+            NlineCanal16.XValues.Clear()
             CType(NlineCanal16, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
 
             'Dados Temp Ambiente em C
+            NlineTempAmb.Values.Clear()
             CType(NlineTempAmb, Nevron.Chart.NSeries).Values.FillFromDataTable(ldataTable, "TempAmbiente")
+            NlineTempAmb.XValues.Clear()
             CType(NlineTempAmb, Nevron.Chart.NXYScatterSeries).XValues.FillFromDataTable(ldataTable, "Date_Time")
 
 
