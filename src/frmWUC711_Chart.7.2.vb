@@ -56,52 +56,84 @@ Partial Public Class frmWUC711_Chart
             Me.NlineCanal1.XValues.Clear()
             Me.NlineCanal1.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal2.Values.Clear()
             Me.NlineCanal2.Values.FillFromDataTable(MyDataTable, "Canal_2")
+            Me.NlineCanal2.XValues.Clear()
             Me.NlineCanal2.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal3.Values.Clear()
             Me.NlineCanal3.Values.FillFromDataTable(MyDataTable, "Canal_3")
+            Me.NlineCanal3.XValues.Clear()
             Me.NlineCanal3.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal4.Values.Clear()
             Me.NlineCanal4.Values.FillFromDataTable(MyDataTable, "Canal_4")
+            Me.NlineCanal4.XValues.Clear()
             Me.NlineCanal4.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal5.Values.Clear()
             Me.NlineCanal5.Values.FillFromDataTable(MyDataTable, "Canal_5")
+            Me.NlineCanal5.XValues.Clear()
             Me.NlineCanal5.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal6.Values.Clear()
             Me.NlineCanal6.Values.FillFromDataTable(MyDataTable, "Canal_6")
+            Me.NlineCanal6.XValues.Clear()
             Me.NlineCanal6.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal7.Values.Clear()
             Me.NlineCanal7.Values.FillFromDataTable(MyDataTable, "Canal_7")
+            Me.NlineCanal7.XValues.Clear()
             Me.NlineCanal7.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal8.Values.Clear()
             Me.NlineCanal8.Values.FillFromDataTable(MyDataTable, "Canal_8")
+            Me.NlineCanal8.XValues.Clear()
             Me.NlineCanal8.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal9.Values.Clear()
             Me.NlineCanal9.Values.FillFromDataTable(MyDataTable, "Canal_9")
+            Me.NlineCanal9.XValues.Clear()
             Me.NlineCanal9.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal10.Values.Clear()
             Me.NlineCanal10.Values.FillFromDataTable(MyDataTable, "Canal_10")
+            Me.NlineCanal10.XValues.Clear()
             Me.NlineCanal10.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal11.Values.Clear()
             Me.NlineCanal11.Values.FillFromDataTable(MyDataTable, "Canal_11")
+            Me.NlineCanal11.XValues.Clear()
             Me.NlineCanal11.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal12.Values.Clear()
             Me.NlineCanal12.Values.FillFromDataTable(MyDataTable, "Canal_12")
+            Me.NlineCanal12.XValues.Clear()
             Me.NlineCanal12.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal13.Values.Clear()
             Me.NlineCanal13.Values.FillFromDataTable(MyDataTable, "Canal_13")
+            Me.NlineCanal13.XValues.Clear()
             Me.NlineCanal13.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal14.Values.Clear()
             Me.NlineCanal14.Values.FillFromDataTable(MyDataTable, "Canal_14")
+            Me.NlineCanal14.XValues.Clear()
             Me.NlineCanal14.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal15.Values.Clear()
             Me.NlineCanal15.Values.FillFromDataTable(MyDataTable, "Canal_15")
+            Me.NlineCanal15.XValues.Clear()
             Me.NlineCanal15.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineCanal16.Values.Clear()
             Me.NlineCanal16.Values.FillFromDataTable(MyDataTable, "Canal_16")
+            Me.NlineCanal16.XValues.Clear()
             Me.NlineCanal16.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
+            Me.NlineTempAmb.Values.Clear()
             Me.NlineTempAmb.Values.FillFromDataTable(MyDataTable, "TempAmbiente")
+            Me.NlineTempAmb.XValues.Clear()
             Me.NlineTempAmb.XValues.FillFromDataTable(MyDataTable, "Date_Time")
 
             AjusteScalaEixos()
