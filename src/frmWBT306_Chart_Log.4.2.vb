@@ -247,37 +247,49 @@ Partial Public Class frmWBT306_Chart_Log
             NlineCanalXS.Labels.FillFromDataTable(BDTemp, "TAG")
 
             With NlineCanalXSLin
+                .Values.Clear()
                 .Values.FillFromDataTable(BDTemp, "BrixMel")
+                .XValues.Clear()
                 .XValues.FillFromDataTable(BDTemp, "Date_Time")
             End With
             NlineCanalXSLin.Labels.FillFromDataTable(BDTemp, "TAG")
 
             With NlineRSLin
+                .Values.Clear()
                 .Values.FillFromDataTable(BDTemp, "BrixMassa")
+                .XValues.Clear()
                 .XValues.FillFromDataTable(BDTemp, "Date_Time")
             End With
             NlineRSLin.Labels.FillFromDataTable(BDTemp, "TAG")
 
             With NlineMETA
+                .Values.Clear()
                 .Values.FillFromDataTable(BDTemp, "Pol")
+                .XValues.Clear()
                 .XValues.FillFromDataTable(BDTemp, "Date_Time")
             End With
             NlineMETA.Labels.FillFromDataTable(BDTemp, "TAG")
 
             With NlineCanalCorrente
+                .Values.Clear()
                 .Values.FillFromDataTable(BDTemp, "Pureza")
+                .XValues.Clear()
                 .XValues.FillFromDataTable(BDTemp, "Date_Time")
             End With
             NlineCanalCorrente.Labels.FillFromDataTable(BDTemp, "TAG")
 
             With NlineCanalRS
+                .Values.Clear()
                 .Values.FillFromDataTable(BDTemp, "RS")
+                .XValues.Clear()
                 .XValues.FillFromDataTable(BDTemp, "Date_Time")
             End With
             NlineCanalRS.Labels.FillFromDataTable(BDTemp, "TAG")
 
             With NlineTAMB
+                .Values.Clear()
                 .Values.FillFromDataTable(BDTemp, "TempInterna")
+                .XValues.Clear()
                 .XValues.FillFromDataTable(BDTemp, "Date_Time")
             End With
             NlineTAMB.Labels.FillFromDataTable(BDTemp, "TAG")
