@@ -177,33 +177,32 @@ Partial Public Class frmWBT306_Chart
         NlineRSLin = CreateLineSeries(Color.Blue, Color.Blue)
         NlineRSLin.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineRSLin.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        ' Passing False leaves this series off the blue custom axis as well, so at this point it
-        ' is bound to none of the three Y axes named here.
-        NlineRSLin.DisplayOnAxis(m_BlueAxis.AxisId, False)
+        ' The series is taken off both standard Y axes and put on the blue custom axis.
+        NlineRSLin.DisplayOnAxis(m_BlueAxis.AxisId, True)
         NlineRSLin.Name = "Brix RS"
 
         NlineMETA = CreateLineSeries(Color.DimGray, Color.DimGray)
         NlineMETA.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineMETA.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineMETA.DisplayOnAxis(m_VioletAxis.AxisId, False)
+        NlineMETA.DisplayOnAxis(m_VioletAxis.AxisId, True)
         NlineMETA.Name = GetStrings(588 + gintLanguage)
 
         NlineCanalCorrente = CreateLineSeries(Color.Brown, Color.Brown)
         NlineCanalCorrente.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanalCorrente.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanalCorrente.DisplayOnAxis(m_BrownAxis.AxisId, False)
+        NlineCanalCorrente.DisplayOnAxis(m_BrownAxis.AxisId, True)
         NlineCanalCorrente.Name = GetStrings(238 + gintLanguage)
 
         NlineCanalRS = CreateLineSeries(Color.Orange, Color.Orange)
         NlineCanalRS.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanalRS.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanalRS.DisplayOnAxis(m_OrangeAxis.AxisId, False)
+        NlineCanalRS.DisplayOnAxis(m_OrangeAxis.AxisId, True)
         NlineCanalRS.Name = GetStrings(456 + gintLanguage)
 
         NlineTAMB = CreateLineSeries(Color.Turquoise, Color.Turquoise)
         NlineTAMB.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTAMB.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineTAMB.DisplayOnAxis(m_TurquoiseAxis.AxisId, False)
+        NlineTAMB.DisplayOnAxis(m_TurquoiseAxis.AxisId, True)
         NlineTAMB.Name = "Temp Amb"
 
         ' The ruler, ticks and labels all take the series colour, so each scale can be matched to
