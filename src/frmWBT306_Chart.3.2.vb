@@ -89,33 +89,33 @@ Partial Public Class frmWBT306_Chart
         NlineRSLin = CreateLineSeries(Color.Blue, Color.Blue)
         NlineRSLin.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineRSLin.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineRSLin.DisplayOnAxis(m_BlueAxis.AxisId, False)
+        NlineRSLin.DisplayOnAxis(m_BlueAxis.AxisId, True)
         NlineRSLin.Name = "Brix RS"
 
         NlineMETA = CreateLineSeries(Color.DimGray, Color.DimGray)
         NlineMETA.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineMETA.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineMETA.DisplayOnAxis(m_VioletAxis.AxisId, False)
+        NlineMETA.DisplayOnAxis(m_VioletAxis.AxisId, True)
         NlineMETA.Name = GetStrings(588 + gintLanguage)
 
 
         NlineCanalCorrente = CreateLineSeries(Color.Brown, Color.Brown)
         NlineCanalCorrente.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanalCorrente.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanalCorrente.DisplayOnAxis(m_BrownAxis.AxisId, False)
+        NlineCanalCorrente.DisplayOnAxis(m_BrownAxis.AxisId, True)
         NlineCanalCorrente.Name = GetStrings(238 + gintLanguage)
 
         NlineCanalRS = CreateLineSeries(Color.Orange, Color.Orange)
         NlineCanalRS.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanalRS.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanalRS.DisplayOnAxis(m_OrangeAxis.AxisId, False)
+        NlineCanalRS.DisplayOnAxis(m_OrangeAxis.AxisId, True)
         NlineCanalRS.Name = GetStrings(456 + gintLanguage)
 
 
         NlineTAMB = CreateLineSeries(Color.Turquoise, Color.Turquoise)
         NlineTAMB.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTAMB.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineTAMB.DisplayOnAxis(m_TurquoiseAxis.AxisId, False)
+        NlineTAMB.DisplayOnAxis(m_TurquoiseAxis.AxisId, True)
         NlineTAMB.Name = "Temp Amb"
 
         ' Restyle the axes
