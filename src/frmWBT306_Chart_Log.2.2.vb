@@ -185,7 +185,7 @@ Partial Class frmWBT306_Chart_Log
         NlineRSLin.DisplayOnAxis(StandardAxis.SecondaryY, False)
         ' An AxisId exists only after AddCustomAxis, so the custom axes must be created above
         ' before any series refers to them.
-        NlineRSLin.DisplayOnAxis(m_BlueAxis.AxisId, False)
+        NlineRSLin.DisplayOnAxis(m_BlueAxis.AxisId, True)
 
         '' Blue line series
         NlineRSLin.Name = "Brix Massa"
@@ -198,7 +198,7 @@ Partial Class frmWBT306_Chart_Log
         '' axes that matches the series ortogonal orientation and has the same DisplayOnAxis setting.
         NlineMETA.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineMETA.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineMETA.DisplayOnAxis(m_VioletAxis.AxisId, False)
+        NlineMETA.DisplayOnAxis(m_VioletAxis.AxisId, True)
 
         '' Violet line series
         NlineMETA.Name = "Pol"
@@ -211,7 +211,7 @@ Partial Class frmWBT306_Chart_Log
         '' axes that matches the series ortogonal orientation and has the same DisplayOnAxis setting.
         NlineCanalCorrente.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanalCorrente.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanalCorrente.DisplayOnAxis(m_BrownAxis.AxisId, False)
+        NlineCanalCorrente.DisplayOnAxis(m_BrownAxis.AxisId, True)
 
         '' Brown line series
         NlineCanalCorrente.Name = "Pureza"
@@ -224,7 +224,7 @@ Partial Class frmWBT306_Chart_Log
         '' axes that matches the series ortogonal orientation and has the same DisplayOnAxis setting.
         NlineCanalRS.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanalRS.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanalRS.DisplayOnAxis(m_OrangeAxis.AxisId, False)
+        NlineCanalRS.DisplayOnAxis(m_OrangeAxis.AxisId, True)
 
         '' Orange line series
         NlineCanalRS.Name = GetStrings(456 + gintLanguage)
@@ -237,7 +237,7 @@ Partial Class frmWBT306_Chart_Log
         '' axes that matches the series ortogonal orientation and has the same DisplayOnAxis setting.
         NlineTAMB.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTAMB.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineTAMB.DisplayOnAxis(m_TurquoiseAxis.AxisId, False)
+        NlineTAMB.DisplayOnAxis(m_TurquoiseAxis.AxisId, True)
 
         '' Turquoise line series - Temperatura ambiente
         NlineTAMB.Name = "Temp Amb"
