@@ -148,31 +148,31 @@ Partial Public Class frmWBT306_Chart_Log
         NlineRSLin = CreateLineSeries(Color.Blue, Color.DarkBlue)
         NlineRSLin.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineRSLin.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineRSLin.DisplayOnAxis(m_BlueAxis.AxisId, False)
+        NlineRSLin.DisplayOnAxis(m_BlueAxis.AxisId, True)
         NlineRSLin.Name = "Brix Massa"
 
         NlineMETA = CreateLineSeries(Color.Violet, Color.DarkViolet)
         NlineMETA.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineMETA.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineMETA.DisplayOnAxis(m_VioletAxis.AxisId, False)
+        NlineMETA.DisplayOnAxis(m_VioletAxis.AxisId, True)
         NlineMETA.Name = "Pol"
 
         NlineCanalCorrente = CreateLineSeries(Color.Brown, Color.Brown)
         NlineCanalCorrente.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanalCorrente.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanalCorrente.DisplayOnAxis(m_BrownAxis.AxisId, False)
+        NlineCanalCorrente.DisplayOnAxis(m_BrownAxis.AxisId, True)
         NlineCanalCorrente.Name = "Pureza"
 
         NlineCanalRS = CreateLineSeries(Color.Orange, Color.DarkOrange)
         NlineCanalRS.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineCanalRS.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineCanalRS.DisplayOnAxis(m_OrangeAxis.AxisId, False)
+        NlineCanalRS.DisplayOnAxis(m_OrangeAxis.AxisId, True)
         NlineCanalRS.Name = GetStrings(456 + gintLanguage)
 
         NlineTAMB = CreateLineSeries(Color.Turquoise, Color.DarkTurquoise)
         NlineTAMB.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTAMB.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineTAMB.DisplayOnAxis(m_TurquoiseAxis.AxisId, False)
+        NlineTAMB.DisplayOnAxis(m_TurquoiseAxis.AxisId, True)
         NlineTAMB.Name = "Temp Amb"
 
         ' Create custom scale configurator for both the custom and the standard Y axis.
