@@ -166,7 +166,7 @@ Public Class frmWCC201_Chart
         NlineTemperatura = NlineTemperatura_
         NlineTemperatura.DisplayOnAxis(Nevron.Chart.StandardAxis.PrimaryY, False)
         NlineTemperatura.DisplayOnAxis(Nevron.Chart.StandardAxis.SecondaryY, False)
-        NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, False)
+        NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, True)
         NlineTemperatura.Name = "Temperatura"
 
         ' set the red axis scale configurator
