@@ -147,7 +147,7 @@ Public Class frmWCC201_Chart
         NlineTemperatura = CreateLineSeries(Color.Blue, Color.Blue)
         NlineTemperatura.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTemperatura.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, False)
+        NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, True)
         NlineTemperatura.Name = "Temperatura"
         '
         ' 
