@@ -257,9 +257,12 @@ Partial Public Class frmWBT306_Chart
             ElseIf timeSpanHistorico.Minutes > 0 Then
                 dateRangePager = New NDateTimeAxisPagingView(dataInicialHistorico, New NDateTimeSpan(CType(Fix(timeSpanHistorico.Minutes), Long), NDateTimeUnit.Minute))
                 dateRangePager.Enabled = True
+            Else
+                dateRangePager = New NDateTimeAxisPagingView(dataInicialHistorico, New NDateTimeSpan(CType(Fix(timeSpanHistorico.Seconds), Long), NDateTimeUnit.Second))
+                dateRangePager.Enabled = True
             End If
 
-            ' A span of under one minute matches no branch, so Nothing is assigned here.
+            ' A span of under one minute gets a page of its seconds.
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = dateRangePager
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
