@@ -103,8 +103,8 @@ Partial Public Class frmWBT306_Chart
             '   configura escala
             Dim pv As NDateTimeAxisPagingView
             ' Only the largest non-zero unit of the difference is kept, truncated. For example, 1
-            ' day 6 h gives a 1-day view and 2 h 45 min gives a 2-hour view. Under one minute, no
-            ' branch runs and pv stays Nothing.
+            ' day 6 h gives a 1-day view and 2 h 45 min gives a 2-hour view. Under one minute the
+            ' view is its seconds.
             If Diff.Days > 0 Then
                 pv = New NDateTimeAxisPagingView(Data2, New NDateTimeSpan(Fix(Diff.Days), NDateTimeUnit.Day))
                 pv.Enabled = True
@@ -113,6 +113,9 @@ Partial Public Class frmWBT306_Chart
                 pv.Enabled = True
             ElseIf Diff.Minutes > 0 Then
                 pv = New NDateTimeAxisPagingView(Data2, New NDateTimeSpan(Fix(Diff.Minutes), NDateTimeUnit.Minute))
+                pv.Enabled = True
+            Else
+                pv = New NDateTimeAxisPagingView(Data2, New NDateTimeSpan(Fix(Diff.Seconds), NDateTimeUnit.Second))
                 pv.Enabled = True
             End If
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pv
