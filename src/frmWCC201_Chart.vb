@@ -340,10 +340,9 @@ Public Class frmWCC201_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            ' Only the hour, minute and second parts of the difference are used, so span.Days is
-            ' always 0 and the Days branch is never taken here. A range of 2 days and 3 hours
-            ' selects Horas with 3.
-            Dim span As New System.TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' The days, hours, minutes and seconds of the difference are used, so a range of 2
+            ' days and 3 hours selects Dias with 2.
+            Dim span As New System.TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Days, (dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
             ' Checking an option or changing a counter raises its handler, which calls
             ' SubUpdateScalaTempoX. That method checks neither fblnControlChart nor
@@ -473,6 +472,9 @@ Public Class frmWCC201_Chart
             ElseIf myTimeSpan.Minutes > 0 Then
                 dateTimePagingView = New Nevron.Chart.NDateTimeAxisPagingView(inicial, New Nevron.NDateTimeSpan(Fix(myTimeSpan.Minutes), Nevron.NDateTimeUnit.Minute))
                 dateTimePagingView.Enabled = True
+            Else
+                dateTimePagingView = New Nevron.Chart.NDateTimeAxisPagingView(inicial, New Nevron.NDateTimeSpan(Fix(myTimeSpan.Seconds), Nevron.NDateTimeUnit.Second))
+                dateTimePagingView.Enabled = True
             End If
 
             ' set the new paging view
@@ -487,7 +489,7 @@ Public Class frmWCC201_Chart
 
             Dim span As System.TimeSpan = final - inicial
 
-            ' Unlike UpdatePreviewChart, the whole range is used here, so Days can be set;
+            ' As in UpdatePreviewChart, the whole range is used here, so Days can be set;
             ' changing the option or counter rebuilds the view through SubUpdateScalaTempoX.
             If Math.Abs(span.Days) > 0 Then
                 optDias.Checked = True
