@@ -413,7 +413,7 @@ Public Class frmWCC201_Chart
 
             ' Only the largest whole unit of the span is used, counted from the start. For
             ' example, 2 h 40 min gives a 2-hour view and 1 day 20 h gives a 1-day view. A span
-            ' under one minute matches no branch.
+            ' under one minute gets a window of its seconds.
             If tsTimeInicialXFinal.Days > 0 Then
 
                 pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(tsTimeInicialXFinal.Days)), NDateTimeUnit.Day))
@@ -426,6 +426,11 @@ Public Class frmWCC201_Chart
             ElseIf tsTimeInicialXFinal.Minutes > 0 Then
 
                 pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(tsTimeInicialXFinal.Minutes)), NDateTimeUnit.Minute))
+                pagingView.Enabled = True
+
+            Else
+
+                pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(tsTimeInicialXFinal.Seconds)), NDateTimeUnit.Second))
                 pagingView.Enabled = True
 
             End If
