@@ -328,8 +328,7 @@ Public Class frmWMB101_Chart
             Dim asd As NDateTimeAxisPagingView = Nothing
             ' A reversed range is rejected with a message, and an empty one is ignored. Otherwise
             ' the span uses the largest whole unit and cuts off the rest. Example: 08:00 to 11:40
-            ' gives a 3 hour view from 08:00 to 11:00. Under one minute, no branch matches and asd
-            ' is still Nothing when assigned.
+            ' gives a 3 hour view from 08:00 to 11:00. Under one minute the view is its seconds.
             If ts.TotalDays < 0 Then
                 MsgBox("Data/hora final deve ser superior a data/hora inicial.", MsgBoxStyle.Exclamation)
                 Exit Sub
@@ -346,6 +345,10 @@ Public Class frmWMB101_Chart
             ElseIf ts.Minutes > 0 Then
 
                 asd = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Minutes), Nevron.NDateTimeUnit.Minute))
+                asd.Enabled = True
+            Else
+
+                asd = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Seconds), Nevron.NDateTimeUnit.Second))
                 asd.Enabled = True
             End If
 
