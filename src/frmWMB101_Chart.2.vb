@@ -264,7 +264,7 @@ Public Class frmWMB101_Chart
 
             ' objetos para realizar a transferencia do time span para 
             ' os conts dos radiobuttons e do times spans
-            Dim tsDif As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Dim tsDif As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Days, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
             If Math.Abs(tsDif.Days) > 0 Then
                 Me.optDias.Checked = True
                 Me.nUDDias.Value = CDec(tsDif.Days)
@@ -356,7 +356,7 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
     ''' <summary>
     ''' Runs when the user edits a picker. The window starts at the begin pickers and is the span
     ''' cut down to whole units of its largest part: 2 days 5 h gives 2 days, and 3 h 40 min gives 3
-    ''' hours. A span under one minute matches no branch, so Nothing is assigned as the paging view.
+    ''' hours. A span under one minute gets a window of its seconds.
     ''' </summary>
     Private Sub SubUpdateScalaTempoXFromDateTimePicker()
         Dim logging_End As DateTime
@@ -396,6 +396,9 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
                 pagingView = New NDateTimeAxisPagingView(logging_Begin, New NDateTimeSpan(Fix(tsDif.Minutes), NDateTimeUnit.Minute))
                 pagingView.Enabled = True
 
+            Else
+                pagingView = New NDateTimeAxisPagingView(logging_Begin, New NDateTimeSpan(Fix(tsDif.Seconds), NDateTimeUnit.Second))
+                pagingView.Enabled = True
             End If
 
             ' Update the date time axis
@@ -412,7 +415,7 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
 
             ' objetos para realizar a transferencia do time span para 
             ' os conts dos radiobuttons e do times spans
-            Dim tsDif2 As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Dim tsDif2 As TimeSpan = tsDif
             If Math.Abs(tsDif2.Days) > 0 Then
                 Me.optDias.Checked = True
                 Me.nUDDias.Value = CDec(tsDif2.Days)
