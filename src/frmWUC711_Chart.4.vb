@@ -121,7 +121,7 @@ Partial Public Class frmWUC711_Chart
             Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
-            Dim interval As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Dim interval As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Days, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
 
             ' Only the largest non-zero unit is kept. For example, a window of 2 h 15 min selects
             ' hours with a value of 2.
@@ -247,6 +247,9 @@ Partial Public Class frmWUC711_Chart
             ElseIf DifDateTime.Minutes > 0 Then
                 newScale = New Nevron.Chart.NDateTimeAxisPagingView(NewDateTimeStart, New Nevron.NDateTimeSpan(Fix(DifDateTime.Minutes), Nevron.NDateTimeUnit.Minute))
                 newScale.Enabled = True
+            Else
+                newScale = New Nevron.Chart.NDateTimeAxisPagingView(NewDateTimeStart, New Nevron.NDateTimeSpan(Fix(DifDateTime.Seconds), Nevron.NDateTimeUnit.Second))
+                newScale.Enabled = True
             End If
 
             ' set the categorical data scale
@@ -261,7 +264,7 @@ Partial Public Class frmWUC711_Chart
 
             ' The step controls are synchronised with the same largest-unit rule used in
             ' UpdatePreviewChart.
-            Dim interval As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Dim interval As TimeSpan = DifDateTime
 
             If Math.Abs(interval.Days) > 0 Then
                 Me.optDias.Checked = True
