@@ -220,8 +220,8 @@ Partial Public Class frmWUC711_Chart
             End If
 
             ' The page length is the largest whole unit of the span, and the rest is dropped: 1
-            ' day 5 h pages by 1 day, 2 h 40 min by 2 hours. Under one minute no branch runs and
-            ' pagingView stays Nothing when assigned.
+            ' day 5 h pages by 1 day, 2 h 40 min by 2 hours. Under one minute it pages by its
+            ' seconds.
             If NewTimeSpan.Days > 0 Then
                 pagingView = New NDateTimeAxisPagingView(InicialDateTime, New NDateTimeSpan(Fix(NewTimeSpan.Days), NDateTimeUnit.Day))
                 pagingView.Enabled = True
@@ -230,6 +230,9 @@ Partial Public Class frmWUC711_Chart
                 pagingView.Enabled = True
             ElseIf NewTimeSpan.Minutes > 0 Then
                 pagingView = New NDateTimeAxisPagingView(InicialDateTime, New NDateTimeSpan(Fix(NewTimeSpan.Minutes), NDateTimeUnit.Minute))
+                pagingView.Enabled = True
+            Else
+                pagingView = New NDateTimeAxisPagingView(InicialDateTime, New NDateTimeSpan(Fix(NewTimeSpan.Seconds), NDateTimeUnit.Second))
                 pagingView.Enabled = True
             End If
 
