@@ -301,10 +301,12 @@ Partial Public Class frmWUC712_Chart
                                                                              New NDateTimeSpan(CType(Fix(ftsDiferenca.Hours), Long), NDateTimeUnit.Hour))
                     fsbPagingView.Enabled = True
                 ElseIf ftsDiferenca.Minutes > 0 Then
-                    ' A difference under one minute matches no branch and leaves fsbPagingView as
-                    ' Nothing.
                     fsbPagingView = New Nevron.Chart.NDateTimeAxisPagingView(fdtpInicial, _
                                                                              New NDateTimeSpan(CType(Fix(ftsDiferenca.Minutes), Long), NDateTimeUnit.Minute))
+                    fsbPagingView.Enabled = True
+                Else
+                    fsbPagingView = New Nevron.Chart.NDateTimeAxisPagingView(fdtpInicial, _
+                                                                             New NDateTimeSpan(CType(Fix(ftsDiferenca.Seconds), Long), NDateTimeUnit.Second))
                     fsbPagingView.Enabled = True
                 End If
 
