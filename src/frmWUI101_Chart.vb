@@ -438,6 +438,9 @@ Public Class frmWUI101_Chart
       ElseIf DiffDatas.Minutes > 0 Then
         pagingview = New NDateTimeAxisPagingView(datDatainicial, New NDateTimeSpan(Fix(DiffDatas.Minutes), NDateTimeUnit.Minute))
         pagingview.Enabled = True
+      Else
+        pagingview = New NDateTimeAxisPagingView(datDatainicial, New NDateTimeSpan(Fix(DiffDatas.Seconds), NDateTimeUnit.Second))
+        pagingview.Enabled = True
       End If
 
       chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingview
