@@ -446,11 +446,13 @@ Public Class frmWUI101_Chart
             ElseIf adifDate.Minutes > 0 Then
                 pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(adifDate.Minutes)), NDateTimeUnit.Minute))
                 pagingView.Enabled = True
+            Else
+                pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(adifDate.Seconds)), NDateTimeUnit.Second))
+                pagingView.Enabled = True
             End If
 
 
-            ' A span under one minute, such as 45 seconds, matches no branch above, so Nothing is
-            ' assigned as the paging view.
+            ' A span under one minute, such as 45 seconds, gets a 45-second window.
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
