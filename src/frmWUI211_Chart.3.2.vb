@@ -254,6 +254,9 @@ Partial Public Class frmWUI211_Chart
             ElseIf lgTemporary.Minutes > 0 Then
                 dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(lgTemporary.Minutes), NDateTimeUnit.Minute))
                 dTpaging.Enabled = True
+            Else
+                dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(lgTemporary.Seconds), NDateTimeUnit.Second))
+                dTpaging.Enabled = True
             End If
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = dTpaging
