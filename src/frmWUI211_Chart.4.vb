@@ -253,8 +253,8 @@ Partial Public Class frmWUI211_Chart
             End If
             Dim nDTAxPagView As NDateTimeAxisPagingView = Nothing
             ' The largest whole unit wins and the remainder is truncated. 1 day 5 h gives a 1-day
-            ' window, and 90 min gives a 1-hour window. A span under one minute matches no branch,
-            ' and Nothing is assigned to the paging view.
+            ' window, and 90 min gives a 1-hour window. A span under one minute gets a window of its
+            ' seconds.
             If tiSpan.Days > 0 Then
                 nDTAxPagView = New NDateTimeAxisPagingView(dtDateInicial, New NDateTimeSpan(CInt(Fix(tiSpan.Days)), NDateTimeUnit.Day))
                 nDTAxPagView.Enabled = True
@@ -263,6 +263,9 @@ Partial Public Class frmWUI211_Chart
                 nDTAxPagView.Enabled = True
             ElseIf tiSpan.Minutes > 0 Then
                 nDTAxPagView = New NDateTimeAxisPagingView(dtDateInicial, New NDateTimeSpan(CInt(Fix(tiSpan.Minutes)), NDateTimeUnit.Minute))
+                nDTAxPagView.Enabled = True
+            Else
+                nDTAxPagView = New NDateTimeAxisPagingView(dtDateInicial, New NDateTimeSpan(CInt(Fix(tiSpan.Seconds)), NDateTimeUnit.Second))
                 nDTAxPagView.Enabled = True
             End If
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = nDTAxPagView
