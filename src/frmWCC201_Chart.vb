@@ -1715,6 +1715,7 @@ Fechar:
             ' AxisValueSnapMode.
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, Nevron.Chart.AxisValueSnapMode)
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, Nevron.Chart.AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
             ' For pens 0 to 2 both branches attach the cursors in the same way; only the other
             ' branch has a case for index 3.
