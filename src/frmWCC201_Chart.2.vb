@@ -1627,6 +1627,7 @@ ErrorHandler:
             ' [ Set the axis snap modes
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             ' ] Set the axis snap modes
 
             ' [ Add the cursors to the appropriate axes
