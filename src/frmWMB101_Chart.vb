@@ -1236,6 +1236,7 @@ Erro:
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
 
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
             ' Index 0 is Entrada on PrimaryY and index 1 is Saída on SecondaryY, the axes the
             ' loaders put each series on. Cursors are cleared before adding so each cursor is
