@@ -151,6 +151,7 @@ Partial Public Class frmWUC711_Chart
             'Get the x axis related to the respective axes of the cursors above are defined by the selection of combo box 
             m_HorizontalAxisCursor.AxisValueSnapMode = HorizontalAxisSnapModeComboBox.SelectedIndex
             m_VerticalAxisCursor.AxisValueSnapMode = VerticalAxisSnapModeComboBox.SelectedIndex
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             ' primaryYAxis is reused for whichever vertical axis belongs to the selected channel;
             ' only PrimaryY and SecondaryY are standard axes, the rest are custom axis fields.
             Select Case (CursorPen.SelectedIndex)
