@@ -218,6 +218,7 @@ Partial Public Class frmWUC712_Chart
             'Updates the axis snapping.
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
             Select Case CursorPen.SelectedIndex
                 Case 0
