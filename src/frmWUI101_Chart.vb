@@ -1717,6 +1717,7 @@ L0:
       ' Set the snap modes to the cursors
       m_HorizontalAxisCursor.AxisValueSnapMode = CType(Me.HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
       m_VerticalAxisCursor.AxisValueSnapMode = CType(Me.VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+      If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
       'Choose axis 
       ' Adiciona o cursor vertical e horizontal aos eixos escolhidos
