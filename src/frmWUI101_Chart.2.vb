@@ -1672,6 +1672,7 @@ Handle_Error:
             ' ticks, Minor ticks, Ruler Min/Max must match the enum's member order.
             m_HorizontalAxisCursor.AxisValueSnapMode = HorizontalAxisSnapModeComboBox.SelectedIndex
             m_VerticalAxisCursor.AxisValueSnapMode = VerticalAxisSnapModeComboBox.SelectedIndex
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
             ' Moves both cursors to the Y axis of the chosen pen. The indices follow the same
             ' pen-to-axis mapping the series use.
