@@ -2208,7 +2208,7 @@ Fechar:
         Try
 
             ' ask the user for the page setup
-            Dim setupDlg As New PageSetupDialog
+            Using setupDlg As New PageSetupDialog
             setupDlg.PrinterSettings = m_PrintDocument.PrinterSettings
             setupDlg.PageSettings = m_PrintDocument.DefaultPageSettings
 
@@ -2219,9 +2219,11 @@ Fechar:
             m_PrintDocument.PrinterSettings = setupDlg.PrinterSettings
             m_PrintDocument.DefaultPageSettings = setupDlg.PageSettings
 
-            Dim printPreviewDlg As New PrintPreviewDialog
+            Using printPreviewDlg As New PrintPreviewDialog
             printPreviewDlg.Document = m_PrintDocument
             printPreviewDlg.ShowDialog()
+            End Using
+            End Using
 
         Catch ex As Exception
 
