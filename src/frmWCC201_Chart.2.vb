@@ -2094,7 +2094,7 @@ ErrorHandler:
     Private Sub NButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NButton1.Click
         '
         Try
-            Dim pageDialog As New PageSetupDialog
+            Using pageDialog As New PageSetupDialog
             pageDialog.PrinterSettings = m_PrintDocument.PrinterSettings
             pageDialog.PageSettings = m_PrintDocument.DefaultPageSettings
 
@@ -2106,9 +2106,11 @@ ErrorHandler:
             m_PrintDocument.PrinterSettings = pageDialog.PrinterSettings
             m_PrintDocument.DefaultPageSettings = pageDialog.PageSettings
 
-            Dim printPreviewDialog As New PrintPreviewDialog
+            Using printPreviewDialog As New PrintPreviewDialog
             printPreviewDialog.Document = m_PrintDocument
             printPreviewDialog.ShowDialog()
+            End Using
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
