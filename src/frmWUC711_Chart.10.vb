@@ -77,7 +77,7 @@ Partial Public Class frmWUC711_Chart
 
     Private Sub NButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NButton1.Click
         Try
-            Dim dialog As New PageSetupDialog
+            Using dialog As New PageSetupDialog
             ' m_PrintDocument must exist before this click; if it is Nothing, the exception is
             ' caught below.
             dialog.PrinterSettings = m_PrintDocument.PrinterSettings
@@ -91,12 +91,14 @@ Partial Public Class frmWUC711_Chart
 
 
             ' Create the print preview dialog
-            Dim printPreview As New PrintPreviewDialog
+            Using printPreview As New PrintPreviewDialog
             ' Assign the print document to the Document property
             printPreview.Document = m_PrintDocument
 
             ' Show the preview dialog
             printPreview.ShowDialog()
+            End Using
+            End Using
 
         Catch ex As Exception
             ' Any failure, including printer errors, only shows its message text.
