@@ -62,7 +62,7 @@ Partial Public Class frmWUC711_Chart
 
     Private Sub NButton1_Click(sender As Object, e As EventArgs) Handles NButton1.Click
         Try
-            Dim pageSetupDlg As New PageSetupDialog()
+            Using pageSetupDlg As New PageSetupDialog()
             pageSetupDlg.PrinterSettings = m_PrintDocument.PrinterSettings
             pageSetupDlg.PageSettings = m_PrintDocument.DefaultPageSettings
             ' On Cancel, no preview is shown.
@@ -75,9 +75,11 @@ Partial Public Class frmWUC711_Chart
             m_PrintDocument.DefaultPageSettings = pageSetupDlg.PageSettings
 
             ' Create print preview
-            Dim printPreviewDlg As New PrintPreviewDialog()
+            Using printPreviewDlg As New PrintPreviewDialog()
             printPreviewDlg.Document = m_PrintDocument
             printPreviewDlg.ShowDialog()
+            End Using
+            End Using
         Catch ex As Exception
             ' Any failure in the dialogs is shown to the user instead of leaving the click
             ' handler.
