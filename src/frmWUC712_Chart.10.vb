@@ -46,7 +46,7 @@ Partial Public Class frmWUC712_Chart
     Private Sub NButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NButton1.Click
         Try
             'create a page setup dialog and set its document
-            Dim pageSetup As New PageSetupDialog
+            Using pageSetup As New PageSetupDialog
             pageSetup.PrinterSettings = m_PrintDocument.PrinterSettings
             pageSetup.PageSettings = m_PrintDocument.DefaultPageSettings
 
@@ -60,9 +60,11 @@ Partial Public Class frmWUC712_Chart
             End If
 
             'show the print preview dialog
-            Dim previewDlg As New PrintPreviewDialog
+            Using previewDlg As New PrintPreviewDialog
             previewDlg.Document = m_PrintDocument
             previewDlg.ShowDialog()
+            End Using
+            End Using
         Catch ex As Exception
             ' Any exception from the dialogs is shown to the user instead of propagating.
             MessageBox.Show(ex.Message)
