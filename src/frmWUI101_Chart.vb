@@ -2111,7 +2111,7 @@ L0:
   Private Sub NButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NButton1.Click
 
     Try
-      Dim dlgSettings As New System.Windows.Forms.PageSetupDialog
+      Using dlgSettings As New System.Windows.Forms.PageSetupDialog
       dlgSettings.PrinterSettings = m_PrintDocument.PrinterSettings
       dlgSettings.PageSettings = m_PrintDocument.DefaultPageSettings
 
@@ -2121,9 +2121,11 @@ L0:
       m_PrintDocument.PrinterSettings = dlgSettings.PrinterSettings
       m_PrintDocument.DefaultPageSettings = dlgSettings.PageSettings
 
-      Dim ppd As New PrintPreviewDialog
+      Using ppd As New PrintPreviewDialog
       ppd.Document = m_PrintDocument
       ppd.ShowDialog()
+      End Using
+      End Using
 
     Catch ex As Exception
       MessageBox.Show(ex.Message)
