@@ -293,7 +293,7 @@ Partial Public Class frmWUI211_Chart
         ' prints keep these settings. Any error shows only its message text.
         Try
             ' Initialize a new PageSetupDialog and enable the printer settings.
-            Dim pageSetupDialog1 As New PageSetupDialog()
+            Using pageSetupDialog1 As New PageSetupDialog()
 
             pageSetupDialog1.PrinterSettings = Me.m_PrintDocument.PrinterSettings
             pageSetupDialog1.PageSettings = Me.m_PrintDocument.DefaultPageSettings
@@ -308,10 +308,12 @@ Partial Public Class frmWUI211_Chart
             Me.m_PrintDocument.DefaultPageSettings = pageSetupDialog1.PageSettings
 
             ' Initialize a PrintPreviewDialog and preview the m_PrintDocument.
-            Dim printPreviewDialog1 As New PrintPreviewDialog()
+            Using printPreviewDialog1 As New PrintPreviewDialog()
             printPreviewDialog1.Document = Me.m_PrintDocument
 
             printPreviewDialog1.ShowDialog()
+            End Using
+            End Using
 
 
         Catch ex As Exception
