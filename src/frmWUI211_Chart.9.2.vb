@@ -301,7 +301,7 @@ Partial Public Class frmWUI211_Chart
     Private Sub NButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NButton1.Click
         ' Display the page setup dialog.
         Try
-            Dim pageSetupDialog As New PageSetupDialog()
+            Using pageSetupDialog As New PageSetupDialog()
             pageSetupDialog.PrinterSettings = m_PrintDocument.PrinterSettings
             pageSetupDialog.PageSettings = m_PrintDocument.DefaultPageSettings
             If pageSetupDialog.ShowDialog() = DialogResult.Cancel Then
@@ -315,9 +315,11 @@ Partial Public Class frmWUI211_Chart
             m_PrintDocument.DefaultPageSettings = pageSetupDialog.PageSettings
 
             ' Display the print preview dialog.
-            Dim printPreviewDialog As New PrintPreviewDialog()
+            Using printPreviewDialog As New PrintPreviewDialog()
             printPreviewDialog.Document = m_PrintDocument
             printPreviewDialog.ShowDialog()
+            End Using
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
