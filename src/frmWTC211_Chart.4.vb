@@ -42,19 +42,29 @@ Partial Public Class frmWTC211_Chart
             NlineCanal0.XValues.Clear()
             NlineCanal0.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal1.Values.Clear()
             NlineCanal1.Values.FillFromDataTable(Dt, "EAI1")
+            NlineCanal1.XValues.Clear()
             NlineCanal1.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal2.Values.Clear()
             NlineCanal2.Values.FillFromDataTable(Dt, "EAI2")
+            NlineCanal2.XValues.Clear()
             NlineCanal2.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal3.Values.Clear()
             NlineCanal3.Values.FillFromDataTable(Dt, "EAI3")
+            NlineCanal3.XValues.Clear()
             NlineCanal3.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal4.Values.Clear()
             NlineCanal4.Values.FillFromDataTable(Dt, "EAI4")
+            NlineCanal4.XValues.Clear()
             NlineCanal4.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(Dt, "TAMB")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(Dt, "Date_Time")
 
             'Ajuste manual da posição de cada eixo
@@ -208,19 +218,29 @@ Partial Public Class frmWTC211_Chart
             NlineCanal0.XValues.Clear()
             NlineCanal0.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal1.Values.Clear()
             NlineCanal1.Values.FillFromDataTable(Dt, "EAI1")
+            NlineCanal1.XValues.Clear()
             NlineCanal1.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal2.Values.Clear()
             NlineCanal2.Values.FillFromDataTable(Dt, "EAI2")
+            NlineCanal2.XValues.Clear()
             NlineCanal2.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal3.Values.Clear()
             NlineCanal3.Values.FillFromDataTable(Dt, "EAI3")
+            NlineCanal3.XValues.Clear()
             NlineCanal3.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal4.Values.Clear()
             NlineCanal4.Values.FillFromDataTable(Dt, "EAI4")
+            NlineCanal4.XValues.Clear()
             NlineCanal4.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(Dt, "TAMB")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(Dt, "Date_Time")
 
             'Ajuste manual da posição de cada eixo
