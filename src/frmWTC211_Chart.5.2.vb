@@ -38,19 +38,29 @@ Partial Public Class frmWTC211_Chart
             NlineCanal0.XValues.Clear()
             NlineCanal0.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal1.Values.Clear()
             NlineCanal1.Values.FillFromDataTable(dt, "EAI1")
+            NlineCanal1.XValues.Clear()
             NlineCanal1.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal2.Values.Clear()
             NlineCanal2.Values.FillFromDataTable(dt, "EAI2")
+            NlineCanal2.XValues.Clear()
             NlineCanal2.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal3.Values.Clear()
             NlineCanal3.Values.FillFromDataTable(dt, "EAI3")
+            NlineCanal3.XValues.Clear()
             NlineCanal3.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal4.Values.Clear()
             NlineCanal4.Values.FillFromDataTable(dt, "EAI4")
+            NlineCanal4.XValues.Clear()
             NlineCanal4.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(dt, "TAMB")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(dt, "Date_Time")
 
             Call AjusteScalaEixos()
@@ -188,19 +198,29 @@ Partial Public Class frmWTC211_Chart
             NlineCanal0.XValues.Clear()
             NlineCanal0.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal1.Values.Clear()
             NlineCanal1.Values.FillFromDataTable(dt, "EAI1")
+            NlineCanal1.XValues.Clear()
             NlineCanal1.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal2.Values.Clear()
             NlineCanal2.Values.FillFromDataTable(dt, "EAI2")
+            NlineCanal2.XValues.Clear()
             NlineCanal2.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal3.Values.Clear()
             NlineCanal3.Values.FillFromDataTable(dt, "EAI3")
+            NlineCanal3.XValues.Clear()
             NlineCanal3.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal4.Values.Clear()
             NlineCanal4.Values.FillFromDataTable(dt, "EAI4")
+            NlineCanal4.XValues.Clear()
             NlineCanal4.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(dt, "TAMB")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(dt, "Date_Time")
 
             Call AjusteScalaEixos()
