@@ -1773,6 +1773,7 @@ Public Class frmWUC211_Chart
             ' The combo index is used as the enum value, and it is -1 before any selection.
             m_HorizontalAxisCursor.AxisValueSnapMode = HorizontalAxisSnapModeComboBox.SelectedIndex
             m_VerticalAxisCursor.AxisValueSnapMode = VerticalAxisSnapModeComboBox.SelectedIndex
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
             If lintEquipType = cintEquipWUC211 Then
                 Select Case CursorPen.SelectedIndex
