@@ -444,10 +444,13 @@ Public Class frmWUC211_Chart
                 pagingView = New Nevron.Chart.NDateTimeAxisPagingView(dtDataInicial, New Nevron.NDateTimeSpan(Fix(tsDuracao.Minutes), Nevron.NDateTimeUnit.Minute))
                 pagingView.Enabled = True
 
+            Else
+
+                pagingView = New Nevron.Chart.NDateTimeAxisPagingView(dtDataInicial, New Nevron.NDateTimeSpan(Fix(tsDuracao.Seconds), Nevron.NDateTimeUnit.Second))
+                pagingView.Enabled = True
+
             End If
 
-            ' A duration under one minute leaves pagingView as Nothing, and Nothing is what gets
-            ' assigned.
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
@@ -1584,6 +1587,7 @@ l0:
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
 
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             If pintCodEquip = 24 Then
                 Select Case CursorPen.SelectedIndex
                     Case 0
