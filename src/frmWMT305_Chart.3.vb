@@ -51,7 +51,7 @@ Partial Public Class frmWMT305_Chart
             ' update axis paging view
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' The pickers are rewritten from the window actually applied, which replaces whatever
             ' start was typed. For example, an end of 10:00:00 with 30 minutes gives 09:30:00 to
@@ -122,7 +122,7 @@ Partial Public Class frmWMT305_Chart
 
             Me.chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
             Me.chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             MaskedTextBox1.Text = TimeSerial((dataFim - dataInicio).Hours, (dataFim - dataInicio).Minutes, (dataFim - dataInicio).Seconds)
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
@@ -410,7 +410,7 @@ err_handler:
             pagingView.Enabled = True
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
             ' While this flag is set, SubUpdateScalaTempoXFromDateTimePicker exits at once, so
             ' writing the pickers below does not rebuild the window from them.
             fblnControlChart = True
