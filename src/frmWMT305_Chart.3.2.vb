@@ -101,8 +101,7 @@ Partial Public Class frmWMT305_Chart
                 End If
                 m_Chart.Axis(StandardAxis.Bottom).PagingView = ObjPagingView
                 m_Chart.Axis(StandardAxis.Bottom).ScrollBar.ResetButton.Visible = True
-                ' A new scroll tool is added to the controller on every call.
-                chartControl.Controller.Tools.Add(New NAxisScrollTool())
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
                 With ObjPagingView
                     Dim d_start As Date = ObjPagingView.Begin
                     ' The pickers are set back from the paging view, so they show the window
@@ -168,7 +167,7 @@ Partial Public Class frmWMT305_Chart
 
                 Me.chartControl.Charts(0).Axis(StandardAxis.Bottom).PagingView = objAxisPVBottom
                 Me.chartControl.Charts(0).Axis(StandardAxis.Bottom).ScrollBar.ResetButton.Visible = True
-                chartControl.Controller.Tools.Add(New NAxisScrollTool())
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
                 Me.MaskedTextBox1.Text = TimeSerial((dT - dT1).Hours, (dT - dT1).Minutes, (dT - dT1).Seconds)
                 Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
@@ -467,7 +466,7 @@ Error_Handler:
                 ObjPagingView.Enabled = True
                 Me.m_Chart.Axis(StandardAxis.Bottom).PagingView = ObjPagingView
                 Me.m_Chart.Axis(StandardAxis.Bottom).ScrollBar.ResetButton.Visible = True
-                chartControl.Controller.Tools.Add(New NAxisScrollTool())
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
                 ' While fblnControlChart is True, SubUpdateScalaTempoXFromDateTimePicker returns
                 ' at once. This stops the picker assignments below from rebuilding the view.
                 Me.fblnControlChart = True
