@@ -179,6 +179,7 @@ Partial Public Class frmWMT305_Chart
             ' The wait cursor is reset on both the normal path and the error path, so a failed
             ' migration does not leave the busy cursor showing.
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
             Exit Sub
         End Try
     End Sub
