@@ -276,6 +276,7 @@ Partial Public Class frmWMT305_Chart
         Catch ex As Exception
 
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
