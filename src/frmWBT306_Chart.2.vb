@@ -197,7 +197,7 @@ Partial Public Class frmWBT306_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
             ' Enable interactivity
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             ' The pickers are rewritten from the pager so they show the range actually applied.
@@ -257,15 +257,18 @@ Partial Public Class frmWBT306_Chart
             ElseIf timeSpanHistorico.Minutes > 0 Then
                 dateRangePager = New NDateTimeAxisPagingView(dataInicialHistorico, New NDateTimeSpan(CType(Fix(timeSpanHistorico.Minutes), Long), NDateTimeUnit.Minute))
                 dateRangePager.Enabled = True
+            Else
+                dateRangePager = New NDateTimeAxisPagingView(dataInicialHistorico, New NDateTimeSpan(CType(Fix(timeSpanHistorico.Seconds), Long), NDateTimeUnit.Second))
+                dateRangePager.Enabled = True
             End If
 
-            ' A span of under one minute matches no branch, so Nothing is assigned here.
+            ' A span of under one minute gets a page of its seconds.
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = dateRangePager
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
             ' Enable interactivity
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             MaskedTextBox1.Text = TimeSerial((dataFinalHistorico - dataInicialHistorico).Hours, (dataFinalHistorico - dataInicialHistorico).Minutes, (dataFinalHistorico - dataInicialHistorico).Seconds)

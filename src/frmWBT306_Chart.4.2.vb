@@ -51,7 +51,7 @@ Partial Public Class frmWBT306_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pv
             '
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
             '   pega viewport e converte para data
             Dim vpbegin As DateTime = pv.Begin
             Dim vplen As System.TimeSpan
@@ -103,8 +103,8 @@ Partial Public Class frmWBT306_Chart
             '   configura escala
             Dim pv As NDateTimeAxisPagingView
             ' Only the largest non-zero unit of the difference is kept, truncated. For example, 1
-            ' day 6 h gives a 1-day view and 2 h 45 min gives a 2-hour view. Under one minute, no
-            ' branch runs and pv stays Nothing.
+            ' day 6 h gives a 1-day view and 2 h 45 min gives a 2-hour view. Under one minute the
+            ' view is its seconds.
             If Diff.Days > 0 Then
                 pv = New NDateTimeAxisPagingView(Data2, New NDateTimeSpan(Fix(Diff.Days), NDateTimeUnit.Day))
                 pv.Enabled = True
@@ -114,11 +114,14 @@ Partial Public Class frmWBT306_Chart
             ElseIf Diff.Minutes > 0 Then
                 pv = New NDateTimeAxisPagingView(Data2, New NDateTimeSpan(Fix(Diff.Minutes), NDateTimeUnit.Minute))
                 pv.Enabled = True
+            Else
+                pv = New NDateTimeAxisPagingView(Data2, New NDateTimeSpan(Fix(Diff.Seconds), NDateTimeUnit.Second))
+                pv.Enabled = True
             End If
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pv
             '
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
             '
             MaskedTextBox1.Text = TimeSerial((Data1 - Data2).Hours, (Data1 - Data2).Minutes, (Data1 - Data2).Seconds)
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")

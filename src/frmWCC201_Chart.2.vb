@@ -147,7 +147,7 @@ Public Class frmWCC201_Chart
         NlineTemperatura = CreateLineSeries(Color.Blue, Color.Blue)
         NlineTemperatura.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTemperatura.DisplayOnAxis(StandardAxis.SecondaryY, False)
-        NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, False)
+        NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, True)
         NlineTemperatura.Name = "Temperatura"
         '
         ' 
@@ -302,13 +302,13 @@ Public Class frmWCC201_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim SpanTime As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim SpanTime As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             ' Setting the radio buttons and numeric boxes fires their handlers, which call
             ' SubUpdateScalaTempoX. That method does not check fblnCameFromScroll.
             If Math.Abs(SpanTime.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = SpanTime.Days
+                nUDDias.Value = Math.Min(SpanTime.Days, nUDDias.Maximum)
             ElseIf Math.Abs(SpanTime.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = SpanTime.Hours
@@ -361,7 +361,7 @@ Public Class frmWCC201_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             '
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             Dim startDate As Date = pagingView.Begin
             '
@@ -413,7 +413,7 @@ Public Class frmWCC201_Chart
 
             ' Only the largest whole unit of the span is used, counted from the start. For
             ' example, 2 h 40 min gives a 2-hour view and 1 day 20 h gives a 1-day view. A span
-            ' under one minute matches no branch.
+            ' under one minute gets a window of its seconds.
             If tsTimeInicialXFinal.Days > 0 Then
 
                 pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(tsTimeInicialXFinal.Days)), NDateTimeUnit.Day))
@@ -428,12 +428,17 @@ Public Class frmWCC201_Chart
                 pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(tsTimeInicialXFinal.Minutes)), NDateTimeUnit.Minute))
                 pagingView.Enabled = True
 
+            Else
+
+                pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(tsTimeInicialXFinal.Seconds)), NDateTimeUnit.Second))
+                pagingView.Enabled = True
+
             End If
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             '
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
             MaskedTextBox1.Text = TimeSerial((dtFinal - dtInicial).Hours, (dtFinal - dtInicial).Minutes, (dtFinal - dtInicial).Seconds)
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -616,7 +621,7 @@ Public Class frmWCC201_Chart
                 m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
                 '
-                chartControl.Controller.Tools.Add(New NAxisScrollTool)
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
                 ' [ Update the chart
                 fblnControlChart = True
 
@@ -1118,7 +1123,7 @@ ErrorHandler:
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             '
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             lblTimeInicial.Text = Format(dtInicial, "HH:mm:ss")
             dtpTimeInicial.Value = dtInicial
@@ -1528,6 +1533,7 @@ ErrorHandler:
             '
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         Finally
             Call SubFechaHistorico(rs, db)
@@ -1621,6 +1627,7 @@ ErrorHandler:
             ' [ Set the axis snap modes
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             ' ] Set the axis snap modes
 
             ' [ Add the cursors to the appropriate axes
@@ -1762,7 +1769,7 @@ ErrorHandler:
     ''' <summary>
     ''' Enables only the numeric box of the checked unit, then rebuilds the view.
     ''' </summary>
-    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
         ' [ Update the scale controls
         If optMinutos.Checked = True Then
             Me.nUDMinutos.Enabled = True
@@ -2087,7 +2094,7 @@ ErrorHandler:
     Private Sub NButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NButton1.Click
         '
         Try
-            Dim pageDialog As New PageSetupDialog
+            Using pageDialog As New PageSetupDialog
             pageDialog.PrinterSettings = m_PrintDocument.PrinterSettings
             pageDialog.PageSettings = m_PrintDocument.DefaultPageSettings
 
@@ -2099,9 +2106,11 @@ ErrorHandler:
             m_PrintDocument.PrinterSettings = pageDialog.PrinterSettings
             m_PrintDocument.DefaultPageSettings = pageDialog.PageSettings
 
-            Dim printPreviewDialog As New PrintPreviewDialog
+            Using printPreviewDialog As New PrintPreviewDialog
             printPreviewDialog.Document = m_PrintDocument
             printPreviewDialog.ShowDialog()
+            End Using
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -166,7 +166,7 @@ Public Class frmWCC201_Chart
         NlineTemperatura = NlineTemperatura_
         NlineTemperatura.DisplayOnAxis(Nevron.Chart.StandardAxis.PrimaryY, False)
         NlineTemperatura.DisplayOnAxis(Nevron.Chart.StandardAxis.SecondaryY, False)
-        NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, False)
+        NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, True)
         NlineTemperatura.Name = "Temperatura"
 
         ' set the red axis scale configurator
@@ -340,10 +340,9 @@ Public Class frmWCC201_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            ' Only the hour, minute and second parts of the difference are used, so span.Days is
-            ' always 0 and the Days branch is never taken here. A range of 2 days and 3 hours
-            ' selects Horas with 3.
-            Dim span As New System.TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' The days, hours, minutes and seconds of the difference are used, so a range of 2
+            ' days and 3 hours selects Dias with 2.
+            Dim span As New System.TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Days, (dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
             ' Checking an option or changing a counter raises its handler, which calls
             ' SubUpdateScalaTempoX. That method checks neither fblnControlChart nor
@@ -403,9 +402,8 @@ Public Class frmWCC201_Chart
             ' set the new paging view
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = dateTimePagingView
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            ' Tools.Add appends, so each call leaves one more NAxisScrollTool in the controller.
-            ' Only InteractivityToolComboBox_SelectedIndexChanged empties the list.
-            chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            ' A scroll tool is added only when the controller has none yet.
+            If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
             Dim begindate As Date = dateTimePagingView.Begin
 
             ' No guard flag is set here, so each picker write below raises its ValueChanged
@@ -474,12 +472,15 @@ Public Class frmWCC201_Chart
             ElseIf myTimeSpan.Minutes > 0 Then
                 dateTimePagingView = New Nevron.Chart.NDateTimeAxisPagingView(inicial, New Nevron.NDateTimeSpan(Fix(myTimeSpan.Minutes), Nevron.NDateTimeUnit.Minute))
                 dateTimePagingView.Enabled = True
+            Else
+                dateTimePagingView = New Nevron.Chart.NDateTimeAxisPagingView(inicial, New Nevron.NDateTimeSpan(Fix(myTimeSpan.Seconds), Nevron.NDateTimeUnit.Second))
+                dateTimePagingView.Enabled = True
             End If
 
             ' set the new paging view
             chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = dateTimePagingView
             chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
             MaskedTextBox1.Text = TimeSerial((final - inicial).Hours, (final - inicial).Minutes, (final - inicial).Seconds)
 
@@ -488,7 +489,7 @@ Public Class frmWCC201_Chart
 
             Dim span As System.TimeSpan = final - inicial
 
-            ' Unlike UpdatePreviewChart, the whole range is used here, so Days can be set;
+            ' As in UpdatePreviewChart, the whole range is used here, so Days can be set;
             ' changing the option or counter rebuilds the view through SubUpdateScalaTempoX.
             If Math.Abs(span.Days) > 0 Then
                 optDias.Checked = True
@@ -661,7 +662,7 @@ Public Class frmWCC201_Chart
             ' set the new paging view
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = dateTimePagingView
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
             ' Set while the pickers are written, so their ValueChanged handlers leave the new
             ' paging view in place.
@@ -1202,7 +1203,7 @@ Fechar:
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = dateTimePagingView
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
             Dim dtDataInicial As Date
 
@@ -1621,6 +1622,7 @@ Fechar:
         Catch ex As Exception
             Application.UseWaitCursor = False
             If db IsNot Nothing Then db.Close()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -1713,6 +1715,7 @@ Fechar:
             ' AxisValueSnapMode.
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, Nevron.Chart.AxisValueSnapMode)
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, Nevron.Chart.AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
             ' For pens 0 to 2 both branches attach the cursors in the same way; only the other
             ' branch has a case for index 3.
@@ -1842,7 +1845,7 @@ Fechar:
     ''' CheckedChanged also fires on the button being unchecked. Choosing Horas therefore runs this
     ''' handler and optHoras_CheckedChanged, so SubUpdateScalaTempoX runs twice.
     ''' </summary>
-    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
 
         If optMinutos.Checked Then
 
@@ -2205,7 +2208,7 @@ Fechar:
         Try
 
             ' ask the user for the page setup
-            Dim setupDlg As New PageSetupDialog
+            Using setupDlg As New PageSetupDialog
             setupDlg.PrinterSettings = m_PrintDocument.PrinterSettings
             setupDlg.PageSettings = m_PrintDocument.DefaultPageSettings
 
@@ -2216,9 +2219,11 @@ Fechar:
             m_PrintDocument.PrinterSettings = setupDlg.PrinterSettings
             m_PrintDocument.DefaultPageSettings = setupDlg.PageSettings
 
-            Dim printPreviewDlg As New PrintPreviewDialog
+            Using printPreviewDlg As New PrintPreviewDialog
             printPreviewDlg.Document = m_PrintDocument
             printPreviewDlg.ShowDialog()
+            End Using
+            End Using
 
         Catch ex As Exception
 

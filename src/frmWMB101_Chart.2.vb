@@ -264,7 +264,7 @@ Public Class frmWMB101_Chart
 
             ' objetos para realizar a transferencia do time span para 
             ' os conts dos radiobuttons e do times spans
-            Dim tsDif As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Dim tsDif As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Days, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
             If Math.Abs(tsDif.Days) > 0 Then
                 Me.optDias.Checked = True
                 Me.nUDDias.Value = CDec(tsDif.Days)
@@ -331,9 +331,8 @@ Public Class frmWMB101_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            ' Each call adds another scroll tool. The tool list is cleared only when the
-            ' interactivity tool changes.
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            ' A scroll tool is added only when the controller has none yet.
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             Dim dtpBegin As Date = pagingView.Begin
             Me.dtpDataInicial.Value = pagingView.Begin
@@ -357,7 +356,7 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
     ''' <summary>
     ''' Runs when the user edits a picker. The window starts at the begin pickers and is the span
     ''' cut down to whole units of its largest part: 2 days 5 h gives 2 days, and 3 h 40 min gives 3
-    ''' hours. A span under one minute matches no branch, so Nothing is assigned as the paging view.
+    ''' hours. A span under one minute gets a window of its seconds.
     ''' </summary>
     Private Sub SubUpdateScalaTempoXFromDateTimePicker()
         Dim logging_End As DateTime
@@ -397,13 +396,16 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
                 pagingView = New NDateTimeAxisPagingView(logging_Begin, New NDateTimeSpan(Fix(tsDif.Minutes), NDateTimeUnit.Minute))
                 pagingView.Enabled = True
 
+            Else
+                pagingView = New NDateTimeAxisPagingView(logging_Begin, New NDateTimeSpan(Fix(tsDif.Seconds), NDateTimeUnit.Second))
+                pagingView.Enabled = True
             End If
 
             ' Update the date time axis
             Me.chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
             ' Need to show the scrollbar !!!
             Me.chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' Days are not included here: a 26-hour span shows as 2 hours.
             Me.MaskedTextBox1.Text = TimeSerial((logging_End - logging_Begin).Hours, (logging_End - logging_Begin).Minutes, (logging_End - logging_Begin).Seconds)
@@ -413,7 +415,7 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
 
             ' objetos para realizar a transferencia do time span para 
             ' os conts dos radiobuttons e do times spans
-            Dim tsDif2 As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Dim tsDif2 As TimeSpan = tsDif
             If Math.Abs(tsDif2.Days) > 0 Then
                 Me.optDias.Checked = True
                 Me.nUDDias.Value = CDec(tsDif2.Days)
@@ -522,7 +524,7 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
 
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' Blocks SubUpdateScalaTempoXFromDateTimePicker while the pickers are written one at a
             ' time below.
@@ -951,7 +953,7 @@ err_Proc:
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             Me.lblTimeInicial.Text = Format(logging_Begin, "HH:mm:ss")
@@ -1200,7 +1202,7 @@ err_Proc:
     End Sub
     ''' <summary>
     ''' Adds and fills Date_Time_Text in trend files that lack it, copying each row's Date_Time. The
-    ''' backfill runs only once per file, since afterwards the column exists. Errors are swallowed
+    ''' backfill runs only once per file, since afterwards the column exists. Errors are shown
     ''' after the wait cursor is cleared.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
@@ -1234,6 +1236,7 @@ err_Proc:
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
     ''' <summary>
@@ -1311,6 +1314,7 @@ err_Proc:
             '
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
             Select Case CursorPen.SelectedIndex
                 Case 0
@@ -1375,7 +1379,7 @@ err_Proc:
     ''' CheckedChanged fires both for the radio being checked and for the one being cleared, so one
     ''' change can run SubUpdateScalaTempoX twice.
     ''' </summary>
-    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
         If Me.optMinutos.Checked Then
             Me.nUDMinutos.Enabled = True
             Me.nUDHoras.Enabled = False

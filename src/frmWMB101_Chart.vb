@@ -220,13 +220,13 @@ Public Class frmWMB101_Chart
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
             ' MARCA DE SELEÇÃO
-            Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ts As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
             ' Same rule as in SubUpdateScalaTempoXFromDateTimePicker: setting these raises the
             ' option and up-down handlers, and the greater-than-zero tests respect the Minimum of
             ' 1.
             If Math.Abs(ts.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = ts.Days
+                nUDDias.Value = Math.Min(ts.Days, nUDDias.Maximum)
             ElseIf Math.Abs(ts.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = ts.Hours
@@ -283,7 +283,7 @@ Public Class frmWMB101_Chart
 
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             'Adiciona o scroll
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' ATUALIZA DATA INICIAL E FINAL
             Dim Start As Date = asd.Begin
@@ -328,8 +328,7 @@ Public Class frmWMB101_Chart
             Dim asd As NDateTimeAxisPagingView = Nothing
             ' A reversed range is rejected with a message, and an empty one is ignored. Otherwise
             ' the span uses the largest whole unit and cuts off the rest. Example: 08:00 to 11:40
-            ' gives a 3 hour view from 08:00 to 11:00. Under one minute, no branch matches and asd
-            ' is still Nothing when assigned.
+            ' gives a 3 hour view from 08:00 to 11:00. Under one minute the view is its seconds.
             If ts.TotalDays < 0 Then
                 MsgBox("Data/hora final deve ser superior a data/hora inicial.", MsgBoxStyle.Exclamation)
                 Exit Sub
@@ -347,6 +346,10 @@ Public Class frmWMB101_Chart
 
                 asd = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Minutes), Nevron.NDateTimeUnit.Minute))
                 asd.Enabled = True
+            Else
+
+                asd = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Seconds), Nevron.NDateTimeUnit.Second))
+                asd.Enabled = True
             End If
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = asd
@@ -354,7 +357,7 @@ Public Class frmWMB101_Chart
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             'Adiciona o scroll
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             MaskedTextBox1.Text = TimeSerial((Final - Inicial).Hours, (Final - Inicial).Minutes, (Final - Inicial).Seconds)
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
@@ -362,13 +365,13 @@ Public Class frmWMB101_Chart
 
 
             ' MARCA DE SELEÇÃO
-            Dim ts2 As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ts2 As TimeSpan = Final - Inicial
             ' Assigning Checked and Value raises the option and up-down handlers, which call
             ' SubUpdateScalaTempoX. The greater-than-zero tests keep zero away from nUDHoras and
             ' nUDDias, whose Minimum is 1. Example: a 2 hour 15 minute range selects Horas with 2.
             If Math.Abs(ts2.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = ts2.Days
+                nUDDias.Value = Math.Min(ts2.Days, nUDDias.Maximum)
             ElseIf Math.Abs(ts2.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = ts2.Hours
@@ -478,7 +481,7 @@ Public Class frmWMB101_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
             'Adiciona o scroll
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             ' ATUALIZA DATA INICIAL E FINAL
@@ -888,7 +891,7 @@ Erro:
             'mostra o botão de reset do scroll
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             ' cria a ferramenta de scroll
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' ATUALIZA DATA INICIAL E FINAL
 
@@ -1160,6 +1163,7 @@ Erro:
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
     Private Sub Sub_LoadControls()
@@ -1232,6 +1236,7 @@ Erro:
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
 
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
             ' Index 0 is Entrada on PrimaryY and index 1 is Saída on SecondaryY, the axes the
             ' loaders put each series on. Cursors are cleared before adding so each cursor is
@@ -1299,7 +1304,7 @@ Erro:
         End Try
     End Sub
 
-    Private Sub optMinutos_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
         If optMinutos.Checked Then
             nUDMinutos.Enabled = True
             nUDHoras.Enabled = False

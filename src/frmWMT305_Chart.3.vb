@@ -51,7 +51,7 @@ Partial Public Class frmWMT305_Chart
             ' update axis paging view
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' The pickers are rewritten from the window actually applied, which replaces whatever
             ' start was typed. For example, an end of 10:00:00 with 30 minutes gives 09:30:00 to
@@ -115,18 +115,21 @@ Partial Public Class frmWMT305_Chart
             ElseIf dif.Minutes > 0 Then
                 pagingView = New NDateTimeAxisPagingView(dataInicio, New NDateTimeSpan(Convert.ToInt32(Fix(dif.Minutes)), NDateTimeUnit.Minute))
                 pagingView.Enabled = True
+            Else
+                pagingView = New NDateTimeAxisPagingView(dataInicio, New NDateTimeSpan(Convert.ToInt32(Fix(dif.Seconds)), NDateTimeUnit.Second))
+                pagingView.Enabled = True
             End If
 
             Me.chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
             Me.chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             MaskedTextBox1.Text = TimeSerial((dataFim - dataInicio).Hours, (dataFim - dataInicio).Minutes, (dataFim - dataInicio).Seconds)
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
-            ' This uses the time pickers only, so it ignores the dates and can be negative when
-            ' the end clock time is earlier than the start; hence Math.Abs below.
-            Dim difTempo As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' This is the full range between the two instants, dates included, and it is
+            ' positive here because zero and reversed ranges exit above.
+            Dim difTempo As TimeSpan = dif
 
             If Math.Abs(difTempo.Days) > 0 Then
                 Me.optDias.Checked = True
@@ -239,9 +242,14 @@ Partial Public Class frmWMT305_Chart
         myrs.Update(1, False)
         myrs.Close()
         myDS.Close()
+        FunblnUpdateWithZeroWhenStopEnd = True
         Exit Function
 err_handler:
         Debug.Print(Err.Description)
+        On Error GoTo -1
+        On Error Resume Next
+        If myrs IsNot Nothing Then myrs.Close()
+        If myDS IsNot Nothing Then myDS.Close()
     End Function
 
     Private Sub UpdateAxisAnchors()
@@ -402,7 +410,7 @@ err_handler:
             pagingView.Enabled = True
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
             ' While this flag is set, SubUpdateScalaTempoXFromDateTimePicker exits at once, so
             ' writing the pickers below does not rebuild the window from them.
             fblnControlChart = True

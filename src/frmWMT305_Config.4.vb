@@ -52,8 +52,9 @@ Partial Public Class frmWMT305_Config
                 cmbPontoDecimal.SelectedIndex = sngTemp
                 fintPDecimal = sngTemp
             Else
-                ' If the decimal point is missing, it falls back to no decimals and, unlike the
-                ' other settings, does not clear the result.
+                ' If the decimal point is missing, it falls back to no decimals and clears the
+                ' result.
+                FunBlnUpdateControlsWMT305 = False
                 cmbPontoDecimal.SelectedIndex = 0
                 fintPDecimal = 0
             End If
@@ -260,7 +261,7 @@ Partial Public Class frmWMT305_Config
                 End If
             Else
                 nUpDowSetPoint2.Value = 0.0#
-                Throw New Exception("An exception has occurred.")
+                FunBlnUpdateControlsWMT305 = False
             End If
 
 
@@ -350,7 +351,7 @@ Partial Public Class frmWMT305_Config
 
             Else
                 FunBlnUpdateControlsWMT305 = False
-                chkEntradaDigital.Checked = False
+                optEntradaDigital.Checked = False
             End If
 
             ''Frequência
@@ -508,7 +509,7 @@ Partial Public Class frmWMT305_Config
       
             End If
 
-            If intIDDispositivo = 38 Or intIDDispositivo = 39 Then
+            If intIDDispositivo = 38 Or intIDDispositivo = 39 Or intIDDispositivo = 41 Or intIDDispositivo = 42 Then
                 '' Pacotes no LOG   
                 strSQL = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'PLOG' ;"
                 sngTemp = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
@@ -980,17 +981,17 @@ Partial Public Class frmWMT305_Config
                 Sub_SalvaCoeficientesDEFA_RF2()
             End If
 
-            blnSucesso = FunBln_SaveDBGridValueLinDEF(i)
-            blnSucesso = FunBln_SaveDBGridValueLinDEF_RF2(i)
+            blnSucesso = FunBln_SaveDBGridValueLinDEF(i) And blnSucesso
+            blnSucesso = FunBln_SaveDBGridValueLinDEF_RF2(i) And blnSucesso
 
-            blnSucesso = FunBln_SaveDBGridValueLinATEN(i)
-            blnSucesso = FunBln_SaveDBGridValueLinATEN_RF2(i)
+            blnSucesso = FunBln_SaveDBGridValueLinATEN(i) And blnSucesso
+            blnSucesso = FunBln_SaveDBGridValueLinATEN_RF2(i) And blnSucesso
 
             ''Salva Retransmissao
-            blnSucesso = FunblnSaveDBCtrlRetrans(i)
+            blnSucesso = FunblnSaveDBCtrlRetrans(i) And blnSucesso
 
             If intIDDispositivo = 38 Or intIDDispositivo = 39 Or intIDDispositivo = 41 Or intIDDispositivo = 42 Then
-                blnSucesso = FunblnSaveDBCtrlRetrans_2(i)
+                blnSucesso = FunblnSaveDBCtrlRetrans_2(i) And blnSucesso
             End If
 
             ''Valor de seguranca

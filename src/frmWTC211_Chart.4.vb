@@ -42,19 +42,29 @@ Partial Public Class frmWTC211_Chart
             NlineCanal0.XValues.Clear()
             NlineCanal0.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal1.Values.Clear()
             NlineCanal1.Values.FillFromDataTable(Dt, "EAI1")
+            NlineCanal1.XValues.Clear()
             NlineCanal1.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal2.Values.Clear()
             NlineCanal2.Values.FillFromDataTable(Dt, "EAI2")
+            NlineCanal2.XValues.Clear()
             NlineCanal2.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal3.Values.Clear()
             NlineCanal3.Values.FillFromDataTable(Dt, "EAI3")
+            NlineCanal3.XValues.Clear()
             NlineCanal3.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal4.Values.Clear()
             NlineCanal4.Values.FillFromDataTable(Dt, "EAI4")
+            NlineCanal4.XValues.Clear()
             NlineCanal4.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(Dt, "TAMB")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(Dt, "Date_Time")
 
             'Ajuste manual da posição de cada eixo
@@ -146,14 +156,19 @@ Partial Public Class frmWTC211_Chart
             m_Brown.Visible = pblnShow
             m_Gray.Visible = pblnShow
 
-            ' Only True calls are made here, so no series is detached from an axis. With scales
+            ' With scales shown, every series except channel 0 is taken off PrimaryY. With scales
             ' hidden, every series is also placed on PrimaryY so they share one visible scale.
             If pblnShow = True Then
                 NlineCanal0.DisplayOnAxis(StandardAxis.PrimaryY, True)
+                NlineCanal1.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal1.DisplayOnAxis(m_GreenAxis.AxisId, True)
+                NlineCanal2.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal2.DisplayOnAxis(m_Gray.AxisId, True)
+                NlineCanal3.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal3.DisplayOnAxis(m_Brown.AxisId, True)
+                NlineCanal4.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal4.DisplayOnAxis(m_Black.AxisId, True)
+                NlineTemperatura.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, True)
             Else
                 NlineCanal0.DisplayOnAxis(StandardAxis.PrimaryY, True)
@@ -203,19 +218,29 @@ Partial Public Class frmWTC211_Chart
             NlineCanal0.XValues.Clear()
             NlineCanal0.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal1.Values.Clear()
             NlineCanal1.Values.FillFromDataTable(Dt, "EAI1")
+            NlineCanal1.XValues.Clear()
             NlineCanal1.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal2.Values.Clear()
             NlineCanal2.Values.FillFromDataTable(Dt, "EAI2")
+            NlineCanal2.XValues.Clear()
             NlineCanal2.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal3.Values.Clear()
             NlineCanal3.Values.FillFromDataTable(Dt, "EAI3")
+            NlineCanal3.XValues.Clear()
             NlineCanal3.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineCanal4.Values.Clear()
             NlineCanal4.Values.FillFromDataTable(Dt, "EAI4")
+            NlineCanal4.XValues.Clear()
             NlineCanal4.XValues.FillFromDataTable(Dt, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(Dt, "TAMB")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(Dt, "Date_Time")
 
             'Ajuste manual da posição de cada eixo
@@ -306,7 +331,7 @@ Partial Public Class frmWTC211_Chart
             ' The scroll bar and reset button act on the paging view set just above.
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
             lblTimeInicial.Text = Format(dt2, "HH:mm:ss")
             dtpTimeInicial.Value = dt2
             dtpDataInicial.Value = dt2
@@ -342,9 +367,10 @@ Partial Public Class frmWTC211_Chart
             Debug.Print(ex.Message)
             fblnControlChart = False
         Catch ex As Exception
-            ' Errors are only written to the debug output, so the user sees no message.
+            ' Errors are written to the debug output and reported with a generic message.
             Debug.Print(ex.Message)
             fblnControlChart = False
+            MsgBox("Error internal!", MsgBoxStyle.Critical)
         End Try
 
 

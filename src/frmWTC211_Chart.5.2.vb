@@ -38,19 +38,29 @@ Partial Public Class frmWTC211_Chart
             NlineCanal0.XValues.Clear()
             NlineCanal0.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal1.Values.Clear()
             NlineCanal1.Values.FillFromDataTable(dt, "EAI1")
+            NlineCanal1.XValues.Clear()
             NlineCanal1.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal2.Values.Clear()
             NlineCanal2.Values.FillFromDataTable(dt, "EAI2")
+            NlineCanal2.XValues.Clear()
             NlineCanal2.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal3.Values.Clear()
             NlineCanal3.Values.FillFromDataTable(dt, "EAI3")
+            NlineCanal3.XValues.Clear()
             NlineCanal3.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal4.Values.Clear()
             NlineCanal4.Values.FillFromDataTable(dt, "EAI4")
+            NlineCanal4.XValues.Clear()
             NlineCanal4.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(dt, "TAMB")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(dt, "Date_Time")
 
             Call AjusteScalaEixos()
@@ -129,14 +139,19 @@ Partial Public Class frmWTC211_Chart
             m_Brown.Visible = pblnShow
             m_Gray.Visible = pblnShow
 
-            ' Showing the scales puts each series back on its own axis. Nothing here removes a
-            ' series from PrimaryY.
+            ' Showing the scales puts each series back on its own axis and takes every series
+            ' except channel 0 off PrimaryY.
             If pblnShow = True Then
                 NlineCanal0.DisplayOnAxis(StandardAxis.PrimaryY, True)
+                NlineCanal1.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal1.DisplayOnAxis(m_GreenAxis.AxisId, True)
+                NlineCanal2.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal2.DisplayOnAxis(m_Gray.AxisId, True)
+                NlineCanal3.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal3.DisplayOnAxis(m_Brown.AxisId, True)
+                NlineCanal4.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineCanal4.DisplayOnAxis(m_Black.AxisId, True)
+                NlineTemperatura.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 NlineTemperatura.DisplayOnAxis(m_BlueAxis.AxisId, True)
             Else
                 ' With the extra axes hidden, every series is also put on PrimaryY so that it
@@ -183,19 +198,29 @@ Partial Public Class frmWTC211_Chart
             NlineCanal0.XValues.Clear()
             NlineCanal0.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal1.Values.Clear()
             NlineCanal1.Values.FillFromDataTable(dt, "EAI1")
+            NlineCanal1.XValues.Clear()
             NlineCanal1.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal2.Values.Clear()
             NlineCanal2.Values.FillFromDataTable(dt, "EAI2")
+            NlineCanal2.XValues.Clear()
             NlineCanal2.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal3.Values.Clear()
             NlineCanal3.Values.FillFromDataTable(dt, "EAI3")
+            NlineCanal3.XValues.Clear()
             NlineCanal3.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineCanal4.Values.Clear()
             NlineCanal4.Values.FillFromDataTable(dt, "EAI4")
+            NlineCanal4.XValues.Clear()
             NlineCanal4.XValues.FillFromDataTable(dt, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(dt, "TAMB")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(dt, "Date_Time")
 
             Call AjusteScalaEixos()
@@ -294,7 +319,7 @@ Partial Public Class frmWTC211_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
             'Enable the axis scroll tool which is used for scrolling and zooming the axis
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format(loDateTime2, "HH:mm:ss")
             dtpTimeInicial.Value = loDateTime2

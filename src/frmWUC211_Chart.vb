@@ -234,9 +234,11 @@ Public Class frmWUC211_Chart
 
     End Sub
     Private Sub ScrollBar_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Dim db As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
         Try
             ' This flag stops the picker writes in UpdatePreviewChart from re-entering
-            ' SubUpdateScalaTempoXFromDateTimePicker. It is cleared at the end of the Try.
+            ' SubUpdateScalaTempoXFromDateTimePicker. It is cleared in the Finally block.
             fblnCameFromScroll = True
             Dim pintCodEquip As Integer = 0
             Dim pstrNomeEquip As String = ""
@@ -247,14 +249,12 @@ Public Class frmWUC211_Chart
             ' fraction is the time of day, so .5 is noon.
             Dim dtValue As Date = Date.FromOADate(axis.ScrollBar.Value)
             'buscar dados do banco
-            Dim db As DAO.Database
-            Dim rs As DAO.Recordset
             Dim stringConexao As String
             db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
             ' The row is matched by text equality with dtValue.ToString, in the same
             ' current-culture format used when rows were written. A row is found only when the
             ' scroll position lands exactly on a stored second.
-            stringConexao = "SELECT * FROM [" + pstrNomeEquip + "_grafico] WHERE Sequencia = " + gstructDadosTrend.sintHistoricoSequencia & " AND date_Time_Text = '" & dtValue.ToString & "';"
+            stringConexao = "SELECT * FROM [" + pstrNomeEquip + "_grafico] WHERE Sequencia = " & gstructDadosTrend.sintHistoricoSequencia & " AND date_Time_Text = '" & dtValue.ToString & "';"
 
             rs = db.OpenRecordset(stringConexao, RecordsetTypeEnum.dbOpenDynaset)
             ' The value boxes are refreshed only while the Scroll Bar tool (index 3) is active.
@@ -284,9 +284,6 @@ Public Class frmWUC211_Chart
                     End If
                     txtAxisX.Text = dtValue.ToString
                 End If
-
-                rs.Close()
-                db.Close()
             End If
 
             XAxisTextBox.Text = CStr(DateTime.FromOADate(m_HorizontalAxisCursor.Value))
@@ -295,6 +292,10 @@ Public Class frmWUC211_Chart
             fblnCameFromScroll = False
         Catch ex As Exception
             Debug.Print("Error: ScrollBar_ValueChanged ")
+        Finally
+            fblnCameFromScroll = False
+            If rs IsNot Nothing Then rs.Close()
+            If db IsNot Nothing Then db.Close()
         End Try
     End Sub
     ''' <summary>
@@ -321,16 +322,14 @@ Public Class frmWUC211_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            ' Built from the Hours, Minutes and Seconds parts only, ts never exceeds 23:59:59.
-            Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
-               (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ts As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             ' Checking a radio button or setting an up-down raises its handler. That handler calls
             ' SubUpdateScalaTempoX, which has no flag guard and rebuilds the paging view from the
             ' pickers.
             If (System.Math.Abs(ts.Days) > 0) Then
                 optDias.Checked = True
-                nUDDias.Value = ts.Days
+                nUDDias.Value = Math.Min(ts.Days, nUDDias.Maximum)
             Else
                 If (System.Math.Abs(ts.Hours) > 0) Then
                     optHoras.Checked = True
@@ -383,9 +382,7 @@ Public Class frmWUC211_Chart
 
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            ' Scroll tools accumulate across calls. Only
-            ' InteractivityToolComboBox_SelectedIndexChanged clears the tool list.
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             Dim time As DateTime = pagingView.Begin
             ' Writing the pickers raises their ValueChanged handlers. Unless a flag is set, each
@@ -447,15 +444,18 @@ Public Class frmWUC211_Chart
                 pagingView = New Nevron.Chart.NDateTimeAxisPagingView(dtDataInicial, New Nevron.NDateTimeSpan(Fix(tsDuracao.Minutes), Nevron.NDateTimeUnit.Minute))
                 pagingView.Enabled = True
 
+            Else
+
+                pagingView = New Nevron.Chart.NDateTimeAxisPagingView(dtDataInicial, New Nevron.NDateTimeSpan(Fix(tsDuracao.Seconds), Nevron.NDateTimeUnit.Second))
+                pagingView.Enabled = True
+
             End If
 
-            ' A duration under one minute leaves pagingView as Nothing, and Nothing is what gets
-            ' assigned.
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             ' The duration field uses the full picker difference, not the truncated window length.
@@ -463,12 +463,11 @@ Public Class frmWUC211_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim ts As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
-           (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim ts As TimeSpan = dtDataFinal - dtDataInicial
 
             If (System.Math.Abs(ts.Days) > 0) Then
                 optDias.Checked = True
-                nUDDias.Value = ts.Days
+                nUDDias.Value = Math.Min(ts.Days, nUDDias.Maximum)
             Else
                 If (System.Math.Abs(ts.Hours) > 0) Then
                     optHoras.Checked = True
@@ -615,7 +614,7 @@ Public Class frmWUC211_Chart
 
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' The flag covers the picker writes so their handlers do not rebuild the view just
             ' set.
@@ -659,9 +658,9 @@ Public Class frmWUC211_Chart
         Dim pstrNomeEquip As String = ""
         Call Sub_GetIDandNomeEqui(pintCodEquipamento, pstrNomeEquip)
         Dim plngSeqIndexTotal As Integer = 0
-        Dim db As DAO.Database
+        Dim db As DAO.Database = Nothing
 
-        Dim rs As DAO.Recordset
+        Dim rs As DAO.Recordset = Nothing
         db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
         pstrQuaryString = "SELECT * FROM [" + pstrNomeEquip + "_grafico] ORDER BY IndexTotal ASC;"
         rs = db.OpenRecordset(pstrQuaryString, RecordsetTypeEnum.dbOpenDynaset)
@@ -745,16 +744,19 @@ Public Class frmWUC211_Chart
             End If
 
         End If
-        ' Date_Time and date_Time_Text come from two separate Date.Now calls.
+        ' Date_Time and date_Time_Text come from one Date.Now reading.
         ' ScrollBar_ValueChanged matches rows on the text column.
-        rs.Fields("Date_Time").Value = Date.Now
-        rs.Fields("date_Time_Text").Value = Date.Now.ToString()
+        Dim pdtAgora As Date = Date.Now
+        rs.Fields("Date_Time").Value = pdtAgora
+        rs.Fields("date_Time_Text").Value = pdtAgora.ToString()
         rs.Fields("Tipo_Equip").Value = pintCodEquipamento
 
         rs.Update()
 
         rs.Close()
+        rs = Nothing
         db.Close()
+        db = Nothing
         ' In Scroll Bar mode (index 3) the row is still logged, but the chart is not reloaded.
         ' This matches the warning shown when that tool is picked.
         If InteractivityToolComboBox.SelectedIndex = 3 Then
@@ -851,9 +853,11 @@ Public Class frmWUC211_Chart
             End If
         End If
         Exit Function
-' Any error lands here and is only printed. No return value is assigned on any path.
+' Any error lands here, is printed, and any open recordset and database are closed. No return value is assigned on any path.
 l0:
         Debug.Print(Err.Description)
+        If Not rs Is Nothing Then rs.Close()
+        If Not db Is Nothing Then db.Close()
     End Function
 
     ''' <summary>
@@ -896,15 +900,21 @@ l0:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(table, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(table, "Saida1")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(table, "Date_Time")
 
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(table, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(table, "Date_Time")
 
             If pintCodEquip = 25 Then
+                NlineSaida2.Values.Clear()
                 NlineSaida2.Values.FillFromDataTable(table, "Saida2")
+                NlineSaida2.XValues.Clear()
                 NlineSaida2.XValues.FillFromDataTable(table, "Date_Time")
 
             End If
@@ -1031,14 +1041,20 @@ l0:
             NlineEntrada.XValues.Clear()
             NlineEntrada.XValues.FillFromDataTable(table, "Date_Time")
 
+            NlineSaida1.Values.Clear()
             NlineSaida1.Values.FillFromDataTable(table, "Saida1")
+            NlineSaida1.XValues.Clear()
             NlineSaida1.XValues.FillFromDataTable(table, "Date_Time")
 
+            NlineTemperatura.Values.Clear()
             NlineTemperatura.Values.FillFromDataTable(table, "Temperatura")
+            NlineTemperatura.XValues.Clear()
             NlineTemperatura.XValues.FillFromDataTable(table, "Date_Time")
 
             If pintCodEquip = 25 Then
+                NlineSaida2.Values.Clear()
                 NlineSaida2.Values.FillFromDataTable(table, "Saida2")
+                NlineSaida2.XValues.Clear()
                 NlineSaida2.XValues.FillFromDataTable(table, "Date_Time")
 
             End If
@@ -1122,7 +1138,7 @@ l0:
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             'carrega campo de horario
             Me.lblTimeInicial.Text = Format(dtDataInicial, "HH:mm:ss")
@@ -1482,13 +1498,14 @@ l0:
                 End If
 
                 rs.Close()
-                db.Close()
             End If
+            db.Close()
 
             Application.UseWaitCursor = False
 
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
@@ -1570,6 +1587,7 @@ l0:
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
 
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             If pintCodEquip = 24 Then
                 Select Case CursorPen.SelectedIndex
                     Case 0
@@ -1940,11 +1958,11 @@ l0:
     End Sub
 
     Private Sub optHoras_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optHoras.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
 
     Private Sub optDias_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDias.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
 
     Private Sub dtpDataFinal_CausesValidationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpDataFinal.CausesValidationChanged
@@ -2001,22 +2019,24 @@ l0:
         Try
 
 
-            Dim setupDlg As New System.Windows.Forms.PageSetupDialog()
-            setupDlg.PrinterSettings = m_PrintDocument.PrinterSettings
-            setupDlg.PageSettings = m_PrintDocument.DefaultPageSettings
+            Using setupDlg As New System.Windows.Forms.PageSetupDialog()
+                setupDlg.PrinterSettings = m_PrintDocument.PrinterSettings
+                setupDlg.PageSettings = m_PrintDocument.DefaultPageSettings
 
-            Dim dlgResult As DialogResult = setupDlg.ShowDialog()
-            If dlgResult = Windows.Forms.DialogResult.Cancel Then
-                Exit Sub
-            End If
+                Dim dlgResult As DialogResult = setupDlg.ShowDialog()
+                If dlgResult = Windows.Forms.DialogResult.Cancel Then
+                    Exit Sub
+                End If
 
-            ' Settings are stored on the shared document, so later prints start from them.
-            m_PrintDocument.PrinterSettings = setupDlg.PrinterSettings
-            m_PrintDocument.DefaultPageSettings = setupDlg.PageSettings
+                ' Settings are stored on the shared document, so later prints start from them.
+                m_PrintDocument.PrinterSettings = setupDlg.PrinterSettings
+                m_PrintDocument.DefaultPageSettings = setupDlg.PageSettings
+            End Using
 
-            Dim previewDlg As New PrintPreviewDialog()
-            previewDlg.Document = m_PrintDocument
-            previewDlg.ShowDialog()
+            Using previewDlg As New PrintPreviewDialog()
+                previewDlg.Document = m_PrintDocument
+                previewDlg.ShowDialog()
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -50,17 +50,16 @@ Partial Public Class frmWUC211_Config
 
             fld = New Field()
             fld.Name = "LININ"
-            ' dbInteger is a 16-bit field, so values outside -32768 to 32767 fail on Update and
-            ' end in the outer catch.
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            ' dbSingle keeps the decimal places of the points.
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
 
             TDF.Fields.Append(fld)
 
             fld = New Field()
             fld.Name = "LINOUT"
-            fld.Type = DAO.DataTypeEnum.dbInteger
-            fld.Size = 2
+            fld.Type = DAO.DataTypeEnum.dbSingle
+            fld.Size = 4
 
             TDF.Fields.Append(fld)
 
@@ -70,14 +69,17 @@ Partial Public Class frmWUC211_Config
             rsLin = gdbTrab.OpenRecordset("LIN_Temp", RecordsetTypeEnum.dbOpenDynaset)
 
             ' An end point past the last grid row throws here and also ends in the outer catch.
-            For index = InicioVetor To FimVetor
-                rsLin.AddNew()
+            Try
+                For index = InicioVetor To FimVetor
+                    rsLin.AddNew()
 
-                rsLin.Fields("LININ").value = dgViewLin.Rows(index).Cells(1).Value
-                rsLin.Fields("LINOUT").value = dgViewLin.Rows(index).Cells(2).Value
-                rsLin.Update()
-            Next
-            rsLin.Close()
+                    rsLin.Fields("LININ").value = dgViewLin.Rows(index).Cells(1).Value
+                    rsLin.Fields("LINOUT").value = dgViewLin.Rows(index).Cells(2).Value
+                    rsLin.Update()
+                Next
+            Finally
+                rsLin.Close()
+            End Try
 
             ' Ordena a tabela pela linha de saída
             Dim rsLin1 As DAO.Recordset

@@ -470,7 +470,7 @@ Public Class frmWUC401_Chart
                 m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-                Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+                If Not Me.ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
                 lblTimeInicial.Text = Format(datmdatafinal - ts, "HH:mm:ss")
                 dtpTimeInicial.Value = datmdatafinal - ts
@@ -770,16 +770,24 @@ Public Class frmWUC401_Chart
             NlineEAI1.XValues.Clear()
             NlineEAI1.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI2.Values.Clear()
             NlineEAI2.Values.FillFromDataTable(dataTable, "EAI2")
+            NlineEAI2.XValues.Clear()
             NlineEAI2.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI3.Values.Clear()
             NlineEAI3.Values.FillFromDataTable(dataTable, "EAI3")
+            NlineEAI3.XValues.Clear()
             NlineEAI3.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI7.Values.Clear()
             NlineEAI7.Values.FillFromDataTable(dataTable, "EAI7")
+            NlineEAI7.XValues.Clear()
             NlineEAI7.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineTAMB.Values.Clear()
             NlineTAMB.Values.FillFromDataTable(dataTable, "TAMB")
+            NlineTAMB.XValues.Clear()
             NlineTAMB.XValues.FillFromDataTable(dataTable, "Date_Time")
 
             Dim m_scale As New NDateTimeScaleConfigurator()
@@ -885,13 +893,19 @@ Public Class frmWUC401_Chart
             NlineEAI1.XValues.Clear()
             NlineEAI1.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI2.Values.Clear()
             NlineEAI2.Values.FillFromDataTable(dataTable, "EAI2")
+            NlineEAI2.XValues.Clear()
             NlineEAI2.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI3.Values.Clear()
             NlineEAI3.Values.FillFromDataTable(dataTable, "EAI3")
+            NlineEAI3.XValues.Clear()
             NlineEAI3.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineTAMB.Values.Clear()
             NlineTAMB.Values.FillFromDataTable(dataTable, "TAMB")
+            NlineTAMB.XValues.Clear()
             NlineTAMB.XValues.FillFromDataTable(dataTable, "Date_Time")
 
             AjusteScalaEixos()
@@ -968,7 +982,7 @@ Public Class frmWUC401_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not Me.ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
             lblTimeInicial.Text = Format(datmdatainicial, "HH:mm:ss")
@@ -1044,7 +1058,7 @@ Public Class frmWUC401_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-            Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not Me.ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format(datmdatainicial, "HH:mm:ss")
             dtpTimeInicial.Value = datmdatainicial

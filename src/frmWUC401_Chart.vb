@@ -440,7 +440,7 @@ Public Class frmWUC401_Chart
 
             ' Add the new visual tool to the controller's tools collection
             ' This will add, show and connect it to the container
-            ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format((dataTimeFinal - newtimespan), "HH:mm:ss")
             dtpTimeInicial.Value = dataTimeFinal - newtimespan
@@ -687,13 +687,21 @@ ErrorHandler:
             NlineEAI1.Values.FillFromDataTable(DataTable, "EAI1")
             NlineEAI1.XValues.Clear()
             NlineEAI1.XValues.FillFromDataTable(DataTable, "Date_Time")
+            NlineEAI2.Values.Clear()
             NlineEAI2.Values.FillFromDataTable(DataTable, "EAI2")
+            NlineEAI2.XValues.Clear()
             NlineEAI2.XValues.FillFromDataTable(DataTable, "Date_Time")
+            NlineEAI3.Values.Clear()
             NlineEAI3.Values.FillFromDataTable(DataTable, "EAI3")
+            NlineEAI3.XValues.Clear()
             NlineEAI3.XValues.FillFromDataTable(DataTable, "Date_Time")
+            NlineEAI7.Values.Clear()
             NlineEAI7.Values.FillFromDataTable(DataTable, "EAI7")
+            NlineEAI7.XValues.Clear()
             NlineEAI7.XValues.FillFromDataTable(DataTable, "Date_Time")
+            NlineTAMB.Values.Clear()
             NlineTAMB.Values.FillFromDataTable(DataTable, "TAMB")
+            NlineTAMB.XValues.Clear()
             NlineTAMB.XValues.FillFromDataTable(DataTable, "Date_Time")
 
             Dim dateTimeConfigurator As New NDateTimeScaleConfigurator()
@@ -789,11 +797,17 @@ ErrorHandler:
             NlineEAI1.Values.FillFromDataTable(DataTable, "EAI1")
             NlineEAI1.XValues.Clear()
             NlineEAI1.XValues.FillFromDataTable(DataTable, "Date_Time")
+            NlineEAI2.Values.Clear()
             NlineEAI2.Values.FillFromDataTable(DataTable, "EAI2")
+            NlineEAI2.XValues.Clear()
             NlineEAI2.XValues.FillFromDataTable(DataTable, "Date_Time")
+            NlineEAI3.Values.Clear()
             NlineEAI3.Values.FillFromDataTable(DataTable, "EAI3")
+            NlineEAI3.XValues.Clear()
             NlineEAI3.XValues.FillFromDataTable(DataTable, "Date_Time")
+            NlineTAMB.Values.Clear()
             NlineTAMB.Values.FillFromDataTable(DataTable, "TAMB")
+            NlineTAMB.XValues.Clear()
             NlineTAMB.XValues.FillFromDataTable(DataTable, "Date_Time")
 
             AjusteScalaEixos()
@@ -866,7 +880,7 @@ ErrorHandler:
 
             ' Add the new visual tool to the controller's tools collection
             ' This will add, show and connect it to the container
-            ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format(dataTimeInicial, "HH:mm:ss")
             dtpTimeInicial.Value = dataTimeInicial
@@ -945,7 +959,7 @@ ErrorHandler:
 
             ' Add the new visual tool to the controller's tools collection
             ' This will add, show and connect it to the container
-            ChartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not ChartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then ChartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format(dataTimeInicial, "HH:mm:ss")
             dtpTimeInicial.Value = dataTimeInicial

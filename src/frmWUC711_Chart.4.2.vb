@@ -170,7 +170,7 @@ Partial Public Class frmWUC711_Chart
 
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' The pickers are rewritten from the view that was applied.
             InicialDateTime = pagingView.Begin
@@ -220,8 +220,8 @@ Partial Public Class frmWUC711_Chart
             End If
 
             ' The page length is the largest whole unit of the span, and the rest is dropped: 1
-            ' day 5 h pages by 1 day, 2 h 40 min by 2 hours. Under one minute no branch runs and
-            ' pagingView stays Nothing when assigned.
+            ' day 5 h pages by 1 day, 2 h 40 min by 2 hours. Under one minute it pages by its
+            ' seconds.
             If NewTimeSpan.Days > 0 Then
                 pagingView = New NDateTimeAxisPagingView(InicialDateTime, New NDateTimeSpan(Fix(NewTimeSpan.Days), NDateTimeUnit.Day))
                 pagingView.Enabled = True
@@ -231,10 +231,13 @@ Partial Public Class frmWUC711_Chart
             ElseIf NewTimeSpan.Minutes > 0 Then
                 pagingView = New NDateTimeAxisPagingView(InicialDateTime, New NDateTimeSpan(Fix(NewTimeSpan.Minutes), NDateTimeUnit.Minute))
                 pagingView.Enabled = True
+            Else
+                pagingView = New NDateTimeAxisPagingView(InicialDateTime, New NDateTimeSpan(Fix(NewTimeSpan.Seconds), NDateTimeUnit.Second))
+                pagingView.Enabled = True
             End If
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' Labels show the picked range, not the rounded page length set above.
             MaskedTextBox1.Text = TimeSerial((FinalDateTime - InicialDateTime).Hours, (FinalDateTime - InicialDateTime).Minutes, (FinalDateTime - InicialDateTime).Seconds)

@@ -121,7 +121,7 @@ Partial Public Class frmWUC711_Chart
             Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
-            Dim interval As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Dim interval As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Days, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
 
             ' Only the largest non-zero unit is kept. For example, a window of 2 h 15 min selects
             ' hours with a value of 2.
@@ -181,7 +181,7 @@ Partial Public Class frmWUC711_Chart
             Me.m_Chart.Axis(StandardAxis.Bottom).PagingView = newScale
 
             ' Add the axis scroll tool to the chart
-            Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            If Not Me.chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
             ' get a reference to the chart's categorical data scale
             Dim beginDateTime As Date = newScale.Begin
@@ -247,13 +247,16 @@ Partial Public Class frmWUC711_Chart
             ElseIf DifDateTime.Minutes > 0 Then
                 newScale = New Nevron.Chart.NDateTimeAxisPagingView(NewDateTimeStart, New Nevron.NDateTimeSpan(Fix(DifDateTime.Minutes), Nevron.NDateTimeUnit.Minute))
                 newScale.Enabled = True
+            Else
+                newScale = New Nevron.Chart.NDateTimeAxisPagingView(NewDateTimeStart, New Nevron.NDateTimeSpan(Fix(DifDateTime.Seconds), Nevron.NDateTimeUnit.Second))
+                newScale.Enabled = True
             End If
 
             ' set the categorical data scale
             Me.chartControl.Charts(0).Axis(StandardAxis.Bottom).PagingView = newScale
 
             ' Add the axis scroll tool to the chart
-            Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
+            If Not Me.chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
             Me.MaskedTextBox1.Text = TimeSerial((NewDateTimeEnd - NewDateTimeStart).Hours, (NewDateTimeEnd - NewDateTimeStart).Minutes, (NewDateTimeEnd - NewDateTimeStart).Seconds)
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
@@ -261,7 +264,7 @@ Partial Public Class frmWUC711_Chart
 
             ' The step controls are synchronised with the same largest-unit rule used in
             ' UpdatePreviewChart.
-            Dim interval As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Dim interval As TimeSpan = DifDateTime
 
             If Math.Abs(interval.Days) > 0 Then
                 Me.optDias.Checked = True

@@ -70,6 +70,7 @@ Partial Public Class frmWUC711_Chart
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -150,6 +151,7 @@ Partial Public Class frmWUC711_Chart
             'Get the x axis related to the respective axes of the cursors above are defined by the selection of combo box 
             m_HorizontalAxisCursor.AxisValueSnapMode = HorizontalAxisSnapModeComboBox.SelectedIndex
             m_VerticalAxisCursor.AxisValueSnapMode = VerticalAxisSnapModeComboBox.SelectedIndex
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
             ' primaryYAxis is reused for whichever vertical axis belongs to the selected channel;
             ' only PrimaryY and SecondaryY are standard axes, the rest are custom axis fields.
             Select Case (CursorPen.SelectedIndex)
@@ -309,8 +311,8 @@ Partial Public Class frmWUC711_Chart
         End Try
     End Sub
 
-    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
-        ' This handler fires both when optMinutos is checked and when it is unchecked, so its
+    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+        ' This handler fires when any of the three options is checked or unchecked, so its
         ' branches also set the enabled state for the hour and day options.
         If (optMinutos.Checked = True) Then
             nUDMinutos.Enabled = True

@@ -52,7 +52,7 @@ Partial Public Class frmWUC711_Chart
         ' Upgrades the history database. Only when WUC711_Grafico lacks Date_Time_Text, it adds
         ' that column as text of 255 and copies Date_Time into it for every row, in IndexTotal
         ' order. Once the column exists nothing is done, so later rows are not filled here. Any
-        ' error is swallowed.
+        ' error is shown.
         Try
 
             '============================================================================================
@@ -125,6 +125,7 @@ Partial Public Class frmWUC711_Chart
         Catch ex As Exception
 
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
@@ -245,6 +246,7 @@ Partial Public Class frmWUC711_Chart
             '=================================================================================================
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
             '=================================================================================================
             '== Add axis cursor to associated axis
@@ -453,9 +455,9 @@ Partial Public Class frmWUC711_Chart
         End Try
     End Sub
 
-    Private Sub optMinutos_CheckedChanged(sender As Object, e As EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(sender As Object, e As EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
 
-        ' This also runs when optMinutos becomes unchecked, so it tests the other options and
+        ' This runs when any of the three options changes, so it tests the other options and
         ' enables only the box for the checked unit.
         If optMinutos.Checked = True Then
             nUDMinutos.Enabled = True

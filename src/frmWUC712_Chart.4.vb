@@ -147,14 +147,12 @@ Partial Public Class frmWUC712_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            ' Only hours, minutes and seconds of the difference are kept, so Days is always 0
-            ' here. A span of 1 day 3 h selects hours with 3, and a span of exactly whole days
-            ' changes no option.
-            Dim ftsResultado As TimeSpan = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' The largest non-zero unit of the span is selected: 1 day 3 h selects days with 1.
+            Dim ftsResultado As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             If Math.Abs(ftsResultado.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = ftsResultado.Days
+                nUDDias.Value = Math.Min(ftsResultado.Days, nUDDias.Maximum)
             ElseIf Math.Abs(ftsResultado.Hours) > 0 Then
                 optHoras.Checked = True
                 nUDHoras.Value = ftsResultado.Hours
@@ -223,7 +221,7 @@ Partial Public Class frmWUC712_Chart
                 m_Chart.Axis(StandardAxis.PrimaryX).PagingView = fsbPagingView
 
                 ' add scroll/zoom interactivity to the chart
-                chartControl.Controller.Tools.Add(New NAxisScrollTool)
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
                 'Update das datatimepicker
                 Dim fdtpBegin As DateTime = fsbPagingView.Begin
@@ -303,10 +301,12 @@ Partial Public Class frmWUC712_Chart
                                                                              New NDateTimeSpan(CType(Fix(ftsDiferenca.Hours), Long), NDateTimeUnit.Hour))
                     fsbPagingView.Enabled = True
                 ElseIf ftsDiferenca.Minutes > 0 Then
-                    ' A difference under one minute matches no branch and leaves fsbPagingView as
-                    ' Nothing.
                     fsbPagingView = New Nevron.Chart.NDateTimeAxisPagingView(fdtpInicial, _
                                                                              New NDateTimeSpan(CType(Fix(ftsDiferenca.Minutes), Long), NDateTimeUnit.Minute))
+                    fsbPagingView.Enabled = True
+                Else
+                    fsbPagingView = New Nevron.Chart.NDateTimeAxisPagingView(fdtpInicial, _
+                                                                             New NDateTimeSpan(CType(Fix(ftsDiferenca.Seconds), Long), NDateTimeUnit.Second))
                     fsbPagingView.Enabled = True
                 End If
 
@@ -316,7 +316,7 @@ Partial Public Class frmWUC712_Chart
 
 
                 ' add scroll/zoom interactivity to the chart
-                chartControl.Controller.Tools.Add(New NAxisScrollTool)
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
                 'Definir As Time Pickers
                 MaskedTextBox1.Text = TimeSerial((fdtpFinal - fdtpInicial).Hours, _
@@ -326,13 +326,12 @@ Partial Public Class frmWUC712_Chart
                 lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
                 'Mostrar a diferenca nas optionButtons
 
-                ftsResultadoSecundario = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+                ftsResultadoSecundario = fdtpFinal - fdtpInicial
 
-                ' Days is always 0 here for the same reason as in UpdatePreviewChart, so only
-                ' hours or minutes can be selected.
+                ' The largest non-zero unit of the span is selected, days included.
                 If Math.Abs(ftsResultadoSecundario.Days) > 0 Then
                     optDias.Checked = True
-                    nUDDias.Value = ftsResultadoSecundario.Days
+                    nUDDias.Value = Math.Min(ftsResultadoSecundario.Days, nUDDias.Maximum)
                 ElseIf Math.Abs(ftsResultadoSecundario.Hours) > 0 Then
                     optHoras.Checked = True
                     nUDHoras.Value = ftsResultadoSecundario.Hours

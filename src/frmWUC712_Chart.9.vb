@@ -115,9 +115,10 @@ Partial Public Class frmWUC712_Chart
 
 
         Catch ex As Exception
-            ' Errors are swallowed. If one happens mid-copy, the column already exists, so later
+            ' Errors are reported. If one happens mid-copy, the column already exists, so later
             ' calls pass the check above and leave the remaining rows as they are.
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -217,6 +218,7 @@ Partial Public Class frmWUC712_Chart
             'Updates the axis snapping.
             m_HorizontalAxisCursor.AxisValueSnapMode = CType(HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
             m_VerticalAxisCursor.AxisValueSnapMode = CType(VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
             Select Case CursorPen.SelectedIndex
                 Case 0
@@ -406,10 +408,10 @@ Partial Public Class frmWUC712_Chart
 #Region "Controls Events"
 
     ' Handles the change of the time scale.
-    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
 
-        ' This runs when optMinutos is checked and when it is unchecked, so the other options are
-        ' tested to enable the matching counter.
+        ' This runs when any of the three options is checked or unchecked, so the other options
+        ' are tested to enable the matching counter.
         If optMinutos.Checked Then
 
             nUDMinutos.Enabled = True

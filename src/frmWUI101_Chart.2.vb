@@ -335,12 +335,12 @@ Public Class frmWUI101_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim adifDate As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim adifDate As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             'Dias
             If Math.Abs(adifDate.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = adifDate.Days
+                nUDDias.Value = Math.Min(adifDate.Days, nUDDias.Maximum)
                 'Horas
             ElseIf Math.Abs(adifDate.Hours) > 0 Then
                 optHoras.Checked = True
@@ -389,7 +389,7 @@ Public Class frmWUI101_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
 
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             Dim originalBegin As Date = pagingView.Begin
             dtpDataInicial.Value = pagingView.Begin
@@ -446,14 +446,16 @@ Public Class frmWUI101_Chart
             ElseIf adifDate.Minutes > 0 Then
                 pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(adifDate.Minutes)), NDateTimeUnit.Minute))
                 pagingView.Enabled = True
+            Else
+                pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(adifDate.Seconds)), NDateTimeUnit.Second))
+                pagingView.Enabled = True
             End If
 
 
-            ' A span under one minute, such as 45 seconds, matches no branch above, so Nothing is
-            ' assigned as the paging view.
+            ' A span under one minute, such as 45 seconds, gets a 45-second window.
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             MaskedTextBox1.Text = TimeSerial((dtFinal - dtInicial).Hours, (dtFinal - dtInicial).Minutes, (dtFinal - dtInicial).Seconds)
 
@@ -461,12 +463,12 @@ Public Class frmWUI101_Chart
             lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
 
-            Dim adifDate2 As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim adifDate2 As TimeSpan = dtFinal - dtInicial
 
             'Dias
             If Math.Abs(adifDate2.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = adifDate2.Days
+                nUDDias.Value = Math.Min(adifDate2.Days, nUDDias.Maximum)
                 'Horas
             ElseIf Math.Abs(adifDate2.Hours) > 0 Then
                 optHoras.Checked = True
@@ -626,7 +628,7 @@ Public Class frmWUI101_Chart
 
                 m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-                chartControl.Controller.Tools.Add(New NAxisScrollTool())
+                If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
                 ' Keeps the picker ValueChanged handlers from rebuilding the page while the
                 ' pickers are set to match it.
@@ -1215,7 +1217,7 @@ Handle_Error:
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-            chartControl.Controller.Tools.Add(New NAxisScrollTool())
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             lblTimeInicial.Text = Format(timeInicial, "HH:mm:ss")
             dtpTimeInicial.Value = timeInicial
@@ -1596,6 +1598,7 @@ Handle_Error:
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
@@ -1669,6 +1672,7 @@ Handle_Error:
             ' ticks, Minor ticks, Ruler Min/Max must match the enum's member order.
             m_HorizontalAxisCursor.AxisValueSnapMode = HorizontalAxisSnapModeComboBox.SelectedIndex
             m_VerticalAxisCursor.AxisValueSnapMode = VerticalAxisSnapModeComboBox.SelectedIndex
+            If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
             ' Moves both cursors to the Y axis of the chosen pen. The indices follow the same
             ' pen-to-axis mapping the series use.
@@ -1742,10 +1746,10 @@ Handle_Error:
     End Sub
 
     ''' <summary>
-    ''' Also runs when Minutos loses its check. It then enables the up-down box of whichever option
+    ''' Runs when any of the three options changes. It enables the up-down box of whichever option
     ''' is now checked and disables the others.
     ''' </summary>
-    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
         If optMinutos.Checked Then
             nUDMinutos.Enabled = True
             nUDHoras.Enabled = False

@@ -295,14 +295,14 @@ Public Class frmWUI101_Chart
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-      Dim differece As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+      Dim differece As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
       ' The unit option is taken from the largest nonzero part of the span, so 2 h 15 min selects
       ' Horas with a value of 2. Checking an option or changing a spinner raises its handler,
       ' which runs SubUpdateScalaTempoX.
       If Math.Abs(differece.Days) > 0 Then
         optDias.Checked = True
-        nUDDias.Value = differece.Days
+        nUDDias.Value = Math.Min(differece.Days, nUDDias.Maximum)
       ElseIf Math.Abs(differece.Hours) > 0 Then
         optHoras.Checked = True
         nUDHoras.Value = differece.Hours
@@ -365,7 +365,7 @@ Public Class frmWUI101_Chart
 
       m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
-      Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
+      If Not Me.chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
       ' Mostrar todos os dados contidos no eixo com os valores visiveis encontrados
       Dim begin As DateTime = axisPagingView.Begin
@@ -438,20 +438,23 @@ Public Class frmWUI101_Chart
       ElseIf DiffDatas.Minutes > 0 Then
         pagingview = New NDateTimeAxisPagingView(datDatainicial, New NDateTimeSpan(Fix(DiffDatas.Minutes), NDateTimeUnit.Minute))
         pagingview.Enabled = True
+      Else
+        pagingview = New NDateTimeAxisPagingView(datDatainicial, New NDateTimeSpan(Fix(DiffDatas.Seconds), NDateTimeUnit.Second))
+        pagingview.Enabled = True
       End If
 
       chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingview
       chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-      chartControl.Controller.Tools.Add(New NAxisScrollTool())
+      If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
       MaskedTextBox1.Text = TimeSerial(CInt((datDataFinal - datDatainicial).Hours), CInt((datDataFinal - datDatainicial).Minutes), CInt((datDataFinal - datDatainicial).Seconds))
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-      Dim differece As New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+      Dim differece As TimeSpan = datDataFinal - datDatainicial
 
       If Math.Abs(differece.Days) > 0 Then
         optDias.Checked = True
-        nUDDias.Value = differece.Days
+        nUDDias.Value = Math.Min(differece.Days, nUDDias.Maximum)
       ElseIf Math.Abs(differece.Hours) > 0 Then
         optHoras.Checked = True
         nUDHoras.Value = differece.Hours
@@ -620,7 +623,7 @@ Public Class frmWUI101_Chart
       m_Chart.Axis(StandardAxis.PrimaryX).PagingView = axisPagingView
 
       m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-      Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
+      If Not Me.chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
       ' fblnControlChart stays True while the pickers are written. Their ValueChanged handlers
       ' then return at once instead of building a second paging view from partly updated values.
       fblnControlChart = True
@@ -1244,7 +1247,7 @@ L0:
       m_Chart.Axis(StandardAxis.PrimaryX).PagingView = axisPagingView
       m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
       m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
-      Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
+      If Not Me.chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
       lblTimeInicial.Text = Format(datDataFinal, "HH:mm:ss")
       dtpTimeInicial.Value = datDataFinal
@@ -1644,6 +1647,7 @@ L0:
     Catch ex As Exception
 
       System.Windows.Forms.Application.UseWaitCursor = False
+      MsgBox(ex.Message, MsgBoxStyle.Critical)
 
     End Try
 
@@ -1713,6 +1717,7 @@ L0:
       ' Set the snap modes to the cursors
       m_HorizontalAxisCursor.AxisValueSnapMode = CType(Me.HorizontalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
       m_VerticalAxisCursor.AxisValueSnapMode = CType(Me.VerticalAxisSnapModeComboBox.SelectedIndex, AxisValueSnapMode)
+      If primaryYAxis IsNot Nothing Then primaryYAxis.Cursors.Clear()
 
       'Choose axis 
       ' Adiciona o cursor vertical e horizontal aos eixos escolhidos
@@ -1802,7 +1807,7 @@ L0:
     End Try
   End Sub
 
-  Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+  Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
 
     If optMinutos.Checked Then
       nUDMinutos.Enabled = True
@@ -2106,7 +2111,7 @@ L0:
   Private Sub NButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NButton1.Click
 
     Try
-      Dim dlgSettings As New System.Windows.Forms.PageSetupDialog
+      Using dlgSettings As New System.Windows.Forms.PageSetupDialog
       dlgSettings.PrinterSettings = m_PrintDocument.PrinterSettings
       dlgSettings.PageSettings = m_PrintDocument.DefaultPageSettings
 
@@ -2116,9 +2121,11 @@ L0:
       m_PrintDocument.PrinterSettings = dlgSettings.PrinterSettings
       m_PrintDocument.DefaultPageSettings = dlgSettings.PageSettings
 
-      Dim ppd As New PrintPreviewDialog
+      Using ppd As New PrintPreviewDialog
       ppd.Document = m_PrintDocument
       ppd.ShowDialog()
+      End Using
+      End Using
 
     Catch ex As Exception
       MessageBox.Show(ex.Message)

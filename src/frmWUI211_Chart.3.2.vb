@@ -117,13 +117,13 @@ Partial Public Class frmWUI211_Chart
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim tp As TimeSpan = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim tp As TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             ' Selects the largest non-zero unit. When all are zero the radio buttons and spinners
             ' stay as they were.
             If (Abs(tp.Days) > 0) Then
                 optDias.Checked = True
-                nUDDias.Value = tp.Days
+                nUDDias.Value = Math.Min(tp.Days, nUDDias.Maximum)
             ElseIf (Abs(tp.Hours) > 0) Then
                 optHoras.Checked = True
                 nUDHoras.Value = tp.Hours
@@ -189,7 +189,7 @@ Partial Public Class frmWUI211_Chart
 
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = dTpaging
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             'setando o time interval
             Dim begin As DateTime = dTpaging.Begin
@@ -254,21 +254,24 @@ Partial Public Class frmWUI211_Chart
             ElseIf lgTemporary.Minutes > 0 Then
                 dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(lgTemporary.Minutes), NDateTimeUnit.Minute))
                 dTpaging.Enabled = True
+            Else
+                dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(lgTemporary.Seconds), NDateTimeUnit.Second))
+                dTpaging.Enabled = True
             End If
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = dTpaging
 
-            chartControl.Controller.Tools.Add(New NAxisScrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
             MaskedTextBox1.Text = TimeSerial((dtEscolhidoFinal - dtEscolhidoInicio).Hours, (dtEscolhidoFinal - dtEscolhidoInicio).Minutes, (dtEscolhidoFinal - dtEscolhidoInicio).Seconds)
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
-            Dim tp As TimeSpan = New TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim tp As TimeSpan = dtEscolhidoFinal - dtEscolhidoInicio
 
             If (Abs(tp.Days) > 0) Then
                 optDias.Checked = True
-                nUDDias.Value = tp.Days
+                nUDDias.Value = Math.Min(tp.Days, nUDDias.Maximum)
             ElseIf (Abs(tp.Hours) > 0) Then
                 optHoras.Checked = True
                 nUDHoras.Value = tp.Hours

@@ -53,7 +53,7 @@ Partial Public Class frmWUI211_Chart
 
     ''' <summary>
     ''' Adds Date_Time_Text to this equipment's _Grafico table when it is missing, then copies
-    ''' Date_Time into it for every row. Any error is swallowed, and only the wait cursor is reset.
+    ''' Date_Time into it for every row. Any error resets the wait cursor and is shown.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
         'Esta subrotina verifica e atualiza o campo DATA_TIME_TEXT na tabela de Grafico
@@ -115,6 +115,7 @@ Partial Public Class frmWUI211_Chart
         Catch ex As Exception
             'desativa icone de processo no maoudse
             Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -577,11 +578,10 @@ Partial Public Class frmWUI211_Chart
 
 
     REM-----------verifica dos campos da tela----------------
-    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
 
-        ' Radio buttons raise CheckedChanged when they gain and when they lose the check. This
-        ' single handler therefore also runs when optHoras or the third option is picked, provided
-        ' they share a group with optMinutos.
+        ' Bound to all three options, so this handler also runs when optHoras or the third option
+        ' is picked.
         If optMinutos.Checked Then
             nUDMinutos.Enabled = True
             nUDHoras.Enabled = False

@@ -336,6 +336,41 @@ Public Class WMT305TelasTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Chart: each reading, the history and Reset Axes redraw every curve from the run's rows only,
+    ''' so no curve shows its earlier points twice.
+    ''' </summary>
+    <Fact>
+    Public Sub Grafico_CadaCurvaRedesenhadaSoComAsLinhasDaSequencia()
+        DefineValor("WMT305_Modbus", "BRIX", 12)
+        NovoHistorico("WMT305")
+        Dim objTela As frmWMT305_Chart = Garravel.My.MyProject.Forms.frmWMT305_Chart
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            Mod_Comm.gintOnLineStatus = 1
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.cmdIniciar.PerformClick()
+                                                       objTela.FunblnUpdateChartWMT305(False)
+                                                   End Sub))
+            Dim objBrix As Nevron.Chart.NSeries = objTela.chartControl.Charts(0).Series.First(Function(s) s.Name = "BRIX")
+            Assert.Equal(New Double() {0, 12}, Valores(objBrix))
+
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdParar.PerformClick()))
+            objTela.cmdHistorico.PerformClick()
+            Dim objHistorico As frmHistorico = Garravel.My.MyProject.Forms.frmHistorico
+            objHistorico.dgridHistorico.CurrentCell = objHistorico.dgridHistorico.Rows(0).Cells(0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objHistorico.cmdOk.PerformClick()))
+            Assert.Equal(New Double() {0, 12, 0, 0, 0}, Valores(objBrix))
+
+            Dim btnReset As Button = objTela.Controls.Find("ResetAxesButton", True)(0)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() btnReset.PerformClick()))
+            Assert.Equal(New Double() {0, 12, 0, 0, 0}, Valores(objBrix))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            FechaTelas()
+        End Try
+    End Sub
+
     Private Shared Function Valores(ByVal objSerie As Nevron.Chart.NSeries) As Double()
         Return Enumerable.Range(0, objSerie.Values.Count).Select(Function(i) objSerie.Values(i)).ToArray()
     End Function
@@ -761,6 +796,28 @@ Public Class WMT305TelasTests
                             End Sub)
             Assert.Contains(" 01 03 " & Hex4(Offset("WMT305_Modbus", "MINUTE")) & " 00 05", objDevice.Registro())
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Temperature compensation, online with firmware 3.0: the automatic-compensation notice is
+    ''' shown in place of the manual coefficient box.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibracao_Firmware3MostraOAvisoDeCompensacaoAutomatica()
+        Dim strVersao As String = Mod_Comm.gtypCmdLook.strFirmwareVersion
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "3.0.0"
+        Try
+            Using objDevice As New DispositivoStandIn(38, "--firmware 3.0.0")
+                NaCalibracao(0, Sub(objTela)
+                                    objTela.tabCalibracao.SelectedTab = objTela.tabCompTemp
+                                    objTela.tabCompTempAutoManual.SelectedTab = objTela.tabTempCompManual
+                                    Assert.True(objTela.lblTempCompAviso.Visible)
+                                    Assert.False(objTela.gbCoefCompTemp_1.Visible)
+                                End Sub)
+            End Using
+        Finally
+            Mod_Comm.gtypCmdLook.strFirmwareVersion = strVersao
+        End Try
     End Sub
 
 End Class
