@@ -428,7 +428,7 @@ Partial Public Class frmWTC211_Chart
         End Try
     End Sub
 
-    Private Sub optMinutos_CheckedChanged(sender As Object, e As EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(sender As Object, e As EventArgs) Handles optMinutos.CheckedChanged
         'Atualiza condição do ctrl nO de Minutos
 
         If optMinutos.Checked Then
@@ -669,12 +669,12 @@ Partial Public Class frmWTC211_Chart
     End Sub
 
     Private Sub optHoras_CheckedChanged(sender As Object, e As EventArgs) Handles optHoras.CheckedChanged
-        Call SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
 
     End Sub
 
     Private Sub optDias_CheckedChanged(sender As Object, e As EventArgs) Handles optDias.CheckedChanged
-        Call SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
 
     Private Sub dtpDataFinal_CausesValidationChanged(sender As Object, e As EventArgs) Handles dtpDataFinal.CausesValidationChanged

@@ -628,7 +628,7 @@ Partial Public Class frmWBT306_Chart
     ''' neither minutes nor hours is selected, days is enabled. The time scale is rebuilt
     ''' afterwards.
     ''' </summary>
-    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
 
         If optMinutos.Checked = True Then
             nUDMinutos.Enabled = True

@@ -267,7 +267,7 @@ Partial Public Class frmWBT306_Chart_Log
     ''' Fires when any of the three options is checked or unchecked, so the enable state follows
     ''' whichever option is now checked. The Else branch is the days option.
     ''' </summary>
-    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
 
         If optMinutos.Checked Then
             nUDMinutos.Enabled = True

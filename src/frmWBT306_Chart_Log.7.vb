@@ -271,7 +271,7 @@ Partial Public Class frmWBT306_Chart_Log
     End Sub
 
 #Region " Cursor / ScroolBar Ações"
-    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
         ' Only the up/down that matches the chosen unit is enabled. The last branch covers the
         ' days option.
         If optMinutos.Checked Then

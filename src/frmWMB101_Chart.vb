@@ -1304,7 +1304,7 @@ Erro:
         End Try
     End Sub
 
-    Private Sub optMinutos_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles optMinutos.CheckedChanged
         If optMinutos.Checked Then
             nUDMinutos.Enabled = True
             nUDHoras.Enabled = False
@@ -1487,10 +1487,10 @@ Erro:
         SubUpdateScalaTempoX()
     End Sub
     Private Sub optHoras_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles optHoras.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
     Private Sub optDias_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles optDias.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
     Private Sub dtpDataFinal_CausesValidationChanged(sender As System.Object, e As System.EventArgs) Handles dtpDataFinal.CausesValidationChanged
 

@@ -455,7 +455,7 @@ Partial Public Class frmWUC711_Chart
         End Try
     End Sub
 
-    Private Sub optMinutos_CheckedChanged(sender As Object, e As EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(sender As Object, e As EventArgs) Handles optMinutos.CheckedChanged
 
         ' This runs when any of the three options changes, so it tests the other options and
         ' enables only the box for the checked unit.
@@ -741,13 +741,13 @@ Partial Public Class frmWUC711_Chart
 
     Private Sub optHoras_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optHoras.CheckedChanged
 
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
 
     End Sub
 
     Private Sub optDias_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDias.CheckedChanged
 
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
 
     End Sub
 

@@ -408,7 +408,7 @@ Partial Public Class frmWUC712_Chart
 #Region "Controls Events"
 
     ' Handles the change of the time scale.
-    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
 
         ' This runs when any of the three options is checked or unchecked, so the other options
         ' are tested to enable the matching counter.
@@ -704,13 +704,13 @@ Partial Public Class frmWUC712_Chart
 
     Private Sub optHoras_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optHoras.CheckedChanged
 
-        Call SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
 
     End Sub
 
     Private Sub optDias_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDias.CheckedChanged
 
-        Call SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
 
     End Sub
 

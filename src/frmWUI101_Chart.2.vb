@@ -1749,7 +1749,7 @@ Handle_Error:
     ''' Runs when any of the three options changes. It enables the up-down box of whichever option
     ''' is now checked and disables the others.
     ''' </summary>
-    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
         If optMinutos.Checked Then
             nUDMinutos.Enabled = True
             nUDHoras.Enabled = False
@@ -1978,11 +1978,11 @@ Handle_Error:
     End Sub
 
     Private Sub optHoras_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optHoras.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
 
     Private Sub optDias_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDias.CheckedChanged
-        SubUpdateScalaTempoX()
+        optMinutos_CheckedChanged(sender, e)
     End Sub
 
     Private Sub dtpDataFinal_CausesValidationChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpDataFinal.CausesValidationChanged

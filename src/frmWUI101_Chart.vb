@@ -1807,7 +1807,7 @@ L0:
     End Try
   End Sub
 
-  Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+  Private Sub optMinutos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
 
     If optMinutos.Checked Then
       nUDMinutos.Enabled = True
@@ -2040,12 +2040,12 @@ L0:
   End Sub
 
   Private Sub optHoras_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optHoras.CheckedChanged
-    Call SubUpdateScalaTempoX()
+    optMinutos_CheckedChanged(sender, e)
 
   End Sub
 
   Private Sub optDias_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optDias.CheckedChanged
-    Call SubUpdateScalaTempoX()
+    optMinutos_CheckedChanged(sender, e)
   End Sub
 
   Private Sub dtpDataFinal_CausesValidationChanged(ByVal sender As Object, ByVal e As System.EventArgs) _

@@ -441,7 +441,7 @@ Partial Public Class frmWUI211_Chart
   ''' Bound to all three options, so choosing Hours or Days runs this handler too, and the
   ''' ElseIf branches cover that case.
   ''' </summary>
-  Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+  Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
     ' Exactly one of the three spin boxes is enabled, matching the selected time unit.
     If optMinutos.Checked = True Then
       nUDMinutos.Enabled = True

@@ -578,7 +578,7 @@ Partial Public Class frmWUI211_Chart
 
 
     REM-----------verifica dos campos da tela----------------
-    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged, optHoras.CheckedChanged, optDias.CheckedChanged
+    Private Sub optMinutos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMinutos.CheckedChanged
 
         ' Bound to all three options, so this handler also runs when optHoras or the third option
         ' is picked.
