@@ -319,13 +319,13 @@ Public Class frmWUC401_Config
    ''' FunBlnUpdateControlsWUC401, because setting SelectedIndex beyond the item count throws.
    ''' </summary>
    Public Sub Sub_InicializaWUC401()
+      Dim dbLotObj As New OleDbConnection
+      Dim dbLotcmd As New OleDbCommand
       Try
 
          Dim stridioma As String
          stridioma = GetStrings(392 + gintLanguage)
          Dim strquery As String = Nothing
-         Dim dbLotObj As New OleDbConnection
-         Dim dbLotcmd As New OleDbCommand
 
          dbLotObj.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
          Select Case dbLotObj.State
@@ -489,6 +489,9 @@ Public Class frmWUC401_Config
 
       Catch ex As Exception
 
+      Finally
+         dbLotcmd.Dispose()
+         dbLotObj.Dispose()
       End Try
       ' This runs even when the initialisation above failed, because the Catch swallows every
       ' exception.
@@ -1137,7 +1140,7 @@ Public Class frmWUC401_Config
                   nUpDowIndMax.Value = dbl_TempLim
                End If
             Else
-               If (rs.Fields("ValorMaximo").Value And &H8000) = &H8000 Then
+               If (sObjBussinesWUC401.get_GetIndMax(fintCanal) And &H8000) = &H8000 Then
                   nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUC401.get_GetIndMax(fintCanal))
                Else
                   nUpDowIndMax.Value = sObjBussinesWUC401.get_GetIndMax(fintCanal)
@@ -1154,7 +1157,7 @@ Public Class frmWUC401_Config
                   nUpDowIndMin.Value = dbl_TempLim
                End If
             Else
-               If (rs.Fields("ValorMinimo").Value And &H8000) = &H8000 Then
+               If (sObjBussinesWUC401.get_GetIndMin(fintCanal) And &H8000) = &H8000 Then
                   nUpDowIndMin.Value = -1 * (65536 - sObjBussinesWUC401.get_GetIndMin(fintCanal))
                Else
                   nUpDowIndMin.Value = sObjBussinesWUC401.get_GetIndMin(fintCanal)
@@ -1439,6 +1442,7 @@ Public Class frmWUC401_Config
       ' Only a change made by the user, while this combo has focus, can flag the file as modified.
       ' The SelectedIndex assignments made while loading run without focus and flag nothing.
       If cmbTRFaixaS1.Focused Then
+         liValor_Config = liValor_Config And &HF
          If liValor_Config = 0 Then
             liValideValueTRF1 = 0
             liValideValueTRR1 = 0
@@ -1488,6 +1492,7 @@ Public Class frmWUC401_Config
       strquery = "SELECT * FROM [" & stridEquip & "_Config] WHERE Mnemonico = 'TR01' ;"
       liValor_Config = Mod_DataBase.MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strquery, "Mnemonico")
       If cmbTRReferenciaS1.Focused Then
+         liValor_Config = liValor_Config And &HF
          If liValor_Config = 0 Then
             liValideValueTRF = 0
             liValideValueTRR = 0
@@ -1550,6 +1555,7 @@ Public Class frmWUC401_Config
       ' This follows the same focus rule as output 1, so loading TR01 never marks the file as
       ' changed.
       If cmbTRFaixaS2.Focused Then
+         liValor_Config = (liValor_Config \ 16) And &HF
          If liValor_Config = 0 Then
             liValideValueTRF1 = 0
             liValideValueTRR1 = 0
@@ -1601,6 +1607,7 @@ Public Class frmWUC401_Config
       ' Tratar se houver mudança na Faixa para oferecer opção de salvamento
       '    *********************************************************************
       If cmbTRReferenciaS2.Focused Then
+         liValor_Config = (liValor_Config \ 16) And &HF
          If liValor_Config = 0 Then
             liValideValueTRF = 0
             liValideValueTRR = 0
