@@ -302,14 +302,14 @@ Public Class frmWUC401_Config
     ''' id. It loads no saved values; FunBlnUpdateControlsWUC401 does that afterwards.
     ''' </summary>
     Public Sub Sub_InicializaWUC401()
+        Dim mConn As New OleDb.OleDbConnection
+        Dim mConnCommand As New OleDb.OleDbCommand
+        Dim mConnDR, mConnDR1, mConnDR2 As OleDb.OleDbDataReader 'Guarda a resposta dos dados retornados da consulta
         Try
             ' strvalor is appended to CondAlarme to pick the language column of CAlarme.
             Dim strvalor As String = GetStrings(392 + gintLanguage)
 
             Dim StrSQL As String = Nothing
-            Dim mConn As New OleDb.OleDbConnection
-            Dim mConnCommand As New OleDb.OleDbCommand
-            Dim mConnDR, mConnDR1, mConnDR2 As OleDb.OleDbDataReader 'Guarda a resposta dos dados retornados da consulta
 
             'abre a conexão com o banco de dados Trab.mdb
             mConn.ConnectionString =
@@ -476,6 +476,9 @@ Public Class frmWUC401_Config
             ' Errors are only printed to the debug output. The form still opens with whatever was
             ' filled, and the alarm grid is still loaded below.
             Debug.Print("Erro: " & ex.Message)
+            If mConnDR IsNot Nothing Then mConnDR.Close()
+            mConn.Dispose()
+            mConnCommand.Dispose()
         End Try
         Call Sub_AtualizaGridAlarmeWUC401()
 
@@ -964,7 +967,9 @@ Public Class frmWUC401_Config
             blnTransaction = False
         End If
 
-        blnTransaction = FunblnSaveDBCtrlRetrans()
+        If FunblnSaveDBCtrlRetrans() = False Then
+            blnTransaction = False
+        End If
 
         If blnTransaction = False Then
             Return False
@@ -1122,7 +1127,7 @@ Public Class frmWUC401_Config
                 Else
                     ' With no table maximum, the value comes from the business object's IndMax for
                     ' fintCanal.
-                    If (aRecordSet.Fields("ValorMaximo").Value And &H8000) = &H8000 Then
+                    If (sObjBussinesWUC401.GetIndMax(fintCanal) And &H8000) = &H8000 Then
                         nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUC401.GetIndMax(fintCanal))
                     Else
                         nUpDowIndMax.Value = sObjBussinesWUC401.GetIndMax(fintCanal)
@@ -1140,7 +1145,7 @@ Public Class frmWUC401_Config
                         nUpDowIndMin.Value = lngValue
                     End If
                 Else
-                    If (aRecordSet.Fields("ValorMinimo").Value And &H8000) = &H8000 Then
+                    If (sObjBussinesWUC401.GetIndMin(fintCanal) And &H8000) = &H8000 Then
                         nUpDowIndMin.Value = -1 * (65536 - sObjBussinesWUC401.GetIndMin(fintCanal))
                     Else
                         nUpDowIndMin.Value = sObjBussinesWUC401.GetIndMin(fintCanal)
@@ -1418,9 +1423,10 @@ Sair:
         End If
 
         ' Focused limits the change marker to user edits, so selections made while loading do not
-        ' flag the document. The baseline is the stored TR01 value read as codes 0 to 3. Any other
-        ' stored value leaves range 0 and reference 0 as the baseline.
+        ' flag the document. The baseline is the low nibble of the stored TR01 value read as codes
+        ' 0 to 3. Any other stored value leaves range 0 and reference 0 as the baseline.
         If cmbTRFaixaS1.Focused Then
+            intCtrlRetrans = intCtrlRetrans And &HF
             If intCtrlRetrans = 0 Then
                 pintFaixa = 0
                 pintReferencia = 0
@@ -1467,6 +1473,7 @@ Sair:
 
         ' Same user-edit check as in cmbTRFaixa_SelectedIndexChanged.
         If cmbTRReferenciaS1.Focused Then
+            intCtrlRetrans = intCtrlRetrans And &HF
             If intCtrlRetrans = 0 Then
                 pintFaixa = 0
                 pintReferencia = 0
@@ -1522,8 +1529,9 @@ Sair:
 
         End If
 
-        ' The baseline is decoded from the stored TR01 value exactly as for output 1.
+        ' The baseline is decoded from the output 2 nibble of the stored TR01 value as for output 1.
         If cmbTRFaixaS2.Focused Then
+            intCtrlRetrans = (intCtrlRetrans \ 16) And &HF
             If intCtrlRetrans = 0 Then
                 pintFaixa = 0
                 pintReferencia = 0
@@ -1569,6 +1577,7 @@ Sair:
         intCtrlRetrans = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
 
         If cmbTRReferenciaS2.Focused Then
+            intCtrlRetrans = (intCtrlRetrans \ 16) And &HF
             If intCtrlRetrans = 0 Then
                 pintFaixa = 0
                 pintReferencia = 0
