@@ -52,9 +52,9 @@ Public Class frmWUC401_MonitoraStatus
     End Sub
 
     Public Function funbln_WUC401GetStatusAlarm(ByRef pintVlrMSA1 As Integer, ByRef pintSR01 As Integer) As Boolean
-        Dim OleDb_Conex As OleDb.OleDbConnection
-        Dim OleDb_cmd As OleDb.OleDbCommand
-        Dim rairra103 As OleDb.OleDbDataReader
+        Dim OleDb_Conex As OleDb.OleDbConnection = Nothing
+        Dim OleDb_cmd As OleDb.OleDbCommand = Nothing
+        Dim rairra103 As OleDb.OleDbDataReader = Nothing
 
         Dim strSQL As String
         Dim strNomeEqui As String = ""
@@ -113,6 +113,9 @@ Public Class frmWUC401_MonitoraStatus
             ' Any failure returns False, such as a missing table or a Valor that cannot convert to
             ' Integer.
             funbln_WUC401GetStatusAlarm = False
+            If rairra103 IsNot Nothing Then rairra103.Close()
+            If OleDb_Conex IsNot Nothing Then OleDb_Conex.Close()
+            If OleDb_cmd IsNot Nothing Then OleDb_cmd.Dispose()
         End Try
 
     End Function
