@@ -53,10 +53,10 @@ Public Class frmWUC401_MonitoraStatus
     ''' </summary>
     Public Function funbln_WUC401GetStatusAlarm(ByRef pintVlrMSA1 As Integer, ByRef pintSR01 As Integer) As Boolean
 
-        Try
+        Dim OleDbConn As New OleDb.OleDbConnection
+        Dim OleDbCmd As New OleDb.OleDbCommand
 
-            Dim OleDbConn As New OleDb.OleDbConnection
-            Dim OleDbCmd As New OleDb.OleDbCommand
+        Try
 
             OleDbConn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
 
@@ -117,6 +117,8 @@ Public Class frmWUC401_MonitoraStatus
 
         Catch ex As Exception
 
+            OleDbConn.Close()
+            OleDbCmd.Dispose()
             funbln_WUC401GetStatusAlarm = False
 
         End Try
