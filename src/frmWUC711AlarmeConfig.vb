@@ -14,6 +14,8 @@ Public Class frmWUC711AlarmeConfig
 
     'Variáveis de valores
     Public fintCanal As Integer = 0
+    ' Divisor of the decimal point the boxes currently show.
+    Dim fintDivisorAnterior As Integer = 1
 
     'Variáveis de objetos
     Dim sObjBussinesWUC711 As cls_Bussines_WUC711 = New cls_Bussines_WUC711
@@ -1173,7 +1175,7 @@ Erro_Carregar_grdWUC711_alarme:
                     nUpDowIndMax.Value = sngIndMax
                 End If
             Else
-                If mRcs_Equipa.Fields("ValorMaximo").Value And 32768 = 32768 Then
+                If (Convert.ToInt64(sObjBussinesWUC711.GetIndMax(fintCanal)) And 32768) = 32768 Then
                     nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUC711.GetIndMax(fintCanal))
                 Else
                     nUpDowIndMax.Value = sObjBussinesWUC711.GetIndMax(fintCanal)
@@ -1189,7 +1191,7 @@ Erro_Carregar_grdWUC711_alarme:
                     nUpDowIndMin.Value = sngIndMin
                 End If
             Else
-                If mRcs_Equipa.Fields("ValorMinimo").Value And 32768 = 32768 Then
+                If (Convert.ToInt64(sObjBussinesWUC711.GetIndMin(fintCanal)) And 32768) = 32768 Then
                     nUpDowIndMin.Value = -1 * (65536 - sObjBussinesWUC711.GetIndMin(fintCanal))
                 Else
                     nUpDowIndMin.Value = sObjBussinesWUC711.GetIndMin(fintCanal)
@@ -1328,13 +1330,19 @@ Erro_Carregar_grdWUC711_alarme:
                 sngPassoSetpt = 1 / intDivisor
                 intMaxNumDecimals = 3
         End Select
+        Dim decFator As Decimal = CDec(intDivisor) / fintDivisorAnterior
+        ' Fewer decimal places scale the values up, so their ranges are widened first for them to fit.
+        For Each nudCaixa As NumericUpDown In {nUpDowOffSet, nBurnOutUnico, nUpDowIndMax, nUpDowIndMin, nUDEntradaFreq, nUpDowHisterese1, nUpDowHisterese2}
+            nudCaixa.Maximum = Math.Max(nudCaixa.Maximum, nudCaixa.Maximum / decFator)
+            nudCaixa.Minimum = Math.Min(nudCaixa.Minimum, nudCaixa.Minimum / decFator)
+        Next
 
         ' The current value is adjusted before Maximum and Minimum change. NumericUpDown pulls its
         ' Value into any new range, and setting a value outside the current range throws.
-        If nUpDowOffSet.Value > intIndMax Or nUpDowOffSet.Value < intIndMin Then
+        If nUpDowOffSet.Value / decFator > intIndMax Or nUpDowOffSet.Value / decFator < intIndMin Then
             nUpDowOffSet.Value = 0
         Else
-            nUpDowOffSet.Value = nUpDowOffSet.Value / intDivisor
+            nUpDowOffSet.Value = nUpDowOffSet.Value / decFator
         End If
         'Neste ponto, limitando o valor de indicação mínima para um valor máximo,
         'pode ser criada uma condição da qual não poderá ser definido valor de indicação mínima para
@@ -1345,10 +1353,10 @@ Erro_Carregar_grdWUC711_alarme:
         nUpDowOffSet.Increment = sngPassoSetpt
         nUpDowOffSet.DecimalPlaces = intMaxNumDecimals
 
-        If (nBurnOutUnico.Value > intIndMax) Or (nBurnOutUnico.Value < intIndMin) Then
+        If (nBurnOutUnico.Value / decFator > intIndMax) Or (nBurnOutUnico.Value / decFator < intIndMin) Then
             nBurnOutUnico.Value = 0
         Else
-            nBurnOutUnico.Value = nBurnOutUnico.Value / intDivisor
+            nBurnOutUnico.Value = nBurnOutUnico.Value / decFator
         End If
         'Neste ponto, limitando o valor de indicação mínima para um valor máximo,
         'pode ser criada uma condição da qual não poderá ser definido valor de indicação mínima para
@@ -1359,7 +1367,7 @@ Erro_Carregar_grdWUC711_alarme:
         nBurnOutUnico.Increment = sngPassoSetpt
         nBurnOutUnico.DecimalPlaces = intMaxNumDecimals
 
-        nUpDowIndMax.Value = nUpDowIndMax.Value / intDivisor
+        nUpDowIndMax.Value = nUpDowIndMax.Value / decFator
         If nUpDowIndMax.Value > intIndMax Or nUpDowIndMax.Value < intIndMin Then
             nUpDowIndMax.Value = 0
         End If
@@ -1373,7 +1381,7 @@ Erro_Carregar_grdWUC711_alarme:
         nUpDowIndMax.DecimalPlaces = intMaxNumDecimals
 
         'Mesmo problema da indicação máxima
-        nUpDowIndMin.Value = nUpDowIndMin.Value / intDivisor
+        nUpDowIndMin.Value = nUpDowIndMin.Value / decFator
         If nUpDowIndMin.Value > intIndMax Or nUpDowIndMin.Value < intIndMin Then
             nUpDowIndMin.Value = 0
         End If
@@ -1387,7 +1395,7 @@ Erro_Carregar_grdWUC711_alarme:
         nUpDowIndMin.DecimalPlaces = intMaxNumDecimals
 
         If IndexTipoSensor = 16 Then 'Frequencia
-            nUDEntradaFreq.Value = nUDEntradaFreq.Value / intDivisor
+            nUDEntradaFreq.Value = nUDEntradaFreq.Value / decFator
             If (nUDEntradaFreq.Value > intIndMax) Or (nUDEntradaFreq.Value < intIndMin) Then
                 nUDEntradaFreq.Value = 0
             End If
@@ -1401,7 +1409,7 @@ Erro_Carregar_grdWUC711_alarme:
         Dim mintIndexAlarme As Integer = 0
         For mintIndexAlarme = 1 To 2
 
-            fUpDowHisterese(mintIndexAlarme).Value = fUpDowHisterese(mintIndexAlarme).Value / intDivisor
+            fUpDowHisterese(mintIndexAlarme).Value = fUpDowHisterese(mintIndexAlarme).Value / decFator
 
             If (fUpDowHisterese(mintIndexAlarme).Value > intIndMax) Or fUpDowHisterese(mintIndexAlarme).Value < intIndMin Then
                 fUpDowHisterese(mintIndexAlarme).Value = 0
@@ -1420,13 +1428,15 @@ Erro_Carregar_grdWUC711_alarme:
             fUpDowSetPoint(mintIndexAlarme).Increment = sngPassoSetpt
             fUpDowSetPoint(mintIndexAlarme).DecimalPlaces = intMaxNumDecimals
 
-            If (fUpDowSetPoint(mintIndexAlarme).Value / intDivisor) > nUpDowIndMax.Value Or (fUpDowSetPoint(mintIndexAlarme).Value / intDivisor) < nUpDowIndMin.Value Then
+            If (fUpDowSetPoint(mintIndexAlarme).Value / decFator) > nUpDowIndMax.Value Or (fUpDowSetPoint(mintIndexAlarme).Value / decFator) < nUpDowIndMin.Value Then
                 fUpDowSetPoint(mintIndexAlarme).Value = nUpDowIndMin.Value
             Else
-                fUpDowSetPoint(mintIndexAlarme).Value = fUpDowSetPoint(mintIndexAlarme).Value / intDivisor
+                fUpDowSetPoint(mintIndexAlarme).Value = fUpDowSetPoint(mintIndexAlarme).Value / decFator
             End If
 
         Next mintIndexAlarme
+
+        fintDivisorAnterior = intDivisor
 
         'grava as informações do controle Combobox de ponto decimal no banco se a informação for 
         'direfente da informação do banco
