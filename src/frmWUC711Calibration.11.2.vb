@@ -180,10 +180,10 @@ Partial Public Class frmWUC711Calibration
                 indice = indice + 1
                 rst.MoveNext()
             End While
-            rst.Close() 'fecha a tabela
             dgPT100_Canais.Refresh()
             blnOK = True
         End If
+        rst.Close() 'fecha a tabela
 
         Return blnOK
 
