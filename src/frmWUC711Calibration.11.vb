@@ -436,6 +436,7 @@ Partial Public Class frmWUC711Calibration
             msngLinha = txtPT100_1Temp_In.Text
             msngLinha = msngLinha * 10
             mintTemp = msngLinha
+            mintTemp = mintTemp And &HFFFF
             mstrCode = Chr(mintTemp \ 256) & Chr(mintTemp Mod 256)
         Else
             MsgBox(GetStrings(250 + gintLanguage), MsgBoxStyle.Exclamation)
