@@ -209,7 +209,7 @@ error_Renamed:
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         ' The return value is already True here, so a runtime error raised inside passDataADLogger
-        ' jumps to error_Renamed and the call still returns True, with nothing logged.
+        ' jumps to error_Renamed, which shows the error; the reading still counts, with nothing logged.
         FunBln_WUI211_WUC711_Calibrar = True
         Application.UseWaitCursor = False
         ' Logging is attempted only when a log database path is set.
@@ -222,6 +222,9 @@ error_Renamed:
         frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False
+        If FunBln_WUI211_WUC711_Calibrar Then
+            MsgBox(Err.Description, MsgBoxStyle.Information)
+        End If
 
     End Function
     ''' <summary>
