@@ -129,7 +129,8 @@ Partial Public Class frmWUC711Calibration
         ' Keeps the normal path from running the Error_Rtn cleanup.
         Exit Function
 Error_Rtn:
-        ' Reached through On Error, and the return value stays False.
+        ' Reached through On Error, and the return value is False.
+        FunBln_WUI211_SendSenhaCalibrar = False
         Call frmPrgBar.Close()
         frmMain.sbStatusBar_Panel3.Visible = False
         Application.UseWaitCursor = False
@@ -502,9 +503,9 @@ Error_Rtn:
             Dim Temp As Single = 0
             Dim StRes As String = ""
 
-            ' An empty or non-numeric box shows message 250 and queues nothing.
+            ' An empty, non-numeric or out-of-range box shows message 250 and queues nothing.
             If txtZeroSaidaAna.Text.Length > 0 Then
-                If IsNumeric(txtZeroSaidaAna.Text) = True Then
+                If IsNumeric(txtZeroSaidaAna.Text) = True AndAlso Math.Round(CDbl(txtZeroSaidaAna.Text)) >= 0 AndAlso Math.Round(CDbl(txtZeroSaidaAna.Text)) <= 65535 Then
                     ' CInt rounds a fractional entry to the nearest integer, with halves going to
                     ' even, so 2.5 becomes 2. The value must be 0..65535 for both bytes to fall in
                     ' 0..255.
