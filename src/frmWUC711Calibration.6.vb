@@ -705,7 +705,7 @@ Partial Public Class frmWUC711Calibration
 
             Case 31 'Span PT100  620mV
 
-                dblSpan = pintValor
+                dblSpan = 620 - (pintValor / 100.0)
 
                 If dblSpan > 0.05 Or dblSpan < -0.05 Then
                     txtSpanPT100_620mV.BackColor = DefColorError
@@ -790,7 +790,7 @@ Partial Public Class frmWUC711Calibration
 
                 txtZeroCorrente_20mA_C1.Text = pintValor / 100.0
 
-                If pintValorAD < 2 Or pintValorAD > 24 Then
+                If pintValorAD < intADInferior Or pintValorAD > intADSuperior Then
                     txtZeroCorrenteAD_20mA_C1.BackColor = DefColorError
                 Else
                     txtZeroCorrenteAD_20mA_C1.BackColor = DefColorOK
