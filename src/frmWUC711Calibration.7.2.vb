@@ -54,7 +54,7 @@ If gintOnLineStatus And 1 Then
     Dim ExtraData As String = ""
     Dim IntData As Integer = 0
 
-    If txtTensaoRefAD.Text.Length > 0 Then
+    If txtTensaoRefAD.Text.Length > 0 AndAlso IsNumeric(txtTensaoRefAD.Text) Then
         ValueToPrg = CSng(txtTensaoRefAD.Text)
         ' Inclusive range of 1 to 2 volts. The value is scaled to millivolts, at most 2000, so it
         ' fits in two bytes. For example, 1.5 becomes 1500 and is sent as bytes 5 and 220, high
