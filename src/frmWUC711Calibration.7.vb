@@ -428,10 +428,10 @@ ErrorHandler:
             Dim zeroSaidaAnaB As String = ""
             ' Empty or non-numeric text shows message 250 and queues nothing.
             If Me.txtZeroSaidaAna.Text.Length > 0 Then
-                If IsNumeric(Me.txtZeroSaidaAna.Text) Then
+                If IsNumeric(Me.txtZeroSaidaAna.Text) AndAlso CDbl(Me.txtZeroSaidaAna.Text) >= -0.5 AndAlso CDbl(Me.txtZeroSaidaAna.Text) < 65535.5 Then
                     ' CInt rounds to an integer with banker's rounding, so "12.6" becomes 13 and
-                    ' "12.5" becomes 12. Text too large for an Integer raises an exception, and
-                    ' this handler has no error trap.
+                    ' "12.5" becomes 12. Text that does not round to 0 through 65535 shows
+                    ' message 250 instead.
                     zeroSaidaAna = CInt(Me.txtZeroSaidaAna.Text)
                     'Troca do formato Intel -> Motorolla --- [1234]H -> [12][34]H
                     zeroSaidaAnaB = Chr(zeroSaidaAna \ 256) & Chr(CInt(zeroSaidaAna Mod 256))
