@@ -52,9 +52,9 @@ Partial Public Class frmWUC711Calibration
             sString = ""
             intTensao = 0
             If txtTensaoRefAD.Text.Length > 0 Then
-                ' CSng parses with the current culture, so the decimal separator follows the
+                ' Single.TryParse parses with the current culture, so the decimal separator follows the
                 ' Windows regional settings.
-                sngTensDouble = CSng(txtTensaoRefAD.Text)
+                If Not Single.TryParse(txtTensaoRefAD.Text, sngTensDouble) Then sngTensDouble = 0
                 ' Both limits are inclusive, so the value stays between 1000 and 2000 mV and fits
                 ' two bytes.
                 If sngTensDouble >= 1 And sngTensDouble <= 2 Then
