@@ -245,6 +245,7 @@ Partial Public Class frmWUC711Calibration
                 ' Drops the frames of any previously opened file before the new one is read.
                 ReDim fstrDwlFileDefaultDM(0)
                 FileOpen(t_intFile, strFileName, OpenMode.Input)
+                Try
                 Do While Not EOF(t_intFile)
                     t_strIn = LineInput(t_intFile)
                     Dim t_intLen As Integer = Len(t_strIn)
@@ -265,7 +266,9 @@ Partial Public Class frmWUC711Calibration
                         ReDim Preserve fstrDwlFileDefaultDM(fstrDwlFileDefaultDM.GetUpperBound(0) + 1)
                     End If
                 Loop
+                Finally
                 FileClose(t_intFile)
+                End Try
                 Windows.Forms.Application.UseWaitCursor = False
             End If
 
@@ -281,6 +284,8 @@ Partial Public Class frmWUC711Calibration
         Catch ex As Exception
             Windows.Forms.Application.UseWaitCursor = False
             cmdDownload.Enabled = False
+            txtPathArquivoCal.Text = ""
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
 
     End Sub
