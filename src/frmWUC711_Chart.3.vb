@@ -329,8 +329,8 @@ Partial Public Class frmWUC711_Chart
 
         scaleConfigurator = New NLinearScaleConfigurator()
         m_AxDeepPink_C15.ScaleConfigurator = scaleConfigurator
-        scaleConfigurator.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
-        scaleConfigurator.RulerStyle.BorderStyle.Color = Color.DarkViolet
+        scaleConfigurator.RulerStyle.FillStyle = New NColorFillStyle(Color.DeepPink)
+        scaleConfigurator.RulerStyle.BorderStyle.Color = Color.DeepPink
         scaleConfigurator.InnerMajorTickStyle.LineStyle.Color = Color.DeepPink
         scaleConfigurator.OuterMajorTickStyle.LineStyle.Color = Color.DeepPink
         scaleConfigurator.MajorGridStyle.ShowAtWalls = New ChartWallType() {ChartWallType.Back, ChartWallType.Left}
@@ -339,7 +339,7 @@ Partial Public Class frmWUC711_Chart
 
         scaleConfigurator = New NLinearScaleConfigurator()
         m_AxLightBlue_C16.ScaleConfigurator = scaleConfigurator
-        scaleConfigurator.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
+        scaleConfigurator.RulerStyle.FillStyle = New NColorFillStyle(Color.LightBlue)
         scaleConfigurator.RulerStyle.BorderStyle.Color = Color.LightBlue
         scaleConfigurator.InnerMajorTickStyle.LineStyle.Color = Color.LightBlue
         scaleConfigurator.OuterMajorTickStyle.LineStyle.Color = Color.LightBlue
