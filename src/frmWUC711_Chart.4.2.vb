@@ -33,6 +33,7 @@ Partial Public Class frmWUC711_Chart
         Dim qdf As DAO.QueryDef
 
         fblnCameFromScroll = True
+        Try
         ShowSeriesChart()
         'Atualiza Preview Chart e sets axes values to txtbox
         UpdatePreviewChart()
@@ -71,14 +72,16 @@ Partial Public Class frmWUC711_Chart
                     End If
                 Next
             End If
-            rst.Close()
-            dbs.Close()
         End If
 
         XAxisTextBox.Text = CStr(Date.FromOADate(m_HorizontalAxisCursor.Value))
         YAxisTextBox.Text = Round(m_VerticalAxisCursor.Value, 3).ToString
 
-        fblnCameFromScroll = False
+        Finally
+            If rst IsNot Nothing Then rst.Close()
+            If dbs IsNot Nothing Then dbs.Close()
+            fblnCameFromScroll = False
+        End Try
 
     End Sub
 
@@ -112,9 +115,9 @@ Partial Public Class frmWUC711_Chart
             ' "HH" is the 24-hour clock, so 14:05:00 shows as 14:05:00.
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
-            ' This span is built without its days, so a 1 day 3 h view selects hours with 3. A
+            ' This span keeps its days, so a 1 day 3 h view selects days with 1. A
             ' span under one minute leaves the options as they were.
-            NewTimeSpan = New TimeSpan(dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Hours, dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Minutes, dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Seconds)
+            NewTimeSpan = dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value)
 
             If Abs(NewTimeSpan.Days) > 0 Then
                 optDias.Checked = True
