@@ -81,7 +81,7 @@ Partial Public Class frmWUC711_Chart
             ' When the read fails, every value is stored as 0, so the row still records a time and
             ' keeps the numbering going. The jump keeps i = 17 from reaching the Canal_
             ' assignment.
-            If i = 17 Then myrs.Fields("TAMB").Value = 0 : GoTo ProxCanal
+            If i = 17 Then myrs.Fields("TempAmbiente").Value = 0 : GoTo ProxCanal
             myrs.Fields("Canal_" & i).Value = 0
 
          Else 'pblnErrorLeitura = false
@@ -202,8 +202,9 @@ ProxCanal:
       Exit Function
 
 ' The error path ends here without further handling. The recordset and database opened above are
-' not closed on this path.
+' closed on this path.
 ErrorUpdateChartWmd810:
+      Call SubCloseDaoObjects(myrs, mydb)
    End Function
 
    ''' <summary>
@@ -489,6 +490,12 @@ ErrorUpdateChartWmd810:
 #End Region
 
 #Region " Métodos Privados "
+
+   Private Sub SubCloseDaoObjects(ByVal prs As DAO.Recordset, ByVal pdb As DAO.Database)
+      On Error Resume Next
+      If prs IsNot Nothing Then prs.Close()
+      If pdb IsNot Nothing Then pdb.Close()
+   End Sub
 
 #End Region
 
