@@ -202,8 +202,8 @@ Partial Class frmWUC711_Chart
         linearScale = New Nevron.Chart.NLinearScaleConfigurator()
         Me.m_AxDeepPink_C15.ScaleConfigurator = linearScale
 
-        linearScale.RulerStyle.FillStyle = New Nevron.GraphicsCore.NColorFillStyle(Color.DarkViolet)
-        linearScale.RulerStyle.BorderStyle.Color = Color.DarkViolet 'RulerStyle para mudar a cor
+        linearScale.RulerStyle.FillStyle = New Nevron.GraphicsCore.NColorFillStyle(Color.DeepPink)
+        linearScale.RulerStyle.BorderStyle.Color = Color.DeepPink 'RulerStyle para mudar a cor
         linearScale.InnerMajorTickStyle.LineStyle.Color = Color.DeepPink 'InnerMajorTickStyle Provavelmente dados internos
         linearScale.OuterMajorTickStyle.LineStyle.Color = Color.DeepPink
         'LabelStyle
@@ -214,7 +214,7 @@ Partial Class frmWUC711_Chart
         linearScale = New Nevron.Chart.NLinearScaleConfigurator()
         Me.m_AxLightBlue_C16.ScaleConfigurator = linearScale
 
-        linearScale.RulerStyle.FillStyle = New Nevron.GraphicsCore.NColorFillStyle(Color.DarkViolet)
+        linearScale.RulerStyle.FillStyle = New Nevron.GraphicsCore.NColorFillStyle(Color.LightBlue)
         linearScale.RulerStyle.BorderStyle.Color = Color.LightBlue 'RulerStyle para mudar a cor
         linearScale.InnerMajorTickStyle.LineStyle.Color = Color.LightBlue 'InnerMajorTickStyle Provavelmente dados internos
         linearScale.OuterMajorTickStyle.LineStyle.Color = Color.LightBlue
