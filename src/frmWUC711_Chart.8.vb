@@ -171,8 +171,8 @@ Partial Public Class frmWUC711_Chart
         Dim ls15 As NLinearScaleConfigurator
         ls15 = New NLinearScaleConfigurator()
         m_AxDeepPink_C15.ScaleConfigurator = ls15
-        ls15.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
-        ls15.RulerStyle.BorderStyle.Color = Color.DarkViolet
+        ls15.RulerStyle.FillStyle = New NColorFillStyle(Color.DeepPink)
+        ls15.RulerStyle.BorderStyle.Color = Color.DeepPink
         ls15.InnerMajorTickStyle.LineStyle.Color = Color.DeepPink
         ls15.OuterMajorTickStyle.LineStyle.Color = Color.DeepPink
         ls15.LabelStyle.TextStyle.FillStyle = New NColorFillStyle(Color.DeepPink)
@@ -181,7 +181,7 @@ Partial Public Class frmWUC711_Chart
         Dim ls16 As NLinearScaleConfigurator
         ls16 = New NLinearScaleConfigurator()
         m_AxLightBlue_C16.ScaleConfigurator = ls16
-        ls16.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
+        ls16.RulerStyle.FillStyle = New NColorFillStyle(Color.LightBlue)
         ls16.RulerStyle.BorderStyle.Color = Color.LightBlue
         ls16.InnerMajorTickStyle.LineStyle.Color = Color.LightBlue
         ls16.OuterMajorTickStyle.LineStyle.Color = Color.LightBlue
