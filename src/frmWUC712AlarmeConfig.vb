@@ -946,7 +946,7 @@ error_trap:
                         nUpDowIndMax.Value = sngValor
                     End If
                 Else
-                    If (.Fields("ValorMaximo").Value And 32768) = 32768 Then
+                    If (CLng(sObjBussinesWUC712.GetIndMax(fintCanal)) And 32768) = 32768 Then
                         nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUC712.GetIndMax(fintCanal))
                     Else
                         nUpDowIndMax.Value = sObjBussinesWUC712.GetIndMax(fintCanal)
@@ -962,7 +962,7 @@ error_trap:
                         nUpDowIndMin.Value = sngValor
                     End If
                 Else
-                    If (.Fields("ValorMinimo").Value And 32768) = 32768 Then
+                    If (CLng(sObjBussinesWUC712.GetIndMin(fintCanal)) And 32768) = 32768 Then
                         nUpDowIndMin.Value = -1 * (65536 - sObjBussinesWUC712.GetIndMin(fintCanal))
                     Else
                         nUpDowIndMin.Value = sObjBussinesWUC712.GetIndMin(fintCanal)
@@ -1098,6 +1098,8 @@ error_trap:
         nUpDowOffSet.Increment = intIncremento
         nUpDowOffSet.DecimalPlaces = intIndex
 
+        ' Max and Min pass their new range to the set points, which are read before that.
+        Dim decSetPoint() As Decimal = {0, fUpDowSetPoint(1).Value, fUpDowSetPoint(2).Value}
         nUpDowIndMax.Value = nUpDowIndMax.Value / intDecimal
         If (nUpDowIndMax.Value > intIndMax) Or (nUpDowIndMax.Value < intIndMin) Then nUpDowIndMax.Value = 0
         nUpDowIndMax.Maximum = intIndMax
@@ -1136,10 +1138,10 @@ error_trap:
             fUpDowSetPoint(intAxis).Increment = intIncremento
             fUpDowSetPoint(intAxis).DecimalPlaces = intIndex
 
-            If (fUpDowSetPoint(intAxis).Value / intDecimal > nUpDowIndMax.Value) Or (fUpDowSetPoint(intAxis).Value / intDecimal < nUpDowIndMin.Value) Then
+            If (decSetPoint(intAxis) / intDecimal > nUpDowIndMax.Value) Or (decSetPoint(intAxis) / intDecimal < nUpDowIndMin.Value) Then
                 fUpDowSetPoint(intAxis).Value = nUpDowIndMin.Value
             Else
-                fUpDowSetPoint(intAxis).Value = fUpDowSetPoint(intAxis).Value / intDecimal
+                fUpDowSetPoint(intAxis).Value = decSetPoint(intAxis) / intDecimal
             End If
         Next intAxis
 
