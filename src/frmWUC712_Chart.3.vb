@@ -55,7 +55,7 @@ Partial Public Class frmWUC712_Chart
         ' Channel 1 uses the primary Y axis, which stays visible. Every other axis taken or
         ' created below is hidden straight after creation.
         m_AxBrown_C1 = m_Chart.Axis(StandardAxis.PrimaryY)
-        m_AxDarkBlue_C2 = m_Chart.Axis(StandardAxis.PrimaryX)
+        m_AxDarkBlue_C2 = m_Chart.Axes.AddCustomAxis(AxisOrientation.Vertical, AxisDockZone.FrontLeft)
         m_AxDarkBlue_C2.Visible = False
         ' All sixteen custom axes are vertical and share the FrontLeft dock zone, so if several
         ' become visible they stack side by side on the left. Their styling below has no effect on
@@ -197,7 +197,7 @@ Partial Public Class frmWUC712_Chart
         '--- Configure dark blue axis appearance and labels logic 
         scaleConfig = New NLinearScaleConfigurator()
 
-        ' m_AxDarkBlue_C2 holds the primary X axis, not a vertical value axis. Its configurator
+        ' m_AxDarkBlue_C2 holds a custom vertical value axis. Its configurator
         ' sets no ShowAtWalls, so it adds no grid line of its own to the floor or back wall.
         m_AxDarkBlue_C2.ScaleConfigurator = scaleConfig
 
@@ -494,8 +494,8 @@ Partial Public Class frmWUC712_Chart
         m_AxDeepPink_C15.ScaleConfigurator = scaleConfig
 
         '--- Configure ruler style 
-        scaleConfig.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
-        scaleConfig.RulerStyle.BorderStyle.Color = Color.DarkViolet
+        scaleConfig.RulerStyle.FillStyle = New NColorFillStyle(Color.DeepPink)
+        scaleConfig.RulerStyle.BorderStyle.Color = Color.DeepPink
 
         '--- Configure tick styles 
         scaleConfig.InnerMajorTickStyle.LineStyle.Color = Color.DeepPink
@@ -516,7 +516,7 @@ Partial Public Class frmWUC712_Chart
         m_AxLightBlue_C16.ScaleConfigurator = scaleConfig
 
         '--- Configure ruler style 
-        scaleConfig.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
+        scaleConfig.RulerStyle.FillStyle = New NColorFillStyle(Color.LightBlue)
         scaleConfig.RulerStyle.BorderStyle.Color = Color.LightBlue
 
         '--- Configure tick styles 
