@@ -179,8 +179,8 @@ Partial Public Class frmWUC712_Chart
 
         scfg = New Nevron.Chart.NLinearScaleConfigurator
         m_AxDeepPink_C15.ScaleConfigurator = scfg
-        scfg.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
-        scfg.RulerStyle.BorderStyle.Color = Color.DarkViolet
+        scfg.RulerStyle.FillStyle = New NColorFillStyle(Color.DeepPink)
+        scfg.RulerStyle.BorderStyle.Color = Color.DeepPink
         scfg.InnerMajorTickStyle.LineStyle.Color = Color.DeepPink
         scfg.OuterMajorTickStyle.LineStyle.Color = Color.DeepPink
 
@@ -190,7 +190,7 @@ Partial Public Class frmWUC712_Chart
 
         scfg = New Nevron.Chart.NLinearScaleConfigurator
         m_AxLightBlue_C16.ScaleConfigurator = scfg
-        scfg.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
+        scfg.RulerStyle.FillStyle = New NColorFillStyle(Color.LightBlue)
         scfg.RulerStyle.BorderStyle.Color = Color.LightBlue
         scfg.InnerMajorTickStyle.LineStyle.Color = Color.LightBlue
         scfg.OuterMajorTickStyle.LineStyle.Color = Color.LightBlue
