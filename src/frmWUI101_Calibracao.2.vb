@@ -252,6 +252,8 @@ ErrorHandler:
 
                 Next intLoopCont
 
+                If intLoopCont > gbytNumRetrans + 1 Then GoTo ErrorHandler
+
                 frmPrgBar.Close()
                 frmMain.sbStatusBar_Panel3.Visible = False
                 FunBln_WUI101_SendSenhaCalibrar = True
@@ -542,7 +544,7 @@ ErrorHandler:
             ' A failed read stops the sequence. Boxes for the remaining ranges stay empty after
             ' the clearing above, which also keeps passDataADLogger from logging.
             If Not FunBln_WUI101_CalibrarFloat(strCMD, sngValue, pintTimeOut) Then
-                Exit For
+                GoTo ErrorHandler
             Else
                 Select Case intLoopCont
                     Case 1
@@ -1119,7 +1121,7 @@ ErrorHandler:
                 ' Limiting the password to 0..32767 keeps the high byte in 0..127. CInt rounds a
                 ' fractional entry, so "12.6" is sent as 13. For example, 1234 is sent as Chr(4) &
                 ' Chr(210), since 1234 \ 256 = 4 and 1234 Mod 256 = 210.
-                If CInt(strSenha) <= 32767 And CInt(strSenha) >= 0 Then
+                If Math.Round(CDbl(strSenha)) <= 32767 And Math.Round(CDbl(strSenha)) >= 0 Then
                     intSenha = CInt(strSenha)
                     strSenha = Chr(intSenha \ 256) & Chr(intSenha Mod 256)
                     gintSenhaCalibWUI101 = intSenha
