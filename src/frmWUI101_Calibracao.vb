@@ -20,6 +20,8 @@ Partial Public Class frmWUI101_Calibracao
         ' Save and Reset stay disabled until liberarCalibração runs after a successful login.
         cmdSalvar.Enabled = False
         cmdResetCalib.Enabled = False
+        ' The serial is sent as two bytes, so it cannot exceed 65535.
+        nUDSerial.Maximum = 65535
         Me.Size = New System.Drawing.Size(816, 613)
 
         ' Both default indicators start in the error colour.
@@ -1204,7 +1206,7 @@ L0:
             ReDim Preserve gAsyncCmmdSend(lngIndex)
 
             ' Serial as two bytes, high then low, e.g. 1234 gives Chr(4) & Chr(210). The up-down
-            ' control allows 0 to 66000.
+            ' control allows 0 to 65535.
             strCMD = Chr(gbytID) & "@" & Chr(gintSenhaCalibWUI101 \ 256) & Chr(gintSenhaCalibWUI101 Mod 256) & Chr(14) & Chr(CLng(nUDSerial.Value) \ 256) & Chr(nUDSerial.Value Mod 256)
 
 
