@@ -263,12 +263,12 @@ Partial Public Class frmWUI101_Config
     End Sub
 
     Public Sub Sub_InicializaWUI101()
+        Dim dbConnstr As New OleDb.OleDbConnection
+        Dim dbCMD As New OleDb.OleDbCommand
         Try
             ' The result is used as a column-name suffix for the alarm condition text.
             Dim pstrStringsLang As String = GetStrings((392 + gintLanguage))
             Dim pstrSQL As String = vbNullString
-            Dim dbConnstr As New OleDb.OleDbConnection
-            Dim dbCMD As New OleDb.OleDbCommand
             dbConnstr.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
             If dbConnstr.State = ConnectionState.Closed Then dbConnstr.Open()
             dbCMD.Connection = dbConnstr
@@ -411,6 +411,9 @@ Partial Public Class frmWUI101_Config
             dbCMD.Dispose()
 
         Catch ex As Exception
+        Finally
+            dbCMD.Dispose()
+            dbConnstr.Dispose()
         End Try
         ' This runs even if the setup above failed, so the menu and toolbar are always switched.
         frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, False, True, frmMain._tbToolBar_Configuracao, Nothing, False, True) 'menu e toolbar ligados
