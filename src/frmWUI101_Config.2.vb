@@ -535,6 +535,15 @@ Partial Public Class frmWUI101_Config
 
         Catch ex As Exception
             Debug.Print("Erro: " & ex.Message)
+            If oRDR IsNot Nothing Then oRDR.Close()
+            If MyReaderWUI101 IsNot Nothing Then MyReaderWUI101.Close()
+            If MyReaderWUI100_D IsNot Nothing Then MyReaderWUI100_D.Close()
+            If MyReaderWUI101_C IsNot Nothing Then MyReaderWUI101_C.Close()
+            If oConnect IsNot Nothing Then
+                oConnect.Close()
+                oConnect.Dispose()
+            End If
+            If oCommand IsNot Nothing Then oCommand.Dispose()
         End Try
 
         ' This sits outside the Try, so the menu and toolbar state is adjusted even when loading
