@@ -213,6 +213,7 @@ Partial Public Class frmWUI101_Config
                     Me.configRele2.CheckState = 0
                 End If
             Else
+                FunBlnUpdateControlsWUI101 = False
                 Me.fcmbCondAlarme(2).SelectedIndex = 0
             End If
             'Histerese1
@@ -565,7 +566,7 @@ Partial Public Class frmWUI101_Config
     ''' </summary>
     Public Function funblnUpdateTotMonitTOT() As Boolean
         Dim vQuery As String = ""
-        Dim vReg As Single
+        Dim vReg As Double
         Dim vIDEquip As Integer, vNomeEquip As String 'Tipo e Nome do Equipamento (para definir a Tabela a ler dados)
         Dim fIntAuxTotLow As Integer
         Dim fIntAuxTotHigh As Integer
@@ -591,7 +592,7 @@ Partial Public Class frmWUI101_Config
 
         Try
             ' For L = 65535 and H = 0 the array is {255, 255, 0, 0}, which is 65535.
-            Call FunBln_Convert_4BytesToInt32(New Byte() {fIntAuxTotLow Mod 256, fIntAuxTotLow \ 256, fIntAuxTotHigh Mod 256, fIntAuxTotHigh \ (256)}, vReg)
+            vReg = BitConverter.ToInt32(New Byte() {fIntAuxTotLow Mod 256, fIntAuxTotLow \ 256, fIntAuxTotHigh Mod 256, fIntAuxTotHigh \ (256)}, 0)
         Catch ex As Exception
             vReg = 0
             funblnUpdateTotMonitTOT = False
@@ -623,7 +624,7 @@ Partial Public Class frmWUI101_Config
         If fIntAuxTotHigh < 0 Then fIntAuxTotHigh = 65536 - ((-1) * (fIntAuxTotHigh))
 
         Try
-            Call FunBln_Convert_4BytesToInt32(New Byte() {fIntAuxTotLow Mod 256, fIntAuxTotLow \ 256, fIntAuxTotHigh Mod 256, fIntAuxTotHigh \ (256)}, vReg)
+            vReg = BitConverter.ToInt32(New Byte() {fIntAuxTotLow Mod 256, fIntAuxTotLow \ 256, fIntAuxTotHigh Mod 256, fIntAuxTotHigh \ (256)}, 0)
         Catch ex As Exception
             vReg = 0
             funblnUpdateTotMonitTOT = False
