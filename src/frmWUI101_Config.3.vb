@@ -215,6 +215,7 @@ Partial Public Class frmWUI101_Config
                 End If
             Else
 
+                FunBlnUpdateControlsWUI101 = False
                 ' A missing TPAL2 resets only the condition; configRele2 keeps its previous state.
                 Me.fcmbCondAlarme(2).SelectedIndex = 0
             End If
