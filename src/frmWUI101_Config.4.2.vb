@@ -223,8 +223,10 @@ Partial Public Class frmWUI101_Config
             valor1 = bytesSP(1) * 256 + bytesSP(0)
             valor2 = bytesSP(3) * 256 + bytesSP(2)
             'Salvar no DB em variaveis diferentes:
-            MDBFunInt_UpdateConfigWUI101("SPAL1L", valor1)
-            MDBFunInt_UpdateConfigWUI101("SPAL1H", valor2)
+            IntRet = MDBFunInt_UpdateConfigWUI101("SPAL1L", valor1)
+            If IntRet <= 0 Then blnValidarConfig = False
+            IntRet = MDBFunInt_UpdateConfigWUI101("SPAL1H", valor2)
+            If IntRet <= 0 Then blnValidarConfig = False
         End If
 
         '-------------------------------------------
@@ -259,8 +261,10 @@ Partial Public Class frmWUI101_Config
             valor1 = bytesSP(1) * 256 + bytesSP(0)
             valor2 = bytesSP(3) * 256 + bytesSP(2)
             'Salvar no DB em variaveis diferentes:
-            MDBFunInt_UpdateConfigWUI101("SPAL2L", valor1)
-            MDBFunInt_UpdateConfigWUI101("SPAL2H", valor2)
+            IntRet = MDBFunInt_UpdateConfigWUI101("SPAL2L", valor1)
+            If IntRet <= 0 Then blnValidarConfig = False
+            IntRet = MDBFunInt_UpdateConfigWUI101("SPAL2H", valor2)
+            If IntRet <= 0 Then blnValidarConfig = False
         End If
 
         '-------------------------------------------
@@ -288,12 +292,12 @@ Partial Public Class frmWUI101_Config
         'Linearização Interna
         '-------------------------------------------
         'INTPNTDEC é o ponto decimal -> válido para ajuste da linearização
-        blnValidarConfig = FunBln_SaveDBGridValueLin(intPontoDecimal)
+        If FunBln_SaveDBGridValueLin(intPontoDecimal) = False Then blnValidarConfig = False
 
         '-------------------------------------------
         'FILTROUTD e FILTRODT 
         '-------------------------------------------
-        blnValidarConfig = FunblnSaveDBCtrlRetrans(intPontoDecimal)
+        If FunblnSaveDBCtrlRetrans(intPontoDecimal) = False Then blnValidarConfig = False
 
         '-------------------------------------------
         'Dados Totalizador
@@ -301,7 +305,7 @@ Partial Public Class frmWUI101_Config
         If intIndex = 40 Then 'Conffigurações de totalizador são para a nova versão.
             ' Totalizer settings exist only on equipment index 40. Index 22 has that tab removed
             ' when the form loads.
-            blnValidarConfig = FunblnSaveDBWUI101Tot()
+            If FunblnSaveDBWUI101Tot() = False Then blnValidarConfig = False
         End If
 
         '-------------------------------------------
@@ -607,9 +611,12 @@ Partial Public Class frmWUI101_Config
             txtTotSP_Al2.Focus()
             txtTotSP_Al2.Show()
         Else
-            ' The save result is not checked, so the form closes even if some writes failed.
-            Call FunBlnSalvarConfigDB_WUI101()
-            Me.Close()
+            ' The form closes only when every write succeeded; otherwise it stays open with a message.
+            If FunBlnSalvarConfigDB_WUI101() = False Then
+                MsgBox("Não foi possível gravar todos os parâmetros de configuração.", MsgBoxStyle.Exclamation)
+            Else
+                Me.Close()
+            End If
         End If
     End Sub
 
@@ -656,6 +663,7 @@ Partial Public Class frmWUI101_Config
         Dim strStatement As String = ""
         strStatement = "SELECT * FROM [Equip_Detail] WHERE Index = " & intIndex & " AND TipoSensor = " & CType(cmbTipoSensor.SelectedIndex, Integer) & ""
         Dim dbrsTrab As DAO.Recordset = gdbConst.OpenRecordset(strStatement, DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Try
         If dbrsTrab.EOF = False Then
             ' Sensor 8 defaults to one decimal place. Types 0 to 7, 14, 16 and 17 default to none.
             ' Any other type keeps the current decimal selection.
@@ -733,7 +741,7 @@ Partial Public Class frmWUI101_Config
                         nUpDowIndMax.Value = CType(tmpIndicador, Decimal)
                     End If
                 Else
-                    If (dbrsTrab.Fields("ValorMaximo").Value And &H8000) = &H8000 Then 'Valor negativo
+                    If (CType(sObjBussinesWUI101.GetIndMax(fintCanal), Integer) And &H8000) = &H8000 Then 'Valor negativo
                         nUpDowIndMax.Value = (-1) * (65536 - CType(sObjBussinesWUI101.GetIndMax(fintCanal), Decimal))
                     Else
                         nUpDowIndMax.Value = CType(sObjBussinesWUI101.GetIndMax(fintCanal), Decimal)
@@ -753,7 +761,7 @@ Partial Public Class frmWUI101_Config
                         nUpDowIndMin.Value = CType(tmpIndicador, Decimal)
                     End If
                 Else
-                    If (dbrsTrab.Fields("ValorMinimo").Value And &H8000) = &H8000 Then 'Valor negativo
+                    If (CType(sObjBussinesWUI101.GetIndMin(fintCanal), Integer) And &H8000) = &H8000 Then 'Valor negativo
                         nUpDowIndMin.Value = (-1) * (65536 - CType(sObjBussinesWUI101.GetIndMin(fintCanal), Decimal))
                     Else
                         nUpDowIndMin.Value = CType(sObjBussinesWUI101.GetIndMin(fintCanal), Decimal)
@@ -799,7 +807,9 @@ Partial Public Class frmWUI101_Config
             MsgBox(GetStrings(224 + gintLanguage), MsgBoxStyle.Critical)
         End If
 
-        dbrsTrab.Close()
+        Finally
+            dbrsTrab.Close()
+        End Try
     End Sub
 #End Region
 
