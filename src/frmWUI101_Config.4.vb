@@ -228,10 +228,12 @@ Partial Public Class frmWUI101_Config
             intLSByte1 = (bytArraySP_Al1(1) * 256) + bytArraySP_Al1(0)
             intMSByte1 = (bytArraySP_Al1(3) * 256) + bytArraySP_Al1(2)
             If MDBFunInt_UpdateConfigWUI101("SPAL1L", intLSByte1) <= 0 Then
+                blnTransmistido = False
             Else
             End If
 
             If MDBFunInt_UpdateConfigWUI101("SPAL1H", intMSByte1) <= 0 Then
+                blnTransmistido = False
             Else
             End If
         End If
@@ -273,10 +275,12 @@ Partial Public Class frmWUI101_Config
             intMSByte2 = (bytArraySP_Al2(3) * 256) + bytArraySP_Al2(2)
 
             If MDBFunInt_UpdateConfigWUI101("SPAL2L", intLSByte2) <= 0 Then
+                blnTransmistido = False
             Else
             End If
 
             If MDBFunInt_UpdateConfigWUI101("SPAL2H", intMSByte2) <= 0 Then
+                blnTransmistido = False
             Else
             End If
         End If
@@ -302,14 +306,14 @@ Partial Public Class frmWUI101_Config
         End If
 
 
-        blnTransmistido = FunBln_SaveDBGridValueLin(intDecimalPlace) ' Salvar a tabela de linearização .
+        blnTransmistido = FunBln_SaveDBGridValueLin(intDecimalPlace) And blnTransmistido ' Salvar a tabela de linearização .
 
-        blnTransmistido = FunblnSaveDBCtrlRetrans(intDecimalPlace)
+        blnTransmistido = FunblnSaveDBCtrlRetrans(intDecimalPlace) And blnTransmistido
 
         ' Totalizer settings exist only for equipment 40.
         If intIDEquip = 40 Then
             ' Salvo as configurações referentes ao totalizador.
-            blnTransmistido = FunblnSaveDBWUI101Tot()
+            blnTransmistido = FunblnSaveDBWUI101Tot() And blnTransmistido
         End If
 
         ' Aba Formulação
@@ -605,7 +609,10 @@ error_1:
         End If
 
 
-        Call FunBlnSalvarConfigDB_WUI101()
+        If Not FunBlnSalvarConfigDB_WUI101() Then
+            MsgBox("Não foi possível salvar as configurações do equipamento.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Me.Close()
     End Sub
 
@@ -726,7 +733,7 @@ error_1:
                         nUpDowIndMax.Value = sngValor
                     End If
                 Else
-                    If (rsConfig.Fields("ValorMaximo").Value And 32768) = 32768 Then
+                    If (sObjBussinesWUI101.GetIndMax(fintCanal) And 32768) = 32768 Then
                         nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUI101.GetIndMax(fintCanal))
                     Else
                         nUpDowIndMax.Value = sObjBussinesWUI101.GetIndMax(fintCanal)
@@ -744,7 +751,7 @@ error_1:
                         nUpDowIndMin.Value = sngValor
                     End If
                 Else
-                    If (rsConfig.Fields("ValorMinimo").Value And 32768) = 32768 Then
+                    If (sObjBussinesWUI101.GetIndMin(fintCanal) And 32768) = 32768 Then
                         nUpDowIndMin.Value = -1 * (65536 - sObjBussinesWUI101.GetIndMin(fintCanal))
                     Else
                         nUpDowIndMin.Value = sObjBussinesWUI101.GetIndMin(fintCanal)
