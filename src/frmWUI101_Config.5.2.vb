@@ -63,6 +63,7 @@ Partial Public Class frmWUI101_Config
             End If
 
         End If
+        rst.Close()
     End Sub
 
     Private Sub cmbPontoDecimal_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbPontoDecimal.KeyPress
@@ -332,7 +333,7 @@ Partial Public Class frmWUI101_Config
             End If
 
         Catch ex As Exception
-
+            MsgBox("Não foi possível concluir a operação.", vbExclamation + vbOKOnly)
         End Try
     End Sub
 
@@ -704,7 +705,7 @@ Partial Public Class frmWUI101_Config
 
             sintSelectedRow = dgViewLin.CurrentCellAddress.Y
             sintSelectedCol = dgViewLin.CurrentCellAddress.X
-            dgViewLin.Rows(sintSelectedRow).Selected = True
+            If sintSelectedRow > -1 Then dgViewLin.Rows(sintSelectedRow).Selected = True
 
             ' Row 0 has nothing above it, and -1 means there is no current cell.
             If sintSelectedRow = 0 Or sintSelectedRow = -1 Then
@@ -758,7 +759,7 @@ Partial Public Class frmWUI101_Config
 
             sintSelectedRow = dgViewLin.CurrentCellAddress.Y
             sintSelectedCol = dgViewLin.CurrentCellAddress.X
-            dgViewLin.Rows(sintSelectedRow).Selected = True
+            If sintSelectedRow > -1 Then dgViewLin.Rows(sintSelectedRow).Selected = True
 
             ' Index 19 and -1 exit. Any other index swaps with the row below, which must exist.
             If sintSelectedRow = 19 Or sintSelectedRow = -1 Then
