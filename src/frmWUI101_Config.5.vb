@@ -41,6 +41,7 @@ Partial Public Class frmWUI101_Config
                 gbAlarme2.Enabled = True
             End If
         End If
+        rsInfo.Close()
     End Sub
 
     ''' <summary>
@@ -86,7 +87,7 @@ Partial Public Class frmWUI101_Config
             Dim sngMaxPer As Single
             Dim strformatStr As String = ""
             ' The output range depends on the decimal places: 0 gives ±30000, 1 gives ±3000, 2
-            ' gives ±300, 3 gives ±3. Any other value leaves both limits at 0, so any nonzero
+            ' gives ±300, 3 gives ±30. Any other value leaves both limits at 0, so any nonzero
             ' output is reset to 0.
             Select Case fintPDecimal
                 Case 0
@@ -102,8 +103,8 @@ Partial Public Class frmWUI101_Config
                     sngMaxPer = 300
                     strformatStr = ".00"
                 Case 3
-                    sngMinPer = -3
-                    sngMaxPer = 3
+                    sngMinPer = -30
+                    sngMaxPer = 30
                     strformatStr = ".000"
             End Select
 
@@ -301,6 +302,7 @@ Partial Public Class frmWUI101_Config
             End If
         Catch ex As Exception
             Debug.Print("cmbPontoDecimal_SelectedIndexChanged. " & Err.Description)
+            MsgBox("Não foi possível concluir a operação.", vbExclamation)
         End Try
     End Sub
 
