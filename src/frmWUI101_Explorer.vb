@@ -3,6 +3,8 @@ Imports DAO
 Imports Garravel.Mod_General
 Public Class frmWUI101_Explorer
 
+    Private ftrwNodeMenu As TreeNode
+
     Private Sub frmWUI101_Explorer_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         ' The flags are the reverse of those set in Load, undoing the menu and toolbar state this
@@ -355,6 +357,7 @@ Public Class frmWUI101_Explorer
 
         ElseIf e.Button = System.Windows.Forms.MouseButtons.Right Then
 
+            ftrwNodeMenu = ltrwNodeClick
             Dim lintIndexProp As Short = ltrwNodeClick.Index
             lintIndexProp = lintIndexProp + 1
 
@@ -482,7 +485,7 @@ Public Class frmWUI101_Explorer
         Dim nNodeParent As TreeNode
         Dim ltrwNodeSelected As TreeNode
 
-        ltrwNodeSelected = trwWUI101Config.SelectedNode
+        ltrwNodeSelected = ftrwNodeMenu
         If ltrwNodeSelected.Name.StartsWith("Tela") Then
             nNodeParent = ltrwNodeSelected.Parent
             Dim Contador As Integer = ltrwNodeSelected.Index
@@ -513,7 +516,7 @@ Public Class frmWUI101_Explorer
 
         Dim ltrwNodeSelected As TreeNode
 
-        ltrwNodeSelected = trwWUI101Config.SelectedNode
+        ltrwNodeSelected = ftrwNodeMenu
         If ltrwNodeSelected.Name.StartsWith("Tela") Then
             Dim intIndex As Integer = ltrwNodeSelected.Index
             ' The tree node is removed before the screen window is closed.
@@ -574,7 +577,7 @@ Public Class frmWUI101_Explorer
 
     Private Sub MnuRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuRun.Click
         Dim ltrwNodeSelected As TreeNode
-        ltrwNodeSelected = trwWUI101Config.SelectedNode
+        ltrwNodeSelected = ftrwNodeMenu
         Dim intIndex As Integer = ltrwNodeSelected.Index
         gstrucPropTela(intIndex).run = True
         ' Jet stores a Yes/No True as -1.
@@ -587,7 +590,7 @@ Public Class frmWUI101_Explorer
 
     Private Sub mnuParar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuParar.Click
         Dim ltrwNodeSelected As TreeNode
-        ltrwNodeSelected = trwWUI101Config.SelectedNode
+        ltrwNodeSelected = ftrwNodeMenu
         Dim intIndex As Integer = ltrwNodeSelected.Index
         gstrucPropTela(intIndex).run = False
         gdbTrab.Execute("UPDATE TelasDef SET Run = 0 WHERE Indice = " & intIndex & "; ")
