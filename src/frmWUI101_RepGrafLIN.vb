@@ -184,7 +184,6 @@ Public Class frmWUI101_RepGrafLin
         Dim series As Nevron.Chart.NSeries = Me.m_ChartControl.Charts(0).Series(0)
 
         Dim dataPoint As New Nevron.Chart.NDataPoint
-        series.AddDataPoint(dataPoint)
         x1 = CType(series.GetDataPointCount() - 1, Int16)
         Dim i As Int16
 
@@ -293,8 +292,8 @@ Public Class frmWUI101_RepGrafLin
     End Sub
 
     ''' <summary>
-    ''' The range end works one step at a time. Each event removes or appends a single row, compared
-    ''' against m_maxData, so a jump of several steps changes the table by only one row.
+    ''' The range end is compared against m_maxData. Lowering it removes a single row; raising it
+    ''' appends every row from the old end up to the new one.
     ''' </summary>
     Private Sub nUDNumReg_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nUDNumFinalReg.ValueChanged
 
@@ -313,13 +312,19 @@ Public Class frmWUI101_RepGrafLin
                     Dim strAux(2) As String
 
                     With frmWUI101_Config.dgViewLin
-                        ' Spinner values are 1-based point numbers, so row actualRowCount - 1 is
-                        ' taken from the main configuration table.
-                        strAux(0) = .Rows(CInt(actualRowCount - 1)).Cells(0).Value
-                        strAux(1) = .Rows(CInt(actualRowCount - 1)).Cells(1).Value
-                        strAux(2) = .Rows(CInt(actualRowCount - 1)).Cells(2).Value
+                        ' Spinner values are 1-based point numbers, so rows m_maxData to
+                        ' actualRowCount - 1 are taken from the main configuration table.
+                        ' Mono raises CellValueChanged for each added row, so the chart is redrawn
+                        ' once every row is in.
+                        m_bInitOk = False
+                        For r As Integer = CInt(m_maxData) To CInt(actualRowCount - 1)
+                            strAux(0) = .Rows(r).Cells(0).Value
+                            strAux(1) = .Rows(r).Cells(1).Value
+                            strAux(2) = .Rows(r).Cells(2).Value
 
-                        Me.dgViewLin.Rows.Add(strAux)
+                            Me.dgViewLin.Rows.Add(strAux)
+                        Next
+                        m_bInitOk = True
                         m_maxData = actualRowCount
 
                         ChangeData()
@@ -333,8 +338,8 @@ Public Class frmWUI101_RepGrafLin
     End Sub
 
     ''' <summary>
-    ''' The range start works one step at a time. Raising it drops the first row. Lowering it
-    ''' appends the new point at the end, then rotates the rows so it comes first.
+    ''' Raising the range start drops the leading rows. Lowering it appends the new points at the
+    ''' end, then rotates the rows so they come first.
     ''' </summary>
     Private Sub nUDNumInicialReg_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nUDNumInicialReg.ValueChanged
 
@@ -344,17 +349,23 @@ Public Class frmWUI101_RepGrafLin
         If actualRowCount <= nUDTop Then
             If m_bInitOk = True Then
                 If actualRowCount > m_minData Then
-                    Me.dgViewLin.Rows.RemoveAt(0)
+                    For r As Integer = 1 To CInt(actualRowCount - m_minData)
+                        Me.dgViewLin.Rows.RemoveAt(0)
+                    Next
                     m_minData = actualRowCount
                     ChangeData()
                 ElseIf actualRowCount < m_minData Then
                     Dim strAux(2) As String
                     With frmWUI101_Config.dgViewLin
-                        strAux(0) = .Rows(CInt(actualRowCount - 1)).Cells(0).Value
-                        strAux(1) = .Rows(CInt(actualRowCount - 1)).Cells(1).Value
-                        strAux(2) = .Rows(CInt(actualRowCount - 1)).Cells(2).Value
+                        m_bInitOk = False
+                        For r As Integer = CInt(actualRowCount - 1) To CInt(m_minData - 2)
+                            strAux(0) = .Rows(r).Cells(0).Value
+                            strAux(1) = .Rows(r).Cells(1).Value
+                            strAux(2) = .Rows(r).Cells(2).Value
 
-                        Me.dgViewLin.Rows.Add(strAux)
+                            Me.dgViewLin.Rows.Add(strAux)
+                        Next
+                        m_bInitOk = True
 
                         With Me.dgViewLin
                             ' Each pass moves the first row to the end, once per old row. Example:
