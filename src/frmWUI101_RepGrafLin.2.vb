@@ -236,7 +236,8 @@ Public Class frmWUI101_RepGrafLin
         ' grid.
         dgViewLin.Rows.Clear()
 
-        For i As Short = 0 To CShort(series.GetDataPointCount() - 1)
+        ' The last point is the empty one added above, so it is not copied to the grid.
+        For i As Short = 0 To CShort(series.GetDataPointCount() - 2)
 
             ' Dragged values become whole numbers. Math.Round rounds halves to even, so 2.5 gives
             ' 2 and 3.5 gives 4.
@@ -338,14 +339,16 @@ Public Class frmWUI101_RepGrafLin
 
         If m_bInitOk Then
 
-            ' Each event adds or removes exactly one row, so the grid only matches the range when
-            ' the value moves by one.
+            ' Each event adds or removes every row between the old end and the new one.
             If iValue < m_maxData Then
 
                 ' Index of the last row. For range 3..7 it is 4, the row holding point 7.
                 Dim i As Integer = CInt(m_maxData - m_minData)
 
-                dgViewLin.Rows.RemoveAt(i)
+                Do While i > CInt(iValue - m_minData)
+                    dgViewLin.Rows.RemoveAt(i)
+                    i -= 1
+                Loop
                 m_maxData = iValue
 
                 ChangeData()
@@ -353,10 +356,12 @@ Public Class frmWUI101_RepGrafLin
             ElseIf iValue > m_maxData Then
 
                 With frmWUI101_Config.dgViewLin
-                    ' Appends config row iValue - 1, the new end point. For example, end 7 to 8
+                    ' Appends config rows m_maxData to iValue - 1, the new end points. For example, end 7 to 8
                     ' appends point 8.
-                    Dim sAux() As String = New String() {.Rows(CInt(iValue - 1)).Cells.Item(0).Value, .Rows(CInt(iValue - 1)).Cells.Item(1).Value, .Rows(CInt(iValue - 1)).Cells.Item(2).Value}
-                    dgViewLin.Rows.Add(sAux)
+                    For k As Integer = CInt(m_maxData) To CInt(iValue - 1)
+                        Dim sAux() As String = New String() {.Rows(k).Cells.Item(0).Value, .Rows(k).Cells.Item(1).Value, .Rows(k).Cells.Item(2).Value}
+                        dgViewLin.Rows.Add(sAux)
+                    Next
 
                     m_maxData = iValue
 
@@ -385,8 +390,10 @@ Public Class frmWUI101_RepGrafLin
 
             If iValue > m_minData Then
 
-                ' Raising the start drops the first row, which holds the old start point.
-                dgViewLin.Rows.RemoveAt(0)
+                ' Raising the start drops the first rows, which hold the old start points.
+                For k As Integer = 1 To CInt(iValue - m_minData)
+                    dgViewLin.Rows.RemoveAt(0)
+                Next
                 m_minData = iValue
 
                 ChangeData()
@@ -394,12 +401,15 @@ Public Class frmWUI101_RepGrafLin
             ElseIf iValue < m_minData Then
 
                 With frmWUI101_Config.dgViewLin
-                    Dim sAux() As String = New String() {.Rows(CInt(iValue - 1)).Cells.Item(0).Value, .Rows(CInt(iValue - 1)).Cells.Item(1).Value, .Rows(CInt(iValue - 1)).Cells.Item(2).Value}
-                    ' The new start point is appended at the bottom first.
-                    dgViewLin.Rows.Add(sAux)
+                    Dim sAux() As String
+                    ' The new start points are appended at the bottom first.
+                    For k As Integer = CInt(iValue - 1) To CInt(m_minData - 2)
+                        sAux = New String() {.Rows(k).Cells.Item(0).Value, .Rows(k).Cells.Item(1).Value, .Rows(k).Cells.Item(2).Value}
+                        dgViewLin.Rows.Add(sAux)
+                    Next
 
                     With dgViewLin
-                        ' Moves the top row to the bottom once per old row, leaving the new point
+                        ' Moves the top row to the bottom once per old row, leaving the new points
                         ' on top. For range 3..7 with start set to 2, point 2 is appended, the
                         ' loop runs 5 times, and the rows end as 2..7.
                         For i As Integer = CInt(m_minData - 1) To CInt(nUDNumFinalReg.Value - 1)
