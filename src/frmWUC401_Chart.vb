@@ -310,19 +310,20 @@ Public Class frmWUC401_Chart
                 MaskedTextBox1.Text = TimeSerial((timeFinal - timeInicial).Hours, (timeFinal - timeInicial).Minutes, (timeFinal - timeInicial).Seconds)
 
                 Dim dbConn As DAO.Database
-                Dim rs As DAO.Recordset
+                Dim rs As DAO.Recordset = Nothing
                 Dim sql As String
 
                 Dim MinIndex As Integer = 0
                 Dim strNomeEQUI As String = ""
                 Call Sub_GetIDandNomeEqui(MinIndex, strNomeEQUI)
-                Dim strFDT As String = timeInicial.ToString()
-                Dim strFDF As String = timeFinal.ToString()
+                Dim strFDT As String = timeInicial.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
+                Dim strFDF As String = timeFinal.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
 
                 timeInicial = CType(Format(timeInicial, "dd/MM/yy HH:mm:ss"), Date)
                 timeFinal = CType(Format(timeFinal, "dd/MM/yy HH:mm:ss"), Date)
 
                 dbConn = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+                Try
 
                 ' Rows come newest first, so the first row of the recordset is the latest reading
                 ' within the page.
@@ -364,8 +365,10 @@ Public Class frmWUC401_Chart
                     txtTAMB.Text = temp8
                 Else
                 End If
-                rs.Close()
+                Finally
+                If rs IsNot Nothing Then rs.Close()
                 dbConn.Close()
+                End Try
             End If
         Catch ex As Exception
             MsgBox("Erro ao acessar base de dados.", vbCritical)
@@ -464,8 +467,8 @@ Public Class frmWUC401_Chart
     ''' <summary>
     ''' Appends one reading to the history table, updates the value boxes, and then either redraws
     ''' the chart or only refreshes it, depending on chkScroll. Any failure jumps to ErrorHandler,
-    ''' which only prints the message. In that case the chart and the form-show flags are not
-    ''' touched for this reading.
+    ''' which prints the message and closes the history file. In that case the chart and the
+    ''' form-show flags are not touched for this reading.
     ''' </summary>
     Public Function FunblnUpdateChartWUC401(ByVal pblnErrorLeitura As Boolean) As Boolean
         Dim strSql As String = ""
@@ -480,8 +483,8 @@ Public Class frmWUC401_Chart
         Call Sub_GetIDandNomeEqui(MinIndex, strNomeEQUI)
         Dim intIndex As Integer = 0
 
-        Dim dbConn As DAO.Database
-        Dim rs As DAO.Recordset
+        Dim dbConn As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
         '
         dbConn = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
         ' Same table as the _Grafico queries; Access table names ignore case.
@@ -623,9 +626,15 @@ Public Class frmWUC401_Chart
             frmMain.tmrFormShow.Interval = 12
             frmMain.tmrFormShow.Enabled = True
         End If
+        FunblnUpdateChartWUC401 = True
         Exit Function
 ErrorHandler:
         Debug.Print(Err.Description)
+        Resume Fecha
+Fecha:
+        On Error Resume Next
+        If Not rs Is Nothing Then rs.Close()
+        If Not dbConn Is Nothing Then dbConn.Close()
         Exit Function
     End Function
 
@@ -805,6 +814,10 @@ ErrorHandler:
             NlineEAI3.Values.FillFromDataTable(DataTable, "EAI3")
             NlineEAI3.XValues.Clear()
             NlineEAI3.XValues.FillFromDataTable(DataTable, "Date_Time")
+            NlineEAI7.Values.Clear()
+            NlineEAI7.Values.FillFromDataTable(DataTable, "EAI7")
+            NlineEAI7.XValues.Clear()
+            NlineEAI7.XValues.FillFromDataTable(DataTable, "Date_Time")
             NlineTAMB.Values.Clear()
             NlineTAMB.Values.FillFromDataTable(DataTable, "TAMB")
             NlineTAMB.XValues.Clear()
@@ -827,7 +840,7 @@ ErrorHandler:
 
             Me.MostrarMarcador_Valor(Me.NlineEAI2, False, False)
             NlineEAI2.DisplayOnAxis(StandardAxis.PrimaryY, False)
-            NlineEAI2.DisplayOnAxis(StandardAxis.SecondaryY, False)
+            NlineEAI2.DisplayOnAxis(StandardAxis.SecondaryY, True)
 
             Me.MostrarMarcador_Valor(Me.NlineEAI3, False, False)
             NlineEAI3.DisplayOnAxis(StandardAxis.PrimaryY, False)
