@@ -402,4 +402,30 @@ Public Class WUC401Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Chart: with scrolling on, moving the scroll bar fills the value boxes from the newest row of
+    ''' the page, also on a day of month up to 12 under the day-first regional setting.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_ScrollShowsTheNewestRowOfThePage()
+        Dim strArquivo As String = Mod_General.gstrAppPathDB & "TesteWUC401s.his"
+        If IO.File.Exists(strArquivo) Then IO.File.Delete(strArquivo)
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
+        Mod_DataBase.ModSub_CopiaTabela("WUC401_Grafico", gdbTrab, objHistorico, Mod_General.gstrAppPathDB, "TesteWUC401s.his", "WUC401_Grafico")
+        objHistorico.Execute("INSERT INTO [WUC401_Grafico] ([Index], IndexTotal, Date_Time, EAI1) VALUES (1, 1, #03/05/2026 10:00:00#, 11)")
+        objHistorico.Execute("INSERT INTO [WUC401_Grafico] ([Index], IndexTotal, Date_Time, EAI1) VALUES (2, 2, #03/05/2026 10:00:10#, 42)")
+        objHistorico.Close()
+        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
+
+        Dim objTela As frmWUC401_Chart = Garravel.My.MyProject.Forms.frmWUC401_Chart
+        Try
+            objTela.Show()
+            objTela.chkScroll.Checked = True
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.ChartControl.Charts(0).Axis(Global.Nevron.Chart.StandardAxis.Bottom).ScrollBar.Value = 1))
+            Assert.Equal("42", objTela.txtUniversal.Text)
+        Finally
+            objTela.Close()
+        End Try
+    End Sub
+
 End Class
