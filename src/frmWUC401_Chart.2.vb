@@ -317,7 +317,7 @@ Public Class frmWUC401_Chart
                 MaskedTextBox1.Text = TimeSerial((datatimefinal - tempdatatimeinicial).Hours, (datatimefinal - tempdatatimeinicial).Minutes, (datatimefinal - tempdatatimeinicial).Seconds)
 
 
-                Dim rs As Recordset
+                Dim rs As Recordset = Nothing
                 Dim dbs As Database
                 Dim varConn As String
                 Dim intTipoEquip As Integer = 0
@@ -331,15 +331,16 @@ Public Class frmWUC401_Chart
 
                 Call Sub_GetIDandNomeEqui(intTipoEquip, strNomeEquip)
 
-                ' These strings go between # delimiters as Jet date literals. ToString writes them
-                ' in the current culture's format.
-                strStartTime = tempdatatimeinicial.ToString
-                strEndTime = datatimefinal.ToString
+                ' These strings go between # delimiters as Jet date literals. They are written in
+                ' the month/day/year form that Jet reads, whatever the current culture.
+                strStartTime = tempdatatimeinicial.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
+                strEndTime = datatimefinal.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
 
                 tempdatatimeinicial = CDate(Format(tempdatatimeinicial, "dd/MM/yy HH:mm:ss"))
                 datatimefinal = CDate(Format(datatimefinal, "dd/MM/yy HH:mm:ss"))
 
                 dbs = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+                Try
 
                 ' DESC order puts the newest row of the page first, which MoveFirst then reads.
                 varConn = "SELECT * FROM [" & strNomeEquip & "_Grafico] WHERE (Date_Time BETWEEN #" & strStartTime & "# and #" & strEndTime & _
@@ -397,8 +398,10 @@ Public Class frmWUC401_Chart
                     txtTAMB.Text = TAMB
 
                 End If
-                rs.Close()
+                Finally
+                If rs IsNot Nothing Then rs.Close()
                 dbs.Close()
+                End Try
 
             End If
         Catch exp As Exception
@@ -522,10 +525,11 @@ Public Class frmWUC401_Chart
             ' holds samples and the _Modbus table holds live values.
             Call Sub_GetIDandNomeEqui(intTipoEquip, strNomeEquip)
             intIndex = 0
-            Dim rs As Recordset
+            Dim rs As Recordset = Nothing
             Dim dbs As Database
 
             dbs = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            Try
 
             strSQL = "SELECT * FROM " & "[" & strNomeEquip & "_grafico]" & " ORDER BY IndexTotal ASC;"
             rs = dbs.OpenRecordset(strSQL, RecordsetTypeEnum.dbOpenDynaset)
@@ -609,8 +613,10 @@ Public Class frmWUC401_Chart
             rs.Fields("Tipo_Equip").Value = intTipoEquip
 
             rs.Update(1, False)
-            rs.Close()
-            dbs.Close()
+            Finally
+                If rs IsNot Nothing Then rs.Close()
+                dbs.Close()
+            End Try
 
             ' While scrolling is on, new rows are saved but the series are not reloaded, so the
             ' page being browsed stays still. With scrolling off, the whole table is reloaded and
@@ -903,6 +909,11 @@ Public Class frmWUC401_Chart
             NlineEAI3.XValues.Clear()
             NlineEAI3.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI7.Values.Clear()
+            NlineEAI7.Values.FillFromDataTable(dataTable, "EAI7")
+            NlineEAI7.XValues.Clear()
+            NlineEAI7.XValues.FillFromDataTable(dataTable, "Date_Time")
+
             NlineTAMB.Values.Clear()
             NlineTAMB.Values.FillFromDataTable(dataTable, "TAMB")
             NlineTAMB.XValues.Clear()
@@ -920,7 +931,7 @@ Public Class frmWUC401_Chart
 
             MostrarMarcador_Valor(Me.NlineEAI2, False, False)
             NlineEAI2.DisplayOnAxis(StandardAxis.PrimaryY, False)
-            NlineEAI2.DisplayOnAxis(StandardAxis.SecondaryY, False)
+            NlineEAI2.DisplayOnAxis(StandardAxis.SecondaryY, True)
 
             MostrarMarcador_Valor(Me.NlineEAI3, False, False)
             NlineEAI3.DisplayOnAxis(StandardAxis.PrimaryY, False)
