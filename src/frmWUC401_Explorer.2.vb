@@ -173,7 +173,7 @@ Public Class frmWUC401_Explorer
                 End If
 
             ElseIf e.Node.Name = "nVizualizarStatus" Then
-                If Not MGE_CheckIsFormOpened("frmWMB101_MonitoraStatus") Then
+                If Not MGE_CheckIsFormOpened("frmWUC401_MonitoraStatus") Then
                     ' Bit 0 of gintOnLineStatus set means the form is not shown here; only the
                     ' request flag is raised.
                     If gintOnLineStatus And 1 Then
@@ -421,8 +421,8 @@ Public Class frmWUC401_Explorer
                     mnuParar.Enabled = False
                 End If
             Else
-                ' Any other node hides every item of the menu. The Animação branch makes them
-                ' visible again.
+                ' Any other node hides every item of the menu. The Animação and Tela branches make
+                ' them visible again.
                 Sub_HabilitaDesabilitaMenuPopUp(False)
             End If
 
