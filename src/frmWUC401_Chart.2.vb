@@ -702,6 +702,7 @@ Public Class frmWUC401_Chart
                 frmMain.tmrFormShow.Enabled = True
 
             End If
+            FunblnUpdateChartWUC401 = True
 
 
         Catch ex As Exception
