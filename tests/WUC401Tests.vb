@@ -428,4 +428,28 @@ Public Class WUC401Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Config: with TR01 holding output 1 at 4-20 mA, reference 0, and output 2 at code 1, choosing
+    ''' 0-20 mA for output 1 marks the file as changed.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_Output1RangeChangeMarksTheFileWithOutput2Set()
+        DefineValor("WUC401_Config", "TR01", 18)
+        Dim objTela As frmWUC401_Config = Garravel.My.MyProject.Forms.frmWUC401_Config
+        Try
+            objTela.Show()
+            Assert.Equal(1, objTela.cmbTRFaixaS1.SelectedIndex)
+            gobjFileStatus.FileOpened = True
+            Garravel.My.MyProject.Forms.frmMain.Sub_IndicarMudanca(False)
+            objTela.tabWUC401.SelectedTab = objTela.tabRetrans
+            objTela.Activate()
+            objTela.cmbTRFaixaS1.Focus()
+            Assert.True(objTela.cmbTRFaixaS1.Focused)
+            objTela.cmbTRFaixaS1.SelectedIndex = 0
+            Assert.True(gobjFileStatus.Modified)
+        Finally
+            objTela.Close()
+        End Try
+    End Sub
+
 End Class
