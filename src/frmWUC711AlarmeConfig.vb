@@ -1423,15 +1423,16 @@ Erro_Carregar_grdWUC711_alarme:
             ' Set point limits follow the engineering range just set above, so this must stay
             ' after the IndMax and IndMin updates. A set point outside that range is reset to the
             ' minimum indication.
+            Dim decSetPoint As Decimal = fUpDowSetPoint(mintIndexAlarme).Value
             fUpDowSetPoint(mintIndexAlarme).Maximum = nUpDowIndMax.Value
             fUpDowSetPoint(mintIndexAlarme).Minimum = nUpDowIndMin.Value
             fUpDowSetPoint(mintIndexAlarme).Increment = sngPassoSetpt
             fUpDowSetPoint(mintIndexAlarme).DecimalPlaces = intMaxNumDecimals
 
-            If (fUpDowSetPoint(mintIndexAlarme).Value / decFator) > nUpDowIndMax.Value Or (fUpDowSetPoint(mintIndexAlarme).Value / decFator) < nUpDowIndMin.Value Then
+            If (decSetPoint / decFator) > nUpDowIndMax.Value Or (decSetPoint / decFator) < nUpDowIndMin.Value Then
                 fUpDowSetPoint(mintIndexAlarme).Value = nUpDowIndMin.Value
             Else
-                fUpDowSetPoint(mintIndexAlarme).Value = fUpDowSetPoint(mintIndexAlarme).Value / decFator
+                fUpDowSetPoint(mintIndexAlarme).Value = decSetPoint / decFator
             End If
 
         Next mintIndexAlarme
