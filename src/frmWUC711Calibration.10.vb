@@ -288,6 +288,7 @@ Partial Public Class frmWUC711Calibration
                 ReDim fstrDwlFileDefaultDM(0)
 
                 FileOpen(fnum, pathArquivo, OpenMode.Input)
+                Try
                 Do Until EOF(fnum)
                     tempData = LineInput(fnum)
                     Dim lenTempData As Integer = Len(tempData)
@@ -309,7 +310,9 @@ Partial Public Class frmWUC711Calibration
                         ReDim Preserve fstrDwlFileDefaultDM(fstrDwlFileDefaultDM.GetUpperBound(0) + 1)
                     End If
                 Loop
+                Finally
                 FileClose(fnum)
+                End Try
             End If
 
             ' pathArquivo stays empty when the dialog is cancelled, so a cancel disables Download
@@ -322,6 +325,8 @@ Partial Public Class frmWUC711Calibration
 
         Catch ex As Exception
             cmdDownload.Enabled = False
+            txtPathArquivoCal.Text = ""
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
 
     End Sub
@@ -498,8 +503,8 @@ Leave_Function:
             Case 1
 
             Case 2
-                ' On the third tab, Download is enabled whenever a path is shown, whether or not
-                ' that path was loaded successfully.
+                ' On the third tab, Download is enabled whenever a path is shown; a file that
+                ' failed to load leaves no path.
                 If txtPathArquivoCal.Text.Length > 0 Then
                     cmdDownload.Enabled = True
                 Else
