@@ -579,9 +579,8 @@ Partial Public Class frmWUC711Calibration
 
                 ' The setpoint is sent in tenths as a 16-bit value, high byte first. For example,
                 ' "25.3" gives 253, sent as Chr(0) + Chr(253), and "100" gives 1000, sent as
-                ' Chr(3) + Chr(232). The split yields two single bytes only while entDM is 0 to
-                ' 65535, which means inputs from 0.0 to 6553.5.
-                entDM = CInt(CSng(txtPT100_1Temp_In.Text) * 10)
+                ' Chr(3) + Chr(232). A negative setpoint goes as its 16-bit two's complement.
+                entDM = CInt(CSng(txtPT100_1Temp_In.Text) * 10) And &HFFFF
                 entrada = Chr(entDM \ 256) + Chr(entDM Mod 256)
             Else
                 MsgBox(GetStrings(&HFA + gintLanguage), MsgBoxStyle.Exclamation)
