@@ -785,7 +785,7 @@ Partial Public Class frmWUC711Calibration
                 txtZeroCorrente_20mA_C1.Text = pintValor / 100
 
 
-                If pintValorAD < 2 Or pintValorAD > 24 Then
+                If pintValorAD < intADLimiteMinimo Or pintValorAD > intADLimiteMaximo Then
                     txtZeroCorrenteAD_20mA_C1.BackColor = DefColorError
                 Else
                     txtZeroCorrenteAD_20mA_C1.BackColor = DefColorOK
