@@ -706,7 +706,7 @@ Partial Public Class frmWUC711Calibration
                 txtZeroPT100AD_C1.Text = pintValorAD
 
             Case 31
-                sngErro = pintValor
+                sngErro = 620 - pintValor / 100
                 If sngErro > 0.05 Or sngErro < -0.05 Then
                     txtSpanPT100_620mV.BackColor = DefColorError
                 Else
