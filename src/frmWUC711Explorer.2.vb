@@ -233,7 +233,7 @@ Public Class frmWUC711Explorer
                 lintindex = frmWUC711AlarmeConfig.fintCanal
 
                 If frmWUC711AlarmeConfig.FunBlnSalvarBDDadosCanal(lintindex) = False Then
-                    MsgBox("Não foi possível salvar os dados do canal: " & lntNode.Index, MsgBoxStyle.Critical)
+                    MsgBox("Não foi possível salvar os dados do canal: " & lintindex, MsgBoxStyle.Critical)
                 End If
             End If
 
@@ -257,7 +257,7 @@ Public Class frmWUC711Explorer
                         ' and is channel 3.
                         lintindex = lntNode.Index + 1
                         If frmWUC711AlarmeConfig.FunBlnSalvarBDDadosCanal(lintindex) = False Then
-                            MsgBox("Não foi possível salvar os dados do canal: " & lntNode.Index, MsgBoxStyle.Critical)
+                            MsgBox("Não foi possível salvar os dados do canal: " & lintindex, MsgBoxStyle.Critical)
                         End If
                     End If
                 End If
@@ -400,7 +400,7 @@ Public Class frmWUC711Explorer
                         ' values from the database.
                         If MGE_CheckIsFormOpened("frmWUC711AlarmeConfig") Then
                             If frmWUC711AlarmeConfig.FunBlnSalvarBDDadosCanal(lintCanal) = False Then
-                                MsgBox("Não foi possível salvar os dados do canal: " & lntNewNode.Index, MsgBoxStyle.Critical)
+                                MsgBox("Não foi possível salvar os dados do canal: " & lintCanal, MsgBoxStyle.Critical)
                             End If
                         End If
 
@@ -489,14 +489,14 @@ Public Class frmWUC711Explorer
         End If
     End Sub
     ''' <summary>
-    ''' Sets Visible on every item of MnuWUC711_CopyPaste to pblnControl.
+    ''' Sets Visible on every item of the given menu to pblnControl.
     ''' </summary>
     Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal MnuWUC711_Animation As Object, ByVal pblnControl As Boolean)
         Dim lintCount As Integer = 0
 
 
-        For lintCount = 0 To (MnuWUC711_CopyPaste.Items.Count - 1)
-            MnuWUC711_CopyPaste.Items(lintCount).Visible = pblnControl
+        For lintCount = 0 To (MnuWUC711_Animation.Items.Count - 1)
+            MnuWUC711_Animation.Items(lintCount).Visible = pblnControl
         Next
 
     End Sub
