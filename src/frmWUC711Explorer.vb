@@ -230,7 +230,7 @@ Public Class frmWUC711Explorer
             Dim intCanal As Integer = frmWUC711AlarmeConfig.fintCanal
             Dim blnResult As Boolean = frmWUC711AlarmeConfig.FunBlnSalvarBDDadosCanal(intCanal)
             If blnResult = False Then
-                MsgBox("Não foi possível salvar os dados do canal: " & tnNode.Index, MsgBoxStyle.Critical)
+                MsgBox("Não foi possível salvar os dados do canal: " & intCanal, MsgBoxStyle.Critical)
             End If
         End If
 
@@ -250,7 +250,7 @@ Public Class frmWUC711Explorer
                         Dim intActual As Integer = tnNode.Index + 1
                         Dim blnResult As Boolean = frmWUC711AlarmeConfig.FunBlnSalvarBDDadosCanal(intActual)
                         If blnResult = False Then
-                            MsgBox("Não foi possível salvar os dados do canal: " & tnNode.Index, MsgBoxStyle.Critical)
+                            MsgBox("Não foi possível salvar os dados do canal: " & intActual, MsgBoxStyle.Critical)
                         End If
                     Else
                         Exit Sub
@@ -387,14 +387,14 @@ Public Class frmWUC711Explorer
             intCanal1 = intCanal1 + 1
             With frmWUC711AlarmeConfig
                 If IsNothing(tnCurrentNodeParent) = False Then
-                    If (tnParent.Name = "nCConfig") Or (tnNode.Name = "nCConfig") Then
+                    If (IsNothing(tnParent) = False AndAlso tnParent.Name = "nCConfig") Or (tnNode.Name = "nCConfig") Then
                         Call Sub_HabilitaDesabilitaMenuPopUp(MnuWUC711_CopyPaste, True)
                         If MGE_CheckIsFormOpened("frmWUC711AlarmeConfig") = True Then
                             ' Saves the selected channel before offering copy, so a later paste
                             ' reads the current values from the database.
                             Dim blnResult As Boolean = frmWUC711AlarmeConfig.FunBlnSalvarBDDadosCanal(intCanal1)
                             If blnResult = False Then
-                                MsgBox("Não foi possível salvar os dados do canal: " & tnCurrentNode.Index, MsgBoxStyle.Critical)
+                                MsgBox("Não foi possível salvar os dados do canal: " & intCanal1, MsgBoxStyle.Critical)
                             End If
                         End If
                         ' Menu texts come from GetStrings with gintLanguage added to the string
@@ -480,13 +480,13 @@ Public Class frmWUC711Explorer
     End Sub
 
     ''' <summary>
-    ''' Sets Visible on every item of MnuWUC711_CopyPaste to pblnControl.
+    ''' Sets Visible on every item of the given menu to pblnControl.
     ''' </summary>
     Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal MnuWUC711_Animation As Object, ByVal pblnControl As Boolean)
 
         Dim intCont As Integer = 0
-        For intCont = 0 To MnuWUC711_CopyPaste.Items.Count - 1
-            MnuWUC711_CopyPaste.Items(intCont).Visible = pblnControl
+        For intCont = 0 To MnuWUC711_Animation.Items.Count - 1
+            MnuWUC711_Animation.Items(intCont).Visible = pblnControl
         Next
     End Sub
 
