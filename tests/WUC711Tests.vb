@@ -563,4 +563,51 @@ Public Class WUC711Tests
         If objErro IsNot Nothing Then Throw New Exception(objErro.Message, objErro)
     End Sub
 
+    ''' <summary>
+    ''' Channel configuration: a decimal point change moves the point of the offset the box shows,
+    ''' to fewer places as to more: 250.00 becomes 25000, then 25.000.
+    ''' </summary>
+    <Fact>
+    Public Sub AlarmeConfig_WUC711_DecimalPointChangeMovesTheOffsetsPoint()
+        Dim lstOffset As New List(Of Decimal)
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
+                Mod_General.gintFlagControl = 0
+                Dim objTela As frmWUC711AlarmeConfig = Garravel.My.MyProject.Forms.frmWUC711AlarmeConfig
+                objTela.Show()
+                objTela.FunBlnGetBDDadosCanal(3)
+                objTela.cmbTipoSensor.SelectedIndex = 13   ' 4 a 20 mA: -30000..30000
+                objTela.cmbPontoDecimal.SelectedIndex = 2
+                objTela.nUpDowOffSet.Value = 250
+                For Each intPonto As Integer In {0, 3}
+                    objTela.cmbPontoDecimal.SelectedIndex = intPonto
+                    lstOffset.Add(objTela.nUpDowOffSet.Value)
+                Next
+                objTela.Close()
+            End Sub)
+
+        Assert.Equal({25000D, 25D}, lstOffset)
+    End Sub
+
+    ''' <summary>
+    ''' Explorer: a right click on a channel while the model's node is selected shows no error.
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_WUC711_RightClickOnAChannelWithTheModelSelected()
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
+                Mod_General.gintFlagControl = 1
+                Dim objTela As frmWUC711Explorer = Garravel.My.MyProject.Forms.frmWUC711Explorer
+                objTela.Show()
+                Dim objModelo As TreeNode = objTela.trwWUC711Config.Nodes(0)
+                objTela.trwWUC711Config.SelectedNode = objModelo
+                ' The tree raises NodeMouseClick as a right click on Canal 3 does.
+                GetType(TreeView).GetMethod("OnNodeMouseClick", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(objTela.trwWUC711Config,
+                    New Object() {New TreeNodeMouseClickEventArgs(objModelo.Nodes(0).Nodes(2), MouseButtons.Right, 1, 0, 0)})
+                Assert.Same(objModelo, objTela.trwWUC711Config.SelectedNode)
+            End Sub)
+    End Sub
+
 End Class
