@@ -680,6 +680,8 @@ ERROR_TRAP:
         frmMain.sbStatusBar_Panel3.Visible = False
 
         Application.UseWaitCursor = False
+        ' Only the AD logger fails after the reading; its error is shown and the reading still counts.
+        If blnReturn Then MsgBox(Err.Description, MsgBoxStyle.Information)
         Return blnReturn
 
     End Function
