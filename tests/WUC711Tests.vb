@@ -610,4 +610,38 @@ Public Class WUC711Tests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Calibration: the PT100 620 mV span that the device reads back at 620.00 mV is shown as right.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibration_WUC711_PT100SpanReadBackAtItsNominalIsShownRight()
+        Dim objCor As System.Drawing.Color
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
+                Mod_General.gintSenhaCalibWUI211 = 1000
+                Mod_Comm.gblnIsCommPolling.IsCommPoll = False
+                ReDim Mod_Comm.gAsyncCmmdSend(0)
+                Mod_Comm.gintOnLineStatus = 1
+                Try
+                    ' 620.00 mV (62000) at AD 17864.
+                    ComDispositivo(Function(q) Left(q, 5) & ChrW(&HF2) & ChrW(&H30) & ChrW(&H45) & ChrW(&HC8),
+                        Sub()
+                            Dim objTela As frmWUC711Calibration = Garravel.My.MyProject.Forms.frmWUC711Calibration
+                            objTela.Show()
+                            ' The button's own click handler, as in Calibration_WUC711_SpanOfAChannelShowsTheValueReadBack.
+                            objTela.GetType().GetMethod("cmdSpanPT100_620mV_Click", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(objTela, New Object() {objTela.cmdSpanPT100_620mV, EventArgs.Empty})
+                            Dim objComando As Mod_Comm.gtypOnLineAsyncStructure = Mod_Comm.gAsyncCmmdSend(UBound(Mod_Comm.gAsyncCmmdSend))
+                            Mod_Comm.MDOSub_OnlineCmdAssincrono(objComando.CommandIndex, objComando.Buffer, objComando.TimeOut)
+                            objCor = objTela.txtSpanPT100_620mV.BackColor
+                            objTela.Close()
+                        End Sub)
+                Finally
+                    Mod_Comm.gintOnLineStatus = 0
+                End Try
+            End Sub)
+
+        Assert.Equal(Mod_General.DefColorOK, objCor)
+    End Sub
+
 End Class
