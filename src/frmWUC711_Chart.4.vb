@@ -34,6 +34,7 @@ Partial Public Class frmWUC711_Chart
         ' picker values written during the scroll do not build a new paging view. It is cleared at
         ' the end of this handler.
         fblnCameFromScroll = True
+        Try
         ShowSeriesChart()
         UpdatePreviewChart()
         ' The history lookup runs only when the fourth tool entry is selected. In every other mode
@@ -61,6 +62,7 @@ Partial Public Class frmWUC711_Chart
             lqdfQuery.Parameters("pSequencia").Value = gstructDadosTrend.sintHistoricoSequencia
             lqdfQuery.Parameters("pDateTimeText").Value = ldateDataHora.ToString
             ldbarRecordset = lqdfQuery.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset)
+            Try
 
             ' When no row matches, every text box keeps its previous value.
             If Not ldbarRecordset.EOF Then
@@ -86,10 +88,12 @@ Partial Public Class frmWUC711_Chart
                 Next lintI
             End If
 
+            Finally
             ldbarRecordset.Close()
             lqdfQuery.Close()
             ' Fecha  à base de dados
             ldbaDatabase.Close()
+            End Try
         End If
 
         ' The cursor value is also an OLE Automation date.
@@ -97,7 +101,9 @@ Partial Public Class frmWUC711_Chart
         ' For example, 12.34567 shows as 12.346.
         Me.YAxisTextBox.Text = Math.Round(Me.m_VerticalAxisCursor.Value, 3).ToString
 
+        Finally
         fblnCameFromScroll = False
+        End Try
     End Sub
 
     ''' <summary>
