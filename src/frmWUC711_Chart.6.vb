@@ -92,7 +92,7 @@ Partial Public Class frmWUC711_Chart
                 If intCont <> 17 Then
                     rs.Fields("Canal_" & intCont).Value = 0
                 Else
-                    rs.Fields("TAMB").Value = 0
+                    rs.Fields("TempAmbiente").Value = 0
                 End If
 
             Else
@@ -144,7 +144,9 @@ Partial Public Class frmWUC711_Chart
         ' discard it.
         rs.Update()
         rs.Close()
+        rs = Nothing
         db.Close()
+        db = Nothing
 
         '
         'Repassando os Dados do BD para o Gráfico
@@ -257,10 +259,14 @@ Partial Public Class frmWUC711_Chart
 
         End If
 
+        FunblnUpdateChartWUC711 = True
+
 ' Reached on every call, either after the last step or on the first runtime error, which skips
 ' every step after it.
 L_Erro:
         Debug.Print(Err.Description)
+        If Not rs Is Nothing Then rs.Close()
+        If Not db Is Nothing Then db.Close()
 
     End Function
 
