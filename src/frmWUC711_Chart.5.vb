@@ -316,10 +316,9 @@ Partial Public Class frmWUC711_Chart
             Me.dtpTimeFinal.Value = dtFinal
             Me.dtpDataFinal.Value = dtFinal
             fblnControlChart = False
-            ' The span always equals the chosen period, but only its hours, minutes and seconds
-            ' reach TimeSerial, so whole days are dropped. For example, 90 minutes shows as
-            ' 01:30:00, while 2 days shows as 00:00:00.
-            Me.MaskedTextBox1.Text = VB.TimeSerial(dtFinal.Subtract(dtInicial2).Hours, dtFinal.Subtract(dtInicial2).Minutes, dtFinal.Subtract(dtInicial2).Seconds)
+            ' The span always equals the chosen period, whole days counted as hours. For example,
+            ' 90 minutes shows as 01:30:00, and 2 days as 48:00:00.
+            Me.MaskedTextBox1.Text = VB.Format(VB.Fix(dtFinal.Subtract(dtInicial2).TotalHours), "00") & ":" & VB.Format(dtFinal.Subtract(dtInicial2).Minutes, "00") & ":" & VB.Format(dtFinal.Subtract(dtInicial2).Seconds, "00")
             Me.chartControl.Refresh()
         Catch vException As System.IndexOutOfRangeException
             ' Exceptions are only written to the debug output, so the caller gets no sign that the
