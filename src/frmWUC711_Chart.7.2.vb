@@ -286,9 +286,9 @@ Partial Public Class frmWUC711_Chart
             dtpTimeFinal.Value = datetimeFinal
             dtpDataFinal.Value = datetimeFinal
 
-            ' Only the hours, minutes and seconds of the span are used. A session of 1 day 2 hours
-            ' 3 minutes therefore shows as 02:03:00.
-            MaskedTextBox1.Text = TimeSerial((datetimeFinal - datebaseTemp).Hours, (datetimeFinal - datebaseTemp).Minutes, (datetimeFinal - datebaseTemp).Seconds)
+            ' Whole days are counted as hours. A session of 1 day 2 hours 3 minutes therefore
+            ' shows as 26:03:00.
+            MaskedTextBox1.Text = Format(Fix((datetimeFinal - datebaseTemp).TotalHours), "00") & ":" & Format((datetimeFinal - datebaseTemp).Minutes, "00") & ":" & Format((datetimeFinal - datebaseTemp).Seconds, "00")
 
 
             ShowSeriesChart()
