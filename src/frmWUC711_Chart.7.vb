@@ -12,15 +12,14 @@ Partial Public Class frmWUC711_Chart
     ''' scroll bar, and the start, end and span fields.
     ''' </summary>
     Public Sub SubHistoricoWUC711Chart()
+        Dim lDAOConnection As New Data.OleDb.OleDbConnection
+        Dim lDAOComando As New Data.OleDb.OleDbCommand
+        Dim lDAODataAdapter As New Data.OleDb.OleDbDataAdapter
+        Dim ldataTable As Data.DataTable = Nothing
         Try
             ' Stays True while the pickers are assigned below and is reset before
             ' Sub_CheckFieldDate_Time_Text runs. Both Catch blocks also reset it.
             fblnControlChart = True
-
-            Dim lDAOConnection As New Data.OleDb.OleDbConnection
-            Dim lDAOComando As New Data.OleDb.OleDbCommand
-            Dim lDAODataAdapter As New Data.OleDb.OleDbDataAdapter
-            Dim ldataTable As Data.DataTable
 
             ' The database file path comes from gstructDadosTrend and is concatenated directly
             ' into the Jet connection string.
@@ -283,11 +282,6 @@ Partial Public Class frmWUC711_Chart
 
             chartControl.Refresh()
 
-            lDAOConnection.Dispose()
-            lDAOComando.Dispose()
-            lDAODataAdapter.Dispose()
-            ldataTable.Dispose()
-
             fblnControlChart = False
             ' Runs with fblnControlChart already False, after all pickers hold the loaded times.
             Sub_CheckFieldDate_Time_Text()
@@ -298,6 +292,11 @@ Partial Public Class frmWUC711_Chart
         Catch ex As Exception
             Debug.Print(ex.Message)
             fblnControlChart = False
+        Finally
+            lDAOConnection.Dispose()
+            lDAOComando.Dispose()
+            lDAODataAdapter.Dispose()
+            If ldataTable IsNot Nothing Then ldataTable.Dispose()
         End Try
 
     End Sub
