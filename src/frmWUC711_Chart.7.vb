@@ -273,9 +273,9 @@ Partial Public Class frmWUC711_Chart
             dtpDataFinal.Value = dataInicial
 
 
-            ' dataInicial - timeinicialSub equals diff. TimeSerial keeps only its hours, minutes
-            ' and seconds, so 1 day 02:03:04 is shown as 02:03:04.
-            MaskedTextBox1.Text = CStr(TimeSerial((dataInicial - timeinicialSub).Hours, (dataInicial - timeinicialSub).Minutes, (dataInicial - timeinicialSub).Seconds))
+            ' dataInicial - timeinicialSub equals diff. Whole days are counted as hours, so 1 day
+            ' 02:03:04 is shown as 26:03:04.
+            MaskedTextBox1.Text = Format(Fix((dataInicial - timeinicialSub).TotalHours), "00") & ":" & Format((dataInicial - timeinicialSub).Minutes, "00") & ":" & Format((dataInicial - timeinicialSub).Seconds, "00")
 
 
             ShowSeriesChart()
