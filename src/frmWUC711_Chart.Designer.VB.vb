@@ -53,18 +53,18 @@ Partial Public Class frmWUC711_Chart
         ' that column as text of 255 and copies Date_Time into it for every row, in IndexTotal
         ' order. Once the column exists nothing is done, so later rows are not filled here. Any
         ' error is shown.
+        '============================================================================================
+        '== Declarando variaveis
+        '============================================================================================
+        Dim MyDataBase As DAO.Database = Nothing 'Banco de dados
+        Dim MyRecordSet As DAO.Recordset = Nothing 'Tabela
+
         Try
 
             '============================================================================================
             '== Bota cursor de ampulheta
             '============================================================================================
             Application.UseWaitCursor = True
-
-            '============================================================================================
-            '== Declarando variaveis
-            '============================================================================================
-            Dim MyDataBase As DAO.Database 'Banco de dados
-            Dim MyRecordSet As DAO.Recordset 'Tabela
 
             '============================================================================================
             '== Abrindo o banco de dados
@@ -113,10 +113,6 @@ Partial Public Class frmWUC711_Chart
 
                 End If
 
-                MyRecordSet.Close()
-                MyDataBase.Close()
-
-
             End If
 
             ' The wait cursor is turned off on both the normal and the error path.
@@ -127,6 +123,9 @@ Partial Public Class frmWUC711_Chart
             Application.UseWaitCursor = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
 
+        Finally
+            If MyRecordSet IsNot Nothing Then MyRecordSet.Close()
+            If MyDataBase IsNot Nothing Then MyDataBase.Close()
         End Try
 
     End Sub
@@ -274,7 +273,7 @@ Partial Public Class frmWUC711_Chart
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                Case 3
+                Case 2
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkCyan_C3
 
@@ -283,7 +282,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 4
+                Case 3
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkGoldenrod_C4
 
@@ -292,7 +291,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 5
+                Case 4
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkGray_C5
 
@@ -301,7 +300,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 6
+                Case 5
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkGreen_C6
 
@@ -310,7 +309,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 7
+                Case 6
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkKhaki_C7
 
@@ -319,7 +318,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 8
+                Case 7
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkMagenta_C8
 
@@ -328,7 +327,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 9
+                Case 8
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkOrange_C9
 
@@ -337,7 +336,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 10
+                Case 9
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkRed_C10
 
@@ -346,7 +345,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 11
+                Case 10
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkSalmon_C11
 
@@ -355,7 +354,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 12
+                Case 11
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkSeaGreen_C12
 
@@ -364,7 +363,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 13
+                Case 12
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkTurquoise_C13
 
@@ -373,7 +372,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 14
+                Case 13
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkViolet_C14
 
@@ -382,7 +381,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 15
+                Case 14
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDeepPink_C15
 
@@ -391,7 +390,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 16
+                Case 15
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxLightBlue_C16
 
@@ -400,7 +399,7 @@ Partial Public Class frmWUC711_Chart
 
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 17
+                Case 16
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxMagenta_TEMP
 
