@@ -34,7 +34,7 @@ Partial Public Class frmWUC711_Chart
 
     Private Sub Sub_CheckFieldDate_Time_Text()
         Dim InxDateTime As Integer
-        Dim rsWUC711 As DAO.Recordset
+        Dim rsWUC711 As DAO.Recordset = Nothing
         Dim ObjWUC711 As DAO.Database = Nothing
         Dim Sql As String
         Try
@@ -63,14 +63,15 @@ Partial Public Class frmWUC711_Chart
                             .MoveLast()
                         End If
                     End With
-                    rsWUC711.Close()
-                    .Close()
                 End If
             End With
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If rsWUC711 IsNot Nothing Then rsWUC711.Close()
+            If ObjWUC711 IsNot Nothing Then ObjWUC711.Close()
         End Try
     End Sub
 
@@ -172,105 +173,105 @@ Partial Public Class frmWUC711_Chart
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                Case 3 'For EXT1 to "axDarkCyan_C3"), (CursorAxesComboBox.SelectedIndex = DARK_CYAN_PEN)
+                Case 2 'For EXT1 to "axDarkCyan_C3"), (CursorAxesComboBox.SelectedIndex = DARK_CYAN_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkCyan_C3
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 4 'For EXT2 to "axDarkGoldenrod_C4"), (CursorAxesComboBox.SelectedIndex = DARK_GOLDENROD_PEN)
+                Case 3 'For EXT2 to "axDarkGoldenrod_C4"), (CursorAxesComboBox.SelectedIndex = DARK_GOLDENROD_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkGoldenrod_C4
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 5 'For EXT3 to "axDarkGray_C5"), (CursorAxesComboBox.SelectedIndex = DARK_GRAY_PEN)
+                Case 4 'For EXT3 to "axDarkGray_C5"), (CursorAxesComboBox.SelectedIndex = DARK_GRAY_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkGray_C5
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 6 'For EXT4 to "axDarkGreen_C6"), (CursorAxesComboBox.SelectedIndex = DARK_GREEN_PEN)
+                Case 5 'For EXT4 to "axDarkGreen_C6"), (CursorAxesComboBox.SelectedIndex = DARK_GREEN_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkGreen_C6
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 7 'For EXT5 to "axDarkKhaki_C7"), (CursorAxesComboBox.SelectedIndex = DARK_KHAKI_PEN)
+                Case 6 'For EXT5 to "axDarkKhaki_C7"), (CursorAxesComboBox.SelectedIndex = DARK_KHAKI_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkKhaki_C7
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 8 'For EXT6 to "axDarkMagenta_C8"), (CursorAxesComboBox.SelectedIndex = DARK_MAGENTA_PEN)
+                Case 7 'For EXT6 to "axDarkMagenta_C8"), (CursorAxesComboBox.SelectedIndex = DARK_MAGENTA_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkMagenta_C8
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 9 'For EXT7 to "axDarkOrange_C9"), (CursorAxesComboBox.SelectedIndex = DARK_ORANGE_PEN)
+                Case 8 'For EXT7 to "axDarkOrange_C9"), (CursorAxesComboBox.SelectedIndex = DARK_ORANGE_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkOrange_C9
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 10 'For EXT8 to "axDarkRed_C10"), (CursorAxesComboBox.SelectedIndex = DARK_RED_PEN)
+                Case 9 'For EXT8 to "axDarkRed_C10"), (CursorAxesComboBox.SelectedIndex = DARK_RED_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkRed_C10
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 11 'For EXT9 to "axDarkSalmon_C11"), (CursorAxesComboBox.SelectedIndex = DARK_SALMON_PEN)
+                Case 10 'For EXT9 to "axDarkSalmon_C11"), (CursorAxesComboBox.SelectedIndex = DARK_SALMON_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkSalmon_C11
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 12 'For EXT10 to "axDarkSeaGreen_C12"), (CursorAxesComboBox.SelectedIndex = DARK_SEA_GREEN_PEN)
+                Case 11 'For EXT10 to "axDarkSeaGreen_C12"), (CursorAxesComboBox.SelectedIndex = DARK_SEA_GREEN_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkSeaGreen_C12
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 13 'For EXT11 to "axDarkTurquoise_C13"), (CursorAxesComboBox.SelectedIndex = DARK_TURQUOISE_PEN)
+                Case 12 'For EXT11 to "axDarkTurquoise_C13"), (CursorAxesComboBox.SelectedIndex = DARK_TURQUOISE_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkTurquoise_C13
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 14 'For EXT12 to axDarkViolet_C14"), (CursorAxesComboBox.SelectedIndex = DARK_VIOLET_PEN)
+                Case 13 'For EXT12 to axDarkViolet_C14"), (CursorAxesComboBox.SelectedIndex = DARK_VIOLET_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDarkViolet_C14
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 15 'For EXT13 to "axDeepPink_C15"), (CursorAxesComboBox.SelectedIndex = DEEP_PINK_PEN)
+                Case 14 'For EXT13 to "axDeepPink_C15"), (CursorAxesComboBox.SelectedIndex = DEEP_PINK_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxDeepPink_C15
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 16 'For EXT14 to "axLightBlue_C16"), (CursorAxesComboBox.SelectedIndex = LIGHT_BLUE_PEN)
+                Case 15 'For EXT14 to "axLightBlue_C16"), (CursorAxesComboBox.SelectedIndex = LIGHT_BLUE_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxLightBlue_C16
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                Case 17 'For EXT15 to "axMagenta_TEMP"), (CursorAxesComboBox.SelectedIndex = MAGENTA_PEN)
+                Case 16 'For EXT15 to "axMagenta_TEMP"), (CursorAxesComboBox.SelectedIndex = MAGENTA_PEN)
                     primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
                     primaryYAxis = m_AxMagenta_TEMP
                     primaryXAxis.Cursors.Clear()
@@ -390,6 +391,8 @@ Partial Public Class frmWUC711_Chart
                 Case 2 'DATA CURSOR
                     tool = m_DataCursorTool
                     'Add cursors to both axes! They will act separately.
+                    primaryXAxis.Cursors.Clear()
+                    primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
                 Case 3 'SCROLL BAR!
