@@ -562,6 +562,8 @@ Partial Public Class frmWUC711_Chart
                 Case 2
                     noLoggingTool = m_DataCursorTool
 
+                    primaryXAxis.Cursors.Clear()
+                    primaryYAxis.Cursors.Clear()
                     primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                     primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
