@@ -124,7 +124,7 @@ Partial Public Class frmWUC711_Chart
             lengthdiff = New TimeSpan(scale.Length.Ticks)
             Me.dtpDataFinal.Value = scale.Begin + lengthdiff
             Me.dtpTimeFinal.Value = scale.Begin + lengthdiff
-            Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds, "00")
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
             Dim interval As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Days, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
@@ -200,7 +200,7 @@ Partial Public Class frmWUC711_Chart
             lengthdiff = New TimeSpan(newScale.Length.Ticks)
             Me.dtpDataFinal.Value = newScale.Begin + lengthdiff
             Me.dtpTimeFinal.Value = newScale.Begin + lengthdiff
-            Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds, "00")
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -264,7 +264,7 @@ Partial Public Class frmWUC711_Chart
             ' Add the axis scroll tool to the chart
             If Not Me.chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
-            Me.MaskedTextBox1.Text = TimeSerial((NewDateTimeEnd - NewDateTimeStart).Hours, (NewDateTimeEnd - NewDateTimeStart).Minutes, (NewDateTimeEnd - NewDateTimeStart).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((NewDateTimeEnd - NewDateTimeStart).TotalHours), "00") & ":" & Format((NewDateTimeEnd - NewDateTimeStart).Minutes, "00") & ":" & Format((NewDateTimeEnd - NewDateTimeStart).Seconds, "00")
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
