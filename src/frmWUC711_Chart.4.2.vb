@@ -109,9 +109,8 @@ Partial Public Class frmWUC711_Chart
             dtpDataFinal.Value = FinalDateTime
             dtpTimeFinal.Value = FinalDateTime
 
-            ' Only the hour, minute and second parts are used, so whole days drop out: a span of 1
-            ' day 2:30:00 shows 02:30:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days are counted as hours: a span of 1 day 2:30:00 shows 26:30:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             ' "HH" is the 24-hour clock, so 14:05:00 shows as 14:05:00.
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -184,7 +183,7 @@ Partial Public Class frmWUC711_Chart
             Dim FinalDateTime1 As DateTime = InicialDateTime + TempTimeSpan
             dtpDataFinal.Value = FinalDateTime1
             dtpTimeFinal.Value = FinalDateTime1
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -243,7 +242,7 @@ Partial Public Class frmWUC711_Chart
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' Labels show the picked range, not the rounded page length set above.
-            MaskedTextBox1.Text = TimeSerial((FinalDateTime - InicialDateTime).Hours, (FinalDateTime - InicialDateTime).Minutes, (FinalDateTime - InicialDateTime).Seconds)
+            MaskedTextBox1.Text = Format(Fix((FinalDateTime - InicialDateTime).TotalHours), "00") & ":" & Format((FinalDateTime - InicialDateTime).Minutes, "00") & ":" & Format((FinalDateTime - InicialDateTime).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
             NewTimeSpan = New TimeSpan(dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Hours, dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Minutes, dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Seconds)
