@@ -330,10 +330,9 @@ Partial Public Class frmWUC711_Chart
 
                 fblnControlChart = False
 
-                ' Only the Hours, Minutes and Seconds of the span are shown, and whole days are
-                ' dropped. A 90-minute window shows 01:30:00. A 36-hour window shows 12:00:00, and
-                ' a window of whole days shows 00:00:00.
-                MaskedTextBox1.Text = TimeSerial((_DateTime_Final - pdiferença).Hours, (_DateTime_Final - pdiferença).Minutes, (_DateTime_Final - pdiferença).Seconds)
+                ' Whole days are counted as hours. A 90-minute window shows 01:30:00, and a
+                ' window of 2 days shows 48:00:00.
+                MaskedTextBox1.Text = Format(Fix((_DateTime_Final - pdiferença).TotalHours), "00") & ":" & Format((_DateTime_Final - pdiferença).Minutes, "00") & ":" & Format((_DateTime_Final - pdiferença).Seconds, "00")
                 ' Repaint so the new paging view and the updated fields appear together.
                 chartControl.Refresh()
             Catch ex As IndexOutOfRangeException
