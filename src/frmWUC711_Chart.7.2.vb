@@ -18,16 +18,14 @@ Partial Public Class frmWUC711_Chart
     ''' handlers only clear fblnControlChart.
     ''' </summary>
     Public Sub SubHistoricoWUC711Chart()
+        Dim MyConnection As System.Data.OleDb.OleDbConnection = Nothing
+        Dim MyCommand As System.Data.OleDb.OleDbCommand = Nothing
+        Dim AMyDataAdapter As System.Data.OleDb.OleDbDataAdapter = Nothing
+        Dim MyDataTable As DataTable = Nothing
         Try
             ' Stays True while the chart is being filled. It is set back to False at the end and
             ' in each Catch branch.
             fblnControlChart = True
-
-            Dim MyConnection As System.Data.OleDb.OleDbConnection
-            Dim MyCommand As System.Data.OleDb.OleDbCommand
-            Dim AMyDataAdapter As System.Data.OleDb.OleDbDataAdapter
-
-            Dim MyDataTable As DataTable
 
             MyConnection = New System.Data.OleDb.OleDbConnection
             MyCommand = New System.Data.OleDb.OleDbCommand
@@ -296,12 +294,6 @@ Partial Public Class frmWUC711_Chart
             Me.chartControl.Refresh()
 
 
-            MyConnection.Dispose()
-            MyCommand.Dispose()
-            AMyDataAdapter.Dispose()
-            MyDataTable.Dispose()
-
-
             fblnControlChart = False
             ' Runs after fblnControlChart has been cleared, once all date pickers hold the
             ' session's values.
@@ -310,6 +302,11 @@ Partial Public Class frmWUC711_Chart
             fblnControlChart = False
         Catch ex As Exception
             fblnControlChart = False
+        Finally
+            If MyConnection IsNot Nothing Then MyConnection.Dispose()
+            If MyCommand IsNot Nothing Then MyCommand.Dispose()
+            If AMyDataAdapter IsNot Nothing Then AMyDataAdapter.Dispose()
+            If MyDataTable IsNot Nothing Then MyDataTable.Dispose()
         End Try
 
     End Sub
