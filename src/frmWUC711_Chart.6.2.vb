@@ -199,6 +199,7 @@ ProxCanal:
 
       End If
 
+      FunblnUpdateChartWUC711 = True
       Exit Function
 
 ' The error path ends here without further handling. The recordset and database opened above are
