@@ -644,4 +644,29 @@ Public Class WUC711Tests
         Assert.Equal(Mod_General.DefColorOK, objCor)
     End Sub
 
+    ''' <summary>
+    ''' Chart, WUC711: Canal 3 picked in the cursor pen list, then the Data Cursor tool, puts one
+    ''' value cursor on channel 3's axis and one time cursor on the time axis.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUC711_DataCursorSitsOnThePickedChannelsAxis()
+        Dim intCanal3 As Integer = -1, intTempo As Integer = -1
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
+                NovoHistorico("WUC711")
+                Dim objTela As frmWUC711_Chart = Garravel.My.MyProject.Forms.frmWUC711_Chart
+                objTela.Show()
+                Controle(objTela, "CursorPen").SelectedIndex = 2
+                Controle(objTela, "InteractivityToolComboBox").SelectedIndex = 2
+                Dim objEixo As Nevron.Chart.NAxis = GetType(frmWUC711_Chart).GetField("m_AxDarkCyan_C3", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).GetValue(objTela)
+                intCanal3 = objEixo.Cursors.Count
+                intTempo = objTela.chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).Cursors.Count
+                objTela.Close()
+            End Sub)
+
+        Assert.Equal(1, intCanal3)
+        Assert.Equal(1, intTempo)
+    End Sub
+
 End Class
