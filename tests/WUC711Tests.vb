@@ -669,4 +669,26 @@ Public Class WUC711Tests
         Assert.Equal(1, intTempo)
     End Sub
 
+    ''' <summary>
+    ''' Chart, WUC711: with a window of 2 days chosen, a reading shows the window's length as 48 hours.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUC711_AWindowOfDaysShowsItsLength()
+        Dim strPeriodo As String = ""
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
+                NovoHistorico("WUC711")
+                Dim objTela As frmWUC711_Chart = Garravel.My.MyProject.Forms.frmWUC711_Chart
+                objTela.Show()
+                Controle(objTela, "optDias").Checked = True
+                Controle(objTela, "nUDDias").Value = 2
+                objTela.FunblnUpdateChartWUC711(False)
+                strPeriodo = Controle(objTela, "MaskedTextBox1").Text
+                objTela.Close()
+            End Sub)
+
+        Assert.Equal("48:00:00", strPeriodo)
+    End Sub
+
 End Class
