@@ -490,7 +490,7 @@ Partial Public Class frmWUC712Explorer
 
                 If IsNothing(fNextinTreeViewp) = False Then
 
-                    If fparentnode.Name = "nCConfig" Or ftreenodeCurrent.Name = "nCConfig" Then
+                    If (IsNothing(fparentnode) = False AndAlso fparentnode.Name = "nCConfig") Or ftreenodeCurrent.Name = "nCConfig" Then
 
                         Sub_HabilitaDesabilitaMenuPopUp(MnuWUC712_CopyPaste, True)
 
@@ -597,13 +597,13 @@ Partial Public Class frmWUC712Explorer
     End Sub
 
     ''' <summary>
-    ''' Sets Visible on every item of MnuWUC712_CopyPaste to pblnControl.
+    ''' Sets Visible on every item of the given menu to pblnControl.
     ''' </summary>
     Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal MnuWUC712_Animation As ContextMenuStrip, ByVal pblnControl As Boolean)
 
         Dim fintIndex As Integer = 0
-        While fintIndex <= MnuWUC712_CopyPaste.Items.Count - 1
-            MnuWUC712_CopyPaste.Items(fintIndex).Visible = pblnControl
+        While fintIndex <= MnuWUC712_Animation.Items.Count - 1
+            MnuWUC712_Animation.Items(fintIndex).Visible = pblnControl
             fintIndex = fintIndex + 1
         End While
 
