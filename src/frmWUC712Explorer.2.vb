@@ -495,7 +495,7 @@ Public Class frmWUC712Explorer
                 pitnChan = pitnChan + 1
 
                 If Not IsNothing(pCn4) Then
-                    If (pCn23.Name = "nCConfig") Or (Cn12.Name = "nCConfig") Then
+                    If (Not IsNothing(pCn23) AndAlso pCn23.Name = "nCConfig") Or (Cn12.Name = "nCConfig") Then
                         Call Sub_HabilitaDesabilitaMenuPopUp(MnuWUC712_CopyPaste, True)
 
                         If MGE_CheckIsFormOpened("frmWUC712AlarmeConfig") Then
@@ -594,8 +594,8 @@ Public Class frmWUC712Explorer
 
     Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal MnuWUC712_Animation As System.Windows.Forms.ContextMenuStrip, ByVal pblnControl As Boolean)
         Dim iCnt As Integer = 0
-        For iCnt = 0 To Me.MnuWUC712_CopyPaste.Items.Count - 1
-            MnuWUC712_CopyPaste.Items.Item(iCnt).Visible = pblnControl
+        For iCnt = 0 To MnuWUC712_Animation.Items.Count - 1
+            MnuWUC712_Animation.Items.Item(iCnt).Visible = pblnControl
         Next
     End Sub
 
