@@ -37,6 +37,7 @@ Partial Public Class frmWUC712_Chart
     Private Sub ScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         'Set the cameFromScroll flag to stop the updating of the scroll bar
         fblnCameFromScroll = True
+        Try
 
         ShowSeriesChart()
 
@@ -52,11 +53,12 @@ Partial Public Class frmWUC712_Chart
             ' The history database is opened and closed on every scroll change while channel
             ' selection is active.
             Dim fdb As DAO.Database 'Database para o historico
-            Dim frs As DAO.Recordset
+            Dim frs As DAO.Recordset = Nothing
             Dim fstrSelect As String
 
             'Abrir base
             fdb = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            Try
 
             'Query select para obter as leiruas mais recentes
             fstrSelect = "PARAMETERS pSequencia Long, pDateTimeText Text ( 255 ); " _
@@ -100,11 +102,13 @@ Partial Public Class frmWUC712_Chart
                 Next fintI
             End If
 
+            Finally
             'Fecha o recordset
-            frs.Close()
+            If frs IsNot Nothing Then frs.Close()
 
             'Fecha a base de dados
             fdb.Close()
+            End Try
         End If
 
 
@@ -112,8 +116,10 @@ Partial Public Class frmWUC712_Chart
         XAxisTextBox.Text = DateTime.FromOADate(m_HorizontalAxisCursor.Value)
         YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString
 
+        Finally
         'Reset the cameFromScroll flag
         fblnCameFromScroll = False
+        End Try
 
     End Sub
 
