@@ -288,9 +288,8 @@ Partial Public Class frmWUC712_Chart
             dtpTimeFinal.Value = endTime
             dtpDataFinal.Value = endTime
 
-            ' Only the hours, minutes and seconds of the span go into this value, so whole days do
-            ' not appear. A span of 1 day 2:03:04 shows as 02:03:04.
-            MaskedTextBox1.Text = TimeSerial((endTime - StartTime1).Hours, (endTime - StartTime1).Minutes, (endTime - StartTime1).Seconds)
+            ' Whole days count as hours, so a span of 1 day 2:03:04 shows as 26:03:04.
+            MaskedTextBox1.Text = String.Format("{0:00}:{1:00}:{2:00}", Math.Floor((endTime - StartTime1).TotalHours), (endTime - StartTime1).Minutes, (endTime - StartTime1).Seconds)
 
             Call ShowSeriesChart()
 
