@@ -145,8 +145,8 @@ Partial Public Class frmWUC712_Chart
             dtpDataFinal.Value = fsbPagingView.Begin + fts
             dtpTimeFinal.Value = fsbPagingView.Begin + fts
 
-            ' Days are dropped, so a window of 1 day 2 h 30 min shows 02:30:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
+            ' Whole days count as hours, so a window of 1 day 2 h 30 min shows 26:30:00.
+            MaskedTextBox1.Text = String.Format("{0:00}:{1:00}:{2:00}", Math.Floor((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), _
                                              (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
             ' HH is the 24-hour clock, so 14:05:00 shows as 14:05:00.
@@ -241,7 +241,7 @@ Partial Public Class frmWUC712_Chart
                 dtpDataFinal.Value = fsbPagingView.Begin + ts
                 dtpTimeFinal.Value = fsbPagingView.Begin + ts
 
-                MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
+                MaskedTextBox1.Text = String.Format("{0:00}:{1:00}:{2:00}", Math.Floor((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), _
                                                  (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
                 lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
@@ -325,7 +325,7 @@ Partial Public Class frmWUC712_Chart
                 If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
                 'Definir As Time Pickers
-                MaskedTextBox1.Text = TimeSerial((fdtpFinal - fdtpInicial).Hours, _
+                MaskedTextBox1.Text = String.Format("{0:00}:{1:00}:{2:00}", Math.Floor((fdtpFinal - fdtpInicial).TotalHours), _
                                                  (fdtpFinal - fdtpInicial).Minutes, (fdtpFinal - fdtpInicial).Seconds)
 
                 lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
