@@ -356,10 +356,9 @@ Partial Public Class frmWUC712_Chart
             dtpTimeFinal.Value = DataTimeInicial
             dtpDataFinal.Value = DataTimeInicial
             fblnControlChart = False
-            ' Shows the window length as a time of day. For example, a 90 minute window gives
-            ' TimeSerial(1, 30, 0). Only the Hours, Minutes and Seconds parts of the span are
-            ' used.
-            MaskedTextBox1.Text = TimeSerial((DataTimeInicial - tspInicial).Hours, (DataTimeInicial - tspInicial).Minutes, (DataTimeInicial - tspInicial).Seconds)
+            ' Shows the window length in hours, minutes and seconds. For example, a 90 minute
+            ' window gives 01:30:00 and a 2 day window 48:00:00.
+            MaskedTextBox1.Text = String.Format("{0:00}:{1:00}:{2:00}", Math.Floor((DataTimeInicial - tspInicial).TotalHours), (DataTimeInicial - tspInicial).Minutes, (DataTimeInicial - tspInicial).Seconds)
 
             chartControl.Refresh()
 
