@@ -59,7 +59,7 @@ Partial Public Class frmWUC712_Chart
         Dim lngSequencia As Integer = 0
 
         ' Any failure, such as an empty history path after the form has closed, goes to SubErro.
-        ' SubErro only prints the message, so the database or recordset may stay open.
+        ' SubErro prints the message, then closes the recordset and database.
         On Error GoTo SubErro
 
         Bd = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
@@ -264,10 +264,16 @@ Partial Public Class frmWUC712_Chart
 
         ' The hand-over runs only when every step above succeeded. An error jumps past it and
         ' leaves the flags set.
+        FunblnUpdateChartWUC712 = True
         Exit Function
 
 SubErro:
         Debug.Print(Err.Description)
+        Resume SubFecha
+SubFecha:
+        On Error Resume Next
+        rsHistorico.Close()
+        Bd.Close()
     End Function
 
 #End Region
