@@ -61,7 +61,7 @@ Partial Public Class frmWUC712_Chart
     '  de comunicação com o Base. Verificar uma forma de dar upgrade no Base de segunda em diante e colocar em todos os Base já criados.
     Private Sub Sub_CheckFieldDate_Time_Text()
 
-        Dim P_dadosVb6     As DAO.Database
+        Dim P_dadosVb6     As DAO.Database = Nothing
         Dim P_RecSet       As DAO.Recordset
         Dim strSQL         As Object
 
@@ -107,8 +107,6 @@ Partial Public Class frmWUC712_Chart
 
                 P_RecSet.Close()
 
-                P_dadosVb6.Close()
-
             End If
 
             Application.UseWaitCursor = False
@@ -119,6 +117,8 @@ Partial Public Class frmWUC712_Chart
             ' calls pass the check above and leave the remaining rows as they are.
             Application.UseWaitCursor = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If P_dadosVb6 IsNot Nothing Then P_dadosVb6.Close()
         End Try
 
     End Sub
