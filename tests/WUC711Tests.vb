@@ -691,4 +691,30 @@ Public Class WUC711Tests
         Assert.Equal("48:00:00", strPeriodo)
     End Sub
 
+    ''' <summary>
+    ''' Channel configuration, WUC712 screen: one decimal place more scales an alarm's set point with
+    ''' the range (Frequência, 0 to 30000 with the set point at 20000, gives 0.0 to 3000.0 and 2000.0).
+    ''' </summary>
+    <Fact>
+    Public Sub AlarmeConfig_WUC712_DecimalPointScalesTheSetPoint()
+        Dim decIndMax As Decimal = 0, decSetPoint As Decimal = 0
+        NaThreadDeTela(
+            Sub()
+                Ambiente(26, "WUC712")
+                Mod_General.gintFlagControl = 0
+                Dim objTela As frmWUC712AlarmeConfig = Garravel.My.MyProject.Forms.frmWUC712AlarmeConfig
+                objTela.Show()
+                objTela.FunBlnGetBDDadosCanal(3)
+                objTela.cmbTipoSensor.SelectedIndex = 16
+                objTela.nUpDowSetPoint1.Value = 20000
+                objTela.cmbPontoDecimal.SelectedIndex = 1
+                decIndMax = objTela.nUpDowIndMax.Value
+                decSetPoint = objTela.nUpDowSetPoint1.Value
+                objTela.Close()
+            End Sub)
+
+        Assert.Equal(3000D, decIndMax)
+        Assert.Equal(2000D, decSetPoint)
+    End Sub
+
 End Class
