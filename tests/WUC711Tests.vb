@@ -717,4 +717,24 @@ Public Class WUC711Tests
         Assert.Equal(2000D, decSetPoint)
     End Sub
 
+    ''' <summary>
+    ''' Explorer, WUC712: with the model's root node selected, a right click on a channel (the tree
+    ''' does not select it) shows no error.
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_WUC712_RightClickOnAChannelWithTheRootSelected()
+        NaThreadDeTela(
+            Sub()
+                Ambiente(26, "WUC712")
+                Mod_General.gintFlagControl = 1
+                Dim objTela As frmWUC712Explorer = Garravel.My.MyProject.Forms.frmWUC712Explorer
+                objTela.Show()
+                Dim objArvore As TreeView = objTela.trwWUC712Config
+                objArvore.SelectedNode = objArvore.Nodes(0)
+                GetType(TreeView).GetMethod("OnNodeMouseClick", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(objArvore,
+                    {New TreeNodeMouseClickEventArgs(objArvore.Nodes(0).Nodes(0).Nodes(1), MouseButtons.Right, 1, 0, 0)})
+                objTela.Close()
+            End Sub)
+    End Sub
+
 End Class
