@@ -737,4 +737,22 @@ Public Class WUC711Tests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Chart, WUC712 screen: the time axis is shown when the screen opens.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUC712_ShowsTheTimeAxis()
+        Dim blnEixoTempo As Boolean = False
+        NaThreadDeTela(
+            Sub()
+                Ambiente(26, "WUC712")
+                Dim objTela As frmWUC712_Chart = Garravel.My.MyProject.Forms.frmWUC712_Chart
+                objTela.Show()
+                blnEixoTempo = objTela.chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).Visible
+                objTela.Close()
+            End Sub)
+
+        Assert.True(blnEixoTempo)
+    End Sub
+
 End Class
