@@ -225,8 +225,7 @@ Partial Public Class frmWUC712_Chart
 
             ' The largest nonzero unit of the span picks the page size, and only its whole count
             ' is used. For example, 2 days 5 hours gives a 2-day page and a step of (2 * 24) \ 20
-            ' = 2 hours. A span shorter than one minute matches no branch, so paging stays Nothing
-            ' and no paging view is set.
+            ' = 2 hours. A span shorter than one minute is paged in seconds.
             If diff.Days > 0 Then
 
                 Dim dayDiff As TimeSpan = New TimeSpan(0, diff.Days, 0)
@@ -263,6 +262,11 @@ Partial Public Class frmWUC712_Chart
                 ' enable the view
                 paging.Enabled = True
                 paging.AutoSmallChange = True
+
+            ElseIf diff.Seconds > 0 Then
+
+                paging = New NDateTimeAxisPagingView(startTime, New NDateTimeSpan(Fix(diff.Seconds), NDateTimeUnit.Second))
+                paging.Enabled = True
 
             End If
             ' assign the view to the x axis
