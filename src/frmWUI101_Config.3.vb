@@ -563,7 +563,7 @@ Partial Public Class frmWUI101_Config
     Public Function funblnUpdateTotMonitTOT() As Boolean
 
         Dim sSQL As String = ""
-        Dim sngValue As Single
+        Dim sngValue As Double
         Dim iTipoEqui As Integer = 0
         Dim sNomeEqui As String = ""
         Call Sub_GetIDandNomeEqui(iTipoEqui, sNomeEqui)
@@ -581,7 +581,7 @@ Partial Public Class frmWUI101_Config
 
         Try
             Dim argbytBuffer() As Byte = {intValueL Mod 256, intValueL \ 256, intValueH Mod 256, intValueH \ 256}
-            FunBln_Convert_4BytesToInt32(argbytBuffer, sngValue)
+            sngValue = BitConverter.ToInt32(argbytBuffer, 0)
         Catch Exp As Exception
             sngValue = 0
             funblnUpdateTotMonitTOT = False
@@ -609,7 +609,7 @@ Partial Public Class frmWUI101_Config
 
         Try
             Dim argbytBuffer() As Byte = {intValueL Mod 256, intValueL \ 256, intValueH Mod 256, intValueH \ 256}
-            FunBln_Convert_4BytesToInt32(argbytBuffer, sngValue)
+            sngValue = BitConverter.ToInt32(argbytBuffer, 0)
         Catch Exp As Exception
             sngValue = 0
             funblnUpdateTotMonitTOT = False
