@@ -653,7 +653,7 @@ Partial Public Class frmWUI101_Config
             Dim psngRow As Integer = Me.dgViewLin.CurrentCellAddress.Y
             Dim psngCol As Integer = Me.dgViewLin.CurrentCellAddress.X
 
-            dgViewLin.Rows(psngRow).Selected = True
+            If psngRow > -1 Then dgViewLin.Rows(psngRow).Selected = True
             ' The first row can't move up. Row -1 means there is no current cell.
             If psngRow = 0 Or psngRow = -1 Then
                 Exit Sub
@@ -691,7 +691,7 @@ Partial Public Class frmWUI101_Config
             Dim psngRow As Integer = Me.dgViewLin.CurrentCellAddress.Y
             Dim psngCol As Integer = Me.dgViewLin.CurrentCellAddress.X
 
-            dgViewLin.Rows(psngRow).Selected = True
+            If psngRow > -1 Then dgViewLin.Rows(psngRow).Selected = True
 
             ' Row 19 is treated as the last row of the table and can't move down.
             If psngRow = 19 Or psngRow = -1 Then
