@@ -460,11 +460,11 @@ Partial Public Class frmWUI101_Config
                     i = dgViewLin.Rows(j - 1).Cells(1).Value
                     ' Multiplying touches every row. Zero points stay zero anyway. Example: factor
                     ' 2 turns 150 into 300.
-                    If radioFatorMulLINI.Checked = True Then dgViewLin.Rows(j - 1).Cells(1).Value = i * Val(txtFatorMulLINI.Text)
+                    If radioFatorMulLINI.Checked = True Then dgViewLin.Rows(j - 1).Cells(1).Value = i * CDbl(txtFatorMulLINI.Text)
                     ' Add and subtract skip rows whose input is not above zero, so cleared 0/0
                     ' points stay empty.
-                    If radioFatorAdiLINI.Checked = True And dgViewLin.Rows(j - 1).Cells(1).Value > 0 Then dgViewLin.Rows(j - 1).Cells(1).Value = i + Val(txtFatorMulLINI.Text)
-                    If radioFatorSubLINI.Checked = True And dgViewLin.Rows(j - 1).Cells(1).Value > 0 Then dgViewLin.Rows(j - 1).Cells(1).Value = i - Val(txtFatorMulLINI.Text)
+                    If radioFatorAdiLINI.Checked = True And dgViewLin.Rows(j - 1).Cells(1).Value > 0 Then dgViewLin.Rows(j - 1).Cells(1).Value = i + CDbl(txtFatorMulLINI.Text)
+                    If radioFatorSubLINI.Checked = True And dgViewLin.Rows(j - 1).Cells(1).Value > 0 Then dgViewLin.Rows(j - 1).Cells(1).Value = i - CDbl(txtFatorMulLINI.Text)
                 Next j
             Catch a As Exception
                 ' Rows handled before the failure keep their new values.
@@ -494,11 +494,11 @@ Partial Public Class frmWUI101_Config
 
                 For j As Byte = 1 To dgViewLin.Rows.Count
                     i = dgViewLin.Rows(j - 1).Cells(2).Value
-                    If radioFatorMulLINO.Checked = True Then dgViewLin.Rows(j - 1).Cells(2).Value = i * Val(txtFatorMulLINO.Text)
+                    If radioFatorMulLINO.Checked = True Then dgViewLin.Rows(j - 1).Cells(2).Value = i * CDbl(txtFatorMulLINO.Text)
                     ' The guard tests the input column (1), not the output. An output is offset
                     ' only where its point's input is above zero.
-                    If radioFatorAdiLINO.Checked = True And dgViewLin.Rows(j - 1).Cells(1).Value > 0 Then dgViewLin.Rows(j - 1).Cells(2).Value = i + Val(txtFatorMulLINO.Text)
-                    If radioFatorSubLINO.Checked = True And dgViewLin.Rows(j - 1).Cells(1).Value > 0 Then dgViewLin.Rows(j - 1).Cells(2).Value = i - Val(txtFatorMulLINO.Text)
+                    If radioFatorAdiLINO.Checked = True And dgViewLin.Rows(j - 1).Cells(1).Value > 0 Then dgViewLin.Rows(j - 1).Cells(2).Value = i + CDbl(txtFatorMulLINO.Text)
+                    If radioFatorSubLINO.Checked = True And dgViewLin.Rows(j - 1).Cells(1).Value > 0 Then dgViewLin.Rows(j - 1).Cells(2).Value = i - CDbl(txtFatorMulLINO.Text)
                 Next j
             Catch a As Exception
                 MessageBox.Show(a.Message)
