@@ -482,16 +482,16 @@ Partial Public Class frmWUI101_Config
                 If radioFatorMulLINI.Checked = True Then
                     ' sngLinTotId is read before any change, so each branch works from the
                     ' original cell value converted to Single.
-                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(1).Value = sngLinTotId * Val(txtFatorMulLINI.Text)
+                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(1).Value = sngLinTotId * CDbl(txtFatorMulLINI.Text)
                 End If
                 ' Add and subtract touch only rows whose input is above zero, so zero-filled
                 ' points stay zero. Multiply has no such check, but zero times any factor is still
                 ' zero.
                 If radioFatorAdiLINI.Checked = True And dgViewLin.Rows.Item(iNumPoint - 1).Cells(1).Value > 0 Then
-                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(1).Value = sngLinTotId + Val(txtFatorMulLINI.Text)
+                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(1).Value = sngLinTotId + CDbl(txtFatorMulLINI.Text)
                 End If
                 If radioFatorSubLINI.Checked = True And dgViewLin.Rows.Item(iNumPoint - 1).Cells(1).Value > 0 Then
-                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(1).Value = sngLinTotId - Val(txtFatorMulLINI.Text)
+                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(1).Value = sngLinTotId - CDbl(txtFatorMulLINI.Text)
                 End If
             Next
         Catch ex As Exception
@@ -535,16 +535,16 @@ Partial Public Class frmWUI101_Config
 
                 ' Caso escolhidos, atribui aos valores da tabela os devidos fatores (subtração, adição ou multiplicação).
                 If radioFatorMulLINO.Checked = True Then
-                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(2).Value = sngLinTotId * Val(txtFatorMulLINO.Text)
+                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(2).Value = sngLinTotId * CDbl(txtFatorMulLINO.Text)
                 End If
                 ' The add and subtract steps on the output column check the input column
                 ' (Cells(1)) for a positive value. An output is shifted only where its input point
                 ' is above zero.
                 If radioFatorAdiLINO.Checked = True And dgViewLin.Rows.Item(iNumPoint - 1).Cells(1).Value > 0 Then
-                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(2).Value = sngLinTotId + Val(txtFatorMulLINO.Text)
+                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(2).Value = sngLinTotId + CDbl(txtFatorMulLINO.Text)
                 End If
                 If radioFatorSubLINO.Checked = True And dgViewLin.Rows.Item(iNumPoint - 1).Cells(1).Value > 0 Then
-                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(2).Value = sngLinTotId - Val(txtFatorMulLINO.Text)
+                    dgViewLin.Rows.Item(iNumPoint - 1).Cells(2).Value = sngLinTotId - CDbl(txtFatorMulLINO.Text)
                 End If
             Next
         Catch ex As Exception
