@@ -681,4 +681,50 @@ Public Class WUITests
         Assert.False(blnModificado)
     End Sub
 
+    ''' <summary>
+    ''' WUI101 linearization: a factor with a decimal part, written as the culture writes numbers,
+    ''' multiplies the inputs by the whole factor (100 times 1.5 gives 150).
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_DecimalFactorMultipliesTheInputs()
+        Modelo(22, "WUI101")
+        Dim objEntrada As Object = Nothing
+        Dim objTela As frmWUI101_Config = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Config)
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                objTela.Show()
+                objTela.tabWUI101.SelectedTab = objTela.tabLin
+                objTela.dgViewLin.Rows(0).Cells(1).Value = 100
+                objTela.radioFatorMulLINI.Checked = True
+                objTela.txtFatorMulLINI.Text = (1.5).ToString()
+                objTela.cmdFatorMulLINI.PerformClick()
+                objEntrada = objTela.dgViewLin.Rows(0).Cells(1).Value
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal(150.0, CDbl(objEntrada))
+    End Sub
+
+    ''' <summary>
+    ''' WUI101 (id 40) totalizer: an accumulated total past 2^24 counts (ACUMH 305, ACUML 11521) is
+    ''' shown in full as 20000001.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_LargeAccumulatedTotalIsShownInFull()
+        Modelo(40, "WUI101")
+        DefineValor("WUI101_Modbus", "ACUMH", 305)
+        DefineValor("WUI101_Modbus", "ACUML", 11521)
+        Dim strTotal As String = Nothing
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objExplorer As frmWUI101_Explorer = Garravel.My.MyProject.Forms.frmWUI101_Explorer
+                objExplorer.Show()
+                objExplorer.trwWUI101Config.SelectedNode = objExplorer.trwWUI101Config.Nodes.Find("nCConfig", True)(0)
+                Dim objTela As frmWUI101_Config = Garravel.My.MyProject.Forms.frmWUI101_Config
+                objTela.funblnUpdateTotMonitTOT()
+                strTotal = objTela.txtMonit_Tot_Acum.Text
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal("20000001", strTotal)
+    End Sub
+
 End Class
