@@ -17,6 +17,8 @@ Public Class frmWUI101_Calibracao
     Private Sub frmWUI101_Calibracao_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cmdSalvar.Enabled = False
         cmdResetCalib.Enabled = False
+        ' The serial is sent as two bytes, so it cannot exceed 65535.
+        nUDSerial.Maximum = 65535
 
         ' The window size is forced at load, independently of the designer ClientSize.
         Me.Size = New System.Drawing.Size(816, 613)
