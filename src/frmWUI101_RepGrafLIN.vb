@@ -292,8 +292,8 @@ Public Class frmWUI101_RepGrafLin
     End Sub
 
     ''' <summary>
-    ''' The range end is compared against m_maxData. Lowering it removes a single row; raising it
-    ''' appends every row from the old end up to the new one.
+    ''' The range end is compared against m_maxData. Lowering it removes one row per step; raising
+    ''' it appends every row from the old end up to the new one.
     ''' </summary>
     Private Sub nUDNumReg_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nUDNumFinalReg.ValueChanged
 
@@ -304,9 +304,11 @@ Public Class frmWUI101_RepGrafLin
             If m_bInitOk = True Then
                 If actualRowCount < m_maxData Then
                     ' The last row index is end minus start. Example: range 1 to 10 removes index
-                    ' 9.
-                    Me.dgViewLin.Rows.RemoveAt(CInt(m_maxData - m_minData))
-                    m_maxData = actualRowCount
+                    ' 9, once per step.
+                    Do While actualRowCount < m_maxData
+                        Me.dgViewLin.Rows.RemoveAt(CInt(m_maxData - m_minData))
+                        m_maxData -= 1
+                    Loop
                     ChangeData()
                 ElseIf actualRowCount > m_maxData Then
                     Dim strAux(2) As String
