@@ -727,4 +727,32 @@ Public Class WUITests
         Assert.Equal("20000001", strTotal)
     End Sub
 
+    ''' <summary>
+    ''' WUI101 linearization graph: an end or start point typed several steps away brings in or
+    ''' drops every point between (range 1..10 raised to 13 shows 13 points, then started at 4
+    ''' shows 4..13, then started at 1 again shows 1..13, then ended at 10 shows 1..10).
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_LinearizationGraphRangeMovedSeveralSteps()
+        Modelo(22, "WUI101")
+        Dim strPontos As New List(Of String)
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(
+                Sub()
+                    Garravel.My.MyProject.Forms.frmWUI101_Config.Show()
+                    Dim objGrafico As frmWUI101_RepGrafLin = Garravel.My.MyProject.Forms.frmWUI101_RepGrafLin
+                    objGrafico.Show()
+                    For Each intPonto() As Integer In {New Integer() {1, 13}, New Integer() {4, 13}, New Integer() {1, 13}, New Integer() {1, 10}}
+                        objGrafico.nUDNumFinalReg.Value = intPonto(1)
+                        objGrafico.nUDNumInicialReg.Value = intPonto(0)
+                        Dim objLin As DataGridView = objGrafico.dgViewLin
+                        strPontos.Add(CStr(objLin.Rows(0).Cells(0).Value) & ".." & CStr(objLin.Rows(objLin.RowCount - 1).Cells(0).Value) & "/" & objLin.RowCount)
+                    Next
+                End Sub))
+        Finally
+            FamaApoio.FechaTelas()
+        End Try
+        Assert.Equal({"1..13/13", "4..13/10", "1..13/13", "1..10/10"}, strPontos)
+    End Sub
+
 End Class
