@@ -175,7 +175,7 @@ Public Class frmWUI101_RepGrafLin
         p = System.Windows.Forms.Cursor.Position.X
 
         Dim dadoCursor As Nevron.Chart.NDataPoint
-        If Me.m_ChartControl.Controller.Selection.SelectedObjects.Count = 1 Then
+        If Me.m_ChartControl.Controller.Selection.SelectedObjects.Count = 1 AndAlso TypeOf Me.m_ChartControl.Controller.Selection.SelectedObjects.Item(0) Is Nevron.Chart.NDataPoint Then
             dadoCursor = CType(Me.m_ChartControl.Controller.Selection.SelectedObjects.Item(0), Nevron.Chart.NDataPoint)
             x0 = CType(dadoCursor.IndexInSeries, Int16)
             Debug.WriteLine(String.Format("X:{0} Y:{1}", dadoCursor.Item(Nevron.Chart.DataPointValue.XValue), dadoCursor.Item(Nevron.Chart.DataPointValue.YValue)))
@@ -199,6 +199,9 @@ Public Class frmWUI101_RepGrafLin
         dataSeriesCollection.Add(CType(lineSeries, Nevron.Chart.NXYScatterSeries).XValues, Nevron.Chart.DataSeriesMask.XValue)
         dataSeriesCollection.Add(lineSeries.Labels, Nevron.Chart.DataSeriesMask.Label)
 
+        ' Mono raises CellValueChanged for each added row, so the chart is redrawn once every row
+        ' is in.
+        m_bInitOk = False
         Me.dgViewLin.Rows.Clear()
         Dim strAux(2) As String
 
@@ -210,6 +213,7 @@ Public Class frmWUI101_RepGrafLin
 
             Me.dgViewLin.Rows.Add(strAux)
         Next
+        m_bInitOk = True
         ChangeData()
     End Sub
 
