@@ -204,7 +204,7 @@ Public Class frmWUI101_RepGrafLin
 
         'The selected objects should only be a single data point.
         '--------------------------------------------------------
-        If SelObjCount = 1 Then
+        If SelObjCount = 1 AndAlso TypeOf m_ChartControl.Controller.Selection.SelectedObjects(0) Is NDataPoint Then
             'Get the index of the selected object in data series
             posPont = DirectCast(m_ChartControl.Controller.Selection.SelectedObjects(0), NDataPoint).IndexInSeries
         End If
