@@ -425,7 +425,7 @@ Public Class frmWUI101_Explorer
         Dim nNodeParent As TreeNode
         Dim ltrwNodeSelected As TreeNode
 
-        ltrwNodeSelected = trwWUI101Config.SelectedNode
+        ltrwNodeSelected = ftrwNodeMenu
         If ltrwNodeSelected.Name.StartsWith("nAnima") Then
             nNodeParent = ltrwNodeSelected.Parent
             ' The new screen is appended last, so its index equals the child count before the add.
