@@ -373,6 +373,7 @@ Public Class frmWUI101_Explorer
                 ' "nAnima" matches the Animação folder node, and "Tela" matches the screen nodes
                 ' named "Tela_<n>".
                 If TreeNodeTelas.Name.StartsWith("nAnima") Then
+                    trwWUI101Config.SelectedNode = TreeNodeTelas
                     Sub_HabilitaDesabilitaMenuPopUp(True)
                     Me.MnuDeletar.Enabled = False
                     Me.MnuEditar.Enabled = False
