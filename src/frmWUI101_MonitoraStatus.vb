@@ -45,9 +45,9 @@ Public Class frmWUI101_MonitoraStatus
     ''' False if any database or field conversion step throws.
     ''' </summary>
     Public Function funbln_GetStatusAlarm(ByRef pintVlrMSA1 As Integer, ByRef pintSR01 As Integer, ByRef pintSTDIV As Integer) As Boolean
+        Dim lrec_Modbus As DAO.Recordset = Nothing 'Cursor
         Try
             Dim lstrSQL As String = ""
-            Dim lrec_Modbus As DAO.Recordset 'Cursor
             Dim lint_IDEqui As Integer = 0
             Dim lstr_Mnemonico As String = ""
 
@@ -84,6 +84,7 @@ Public Class frmWUI101_MonitoraStatus
             funbln_GetStatusAlarm = True
 
         Catch exErro As Exception
+            If lrec_Modbus IsNot Nothing Then lrec_Modbus.Close()
             funbln_GetStatusAlarm = False
         End Try
 
