@@ -34,9 +34,9 @@ Public Class frmWUI101_MonitoraStatus
 
     End Function
     Public Function funbln_GetStatusAlarm(ByRef pintVlrMSA1 As Integer, ByRef pintSR01 As Integer, ByRef pintSTDIV As Integer) As Boolean
+        Dim rstPrinc As DAO.Recordset = Nothing
         Try
             Dim strSQL As String = ""
-            Dim rstPrinc As DAO.Recordset
             Dim intIDEqui As Integer = 0
             Dim strNomeEqui As String = ""
 
@@ -78,6 +78,7 @@ Public Class frmWUI101_MonitoraStatus
 
             Return (True)
         Catch ex As Exception
+            If rstPrinc IsNot Nothing Then rstPrinc.Close()
             Return (False)
         End Try
     End Function
