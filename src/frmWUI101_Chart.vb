@@ -133,7 +133,7 @@ Public Class frmWUI101_Chart
     NlineTotTotal.DisplayOnAxis(StandardAxis.PrimaryY, False)
     NlineTotTotal.DisplayOnAxis(StandardAxis.SecondaryY, False)
     NlineTotTotal.DisplayOnAxis(m_BrownAxis.AxisId, False)
-    NlineTotTotal.Name = "Tot Parcial"
+    NlineTotTotal.Name = "Tot Total"
 
 
     '^---------------
@@ -259,9 +259,9 @@ Public Class frmWUI101_Chart
         End If
         txtAxisX.Text = datata.ToString
       End If
-      lRS.Close()
-      lDB.Close()
     End If
+    lRS.Close()
+    lDB.Close()
 
     ' Update the crosshair cursors label text
     XAxisTextBox.Text = DateTime.FromOADate(m_HorizontalAxisCursor.Value)
@@ -371,13 +371,15 @@ Public Class frmWUI101_Chart
       Dim begin As DateTime = axisPagingView.Begin
       ' Writing the pickers raises their ValueChanged handlers.
       ' SubUpdateScalaTempoXFromDateTimePicker then rebuilds the view unless fblnControlChart or
-      ' fblnCameFromScroll is set.
+      ' fblnCameFromScroll is set, so fblnControlChart is held True while they are written.
+      fblnControlChart = True
       dtpDataInicial.Value = axisPagingView.Begin
       dtpTimeInicial.Value = axisPagingView.Begin
 
       Dim length As TimeSpan = New TimeSpan(axisPagingView.Length.Ticks)
       dtpDataFinal.Value = axisPagingView.Begin + length
       dtpTimeFinal.Value = axisPagingView.Begin + length
+      fblnControlChart = False
       MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -385,6 +387,7 @@ Public Class frmWUI101_Chart
       Me.chartControl.Refresh()
 
     Catch ex As Exception
+      fblnControlChart = False
       MsgBox("Internal error!", MsgBoxStyle.Critical)
     End Try
   End Sub
@@ -920,9 +923,24 @@ Public Class frmWUI101_Chart
 
 L0:
     Debug.Print(Err.Description)
+    Call SubFechaDAO(lRS, lDB)
     Exit Function
 
   End Function
+
+  ''' <summary>
+  ''' Closes what an error left open; a pending new row is dropped with its recordset.
+  ''' </summary>
+  Private Sub SubFechaDAO(ByVal pRS As DAO.Recordset, ByVal pDB As DAO.Database)
+    Try
+      If pRS IsNot Nothing Then pRS.Close()
+    Catch ex As Exception
+    End Try
+    Try
+      If pDB IsNot Nothing Then pDB.Close()
+    Catch ex As Exception
+    End Try
+  End Sub
 
   Private Sub frmWUI101_Chart_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
@@ -1638,9 +1656,9 @@ L0:
         End If
 
         lRS.Close()
-        lDB.Close()
 
       End If
+      lDB.Close()
 
       System.Windows.Forms.Application.UseWaitCursor = False
 
