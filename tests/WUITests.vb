@@ -755,4 +755,25 @@ Public Class WUITests
         Assert.Equal({"1..13/13", "4..13/10", "1..13/13", "1..10/10"}, strPontos)
     End Sub
 
+    ''' <summary>
+    ''' WUI101 chart: a period of 90 minutes chosen after a one-day window keeps the Minutos
+    ''' option and a 90-minute window (the pickers it writes rebuilt no view of their own).
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUI101_PeriodInMinutesIsKept()
+        Modelo(22, "WUI101")
+        Dim strVisto As String = ""
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI101_Chart = Garravel.My.MyProject.Forms.frmWUI101_Chart
+                objTela.Show()
+                objTela.dtpDataInicial.Value = objTela.dtpDataFinal.Value.AddDays(-1)
+                objTela.optMinutos.PerformClick()
+                objTela.nUDMinutos.Value = 90
+                strVisto = objTela.optMinutos.Checked & " " & objTela.nUDMinutos.Value & " " & (objTela.dtpTimeFinal.Value - objTela.dtpTimeInicial.Value).ToString()
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal("True 90 01:30:00", strVisto)
+    End Sub
+
 End Class
