@@ -149,7 +149,7 @@ Public Class frmWUI101_Chart
         NlineTotTotal.DisplayOnAxis(StandardAxis.PrimaryY, False)
         NlineTotTotal.DisplayOnAxis(StandardAxis.SecondaryY, False)
         NlineTotTotal.DisplayOnAxis(m_BrownAxis.AxisId, False)
-        NlineTotTotal.Name = "Tot Parcial"
+        NlineTotTotal.Name = "Tot Total"
 
         'Modifica a propriedade de cada escala de cada linha
         'Escala da linha 1 = Level
@@ -299,10 +299,9 @@ Public Class frmWUI101_Chart
 
             End If
 
-            objRecordSet.Close()
-            objDataBase.Close()
-
         End If
+        objRecordSet.Close()
+        objDataBase.Close()
 
         XAxisTextBox.Text = System.DateTime.FromOADate(m_HorizontalAxisCursor.Value)
         YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString
@@ -391,6 +390,8 @@ Public Class frmWUI101_Chart
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
+            ' The pickers' own handlers build no view while they are written here.
+            fblnControlChart = True
             Dim originalBegin As Date = pagingView.Begin
             dtpDataInicial.Value = pagingView.Begin
             dtpTimeInicial.Value = pagingView.Begin
@@ -399,6 +400,7 @@ Public Class frmWUI101_Chart
             Dim ts As New TimeSpan(pagingView.Length.Ticks)
             dtpDataFinal.Value = pagingView.Begin + ts
             dtpTimeFinal.Value = pagingView.Begin + ts
+            fblnControlChart = False
 
             MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
@@ -407,6 +409,7 @@ Public Class frmWUI101_Chart
 
             chartControl.Refresh()
         Catch ex As Exception
+            fblnControlChart = False
             MsgBox("Internal error!", MsgBoxStyle.Critical)
         End Try
     End Sub
@@ -899,9 +902,24 @@ Public Class frmWUI101_Chart
 
         Exit Function
 Handle_Error:
+        SubFechaDAO(objRecordSet, objDataBase)
         Exit Function
 
     End Function
+
+    ''' <summary>
+    ''' Closes what an error left open; a pending new row is dropped with its recordset.
+    ''' </summary>
+    Private Sub SubFechaDAO(ByVal pobjRecordSet As DAO.Recordset, ByVal pobjDataBase As DAO.Database)
+        Try
+            If pobjRecordSet IsNot Nothing Then pobjRecordSet.Close()
+        Catch ex As Exception
+        End Try
+        Try
+            If pobjDataBase IsNot Nothing Then pobjDataBase.Close()
+        Catch ex As Exception
+        End Try
+    End Sub
 
     Private Sub frmWUI101_Chart_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Call frmMain.sub_AjustaMenuToolBar(frmMain.mnuGrafico, Nothing, True, False, frmMain._tbToolBar_Grafico, Nothing, True, False)
@@ -1189,7 +1207,7 @@ Handle_Error:
             'Dias
             If diftime.Days > 0 Then
                 endDate = New TimeSpan(0, diftime.Days, 0)
-                pagingView = New NDateTimeAxisPagingView(timeInicial, New NDateTimeSpan(CInt(Fix(diftime.Days)), NDateTimeUnit.Day))
+                pagingView = New NDateTimeAxisPagingView(timeInicial, New NDateTimeSpan(CInt(Math.Ceiling(diftime.TotalDays)), NDateTimeUnit.Day))
                 ' The small scroll step is about one twentieth of the span, in the next smaller
                 ' unit. For example, 3 days gives 72 \ 20 = 3 hours, and 1 day gives 1 hour.
                 pagingView.SmallChange = New NDateTimeSpan(diftime.Days * 24 \ 20, NDateTimeUnit.Hour)
@@ -1198,7 +1216,7 @@ Handle_Error:
                 'Horas
             ElseIf diftime.Hours > 0 Then
                 endDate = New TimeSpan(0, diftime.Hours, 0)
-                pagingView = New NDateTimeAxisPagingView(timeInicial, New NDateTimeSpan(CInt(Fix(diftime.Hours)), NDateTimeUnit.Hour))
+                pagingView = New NDateTimeAxisPagingView(timeInicial, New NDateTimeSpan(CInt(Math.Ceiling(diftime.TotalHours)), NDateTimeUnit.Hour))
                 ' For example, 5 hours gives 300 \ 20 = 15 minutes, and 1 hour gives 3 minutes.
                 pagingView.SmallChange = New NDateTimeSpan(diftime.Hours * 60 \ 20, NDateTimeUnit.Minute)
                 pagingView.Enabled = True
@@ -1206,7 +1224,7 @@ Handle_Error:
                 'Minutos
             ElseIf diftime.Minutes > 0 Then
                 endDate = New TimeSpan(0, diftime.Minutes, 0)
-                pagingView = New NDateTimeAxisPagingView(timeInicial, New NDateTimeSpan(CInt(Fix(diftime.Minutes)), NDateTimeUnit.Minute))
+                pagingView = New NDateTimeAxisPagingView(timeInicial, New NDateTimeSpan(CInt(Math.Ceiling(diftime.TotalMinutes)), NDateTimeUnit.Minute))
                 ' For example, 7 minutes gives 420 \ 20 = 21 seconds, and 1 minute gives 3
                 ' seconds.
                 pagingView.SmallChange = New NDateTimeSpan(diftime.Minutes * 60 \ 20, NDateTimeUnit.Second)
@@ -1591,10 +1609,10 @@ Handle_Error:
                 End If
 
                 Rec.Close()
-                objDataBase.Close()
 
 
             End If
+            objDataBase.Close()
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
@@ -2043,7 +2061,7 @@ Handle_Error:
     Private Sub NButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NButton1.Click
         Try
 
-            Dim dlg As New System.Windows.Forms.PageSetupDialog()
+            Using dlg As New System.Windows.Forms.PageSetupDialog()
             dlg.PrinterSettings = m_PrintDocument.PrinterSettings
             dlg.PageSettings = m_PrintDocument.DefaultPageSettings
 
@@ -2054,10 +2072,12 @@ Handle_Error:
             m_PrintDocument.DefaultPageSettings = dlg.PageSettings
 
             'display the print preview dialog.
-            Dim preview As New System.Windows.Forms.PrintPreviewDialog()
+            Using preview As New System.Windows.Forms.PrintPreviewDialog()
             preview.Document = m_PrintDocument
 
             preview.ShowDialog()
+            End Using
+            End Using
         Catch ex As Exception
             Windows.Forms.MessageBox.Show(ex.Message)
         End Try
