@@ -1232,14 +1232,15 @@ L0:
       Dim tsPeriodo As TimeSpan
       Dim axisPagingView As NDateTimeAxisPagingView
 
-      ' The view starts at the oldest reading, and its length is the span's largest whole unit.
+      ' The view starts at the oldest reading, and its length is the span in its largest unit,
+      ' rounded up so the whole span is on it.
       ' SmallChange is about a twentieth of it: 3 days gives 3 * 24 / 20 = 3.6, fixed to 3 hours;
       ' 5 hours gives 15 minutes; 10 minutes gives 30 seconds. A span under one minute matches no
       ' branch.
       If (DiffTempo.Days > 0) Then
         tsPeriodo = New TimeSpan(0, DiffTempo.Days, 0)
 
-        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Fix(DiffTempo.Days)), NDateTimeUnit.Day))
+        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Math.Ceiling(DiffTempo.TotalDays)), NDateTimeUnit.Day))
         axisPagingView.SmallChange = New NDateTimeSpan(CLng(Fix(DiffTempo.Days * 24 / 20.0)), NDateTimeUnit.Hour)
         axisPagingView.Enabled = True
         axisPagingView.AutoSmallChange = True
@@ -1247,7 +1248,7 @@ L0:
       ElseIf (DiffTempo.Hours > 0) Then
         tsPeriodo = New TimeSpan(0, DiffTempo.Hours, 0)
 
-        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Fix(DiffTempo.Hours)), NDateTimeUnit.Hour))
+        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Math.Ceiling(DiffTempo.TotalHours)), NDateTimeUnit.Hour))
         axisPagingView.SmallChange = New NDateTimeSpan(CLng(Fix(DiffTempo.Hours * 60 / 20.0)), NDateTimeUnit.Minute)
         axisPagingView.Enabled = True
         axisPagingView.AutoSmallChange = True
@@ -1255,7 +1256,7 @@ L0:
       ElseIf DiffTempo.Minutes > 0 Then
         tsPeriodo = New TimeSpan(0, DiffTempo.Minutes, 0)
 
-        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Fix(DiffTempo.Minutes)), NDateTimeUnit.Minute))
+        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Math.Ceiling(DiffTempo.TotalMinutes)), NDateTimeUnit.Minute))
         axisPagingView.SmallChange = New NDateTimeSpan(CLng(Fix(DiffTempo.Minutes * 60 / 20.0)), NDateTimeUnit.Second)
         axisPagingView.Enabled = True
         axisPagingView.AutoSmallChange = True
