@@ -49,9 +49,8 @@ Partial Public Class frmWUC711_Chart
 
         ' get the axis
         m_AxBrown_C1 = m_Chart.Axis(StandardAxis.PrimaryY)
-        ' PrimaryX is taken as channel 2's scale holder rather than a time axis of its own, and it
-        ' is hidden like the custom axes.
-        m_AxDarkBlue_C2 = m_Chart.Axis(StandardAxis.PrimaryX)
+        ' Channel 2 gets a vertical custom axis of its own, hidden like the others.
+        m_AxDarkBlue_C2 = m_Chart.Axes.AddCustomAxis(AxisOrientation.Vertical, AxisDockZone.FrontLeft)
         m_AxDarkBlue_C2.Visible = False
         ' Each of the other channels and ambient temperature gets its own horizontal custom axis
         ' docked at the front bottom, so every trend can keep an independent scale. All of them
