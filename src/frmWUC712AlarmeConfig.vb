@@ -12,6 +12,8 @@ Public Class frmWUC712AlarmeConfig
     Private fUpDowTEspera(2) As NumericUpDown
     Private fUpDowSetPoint(2) As NumericUpDown
     Public fintCanal As Integer = 0
+    ' Divisor of the decimal point the boxes currently show.
+    Private fintDivisorAnterior As Integer = 1
     Private sObjBussinesWUC712 As New cls_Bussines_WUC712
     Private Sub frmWUC712AlarmeConfig_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Every close writes the current controls back to channel fintCanal, whatever way the form
@@ -1084,14 +1086,19 @@ error_trap:
                 intIncremento = 1 / intDecimal
                 intIndex = 3
         End Select
+        Dim decFator As Decimal = CDec(intDecimal) / fintDivisorAnterior
+        ' Fewer decimal places scale the values up, so their ranges are widened first for them to fit.
+        For Each nudCaixa As NumericUpDown In {nUpDowOffSet, nUpDowIndMax, nUpDowIndMin, nUDEntradaFreq, nUpDowHisterese1, nUpDowHisterese2}
+            nudCaixa.Maximum = Math.Max(nudCaixa.Maximum, nudCaixa.Maximum / decFator)
+            nudCaixa.Minimum = Math.Min(nudCaixa.Minimum, nudCaixa.Minimum / decFator)
+        Next
 
-
-        ' The offset is range-checked before division. Max, Min, frequency and hysteresis are
-        ' divided first, then reset to 0 if outside the new range.
-        If (nUpDowOffSet.Value > intIndMax) Or (nUpDowOffSet.Value < intIndMin) Then
+        ' Each value moves from the previous decimal point to the new one, then is reset to 0 if
+        ' outside the new range.
+        If (nUpDowOffSet.Value / decFator > intIndMax) Or (nUpDowOffSet.Value / decFator < intIndMin) Then
             nUpDowOffSet.Value = 0
         Else
-            nUpDowOffSet.Value = nUpDowOffSet.Value / intDecimal
+            nUpDowOffSet.Value = nUpDowOffSet.Value / decFator
         End If
         nUpDowOffSet.Maximum = intIndMax
         nUpDowOffSet.Minimum = intIndMin
@@ -1100,14 +1107,14 @@ error_trap:
 
         ' Max and Min pass their new range to the set points, which are read before that.
         Dim decSetPoint() As Decimal = {0, fUpDowSetPoint(1).Value, fUpDowSetPoint(2).Value}
-        nUpDowIndMax.Value = nUpDowIndMax.Value / intDecimal
+        nUpDowIndMax.Value = nUpDowIndMax.Value / decFator
         If (nUpDowIndMax.Value > intIndMax) Or (nUpDowIndMax.Value < intIndMin) Then nUpDowIndMax.Value = 0
         nUpDowIndMax.Maximum = intIndMax
         nUpDowIndMax.Minimum = intIndMin
         nUpDowIndMax.Increment = intIncremento
         nUpDowIndMax.DecimalPlaces = intIndex
 
-        nUpDowIndMin.Value = nUpDowIndMin.Value / intDecimal
+        nUpDowIndMin.Value = nUpDowIndMin.Value / decFator
         If (nUpDowIndMin.Value > intIndMax) Or (nUpDowIndMin.Value < intIndMin) Then nUpDowIndMin.Value = 0
         nUpDowIndMin.Maximum = intIndMax
         nUpDowIndMin.Minimum = intIndMin
@@ -1115,7 +1122,7 @@ error_trap:
         nUpDowIndMin.DecimalPlaces = intIndex
 
         If intIndex2 = 16 Then
-            nUDEntradaFreq.Value = nUDEntradaFreq.Value / intDecimal
+            nUDEntradaFreq.Value = nUDEntradaFreq.Value / decFator
             If (nUDEntradaFreq.Value > intIndMax) Or (nUDEntradaFreq.Value < intIndMin) Then nUDEntradaFreq.Value = 0
             nUDEntradaFreq.Maximum = intIndMax
             nUDEntradaFreq.Minimum = intIndMin
@@ -1123,7 +1130,7 @@ error_trap:
             nUDEntradaFreq.DecimalPlaces = intIndex
         End If
         For intAxis = 1 To 2
-            fUpDowHisterese(intAxis).Value = fUpDowHisterese(intAxis).Value / intDecimal
+            fUpDowHisterese(intAxis).Value = fUpDowHisterese(intAxis).Value / decFator
             If (fUpDowHisterese(intAxis).Value > intIndMax) Or (fUpDowHisterese(intAxis).Value < intIndMin) Then fUpDowHisterese(intAxis).Value = 0
             fUpDowHisterese(intAxis).Maximum = intIndMax
             fUpDowHisterese(intAxis).Minimum = intIndMin
@@ -1138,12 +1145,13 @@ error_trap:
             fUpDowSetPoint(intAxis).Increment = intIncremento
             fUpDowSetPoint(intAxis).DecimalPlaces = intIndex
 
-            If (decSetPoint(intAxis) / intDecimal > nUpDowIndMax.Value) Or (decSetPoint(intAxis) / intDecimal < nUpDowIndMin.Value) Then
+            If (decSetPoint(intAxis) / decFator > nUpDowIndMax.Value) Or (decSetPoint(intAxis) / decFator < nUpDowIndMin.Value) Then
                 fUpDowSetPoint(intAxis).Value = nUpDowIndMin.Value
             Else
-                fUpDowSetPoint(intAxis).Value = decSetPoint(intAxis) / intDecimal
+                fUpDowSetPoint(intAxis).Value = decSetPoint(intAxis) / decFator
             End If
         Next intAxis
+        fintDivisorAnterior = intDecimal
 
         ' The file is marked changed only when the index differs from
         ' the channel's stored decimal point and a file is open or saved.
