@@ -293,7 +293,7 @@ Partial Public Class frmWUC712Explorer
             fintCanalProp = frmWUC712AlarmeConfig.fintCanal
             fblnGetBDok = frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(fintCanalProp)
             If fblnGetBDok = False Then
-                MsgBox("Não foi possível salvar os dados do canal: " & ftreenodeCurrent.Index, MsgBoxStyle.Critical)
+                MsgBox("Não foi possível salvar os dados do canal: " & fintCanalProp, MsgBoxStyle.Critical)
             End If
         End If
 
@@ -323,7 +323,7 @@ Partial Public Class frmWUC712Explorer
                     Dim fblnSetBDok As Boolean = frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(fintShortCanal)
 
                     If fblnSetBDok = False Then
-                        MsgBox("Não foi possível salvar os dados do canal: " & ftreenodeCurrent.Index, MsgBoxStyle.Critical)
+                        MsgBox("Não foi possível salvar os dados do canal: " & fintShortCanal, MsgBoxStyle.Critical)
                     End If
 
                 End If
@@ -499,7 +499,7 @@ Partial Public Class frmWUC712Explorer
                         If MGE_CheckIsFormOpened("frmWUC712AlarmeConfig") = True Then
                             fblnSaveBD = frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(_shRightClick)
                             If fblnSaveBD = False Then
-                                MsgBox("Não foi possível salvar os dados do canal: " & fNextinTreeView.Index, MsgBoxStyle.Critical)
+                                MsgBox("Não foi possível salvar os dados do canal: " & _shRightClick, MsgBoxStyle.Critical)
                             End If
                         End If
 
@@ -814,7 +814,7 @@ Partial Public Class frmWUC712Explorer
             fblnColarCanal = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC712Config.SelectedNode.Index + 1))
 
             If fblnColarCanal = False Then
-                MsgBox("Não foi possível salvar os dados do canal: " & fintCanalCopiadoWUC712, MsgBoxStyle.Critical)
+                MsgBox("Não foi possível salvar os dados do canal: " & (trwWUC712Config.SelectedNode.Index + 1), MsgBoxStyle.Critical)
             End If
 
             ' The title shows the 1-based selected channel: Index 4 shows "Canal 5".
