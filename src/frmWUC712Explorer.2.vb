@@ -290,7 +290,7 @@ Public Class frmWUC712Explorer
 
             'salvando os dados do canal selecionado..NOVO CODIGO
             If Not frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(pintCanalConfig) Then
-                MsgBox("Não foi possível salvar os dados do canal: " & pNodeTela.Index, MsgBoxStyle.Critical)
+                MsgBox("Não foi possível salvar os dados do canal: " & pintCanalConfig, MsgBoxStyle.Critical)
             End If
         End If
 
@@ -319,7 +319,7 @@ Public Class frmWUC712Explorer
                     'salvando os dados do canal selecionado..NOVO CODIGO
 
                     If Not frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(pintCanalConfig) Then
-                        MsgBox("Não foi possível salvar os dados do canal: " & pNodeTela.Index, MsgBoxStyle.Critical)
+                        MsgBox("Não foi possível salvar os dados do canal: " & pintCanalConfig, MsgBoxStyle.Critical)
                     End If
                 End If
             End If
@@ -501,7 +501,7 @@ Public Class frmWUC712Explorer
                         If MGE_CheckIsFormOpened("frmWUC712AlarmeConfig") Then
                             'salvando os dados do canal selecionado..NOVO CODIGO
                             If Not frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(pitnChan) Then
-                                MsgBox("Não foi possível salvar os dados do canal: " & pCn3.Index, MsgBoxStyle.Critical)
+                                MsgBox("Não foi possível salvar os dados do canal: " & pitnChan, MsgBoxStyle.Critical)
                             End If
                         End If
 
@@ -801,7 +801,7 @@ Public Class frmWUC712Explorer
                 Me.MnuColar.CheckState = CheckState.Unchecked
             Else
                 If Not frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC712Config.SelectedNode.Index + 1)) Then
-                    MsgBox("Não foi possível salvar os dados do canal: " & Me.fintCanalCopiadoWUC712, MsgBoxStyle.Critical)
+                    MsgBox("Não foi possível salvar os dados do canal: " & (trwWUC712Config.SelectedNode.Index + 1), MsgBoxStyle.Critical)
                 End If
                 pchLastCan = trwWUC712Config.SelectedNode.Index
                 pchLastCan += 1
