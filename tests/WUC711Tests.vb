@@ -564,25 +564,27 @@ Public Class WUC711Tests
     End Sub
 
     ''' <summary>
-    ''' Channel configuration: a decimal point change moves the point of the offset the box shows,
-    ''' to fewer places as to more: 250.00 becomes 25000, then 25.000.
+    ''' Channel configuration, each model's screen: a decimal point change moves the point of the
+    ''' offset the box shows, to fewer places as to more: 250.00 becomes 25000, then 25.000.
     ''' </summary>
-    <Fact>
-    Public Sub AlarmeConfig_WUC711_DecimalPointChangeMovesTheOffsetsPoint()
+    <Theory>
+    <InlineData(2, "WUC711")>
+    <InlineData(26, "WUC712")>
+    Public Sub AlarmeConfig_DecimalPointChangeMovesTheOffsetsPoint(ByVal pintId As Integer, ByVal pstrNome As String)
         Dim lstOffset As New List(Of Decimal)
         NaThreadDeTela(
             Sub()
-                Ambiente(2, "WUC711")
+                Ambiente(pintId, pstrNome)
                 Mod_General.gintFlagControl = 0
-                Dim objTela As frmWUC711AlarmeConfig = Garravel.My.MyProject.Forms.frmWUC711AlarmeConfig
+                Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "AlarmeConfig", CallType.Get)
                 objTela.Show()
                 objTela.FunBlnGetBDDadosCanal(3)
-                objTela.cmbTipoSensor.SelectedIndex = 13   ' 4 a 20 mA: -30000..30000
-                objTela.cmbPontoDecimal.SelectedIndex = 2
-                objTela.nUpDowOffSet.Value = 250
+                Controle(objTela, "cmbTipoSensor").SelectedIndex = 13   ' 4 a 20 mA: -30000..30000
+                Controle(objTela, "cmbPontoDecimal").SelectedIndex = 2
+                Controle(objTela, "nUpDowOffSet").Value = 250
                 For Each intPonto As Integer In {0, 3}
-                    objTela.cmbPontoDecimal.SelectedIndex = intPonto
-                    lstOffset.Add(objTela.nUpDowOffSet.Value)
+                    Controle(objTela, "cmbPontoDecimal").SelectedIndex = intPonto
+                    lstOffset.Add(Controle(objTela, "nUpDowOffSet").Value)
                 Next
                 objTela.Close()
             End Sub)
@@ -738,17 +740,19 @@ Public Class WUC711Tests
     End Sub
 
     ''' <summary>
-    ''' Chart, WUC712 screen: the time axis is shown when the screen opens.
+    ''' Chart, each model's screen: the time axis is shown when the screen opens.
     ''' </summary>
-    <Fact>
-    Public Sub Chart_WUC712_ShowsTheTimeAxis()
+    <Theory>
+    <InlineData(2, "WUC711")>
+    <InlineData(26, "WUC712")>
+    Public Sub Chart_ShowsTheTimeAxis(ByVal pintId As Integer, ByVal pstrNome As String)
         Dim blnEixoTempo As Boolean = False
         NaThreadDeTela(
             Sub()
-                Ambiente(26, "WUC712")
-                Dim objTela As frmWUC712_Chart = Garravel.My.MyProject.Forms.frmWUC712_Chart
+                Ambiente(pintId, pstrNome)
+                Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "_Chart", CallType.Get)
                 objTela.Show()
-                blnEixoTempo = objTela.chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).Visible
+                blnEixoTempo = Controle(objTela, "chartControl").Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).Visible
                 objTela.Close()
             End Sub)
 
