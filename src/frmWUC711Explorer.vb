@@ -654,7 +654,7 @@ Public Class frmWUC711Explorer
             End If
             blnResult = frmWUC711AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC711Config.SelectedNode.Index + 1))
             If blnResult = False Then
-                MsgBox("Não foi possível salvar os dados do canal: " & fintCanalCopiadoWUC711, MsgBoxStyle.Critical)
+                MsgBox("Não foi possível salvar os dados do canal: " & (trwWUC711Config.SelectedNode.Index + 1), MsgBoxStyle.Critical)
             End If
             ' The caption shows the selected channel, 1-based: Index 6 gives "Canal 7".
             Dim intCanal As Short = trwWUC711Config.SelectedNode.Index
