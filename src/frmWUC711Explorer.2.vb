@@ -665,7 +665,7 @@ Public Class frmWUC711Explorer
             ' The config form is reloaded with the selected channel's record, the paste target, and
             ' titled with it.
             If frmWUC711AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC711Config.SelectedNode.Index + 1)) = False Then
-                MsgBox("Não foi possível salvar os dados do canal: " & fintCanalCopiadoWUC711, MsgBoxStyle.Critical)
+                MsgBox("Não foi possível salvar os dados do canal: " & (trwWUC711Config.SelectedNode.Index + 1), MsgBoxStyle.Critical)
             End If
 
             lintCanal = trwWUC711Config.SelectedNode.Index
