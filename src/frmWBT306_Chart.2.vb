@@ -134,9 +134,8 @@ Partial Public Class frmWBT306_Chart
             dtpDataFinal.Value = dateTimeRange.Begin + periodo
             dtpTimeFinal.Value = dateTimeRange.Begin + periodo
 
-            ' Only the hours, minutes and seconds of the span are shown, so a span of 1 day 2
-            ' hours reads 02:00:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days of the span count as hours, so a span of 1 day 2 hours reads 26:00:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -210,7 +209,7 @@ Partial Public Class frmWBT306_Chart
             dtpDataFinal.Value = dateRangePager.Begin + MyPeriodo
             dtpTimeFinal.Value = dateRangePager.Begin + MyPeriodo
 
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -271,7 +270,7 @@ Partial Public Class frmWBT306_Chart
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
 
-            MaskedTextBox1.Text = TimeSerial((dataFinalHistorico - dataInicialHistorico).Hours, (dataFinalHistorico - dataInicialHistorico).Minutes, (dataFinalHistorico - dataInicialHistorico).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dataFinalHistorico - dataInicialHistorico).TotalHours), "00") & ":" & Format((dataFinalHistorico - dataInicialHistorico).Minutes, "00") & ":" & Format((dataFinalHistorico - dataInicialHistorico).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
