@@ -317,9 +317,9 @@ Partial Public Class frmWBT306_Chart
             dtpTimeFinal.Value = view.Begin + span
 
 
-            ' Only the Hours, Minutes and Seconds parts of the difference are used, and the Days
-            ' part is dropped. A 26 h 05 min window shows as 02:05:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days of the difference count as hours. A 26 h 05 min window shows as
+            ' 26:05:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
