@@ -77,10 +77,9 @@ Partial Public Class frmWBT306_Chart
             lblTimeFinal.Text = Format(m_ToCustomDate, "HH:mm:ss")
             dtpTimeFinal.Value = m_ToCustomDate
             dtpDataFinal.Value = m_ToCustomDate
-            ' Only the hours, minutes and seconds of the window are shown. A 15-minute window
-            ' gives 00:15:00, and a window of whole days has no hour part, so the day count does
-            ' not appear here.
-            MaskedTextBox1.Text = TimeSerial((m_ToCustomDate - m_iniciodia).Hours, (m_ToCustomDate - m_iniciodia).Minutes, (m_ToCustomDate - m_iniciodia).Seconds)
+            ' Whole days of the window count as hours. A 15-minute window gives 00:15:00, and a
+            ' 2-day window 48:00:00.
+            MaskedTextBox1.Text = Format(Fix((m_ToCustomDate - m_iniciodia).TotalHours), "00") & ":" & Format((m_ToCustomDate - m_iniciodia).Minutes, "00") & ":" & Format((m_ToCustomDate - m_iniciodia).Seconds, "00")
 
             fblnControlChart = False
             ' Refresh the m_ChartControl
