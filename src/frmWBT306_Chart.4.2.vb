@@ -68,9 +68,9 @@ Partial Public Class frmWBT306_Chart
             vplen = pv.Length
             dtpDataFinal.Value = dbegin + vplen
             dtpTimeFinal.Value = dbegin + vplen
-            ' Only the hours, minutes and seconds of the span are used, so whole days are dropped.
-            ' For example, a span of 1 day 2 h shows 02:00:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days of the span count as hours. For example, a span of 1 day 2 h shows
+            ' 26:00:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
             '
@@ -123,7 +123,7 @@ Partial Public Class frmWBT306_Chart
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
             '
-            MaskedTextBox1.Text = TimeSerial((Data1 - Data2).Hours, (Data1 - Data2).Minutes, (Data1 - Data2).Seconds)
+            MaskedTextBox1.Text = Format(Fix((Data1 - Data2).TotalHours), "00") & ":" & Format((Data1 - Data2).Minutes, "00") & ":" & Format((Data1 - Data2).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
             Dim TimeSpan1 As System.TimeSpan
@@ -422,7 +422,7 @@ Close_Excep:
         lblTimeFinal.Text = Format(Data1, "HH:mm:ss")
         dtpTimeFinal.Value = Data1
         dtpDataFinal.Value = Data1
-        MaskedTextBox1.Text = TimeSerial((Data1 - Data2).Hours, (Data1 - Data2).Minutes, (Data1 - Data2).Seconds)
+        MaskedTextBox1.Text = Format(Fix((Data1 - Data2).TotalHours), "00") & ":" & Format((Data1 - Data2).Minutes, "00") & ":" & Format((Data1 - Data2).Seconds, "00")
         fblnControlChart = False
         chartControl.Refresh()
         '
