@@ -297,9 +297,9 @@ Partial Public Class frmWBT306_Chart
                 lblTimeFinal.Text = Format(dtFinal, "HH:mm:ss")
                 dtpTimeFinal.Value = dtFinal
                 dtpDataFinal.Value = dtFinal
-                ' Only the hours, minutes and seconds of the span are shown, and whole days are
-                ' dropped. A span of 1 day 2:03:04 shows as 02:03:04.
-                MaskedTextBox1.Text = TimeSerial((dtFinal - dtintermediaria).Hours, (dtFinal - dtintermediaria).Minutes, (dtFinal - dtintermediaria).Seconds)
+                ' Whole days of the span count as hours. A span of 1 day 2:03:04 shows as
+                ' 26:03:04.
+                MaskedTextBox1.Text = Format(Fix((dtFinal - dtintermediaria).TotalHours), "00") & ":" & Format((dtFinal - dtintermediaria).Minutes, "00") & ":" & Format((dtFinal - dtintermediaria).Seconds, "00")
 
                 'CHAMADA DA INCLUSAO DAS SERIES
                 Call Me.ShowSeriesChart()
