@@ -180,8 +180,8 @@ Partial Public Class frmWBT306_Chart
             dtpTimeFinal.Value = dateEnd
             dtpDataFinal.Value = dateEnd
             ' dateEnd - (dateEnd - Periodo) equals Periodo, so this shows the run length with
-            ' whole days dropped. For 1 day 2:03:04 it shows 02:03:04.
-            MaskedTextBox1.Text = TimeSerial((dateEnd - (dateEnd - Periodo)).Hours, (dateEnd - (dateEnd - Periodo)).Minutes, (dateEnd - (dateEnd - Periodo)).Seconds)
+            ' whole days counted as hours. For 1 day 2:03:04 it shows 26:03:04.
+            MaskedTextBox1.Text = Format(Fix((dateEnd - (dateEnd - Periodo)).TotalHours), "00") & ":" & Format((dateEnd - (dateEnd - Periodo)).Minutes, "00") & ":" & Format((dateEnd - (dateEnd - Periodo)).Seconds, "00")
             ShowSeriesChart()
 
             chartControl.Refresh()
