@@ -30,9 +30,8 @@ Partial Public Class frmWBT306_Chart_Log
             Dim length As TimeSpan = New TimeSpan(dateTimeAxisPagingView.Length.Ticks)
             Me.dtpDataFinal.Value = dateTimeAxisPagingView.Begin + length
             Me.dtpTimeFinal.Value = dateTimeAxisPagingView.Begin + length
-            ' Only the hours, minutes and seconds of the span reach TimeSerial, so whole days are
-            ' dropped: a span of 1 day 2 h 5 min gives 02:05:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days of the span count as hours: a span of 1 day 2 h 5 min gives 26:05:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             ' "HH" is the 24-hour clock, so 13:05:00 shows as 13:05:00.
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -111,7 +110,7 @@ Partial Public Class frmWBT306_Chart_Log
             Dim length As TimeSpan = New TimeSpan(dateTimeAxisPagingView.Length.Ticks)
             Me.dtpDataFinal.Value = dateTimeAxisPagingView.Begin + length
             Me.dtpTimeFinal.Value = dateTimeAxisPagingView.Begin + length
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
             chartControl.Refresh()
@@ -163,7 +162,7 @@ Partial Public Class frmWBT306_Chart_Log
 
             ' This shows the span typed into the pickers, not the page length, so it can differ
             ' from the window set above.
-            MaskedTextBox1.Text = TimeSerial((lstDtFinal - lstDtInicial).Hours, (lstDtFinal - lstDtInicial).Minutes, (lstDtFinal - lstDtInicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((lstDtFinal - lstDtInicial).TotalHours), "00") & ":" & Format((lstDtFinal - lstDtInicial).Minutes, "00") & ":" & Format((lstDtFinal - lstDtInicial).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -380,7 +379,7 @@ Partial Public Class frmWBT306_Chart_Log
                 lblTimeFinal.Text = Format(lstDtFinal, "HH:mm:ss")
                 dtpTimeFinal.Value = lstDtFinal
                 dtpDataFinal.Value = lstDtFinal
-                MaskedTextBox1.Text = TimeSerial((lstDtFinal - lstDtVeioInicio).Hours, (lstDtFinal - lstDtVeioInicio).Minutes, (lstDtFinal - lstDtVeioInicio).Seconds)
+                MaskedTextBox1.Text = Format(Fix((lstDtFinal - lstDtVeioInicio).TotalHours), "00") & ":" & Format((lstDtFinal - lstDtVeioInicio).Minutes, "00") & ":" & Format((lstDtFinal - lstDtVeioInicio).Seconds, "00")
 
                 fblnControlChart = False
                 chartControl.Refresh()
