@@ -436,11 +436,8 @@ Partial Public Class frmWBT306_Chart_Log
             dtpDataFinal.Value = begin + tsEnd
             dtpTimeFinal.Value = begin + tsEnd
 
-            ' Only the hours, minutes and seconds of the span are used, so whole days are dropped.
-            ' A span of 1 day 2h 3m 4s shows as 02:03:04.
-            MaskedTextBox1.Text = TimeSerial(dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Hours, _
-                                            dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Minutes, _
-                                             dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Seconds)
+            ' Whole days of the span count as hours. A span of 1 day 2h 3m 4s shows as 26:03:04.
+            MaskedTextBox1.Text = Format(Fix(dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).TotalHours), "00") & ":" & Format(dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Minutes, "00") & ":" & Format(dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Seconds, "00")
 
 
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
