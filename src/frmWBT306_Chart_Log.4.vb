@@ -68,9 +68,9 @@ Partial Public Class frmWBT306_Chart_Log
             dtpDataFinal.Value = daxisPaginView.Begin + tsdifference
             dtpTimeFinal.Value = daxisPaginView.Begin + tsdifference
 
-            ' Only the hours, minutes and seconds of the span are shown here. A span of exactly
-            ' one day shows as 00:00:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days of the span count as hours here. A span of exactly one day shows as
+            ' 24:00:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = CStr(Format(dtpTimeInicial.Value, "HH:mm:ss"))
             lblTimeFinal.Text = CStr(Format(dtpTimeFinal.Value, "HH:mm:ss"))
 
@@ -131,8 +131,8 @@ Partial Public Class frmWBT306_Chart_Log
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             If Not HasAxisScrollTool() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
-            ' As above, whole days of the span are left out of this text.
-            MaskedTextBox1.Text = TimeSerial((datDateTime - datDateTimeInicial).Hours, (datDateTime - datDateTimeInicial).Minutes, (datDateTime - datDateTimeInicial).Seconds)
+            ' As above, whole days of the span count as hours in this text.
+            MaskedTextBox1.Text = Format(Fix((datDateTime - datDateTimeInicial).TotalHours), "00") & ":" & Format((datDateTime - datDateTimeInicial).Minutes, "00") & ":" & Format((datDateTime - datDateTimeInicial).Seconds, "00")
             lblTimeInicial.Text = CStr(Format(dtpTimeInicial.Value, "HH:mm:ss"))
             lblTimeFinal.Text = CStr(Format(dtpTimeFinal.Value, "HH:mm:ss"))
 
@@ -357,7 +357,7 @@ Partial Public Class frmWBT306_Chart_Log
             dtpTimeFinal.Value = dateFinal
             dtpDataFinal.Value = dateFinal
 
-            MaskedTextBox1.Text = TimeSerial((dateFinal - dtminut).Hours, (dateFinal - dtminut).Minutes, (dateFinal - dtminut).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dateFinal - dtminut).TotalHours), "00") & ":" & Format((dateFinal - dtminut).Minutes, "00") & ":" & Format((dateFinal - dtminut).Seconds, "00")
 
             ' Cleared only after all four pickers hold the new window.
             fblnControlChart = False
