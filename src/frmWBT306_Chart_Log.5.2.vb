@@ -202,9 +202,8 @@ Partial Public Class frmWBT306_Chart_Log
 			dtpTimeFinal.Value = strDateTimeI2
 			dtpDataFinal.Value = strDateTimeI2
 
-			' Only hours, minutes and seconds are used, so days are dropped. A span of 1 day
-			' 02:03:04 shows as 02:03:04.
-			MaskedTextBox1.Text = TimeSerial((strDateTimeI2 - strDateTimeF).Hours, (strDateTimeI2 - strDateTimeF).Minutes, (strDateTimeI2 - strDateTimeF).Seconds)
+			' Whole days count as hours. A span of 1 day 02:03:04 shows as 26:03:04.
+			MaskedTextBox1.Text = Format(Fix((strDateTimeI2 - strDateTimeF).TotalHours), "00") & ":" & Format((strDateTimeI2 - strDateTimeF).Minutes, "00") & ":" & Format((strDateTimeI2 - strDateTimeF).Seconds, "00")
 
 			ShowSeriesChart()
 
