@@ -199,14 +199,14 @@ Partial Public Class frmWBT306_Chart_Log
 
 
                 ' This always equals dtFirstRecord, so the box below shows the interval itself.
-                ' The day part is dropped: 1 d 2 h 3 m 4 s shows as 02:03:04.
+                ' Whole days count as hours: 1 d 2 h 3 m 4 s shows as 26:03:04.
                 Dim dtStart As DateTime = dtLastRecord - tsInterval
 
                 lblTimeFinal.Text = Format(dtLastRecord, "HH:mm:ss")
                 dtpTimeFinal.Value = dtLastRecord
                 dtpDataFinal.Value = dtLastRecord
                 ' maskedtextbox
-                MaskedTextBox1.Text = TimeSerial((dtLastRecord - dtStart).Hours, (dtLastRecord - dtStart).Minutes, (dtLastRecord - dtStart).Seconds)
+                MaskedTextBox1.Text = Format(Fix((dtLastRecord - dtStart).TotalHours), "00") & ":" & Format((dtLastRecord - dtStart).Minutes, "00") & ":" & Format((dtLastRecord - dtStart).Seconds, "00")
                 ShowSeriesChart()
                 chartControl.Refresh()
 
