@@ -295,9 +295,8 @@ Public Class frmWCC201_Chart
             Dim pagingViewTimeSpan As New TimeSpan(axis.Length.Ticks)
             dtpDataFinal.Value = axis.Begin + pagingViewTimeSpan
             dtpTimeFinal.Value = axis.Begin + pagingViewTimeSpan
-            ' Only the hours, minutes and seconds of the span are shown and whole days are
-            ' dropped, so 1 day 0:30 appears as 0:30.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days of the span count as hours, so 1 day 0:30 appears as 24:30.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             '
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -371,7 +370,7 @@ Public Class frmWCC201_Chart
             Dim pagingViewTimeSpan As New TimeSpan(pagingView.Length.Ticks)
             dtpDataFinal.Value = pagingView.Begin + pagingViewTimeSpan
             dtpTimeFinal.Value = pagingView.Begin + pagingViewTimeSpan
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             '
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -439,7 +438,7 @@ Public Class frmWCC201_Chart
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             '
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
-            MaskedTextBox1.Text = TimeSerial((dtFinal - dtInicial).Hours, (dtFinal - dtInicial).Minutes, (dtFinal - dtInicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtFinal - dtInicial).TotalHours), "00") & ":" & Format((dtFinal - dtInicial).Minutes, "00") & ":" & Format((dtFinal - dtInicial).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -634,9 +633,9 @@ Public Class frmWCC201_Chart
                 lblTimeFinal.Text = Format(dataFinal, "HH:mm:ss")
                 dtpTimeFinal.Value = dataFinal
                 dtpDataFinal.Value = dataFinal
-                ' The differences are taken per component, so 09:34:02 to 10:34:02 gives (1, 0,
-                ' 0), shown as 01:00:00.
-                MaskedTextBox1.Text = TimeSerial(dataFinal.Hour - dtInicial.Hour, dataFinal.Minute - dtInicial.Minute, dataFinal.Second - dtInicial.Second)
+                ' Whole days count as hours, so 09:34:02 to 10:34:02 shows as 01:00:00 and a
+                ' window of 1 day 1 hour as 25:00:00.
+                MaskedTextBox1.Text = Format(Fix((dataFinal - dtInicial).TotalHours), "00") & ":" & Format((dataFinal - dtInicial).Minutes, "00") & ":" & Format((dataFinal - dtInicial).Seconds, "00")
                 fblnControlChart = False
 
                 chartControl.Refresh()
@@ -1135,7 +1134,7 @@ ErrorHandler:
             lblTimeFinal.Text = Format(dtFinal, "HH:mm:ss")
             dtpTimeFinal.Value = dtFinal
             dtpDataFinal.Value = dtFinal
-            MaskedTextBox1.Text = TimeSerial((dtFinal - dtInicial2).Hours, (dtFinal - dtInicial2).Minutes, (dtFinal - dtInicial2).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtFinal - dtInicial2).TotalHours), "00") & ":" & Format((dtFinal - dtInicial2).Minutes, "00") & ":" & Format((dtFinal - dtInicial2).Seconds, "00")
             ' [ Refresh the chart
             ShowSeriesChart()
             chartControl.Refresh()
