@@ -333,9 +333,8 @@ Public Class frmWCC201_Chart
             dtpDataFinal.Value = dateTimeAxisPagingView.Begin + spantime
             dtpTimeFinal.Value = dateTimeAxisPagingView.Begin + spantime
 
-            ' TimeSerial gets only hours, minutes and seconds, so whole days are dropped: 1 day 2
-            ' hours 30 minutes becomes TimeSerial(2, 30, 0).
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days count as hours: 1 day 2 hours 30 minutes becomes 26:30.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
 
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -418,7 +417,7 @@ Public Class frmWCC201_Chart
             dtpDataFinal.Value = dateTimePagingView.Begin + spantime
             dtpTimeFinal.Value = dateTimePagingView.Begin + spantime
 
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
 
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -482,7 +481,7 @@ Public Class frmWCC201_Chart
             chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             If Not chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
-            MaskedTextBox1.Text = TimeSerial((final - inicial).Hours, (final - inicial).Minutes, (final - inicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((final - inicial).TotalHours), "00") & ":" & Format((final - inicial).Minutes, "00") & ":" & Format((final - inicial).Seconds, "00")
 
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -680,7 +679,7 @@ Public Class frmWCC201_Chart
             dtpTimeFinal.Value = final
             dtpDataFinal.Value = final
 
-            MaskedTextBox1.Text = TimeSerial((final - dtDataInicial).Hours, (final - dtDataInicial).Minutes, (final - dtDataInicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((final - dtDataInicial).TotalHours), "00") & ":" & Format((final - dtDataInicial).Minutes, "00") & ":" & Format((final - dtDataInicial).Seconds, "00")
 
             fblnControlChart = False
             chartControl.Refresh()
@@ -1212,15 +1211,15 @@ Fechar:
             dtpTimeInicial.Value = inicial
             dtpDataInicial.Value = inicial
 
-            ' This equals inicial, so the duration box shows the run length without its whole
-            ' days.
+            ' This equals inicial, so the duration box shows the run length, whole days counted
+            ' as hours.
             dtDataInicial = final - myTimeSpan
 
             lblTimeFinal.Text = Format(final, "HH:mm:ss")
             dtpTimeFinal.Value = final
             dtpDataFinal.Value = final
 
-            MaskedTextBox1.Text = TimeSerial((final - dtDataInicial).Hours, (final - dtDataInicial).Minutes, (final - dtDataInicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((final - dtDataInicial).TotalHours), "00") & ":" & Format((final - dtDataInicial).Minutes, "00") & ":" & Format((final - dtDataInicial).Seconds, "00")
 
             ShowSeriesChart()
 
