@@ -255,9 +255,8 @@ Public Class frmWMB101_Chart
             Dim tsAxis As TimeSpan = New TimeSpan(axis.Length.Ticks)
             dtpDataFinal.Value = axis.Begin + tsAxis
             dtpTimeFinal.Value = axis.Begin + tsAxis
-            ' Only the hours, minutes and seconds of the window are used, so a 26-hour window
-            ' gives the same text as a 2-hour one.
-            Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            ' Whole days of the window count as hours, so a 26-hour window shows as 26:00.
+            Me.MaskedTextBox1.Text = Format(Fix((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds, "00")
 
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
@@ -341,7 +340,7 @@ Public Class frmWMB101_Chart
             Dim tsAxis As TimeSpan = New TimeSpan(pagingView.Length.Ticks)
             Me.dtpDataFinal.Value = pagingView.Begin + tsAxis
             Me.dtpTimeFinal.Value = pagingView.Begin + tsAxis
-            Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds, "00")
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -407,8 +406,8 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
             Me.chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-            ' Days are not included here: a 26-hour span shows as 2 hours.
-            Me.MaskedTextBox1.Text = TimeSerial((logging_End - logging_Begin).Hours, (logging_End - logging_Begin).Minutes, (logging_End - logging_Begin).Seconds)
+            ' Days count as hours here: a 26-hour span shows as 26:00.
+            Me.MaskedTextBox1.Text = Format(Fix((logging_End - logging_Begin).TotalHours), "00") & ":" & Format((logging_End - logging_Begin).Minutes, "00") & ":" & Format((logging_End - logging_Begin).Seconds, "00")
 
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
@@ -536,7 +535,7 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
             lblTimeFinal.Text = Format(logging_End, "HH:mm:ss")
             Me.dtpTimeFinal.Value = logging_End
             Me.dtpDataFinal.Value = logging_End
-            Me.MaskedTextBox1.Text = TimeSerial((logging_End - tsInicial).Hours, (logging_End - tsInicial).Minutes, (logging_End - tsInicial).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((logging_End - tsInicial).TotalHours), "00") & ":" & Format((logging_End - tsInicial).Minutes, "00") & ":" & Format((logging_End - tsInicial).Seconds, "00")
             fblnControlChart = False
 
             chartControl.Refresh()
@@ -963,7 +962,7 @@ err_Proc:
             Me.lblTimeFinal.Text = Format(logging_End, "HH:mm:ss")
             Me.dtpTimeFinal.Value = logging_End
             Me.dtpDataFinal.Value = logging_End
-            Me.MaskedTextBox1.Text = TimeSerial((logging_End - tsInicial).Hours, (logging_End - tsInicial).Minutes, (logging_End - tsInicial).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((logging_End - tsInicial).TotalHours), "00") & ":" & Format((logging_End - tsInicial).Minutes, "00") & ":" & Format((logging_End - tsInicial).Seconds, "00")
 
             Call Me.ShowSeriesChart()
 
