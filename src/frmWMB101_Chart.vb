@@ -215,7 +215,7 @@ Public Class frmWMB101_Chart
             dtpTimeFinal.Value = asd.Begin + ts2
 
             ' CALCULA AS HORAS
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -296,7 +296,7 @@ Public Class frmWMB101_Chart
             dtpTimeFinal.Value = asd.Begin + ts2
 
             ' CALCULA AS HORAS
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -359,7 +359,7 @@ Public Class frmWMB101_Chart
             'Adiciona o scroll
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-            MaskedTextBox1.Text = TimeSerial((Final - Inicial).Hours, (Final - Inicial).Minutes, (Final - Inicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((Final - Inicial).TotalHours), "00") & ":" & Format((Final - Inicial).Minutes, "00") & ":" & Format((Final - Inicial).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -497,7 +497,7 @@ Public Class frmWMB101_Chart
             dtpTimeFinal.Value = Final
             dtpDataFinal.Value = Final
 
-            MaskedTextBox1.Text = DateAndTime.TimeSerial((Final - (Final - MovePaging)).Hours, (Final - (Final - MovePaging)).Minutes, (Final - (Final - MovePaging)).Seconds)
+            MaskedTextBox1.Text = Format(Fix((Final - (Final - MovePaging)).TotalHours), "00") & ":" & Format((Final - (Final - MovePaging)).Minutes, "00") & ":" & Format((Final - (Final - MovePaging)).Seconds, "00")
             fblnControlChart = False
 
             chartControl.Refresh()
@@ -899,15 +899,14 @@ Erro:
             dtpTimeInicial.Value = Inicial
             dtpDataInicial.Value = Inicial
 
-            ' Final minus ts is Inicial, so the duration covers the whole loaded span. Only its
-            ' Hours, Minutes and Seconds parts are passed, so whole days do not appear. Example:
-            ' 08:00:00 to 10:30:15 gives 02:30:15.
+            ' Final minus ts is Inicial, so the duration covers the whole loaded span, whole days
+            ' counted as hours. Example: 08:00:00 to 10:30:15 gives 02:30:15.
             Dim dtTempo_Inicio As Date = (Final - ts)
             lblTimeFinal.Text = Format(Final, "HH:mm:ss")
             dtpTimeFinal.Value = Final
             dtpDataFinal.Value = Final
 
-            MaskedTextBox1.Text = DateAndTime.TimeSerial((Final - (dtTempo_Inicio)).Hours, (Final - (dtTempo_Inicio)).Minutes, (Final - (dtTempo_Inicio)).Seconds)
+            MaskedTextBox1.Text = Format(Fix((Final - (dtTempo_Inicio)).TotalHours), "00") & ":" & Format((Final - (dtTempo_Inicio)).Minutes, "00") & ":" & Format((Final - (dtTempo_Inicio)).Seconds, "00")
             ShowSeriesChart()
             chartControl.Refresh()
 
