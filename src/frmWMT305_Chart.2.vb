@@ -533,9 +533,9 @@ Partial Public Class frmWMT305_Chart
             Me.dtpDataFinal.Value = axis.Begin + tempspan
             Me.dtpTimeFinal.Value = axis.Begin + tempspan
 
-            ' The same hours, minutes and seconds feed TimeSerial, so a 90-minute page shows as
-            ' 01:30:00 and any whole days are not shown.
-            Me.MaskedTextBox1.Text = CStr(TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds))
+            ' Whole days count as hours, so a 90-minute page shows as 01:30:00 and a 2-day page
+            ' as 48:00:00.
+            Me.MaskedTextBox1.Text = Format(Fix((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds, "00")
 
             ' "HH" is the 24-hour hour, so 14:05:09 shows as 14:05:09.
             lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
