@@ -30,9 +30,8 @@ Partial Public Class frmWMT305_Chart
                 Dim tsLength As New TimeSpan(objAxisPVBottom.Length.Ticks)
                 Me.dtpDataFinal.Value = objAxisPVBottom.Begin + tsLength
                 Me.dtpTimeFinal.Value = objAxisPVBottom.Begin + tsLength
-                ' TimeSerial keeps only the time-of-day part, so whole days of the span do not
-                ' appear in MaskedTextBox1.
-                Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+                ' Whole days of the span count as hours in MaskedTextBox1.
+                Me.MaskedTextBox1.Text = Format(Fix((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds, "00")
 
                 ' "HH" is the 24-hour clock, so 14:05:00 is shown as 14:05:00.
                 Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
@@ -111,7 +110,7 @@ Partial Public Class frmWMT305_Chart
                     Dim tsLength As New TimeSpan(ObjPagingView.Length.Ticks)
                     Me.dtpDataFinal.Value = ObjPagingView.Begin + tsLength
                     Me.dtpTimeFinal.Value = ObjPagingView.Begin + tsLength
-                    Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+                    Me.MaskedTextBox1.Text = Format(Fix((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds, "00")
 
                     Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
                     Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
@@ -169,7 +168,7 @@ Partial Public Class frmWMT305_Chart
                 Me.chartControl.Charts(0).Axis(StandardAxis.Bottom).ScrollBar.ResetButton.Visible = True
                 If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-                Me.MaskedTextBox1.Text = TimeSerial((dT - dT1).Hours, (dT - dT1).Minutes, (dT - dT1).Seconds)
+                Me.MaskedTextBox1.Text = Format(Fix((dT - dT1).TotalHours), "00") & ":" & Format((dT - dT1).Minutes, "00") & ":" & Format((dT - dT1).Seconds, "00")
                 Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
                 Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -477,7 +476,7 @@ Error_Handler:
                 Me.lblTimeFinal.Text = Format(dT, "HH:mm:ss")
                 Me.dtpTimeFinal.Value = dT
                 Me.dtpDataFinal.Value = dT
-                Me.MaskedTextBox1.Text = TimeSerial((dT - data_Inicial).Hours, (dT - data_Inicial).Minutes, (dT - data_Inicial).Seconds)
+                Me.MaskedTextBox1.Text = Format(Fix((dT - data_Inicial).TotalHours), "00") & ":" & Format((dT - data_Inicial).Minutes, "00") & ":" & Format((dT - data_Inicial).Seconds, "00")
                 Me.fblnControlChart = False
                 Me.chartControl.Refresh()
 
