@@ -63,9 +63,8 @@ Partial Public Class frmWMT305_Chart
             tempo2 = New TimeSpan(pagingView.Length.Ticks)
             dtpDataFinal.Value = pagingView.Begin + tempo2
             dtpTimeFinal.Value = pagingView.Begin + tempo2
-            ' Only hours, minutes and seconds are shown, so a window of 1 day 2 hours shows
-            ' 02:00:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days count as hours, so a window of 1 day 2 hours shows 26:00:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             ' "HH" is the 24-hour clock, so 14:05:00 shows as 14:05:00.
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -124,7 +123,7 @@ Partial Public Class frmWMT305_Chart
             Me.chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-            MaskedTextBox1.Text = TimeSerial((dataFim - dataInicio).Hours, (dataFim - dataInicio).Minutes, (dataFim - dataInicio).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dataFim - dataInicio).TotalHours), "00") & ":" & Format((dataFim - dataInicio).Minutes, "00") & ":" & Format((dataFim - dataInicio).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
             ' This is the full range between the two instants, dates included, and it is
@@ -423,9 +422,9 @@ err_handler:
             lblTimeFinal.Text = Format(dataStart, "HH:mm:ss")
             dtpTimeFinal.Value = pDT_Inicial.Rows(pDT_Inicial.Rows.Count - 1)("Date_Time")
             dtpDataFinal.Value = pDT_Inicial.Rows(pDT_Inicial.Rows.Count - 1)("Date_Time")
-            ' dataStart - dataFim equals tempo, so the box shows the span's hours, minutes and
-            ' seconds: 90 minutes shows 01:30:00, and any whole number of days shows 00:00:00.
-            MaskedTextBox1.Text = TimeSerial((dataStart - dataFim).Hours, (dataStart - dataFim).Minutes, (dataStart - dataFim).Seconds)
+            ' dataStart - dataFim equals tempo, so the box shows the span, whole days counted as
+            ' hours: 90 minutes shows 01:30:00, and 2 days 48:00:00.
+            MaskedTextBox1.Text = Format(Fix((dataStart - dataFim).TotalHours), "00") & ":" & Format((dataStart - dataFim).Minutes, "00") & ":" & Format((dataStart - dataFim).Seconds, "00")
 
             fblnControlChart = False
             chartControl.Refresh()
