@@ -171,13 +171,13 @@ Partial Public Class frmWMT305_Chart
             Me.dtpTimeInicial.Value = dt_min
             Me.dtpDataInicial.Value = dt_min
 
-            ' data_ant equals dt_min, so the box shows the run length. TimeSerial keeps only
-            ' hours, minutes and seconds, so 1 day 2:03:04 shows as 02:03:04.
+            ' data_ant equals dt_min, so the box shows the run length. Whole days count as
+            ' hours, so 1 day 2:03:04 shows as 26:03:04.
             Dim data_ant As Date = dt_max - tspan_data
             Me.lblTimeFinal.Text = Format(dt_max, "HH:mm:ss")
             Me.dtpTimeFinal.Value = dt_max
             Me.dtpDataFinal.Value = dt_max
-            Me.MaskedTextBox1.Text = TimeSerial((dt_max - data_ant).Hours, (dt_max - data_ant).Minutes, (dt_max - data_ant).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((dt_max - data_ant).TotalHours), "00") & ":" & Format((dt_max - data_ant).Minutes, "00") & ":" & Format((dt_max - data_ant).Seconds, "00")
 
 
             ShowSeriesChart()
