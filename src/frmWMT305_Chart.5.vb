@@ -226,9 +226,8 @@ Partial Public Class frmWMT305_Chart
             lblTimeFinal.Text = dtUltimoRegistro.ToString("HH:mm:ss")
             dtpTimeFinal.Value = dtUltimoRegistro
             dtpDataFinal.Value = dtUltimoRegistro
-            ' Only the hour, minute and second components are shown, so days drop out. A span of 1
-            ' day 2:03:04 shows as 02:03:04.
-            MaskedTextBox1.Text = TimeSerial((dtUltimoRegistro - dtPrimeiroRegistro_VisibleRange).Hours, (dtUltimoRegistro - dtPrimeiroRegistro_VisibleRange).Minutes, (dtUltimoRegistro - dtPrimeiroRegistro_VisibleRange).Seconds)
+            ' Whole days count as hours. A span of 1 day 2:03:04 shows as 26:03:04.
+            MaskedTextBox1.Text = Format(Fix((dtUltimoRegistro - dtPrimeiroRegistro_VisibleRange).TotalHours), "00") & ":" & Format((dtUltimoRegistro - dtPrimeiroRegistro_VisibleRange).Minutes, "00") & ":" & Format((dtUltimoRegistro - dtPrimeiroRegistro_VisibleRange).Seconds, "00")
 
 
             ShowSeriesChart()
