@@ -341,9 +341,8 @@ Partial Public Class frmWTC211_Chart
 			tsAxisX = New TimeSpan(dtAxisX.Length.Ticks)
 			dtpDataFinal.Value = dtAxisX.Begin + tsAxisX
 			dtpTimeFinal.Value = dtAxisX.Begin + tsAxisX
-			' Only the Hours, Minutes and Seconds parts of the span are used, so whole days are
-			' dropped: a 1 day 3 h span shows as 03:00:00.
-			Me.MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+			' Whole days of the span count as hours: a 1 day 3 h span shows as 27:00:00.
+			Me.MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
 			' HH is the 24-hour clock, so 14:05:00 shows as 14:05:00.
 			lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
 			lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -441,7 +440,7 @@ Partial Public Class frmWTC211_Chart
 			tsAxisX = New TimeSpan(dtAxisX.Length.Ticks)
 			dtpDataFinal.Value = dtAxisX.Begin + tsAxisX
 			dtpTimeFinal.Value = dtAxisX.Begin + tsAxisX
-			Me.MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+			Me.MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
 			lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
 			lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -513,8 +512,8 @@ Partial Public Class frmWTC211_Chart
 
 			If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-			' As above, whole days are dropped from this display.
-			Me.MaskedTextBox1.Text = TimeSerial((dtDataFinal - dtDataInicial).Hours, (dtDataFinal - dtDataInicial).Minutes, (dtDataFinal - dtDataInicial).Seconds)
+			' As above, whole days count as hours in this display.
+			Me.MaskedTextBox1.Text = Format(Fix((dtDataFinal - dtDataInicial).TotalHours), "00") & ":" & Format((dtDataFinal - dtDataInicial).Minutes, "00") & ":" & Format((dtDataFinal - dtDataInicial).Seconds, "00")
 			lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
 			lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
