@@ -357,9 +357,8 @@ Partial Public Class frmWTC211_Chart
             dtpDataFinal.Value = dataMax
             dtpTimeFinal.Value = timeMax
 
-            ' TimeSerial takes only hours, minutes and seconds, so whole days are dropped from the
-            ' span: a span of 1 day 2 hours shows as 02:00:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days of the span count as hours: a span of 1 day 2 hours shows as 26:00:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
 
             ' "HH" is the 24-hour clock, so 14:05:00 shows as 14:05:00.
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
@@ -445,7 +444,7 @@ Partial Public Class frmWTC211_Chart
             dtpDataFinal.Value = dataMax
             dtpTimeFinal.Value = timeMax
 
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
 
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
