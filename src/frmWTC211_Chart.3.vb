@@ -180,9 +180,9 @@ Partial Public Class frmWTC211_Chart
 
             Me.dtpTimeFinal.Value = ldatTimeFinal
             Me.dtpDataFinal.Value = ldatTimeFinal
-            ' Only the Hours, Minutes and Seconds parts of the span are used, so the Days part is
-            ' dropped. A 2-hour span shows 02:00:00, but a 1-day span shows 00:00:00.
-            MaskedTextBox1.Text = TimeSerial((ldatTimeFinal - lDatTimeInicialZero).Hours, (ldatTimeFinal - lDatTimeInicialZero).Minutes, (ldatTimeFinal - lDatTimeInicialZero).Seconds)
+            ' Whole days of the span count as hours. A 2-hour span shows 02:00:00, and a 1-day
+            ' span 24:00:00.
+            MaskedTextBox1.Text = Format(Fix((ldatTimeFinal - lDatTimeInicialZero).TotalHours), "00") & ":" & Format((ldatTimeFinal - lDatTimeInicialZero).Minutes, "00") & ":" & Format((ldatTimeFinal - lDatTimeInicialZero).Seconds, "00")
 
 
             fblnControlChart = False
