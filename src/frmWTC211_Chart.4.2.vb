@@ -90,9 +90,8 @@ Partial Public Class frmWTC211_Chart
 
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
-            ' Only the hours, minutes and seconds of the span are shown, so days drop out: 1 day 2
-            ' h 3 min shows as 02:03:00.
-            Me.MaskedTextBox1.Text = TimeSerial((fData_AxisFinal - fData_AxisInicial).Hours, (fData_AxisFinal - fData_AxisInicial).Minutes, (fData_AxisFinal - fData_AxisInicial).Seconds)
+            ' Whole days of the span count as hours: 1 day 2 h 3 min shows as 26:03:00.
+            Me.MaskedTextBox1.Text = Format(Fix((fData_AxisFinal - fData_AxisInicial).TotalHours), "00") & ":" & Format((fData_AxisFinal - fData_AxisInicial).Minutes, "00") & ":" & Format((fData_AxisFinal - fData_AxisInicial).Seconds, "00")
 
             Me.lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
 
@@ -363,8 +362,8 @@ Partial Public Class frmWTC211_Chart
                 Me.dtpDataFinal.Value = FDate_FinalDoTrend
 
 
-                ' Days drop out here too, so a 2-day window shows 00:00:00.
-                Me.MaskedTextBox1.Text = TimeSerial((FDate_FinalDoTrend - fDataInicial).Hours, (FDate_FinalDoTrend - fDataInicial).Minutes, (FDate_FinalDoTrend - fDataInicial).Seconds)
+                ' Days count as hours here too, so a 2-day window shows 48:00:00.
+                Me.MaskedTextBox1.Text = Format(Fix((FDate_FinalDoTrend - fDataInicial).TotalHours), "00") & ":" & Format((FDate_FinalDoTrend - fDataInicial).Minutes, "00") & ":" & Format((FDate_FinalDoTrend - fDataInicial).Seconds, "00")
 
 
                 fblnControlChart = False
