@@ -340,9 +340,9 @@ Partial Public Class frmWTC211_Chart
             lblTimeFinal.Text = Format(dt1, "HH:mm:ss")
             dtpTimeFinal.Value = dt1
             dtpDataFinal.Value = dt1
-            ' Only the hours, minutes and seconds of the span appear; whole days are dropped.
-            ' Example: a 26 h 5 m 3 s session shows 02:05:03.
-            MaskedTextBox1.Text = TimeSerial((dt1 - diftime).Hours, (dt1 - diftime).Minutes, (dt1 - diftime).Seconds)
+            ' Whole days of the span count as hours. Example: a 26 h 5 m 3 s session shows
+            ' 26:05:03.
+            MaskedTextBox1.Text = Format(Fix((dt1 - diftime).TotalHours), "00") & ":" & Format((dt1 - diftime).Minutes, "00") & ":" & Format((dt1 - diftime).Seconds, "00")
 
             ShowSeriesChart()
 
