@@ -333,9 +333,8 @@ Partial Public Class frmWTC211_Chart
             dtpTimeFinal.Value = loDateTime1
             dtpDataFinal.Value = loDateTime1
 
-            ' Only the hours, minutes and seconds parts are shown, and whole days are dropped.
-            ' Example: 1 day 2:03:04 shows as 2:03:04.
-            MaskedTextBox1.Text = TimeSerial((loDateTime1 - loDateMinimum).Hours, (loDateTime1 - loDateMinimum).Minutes, (loDateTime1 - loDateMinimum).Seconds)
+            ' Whole days count as hours. Example: 1 day 2:03:04 shows as 26:03:04.
+            MaskedTextBox1.Text = Format(Fix((loDateTime1 - loDateMinimum).TotalHours), "00") & ":" & Format((loDateTime1 - loDateMinimum).Minutes, "00") & ":" & Format((loDateTime1 - loDateMinimum).Seconds, "00")
 
             Call ShowSeriesChart()
 
