@@ -375,9 +375,8 @@ Public Class frmWUC211_Chart
             dtpDataFinal.Value = dateTimeAxisPagingView.Begin + tspn
             dtpTimeFinal.Value = dateTimeAxisPagingView.Begin + tspn
 
-            ' TimeSerial takes only the hour, minute and second parts, so whole days of the span
-            ' are not shown. A 1 day 2 h 5 min window carries only 02:05:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days of the span count as hours. A 1 day 2 h 5 min window shows 26:05:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
 
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -466,7 +465,7 @@ Public Class frmWUC211_Chart
             dtpDataFinal.Value = dateTimeAxisPagingView7.Begin + tspan
             dtpTimeFinal.Value = dateTimeAxisPagingView7.Begin + tspan
 
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
 
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -536,7 +535,7 @@ Public Class frmWUC211_Chart
 
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
-            MaskedTextBox1.Text = TimeSerial((ldtFinal - ldtInicial).Hours, (ldtFinal - ldtInicial).Minutes, (ldtFinal - ldtInicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((ldtFinal - ldtInicial).TotalHours), "00") & ":" & Format((ldtFinal - ldtInicial).Minutes, "00") & ":" & Format((ldtFinal - ldtInicial).Seconds, "00")
 
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -737,7 +736,7 @@ Public Class frmWUC211_Chart
             dtpTimeFinal.Value = ldtDataFinal
             dtpDataFinal.Value = ldtDataFinal
 
-            MaskedTextBox1.Text = TimeSerial((ldtDataFinal - ldtDataIniCalc).Hours, (ldtDataFinal - ldtDataIniCalc).Minutes, (ldtDataFinal - ldtDataIniCalc).Seconds)
+            MaskedTextBox1.Text = Format(Fix((ldtDataFinal - ldtDataIniCalc).TotalHours), "00") & ":" & Format((ldtDataFinal - ldtDataIniCalc).Minutes, "00") & ":" & Format((ldtDataFinal - ldtDataIniCalc).Seconds, "00")
             fblnControlChart = False
 
             chartControl.Refresh()
@@ -1276,14 +1275,14 @@ Public Class frmWUC211_Chart
             dtpTimeInicial.Value = ldtDataInicial
             dtpDataInicial.Value = ldtDataInicial
 
-            ' This equals ldtDataInicial. The duration box therefore gets the span's hour, minute
-            ' and second parts, with days dropped.
+            ' This equals ldtDataInicial. The duration box therefore gets the span, whole days
+            ' counted as hours.
             Dim ldtDataIniCalc As Date = ldtDataFinal - ldtDiff
 
             lblTimeFinal.Text = Format(ldtDataFinal, "HH:mm:ss")
             dtpTimeFinal.Value = ldtDataFinal
             dtpDataFinal.Value = ldtDataFinal
-            MaskedTextBox1.Text = TimeSerial((ldtDataFinal - ldtDataIniCalc).Hours, (ldtDataFinal - ldtDataIniCalc).Minutes, (ldtDataFinal - ldtDataIniCalc).Seconds)
+            MaskedTextBox1.Text = Format(Fix((ldtDataFinal - ldtDataIniCalc).TotalHours), "00") & ":" & Format((ldtDataFinal - ldtDataIniCalc).Minutes, "00") & ":" & Format((ldtDataFinal - ldtDataIniCalc).Seconds, "00")
 
             Call ShowSeriesChart()
 
