@@ -315,10 +315,8 @@ Public Class frmWUC211_Chart
             Dim tsLength As New TimeSpan(pagingView.Length.Ticks)
             dtpDataFinal.Value = pagingView.Begin + tsLength
             dtpTimeFinal.Value = pagingView.Begin + tsLength
-            ' Only the hours, minutes and seconds of the difference are used, so whole days are
-            ' dropped. For example, 26 h shows as 2 h.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
-           (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days of the difference count as hours. For example, 26 h shows as 26:00:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -392,8 +390,7 @@ Public Class frmWUC211_Chart
             Dim tsLength As New TimeSpan(pagingView.Length.Ticks)
             dtpDataFinal.Value = pagingView.Begin + tsLength
             dtpTimeFinal.Value = pagingView.Begin + tsLength
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
-           (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -459,7 +456,7 @@ Public Class frmWUC211_Chart
 
 
             ' The duration field uses the full picker difference, not the truncated window length.
-            MaskedTextBox1.Text = TimeSerial((dtDataFinal - dtDataInicial).Hours, (dtDataFinal - dtDataInicial).Minutes, (dtDataFinal - dtDataInicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtDataFinal - dtDataInicial).TotalHours), "00") & ":" & Format((dtDataFinal - dtDataInicial).Minutes, "00") & ":" & Format((dtDataFinal - dtDataInicial).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -631,8 +628,7 @@ Public Class frmWUC211_Chart
             Me.dtpDataFinal.Value = dtDataFinal
 
             'carrega campo de duração
-            Me.MaskedTextBox1.Text = TimeSerial((dtDataFinal - dt1).Hours, _
-               (dtDataFinal - dt1).Minutes, (dtDataFinal - dt1).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((dtDataFinal - dt1).TotalHours), "00") & ":" & Format((dtDataFinal - dt1).Minutes, "00") & ":" & Format((dtDataFinal - dt1).Seconds, "00")
             fblnControlChart = False
             Me.chartControl.Refresh()
         Catch ex As IndexOutOfRangeException
@@ -1145,8 +1141,8 @@ l0:
             Me.dtpTimeInicial.Value = dtDataInicial
             Me.dtpDataInicial.Value = dtDataInicial
 
-            ' dt1 equals dtDataInicial, so the duration field shows the full span. Whole days are
-            ' dropped by TimeSerial.
+            ' dt1 equals dtDataInicial, so the duration field shows the full span. Whole days
+            ' count as hours.
             Dim dt1 As DateTime = dtDataFinal - tsDuracao
             'carrega campo de horario
             Me.lblTimeFinal.Text = Format(dtDataFinal, "HH:mm:ss")
@@ -1154,8 +1150,7 @@ l0:
             Me.dtpDataFinal.Value = dtDataFinal
 
             'carrega campo de duração
-            Me.MaskedTextBox1.Text = TimeSerial((dtDataFinal - dt1).Hours, _
-               (dtDataFinal - dt1).Minutes, (dtDataFinal - dt1).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((dtDataFinal - dt1).TotalHours), "00") & ":" & Format((dtDataFinal - dt1).Minutes, "00") & ":" & Format((dtDataFinal - dt1).Seconds, "00")
 
             ShowSeriesChart()
             chartControl.Refresh()
