@@ -312,9 +312,9 @@ Public Class frmWUC401_Chart
                 Dim datatimefinal As DateTime = tempdatatimeinicial.Add(New TimeSpan(pagingView.Length.Ticks))
                 dtpTimeFinal.Value = datatimefinal
                 lblTimeFinal.Text = Format(datatimefinal, "HH:mm:ss")
-                ' As in UpdateAxis, whole days of the page length are not shown in the duration
+                ' As in UpdateAxis, whole days of the page length count as hours in the duration
                 ' box.
-                MaskedTextBox1.Text = TimeSerial((datatimefinal - tempdatatimeinicial).Hours, (datatimefinal - tempdatatimeinicial).Minutes, (datatimefinal - tempdatatimeinicial).Seconds)
+                MaskedTextBox1.Text = Format(Fix((datatimefinal - tempdatatimeinicial).TotalHours), "00") & ":" & Format((datatimefinal - tempdatatimeinicial).Minutes, "00") & ":" & Format((datatimefinal - tempdatatimeinicial).Seconds, "00")
 
 
                 Dim rs As Recordset = Nothing
@@ -485,10 +485,9 @@ Public Class frmWUC401_Chart
                 dtpTimeFinal.Value = datmdatafinal
 
                 dtpDataFinal.Value = datmdatafinal
-                ' TimeSerial takes only the hours, minutes and seconds parts of the span, so whole
-                ' days drop out. A 1-day window shows zero duration, and 1 day 2 hours shows
-                ' 02:00:00.
-                MaskedTextBox1.Text = TimeSerial((datmdatafinal - tempdatatimeinicial).Hours, (datmdatafinal - tempdatatimeinicial).Minutes, (datmdatafinal - tempdatatimeinicial).Seconds)
+                ' Whole days of the span count as hours. A 1-day window shows 24:00:00, and 1 day
+                ' 2 hours shows 26:00:00.
+                MaskedTextBox1.Text = Format(Fix((datmdatafinal - tempdatatimeinicial).TotalHours), "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Minutes, "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Seconds, "00")
                 ChartControl.Refresh()
             Catch ex As IndexOutOfRangeException
 
@@ -1008,8 +1007,8 @@ Public Class frmWUC401_Chart
 
             dtpDataFinal.Value = datmdatafinal
             ' tempdatatimeinicial equals datmdatainicial here, so the box shows the full recorded
-            ' span, minus any whole days.
-            MaskedTextBox1.Text = TimeSerial((datmdatafinal - tempdatatimeinicial).Hours, (datmdatafinal - tempdatatimeinicial).Minutes, (datmdatafinal - tempdatatimeinicial).Seconds)
+            ' span, whole days counted as hours.
+            MaskedTextBox1.Text = Format(Fix((datmdatafinal - tempdatatimeinicial).TotalHours), "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Minutes, "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Seconds, "00")
 
             ShowSeriesChart()
             ChartControl.Refresh()
@@ -1080,7 +1079,7 @@ Public Class frmWUC401_Chart
             lblTimeFinal.Text = Format(datmdatafinal, "HH:mm:ss")
             dtpTimeFinal.Value = datmdatafinal
             dtpDataFinal.Value = datmdatafinal
-            MaskedTextBox1.Text = TimeSerial((datmdatafinal - tempdatatimeinicial).Hours, (datmdatafinal - tempdatatimeinicial).Minutes, (datmdatafinal - tempdatatimeinicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((datmdatafinal - tempdatatimeinicial).TotalHours), "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Minutes, "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Seconds, "00")
             ChartControl.Refresh()
         Catch ex As IndexOutOfRangeException
 
