@@ -307,7 +307,7 @@ Public Class frmWUC401_Chart
                 Dim timeFinal As Date = timeInicial.Add(New TimeSpan(pageview.Length.Ticks))
                 dtpTimeFinal.Value = timeFinal
                 lblTimeFinal.Text = Format(timeFinal, "HH:mm:ss")
-                MaskedTextBox1.Text = TimeSerial((timeFinal - timeInicial).Hours, (timeFinal - timeInicial).Minutes, (timeFinal - timeInicial).Seconds)
+                MaskedTextBox1.Text = Format(Fix((timeFinal - timeInicial).TotalHours), "00") & ":" & Format((timeFinal - timeInicial).Minutes, "00") & ":" & Format((timeFinal - timeInicial).Seconds, "00")
 
                 Dim dbConn As DAO.Database
                 Dim rs As DAO.Recordset = Nothing
@@ -452,9 +452,9 @@ Public Class frmWUC401_Chart
             lblTimeFinal.Text = Format((dataTimeFinal), "HH:mm:ss")
             dtpTimeFinal.Value = dataTimeFinal
             dtpDataFinal.Value = dataTimeFinal
-            ' TimeSerial keeps only the hours, minutes and seconds of the span and drops its days.
-            ' A 90-minute window shows 01:30:00, and a 1-day window shows 00:00:00.
-            MaskedTextBox1.Text = TimeSerial((dataTimeFinal - ldtTimeInicial).Hours, (dataTimeFinal - ldtTimeInicial).Minutes, (dataTimeFinal - ldtTimeInicial).Seconds)
+            ' Whole days of the span count as hours. A 90-minute window shows 01:30:00, and a
+            ' 1-day window shows 24:00:00.
+            MaskedTextBox1.Text = Format(Fix((dataTimeFinal - ldtTimeInicial).TotalHours), "00") & ":" & Format((dataTimeFinal - ldtTimeInicial).Minutes, "00") & ":" & Format((dataTimeFinal - ldtTimeInicial).Seconds, "00")
 
             ChartControl.Refresh()
         Catch ex As System.IndexOutOfRangeException
@@ -898,13 +898,13 @@ Fecha:
             lblTimeInicial.Text = Format(dataTimeInicial, "HH:mm:ss")
             dtpTimeInicial.Value = dataTimeInicial
             dtpDataInicial.Value = dataTimeInicial
-            ' timeFinal works out to dataTimeInicial, so the duration box shows the full range
-            ' without days. Example: 10:00:00 to 12:30:15 shows 02:30:15.
+            ' timeFinal works out to dataTimeInicial, so the duration box shows the full range,
+            ' whole days counted as hours. Example: 10:00:00 to 12:30:15 shows 02:30:15.
             Dim timeFinal As Date = dataTimeFinal - interval_var
             lblTimeFinal.Text = Format(dataTimeFinal, "HH:mm:ss")
             dtpTimeFinal.Value = dataTimeFinal
             dtpDataFinal.Value = dataTimeFinal
-            MaskedTextBox1.Text = TimeSerial((dataTimeFinal - timeFinal).Hours, (dataTimeFinal - timeFinal).Minutes, (dataTimeFinal - timeFinal).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dataTimeFinal - timeFinal).TotalHours), "00") & ":" & Format((dataTimeFinal - timeFinal).Minutes, "00") & ":" & Format((dataTimeFinal - timeFinal).Seconds, "00")
 
             ShowSeriesChart()
 
@@ -981,7 +981,7 @@ Fecha:
             lblTimeFinal.Text = Format(dataTimeFinal, "HH:mm:ss")
             dtpTimeFinal.Value = dataTimeFinal
             dtpDataFinal.Value = dataTimeFinal
-            MaskedTextBox1.Text = TimeSerial((dataTimeFinal - timeFinal).Hours, (dataTimeFinal - timeFinal).Minutes, (dataTimeFinal - timeFinal).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dataTimeFinal - timeFinal).TotalHours), "00") & ":" & Format((dataTimeFinal - timeFinal).Minutes, "00") & ":" & Format((dataTimeFinal - timeFinal).Seconds, "00")
 
             Me.ChartControl.Refresh()
 
