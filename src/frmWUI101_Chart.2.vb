@@ -327,9 +327,8 @@ Public Class frmWUI101_Chart
             dtpDataFinal.Value = pagingView.Begin + ts
             dtpTimeFinal.Value = pagingView.Begin + ts
 
-            ' TimeSerial takes only hours, minutes and seconds, so whole days of the span do not
-            ' appear in the duration box.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days of the span count as hours in the duration box.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             ' The HH pattern is the 24-hour hour, so 14:05:00 shows as 14:05:00.
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -402,7 +401,7 @@ Public Class frmWUI101_Chart
             dtpTimeFinal.Value = pagingView.Begin + ts
             fblnControlChart = False
 
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
 
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -460,7 +459,7 @@ Public Class frmWUI101_Chart
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
-            MaskedTextBox1.Text = TimeSerial((dtFinal - dtInicial).Hours, (dtFinal - dtInicial).Minutes, (dtFinal - dtInicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtFinal - dtInicial).TotalHours), "00") & ":" & Format((dtFinal - dtInicial).Minutes, "00") & ":" & Format((dtFinal - dtInicial).Seconds, "00")
 
             lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
@@ -648,7 +647,7 @@ Public Class frmWUI101_Chart
                 dtpDataFinal.Value = timeFinal
 
 
-                MaskedTextBox1.Text = TimeSerial((timeFinal - dtInicial).Hours, (timeFinal - dtInicial).Minutes, (timeFinal - dtInicial).Seconds)
+                MaskedTextBox1.Text = Format(Fix((timeFinal - dtInicial).TotalHours), "00") & ":" & Format((timeFinal - dtInicial).Minutes, "00") & ":" & Format((timeFinal - dtInicial).Seconds, "00")
 
                 fblnControlChart = False
                 chartControl.Refresh()
@@ -1249,7 +1248,7 @@ Handle_Error:
             dtpTimeFinal.Value = timeFinal
             dtpDataFinal.Value = timeFinal
 
-            MaskedTextBox1.Text = TimeSerial((timeFinal - dtInicial).Hours, (timeFinal - dtInicial).Minutes, (timeFinal - dtInicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((timeFinal - dtInicial).TotalHours), "00") & ":" & Format((timeFinal - dtInicial).Minutes, "00") & ":" & Format((timeFinal - dtInicial).Seconds, "00")
 
             ShowSeriesChart()
             chartControl.Refresh()
