@@ -290,7 +290,7 @@ Public Class frmWUI101_Chart
       Dim length As TimeSpan = New TimeSpan(axisPagingView.Length.Ticks)
       dtpDataFinal.Value = axisPagingView.Begin + length
       dtpTimeFinal.Value = axisPagingView.Begin + length
-      MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+      MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
 
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -380,7 +380,7 @@ Public Class frmWUI101_Chart
       dtpDataFinal.Value = axisPagingView.Begin + length
       dtpTimeFinal.Value = axisPagingView.Begin + length
       fblnControlChart = False
-      MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+      MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -449,7 +449,7 @@ Public Class frmWUI101_Chart
       chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingview
       chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
       If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
-      MaskedTextBox1.Text = TimeSerial(CInt((datDataFinal - datDatainicial).Hours), CInt((datDataFinal - datDatainicial).Minutes), CInt((datDataFinal - datDatainicial).Seconds))
+      MaskedTextBox1.Text = Format(Fix((datDataFinal - datDatainicial).TotalHours), "00") & ":" & Format((datDataFinal - datDatainicial).Minutes, "00") & ":" & Format((datDataFinal - datDatainicial).Seconds, "00")
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -640,9 +640,8 @@ Public Class frmWUI101_Chart
       dtpTimeFinal.Value = dtDatainicial
       dtpDataFinal.Value = dtDatainicial
 
-      ' TimeSerial keeps only hours, minutes and seconds, so a 1-day period shows as 00:00:00 in
-      ' the duration box.
-      MaskedTextBox1.Text = TimeSerial(CInt((dtDatainicial - dtinicialConfig).Hours), CInt((dtDatainicial - dtinicialConfig).Minutes), CInt((dtDatainicial - dtinicialConfig).Seconds))
+      ' Whole days count as hours, so a 1-day period shows as 24:00:00 in the duration box.
+      MaskedTextBox1.Text = Format(Fix((dtDatainicial - dtinicialConfig).TotalHours), "00") & ":" & Format((dtDatainicial - dtinicialConfig).Minutes, "00") & ":" & Format((dtDatainicial - dtinicialConfig).Seconds, "00")
       fblnControlChart = False
 
       Me.chartControl.Refresh()
@@ -1272,12 +1271,12 @@ L0:
       dtpTimeInicial.Value = datDataFinal
       dtpDataInicial.Value = datDataFinal
 
-      ' dtTempo equals datDataFinal, so the duration box shows the span with days dropped.
+      ' dtTempo equals datDataFinal, so the duration box shows the span, days counted as hours.
       Dim dtTempo As DateTime = dtDatainicial - DiffTempo
       lblTimeFinal.Text = Format(dtDatainicial, "HH:mm:ss")
       dtpTimeFinal.Value = dtDatainicial
       dtpDataFinal.Value = dtDatainicial
-      MaskedTextBox1.Text = TimeSerial(CInt((dtDatainicial - dtTempo).Hours), CInt((dtDatainicial - dtTempo).Minutes), CInt((dtDatainicial - dtTempo).Seconds))
+      MaskedTextBox1.Text = Format(Fix((dtDatainicial - dtTempo).TotalHours), "00") & ":" & Format((dtDatainicial - dtTempo).Minutes, "00") & ":" & Format((dtDatainicial - dtTempo).Seconds, "00")
 
       ShowSeriesChart()
 
