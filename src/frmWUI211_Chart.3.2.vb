@@ -110,9 +110,8 @@ Partial Public Class frmWUI211_Chart
             Dim ts As New TimeSpan(dTpaging.Length.Ticks)
             dtpDataFinal.Value = dTpaging.Begin + ts
             dtpTimeFinal.Value = dTpaging.Begin + ts
-            ' Only the hours, minutes and seconds parts are used, so whole days are dropped. A
-            ' 26-hour window shows 02:00:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days count as hours. A 26-hour window shows 26:00:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             ' "HH" is the 24-hour clock, so 14:05:00 shows as 14:05:00.
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -200,7 +199,7 @@ Partial Public Class frmWUI211_Chart
             Dim ts As New TimeSpan(dTpaging.Length.Ticks)
             dtpDataFinal.Value = dTpaging.Begin + ts
             dtpTimeFinal.Value = dTpaging.Begin + ts
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -263,7 +262,7 @@ Partial Public Class frmWUI211_Chart
 
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
-            MaskedTextBox1.Text = TimeSerial((dtEscolhidoFinal - dtEscolhidoInicio).Hours, (dtEscolhidoFinal - dtEscolhidoInicio).Minutes, (dtEscolhidoFinal - dtEscolhidoInicio).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtEscolhidoFinal - dtEscolhidoInicio).TotalHours), "00") & ":" & Format((dtEscolhidoFinal - dtEscolhidoInicio).Minutes, "00") & ":" & Format((dtEscolhidoFinal - dtEscolhidoInicio).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
