@@ -383,9 +383,8 @@ Partial Public Class frmWUI211_Chart
                 ' This always equals tsSpanTime, because vdateInicio was taken from the same
                 ' subtraction.
                 Dim tsDiff = dtFinal - vdateInicio
-                ' Only hours, minutes and seconds are used, so whole days are dropped. 90 minutes
-                ' gives TimeSerial(1, 30, 0), while 2 days gives TimeSerial(0, 0, 0).
-                MaskedTextBox1.Text = TimeSerial((tsDiff.Hours), (tsDiff.Minutes), (tsDiff.Seconds))
+                ' Whole days count as hours. 90 minutes gives 01:30:00, and 2 days 48:00:00.
+                MaskedTextBox1.Text = Format(Fix(tsDiff.TotalHours), "00") & ":" & Format(tsDiff.Minutes, "00") & ":" & Format(tsDiff.Seconds, "00")
                 ' Redraws so the new paging window is shown.
                 chartControl.Refresh()
             Catch exp_Index As System.IndexOutOfRangeException
