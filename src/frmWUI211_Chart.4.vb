@@ -153,8 +153,8 @@ Partial Public Class frmWUI211_Chart
             Dim tsTimeSpan As New TimeSpan(strGet.Length.Ticks)
             dtpDataFinal.Value = strGet.Begin + tsTimeSpan
             dtpTimeFinal.Value = strGet.Begin + tsTimeSpan
-            ' Whole days are dropped here too. A span of 1 day 2 h shows as 02:00:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days count as hours here too. A span of 1 day 2 h shows as 26:00:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             ' "HH" is the 24-hour format, so 14:05:00 shows as 14:05:00.
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -220,7 +220,7 @@ Partial Public Class frmWUI211_Chart
             Dim tsTimeSpan As New TimeSpan(nDTAxPagView.Length.Ticks)
             dtpDataFinal.Value = nDTAxPagView.Begin + tsTimeSpan
             dtpTimeFinal.Value = nDTAxPagView.Begin + tsTimeSpan
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -274,7 +274,7 @@ Partial Public Class frmWUI211_Chart
 
             Dim scrollTool As New NAxisScrollTool
             chartControl.Controller.Tools.Add(scrollTool)
-            MaskedTextBox1.Text = TimeSerial((dtDateFinal - dtDateInicial).Hours, (dtDateFinal - dtDateInicial).Minutes, (dtDateFinal - dtDateInicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtDateFinal - dtDateInicial).TotalHours), "00") & ":" & Format((dtDateFinal - dtDateInicial).Minutes, "00") & ":" & Format((dtDateFinal - dtDateInicial).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
