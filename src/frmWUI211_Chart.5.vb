@@ -412,9 +412,8 @@ Partial Public Class frmWUI211_Chart
             'uiSetting isChartControl False
             fblnControlChart = False
 
-            ' Only hours, minutes and seconds of the difference are kept. A whole-day window, such
-            ' as 1 day, gives 0:00:00 here.
-            Me.MaskedTextBox1.Text = TimeSerial((pDataFinal - d).Hours, (pDataFinal - d).Minutes, (pDataFinal - d).Seconds)
+            ' Whole days of the difference count as hours. A 1-day window gives 24:00:00 here.
+            Me.MaskedTextBox1.Text = Format(Fix((pDataFinal - d).TotalHours), "00") & ":" & Format((pDataFinal - d).Minutes, "00") & ":" & Format((pDataFinal - d).Seconds, "00")
 
 
             chartControl.Refresh()
