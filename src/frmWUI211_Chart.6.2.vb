@@ -244,15 +244,13 @@ Partial Public Class frmWUI211_Chart
             dtpDataInicial.Value = dtTimeInicial
 
             ' Because timeSpan is dtTimeFinal minus dtTimeInicial, this value equals
-            ' dtTimeInicial. The text below is therefore the session length without its whole
-            ' days. For example, 1 day 02:05:10 is shown as 02:05:10.
+            ' dtTimeInicial. The text below is therefore the session length, whole days counted
+            ' as hours. For example, 1 day 02:05:10 is shown as 26:05:10.
             Dim dtTimeUltime24hrs As Date = dtTimeFinal - timeSpan
             lblTimeFinal.Text = Format(dtTimeFinal, "HH:mm:ss")
             dtpTimeFinal.Value = dtTimeFinal
             dtpDataFinal.Value = dtTimeFinal
-            MaskedTextBox1.Text = CStr(TimeSerial((dtTimeFinal - dtTimeUltime24hrs).Hours, _
-                                        (dtTimeFinal - dtTimeUltime24hrs).Minutes, _
-                                        (dtTimeFinal - dtTimeUltime24hrs).Seconds))
+            MaskedTextBox1.Text = Format(Fix((dtTimeFinal - dtTimeUltime24hrs).TotalHours), "00") & ":" & Format((dtTimeFinal - dtTimeUltime24hrs).Minutes, "00") & ":" & Format((dtTimeFinal - dtTimeUltime24hrs).Seconds, "00")
 
             ShowSeriesChart()
             chartControl.Refresh()
