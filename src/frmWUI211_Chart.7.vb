@@ -257,9 +257,9 @@ Partial Public Class frmWUI211_Chart
                 lblTimeFinal.Text = Format(dateFinal, "HH:mm:ss")
                 dtpTimeFinal.Value = dateFinal
                 dtpDataFinal.Value = dateFinal
-                ' Only the hour, minute and second parts go into the duration, so whole days are
-                ' dropped. A span of 1 day 02:03:04 shows as 02:03:04.
-                MaskedTextBox1.Text = TimeSerial((dateFinal - startDateTimeChart).Hours, (dateFinal - startDateTimeChart).Minutes, (dateFinal - startDateTimeChart).Seconds)
+                ' Whole days count as hours in the duration. A span of 1 day 02:03:04 shows as
+                ' 26:03:04.
+                MaskedTextBox1.Text = Format(Fix((dateFinal - startDateTimeChart).TotalHours), "00") & ":" & Format((dateFinal - startDateTimeChart).Minutes, "00") & ":" & Format((dateFinal - startDateTimeChart).Seconds, "00")
 
                 ' desenha as Series - Cria os Objetos para o Chart
                 ShowSeriesChart()
