@@ -321,9 +321,9 @@ Partial Public Class frmWBT306_Config
                     ' Multiply changes column 2 of every row. Add and subtract only change rows
                     ' whose column 1 is above 0. For example, a factor of 2 turns an output of 150
                     ' into 300.
-                    If radioFatorMulRS.Checked = True Then dgViewLinRS.Rows(ucont - 1).Cells(2).Value = (sngAux * (Val(txtFatorMulRS.Text)))
-                    If radioFatorAdiRS.Checked = True And dgViewLinRS.Rows(ucont - 1).Cells(1).Value > 0 Then dgViewLinRS.Rows(ucont - 1).Cells(2).Value = (sngAux + (Val(txtFatorMulRS.Text)))
-                    If radioFatorSubRS.Checked = True And dgViewLinRS.Rows(ucont - 1).Cells(1).Value > 0 Then dgViewLinRS.Rows(ucont - 1).Cells(2).Value = (sngAux - (Val(txtFatorMulRS.Text)))
+                    If radioFatorMulRS.Checked = True Then dgViewLinRS.Rows(ucont - 1).Cells(2).Value = (sngAux * (CDbl(txtFatorMulRS.Text)))
+                    If radioFatorAdiRS.Checked = True And dgViewLinRS.Rows(ucont - 1).Cells(1).Value > 0 Then dgViewLinRS.Rows(ucont - 1).Cells(2).Value = (sngAux + (CDbl(txtFatorMulRS.Text)))
+                    If radioFatorSubRS.Checked = True And dgViewLinRS.Rows(ucont - 1).Cells(1).Value > 0 Then dgViewLinRS.Rows(ucont - 1).Cells(2).Value = (sngAux - (CDbl(txtFatorMulRS.Text)))
                 Next ucont
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -345,9 +345,9 @@ Partial Public Class frmWBT306_Config
             Try
                 For ucont = 1 To dgViewLinXS.Rows.Count
                     sngAux = dgViewLinXS.Rows(ucont - 1).Cells(2).Value
-                    If radioFatorMulXS.Checked = True Then dgViewLinXS.Rows(ucont - 1).Cells(2).Value = (sngAux * (Val(txtFatorMulXS.Text)))
-                    If radioFatorAdiXS.Checked = True And dgViewLinXS.Rows(ucont - 1).Cells(1).Value > 0 Then dgViewLinXS.Rows(ucont - 1).Cells(2).Value = (sngAux + (Val(txtFatorMulXS.Text)))
-                    If radioFatorSubXS.Checked = True And dgViewLinXS.Rows(ucont - 1).Cells(1).Value > 0 Then dgViewLinXS.Rows(ucont - 1).Cells(2).Value = (sngAux - (Val(txtFatorMulXS.Text)))
+                    If radioFatorMulXS.Checked = True Then dgViewLinXS.Rows(ucont - 1).Cells(2).Value = (sngAux * (CDbl(txtFatorMulXS.Text)))
+                    If radioFatorAdiXS.Checked = True And dgViewLinXS.Rows(ucont - 1).Cells(1).Value > 0 Then dgViewLinXS.Rows(ucont - 1).Cells(2).Value = (sngAux + (CDbl(txtFatorMulXS.Text)))
+                    If radioFatorSubXS.Checked = True And dgViewLinXS.Rows(ucont - 1).Cells(1).Value > 0 Then dgViewLinXS.Rows(ucont - 1).Cells(2).Value = (sngAux - (CDbl(txtFatorMulXS.Text)))
                 Next ucont
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
