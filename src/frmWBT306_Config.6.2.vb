@@ -298,15 +298,15 @@ Partial Public Class frmWBT306_Config
                 Dados = dgViewLinRS.Rows(LinhaAtual - 1).Cells(2).Value
 
                 If radioFatorMulRS.Checked = True Then
-                    ' Val reads the factor text each time, so the factor is not cached across
+                    ' CDbl reads the factor text each time, so the factor is not cached across
                     ' rows.
-                    dgViewLinRS.Rows(LinhaAtual - 1).Cells(2).Value = Dados * Val(txtFatorMulRS.Text)
+                    dgViewLinRS.Rows(LinhaAtual - 1).Cells(2).Value = Dados * CDbl(txtFatorMulRS.Text)
                 End If
                 If (radioFatorAdiRS.Checked = True) And (dgViewLinRS.Rows(LinhaAtual - 1).Cells(1).Value > 0) Then
-                    dgViewLinRS.Rows(LinhaAtual - 1).Cells(2).Value = Dados + Val(txtFatorMulRS.Text)
+                    dgViewLinRS.Rows(LinhaAtual - 1).Cells(2).Value = Dados + CDbl(txtFatorMulRS.Text)
                 End If
                 If (radioFatorSubRS.Checked = True) And (dgViewLinRS.Rows(LinhaAtual - 1).Cells(1).Value > 0) Then
-                    dgViewLinRS.Rows(LinhaAtual - 1).Cells(2).Value = Dados - Val(txtFatorMulRS.Text)
+                    dgViewLinRS.Rows(LinhaAtual - 1).Cells(2).Value = Dados - CDbl(txtFatorMulRS.Text)
                 End If
             Next LinhaAtual
 
@@ -334,13 +334,13 @@ Partial Public Class frmWBT306_Config
                 Dados = dgViewLinXS.Rows(LinhaAtual - 1).Cells(2).Value
 
                 If radioFatorMulXS.Checked = True Then
-                    dgViewLinXS.Rows(LinhaAtual - 1).Cells(2).Value = Dados * Val(txtFatorMulXS.Text)
+                    dgViewLinXS.Rows(LinhaAtual - 1).Cells(2).Value = Dados * CDbl(txtFatorMulXS.Text)
                 End If
                 If (radioFatorAdiXS.Checked = True) And (dgViewLinXS.Rows(LinhaAtual - 1).Cells(1).Value > 0) Then
-                    dgViewLinXS.Rows(LinhaAtual - 1).Cells(2).Value = Dados + Val(txtFatorMulXS.Text)
+                    dgViewLinXS.Rows(LinhaAtual - 1).Cells(2).Value = Dados + CDbl(txtFatorMulXS.Text)
                 End If
                 If (radioFatorSubXS.Checked = True) And (dgViewLinXS.Rows(LinhaAtual - 1).Cells(1).Value > 0) Then
-                    dgViewLinXS.Rows(LinhaAtual - 1).Cells(2).Value = Dados - Val(txtFatorMulXS.Text)
+                    dgViewLinXS.Rows(LinhaAtual - 1).Cells(2).Value = Dados - CDbl(txtFatorMulXS.Text)
                 End If
             Next LinhaAtual
 
