@@ -143,15 +143,15 @@ Partial Public Class frmWUC211_Config
                     ' and not from a value already changed in this pass.
                     SinalE = dgViewLin.Rows(i - 1).Cells(1).Value
                     If radioFatorMulLINI.Checked Then
-                        dgViewLin.Rows(i - 1).Cells(1).Value = SinalE * Val(Me.txtFatorMulLINI.Text)
+                        dgViewLin.Rows(i - 1).Cells(1).Value = SinalE * CDbl(Me.txtFatorMulLINI.Text)
                     End If
                     ' Offsets apply only to rows whose input is above zero; for example, with a
                     ' factor of 10 an input of 500 becomes 510 and an input of 0 stays 0.
                     If radioFatorAdiLINI.Checked And dgViewLin.Rows(i - 1).Cells(1).Value > 0 Then
-                        dgViewLin.Rows(i - 1).Cells(1).Value = SinalE + Val(Me.txtFatorMulLINI.Text)
+                        dgViewLin.Rows(i - 1).Cells(1).Value = SinalE + CDbl(Me.txtFatorMulLINI.Text)
                     End If
                     If radioFatorSubLINI.Checked And dgViewLin.Rows(i - 1).Cells(1).Value > 0 Then
-                        dgViewLin.Rows(i - 1).Cells(1).Value = SinalE - Val(Me.txtFatorMulLINI.Text)
+                        dgViewLin.Rows(i - 1).Cells(1).Value = SinalE - CDbl(Me.txtFatorMulLINI.Text)
                     End If
                 Next
             Catch ex As Exception
@@ -182,17 +182,17 @@ Partial Public Class frmWUC211_Config
                     SinalE = dgViewLin.Rows(i - 1).Cells(2).Value
 
                     If radioFatorMulLINO.Checked Then
-                        dgViewLin.Rows(i - 1).Cells(2).Value = SinalE * Val(Me.txtFatorMulLINO.Text)
+                        dgViewLin.Rows(i - 1).Cells(2).Value = SinalE * CDbl(Me.txtFatorMulLINO.Text)
                     End If
 
                     ' Output offsets are also gated on the input column, so rows with an input of
                     ' 0 keep their output.
                     If radioFatorAdiLINO.Checked And dgViewLin.Rows(i - 1).Cells(1).Value > 0 Then
-                        dgViewLin.Rows(i - 1).Cells(2).Value = SinalE + Val(Me.txtFatorMulLINO.Text)
+                        dgViewLin.Rows(i - 1).Cells(2).Value = SinalE + CDbl(Me.txtFatorMulLINO.Text)
                     End If
 
                     If radioFatorSubLINO.Checked And dgViewLin.Rows(i - 1).Cells(1).Value > 0 Then
-                        dgViewLin.Rows(i - 1).Cells(2).Value = SinalE - Val(Me.txtFatorMulLINO.Text)
+                        dgViewLin.Rows(i - 1).Cells(2).Value = SinalE - CDbl(Me.txtFatorMulLINO.Text)
                     End If
                 Next
             Catch ex As Exception
