@@ -226,17 +226,17 @@ Partial Public Class frmWUC211_Config
                 sngValor = dgViewLin.Rows(i - 1).Cells(1).Value
 
                 If radioFatorMulLINI.Checked Then
-                    dgViewLin.Rows(i - 1).Cells(1).Value = (sngValor * Val(txtFatorMulLINI.Text))
+                    dgViewLin.Rows(i - 1).Cells(1).Value = (sngValor * CDbl(txtFatorMulLINI.Text))
                 End If
 
                 ' Add and subtract only touch rows whose input column is above zero, so unused
                 ' zero rows stay zero.
                 If radioFatorAdiLINI.Checked And dgViewLin.Rows(i - 1).Cells(1).Value > 0 Then
-                    dgViewLin.Rows(i - 1).Cells(1).Value = (sngValor + Val(txtFatorMulLINI.Text))
+                    dgViewLin.Rows(i - 1).Cells(1).Value = (sngValor + CDbl(txtFatorMulLINI.Text))
                 End If
 
                 If radioFatorSubLINI.Checked And dgViewLin.Rows(i - 1).Cells(1).Value > 0 Then
-                    dgViewLin.Rows(i - 1).Cells(1).Value = (sngValor - Val(txtFatorMulLINI.Text))
+                    dgViewLin.Rows(i - 1).Cells(1).Value = (sngValor - CDbl(txtFatorMulLINI.Text))
                 End If
             Next
 
@@ -277,17 +277,17 @@ Partial Public Class frmWUC211_Config
                 sngValor = dgViewLin.Rows(i - 1).Cells(2).Value
 
                 If radioFatorMulLINO.Checked Then
-                    dgViewLin.Rows(i - 1).Cells(2).Value = (sngValor * Val(txtFatorMulLINO.Text))
+                    dgViewLin.Rows(i - 1).Cells(2).Value = (sngValor * CDbl(txtFatorMulLINO.Text))
                 End If
 
                 ' The condition tests the input column, not the output column, so a row's output
                 ' only shifts when its input is above zero.
                 If radioFatorAdiLINO.Checked And dgViewLin.Rows(i - 1).Cells(1).Value > 0 Then
-                    dgViewLin.Rows(i - 1).Cells(2).Value = (sngValor + Val(txtFatorMulLINO.Text))
+                    dgViewLin.Rows(i - 1).Cells(2).Value = (sngValor + CDbl(txtFatorMulLINO.Text))
                 End If
 
                 If radioFatorSubLINO.Checked And dgViewLin.Rows(i - 1).Cells(1).Value > 0 Then
-                    dgViewLin.Rows(i - 1).Cells(2).Value = (sngValor - Val(txtFatorMulLINO.Text))
+                    dgViewLin.Rows(i - 1).Cells(2).Value = (sngValor - CDbl(txtFatorMulLINO.Text))
                 End If
 
             Next
