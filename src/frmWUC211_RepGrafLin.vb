@@ -174,6 +174,9 @@ Partial Public Class frmWUC211_RepGrafLin
         coll.Add(CType(lineSeries, Nevron.Chart.NXYScatterSeries).XValues, Nevron.Chart.DataSeriesMask.XValues)
         coll.Add(CType(lineSeries, Nevron.Chart.NSeries).Labels, Nevron.Chart.DataSeriesMask.Labels)
 
+        ' Mono raises CellValueChanged for each added row, so the chart is redrawn once every row
+        ' is in.
+        m_bInitOk = False
         Me.dgViewLin.Rows.Clear()
 
         maxData = CType(lineSeries, Nevron.Chart.NXYZScatterSeries).GetDataPointCount - 1
@@ -185,6 +188,7 @@ Partial Public Class frmWUC211_RepGrafLin
             Dim parm As String() = {valueParam, valueY, valueX}
             Me.dgViewLin.Rows.Add(parm)
         Next
+        m_bInitOk = True
         ' Replots from the rebuilt grid so the chart shows the rounded values.
         ChangeData()
 
