@@ -181,6 +181,8 @@ Public Class frmWUC211_RepGrafLin
         data.Add(tiposeries.XValues, DataSeriesMask.X)
         data.Add(tiposeries.Labels, DataSeriesMask.Label)
 
+        ' Mono raises CellValueChanged for each added row; the chart is redrawn once all are in.
+        RemoveHandler dgViewLin.CellValueChanged, AddressOf dgViewLin_CellValueChanged
         dgViewLin.Rows.Clear()
         For i As Int16 = 0 To tiposeries.GetDataPointCount() - 2
             ' Math.Round uses round-half-to-even by default, so 2.5 becomes 2 and 3.5 becomes 4.
@@ -193,6 +195,7 @@ Public Class frmWUC211_RepGrafLin
             nova(2) = yy
             dgViewLin.Rows.Add(nova)
         Next
+        AddHandler dgViewLin.CellValueChanged, AddressOf dgViewLin_CellValueChanged
         ChangeData()
 
     End Sub
