@@ -330,7 +330,7 @@ Public Class frmWBT306_RepGrafLin
         Dim dataPoint As NDataPoint
         Dim sid As Short
 
-        If Me.m_ChartControlXS.Controller.Selection.SelectedObjects.Count = 1 Then
+        If Me.m_ChartControlXS.Controller.Selection.SelectedObjects.Count = 1 AndAlso TypeOf Me.m_ChartControlXS.Controller.Selection.SelectedObjects(0) Is NDataPoint Then
             Dim DragToolStartSelectedPoint As NDataPoint = DirectCast(Me.m_ChartControlXS.Controller.Selection.SelectedObjects(0), NDataPoint)
             sid = DragToolStartSelectedPoint.IndexInSeries
             Debug.WriteLine(String.Format("X:{0} Y:{1}", DragToolStartSelectedPoint(DataPointValue.X), DragToolStartSelectedPoint(DataPointValue.Value)))
@@ -386,7 +386,7 @@ Public Class frmWBT306_RepGrafLin
         Dim dataPoint As NDataPoint
         Dim sid As Short
 
-        If Me.m_ChartControlRS.Controller.Selection.SelectedObjects.Count = 1 Then
+        If Me.m_ChartControlRS.Controller.Selection.SelectedObjects.Count = 1 AndAlso TypeOf Me.m_ChartControlRS.Controller.Selection.SelectedObjects(0) Is NDataPoint Then
             Dim DragToolStartSelectedPoint As NDataPoint = DirectCast(Me.m_ChartControlRS.Controller.Selection.SelectedObjects(0), NDataPoint)
             sid = DragToolStartSelectedPoint.IndexInSeries
             Debug.WriteLine(String.Format("X:{0} Y:{1}", DragToolStartSelectedPoint(DataPointValue.X), DragToolStartSelectedPoint(DataPointValue.Value)))
