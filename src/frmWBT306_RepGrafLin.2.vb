@@ -287,7 +287,7 @@ Public Class frmWBT306_RepGrafLin
 
         X_Mouse = System.Windows.Forms.Cursor.Position.X
 
-        If m_ChartControlXS.Controller.Selection.SelectedObjects.Count = 1 Then
+        If m_ChartControlXS.Controller.Selection.SelectedObjects.Count = 1 AndAlso TypeOf m_ChartControlXS.Controller.Selection.SelectedObjects(0) Is NDataPoint Then
             Pnovo = CShort(CType(m_ChartControlXS.Controller.Selection.SelectedObjects(0), NDataPoint).IndexInSeries)
         End If
 
@@ -335,7 +335,7 @@ Public Class frmWBT306_RepGrafLin
 
         X_Mouse = System.Windows.Forms.Cursor.Position.X
 
-        If m_ChartControlRS.Controller.Selection.SelectedObjects.Count = 1 Then
+        If m_ChartControlRS.Controller.Selection.SelectedObjects.Count = 1 AndAlso TypeOf m_ChartControlRS.Controller.Selection.SelectedObjects(0) Is NDataPoint Then
             Pnovo = CShort(CType(m_ChartControlRS.Controller.Selection.SelectedObjects(0), NDataPoint).IndexInSeries)
         End If
 
