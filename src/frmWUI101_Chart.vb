@@ -786,6 +786,7 @@ Public Class frmWUI101_Chart
         ' ID those fields are left out of the row.
         Dim bytGetLSB As Integer
         Dim bytGetMSB As Integer
+        Dim dblValorTot As Double
         ' ParcialAlto
         strSql = "SELECT * FROM [" & strNomeEquip & "_Modbus] WHERE Mnemonico = 'PARCL' ;"
 
@@ -801,12 +802,12 @@ Public Class frmWUI101_Chart
         ' high word of &H0001 give {&H34, &H12, &H01, &H00}. For words from 0 to 65535, each Mod
         ' and \ result fits in a Byte.
         Dim h As Byte() = {bytGetLSB Mod 256, bytGetLSB \ 256, bytGetMSB Mod 256, bytGetMSB \ 256}
-        Call FunBln_Convert_4BytesToInt32(h, sngValorLido)
+        dblValorTot = BitConverter.ToInt32(h, 0)
 
-        lRS.Fields("TotParcial").Value = sngValorLido
+        lRS.Fields("TotParcial").Value = dblValorTot
 
         If chkTotParcial.Checked Then
-          txtTotParcial.Text = sngValorLido
+          txtTotParcial.Text = dblValorTot
         Else
           txtTotParcial.Text = String.Empty
         End If
@@ -821,12 +822,12 @@ Public Class frmWUI101_Chart
         bytGetMSB = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
         If bytGetMSB < 0 Then bytGetMSB = 65536 - (bytGetMSB * -1)
         h = {bytGetLSB Mod 256, bytGetLSB \ 256, bytGetMSB Mod 256, bytGetMSB \ 256}
-        Call FunBln_Convert_4BytesToInt32(h, sngValorLido)
+        dblValorTot = BitConverter.ToInt32(h, 0)
 
-        lRS.Fields("TotTotal").Value = sngValorLido
+        lRS.Fields("TotTotal").Value = dblValorTot
 
         If chkTotTotal.Checked Then
-          txtTotTotal.Text = sngValorLido
+          txtTotTotal.Text = dblValorTot
         Else
           txtTotTotal.Text = String.Empty
         End If
