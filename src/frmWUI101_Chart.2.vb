@@ -775,10 +775,10 @@ Public Class frmWUI101_Chart
                 If ByteHigh < 0 Then ByteHigh = (&H10000 - (ByteHigh * -1))
                 ' The four bytes are ordered low word first, and low byte first within each word.
                 ' For example, ByteLow 4660 and ByteHigh 1 give {52, 18, 1, 0}.
-                FunBln_Convert_4BytesToInt32(New Byte() {CByte(ByteLow Mod 256), CByte(ByteLow \ 256), CByte(ByteHigh Mod 256), CByte(ByteHigh \ 256)}, sngValue)
-                objRecordSet.Fields("TotParcial").Value = sngValue
+                Dim dblTotal As Double = BitConverter.ToInt32(New Byte() {CByte(ByteLow Mod 256), CByte(ByteLow \ 256), CByte(ByteHigh Mod 256), CByte(ByteHigh \ 256)}, 0)
+                objRecordSet.Fields("TotParcial").Value = dblTotal
                 If chkTotParcial.Checked Then
-                    txtTotParcial.Text = sngValue
+                    txtTotParcial.Text = dblTotal
                 Else
                     txtTotParcial.Text = String.Empty
                 End If
@@ -789,10 +789,10 @@ Public Class frmWUI101_Chart
                 strSQL = "SELECT * FROM [" & strTipoEquip & "_Modbus" & "]" & " WHERE Mnemonico = 'ACUMH' ;"
                 ByteHigh = CInt(MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico"))
                 If ByteHigh < 0 Then ByteHigh = (&H10000 - (ByteHigh * -1))
-                FunBln_Convert_4BytesToInt32(New Byte() {CByte(ByteLow Mod 256), CByte(ByteLow \ 256), CByte(ByteHigh Mod 256), CByte(ByteHigh \ 256)}, sngValue)
-                objRecordSet.Fields("TotTotal").Value = sngValue
+                dblTotal = BitConverter.ToInt32(New Byte() {CByte(ByteLow Mod 256), CByte(ByteLow \ 256), CByte(ByteHigh Mod 256), CByte(ByteHigh \ 256)}, 0)
+                objRecordSet.Fields("TotTotal").Value = dblTotal
                 If chkTotTotal.Checked Then
-                    txtTotTotal.Text = sngValue
+                    txtTotTotal.Text = dblTotal
                 Else
                     txtTotTotal.Text = String.Empty
                 End If
