@@ -395,6 +395,26 @@ Public Class WUC211Tests
     End Sub
 
     ''' <summary>
+    ''' Linearization: a factor with a decimal part, written as the culture writes numbers,
+    ''' multiplies the inputs by the whole factor (100 times 1.5 gives 150).
+    ''' </summary>
+    <Fact>
+    Public Sub Config_DecimalFactorMultipliesTheInputs()
+        Dim objConfig As frmWUC211_Config = Garravel.My.MyProject.Forms.frmWUC211_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objConfig.Show()))
+            objConfig.tabWUI101.SelectedTab = objConfig.tabLin
+            objConfig.dgViewLin.Rows(0).Cells(1).Value = 100
+            objConfig.radioFatorMulLINI.Checked = True
+            objConfig.txtFatorMulLINI.Text = (1.5).ToString()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objConfig.cmdFatorMulLINI.PerformClick()))
+            Assert.Equal(150.0, CDbl(objConfig.dgViewLin.Rows(0).Cells(1).Value))
+        Finally
+            FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Config: the alarm (condition and relay packed in TPAL1, a negative set point as its 16-bit
     ''' word) and both retransmission outputs (range and reference packed in RTTYP1/RTTYP2) are
     ''' shown from WUC211_Config, saved by Fechar and shown again when the screen opens anew.
