@@ -312,12 +312,12 @@ Public Class frmWUC401_Chart
                 Dim datatimefinal As DateTime = tempdatatimeinicial.Add(New TimeSpan(pagingView.Length.Ticks))
                 dtpTimeFinal.Value = datatimefinal
                 lblTimeFinal.Text = Format(datatimefinal, "HH:mm:ss")
-                ' As in UpdateAxis, whole days of the page length are not shown in the duration
+                ' As in UpdateAxis, whole days of the page length count as hours in the duration
                 ' box.
-                MaskedTextBox1.Text = TimeSerial((datatimefinal - tempdatatimeinicial).Hours, (datatimefinal - tempdatatimeinicial).Minutes, (datatimefinal - tempdatatimeinicial).Seconds)
+                MaskedTextBox1.Text = Format(Fix((datatimefinal - tempdatatimeinicial).TotalHours), "00") & ":" & Format((datatimefinal - tempdatatimeinicial).Minutes, "00") & ":" & Format((datatimefinal - tempdatatimeinicial).Seconds, "00")
 
 
-                Dim rs As Recordset
+                Dim rs As Recordset = Nothing
                 Dim dbs As Database
                 Dim varConn As String
                 Dim intTipoEquip As Integer = 0
@@ -331,15 +331,16 @@ Public Class frmWUC401_Chart
 
                 Call Sub_GetIDandNomeEqui(intTipoEquip, strNomeEquip)
 
-                ' These strings go between # delimiters as Jet date literals. ToString writes them
-                ' in the current culture's format.
-                strStartTime = tempdatatimeinicial.ToString
-                strEndTime = datatimefinal.ToString
+                ' These strings go between # delimiters as Jet date literals. They are written in
+                ' the month/day/year form that Jet reads, whatever the current culture.
+                strStartTime = tempdatatimeinicial.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
+                strEndTime = datatimefinal.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
 
                 tempdatatimeinicial = CDate(Format(tempdatatimeinicial, "dd/MM/yy HH:mm:ss"))
                 datatimefinal = CDate(Format(datatimefinal, "dd/MM/yy HH:mm:ss"))
 
                 dbs = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+                Try
 
                 ' DESC order puts the newest row of the page first, which MoveFirst then reads.
                 varConn = "SELECT * FROM [" & strNomeEquip & "_Grafico] WHERE (Date_Time BETWEEN #" & strStartTime & "# and #" & strEndTime & _
@@ -397,8 +398,10 @@ Public Class frmWUC401_Chart
                     txtTAMB.Text = TAMB
 
                 End If
-                rs.Close()
+                Finally
+                If rs IsNot Nothing Then rs.Close()
                 dbs.Close()
+                End Try
 
             End If
         Catch exp As Exception
@@ -482,10 +485,9 @@ Public Class frmWUC401_Chart
                 dtpTimeFinal.Value = datmdatafinal
 
                 dtpDataFinal.Value = datmdatafinal
-                ' TimeSerial takes only the hours, minutes and seconds parts of the span, so whole
-                ' days drop out. A 1-day window shows zero duration, and 1 day 2 hours shows
-                ' 02:00:00.
-                MaskedTextBox1.Text = TimeSerial((datmdatafinal - tempdatatimeinicial).Hours, (datmdatafinal - tempdatatimeinicial).Minutes, (datmdatafinal - tempdatatimeinicial).Seconds)
+                ' Whole days of the span count as hours. A 1-day window shows 24:00:00, and 1 day
+                ' 2 hours shows 26:00:00.
+                MaskedTextBox1.Text = Format(Fix((datmdatafinal - tempdatatimeinicial).TotalHours), "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Minutes, "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Seconds, "00")
                 ChartControl.Refresh()
             Catch ex As IndexOutOfRangeException
 
@@ -522,10 +524,11 @@ Public Class frmWUC401_Chart
             ' holds samples and the _Modbus table holds live values.
             Call Sub_GetIDandNomeEqui(intTipoEquip, strNomeEquip)
             intIndex = 0
-            Dim rs As Recordset
+            Dim rs As Recordset = Nothing
             Dim dbs As Database
 
             dbs = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            Try
 
             strSQL = "SELECT * FROM " & "[" & strNomeEquip & "_grafico]" & " ORDER BY IndexTotal ASC;"
             rs = dbs.OpenRecordset(strSQL, RecordsetTypeEnum.dbOpenDynaset)
@@ -609,8 +612,10 @@ Public Class frmWUC401_Chart
             rs.Fields("Tipo_Equip").Value = intTipoEquip
 
             rs.Update(1, False)
-            rs.Close()
-            dbs.Close()
+            Finally
+                If rs IsNot Nothing Then rs.Close()
+                dbs.Close()
+            End Try
 
             ' While scrolling is on, new rows are saved but the series are not reloaded, so the
             ' page being browsed stays still. With scrolling off, the whole table is reloaded and
@@ -696,6 +701,7 @@ Public Class frmWUC401_Chart
                 frmMain.tmrFormShow.Enabled = True
 
             End If
+            FunblnUpdateChartWUC401 = True
 
 
         Catch ex As Exception
@@ -903,6 +909,11 @@ Public Class frmWUC401_Chart
             NlineEAI3.XValues.Clear()
             NlineEAI3.XValues.FillFromDataTable(dataTable, "Date_Time")
 
+            NlineEAI7.Values.Clear()
+            NlineEAI7.Values.FillFromDataTable(dataTable, "EAI7")
+            NlineEAI7.XValues.Clear()
+            NlineEAI7.XValues.FillFromDataTable(dataTable, "Date_Time")
+
             NlineTAMB.Values.Clear()
             NlineTAMB.Values.FillFromDataTable(dataTable, "TAMB")
             NlineTAMB.XValues.Clear()
@@ -920,7 +931,7 @@ Public Class frmWUC401_Chart
 
             MostrarMarcador_Valor(Me.NlineEAI2, False, False)
             NlineEAI2.DisplayOnAxis(StandardAxis.PrimaryY, False)
-            NlineEAI2.DisplayOnAxis(StandardAxis.SecondaryY, False)
+            NlineEAI2.DisplayOnAxis(StandardAxis.SecondaryY, True)
 
             MostrarMarcador_Valor(Me.NlineEAI3, False, False)
             NlineEAI3.DisplayOnAxis(StandardAxis.PrimaryY, False)
@@ -996,8 +1007,8 @@ Public Class frmWUC401_Chart
 
             dtpDataFinal.Value = datmdatafinal
             ' tempdatatimeinicial equals datmdatainicial here, so the box shows the full recorded
-            ' span, minus any whole days.
-            MaskedTextBox1.Text = TimeSerial((datmdatafinal - tempdatatimeinicial).Hours, (datmdatafinal - tempdatatimeinicial).Minutes, (datmdatafinal - tempdatatimeinicial).Seconds)
+            ' span, whole days counted as hours.
+            MaskedTextBox1.Text = Format(Fix((datmdatafinal - tempdatatimeinicial).TotalHours), "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Minutes, "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Seconds, "00")
 
             ShowSeriesChart()
             ChartControl.Refresh()
@@ -1068,7 +1079,7 @@ Public Class frmWUC401_Chart
             lblTimeFinal.Text = Format(datmdatafinal, "HH:mm:ss")
             dtpTimeFinal.Value = datmdatafinal
             dtpDataFinal.Value = datmdatafinal
-            MaskedTextBox1.Text = TimeSerial((datmdatafinal - tempdatatimeinicial).Hours, (datmdatafinal - tempdatatimeinicial).Minutes, (datmdatafinal - tempdatatimeinicial).Seconds)
+            MaskedTextBox1.Text = Format(Fix((datmdatafinal - tempdatatimeinicial).TotalHours), "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Minutes, "00") & ":" & Format((datmdatafinal - tempdatatimeinicial).Seconds, "00")
             ChartControl.Refresh()
         Catch ex As IndexOutOfRangeException
 

@@ -706,7 +706,7 @@ Partial Public Class frmWUC711Calibration
                 txtZeroPT100AD_C1.Text = pintValorAD
 
             Case 31
-                sngErro = pintValor
+                sngErro = 620 - pintValor / 100
                 If sngErro > 0.05 Or sngErro < -0.05 Then
                     txtSpanPT100_620mV.BackColor = DefColorError
                 Else
@@ -785,7 +785,7 @@ Partial Public Class frmWUC711Calibration
                 txtZeroCorrente_20mA_C1.Text = pintValor / 100
 
 
-                If pintValorAD < 2 Or pintValorAD > 24 Then
+                If pintValorAD < intADLimiteMinimo Or pintValorAD > intADLimiteMaximo Then
                     txtZeroCorrenteAD_20mA_C1.BackColor = DefColorError
                 Else
                     txtZeroCorrenteAD_20mA_C1.BackColor = DefColorOK

@@ -33,6 +33,7 @@ Partial Public Class frmWUC711_Chart
         Dim qdf As DAO.QueryDef
 
         fblnCameFromScroll = True
+        Try
         ShowSeriesChart()
         'Atualiza Preview Chart e sets axes values to txtbox
         UpdatePreviewChart()
@@ -71,14 +72,16 @@ Partial Public Class frmWUC711_Chart
                     End If
                 Next
             End If
-            rst.Close()
-            dbs.Close()
         End If
 
         XAxisTextBox.Text = CStr(Date.FromOADate(m_HorizontalAxisCursor.Value))
         YAxisTextBox.Text = Round(m_VerticalAxisCursor.Value, 3).ToString
 
-        fblnCameFromScroll = False
+        Finally
+            If rst IsNot Nothing Then rst.Close()
+            If dbs IsNot Nothing Then dbs.Close()
+            fblnCameFromScroll = False
+        End Try
 
     End Sub
 
@@ -106,15 +109,14 @@ Partial Public Class frmWUC711_Chart
             dtpDataFinal.Value = FinalDateTime
             dtpTimeFinal.Value = FinalDateTime
 
-            ' Only the hour, minute and second parts are used, so whole days drop out: a span of 1
-            ' day 2:30:00 shows 02:30:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            ' Whole days are counted as hours: a span of 1 day 2:30:00 shows 26:30:00.
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             ' "HH" is the 24-hour clock, so 14:05:00 shows as 14:05:00.
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
-            ' This span is built without its days, so a 1 day 3 h view selects hours with 3. A
+            ' This span keeps its days, so a 1 day 3 h view selects days with 1. A
             ' span under one minute leaves the options as they were.
-            NewTimeSpan = New TimeSpan(dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Hours, dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Minutes, dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Seconds)
+            NewTimeSpan = dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value)
 
             If Abs(NewTimeSpan.Days) > 0 Then
                 optDias.Checked = True
@@ -181,7 +183,7 @@ Partial Public Class frmWUC711_Chart
             Dim FinalDateTime1 As DateTime = InicialDateTime + TempTimeSpan
             dtpDataFinal.Value = FinalDateTime1
             dtpTimeFinal.Value = FinalDateTime1
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -240,7 +242,7 @@ Partial Public Class frmWUC711_Chart
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' Labels show the picked range, not the rounded page length set above.
-            MaskedTextBox1.Text = TimeSerial((FinalDateTime - InicialDateTime).Hours, (FinalDateTime - InicialDateTime).Minutes, (FinalDateTime - InicialDateTime).Seconds)
+            MaskedTextBox1.Text = Format(Fix((FinalDateTime - InicialDateTime).TotalHours), "00") & ":" & Format((FinalDateTime - InicialDateTime).Minutes, "00") & ":" & Format((FinalDateTime - InicialDateTime).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
             NewTimeSpan = New TimeSpan(dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Hours, dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Minutes, dtpTimeFinal.Value.Subtract(dtpTimeInicial.Value).Seconds)

@@ -34,6 +34,7 @@ Partial Public Class frmWUC711_Chart
         ' picker values written during the scroll do not build a new paging view. It is cleared at
         ' the end of this handler.
         fblnCameFromScroll = True
+        Try
         ShowSeriesChart()
         UpdatePreviewChart()
         ' The history lookup runs only when the fourth tool entry is selected. In every other mode
@@ -61,6 +62,7 @@ Partial Public Class frmWUC711_Chart
             lqdfQuery.Parameters("pSequencia").Value = gstructDadosTrend.sintHistoricoSequencia
             lqdfQuery.Parameters("pDateTimeText").Value = ldateDataHora.ToString
             ldbarRecordset = lqdfQuery.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset)
+            Try
 
             ' When no row matches, every text box keeps its previous value.
             If Not ldbarRecordset.EOF Then
@@ -86,10 +88,12 @@ Partial Public Class frmWUC711_Chart
                 Next lintI
             End If
 
+            Finally
             ldbarRecordset.Close()
             lqdfQuery.Close()
             ' Fecha  à base de dados
             ldbaDatabase.Close()
+            End Try
         End If
 
         ' The cursor value is also an OLE Automation date.
@@ -97,7 +101,9 @@ Partial Public Class frmWUC711_Chart
         ' For example, 12.34567 shows as 12.346.
         Me.YAxisTextBox.Text = Math.Round(Me.m_VerticalAxisCursor.Value, 3).ToString
 
+        Finally
         fblnCameFromScroll = False
+        End Try
     End Sub
 
     ''' <summary>
@@ -118,7 +124,7 @@ Partial Public Class frmWUC711_Chart
             lengthdiff = New TimeSpan(scale.Length.Ticks)
             Me.dtpDataFinal.Value = scale.Begin + lengthdiff
             Me.dtpTimeFinal.Value = scale.Begin + lengthdiff
-            Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds, "00")
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
             Dim interval As New TimeSpan((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Days, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
@@ -194,7 +200,7 @@ Partial Public Class frmWUC711_Chart
             lengthdiff = New TimeSpan(newScale.Length.Ticks)
             Me.dtpDataFinal.Value = newScale.Begin + lengthdiff
             Me.dtpTimeFinal.Value = newScale.Begin + lengthdiff
-            Me.MaskedTextBox1.Text = TimeSerial((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Hours, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, (Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds, "00")
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -258,7 +264,7 @@ Partial Public Class frmWUC711_Chart
             ' Add the axis scroll tool to the chart
             If Not Me.chartControl.Controller.Tools.OfType(Of Nevron.Chart.WinForm.NAxisScrollTool)().Any() Then Me.chartControl.Controller.Tools.Add(New Nevron.Chart.WinForm.NAxisScrollTool)
 
-            Me.MaskedTextBox1.Text = TimeSerial((NewDateTimeEnd - NewDateTimeStart).Hours, (NewDateTimeEnd - NewDateTimeStart).Minutes, (NewDateTimeEnd - NewDateTimeStart).Seconds)
+            Me.MaskedTextBox1.Text = Format(Fix((NewDateTimeEnd - NewDateTimeStart).TotalHours), "00") & ":" & Format((NewDateTimeEnd - NewDateTimeStart).Minutes, "00") & ":" & Format((NewDateTimeEnd - NewDateTimeStart).Seconds, "00")
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 

@@ -18,16 +18,14 @@ Partial Public Class frmWUC711_Chart
     ''' handlers only clear fblnControlChart.
     ''' </summary>
     Public Sub SubHistoricoWUC711Chart()
+        Dim MyConnection As System.Data.OleDb.OleDbConnection = Nothing
+        Dim MyCommand As System.Data.OleDb.OleDbCommand = Nothing
+        Dim AMyDataAdapter As System.Data.OleDb.OleDbDataAdapter = Nothing
+        Dim MyDataTable As DataTable = Nothing
         Try
             ' Stays True while the chart is being filled. It is set back to False at the end and
             ' in each Catch branch.
             fblnControlChart = True
-
-            Dim MyConnection As System.Data.OleDb.OleDbConnection
-            Dim MyCommand As System.Data.OleDb.OleDbCommand
-            Dim AMyDataAdapter As System.Data.OleDb.OleDbDataAdapter
-
-            Dim MyDataTable As DataTable
 
             MyConnection = New System.Data.OleDb.OleDbConnection
             MyCommand = New System.Data.OleDb.OleDbCommand
@@ -286,20 +284,14 @@ Partial Public Class frmWUC711_Chart
             dtpTimeFinal.Value = datetimeFinal
             dtpDataFinal.Value = datetimeFinal
 
-            ' Only the hours, minutes and seconds of the span are used. A session of 1 day 2 hours
-            ' 3 minutes therefore shows as 02:03:00.
-            MaskedTextBox1.Text = TimeSerial((datetimeFinal - datebaseTemp).Hours, (datetimeFinal - datebaseTemp).Minutes, (datetimeFinal - datebaseTemp).Seconds)
+            ' Whole days are counted as hours. A session of 1 day 2 hours 3 minutes therefore
+            ' shows as 26:03:00.
+            MaskedTextBox1.Text = Format(Fix((datetimeFinal - datebaseTemp).TotalHours), "00") & ":" & Format((datetimeFinal - datebaseTemp).Minutes, "00") & ":" & Format((datetimeFinal - datebaseTemp).Seconds, "00")
 
 
             ShowSeriesChart()
 
             Me.chartControl.Refresh()
-
-
-            MyConnection.Dispose()
-            MyCommand.Dispose()
-            AMyDataAdapter.Dispose()
-            MyDataTable.Dispose()
 
 
             fblnControlChart = False
@@ -310,6 +302,11 @@ Partial Public Class frmWUC711_Chart
             fblnControlChart = False
         Catch ex As Exception
             fblnControlChart = False
+        Finally
+            If MyConnection IsNot Nothing Then MyConnection.Dispose()
+            If MyCommand IsNot Nothing Then MyCommand.Dispose()
+            If AMyDataAdapter IsNot Nothing Then AMyDataAdapter.Dispose()
+            If MyDataTable IsNot Nothing Then MyDataTable.Dispose()
         End Try
 
     End Sub

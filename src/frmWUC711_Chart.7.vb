@@ -12,15 +12,14 @@ Partial Public Class frmWUC711_Chart
     ''' scroll bar, and the start, end and span fields.
     ''' </summary>
     Public Sub SubHistoricoWUC711Chart()
+        Dim lDAOConnection As New Data.OleDb.OleDbConnection
+        Dim lDAOComando As New Data.OleDb.OleDbCommand
+        Dim lDAODataAdapter As New Data.OleDb.OleDbDataAdapter
+        Dim ldataTable As Data.DataTable = Nothing
         Try
             ' Stays True while the pickers are assigned below and is reset before
             ' Sub_CheckFieldDate_Time_Text runs. Both Catch blocks also reset it.
             fblnControlChart = True
-
-            Dim lDAOConnection As New Data.OleDb.OleDbConnection
-            Dim lDAOComando As New Data.OleDb.OleDbCommand
-            Dim lDAODataAdapter As New Data.OleDb.OleDbDataAdapter
-            Dim ldataTable As Data.DataTable
 
             ' The database file path comes from gstructDadosTrend and is concatenated directly
             ' into the Jet connection string.
@@ -274,19 +273,14 @@ Partial Public Class frmWUC711_Chart
             dtpDataFinal.Value = dataInicial
 
 
-            ' dataInicial - timeinicialSub equals diff. TimeSerial keeps only its hours, minutes
-            ' and seconds, so 1 day 02:03:04 is shown as 02:03:04.
-            MaskedTextBox1.Text = CStr(TimeSerial((dataInicial - timeinicialSub).Hours, (dataInicial - timeinicialSub).Minutes, (dataInicial - timeinicialSub).Seconds))
+            ' dataInicial - timeinicialSub equals diff. Whole days are counted as hours, so 1 day
+            ' 02:03:04 is shown as 26:03:04.
+            MaskedTextBox1.Text = Format(Fix((dataInicial - timeinicialSub).TotalHours), "00") & ":" & Format((dataInicial - timeinicialSub).Minutes, "00") & ":" & Format((dataInicial - timeinicialSub).Seconds, "00")
 
 
             ShowSeriesChart()
 
             chartControl.Refresh()
-
-            lDAOConnection.Dispose()
-            lDAOComando.Dispose()
-            lDAODataAdapter.Dispose()
-            ldataTable.Dispose()
 
             fblnControlChart = False
             ' Runs with fblnControlChart already False, after all pickers hold the loaded times.
@@ -298,6 +292,11 @@ Partial Public Class frmWUC711_Chart
         Catch ex As Exception
             Debug.Print(ex.Message)
             fblnControlChart = False
+        Finally
+            lDAOConnection.Dispose()
+            lDAOComando.Dispose()
+            lDAODataAdapter.Dispose()
+            If ldataTable IsNot Nothing Then ldataTable.Dispose()
         End Try
 
     End Sub

@@ -290,7 +290,7 @@ Public Class frmWUC712Explorer
 
             'salvando os dados do canal selecionado..NOVO CODIGO
             If Not frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(pintCanalConfig) Then
-                MsgBox("Não foi possível salvar os dados do canal: " & pNodeTela.Index, MsgBoxStyle.Critical)
+                MsgBox("Não foi possível salvar os dados do canal: " & pintCanalConfig, MsgBoxStyle.Critical)
             End If
         End If
 
@@ -319,7 +319,7 @@ Public Class frmWUC712Explorer
                     'salvando os dados do canal selecionado..NOVO CODIGO
 
                     If Not frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(pintCanalConfig) Then
-                        MsgBox("Não foi possível salvar os dados do canal: " & pNodeTela.Index, MsgBoxStyle.Critical)
+                        MsgBox("Não foi possível salvar os dados do canal: " & pintCanalConfig, MsgBoxStyle.Critical)
                     End If
                 End If
             End If
@@ -495,13 +495,13 @@ Public Class frmWUC712Explorer
                 pitnChan = pitnChan + 1
 
                 If Not IsNothing(pCn4) Then
-                    If (pCn23.Name = "nCConfig") Or (Cn12.Name = "nCConfig") Then
+                    If (Not IsNothing(pCn23) AndAlso pCn23.Name = "nCConfig") Or (Cn12.Name = "nCConfig") Then
                         Call Sub_HabilitaDesabilitaMenuPopUp(MnuWUC712_CopyPaste, True)
 
                         If MGE_CheckIsFormOpened("frmWUC712AlarmeConfig") Then
                             'salvando os dados do canal selecionado..NOVO CODIGO
                             If Not frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(pitnChan) Then
-                                MsgBox("Não foi possível salvar os dados do canal: " & pCn3.Index, MsgBoxStyle.Critical)
+                                MsgBox("Não foi possível salvar os dados do canal: " & pitnChan, MsgBoxStyle.Critical)
                             End If
                         End If
 
@@ -594,8 +594,8 @@ Public Class frmWUC712Explorer
 
     Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal MnuWUC712_Animation As System.Windows.Forms.ContextMenuStrip, ByVal pblnControl As Boolean)
         Dim iCnt As Integer = 0
-        For iCnt = 0 To Me.MnuWUC712_CopyPaste.Items.Count - 1
-            MnuWUC712_CopyPaste.Items.Item(iCnt).Visible = pblnControl
+        For iCnt = 0 To MnuWUC712_Animation.Items.Count - 1
+            MnuWUC712_Animation.Items.Item(iCnt).Visible = pblnControl
         Next
     End Sub
 
@@ -801,7 +801,7 @@ Public Class frmWUC712Explorer
                 Me.MnuColar.CheckState = CheckState.Unchecked
             Else
                 If Not frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC712Config.SelectedNode.Index + 1)) Then
-                    MsgBox("Não foi possível salvar os dados do canal: " & Me.fintCanalCopiadoWUC712, MsgBoxStyle.Critical)
+                    MsgBox("Não foi possível salvar os dados do canal: " & (trwWUC712Config.SelectedNode.Index + 1), MsgBoxStyle.Critical)
                 End If
                 pchLastCan = trwWUC712Config.SelectedNode.Index
                 pchLastCan += 1

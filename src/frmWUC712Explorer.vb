@@ -293,7 +293,7 @@ Partial Public Class frmWUC712Explorer
             fintCanalProp = frmWUC712AlarmeConfig.fintCanal
             fblnGetBDok = frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(fintCanalProp)
             If fblnGetBDok = False Then
-                MsgBox("Não foi possível salvar os dados do canal: " & ftreenodeCurrent.Index, MsgBoxStyle.Critical)
+                MsgBox("Não foi possível salvar os dados do canal: " & fintCanalProp, MsgBoxStyle.Critical)
             End If
         End If
 
@@ -323,7 +323,7 @@ Partial Public Class frmWUC712Explorer
                     Dim fblnSetBDok As Boolean = frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(fintShortCanal)
 
                     If fblnSetBDok = False Then
-                        MsgBox("Não foi possível salvar os dados do canal: " & ftreenodeCurrent.Index, MsgBoxStyle.Critical)
+                        MsgBox("Não foi possível salvar os dados do canal: " & fintShortCanal, MsgBoxStyle.Critical)
                     End If
 
                 End If
@@ -490,7 +490,7 @@ Partial Public Class frmWUC712Explorer
 
                 If IsNothing(fNextinTreeViewp) = False Then
 
-                    If fparentnode.Name = "nCConfig" Or ftreenodeCurrent.Name = "nCConfig" Then
+                    If (IsNothing(fparentnode) = False AndAlso fparentnode.Name = "nCConfig") Or ftreenodeCurrent.Name = "nCConfig" Then
 
                         Sub_HabilitaDesabilitaMenuPopUp(MnuWUC712_CopyPaste, True)
 
@@ -499,7 +499,7 @@ Partial Public Class frmWUC712Explorer
                         If MGE_CheckIsFormOpened("frmWUC712AlarmeConfig") = True Then
                             fblnSaveBD = frmWUC712AlarmeConfig.FunBlnSalvarBDDadosCanal(_shRightClick)
                             If fblnSaveBD = False Then
-                                MsgBox("Não foi possível salvar os dados do canal: " & fNextinTreeView.Index, MsgBoxStyle.Critical)
+                                MsgBox("Não foi possível salvar os dados do canal: " & _shRightClick, MsgBoxStyle.Critical)
                             End If
                         End If
 
@@ -597,13 +597,13 @@ Partial Public Class frmWUC712Explorer
     End Sub
 
     ''' <summary>
-    ''' Sets Visible on every item of MnuWUC712_CopyPaste to pblnControl.
+    ''' Sets Visible on every item of the given menu to pblnControl.
     ''' </summary>
     Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal MnuWUC712_Animation As ContextMenuStrip, ByVal pblnControl As Boolean)
 
         Dim fintIndex As Integer = 0
-        While fintIndex <= MnuWUC712_CopyPaste.Items.Count - 1
-            MnuWUC712_CopyPaste.Items(fintIndex).Visible = pblnControl
+        While fintIndex <= MnuWUC712_Animation.Items.Count - 1
+            MnuWUC712_Animation.Items(fintIndex).Visible = pblnControl
             fintIndex = fintIndex + 1
         End While
 
@@ -814,7 +814,7 @@ Partial Public Class frmWUC712Explorer
             fblnColarCanal = frmWUC712AlarmeConfig.FunBlnGetBDDadosCanal(CShort(trwWUC712Config.SelectedNode.Index + 1))
 
             If fblnColarCanal = False Then
-                MsgBox("Não foi possível salvar os dados do canal: " & fintCanalCopiadoWUC712, MsgBoxStyle.Critical)
+                MsgBox("Não foi possível salvar os dados do canal: " & (trwWUC712Config.SelectedNode.Index + 1), MsgBoxStyle.Critical)
             End If
 
             ' The title shows the 1-based selected channel: Index 4 shows "Canal 5".

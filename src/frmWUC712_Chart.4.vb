@@ -37,6 +37,7 @@ Partial Public Class frmWUC712_Chart
     Private Sub ScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         'Set the cameFromScroll flag to stop the updating of the scroll bar
         fblnCameFromScroll = True
+        Try
 
         ShowSeriesChart()
 
@@ -52,11 +53,12 @@ Partial Public Class frmWUC712_Chart
             ' The history database is opened and closed on every scroll change while channel
             ' selection is active.
             Dim fdb As DAO.Database 'Database para o historico
-            Dim frs As DAO.Recordset
+            Dim frs As DAO.Recordset = Nothing
             Dim fstrSelect As String
 
             'Abrir base
             fdb = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            Try
 
             'Query select para obter as leiruas mais recentes
             fstrSelect = "PARAMETERS pSequencia Long, pDateTimeText Text ( 255 ); " _
@@ -100,11 +102,13 @@ Partial Public Class frmWUC712_Chart
                 Next fintI
             End If
 
+            Finally
             'Fecha o recordset
-            frs.Close()
+            If frs IsNot Nothing Then frs.Close()
 
             'Fecha a base de dados
             fdb.Close()
+            End Try
         End If
 
 
@@ -112,8 +116,10 @@ Partial Public Class frmWUC712_Chart
         XAxisTextBox.Text = DateTime.FromOADate(m_HorizontalAxisCursor.Value)
         YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString
 
+        Finally
         'Reset the cameFromScroll flag
         fblnCameFromScroll = False
+        End Try
 
     End Sub
 
@@ -139,8 +145,8 @@ Partial Public Class frmWUC712_Chart
             dtpDataFinal.Value = fsbPagingView.Begin + fts
             dtpTimeFinal.Value = fsbPagingView.Begin + fts
 
-            ' Days are dropped, so a window of 1 day 2 h 30 min shows 02:30:00.
-            MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
+            ' Whole days count as hours, so a window of 1 day 2 h 30 min shows 26:30:00.
+            MaskedTextBox1.Text = String.Format("{0:00}:{1:00}:{2:00}", Math.Floor((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), _
                                              (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
             ' HH is the 24-hour clock, so 14:05:00 shows as 14:05:00.
@@ -235,7 +241,7 @@ Partial Public Class frmWUC712_Chart
                 dtpDataFinal.Value = fsbPagingView.Begin + ts
                 dtpTimeFinal.Value = fsbPagingView.Begin + ts
 
-                MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, _
+                MaskedTextBox1.Text = String.Format("{0:00}:{1:00}:{2:00}", Math.Floor((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), _
                                                  (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
 
                 lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
@@ -319,7 +325,7 @@ Partial Public Class frmWUC712_Chart
                 If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
 
                 'Definir As Time Pickers
-                MaskedTextBox1.Text = TimeSerial((fdtpFinal - fdtpInicial).Hours, _
+                MaskedTextBox1.Text = String.Format("{0:00}:{1:00}:{2:00}", Math.Floor((fdtpFinal - fdtpInicial).TotalHours), _
                                                  (fdtpFinal - fdtpInicial).Minutes, (fdtpFinal - fdtpInicial).Seconds)
 
                 lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")

@@ -225,8 +225,7 @@ Partial Public Class frmWUC712_Chart
 
             ' The largest nonzero unit of the span picks the page size, and only its whole count
             ' is used. For example, 2 days 5 hours gives a 2-day page and a step of (2 * 24) \ 20
-            ' = 2 hours. A span shorter than one minute matches no branch, so paging stays Nothing
-            ' and no paging view is set.
+            ' = 2 hours. A span shorter than one minute is paged in seconds.
             If diff.Days > 0 Then
 
                 Dim dayDiff As TimeSpan = New TimeSpan(0, diff.Days, 0)
@@ -264,6 +263,11 @@ Partial Public Class frmWUC712_Chart
                 paging.Enabled = True
                 paging.AutoSmallChange = True
 
+            ElseIf diff.Seconds > 0 Then
+
+                paging = New NDateTimeAxisPagingView(startTime, New NDateTimeSpan(Fix(diff.Seconds), NDateTimeUnit.Second))
+                paging.Enabled = True
+
             End If
             ' assign the view to the x axis
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = paging
@@ -288,9 +292,8 @@ Partial Public Class frmWUC712_Chart
             dtpTimeFinal.Value = endTime
             dtpDataFinal.Value = endTime
 
-            ' Only the hours, minutes and seconds of the span go into this value, so whole days do
-            ' not appear. A span of 1 day 2:03:04 shows as 02:03:04.
-            MaskedTextBox1.Text = TimeSerial((endTime - StartTime1).Hours, (endTime - StartTime1).Minutes, (endTime - StartTime1).Seconds)
+            ' Whole days count as hours, so a span of 1 day 2:03:04 shows as 26:03:04.
+            MaskedTextBox1.Text = String.Format("{0:00}:{1:00}:{2:00}", Math.Floor((endTime - StartTime1).TotalHours), (endTime - StartTime1).Minutes, (endTime - StartTime1).Seconds)
 
             Call ShowSeriesChart()
 

@@ -17,6 +17,8 @@ Public Class frmWUI101_Calibracao
     Private Sub frmWUI101_Calibracao_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cmdSalvar.Enabled = False
         cmdResetCalib.Enabled = False
+        ' The serial is sent as two bytes, so it cannot exceed 65535.
+        nUDSerial.Maximum = 65535
 
         ' The window size is forced at load, independently of the designer ClientSize.
         Me.Size = New System.Drawing.Size(816, 613)
@@ -251,6 +253,8 @@ ErrorHandler:
                     End If
 
                 Next intLoopCont
+
+                If intLoopCont > gbytNumRetrans + 1 Then GoTo ErrorHandler
 
                 frmPrgBar.Close()
                 frmMain.sbStatusBar_Panel3.Visible = False
@@ -542,7 +546,7 @@ ErrorHandler:
             ' A failed read stops the sequence. Boxes for the remaining ranges stay empty after
             ' the clearing above, which also keeps passDataADLogger from logging.
             If Not FunBln_WUI101_CalibrarFloat(strCMD, sngValue, pintTimeOut) Then
-                Exit For
+                GoTo ErrorHandler
             Else
                 Select Case intLoopCont
                     Case 1
@@ -1119,7 +1123,7 @@ ErrorHandler:
                 ' Limiting the password to 0..32767 keeps the high byte in 0..127. CInt rounds a
                 ' fractional entry, so "12.6" is sent as 13. For example, 1234 is sent as Chr(4) &
                 ' Chr(210), since 1234 \ 256 = 4 and 1234 Mod 256 = 210.
-                If CInt(strSenha) <= 32767 And CInt(strSenha) >= 0 Then
+                If Math.Round(CDbl(strSenha)) <= 32767 And Math.Round(CDbl(strSenha)) >= 0 Then
                     intSenha = CInt(strSenha)
                     strSenha = Chr(intSenha \ 256) & Chr(intSenha Mod 256)
                     gintSenhaCalibWUI101 = intSenha

@@ -133,7 +133,7 @@ Public Class frmWUI101_Chart
     NlineTotTotal.DisplayOnAxis(StandardAxis.PrimaryY, False)
     NlineTotTotal.DisplayOnAxis(StandardAxis.SecondaryY, False)
     NlineTotTotal.DisplayOnAxis(m_BrownAxis.AxisId, False)
-    NlineTotTotal.Name = "Tot Parcial"
+    NlineTotTotal.Name = "Tot Total"
 
 
     '^---------------
@@ -259,9 +259,9 @@ Public Class frmWUI101_Chart
         End If
         txtAxisX.Text = datata.ToString
       End If
-      lRS.Close()
-      lDB.Close()
     End If
+    lRS.Close()
+    lDB.Close()
 
     ' Update the crosshair cursors label text
     XAxisTextBox.Text = DateTime.FromOADate(m_HorizontalAxisCursor.Value)
@@ -290,7 +290,7 @@ Public Class frmWUI101_Chart
       Dim length As TimeSpan = New TimeSpan(axisPagingView.Length.Ticks)
       dtpDataFinal.Value = axisPagingView.Begin + length
       dtpTimeFinal.Value = axisPagingView.Begin + length
-      MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+      MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
 
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
@@ -371,20 +371,23 @@ Public Class frmWUI101_Chart
       Dim begin As DateTime = axisPagingView.Begin
       ' Writing the pickers raises their ValueChanged handlers.
       ' SubUpdateScalaTempoXFromDateTimePicker then rebuilds the view unless fblnControlChart or
-      ' fblnCameFromScroll is set.
+      ' fblnCameFromScroll is set, so fblnControlChart is held True while they are written.
+      fblnControlChart = True
       dtpDataInicial.Value = axisPagingView.Begin
       dtpTimeInicial.Value = axisPagingView.Begin
 
       Dim length As TimeSpan = New TimeSpan(axisPagingView.Length.Ticks)
       dtpDataFinal.Value = axisPagingView.Begin + length
       dtpTimeFinal.Value = axisPagingView.Begin + length
-      MaskedTextBox1.Text = TimeSerial((dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+      fblnControlChart = False
+      MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
       Me.chartControl.Refresh()
 
     Catch ex As Exception
+      fblnControlChart = False
       MsgBox("Internal error!", MsgBoxStyle.Critical)
     End Try
   End Sub
@@ -446,7 +449,7 @@ Public Class frmWUI101_Chart
       chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingview
       chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
       If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
-      MaskedTextBox1.Text = TimeSerial(CInt((datDataFinal - datDatainicial).Hours), CInt((datDataFinal - datDatainicial).Minutes), CInt((datDataFinal - datDatainicial).Seconds))
+      MaskedTextBox1.Text = Format(Fix((datDataFinal - datDatainicial).TotalHours), "00") & ":" & Format((datDataFinal - datDatainicial).Minutes, "00") & ":" & Format((datDataFinal - datDatainicial).Seconds, "00")
       lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
       lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
@@ -637,9 +640,8 @@ Public Class frmWUI101_Chart
       dtpTimeFinal.Value = dtDatainicial
       dtpDataFinal.Value = dtDatainicial
 
-      ' TimeSerial keeps only hours, minutes and seconds, so a 1-day period shows as 00:00:00 in
-      ' the duration box.
-      MaskedTextBox1.Text = TimeSerial(CInt((dtDatainicial - dtinicialConfig).Hours), CInt((dtDatainicial - dtinicialConfig).Minutes), CInt((dtDatainicial - dtinicialConfig).Seconds))
+      ' Whole days count as hours, so a 1-day period shows as 24:00:00 in the duration box.
+      MaskedTextBox1.Text = Format(Fix((dtDatainicial - dtinicialConfig).TotalHours), "00") & ":" & Format((dtDatainicial - dtinicialConfig).Minutes, "00") & ":" & Format((dtDatainicial - dtinicialConfig).Seconds, "00")
       fblnControlChart = False
 
       Me.chartControl.Refresh()
@@ -784,6 +786,7 @@ Public Class frmWUI101_Chart
         ' ID those fields are left out of the row.
         Dim bytGetLSB As Integer
         Dim bytGetMSB As Integer
+        Dim dblValorTot As Double
         ' ParcialAlto
         strSql = "SELECT * FROM [" & strNomeEquip & "_Modbus] WHERE Mnemonico = 'PARCL' ;"
 
@@ -799,12 +802,12 @@ Public Class frmWUI101_Chart
         ' high word of &H0001 give {&H34, &H12, &H01, &H00}. For words from 0 to 65535, each Mod
         ' and \ result fits in a Byte.
         Dim h As Byte() = {bytGetLSB Mod 256, bytGetLSB \ 256, bytGetMSB Mod 256, bytGetMSB \ 256}
-        Call FunBln_Convert_4BytesToInt32(h, sngValorLido)
+        dblValorTot = BitConverter.ToInt32(h, 0)
 
-        lRS.Fields("TotParcial").Value = sngValorLido
+        lRS.Fields("TotParcial").Value = dblValorTot
 
         If chkTotParcial.Checked Then
-          txtTotParcial.Text = sngValorLido
+          txtTotParcial.Text = dblValorTot
         Else
           txtTotParcial.Text = String.Empty
         End If
@@ -819,12 +822,12 @@ Public Class frmWUI101_Chart
         bytGetMSB = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
         If bytGetMSB < 0 Then bytGetMSB = 65536 - (bytGetMSB * -1)
         h = {bytGetLSB Mod 256, bytGetLSB \ 256, bytGetMSB Mod 256, bytGetMSB \ 256}
-        Call FunBln_Convert_4BytesToInt32(h, sngValorLido)
+        dblValorTot = BitConverter.ToInt32(h, 0)
 
-        lRS.Fields("TotTotal").Value = sngValorLido
+        lRS.Fields("TotTotal").Value = dblValorTot
 
         If chkTotTotal.Checked Then
-          txtTotTotal.Text = sngValorLido
+          txtTotTotal.Text = dblValorTot
         Else
           txtTotTotal.Text = String.Empty
         End If
@@ -920,9 +923,24 @@ Public Class frmWUI101_Chart
 
 L0:
     Debug.Print(Err.Description)
+    Call SubFechaDAO(lRS, lDB)
     Exit Function
 
   End Function
+
+  ''' <summary>
+  ''' Closes what an error left open; a pending new row is dropped with its recordset.
+  ''' </summary>
+  Private Sub SubFechaDAO(ByVal pRS As DAO.Recordset, ByVal pDB As DAO.Database)
+    Try
+      If pRS IsNot Nothing Then pRS.Close()
+    Catch ex As Exception
+    End Try
+    Try
+      If pDB IsNot Nothing Then pDB.Close()
+    Catch ex As Exception
+    End Try
+  End Sub
 
   Private Sub frmWUI101_Chart_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
@@ -1214,14 +1232,15 @@ L0:
       Dim tsPeriodo As TimeSpan
       Dim axisPagingView As NDateTimeAxisPagingView
 
-      ' The view starts at the oldest reading, and its length is the span's largest whole unit.
+      ' The view starts at the oldest reading, and its length is the span in its largest unit,
+      ' rounded up so the whole span is on it.
       ' SmallChange is about a twentieth of it: 3 days gives 3 * 24 / 20 = 3.6, fixed to 3 hours;
       ' 5 hours gives 15 minutes; 10 minutes gives 30 seconds. A span under one minute matches no
       ' branch.
       If (DiffTempo.Days > 0) Then
         tsPeriodo = New TimeSpan(0, DiffTempo.Days, 0)
 
-        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Fix(DiffTempo.Days)), NDateTimeUnit.Day))
+        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Math.Ceiling(DiffTempo.TotalDays)), NDateTimeUnit.Day))
         axisPagingView.SmallChange = New NDateTimeSpan(CLng(Fix(DiffTempo.Days * 24 / 20.0)), NDateTimeUnit.Hour)
         axisPagingView.Enabled = True
         axisPagingView.AutoSmallChange = True
@@ -1229,7 +1248,7 @@ L0:
       ElseIf (DiffTempo.Hours > 0) Then
         tsPeriodo = New TimeSpan(0, DiffTempo.Hours, 0)
 
-        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Fix(DiffTempo.Hours)), NDateTimeUnit.Hour))
+        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Math.Ceiling(DiffTempo.TotalHours)), NDateTimeUnit.Hour))
         axisPagingView.SmallChange = New NDateTimeSpan(CLng(Fix(DiffTempo.Hours * 60 / 20.0)), NDateTimeUnit.Minute)
         axisPagingView.Enabled = True
         axisPagingView.AutoSmallChange = True
@@ -1237,7 +1256,7 @@ L0:
       ElseIf DiffTempo.Minutes > 0 Then
         tsPeriodo = New TimeSpan(0, DiffTempo.Minutes, 0)
 
-        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Fix(DiffTempo.Minutes)), NDateTimeUnit.Minute))
+        axisPagingView = New NDateTimeAxisPagingView(datDataFinal, New NDateTimeSpan(CInt(Math.Ceiling(DiffTempo.TotalMinutes)), NDateTimeUnit.Minute))
         axisPagingView.SmallChange = New NDateTimeSpan(CLng(Fix(DiffTempo.Minutes * 60 / 20.0)), NDateTimeUnit.Second)
         axisPagingView.Enabled = True
         axisPagingView.AutoSmallChange = True
@@ -1253,12 +1272,12 @@ L0:
       dtpTimeInicial.Value = datDataFinal
       dtpDataInicial.Value = datDataFinal
 
-      ' dtTempo equals datDataFinal, so the duration box shows the span with days dropped.
+      ' dtTempo equals datDataFinal, so the duration box shows the span, days counted as hours.
       Dim dtTempo As DateTime = dtDatainicial - DiffTempo
       lblTimeFinal.Text = Format(dtDatainicial, "HH:mm:ss")
       dtpTimeFinal.Value = dtDatainicial
       dtpDataFinal.Value = dtDatainicial
-      MaskedTextBox1.Text = TimeSerial(CInt((dtDatainicial - dtTempo).Hours), CInt((dtDatainicial - dtTempo).Minutes), CInt((dtDatainicial - dtTempo).Seconds))
+      MaskedTextBox1.Text = Format(Fix((dtDatainicial - dtTempo).TotalHours), "00") & ":" & Format((dtDatainicial - dtTempo).Minutes, "00") & ":" & Format((dtDatainicial - dtTempo).Seconds, "00")
 
       ShowSeriesChart()
 
@@ -1638,9 +1657,9 @@ L0:
         End If
 
         lRS.Close()
-        lDB.Close()
 
       End If
+      lDB.Close()
 
       System.Windows.Forms.Application.UseWaitCursor = False
 

@@ -402,4 +402,54 @@ Public Class WUC401Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Chart: with scrolling on, moving the scroll bar fills the value boxes from the newest row of
+    ''' the page, also on a day of month up to 12 under the day-first regional setting.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_ScrollShowsTheNewestRowOfThePage()
+        Dim strArquivo As String = Mod_General.gstrAppPathDB & "TesteWUC401s.his"
+        If IO.File.Exists(strArquivo) Then IO.File.Delete(strArquivo)
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
+        Mod_DataBase.ModSub_CopiaTabela("WUC401_Grafico", gdbTrab, objHistorico, Mod_General.gstrAppPathDB, "TesteWUC401s.his", "WUC401_Grafico")
+        objHistorico.Execute("INSERT INTO [WUC401_Grafico] ([Index], IndexTotal, Date_Time, EAI1) VALUES (1, 1, #03/05/2026 10:00:00#, 11)")
+        objHistorico.Execute("INSERT INTO [WUC401_Grafico] ([Index], IndexTotal, Date_Time, EAI1) VALUES (2, 2, #03/05/2026 10:00:10#, 42)")
+        objHistorico.Close()
+        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
+
+        Dim objTela As frmWUC401_Chart = Garravel.My.MyProject.Forms.frmWUC401_Chart
+        Try
+            objTela.Show()
+            objTela.chkScroll.Checked = True
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.ChartControl.Charts(0).Axis(Global.Nevron.Chart.StandardAxis.Bottom).ScrollBar.Value = 1))
+            Assert.Equal("42", objTela.txtUniversal.Text)
+        Finally
+            objTela.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Config: with TR01 holding output 1 at 4-20 mA, reference 0, and output 2 at code 1, choosing
+    ''' 0-20 mA for output 1 marks the file as changed.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_Output1RangeChangeMarksTheFileWithOutput2Set()
+        DefineValor("WUC401_Config", "TR01", 18)
+        Dim objTela As frmWUC401_Config = Garravel.My.MyProject.Forms.frmWUC401_Config
+        Try
+            objTela.Show()
+            Assert.Equal(1, objTela.cmbTRFaixaS1.SelectedIndex)
+            gobjFileStatus.FileOpened = True
+            Garravel.My.MyProject.Forms.frmMain.Sub_IndicarMudanca(False)
+            objTela.tabWUC401.SelectedTab = objTela.tabRetrans
+            objTela.Activate()
+            objTela.cmbTRFaixaS1.Focus()
+            Assert.True(objTela.cmbTRFaixaS1.Focused)
+            objTela.cmbTRFaixaS1.SelectedIndex = 0
+            Assert.True(gobjFileStatus.Modified)
+        Finally
+            objTela.Close()
+        End Try
+    End Sub
+
 End Class

@@ -563,4 +563,200 @@ Public Class WUC711Tests
         If objErro IsNot Nothing Then Throw New Exception(objErro.Message, objErro)
     End Sub
 
+    ''' <summary>
+    ''' Channel configuration, each model's screen: a decimal point change moves the point of the
+    ''' offset the box shows, to fewer places as to more: 250.00 becomes 25000, then 25.000.
+    ''' </summary>
+    <Theory>
+    <InlineData(2, "WUC711")>
+    <InlineData(26, "WUC712")>
+    Public Sub AlarmeConfig_DecimalPointChangeMovesTheOffsetsPoint(ByVal pintId As Integer, ByVal pstrNome As String)
+        Dim lstOffset As New List(Of Decimal)
+        NaThreadDeTela(
+            Sub()
+                Ambiente(pintId, pstrNome)
+                Mod_General.gintFlagControl = 0
+                Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "AlarmeConfig", CallType.Get)
+                objTela.Show()
+                objTela.FunBlnGetBDDadosCanal(3)
+                Controle(objTela, "cmbTipoSensor").SelectedIndex = 13   ' 4 a 20 mA: -30000..30000
+                Controle(objTela, "cmbPontoDecimal").SelectedIndex = 2
+                Controle(objTela, "nUpDowOffSet").Value = 250
+                For Each intPonto As Integer In {0, 3}
+                    Controle(objTela, "cmbPontoDecimal").SelectedIndex = intPonto
+                    lstOffset.Add(Controle(objTela, "nUpDowOffSet").Value)
+                Next
+                objTela.Close()
+            End Sub)
+
+        Assert.Equal({25000D, 25D}, lstOffset)
+    End Sub
+
+    ''' <summary>
+    ''' Explorer: a right click on a channel while the model's node is selected shows no error.
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_WUC711_RightClickOnAChannelWithTheModelSelected()
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
+                Mod_General.gintFlagControl = 1
+                Dim objTela As frmWUC711Explorer = Garravel.My.MyProject.Forms.frmWUC711Explorer
+                objTela.Show()
+                Dim objModelo As TreeNode = objTela.trwWUC711Config.Nodes(0)
+                objTela.trwWUC711Config.SelectedNode = objModelo
+                ' The tree raises NodeMouseClick as a right click on Canal 3 does.
+                GetType(TreeView).GetMethod("OnNodeMouseClick", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(objTela.trwWUC711Config,
+                    New Object() {New TreeNodeMouseClickEventArgs(objModelo.Nodes(0).Nodes(2), MouseButtons.Right, 1, 0, 0)})
+                Assert.Same(objModelo, objTela.trwWUC711Config.SelectedNode)
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Calibration: the PT100 620 mV span that the device reads back at 620.00 mV is shown as right.
+    ''' </summary>
+    <Fact>
+    Public Sub Calibration_WUC711_PT100SpanReadBackAtItsNominalIsShownRight()
+        Dim objCor As System.Drawing.Color
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
+                Mod_General.gintSenhaCalibWUI211 = 1000
+                Mod_Comm.gblnIsCommPolling.IsCommPoll = False
+                ReDim Mod_Comm.gAsyncCmmdSend(0)
+                Mod_Comm.gintOnLineStatus = 1
+                Try
+                    ' 620.00 mV (62000) at AD 17864.
+                    ComDispositivo(Function(q) Left(q, 5) & ChrW(&HF2) & ChrW(&H30) & ChrW(&H45) & ChrW(&HC8),
+                        Sub()
+                            Dim objTela As frmWUC711Calibration = Garravel.My.MyProject.Forms.frmWUC711Calibration
+                            objTela.Show()
+                            ' The button's own click handler, as in Calibration_WUC711_SpanOfAChannelShowsTheValueReadBack.
+                            objTela.GetType().GetMethod("cmdSpanPT100_620mV_Click", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(objTela, New Object() {objTela.cmdSpanPT100_620mV, EventArgs.Empty})
+                            Dim objComando As Mod_Comm.gtypOnLineAsyncStructure = Mod_Comm.gAsyncCmmdSend(UBound(Mod_Comm.gAsyncCmmdSend))
+                            Mod_Comm.MDOSub_OnlineCmdAssincrono(objComando.CommandIndex, objComando.Buffer, objComando.TimeOut)
+                            objCor = objTela.txtSpanPT100_620mV.BackColor
+                            objTela.Close()
+                        End Sub)
+                Finally
+                    Mod_Comm.gintOnLineStatus = 0
+                End Try
+            End Sub)
+
+        Assert.Equal(Mod_General.DefColorOK, objCor)
+    End Sub
+
+    ''' <summary>
+    ''' Chart, WUC711: Canal 3 picked in the cursor pen list, then the Data Cursor tool, puts one
+    ''' value cursor on channel 3's axis and one time cursor on the time axis.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUC711_DataCursorSitsOnThePickedChannelsAxis()
+        Dim intCanal3 As Integer = -1, intTempo As Integer = -1
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
+                NovoHistorico("WUC711")
+                Dim objTela As frmWUC711_Chart = Garravel.My.MyProject.Forms.frmWUC711_Chart
+                objTela.Show()
+                Controle(objTela, "CursorPen").SelectedIndex = 2
+                Controle(objTela, "InteractivityToolComboBox").SelectedIndex = 2
+                Dim objEixo As Nevron.Chart.NAxis = GetType(frmWUC711_Chart).GetField("m_AxDarkCyan_C3", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).GetValue(objTela)
+                intCanal3 = objEixo.Cursors.Count
+                intTempo = objTela.chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).Cursors.Count
+                objTela.Close()
+            End Sub)
+
+        Assert.Equal(1, intCanal3)
+        Assert.Equal(1, intTempo)
+    End Sub
+
+    ''' <summary>
+    ''' Chart, WUC711: with a window of 2 days chosen, a reading shows the window's length as 48 hours.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUC711_AWindowOfDaysShowsItsLength()
+        Dim strPeriodo As String = ""
+        NaThreadDeTela(
+            Sub()
+                Ambiente(2, "WUC711")
+                NovoHistorico("WUC711")
+                Dim objTela As frmWUC711_Chart = Garravel.My.MyProject.Forms.frmWUC711_Chart
+                objTela.Show()
+                Controle(objTela, "optDias").Checked = True
+                Controle(objTela, "nUDDias").Value = 2
+                objTela.FunblnUpdateChartWUC711(False)
+                strPeriodo = Controle(objTela, "MaskedTextBox1").Text
+                objTela.Close()
+            End Sub)
+
+        Assert.Equal("48:00:00", strPeriodo)
+    End Sub
+
+    ''' <summary>
+    ''' Channel configuration, WUC712 screen: one decimal place more scales an alarm's set point with
+    ''' the range (Frequência, 0 to 30000 with the set point at 20000, gives 0.0 to 3000.0 and 2000.0).
+    ''' </summary>
+    <Fact>
+    Public Sub AlarmeConfig_WUC712_DecimalPointScalesTheSetPoint()
+        Dim decIndMax As Decimal = 0, decSetPoint As Decimal = 0
+        NaThreadDeTela(
+            Sub()
+                Ambiente(26, "WUC712")
+                Mod_General.gintFlagControl = 0
+                Dim objTela As frmWUC712AlarmeConfig = Garravel.My.MyProject.Forms.frmWUC712AlarmeConfig
+                objTela.Show()
+                objTela.FunBlnGetBDDadosCanal(3)
+                objTela.cmbTipoSensor.SelectedIndex = 16
+                objTela.nUpDowSetPoint1.Value = 20000
+                objTela.cmbPontoDecimal.SelectedIndex = 1
+                decIndMax = objTela.nUpDowIndMax.Value
+                decSetPoint = objTela.nUpDowSetPoint1.Value
+                objTela.Close()
+            End Sub)
+
+        Assert.Equal(3000D, decIndMax)
+        Assert.Equal(2000D, decSetPoint)
+    End Sub
+
+    ''' <summary>
+    ''' Explorer, WUC712: with the model's root node selected, a right click on a channel (the tree
+    ''' does not select it) shows no error.
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_WUC712_RightClickOnAChannelWithTheRootSelected()
+        NaThreadDeTela(
+            Sub()
+                Ambiente(26, "WUC712")
+                Mod_General.gintFlagControl = 1
+                Dim objTela As frmWUC712Explorer = Garravel.My.MyProject.Forms.frmWUC712Explorer
+                objTela.Show()
+                Dim objArvore As TreeView = objTela.trwWUC712Config
+                objArvore.SelectedNode = objArvore.Nodes(0)
+                GetType(TreeView).GetMethod("OnNodeMouseClick", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(objArvore,
+                    {New TreeNodeMouseClickEventArgs(objArvore.Nodes(0).Nodes(0).Nodes(1), MouseButtons.Right, 1, 0, 0)})
+                objTela.Close()
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Chart, each model's screen: the time axis is shown when the screen opens.
+    ''' </summary>
+    <Theory>
+    <InlineData(2, "WUC711")>
+    <InlineData(26, "WUC712")>
+    Public Sub Chart_ShowsTheTimeAxis(ByVal pintId As Integer, ByVal pstrNome As String)
+        Dim blnEixoTempo As Boolean = False
+        NaThreadDeTela(
+            Sub()
+                Ambiente(pintId, pstrNome)
+                Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "_Chart", CallType.Get)
+                objTela.Show()
+                blnEixoTempo = Controle(objTela, "chartControl").Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).Visible
+                objTela.Close()
+            End Sub)
+
+        Assert.True(blnEixoTempo)
+    End Sub
+
 End Class

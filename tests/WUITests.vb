@@ -681,4 +681,99 @@ Public Class WUITests
         Assert.False(blnModificado)
     End Sub
 
+    ''' <summary>
+    ''' WUI101 linearization: a factor with a decimal part, written as the culture writes numbers,
+    ''' multiplies the inputs by the whole factor (100 times 1.5 gives 150).
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_DecimalFactorMultipliesTheInputs()
+        Modelo(22, "WUI101")
+        Dim objEntrada As Object = Nothing
+        Dim objTela As frmWUI101_Config = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Config)
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                objTela.Show()
+                objTela.tabWUI101.SelectedTab = objTela.tabLin
+                objTela.dgViewLin.Rows(0).Cells(1).Value = 100
+                objTela.radioFatorMulLINI.Checked = True
+                objTela.txtFatorMulLINI.Text = (1.5).ToString()
+                objTela.cmdFatorMulLINI.PerformClick()
+                objEntrada = objTela.dgViewLin.Rows(0).Cells(1).Value
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal(150.0, CDbl(objEntrada))
+    End Sub
+
+    ''' <summary>
+    ''' WUI101 (id 40) totalizer: an accumulated total past 2^24 counts (ACUMH 305, ACUML 11521) is
+    ''' shown in full as 20000001.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_LargeAccumulatedTotalIsShownInFull()
+        Modelo(40, "WUI101")
+        DefineValor("WUI101_Modbus", "ACUMH", 305)
+        DefineValor("WUI101_Modbus", "ACUML", 11521)
+        Dim strTotal As String = Nothing
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objExplorer As frmWUI101_Explorer = Garravel.My.MyProject.Forms.frmWUI101_Explorer
+                objExplorer.Show()
+                objExplorer.trwWUI101Config.SelectedNode = objExplorer.trwWUI101Config.Nodes.Find("nCConfig", True)(0)
+                Dim objTela As frmWUI101_Config = Garravel.My.MyProject.Forms.frmWUI101_Config
+                objTela.funblnUpdateTotMonitTOT()
+                strTotal = objTela.txtMonit_Tot_Acum.Text
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal("20000001", strTotal)
+    End Sub
+
+    ''' <summary>
+    ''' WUI101 linearization graph: an end or start point typed several steps away brings in or
+    ''' drops every point between (range 1..10 raised to 13 shows 13 points, then started at 4
+    ''' shows 4..13, then started at 1 again shows 1..13, then ended at 10 shows 1..10).
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_LinearizationGraphRangeMovedSeveralSteps()
+        Modelo(22, "WUI101")
+        Dim strPontos As New List(Of String)
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(
+                Sub()
+                    Garravel.My.MyProject.Forms.frmWUI101_Config.Show()
+                    Dim objGrafico As frmWUI101_RepGrafLin = Garravel.My.MyProject.Forms.frmWUI101_RepGrafLin
+                    objGrafico.Show()
+                    For Each intPonto() As Integer In {New Integer() {1, 13}, New Integer() {4, 13}, New Integer() {1, 13}, New Integer() {1, 10}}
+                        objGrafico.nUDNumFinalReg.Value = intPonto(1)
+                        objGrafico.nUDNumInicialReg.Value = intPonto(0)
+                        Dim objLin As DataGridView = objGrafico.dgViewLin
+                        strPontos.Add(CStr(objLin.Rows(0).Cells(0).Value) & ".." & CStr(objLin.Rows(objLin.RowCount - 1).Cells(0).Value) & "/" & objLin.RowCount)
+                    Next
+                End Sub))
+        Finally
+            FamaApoio.FechaTelas()
+        End Try
+        Assert.Equal({"1..13/13", "4..13/10", "1..13/13", "1..10/10"}, strPontos)
+    End Sub
+
+    ''' <summary>
+    ''' WUI101 chart: a period of 90 minutes chosen after a one-day window keeps the Minutos
+    ''' option and a 90-minute window (the pickers it writes rebuilt no view of their own).
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUI101_PeriodInMinutesIsKept()
+        Modelo(22, "WUI101")
+        Dim strVisto As String = ""
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI101_Chart = Garravel.My.MyProject.Forms.frmWUI101_Chart
+                objTela.Show()
+                objTela.dtpDataInicial.Value = objTela.dtpDataFinal.Value.AddDays(-1)
+                objTela.optMinutos.PerformClick()
+                objTela.nUDMinutos.Value = 90
+                strVisto = objTela.optMinutos.Checked & " " & objTela.nUDMinutos.Value & " " & (objTela.dtpTimeFinal.Value - objTela.dtpTimeInicial.Value).ToString()
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal("True 90 01:30:00", strVisto)
+    End Sub
+
 End Class
