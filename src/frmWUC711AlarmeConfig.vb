@@ -1367,6 +1367,8 @@ Erro_Carregar_grdWUC711_alarme:
         nBurnOutUnico.Increment = sngPassoSetpt
         nBurnOutUnico.DecimalPlaces = intMaxNumDecimals
 
+        ' Max and Min pass their new range to the set points, which are read before that.
+        Dim decSetPoint() As Decimal = {0, fUpDowSetPoint(1).Value, fUpDowSetPoint(2).Value}
         nUpDowIndMax.Value = nUpDowIndMax.Value / decFator
         If nUpDowIndMax.Value > intIndMax Or nUpDowIndMax.Value < intIndMin Then
             nUpDowIndMax.Value = 0
@@ -1423,16 +1425,15 @@ Erro_Carregar_grdWUC711_alarme:
             ' Set point limits follow the engineering range just set above, so this must stay
             ' after the IndMax and IndMin updates. A set point outside that range is reset to the
             ' minimum indication.
-            Dim decSetPoint As Decimal = fUpDowSetPoint(mintIndexAlarme).Value
             fUpDowSetPoint(mintIndexAlarme).Maximum = nUpDowIndMax.Value
             fUpDowSetPoint(mintIndexAlarme).Minimum = nUpDowIndMin.Value
             fUpDowSetPoint(mintIndexAlarme).Increment = sngPassoSetpt
             fUpDowSetPoint(mintIndexAlarme).DecimalPlaces = intMaxNumDecimals
 
-            If (decSetPoint / decFator) > nUpDowIndMax.Value Or (decSetPoint / decFator) < nUpDowIndMin.Value Then
+            If (decSetPoint(mintIndexAlarme) / decFator) > nUpDowIndMax.Value Or (decSetPoint(mintIndexAlarme) / decFator) < nUpDowIndMin.Value Then
                 fUpDowSetPoint(mintIndexAlarme).Value = nUpDowIndMin.Value
             Else
-                fUpDowSetPoint(mintIndexAlarme).Value = decSetPoint / decFator
+                fUpDowSetPoint(mintIndexAlarme).Value = decSetPoint(mintIndexAlarme) / decFator
             End If
 
         Next mintIndexAlarme
