@@ -694,24 +694,26 @@ Public Class WUC711Tests
     End Sub
 
     ''' <summary>
-    ''' Channel configuration, WUC712 screen: one decimal place more scales an alarm's set point with
-    ''' the range (Frequência, 0 to 30000 with the set point at 20000, gives 0.0 to 3000.0 and 2000.0).
+    ''' Channel configuration, each model's screen: one decimal place more scales an alarm's set point
+    ''' with the range (Frequência, 0 to 30000 with the set point at 20000, gives 0.0 to 3000.0 and 2000.0).
     ''' </summary>
-    <Fact>
-    Public Sub AlarmeConfig_WUC712_DecimalPointScalesTheSetPoint()
+    <Theory>
+    <InlineData(2, "WUC711")>
+    <InlineData(26, "WUC712")>
+    Public Sub AlarmeConfig_DecimalPointScalesTheSetPoint(ByVal pintId As Integer, ByVal pstrNome As String)
         Dim decIndMax As Decimal = 0, decSetPoint As Decimal = 0
         NaThreadDeTela(
             Sub()
-                Ambiente(26, "WUC712")
+                Ambiente(pintId, pstrNome)
                 Mod_General.gintFlagControl = 0
-                Dim objTela As frmWUC712AlarmeConfig = Garravel.My.MyProject.Forms.frmWUC712AlarmeConfig
+                Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "AlarmeConfig", CallType.Get)
                 objTela.Show()
                 objTela.FunBlnGetBDDadosCanal(3)
-                objTela.cmbTipoSensor.SelectedIndex = 16
-                objTela.nUpDowSetPoint1.Value = 20000
-                objTela.cmbPontoDecimal.SelectedIndex = 1
-                decIndMax = objTela.nUpDowIndMax.Value
-                decSetPoint = objTela.nUpDowSetPoint1.Value
+                Controle(objTela, "cmbTipoSensor").SelectedIndex = 16
+                Controle(objTela, "nUpDowSetPoint1").Value = 20000
+                Controle(objTela, "cmbPontoDecimal").SelectedIndex = 1
+                decIndMax = Controle(objTela, "nUpDowIndMax").Value
+                decSetPoint = Controle(objTela, "nUpDowSetPoint1").Value
                 objTela.Close()
             End Sub)
 
