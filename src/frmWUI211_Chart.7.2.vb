@@ -219,8 +219,8 @@ Partial Public Class frmWUI211_Chart
             m_AxDeepPink_C15.ScaleConfigurator = scaleConfigurator
 
             ' set the major tick style 
-            scaleConfigurator.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
-            scaleConfigurator.RulerStyle.BorderStyle.Color = Color.DarkViolet
+            scaleConfigurator.RulerStyle.FillStyle = New NColorFillStyle(Color.DeepPink)
+            scaleConfigurator.RulerStyle.BorderStyle.Color = Color.DeepPink
             scaleConfigurator.InnerMajorTickStyle.LineStyle.Color = Color.DeepPink
             scaleConfigurator.OuterMajorTickStyle.LineStyle.Color = Color.DeepPink
 
@@ -232,7 +232,7 @@ Partial Public Class frmWUI211_Chart
             m_AxLightBlue_C16.ScaleConfigurator = scaleConfigurator
 
             ' set the major tick style 
-            scaleConfigurator.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
+            scaleConfigurator.RulerStyle.FillStyle = New NColorFillStyle(Color.LightBlue)
             scaleConfigurator.RulerStyle.BorderStyle.Color = Color.LightBlue
             scaleConfigurator.InnerMajorTickStyle.LineStyle.Color = Color.LightBlue
             scaleConfigurator.OuterMajorTickStyle.LineStyle.Color = Color.LightBlue
