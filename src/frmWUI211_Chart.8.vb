@@ -160,8 +160,8 @@ Partial Public Class frmWUI211_Chart
 
             linearScaleConfig = New Nevron.Chart.NLinearScaleConfigurator
             m_AxDeepPink_C15.ScaleConfigurator = linearScaleConfig
-            linearScaleConfig.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
-            linearScaleConfig.RulerStyle.BorderStyle.Color = Color.DarkViolet
+            linearScaleConfig.RulerStyle.FillStyle = New NColorFillStyle(Color.DeepPink)
+            linearScaleConfig.RulerStyle.BorderStyle.Color = Color.DeepPink
             linearScaleConfig.InnerMajorTickStyle.LineStyle.Color = Color.DeepPink
             linearScaleConfig.OuterMajorTickStyle.LineStyle.Color = Color.DeepPink
             linearScaleConfig.LabelStyle.TextStyle.FillStyle = New NColorFillStyle(Color.DeepPink)
@@ -169,7 +169,7 @@ Partial Public Class frmWUI211_Chart
 
             linearScaleConfig = New Nevron.Chart.NLinearScaleConfigurator
             m_AxLightBlue_C16.ScaleConfigurator = linearScaleConfig
-            linearScaleConfig.RulerStyle.FillStyle = New NColorFillStyle(Color.DarkViolet)
+            linearScaleConfig.RulerStyle.FillStyle = New NColorFillStyle(Color.LightBlue)
             linearScaleConfig.RulerStyle.BorderStyle.Color = Color.LightBlue
             linearScaleConfig.InnerMajorTickStyle.LineStyle.Color = Color.LightBlue
             linearScaleConfig.OuterMajorTickStyle.LineStyle.Color = Color.LightBlue
