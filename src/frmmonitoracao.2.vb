@@ -500,10 +500,11 @@ err_Routine:
         intFullArray = lintTotalReg \ 100 + 1 ' total inteiro de numero de scans
         intRestArray = lintTotalReg Mod 100 ' resto divisapor 100
 
-        ' For an exact multiple of 100, the extra page counted above is dropped. A single page is
-        ' never dropped.
+        ' For an exact multiple of 100, the extra page counted above is dropped and the last page
+        ' asks for a full 100. A single page is never dropped.
         If intRestArray = 0 And intFullArray <> 1 Then
             intFullArray = intFullArray - 1
+            intRestArray = 100
         End If
         For intCounterScan = 1 To intFullArray
             ' Atribui posicao de offset nova
