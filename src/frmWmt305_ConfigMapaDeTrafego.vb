@@ -398,15 +398,15 @@ Partial Public Class frmWMT305_Config
 
     ''' <summary>
     ''' Tries polynomial orders on the RF2 attenuation grid, selects the one with the highest R² in
-    ''' cmbTipoEqLinear_ATEN_RF2 and returns True. It returns False when there are too few points or
-    ''' any step fails.
+    ''' cmbTipoEqLinear_ATEN_RF2 (order 1 when no order's R² is above zero) and returns True. It
+    ''' returns False when there are too few points or any step fails.
     ''' </summary>
     Function Funbln_CalcularMelhorCurvaAtenuacao_RF2() As Boolean
         Funbln_CalcularMelhorCurvaAtenuacao_RF2 = False
         Dim ordemPolinomial As Integer = -1
         Dim r2Correlation As Single = 0
         Dim r2 As Single = 0
-        Dim ordemFit_R2maior As Integer = 0
+        Dim ordemFit_R2maior As Integer = 1
         Try
             'Determinando posição onde paro (primeira row = 0)
             Dim i As Integer = 0
