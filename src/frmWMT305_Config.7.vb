@@ -15,15 +15,15 @@ Partial Public Class frmWMT305_Config
 
     ''' <summary>
     ''' Picks the polynomial order, 1 to 3, with the highest R² for the RF1 grid and selects it in
-    ''' cmbTipoEqLinear_ATEN. Returns True on success and False when there are fewer than two points
-    ''' or an error occurs.
+    ''' cmbTipoEqLinear_ATEN (order 1 when no order's R² is above zero). Returns True on success and
+    ''' False when there are fewer than two points or an error occurs.
     ''' </summary>
     Public Function Funbln_CalcularMelhorCurvaAtenuacao_RF1() As Boolean
         Funbln_CalcularMelhorCurvaAtenuacao_RF1 = False
         Dim iSeeCur1 As Integer = -1
         Dim flo_CoefR2 As Single = 0
         Dim flo_CoefR2_MelhorCurva As Single = 0
-        Dim flo_R2_MelhorCurva As Integer = 0
+        Dim flo_R2_MelhorCurva As Integer = 1
 
         Try
             ' The grid is read up to the first row whose attenuation and Brix cells are both zero.
