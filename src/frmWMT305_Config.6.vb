@@ -206,9 +206,9 @@ Partial Public Class frmWMT305_Config
         'Coeficiente de detrminação
         Dim R2_RF2 As Single = 0
         ' Starts at 0, so only orders with R² above zero can be chosen. If none is, EqSucesso_RF2
-        ' stays 0 and the index set below is -1.
+        ' stays at order 1, which fits equal Brix values exactly.
         Dim R2_Max_RF2 As Single = 0
-        Dim EqSucesso_RF2 As Integer = 0
+        Dim EqSucesso_RF2 As Integer = 1
         Try
             'Executa a Regressão DE ACORDO COM A EQUAÇÃO_____________________________________________________________
             Dim ix1_RF2 As Integer = 0
@@ -328,7 +328,7 @@ Partial Public Class frmWMT305_Config
         ' can still be selected.
         Dim R2_Max As Single = -1
         Dim R2_Max_Bi As Single = -1
-        Dim EqSucesso As Integer = 0
+        Dim EqSucesso As Integer = 1
         Dim EqSucesso_Bi As Integer = 0
 
         Try
