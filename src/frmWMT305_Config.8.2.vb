@@ -174,7 +174,7 @@ Partial Public Class frmWMT305_Config
 
         Dim lngRowPosUntil As Integer = -1
         Dim fR2Max As Single = 0
-        Dim flngIndice As Integer = 0
+        Dim flngIndice As Integer = 1
 
         Try
 
@@ -263,7 +263,7 @@ Partial Public Class frmWMT305_Config
 
                     ' R² is rounded to 5 decimals and must strictly exceed the best so far, so on
                     ' a tie the lower order is kept. fR2Max starts at 0, so if no order gives a
-                    ' rounded R² above 0, flngIndice stays 0 and the combo is set to index -1.
+                    ' rounded R² above 0, flngIndice stays 1 and order 1 is selected.
                     If CSng(Math.Round(fR2, 5)) > fR2Max Then
                         fR2Max = CSng(Math.Round(fR2, 5))
                         flngIndice = value
@@ -300,7 +300,7 @@ Partial Public Class frmWMT305_Config
         Dim fbln_CurvaAtenuacao As Boolean = False
         Dim lngRowPosUntil As Integer = -1
         Dim fR2Max As Single = 0
-        Dim flngIndice As Integer = 0
+        Dim flngIndice As Integer = 1
         Try
 
             Dim value, i As Integer
