@@ -51,7 +51,7 @@ Partial Public Class frmWMT305_Config
         Dim numrow As Integer = -1
         Dim r2 As Double
         Dim melhorR2 As Single = 0
-        Dim melhorOrdemPoli As Integer = 0
+        Dim melhorOrdemPoli As Integer = 1
 
         Try
 
@@ -137,7 +137,7 @@ Partial Public Class frmWMT305_Config
 
                 ' R² is rounded to 5 decimals before comparing. A higher degree wins only on a
                 ' strictly larger rounded value, so ties keep the lower degree. If no degree beats
-                ' 0, melhorOrdemPoli stays 0 and the index set below is -1.
+                ' 0, melhorOrdemPoli stays 1 and degree 1 is selected.
                 If CSng(Math.Round(CDbl(r2), 5)) > melhorR2 Then
                     melhorR2 = CSng(Math.Round(CDbl(r2), 5))
                     melhorOrdemPoli = CurDeg
@@ -175,7 +175,7 @@ Partial Public Class frmWMT305_Config
         Dim numrow As Integer = -1
         Dim r2 As Double
         Dim melhorR2 As Single = 0
-        Dim melhorOrdemPoli As Integer = 0
+        Dim melhorOrdemPoli As Integer = 1
 
         Try
 
