@@ -10,8 +10,8 @@ Partial Public Class frmWUI211_Chart
 
     ''' <summary>
     ''' Loads one session (Sequencia) of the current equipment's history and plots it. The equipment
-    ''' ID decides whether channels 11 to 16 are used, and the name selects the table. Errors are
-    ''' not reported: both handlers only clear fblnControlChart.
+    ''' ID decides whether channels 11 to 16 are used, and the name selects the table. Both handlers
+    ''' clear fblnControlChart; a failed load is shown, an empty session (no row) is not.
     ''' </summary>
     Public Sub SubHistoricoWUI211Chart()
         Dim pagingView As NDateTimeAxisPagingView = Nothing
@@ -268,6 +268,7 @@ Partial Public Class frmWUI211_Chart
             fblnControlChart = False
         Catch ex As Exception
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
