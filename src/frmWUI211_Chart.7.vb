@@ -288,6 +288,7 @@ Partial Public Class frmWUI211_Chart
 
             Debug.Print(ex.Message)
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
 
