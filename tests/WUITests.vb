@@ -776,4 +776,25 @@ Public Class WUITests
         Assert.Equal("True 90 01:30:00", strVisto)
     End Sub
 
+    ''' <summary>
+    ''' WUI211 chart: a history session whose file is no longer there is shown as a failed load,
+    ''' not dropped with the chart left as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUI211_HistoryThatFailsToLoadIsShown()
+        Modelo(1, "WUI211")
+        Dim strHistorico As String = NovoHistorico("WUI211")
+        File.Delete(strHistorico)
+        Mod_General.gstructDadosTrend.sintHistoricoSequencia = 1
+        Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
+                objTela.Show()
+                objTela.SubHistoricoWUI211Chart()
+                FamaApoio.FechaTelas()
+            End Sub)
+        Assert.Single(lstCaixas)
+        Assert.Contains(Path.GetFileName(strHistorico), lstCaixas(0))
+    End Sub
+
 End Class
