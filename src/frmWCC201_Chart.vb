@@ -1274,6 +1274,7 @@ Fechar:
         Catch ex As Exception
             Debug.Print(ex.Message)
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
 
