@@ -1199,6 +1199,7 @@ ErrorHandler:
 
         Catch ex As Exception
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
 
