@@ -924,6 +924,7 @@ Erro:
         Catch ex As Exception
             Debug.Print(ex.Message)
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
