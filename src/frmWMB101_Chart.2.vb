@@ -980,6 +980,7 @@ err_Proc:
             fblnControlChart = False
         Catch ex As Exception
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     ''' <summary>
