@@ -171,7 +171,8 @@ Partial Public Class frmWTC211_Chart
 
     ''' <summary>
     ''' Loads the history sequence, sets up X-axis paging and scrolling, fills the start and end
-    ''' fields, and stores channel 0's extremes. Errors are swallowed without a message.
+    ''' fields, and stores channel 0's extremes. A failed load is shown in a message; an empty
+    ''' sequence (no row) is not.
     ''' </summary>
     Public Sub SubHistoricoWTC211Chart()
         Try
@@ -362,6 +363,7 @@ Partial Public Class frmWTC211_Chart
             Exit Sub
         Catch ex As Exception
             fblnControlChart = False
+            MsgBox("Error internal!", MsgBoxStyle.Critical)
             Exit Sub
         End Try
 
