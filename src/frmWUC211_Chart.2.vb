@@ -1348,6 +1348,7 @@ Public Class frmWUC211_Chart
         Catch ex As Exception
 
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
 
