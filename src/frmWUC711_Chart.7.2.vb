@@ -14,8 +14,8 @@ Partial Public Class frmWUC711_Chart
     ''' <summary>
     ''' Loads the session chosen by gstructDadosTrend.sintHistoricoSequencia from the history file
     ''' and plots sixteen channels plus ambient temperature against Date_Time. It also sets up a
-    ''' scrollable time window and shows the start, end and duration. Exceptions are swallowed; both
-    ''' handlers only clear fblnControlChart.
+    ''' scrollable time window and shows the start, end and duration. Both handlers clear
+    ''' fblnControlChart; a failed load is shown, an empty session (no row) is not.
     ''' </summary>
     Public Sub SubHistoricoWUC711Chart()
         Dim MyConnection As System.Data.OleDb.OleDbConnection = Nothing
@@ -302,6 +302,7 @@ Partial Public Class frmWUC711_Chart
             fblnControlChart = False
         Catch ex As Exception
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         Finally
             If MyConnection IsNot Nothing Then MyConnection.Dispose()
             If MyCommand IsNot Nothing Then MyCommand.Dispose()
