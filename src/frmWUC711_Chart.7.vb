@@ -292,6 +292,7 @@ Partial Public Class frmWUC711_Chart
         Catch ex As Exception
             Debug.Print(ex.Message)
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         Finally
             lDAOConnection.Dispose()
             lDAOComando.Dispose()
