@@ -1305,6 +1305,7 @@ L0:
     Catch ex As Exception
       Debug.Print(ex.Message)
       fblnControlChart = False
+      MsgBox(ex.Message, MsgBoxStyle.Exclamation)
     End Try
 
   End Sub
