@@ -1273,6 +1273,7 @@ Handle_Error:
             fblnControlChart = False
         Catch ex As Exception
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
