@@ -313,6 +313,7 @@ Partial Public Class frmWUC712_Chart
         Catch eException As System.Exception
             Debug.Print(eException.Message)
             fblnControlChart = False
+            MsgBox(eException.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
