@@ -42,9 +42,9 @@ Partial Public Class frmWUI211_Chart
     ' dtpTimeInicial_ValueChanged during load.
     dtpTimeInicial.Value = Now
     dtDataInicial = dtpDataInicial.Value
-    dtTimeInicial = dtpTimeFinal.Value
+    dtTimeInicial = dtpTimeInicial.Value
     dtDataFinal = dtpDataFinal.Value
-    dtTimeFinal = dtpTimeInicial.Value
+    dtTimeFinal = dtpTimeFinal.Value
     Sub_LoadControls()
     fblnControlChart = False
   End Sub
@@ -55,18 +55,19 @@ Partial Public Class frmWUI211_Chart
   ''' later calls change nothing.
   ''' </summary>
   Private Sub Sub_CheckFieldDate_Time_Text()
+    Dim rs As Recordset = Nothing
+    Dim ldbHistorico As Database = Nothing
     Try
       System.Windows.Forms.Application.UseWaitCursor = True
       Dim lintId As Integer
       Dim lstrNomeEqui As String = ""
 
-      Dim rs As Recordset
       Dim lstrSQL As String
       Sub_GetIDandNomeEqui(lintId, lstrNomeEqui)
 
       ' The table name is built as "[name_Grafico]". The brackets let an equipment name containing
       ' spaces still be used as a table name.
-      Dim ldbHistorico As Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend, , , )
+      ldbHistorico = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend, , , )
       With ldbHistorico
         If Not MOD_FunBool_CampoExistente(ldbHistorico, "[" & lstrNomeEqui & "_Grafico]", "Date_Time_Text") Then
           Mod_SubAdicionaCampo(ldbHistorico, "[" & lstrNomeEqui & "_Grafico]", "Date_Time_Text", DataTypeEnum.dbText, 255, False, False, False)
@@ -84,8 +85,6 @@ Partial Public Class frmWUI211_Chart
             Loop
             rs.MoveLast()
           End If
-          rs.Close()
-          .Close()
         End If
       End With
       ' The wait cursor is cleared on both the success path and the error path, so a failed
@@ -94,6 +93,9 @@ Partial Public Class frmWUI211_Chart
     Catch ex As Exception
       System.Windows.Forms.Application.UseWaitCursor = False
       MsgBox(ex.Message, MsgBoxStyle.Critical)
+    Finally
+      If rs IsNot Nothing Then rs.Close()
+      If ldbHistorico IsNot Nothing Then ldbHistorico.Close()
     End Try
   End Sub
 
@@ -209,105 +211,105 @@ Partial Public Class frmWUI211_Chart
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 3
+          Case 2
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkCyan_C3
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 4
+          Case 3
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkGoldenrod_C4
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 5
+          Case 4
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkGray_C5
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 6
+          Case 5
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkGreen_C6
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 7
+          Case 6
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkKhaki_C7
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 8
+          Case 7
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkMagenta_C8
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 9
+          Case 8
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkOrange_C9
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 10
+          Case 9
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkRed_C10
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 11
+          Case 10
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkSalmon_C11
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 12
+          Case 11
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkSeaGreen_C12
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 13
+          Case 12
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkTurquoise_C13
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 14
+          Case 13
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkViolet_C14
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 15
+          Case 14
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDeepPink_C15
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 16
+          Case 15
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxLightBlue_C16
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 17
+          Case 16
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxMagenta_TEMP
             primaryXAxis.Cursors.Clear()
@@ -333,63 +335,63 @@ Partial Public Class frmWUI211_Chart
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 3
+          Case 2
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkCyan_C3
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 4
+          Case 3
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkGoldenrod_C4
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 5
+          Case 4
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkGray_C5
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 6
+          Case 5
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkGreen_C6
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 7
+          Case 6
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkKhaki_C7
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 8
+          Case 7
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkMagenta_C8
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 9
+          Case 8
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkOrange_C9
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 10
+          Case 9
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxDarkRed_C10
             primaryXAxis.Cursors.Clear()
             primaryYAxis.Cursors.Clear()
             primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
             primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-          Case 11
+          Case 10
             primaryXAxis = m_Chart.Axis(StandardAxis.PrimaryX)
             primaryYAxis = m_AxMagenta_TEMP
             primaryXAxis.Cursors.Clear()
