@@ -42,9 +42,9 @@ Partial Public Class frmWUI211_Chart
         dtpTimeInicial.Value = Now
 
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
         Sub_LoadControls()
 
@@ -58,6 +58,8 @@ Partial Public Class frmWUI211_Chart
     Private Sub Sub_CheckFieldDate_Time_Text()
         'Esta subrotina verifica e atualiza o campo DATA_TIME_TEXT na tabela de Grafico
 
+        Dim db As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
         Try
             'icone de processo na barra temporal
             Application.UseWaitCursor = True
@@ -68,8 +70,6 @@ Partial Public Class frmWUI211_Chart
 
             Call Sub_GetIDandNomeEqui(numIDEqui, strNomeEqui)
 
-            Dim db As DAO.Database = Nothing
-            Dim rs As DAO.Recordset
             db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
             'verifica se o campo Date_time_Text está presente na tabela Grafico
@@ -101,11 +101,6 @@ Partial Public Class frmWUI211_Chart
 
                     rs.MoveLast()
                 End If
-
-                rs.Close()
-
-
-                db.Close()
             End If
 
             'desativa icone de processo no maoudse
@@ -116,6 +111,9 @@ Partial Public Class frmWUI211_Chart
             'desativa icone de processo no maoudse
             Application.UseWaitCursor = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            If db IsNot Nothing Then db.Close()
         End Try
 
     End Sub
@@ -258,7 +256,7 @@ Partial Public Class frmWUI211_Chart
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                    Case 3
+                    Case 2
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkCyan_C3
                         primaryXAxis.Cursors.Clear()
@@ -267,7 +265,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 4
+                    Case 3
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkGoldenrod_C4
 
@@ -277,7 +275,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 5
+                    Case 4
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkGray_C5
 
@@ -288,7 +286,7 @@ Partial Public Class frmWUI211_Chart
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                    Case 6
+                    Case 5
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkGreen_C6
 
@@ -298,7 +296,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 7
+                    Case 6
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkKhaki_C7
 
@@ -309,7 +307,7 @@ Partial Public Class frmWUI211_Chart
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                    Case 8
+                    Case 7
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkMagenta_C8
 
@@ -319,7 +317,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 9
+                    Case 8
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkOrange_C9
 
@@ -330,7 +328,7 @@ Partial Public Class frmWUI211_Chart
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                    Case 10
+                    Case 9
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkRed_C10
 
@@ -340,7 +338,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 11
+                    Case 10
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkSalmon_C11
 
@@ -350,7 +348,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 12
+                    Case 11
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkSeaGreen_C12
 
@@ -360,7 +358,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 13
+                    Case 12
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkTurquoise_C13
 
@@ -370,7 +368,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 14
+                    Case 13
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkViolet_C14
 
@@ -381,7 +379,7 @@ Partial Public Class frmWUI211_Chart
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                    Case 15
+                    Case 14
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDeepPink_C15
 
@@ -391,7 +389,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 16
+                    Case 15
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxLightBlue_C16
 
@@ -401,7 +399,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 17
+                    Case 16
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxMagenta_TEMP
 
@@ -437,7 +435,7 @@ Partial Public Class frmWUI211_Chart
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                    Case 3
+                    Case 2
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkCyan_C3
                         primaryXAxis.Cursors.Clear()
@@ -446,7 +444,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 4
+                    Case 3
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkGoldenrod_C4
 
@@ -456,7 +454,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 5
+                    Case 4
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkGray_C5
 
@@ -467,7 +465,7 @@ Partial Public Class frmWUI211_Chart
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                    Case 6
+                    Case 5
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkGreen_C6
 
@@ -477,7 +475,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 7
+                    Case 6
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkKhaki_C7
 
@@ -488,7 +486,7 @@ Partial Public Class frmWUI211_Chart
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                    Case 8
+                    Case 7
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkMagenta_C8
 
@@ -498,7 +496,7 @@ Partial Public Class frmWUI211_Chart
 
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
-                    Case 9
+                    Case 8
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkOrange_C9
 
@@ -509,7 +507,7 @@ Partial Public Class frmWUI211_Chart
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                    Case 10
+                    Case 9
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxDarkRed_C10
 
@@ -520,7 +518,7 @@ Partial Public Class frmWUI211_Chart
                         primaryXAxis.Cursors.Add(m_HorizontalAxisCursor)
                         primaryYAxis.Cursors.Add(m_VerticalAxisCursor)
 
-                    Case 11
+                    Case 10
                         primaryXAxis = m_Chart.Axis(StandardAxis.BottomX)
                         primaryYAxis = m_AxMagenta_TEMP
 
