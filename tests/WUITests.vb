@@ -797,4 +797,30 @@ Public Class WUITests
         Assert.Contains(Path.GetFileName(strHistorico), lstCaixas(0))
     End Sub
 
+    ''' <summary>
+    ''' WUI211 chart, 10 and 16 channels: the cursor pen's Canal 3 and its last entry, Temp Amb, put the
+    ''' value cursor on channel 3's axis and on the ambient temperature's axis.
+    ''' </summary>
+    <Theory>
+    <InlineData(1, "WUI211")>
+    <InlineData(5, "WUI211-16")>
+    Public Sub Chart_WUI211_CursorPenPutsTheCursorOnItsChannelsAxis(ByVal pintId As Integer, ByVal pstrNome As String)
+        Modelo(pintId, pstrNome)
+        NovoHistorico(pstrNome)
+        Dim strVisto As String = ""
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
+                objTela.Show()
+                Dim objPen As Object = objTela.Controls.Find("CursorPen", True)(0)
+                Dim objCampo As Func(Of String, Nevron.Chart.NAxis) = Function(pstrEixo) GetType(frmWUI211_Chart).GetField(pstrEixo, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).GetValue(objTela)
+                objPen.SelectedIndex = 2
+                strVisto = objPen.Text & " " & objCampo("m_AxDarkCyan_C3").Cursors.Count
+                objPen.SelectedIndex = objPen.Items.Count - 1
+                strVisto &= "; " & objPen.Text & " " & objCampo("m_AxMagenta_TEMP").Cursors.Count
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal("Canal 3 1; Temp Amb 1", strVisto)
+    End Sub
+
 End Class
