@@ -277,9 +277,9 @@ Partial Public Class frmWBT306_Chart
         dtpTimeInicial.Value = Now
 
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
         ' Sub_LoadControls must run after the pickers are set. It selects the default tool, which
         ' leaves the database lookup off.
