@@ -1465,9 +1465,9 @@ ErrorHandler:
         dtpTimeInicial.Value = Now
 
         dtDataInicial = Me.dtpDataInicial.Value
-        dtTimeInicial = Me.dtpTimeFinal.Value
+        dtTimeInicial = Me.dtpTimeInicial.Value
         dtDataFinal = Me.dtpDataFinal.Value
-        dtTimeFinal = Me.dtpTimeInicial.Value
+        dtTimeFinal = Me.dtpTimeFinal.Value
 
         'Mostra o Nome do Equipamento na label do Chart
         Dim lngIDEquipamento As Integer
