@@ -1549,9 +1549,9 @@ Fechar:
         dtpDataFinal.Value = Now
         dtpTimeInicial.Value = Now
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
 
         Dim lintEquipamento As Integer = 0
