@@ -1190,9 +1190,9 @@ err_Proc:
         Me.dtpDataFinal.Value = Now
         Me.dtpTimeInicial.Value = Now
         Me.dtDataInicial = Me.dtpDataInicial.Value
-        Me.dtTimeInicial = Me.dtpTimeFinal.Value
+        Me.dtTimeInicial = Me.dtpTimeInicial.Value
         Me.dtDataFinal = Me.dtpDataFinal.Value
-        Me.dtTimeFinal = Me.dtpTimeInicial.Value
+        Me.dtTimeFinal = Me.dtpTimeFinal.Value
 
         '
         ' Set initial UI state
