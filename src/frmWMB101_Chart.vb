@@ -1115,9 +1115,9 @@ Erro:
         dtpTimeInicial.Value = Now
 
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
 
         Sub_LoadControls()
