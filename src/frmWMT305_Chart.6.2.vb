@@ -187,10 +187,10 @@ Partial Public Class frmWMT305_Chart
         dtpTimeInicial.Value = Now()
 
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
 
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
 
         Call Sub_LoadControls()
