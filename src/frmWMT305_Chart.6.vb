@@ -124,9 +124,9 @@ Partial Public Class frmWMT305_Chart
         dtpDataFinal.Value = Now
         dtpTimeInicial.Value = Now
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
         Sub_LoadControls()
         fblnControlChart = False
 
