@@ -1612,9 +1612,9 @@ Public Class frmWUC211_Chart
         dtpTimeInicial.Value = Now()
 
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
 
         Dim lintEquipType As Integer = 0
