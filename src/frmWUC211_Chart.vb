@@ -1440,9 +1440,9 @@ l0:
         dtpDataFinal.Value = Now
         dtpTimeInicial.Value = Now
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
         Dim pintCodEquip As Integer = 0
         Dim pstrNomeEquip As String = ""
