@@ -31,9 +31,9 @@ Partial Public Class frmWUC711_Chart
         ' The stored fields are read after the pickers are set, so all of them start from the load
         ' time.
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
         ' Selecting the combo items inside Sub_LoadControls fires their change handlers while
         ' fblnControlChart is still True. The flag is lowered only after that call returns.
