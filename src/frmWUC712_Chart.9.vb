@@ -41,9 +41,9 @@ Partial Public Class frmWUC712_Chart
         dtpTimeInicial.Value = Now()
 
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
         'Carregar combos e colocar defaults.
         Sub_LoadControls()
