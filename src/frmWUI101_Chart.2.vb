@@ -1536,9 +1536,9 @@ Handle_Error:
         dtpTimeInicial.Value = Now
         '
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
         '
         Sub_LoadControls()
