@@ -1592,9 +1592,9 @@ L0:
     Me.dtpTimeInicial.Value = Now
 
     Me.dtDataInicial = Me.dtpDataInicial.Value
-    Me.dtTimeInicial = Me.dtpTimeFinal.Value
+    Me.dtTimeInicial = Me.dtpTimeInicial.Value
     Me.dtDataFinal = Me.dtpDataFinal.Value
-    Me.dtTimeFinal = Me.dtpTimeInicial.Value
+    Me.dtTimeFinal = Me.dtpTimeFinal.Value
 
     Call Sub_LoadControls()
 
