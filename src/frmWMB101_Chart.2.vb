@@ -1208,8 +1208,8 @@ err_Proc:
     Private Sub Sub_CheckFieldDate_Time_Text()
 
         Dim strSQL As String
-        Dim db As DAO.Database
-        Dim rs As DAO.Recordset
+        Dim db As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
 
 
         Try
@@ -1230,13 +1230,14 @@ err_Proc:
                     End While
                     rs.MoveLast()
                 End If
-                rs.Close()
             End If
-            db.Close()
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            If db IsNot Nothing Then db.Close()
         End Try
     End Sub
     ''' <summary>
