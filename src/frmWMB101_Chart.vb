@@ -1128,12 +1128,12 @@ Erro:
         ' Esta rotina tem como objetivo checar se o campo Date_Text já existe no banco de dados do Trend. 
         ' Este campo com a primeira versão será inserido.
 
-
+        Dim dbWMB101 As DAO.Database = Nothing
+        Dim rstWMB101 As DAO.Recordset = Nothing
         Try
             Application.UseWaitCursor = True
             Dim strSql As String = ""
-            Dim dbWMB101 As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-            Dim rstWMB101 As DAO.Recordset
+            dbWMB101 = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
             ' The column is added and filled only when it is missing; an existing column is left
             ' untouched.
@@ -1156,14 +1156,14 @@ Erro:
                     rstWMB101.MoveLast()
 
                 End If
-
-                rstWMB101.Close()
             End If
-            dbWMB101.Close()
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If rstWMB101 IsNot Nothing Then rstWMB101.Close()
+            If dbWMB101 IsNot Nothing Then dbWMB101.Close()
         End Try
     End Sub
     Private Sub Sub_LoadControls()
