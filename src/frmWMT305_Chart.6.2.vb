@@ -218,12 +218,12 @@ Partial Public Class frmWMT305_Chart
     ''' run that creates the column; once the column exists, nothing here is repeated.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
+        Dim db As DAO.Database = Nothing
+        Dim rstGrafTemp As DAO.Recordset = Nothing
 
         Try
 
-            Dim db As DAO.Database
             Dim strSQL As Object
-            Dim rstGrafTemp As DAO.Recordset
             Dim strNomeEquip As String
             Dim sintIDEquip As Integer
 
@@ -265,11 +265,7 @@ Partial Public Class frmWMT305_Chart
 
                 End If
 
-                rstGrafTemp.Close()
-
             End If
-
-            db.Close()
 
             Application.UseWaitCursor = False
 
@@ -278,6 +274,9 @@ Partial Public Class frmWMT305_Chart
             Application.UseWaitCursor = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
 
+        Finally
+            If rstGrafTemp IsNot Nothing Then rstGrafTemp.Close()
+            If db IsNot Nothing Then db.Close()
         End Try
 
     End Sub
