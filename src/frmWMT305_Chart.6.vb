@@ -143,10 +143,12 @@ Partial Public Class frmWMT305_Chart
     End Sub
 
     Private Sub Sub_CheckFieldDate_Time_Text()
+        Dim db As DAO.Database = Nothing
+        Dim Rs As DAO.Recordset = Nothing
         Try
             Application.UseWaitCursor = True
 
-            Dim db As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
             Dim intID As Integer
             Dim NomeEqui As String = ""
             Call Sub_GetIDandNomeEqui(intID, NomeEqui)
@@ -155,7 +157,6 @@ Partial Public Class frmWMT305_Chart
             If MOD_FunBool_CampoExistente(db, NomeEqui & "_Grafico", "Date_Time_Text") = False Then
                 Call Mod_SubAdicionaCampo(db, NomeEqui & "_Grafico", "Date_Time_Text", DAO.DataTypeEnum.dbText, 255, False, False, False)
 
-                Dim Rs As DAO.Recordset
                 Dim varS As Object
                 varS = "SELECT * FROM [" & NomeEqui & "_grafico] ORDER BY IndexTotal ASC;"
                 Rs = db.OpenRecordset(varS, DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -179,6 +180,7 @@ Partial Public Class frmWMT305_Chart
             ' The wait cursor is reset on both the normal path and the error path, so a failed
             ' migration does not leave the busy cursor showing.
             Application.UseWaitCursor = False
+            CloseDao(Rs, db)
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             Exit Sub
         End Try
