@@ -1462,6 +1462,8 @@ l0:
     ''' depends on that column.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
+        Dim db As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
         Try
             Application.UseWaitCursor = True
             Dim pintCodEquip As Integer = 0
@@ -1470,13 +1472,12 @@ l0:
 
             Call Sub_GetIDandNomeEqui(pintCodEquip, pstrNomeEquip)
 
-            Dim db As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
             ' When the column already exists, nothing is changed.
             If Not MOD_FunBool_CampoExistente(db, "[" & pstrNomeEquip & "_Grafico]", "Date_Time_Text") Then
                 Call Mod_SubAdicionaCampo(db, "[" & pstrNomeEquip & "_Grafico]", "Date_Time_Text", DataTypeEnum.dbText, 255, False, False, False)
 
 
-                Dim rs As DAO.Recordset
                 Dim stringConexao As String
 
                 stringConexao = "SELECT * FROM [" + pstrNomeEquip + "_Grafico] ORDER BY IndexTotal ASC;"
@@ -1492,10 +1493,7 @@ l0:
                     rs.MoveLast()
 
                 End If
-
-                rs.Close()
             End If
-            db.Close()
 
             Application.UseWaitCursor = False
 
@@ -1503,6 +1501,9 @@ l0:
             Application.UseWaitCursor = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
 
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            If db IsNot Nothing Then db.Close()
         End Try
 
     End Sub
