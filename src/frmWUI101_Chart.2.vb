@@ -1571,7 +1571,8 @@ Handle_Error:
     ''' untouched. The wait cursor is cleared on both paths.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
-
+        Dim objDataBase As DAO.Database = Nothing
+        Dim Rec As DAO.Recordset = Nothing
         Try
 
             Application.UseWaitCursor = True
@@ -1584,8 +1585,7 @@ Handle_Error:
             Sub_GetIDandNomeEqui(intTipoEquip, strTipoEquip)
             #End Region
 
-            Dim objDataBase As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-            Dim Rec As DAO.Recordset
+            objDataBase = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
             If Not MOD_FunBool_CampoExistente(objDataBase, strTipoEquip & "_Grafico", "Date_Time_Text") Then
 
@@ -1616,6 +1616,7 @@ Handle_Error:
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
+            SubFechaDAO(Rec, objDataBase)
             MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
