@@ -1619,7 +1619,8 @@ L0:
   ''' cursor is cleared on both the normal and the error path.
   ''' </summary>
   Private Sub Sub_CheckFieldDate_Time_Text()
-
+    Dim lDB As DAO.Database = Nothing
+    Dim lRS As DAO.Recordset = Nothing
     Try
 
       System.Windows.Forms.Application.UseWaitCursor = True
@@ -1628,14 +1629,13 @@ L0:
       Dim strNomeEquip As String = ""
       Call Sub_GetIDandNomeEqui(intEquipID, strNomeEquip)
 
-      Dim lDB As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+      lDB = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
       If MOD_FunBool_CampoExistente(lDB, strNomeEquip & "_Grafico", "Date_Time_Text") = False Then
 
         Call Mod_SubAdicionaCampo(lDB, strNomeEquip & "_Grafico", "Date_Time_Text", DAO.DataTypeEnum.dbText, _
                                      255, False, False, False)
 
-        Dim lRS As DAO.Recordset
         Dim strSql As Object = "SELECT * FROM " & strNomeEquip & "_Grafico ORDER BY IndexTotal ASC;"
         lRS = lDB.OpenRecordset(strSql, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
@@ -1667,6 +1667,7 @@ L0:
     Catch ex As Exception
 
       System.Windows.Forms.Application.UseWaitCursor = False
+      Call SubFechaDAO(lRS, lDB)
       MsgBox(ex.Message, MsgBoxStyle.Critical)
 
     End Try
