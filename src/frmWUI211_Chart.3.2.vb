@@ -19,8 +19,9 @@ Partial Public Class frmWUI211_Chart
     End Sub
     Private Sub ScrollBar_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
         ' Must stay True until the cursor text boxes are filled below. It is cleared at the end of
-        ' this handler.
+        ' this handler, also when an error ends it.
         fblnCameFromScroll = True
+        Try
 
         ShowSeriesChart()
 
@@ -44,10 +45,11 @@ Partial Public Class frmWUI211_Chart
         If InteractivityToolComboBox.SelectedIndex = 3 Then
             Dim fDtTime_Text As DateTime = DateTime.FromOADate(axis.ScrollBar.Value)
             Dim db As Database
-            Dim rs As Recordset
+            Dim rs As Recordset = Nothing
             Dim qd As QueryDef
             ' The history database is opened on each scroll event and closed after the lookup.
             db = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            Try
             ' The table name is concatenated because a query parameter can't name a table. The row
             ' values go through parameters.
             Dim rsSQL As Object = "PARAMETERS pSequencia Long, pDateTimeText Text ( 255 ); " &
@@ -83,8 +85,10 @@ Partial Public Class frmWUI211_Chart
                     End If
                 Next
             End If
-            rs.Close()
-            db.Close()
+            Finally
+                If rs IsNot Nothing Then rs.Close()
+                db.Close()
+            End Try
         End If
 
         ' Update the XAxisTextBox and YAxisTextBox which hold X and Y values related
@@ -94,7 +98,9 @@ Partial Public Class frmWUI211_Chart
         ' Rounded to 3 decimals for display.
         YAxisTextBox.Text = Round(m_VerticalAxisCursor.Value, 3).ToString
 
-        fblnCameFromScroll = False
+        Finally
+            fblnCameFromScroll = False
+        End Try
     End Sub
     Private Sub UpdatePreviewChart()
 
