@@ -68,8 +68,9 @@ Partial Public Class frmWUI211_Chart
 
         ' While this flag is True, SubUpdateScalaTempoXFromDateTimePicker returns at once. So the
         ' picker values written by UpdatePreviewChart below do not rebuild the paging view. The
-        ' flag is cleared at the end of this handler.
+        ' flag is cleared at the end of this handler, also when an error ends it.
         fblnCameFromScroll = True
+        Try
 
         'reconstroi gráfico.
         ShowSeriesChart()
@@ -94,9 +95,10 @@ Partial Public Class frmWUI211_Chart
             Dim strDateTimeLocal As Date = Date.FromOADate(axis.ScrollBar.Value)
             Dim strSQL As String
             Dim oDatabase As DAO.Database
-            Dim oQuery As DAO.QueryDef
-            Dim oRst As DAO.Recordset
+            Dim oQuery As DAO.QueryDef = Nothing
+            Dim oRst As DAO.Recordset = Nothing
             oDatabase = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            Try
             ' date_Time_Text is matched as text against strDateTimeLocal.ToString, which follows
             ' the current culture's date format. If no stored row has exactly that text, the
             ' recordset is empty and the boxes keep their earlier values.
@@ -126,17 +128,21 @@ Partial Public Class frmWUI211_Chart
                     End If
                 Next byte1
             End If
+            Finally
             ' The recordset closes first, then the query, then the database that owns them.
-            oRst.Close()
-            oQuery.Close()
+            If oRst IsNot Nothing Then oRst.Close()
+            If oQuery IsNot Nothing Then oQuery.Close()
             oDatabase.Close()
+            End Try
         End If
 
         ' The cursor value is also an OLE Automation date.
         XAxisTextBox.Text = Date.FromOADate(m_HorizontalAxisCursor.Value)
         ' The vertical cursor value is rounded to 3 decimals for display only.
         YAxisTextBox.Text = (Math.Round(m_VerticalAxisCursor.Value, 3)).ToString
+        Finally
         fblnCameFromScroll = False
+        End Try
     End Sub
 
     Private Sub UpdatePreviewChart()
@@ -212,7 +218,7 @@ Partial Public Class frmWUI211_Chart
             End If
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = nDTAxPagView
             Dim scrollTool As New NAxisScrollTool
-            chartControl.Controller.Tools.Add(scrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(scrollTool)
             Dim strDateTime As Date
             strDateTime = nDTAxPagView.Begin
             dtpDataInicial.Value = nDTAxPagView.Begin
@@ -273,7 +279,7 @@ Partial Public Class frmWUI211_Chart
             'Agora, acionar o tool....então clica aí...
 
             Dim scrollTool As New NAxisScrollTool
-            chartControl.Controller.Tools.Add(scrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(scrollTool)
             MaskedTextBox1.Text = Format(Fix((dtDateFinal - dtDateInicial).TotalHours), "00") & ":" & Format((dtDateFinal - dtDateInicial).Minutes, "00") & ":" & Format((dtDateFinal - dtDateInicial).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
