@@ -12,8 +12,9 @@ Partial Public Class frmWUI211_Chart
     ''' <summary>
     ''' Appends one history row per call, with every channel plus ambient temperature, then redraws
     ''' the chart and serves at most one pending form-show flag. On a read error (pblnErrorLeitura
-    ''' True), zeros are stored and the text boxes keep their previous text. Any runtime error jumps
-    ''' to Shared_ErrorHandler, which simply ends the function.
+    ''' True), zeros are stored and the text boxes keep their previous text. Returns True once the
+    ''' row is stored and the chart redrawn. Any runtime error jumps to Shared_ErrorHandler, which
+    ''' closes the history file and returns False.
     ''' </summary>
     Public Function FunblnUpdateChartWUI211(ByVal pblnErrorLeitura As Boolean) As Boolean
         '--------------------------------------------------------------------------------
@@ -180,9 +181,12 @@ Partial Public Class frmWUI211_Chart
             frmMain.tmrFormShow.Enabled = True
         End If
 
+        FunblnUpdateChartWUI211 = True
         Exit Function
         '----------------------------------------------------
 Shared_ErrorHandler:
+        Resume Shared_Fecha
+Shared_Fecha:
         On Error Resume Next
         objRs.Close()
         objDb.Close()
