@@ -549,6 +549,46 @@ Public Class WUITests
         Next
     End Sub
 
+    ''' <summary>
+    ''' WUI211 chart with the Scroll Bar tool: a scroll onto a history row whose ticked channel
+    ''' holds no reading fails, and a start picked two days back afterwards still selects a span of
+    ''' two days.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUI211_PeriodPickedAfterAFailedScrollIsKept()
+        Modelo(1, "WUI211")
+        Dim strHistorico As String = NovoHistorico("WUI211")
+        Dim datLinha As Date = #3/3/2024 2:28:00 PM#
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
+        Dim rs As DAO.Recordset = objBanco.OpenRecordset("WUI211_Grafico", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        rs.AddNew()
+        rs.Fields("Sequencia").Value = Mod_General.gstructDadosTrend.sintHistoricoSequencia
+        rs.Fields("Index").Value = 1
+        rs.Fields("IndexTotal").Value = 1
+        rs.Fields("Date_Time").Value = datLinha
+        rs.Fields("date_Time_Text").Value = datLinha.ToString
+        rs.Update()
+        rs.Close()
+        objBanco.Close()
+
+        Dim strVisto As String = ""
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
+                objTela.Show()
+                Dim objFerramenta As ComboBox = GetType(frmWUI211_Chart).GetProperty("InteractivityToolComboBox", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(objTela)
+                objFerramenta.SelectedIndex = 3
+                Try
+                    objTela.chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.Value = datLinha.ToOADate()
+                Catch ex As InvalidCastException
+                End Try
+                objTela.dtpDataInicial.Value = objTela.dtpDataFinal.Value.AddDays(-2)
+                strVisto = objTela.optDias.Checked & " " & objTela.nUDDias.Value
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal("True 2", strVisto)
+    End Sub
+
     ' ---------------------------------------------------------------------------------------------
 
     ''' <summary>
