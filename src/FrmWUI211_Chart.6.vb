@@ -191,11 +191,14 @@ Partial Public Class frmWUI211_Chart
             frmMain.tmrFormShow.Enabled = True
         End If
 
+        FunblnUpdateChartWUI211 = True
         Exit Function
 
 ' Any error jumps here, is written to debug output and the history file handles are closed.
 Fun_ERR:
         Debug.Print(Err.Description)
+        Resume Fun_Fecha
+Fun_Fecha:
         On Error Resume Next
         rstZControl.Close()
         dbsZControl.Close()
