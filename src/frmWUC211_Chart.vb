@@ -848,8 +848,9 @@ Public Class frmWUC211_Chart
                 End If
             End If
         End If
+        FunblnUpdateChartWUC211 = True
         Exit Function
-' Any error lands here, is printed, and any open recordset and database are closed. No return value is assigned on any path.
+' Any error lands here, is printed, and any open recordset and database are closed. The function then returns False.
 l0:
         Debug.Print(Err.Description)
         If Not rs Is Nothing Then rs.Close()
