@@ -955,6 +955,7 @@ Public Class frmWUC211_Chart
 
             End If
 
+            FunblnUpdateChartWUC211 = True
         Catch ex As Exception
 
             Try
