@@ -918,6 +918,7 @@ Public Class frmWUI101_Chart
       frmMain.tmrFormShow.Enabled = True
     End If
 
+    FunblnUpdateChartWUI101 = True
     ' Keeps normal flow out of the L0 handler.
     Exit Function
 
