@@ -819,6 +819,7 @@ Public Class frmWUI101_Chart
             'Update chart
             SubUpdateWUI101Chart(intSequencia)
         End If
+        FunblnUpdateChartWUI101 = True
 
         ' Only the first raised flag is served per call. It is cleared and frmMain.tmrFormShow is
         ' started with that flag's interval. Any other raised flags wait for a later call.
