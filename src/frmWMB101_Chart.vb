@@ -671,6 +671,7 @@ Public Class frmWMB101_Chart
             frmMain.tmrFormShow.Enabled = True
         End If
 
+        FunblnUpdateChartWMB101 = True
         Exit Function
 ' Any error jumps here and is only written to the debug output; the operator sees no message.
 Erro:
