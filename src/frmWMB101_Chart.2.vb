@@ -748,6 +748,7 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
 
 
             End If
+            FunblnUpdateChartWMB101 = True
 
         End If
         Exit Function 'Para não entrar na area de erro
