@@ -27,8 +27,8 @@ Partial Public Class frmWMB101Chart_teste
     Public Function FunblnUpdateChartWMB101(ByVal pblnErrorLeitura As Boolean) As Boolean
 
         ' Any runtime error jumps to RotErro, which prints the message, closes the database and returns. The chart
-        ' refresh and the pending form-show flags below are then skipped until the next call. The
-        ' Boolean result is never assigned, so the function returns False on every path.
+        ' refresh and the pending form-show flags below are then skipped until the next call, and
+        ' the function returns False. It returns True once the reading is stored.
         On Error GoTo RotErro
         Dim lstrSQLSelectTable As String = ""
         Dim dblRegisterTotal As Double = 0
@@ -166,6 +166,7 @@ Partial Public Class frmWMB101Chart_teste
             frmMain.tmrFormShow.Interval = 17
             frmMain.tmrFormShow.Enabled = True
         End If
+        FunblnUpdateChartWMB101 = True
         Exit Function
 RotErro:
         Debug.Print(Err.Description)
