@@ -10,7 +10,7 @@ Partial Public Class frmWMB101Chart_teste
 
     ''' <summary>
     ''' Appends one reading to WMB101_grafico in the chosen history file, then redraws the chart.
-    ''' The return value is never assigned, so it stays at its default False on every path.
+    ''' Returns True once the reading is stored, and False after an error.
     ''' </summary>
     Public Function FunblnUpdateChartWMB101(ByVal pblnErrorLeitura As Boolean) As Boolean
 
@@ -146,6 +146,7 @@ Partial Public Class frmWMB101Chart_teste
             frmMain.tmrFormShow.Interval = 17
             frmMain.tmrFormShow.Enabled = True
         End If
+        FunblnUpdateChartWMB101 = True
 
 Fun_UpdateChartWMB101_Err:
         If Err.Number <> 0 Then
