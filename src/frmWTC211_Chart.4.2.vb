@@ -644,6 +644,7 @@ Partial Public Class frmWTC211_Chart
 
         End If
 
+        FunblnUpdateChartWTC211 = True
         Exit Function
 LABEL_ERROR:
         Resume LABEL_CLEANUP
