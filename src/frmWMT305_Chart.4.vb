@@ -266,6 +266,7 @@ Partial Public Class frmWMT305_Chart
         End If 'gblnShowFormGrafico
 
 
+        FunblnUpdateChartWMT305 = True
         Exit Function
 ' Every failure above lands here and is only printed to debug output, so the caller sees no
 ' exception. The trend file is closed if it is still open.
