@@ -12,8 +12,8 @@ Partial Public Class frmWMT305_Chart
 
     ''' <summary>
     ''' Writes one reading as a new history row, then redraws the current sequence unless the
-    ''' scrollbar tool is selected, then starts at most one queued screen request. It returns False
-    ''' on every path because no return value is ever set.
+    ''' scrollbar tool is selected, then starts at most one queued screen request. It returns True
+    ''' once the row is stored, and False after an error.
     ''' </summary>
     Public Function FunblnUpdateChartWMT305(ByVal pblnErrorLeitura As Boolean) As Boolean
         Dim rs As DAO.Recordset
@@ -224,6 +224,7 @@ Partial Public Class frmWMT305_Chart
             frmMain.tmrFormShow.Enabled = True
         End If
 
+        FunblnUpdateChartWMT305 = True
         Exit Function
 
 ' Any error lands here. No screen request is started, the recordset and database are closed, and
