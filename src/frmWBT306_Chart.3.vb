@@ -95,8 +95,8 @@ Partial Public Class frmWBT306_Chart
 
     ''' <summary>
     ''' Appends one reading to the equipment's history table, refreshes or reloads the chart, then
-    ''' queues at most one pending window. The return value is never assigned, so it is always
-    ''' False.
+    ''' queues at most one pending window. Returns True once the reading is stored, and False after
+    ''' an error.
     ''' </summary>
     Public Function FunblnUpdateChartWBT306(ByVal pblnErrorLeitura As Boolean) As Boolean
         ' Inicializa variáveis
@@ -351,10 +351,11 @@ Partial Public Class frmWBT306_Chart
             End If
         End If
 
+        FunblnUpdateChartWBT306 = True
         Exit Function
 
 Erro_UpDateRecordset:
-        ' Only printed. The caller gets False, as on success.
+        ' Only printed. The caller gets False.
         Debug.Print(Err.Description)
         If rst IsNot Nothing Then rst.Close()
         If mDB IsNot Nothing Then mDB.Close()
