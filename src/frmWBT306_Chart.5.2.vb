@@ -320,6 +320,7 @@ Partial Public Class frmWBT306_Chart
 
         End If
 
+        FunblnUpdateChartWBT306 = True
         Exit Function
 
 ErrorUpdateTrend:
