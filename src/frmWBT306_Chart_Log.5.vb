@@ -196,9 +196,9 @@ Partial Public Class frmWBT306_Chart_Log
             frmMain.tmrFormShow.Enabled = True
         End If
 
+        FunblnUpdateChartWBT306 = True
         Exit Function
-' No return value is ever assigned, so callers always get False. Errors are only written to the
-' debug output.
+' Errors are only written to the debug output, and the caller gets False.
 Err_Handler:
         Debug.Print(Err.Description)
         On Error GoTo -1
