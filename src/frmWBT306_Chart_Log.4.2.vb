@@ -197,6 +197,7 @@ Partial Public Class frmWBT306_Chart_Log
                 frmMain.tmrFormShow.Interval = 18
                 frmMain.tmrFormShow.Enabled = True
             End If
+            FunblnUpdateChartWBT306 = True
         Catch
             If lrecResultset IsNot Nothing Then lrecResultset.Close()
             If ldbDataBaseFile IsNot Nothing Then ldbDataBaseFile.Close()
