@@ -1244,9 +1244,13 @@ Public Class frmVBChartWMP511
         FunblnUpdateChartWMP511 = True
 
         Exit Function
-' Errors are swallowed here, and the Function returns its default, False.
+' Errors are swallowed here: the history file is closed, and the Function returns its default, False.
 ERROR_HANDLER:
-
+        Resume ERROR_FECHA
+ERROR_FECHA:
+        On Error Resume Next
+        xrs.Close()
+        xdb.Close()
         xErrorLine = String.Empty
 
     End Function
