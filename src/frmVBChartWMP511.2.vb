@@ -1042,6 +1042,11 @@ Public Class frmVBChartWMP511
 
 UpdateChartErro:
         MsgBox(Err.Description, vbCritical)
+        Resume UpdateChartFecha
+UpdateChartFecha:
+        On Error Resume Next
+        r.Close()
+        dbBD.Close()
 
     End Function
 
