@@ -1274,6 +1274,7 @@ Fechar:
         Catch ex As Exception
             Debug.Print(ex.Message)
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
 
@@ -1548,9 +1549,9 @@ Fechar:
         dtpDataFinal.Value = Now
         dtpTimeInicial.Value = Now
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
 
         Dim lintEquipamento As Integer = 0

@@ -748,6 +748,7 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
 
 
             End If
+            FunblnUpdateChartWMB101 = True
 
         End If
         Exit Function 'Para não entrar na area de erro
@@ -980,6 +981,7 @@ err_Proc:
             fblnControlChart = False
         Catch ex As Exception
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     ''' <summary>
@@ -1189,9 +1191,9 @@ err_Proc:
         Me.dtpDataFinal.Value = Now
         Me.dtpTimeInicial.Value = Now
         Me.dtDataInicial = Me.dtpDataInicial.Value
-        Me.dtTimeInicial = Me.dtpTimeFinal.Value
+        Me.dtTimeInicial = Me.dtpTimeInicial.Value
         Me.dtDataFinal = Me.dtpDataFinal.Value
-        Me.dtTimeFinal = Me.dtpTimeInicial.Value
+        Me.dtTimeFinal = Me.dtpTimeFinal.Value
 
         '
         ' Set initial UI state
@@ -1207,8 +1209,8 @@ err_Proc:
     Private Sub Sub_CheckFieldDate_Time_Text()
 
         Dim strSQL As String
-        Dim db As DAO.Database
-        Dim rs As DAO.Recordset
+        Dim db As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
 
 
         Try
@@ -1229,13 +1231,14 @@ err_Proc:
                     End While
                     rs.MoveLast()
                 End If
-                rs.Close()
             End If
-            db.Close()
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            If db IsNot Nothing Then db.Close()
         End Try
     End Sub
     ''' <summary>

@@ -671,6 +671,7 @@ Public Class frmWMB101_Chart
             frmMain.tmrFormShow.Enabled = True
         End If
 
+        FunblnUpdateChartWMB101 = True
         Exit Function
 ' Any error jumps here and is only written to the debug output; the operator sees no message.
 Erro:
@@ -924,6 +925,7 @@ Erro:
         Catch ex As Exception
             Debug.Print(ex.Message)
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -1114,9 +1116,9 @@ Erro:
         dtpTimeInicial.Value = Now
 
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
 
         Sub_LoadControls()
@@ -1127,12 +1129,12 @@ Erro:
         ' Esta rotina tem como objetivo checar se o campo Date_Text já existe no banco de dados do Trend. 
         ' Este campo com a primeira versão será inserido.
 
-
+        Dim dbWMB101 As DAO.Database = Nothing
+        Dim rstWMB101 As DAO.Recordset = Nothing
         Try
             Application.UseWaitCursor = True
             Dim strSql As String = ""
-            Dim dbWMB101 As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-            Dim rstWMB101 As DAO.Recordset
+            dbWMB101 = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
             ' The column is added and filled only when it is missing; an existing column is left
             ' untouched.
@@ -1155,14 +1157,14 @@ Erro:
                     rstWMB101.MoveLast()
 
                 End If
-
-                rstWMB101.Close()
             End If
-            dbWMB101.Close()
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If rstWMB101 IsNot Nothing Then rstWMB101.Close()
+            If dbWMB101 IsNot Nothing Then dbWMB101.Close()
         End Try
     End Sub
     Private Sub Sub_LoadControls()

@@ -955,6 +955,7 @@ Public Class frmWUC211_Chart
 
             End If
 
+            FunblnUpdateChartWUC211 = True
         Catch ex As Exception
 
             Try
@@ -1348,6 +1349,7 @@ Public Class frmWUC211_Chart
         Catch ex As Exception
 
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
 
@@ -1611,9 +1613,9 @@ Public Class frmWUC211_Chart
         dtpTimeInicial.Value = Now()
 
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
 
         Dim lintEquipType As Integer = 0

@@ -848,8 +848,9 @@ Public Class frmWUC211_Chart
                 End If
             End If
         End If
+        FunblnUpdateChartWUC211 = True
         Exit Function
-' Any error lands here, is printed, and any open recordset and database are closed. No return value is assigned on any path.
+' Any error lands here, is printed, and any open recordset and database are closed. The function then returns False.
 l0:
         Debug.Print(Err.Description)
         If Not rs Is Nothing Then rs.Close()
@@ -1208,6 +1209,7 @@ l0:
         Catch ex As Exception
             Debug.Print(ex.Message)
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     ''' <summary>
@@ -1439,9 +1441,9 @@ l0:
         dtpDataFinal.Value = Now
         dtpTimeInicial.Value = Now
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
         Dim pintCodEquip As Integer = 0
         Dim pstrNomeEquip As String = ""
@@ -1461,6 +1463,8 @@ l0:
     ''' depends on that column.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
+        Dim db As DAO.Database = Nothing
+        Dim rs As DAO.Recordset = Nothing
         Try
             Application.UseWaitCursor = True
             Dim pintCodEquip As Integer = 0
@@ -1469,13 +1473,12 @@ l0:
 
             Call Sub_GetIDandNomeEqui(pintCodEquip, pstrNomeEquip)
 
-            Dim db As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+            db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
             ' When the column already exists, nothing is changed.
             If Not MOD_FunBool_CampoExistente(db, "[" & pstrNomeEquip & "_Grafico]", "Date_Time_Text") Then
                 Call Mod_SubAdicionaCampo(db, "[" & pstrNomeEquip & "_Grafico]", "Date_Time_Text", DataTypeEnum.dbText, 255, False, False, False)
 
 
-                Dim rs As DAO.Recordset
                 Dim stringConexao As String
 
                 stringConexao = "SELECT * FROM [" + pstrNomeEquip + "_Grafico] ORDER BY IndexTotal ASC;"
@@ -1491,10 +1494,7 @@ l0:
                     rs.MoveLast()
 
                 End If
-
-                rs.Close()
             End If
-            db.Close()
 
             Application.UseWaitCursor = False
 
@@ -1502,6 +1502,9 @@ l0:
             Application.UseWaitCursor = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
 
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            If db IsNot Nothing Then db.Close()
         End Try
 
     End Sub

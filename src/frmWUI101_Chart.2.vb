@@ -819,6 +819,7 @@ Public Class frmWUI101_Chart
             'Update chart
             SubUpdateWUI101Chart(intSequencia)
         End If
+        FunblnUpdateChartWUI101 = True
 
         ' Only the first raised flag is served per call. It is cleared and frmMain.tmrFormShow is
         ' started with that flag's interval. Any other raised flags wait for a later call.
@@ -1273,6 +1274,7 @@ Handle_Error:
             fblnControlChart = False
         Catch ex As Exception
             fblnControlChart = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
@@ -1535,9 +1537,9 @@ Handle_Error:
         dtpTimeInicial.Value = Now
         '
         dtDataInicial = dtpDataInicial.Value
-        dtTimeInicial = dtpTimeFinal.Value
+        dtTimeInicial = dtpTimeInicial.Value
         dtDataFinal = dtpDataFinal.Value
-        dtTimeFinal = dtpTimeInicial.Value
+        dtTimeFinal = dtpTimeFinal.Value
 
         '
         Sub_LoadControls()
@@ -1570,7 +1572,8 @@ Handle_Error:
     ''' untouched. The wait cursor is cleared on both paths.
     ''' </summary>
     Private Sub Sub_CheckFieldDate_Time_Text()
-
+        Dim objDataBase As DAO.Database = Nothing
+        Dim Rec As DAO.Recordset = Nothing
         Try
 
             Application.UseWaitCursor = True
@@ -1583,8 +1586,7 @@ Handle_Error:
             Sub_GetIDandNomeEqui(intTipoEquip, strTipoEquip)
             #End Region
 
-            Dim objDataBase As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-            Dim Rec As DAO.Recordset
+            objDataBase = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
             If Not MOD_FunBool_CampoExistente(objDataBase, strTipoEquip & "_Grafico", "Date_Time_Text") Then
 
@@ -1615,6 +1617,7 @@ Handle_Error:
             Application.UseWaitCursor = False
         Catch ex As Exception
             Application.UseWaitCursor = False
+            SubFechaDAO(Rec, objDataBase)
             MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try

@@ -918,6 +918,7 @@ Public Class frmWUI101_Chart
       frmMain.tmrFormShow.Enabled = True
     End If
 
+    FunblnUpdateChartWUI101 = True
     ' Keeps normal flow out of the L0 handler.
     Exit Function
 
@@ -1305,6 +1306,7 @@ L0:
     Catch ex As Exception
       Debug.Print(ex.Message)
       fblnControlChart = False
+      MsgBox(ex.Message, MsgBoxStyle.Exclamation)
     End Try
 
   End Sub
@@ -1591,9 +1593,9 @@ L0:
     Me.dtpTimeInicial.Value = Now
 
     Me.dtDataInicial = Me.dtpDataInicial.Value
-    Me.dtTimeInicial = Me.dtpTimeFinal.Value
+    Me.dtTimeInicial = Me.dtpTimeInicial.Value
     Me.dtDataFinal = Me.dtpDataFinal.Value
-    Me.dtTimeFinal = Me.dtpTimeInicial.Value
+    Me.dtTimeFinal = Me.dtpTimeFinal.Value
 
     Call Sub_LoadControls()
 
@@ -1618,7 +1620,8 @@ L0:
   ''' cursor is cleared on both the normal and the error path.
   ''' </summary>
   Private Sub Sub_CheckFieldDate_Time_Text()
-
+    Dim lDB As DAO.Database = Nothing
+    Dim lRS As DAO.Recordset = Nothing
     Try
 
       System.Windows.Forms.Application.UseWaitCursor = True
@@ -1627,14 +1630,13 @@ L0:
       Dim strNomeEquip As String = ""
       Call Sub_GetIDandNomeEqui(intEquipID, strNomeEquip)
 
-      Dim lDB As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
+      lDB = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
       If MOD_FunBool_CampoExistente(lDB, strNomeEquip & "_Grafico", "Date_Time_Text") = False Then
 
         Call Mod_SubAdicionaCampo(lDB, strNomeEquip & "_Grafico", "Date_Time_Text", DAO.DataTypeEnum.dbText, _
                                      255, False, False, False)
 
-        Dim lRS As DAO.Recordset
         Dim strSql As Object = "SELECT * FROM " & strNomeEquip & "_Grafico ORDER BY IndexTotal ASC;"
         lRS = lDB.OpenRecordset(strSql, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
@@ -1666,6 +1668,7 @@ L0:
     Catch ex As Exception
 
       System.Windows.Forms.Application.UseWaitCursor = False
+      Call SubFechaDAO(lRS, lDB)
       MsgBox(ex.Message, MsgBoxStyle.Critical)
 
     End Try

@@ -549,6 +549,46 @@ Public Class WUITests
         Next
     End Sub
 
+    ''' <summary>
+    ''' WUI211 chart with the Scroll Bar tool: a scroll onto a history row whose ticked channel
+    ''' holds no reading fails, and a start picked two days back afterwards still selects a span of
+    ''' two days.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUI211_PeriodPickedAfterAFailedScrollIsKept()
+        Modelo(1, "WUI211")
+        Dim strHistorico As String = NovoHistorico("WUI211")
+        Dim datLinha As Date = #3/3/2024 2:28:00 PM#
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
+        Dim rs As DAO.Recordset = objBanco.OpenRecordset("WUI211_Grafico", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        rs.AddNew()
+        rs.Fields("Sequencia").Value = Mod_General.gstructDadosTrend.sintHistoricoSequencia
+        rs.Fields("Index").Value = 1
+        rs.Fields("IndexTotal").Value = 1
+        rs.Fields("Date_Time").Value = datLinha
+        rs.Fields("date_Time_Text").Value = datLinha.ToString
+        rs.Update()
+        rs.Close()
+        objBanco.Close()
+
+        Dim strVisto As String = ""
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
+                objTela.Show()
+                Dim objFerramenta As ComboBox = GetType(frmWUI211_Chart).GetProperty("InteractivityToolComboBox", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(objTela)
+                objFerramenta.SelectedIndex = 3
+                Try
+                    objTela.chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.Value = datLinha.ToOADate()
+                Catch ex As InvalidCastException
+                End Try
+                objTela.dtpDataInicial.Value = objTela.dtpDataFinal.Value.AddDays(-2)
+                strVisto = objTela.optDias.Checked & " " & objTela.nUDDias.Value
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal("True 2", strVisto)
+    End Sub
+
     ' ---------------------------------------------------------------------------------------------
 
     ''' <summary>
@@ -774,6 +814,53 @@ Public Class WUITests
                 FamaApoio.FechaTelas()
             End Sub))
         Assert.Equal("True 90 01:30:00", strVisto)
+    End Sub
+
+    ''' <summary>
+    ''' WUI211 chart: a history session whose file is no longer there is shown as a failed load,
+    ''' not dropped with the chart left as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUI211_HistoryThatFailsToLoadIsShown()
+        Modelo(1, "WUI211")
+        Dim strHistorico As String = NovoHistorico("WUI211")
+        File.Delete(strHistorico)
+        Mod_General.gstructDadosTrend.sintHistoricoSequencia = 1
+        Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
+                objTela.Show()
+                objTela.SubHistoricoWUI211Chart()
+                FamaApoio.FechaTelas()
+            End Sub)
+        Assert.Single(lstCaixas)
+        Assert.Contains(Path.GetFileName(strHistorico), lstCaixas(0))
+    End Sub
+
+    ''' <summary>
+    ''' WUI211 chart, 10 and 16 channels: the cursor pen's Canal 3 and its last entry, Temp Amb, put the
+    ''' value cursor on channel 3's axis and on the ambient temperature's axis.
+    ''' </summary>
+    <Theory>
+    <InlineData(1, "WUI211")>
+    <InlineData(5, "WUI211-16")>
+    Public Sub Chart_WUI211_CursorPenPutsTheCursorOnItsChannelsAxis(ByVal pintId As Integer, ByVal pstrNome As String)
+        Modelo(pintId, pstrNome)
+        NovoHistorico(pstrNome)
+        Dim strVisto As String = ""
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
+                objTela.Show()
+                Dim objPen As Object = objTela.Controls.Find("CursorPen", True)(0)
+                Dim objCampo As Func(Of String, Nevron.Chart.NAxis) = Function(pstrEixo) GetType(frmWUI211_Chart).GetField(pstrEixo, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).GetValue(objTela)
+                objPen.SelectedIndex = 2
+                strVisto = objPen.Text & " " & objCampo("m_AxDarkCyan_C3").Cursors.Count
+                objPen.SelectedIndex = objPen.Items.Count - 1
+                strVisto &= "; " & objPen.Text & " " & objCampo("m_AxMagenta_TEMP").Cursors.Count
+                FamaApoio.FechaTelas()
+            End Sub))
+        Assert.Equal("Canal 3 1; Temp Amb 1", strVisto)
     End Sub
 
 End Class
