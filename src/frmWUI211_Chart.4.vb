@@ -217,8 +217,7 @@ Partial Public Class frmWUI211_Chart
                 nDTAxPagView.Enabled = True
             End If
             m_Chart.Axis(StandardAxis.PrimaryX).PagingView = nDTAxPagView
-            Dim scrollTool As New NAxisScrollTool
-            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(scrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
             Dim strDateTime As Date
             strDateTime = nDTAxPagView.Begin
             dtpDataInicial.Value = nDTAxPagView.Begin
@@ -278,8 +277,7 @@ Partial Public Class frmWUI211_Chart
 
             'Agora, acionar o tool....então clica aí...
 
-            Dim scrollTool As New NAxisScrollTool
-            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(scrollTool)
+            If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool)
             MaskedTextBox1.Text = Format(Fix((dtDateFinal - dtDateInicial).TotalHours), "00") & ":" & Format((dtDateFinal - dtDateInicial).Minutes, "00") & ":" & Format((dtDateFinal - dtDateInicial).Seconds, "00")
             lblTimeInicial.Text = Format(dtpTimeInicial.Value, "HH:mm:ss")
             lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
