@@ -1,5 +1,5 @@
 -- ADLog.mdb: the calibration log that frmADLogger keeps (one table per device family, a row per serial
--- number), written by the calibration screens through frmADLogger's *_ADLog routines (owner: shared).
+-- number), written by the calibration screens through frmADLogger's *_ADLog routines.
 BEGIN;
 CREATE TABLE [WUI101Log] (
   [Serial] LONG,

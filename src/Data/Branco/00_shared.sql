@@ -1,5 +1,5 @@
--- Branco.mdb: the empty working database that becomes Trab.mdb (and a saved .wbs file). Shared tables
--- (owner: db); each device family adds the working tables its code fills in <FAMILY>.sql.
+-- Branco.mdb: the empty working database that becomes Trab.mdb (and a saved .wbs file). Shared tables;
+-- each device family adds the working tables its code fills in <FAMILY>.sql.
 
 -- The model chosen for this file: one row (frmSelecEquip, Mod_Comm.15/16).
 CREATE TABLE Equipamento (

@@ -1,4 +1,4 @@
--- Branco.mdb: WBT306 / WBT306A working tables (owner: wbt306). WBT306_Grafico is copied into each new history file
+-- Branco.mdb: WBT306 / WBT306A working tables. WBT306_Grafico is copied into each new history file
 -- (frmHistorico), WBT306_Log into each new data log file (frmWBT306_DataLog); both start empty.
 CREATE TABLE [WBT306_Grafico] (
   Sequencia      LONG DEFAULT 0,

@@ -1,4 +1,4 @@
--- Branco.mdb: WCC201 working tables (owner: fama). WCC201_Grafico is copied into each new history file.
+-- Branco.mdb: WCC201 working tables. WCC201_Grafico is copied into each new history file.
 CREATE TABLE [WCC201_Grafico] (
   Sequencia    LONG DEFAULT 0,
   [Index]      LONG DEFAULT 0,

@@ -1,4 +1,4 @@
--- Branco.mdb: WED701 (id 21) working table (owner: famd): frmWED701_Explorer's copy and paste reads a
+-- Branco.mdb: WED701 (id 21) working table: frmWED701_Explorer's copy and paste reads a
 -- rule's two alarms here (IndexCanal = the rule) and writes them to the other rules.
 CREATE TABLE [WED701_Alarm] (
   IndexCanal  SHORT DEFAULT 0,

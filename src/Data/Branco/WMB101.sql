@@ -1,4 +1,4 @@
--- Branco.mdb: WMB101 working tables (owner: famc). WMB101_Grafico is copied into each new history file.
+-- Branco.mdb: WMB101 working tables. WMB101_Grafico is copied into each new history file.
 CREATE TABLE [WMB101_Grafico] (
   Sequencia      LONG DEFAULT 0,
   [Index]        LONG DEFAULT 0,

@@ -1,4 +1,4 @@
--- Branco.mdb: WMP511 (id 4) working table (owner: famd): frmVBChartWMP511 writes one row per reading into
+-- Branco.mdb: WMP511 (id 4) working table: frmVBChartWMP511 writes one row per reading into
 -- the history file's WMP511_Grafico, and reads Sequencia, Index and IndexTotal back for the replay.
 CREATE TABLE [WMP511_Grafico] (
   Sequencia    LONG DEFAULT 0,

@@ -1,4 +1,4 @@
--- Branco.mdb: WMT305 / WMT306 working tables (owner: wmt305), one set for each table prefix (Equipamento.Nome).
+-- Branco.mdb: WMT305 / WMT306 working tables, one set for each table prefix (Equipamento.Nome).
 -- _Grafico is copied into each new history file (frmHistorico), _Log into each new data log file
 -- (frmWMT305_DataLog); _TEMPCOMP keeps the manual temperature compensation (temperature and coefficient),
 -- _TEMPCOMPV2 the compensation coefficients of each device by serial number, _NOMEPROCESSO the process name of

@@ -1,4 +1,4 @@
--- Branco.mdb: WTC211 working tables (owner: fama). WTC211_Grafico is copied into each new history file.
+-- Branco.mdb: WTC211 working tables. WTC211_Grafico is copied into each new history file.
 CREATE TABLE [WTC211_Grafico] (
   Sequencia    LONG DEFAULT 0,
   [Index]      LONG DEFAULT 0,

@@ -1,4 +1,4 @@
--- Branco.mdb: WUC211 working tables (owner: fama). WUC211_Grafico is copied into each new history file.
+-- Branco.mdb: WUC211 working tables. WUC211_Grafico is copied into each new history file.
 CREATE TABLE [WUC211_Grafico] (
   Sequencia    LONG DEFAULT 0,
   [Index]      LONG DEFAULT 0,

@@ -1,4 +1,4 @@
--- Branco.mdb: WUC401 working tables (owner: famc). WUC401_Grafico is copied into each new history file.
+-- Branco.mdb: WUC401 working tables. WUC401_Grafico is copied into each new history file.
 CREATE TABLE [WUC401_Grafico] (
   Sequencia      LONG DEFAULT 0,
   [Index]        LONG DEFAULT 0,

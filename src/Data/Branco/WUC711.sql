@@ -1,4 +1,4 @@
--- Branco.mdb: WUC711 working tables (owner: wuc711). frmSelecEquip empties WUC711_Config and WUC711_Alarm and adds a row
+-- Branco.mdb: WUC711 working tables. frmSelecEquip empties WUC711_Config and WUC711_Alarm and adds a row
 -- per channel (and per channel and alarm) from Equipamento's QtdeAnaEntradas/QtdeAlarmesCanal; the AlarmeConfig
 -- screen edits them (negative values kept as 65536 - |x|). WUC711_Grafico is the trend table copied into each history
 -- file (frmHistorico) and filled by the chart.

@@ -1,4 +1,4 @@
--- Branco.mdb: WUC712 working tables (owner: wuc711). frmSelecEquip empties WUC712_Config and WUC712_Alarm and adds a row
+-- Branco.mdb: WUC712 working tables. frmSelecEquip empties WUC712_Config and WUC712_Alarm and adds a row
 -- per channel (and per channel and alarm) from Equipamento's QtdeAnaEntradas/QtdeAlarmesCanal; the AlarmeConfig
 -- screen edits them (negative values kept as 65536 - |x|). WUC712_Grafico is the trend table copied into each history
 -- file (frmHistorico) and filled by the chart.

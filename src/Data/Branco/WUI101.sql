@@ -1,4 +1,4 @@
--- Branco.mdb: WUI101 trend table, copied into each history file (frmHistorico) and filled by frmWUI101_Chart (owner: wui).
+-- Branco.mdb: WUI101 trend table, copied into each history file (frmHistorico) and filled by frmWUI101_Chart.
 CREATE TABLE [WUI101_Grafico] (
   IndexTotal     LONG,
   Sequencia      LONG,

@@ -1,4 +1,4 @@
--- Branco.mdb: WUI211 working tables (owner: wui). frmSelecEquip empties <prefix>_Config and <prefix>_Alarm and
+-- Branco.mdb: WUI211 working tables. frmSelecEquip empties <prefix>_Config and <prefix>_Alarm and
 -- adds a row per channel (and per channel and alarm) from Equipamento's QtdeAnaEntradas/QtdeAlarmesCanal;
 -- frmConfigWUI211 edits them. <prefix>_Grafico is the trend table copied into each history file.
 CREATE TABLE [WUI211_Config] (

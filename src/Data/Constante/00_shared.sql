@@ -1,5 +1,5 @@
--- Constante.mdb: shared tables (owner: db). Each device family adds its own tables and its Equip_Detail
--- rows in <FAMILY>.sql. Column types as .work/notes/db-conventions.md (Access types by name).
+-- Constante.mdb: shared tables. Each device family adds its own tables and its Equip_Detail
+-- rows in <FAMILY>.sql. Column types by their Access names (README, "Databases").
 
 -- The device models the program routes (frmSelecEquip, Mod_Comm.16): Id as the code's Select Case uses
 -- it; Nome is the prefix of the model's tables (<Nome>_Config, <Nome>_Modbus ...); a device reports

@@ -1,4 +1,4 @@
--- Constante.mdb: WBT306 / WBT306A (ids 19, 34) tables and rows (owner: wbt306). Both ids name the tables WBT306_.
+-- Constante.mdb: WBT306 / WBT306A (ids 19, 34) tables and rows. Both ids name the tables WBT306_.
 -- Register map: Modbus_End = 40001 + Offset. The upload reads as many registers from offset 0 as _Modbus has
 -- Pertence rows, so the Pertence rows run from 0 without gaps; the calibration registers (TMASS .. DA4, Pertence 0
 -- until the adjustments are unlocked) come last, DA1 .. DA4 in a row (the DA outputs go in one function 16 write).

@@ -1,4 +1,4 @@
--- Constante.mdb: WCC201 (id 30) tables and rows (owner: fama). Register map: offsets run from 0 without gaps, as the
+-- Constante.mdb: WCC201 (id 30) tables and rows. Register map: offsets run from 0 without gaps, as the
 -- upload and the online polling read every Pertence row in offset order; Modbus_End = 40001 + Offset.
 INSERT INTO Equip_Detail ([Index], TipoSensor, NomeSensor, NomeSensor_POR, NomeSensor_ENG, Unidade, IndMax, IndMin, ValorMaximo, ValorMinimo, PDecimal, Alterar) VALUES
  (30, 0, 'Célula de carga', 'Célula de carga', 'Load cell', 'kg', 30000, -30000, 30000, -30000, 0, -1);

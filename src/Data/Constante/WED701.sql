@@ -1,4 +1,4 @@
--- Constante.mdb: WED701 (id 21) tables (owner: famd); frmSelecEquip copies both into Trab.mdb for a new
+-- Constante.mdb: WED701 (id 21) tables; frmSelecEquip copies both into Trab.mdb for a new
 -- configuration and sets each rule's dates. WED701_Config: one row per acquisition rule (Regra 1 to 4), the
 -- fields frmWED701_Config edits and frmWED701_Comm sends as "DL200 CONFn"; IndexCanal (the rule again) and
 -- the sensor columns after it are the ones frmWED701_Explorer's copy and paste reads and writes.

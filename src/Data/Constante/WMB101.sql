@@ -1,4 +1,4 @@
--- Constante.mdb: WMB101 (id 11) tables and rows (owner: famc). frmSelecEquip copies WMB101_Config and
+-- Constante.mdb: WMB101 (id 11) tables and rows. frmSelecEquip copies WMB101_Config and
 -- WMB101_Modbus into Trab.mdb for a new configuration. Register map: offsets run from 0 without gaps (the
 -- polling and the upload read every row in offset order), Modbus_End = 40001 + Offset; PDCO follows PDCI
 -- (the polling reads both decimal points from PDCI in one frame); 12 to 15 are the port registers that

@@ -1,4 +1,4 @@
--- Constante.mdb: WMP511 (id 4) tables (owner: famd); frmSelecEquip copies both into Trab.mdb for a new
+-- Constante.mdb: WMP511 (id 4) tables; frmSelecEquip copies both into Trab.mdb for a new
 -- configuration. Offsets are the device registers (frmWMP511 reads and writes them by offset), without gaps
 -- from 0, as the monitoring read asks for as many registers from 0 as it counts rows. Modbus_End = 40001 +
 -- Offset joins the two tables (Mod_Funbool_UpdateUploadWMP511). Mostrar: the configuration registers that the

@@ -1,4 +1,4 @@
--- Constante.mdb: WMT305 / WMT306 register map (owner: wmt305), the tables WMT305_Config and WMT305_Modbus. The preset
+-- Constante.mdb: WMT305 / WMT306 register map, the tables WMT305_Config and WMT305_Modbus. The preset
 -- files of WMT305_Processos read this file too (.read); WMT305_Tabelas.sql adds the WMT306 copies and the lists.
 -- Modbus_End = 40001 + Offset; the upload and the online polling read the Pertence rows from offset 0 in order, so
 -- they run without gaps. Fixed by the code: SRF at offset 46 (frmMain's monitoring notes "ENDERECO 46").

@@ -1,4 +1,4 @@
--- Constante.mdb: the other WMT305 / WMT306 tables (owner: wmt305), after the register map of WMT305.sql.
+-- Constante.mdb: the other WMT305 / WMT306 tables, after the register map of WMT305.sql.
 -- Ids 36, 38, 41 name their tables WMT305_, ids 37, 39, 42 WMT306_ (Equipamento.Nome); both models have the same map.
 CREATE TABLE [WMT306_Config] (
   Mnemonico       TEXT(20) COLLATE NOCASE,

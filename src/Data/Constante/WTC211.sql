@@ -1,4 +1,4 @@
--- Constante.mdb: WTC211 (id 31) tables and rows (owner: fama). Register map: offsets run from 0 without gaps, as the
+-- Constante.mdb: WTC211 (id 31) tables and rows. Register map: offsets run from 0 without gaps, as the
 -- upload and the online polling read every Pertence row in offset order; Modbus_End = 40001 + Offset.
 -- Each channel's scaled settings (TemPontoDecimal) sit in the offsets Mod_WTC211's download scales with that
 -- channel's decimal point PD0..PD4.

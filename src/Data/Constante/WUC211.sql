@@ -1,4 +1,4 @@
--- Constante.mdb: WUC211 (ids 24, 25) tables and rows (owner: fama). Register map: offsets run from 0 without gaps, as the
+-- Constante.mdb: WUC211 (ids 24, 25) tables and rows. Register map: offsets run from 0 without gaps, as the
 -- upload and the online polling read every Pertence row in offset order; Modbus_End = 40001 + Offset.
 INSERT INTO Equip_Detail ([Index], TipoSensor, NomeSensor, NomeSensor_POR, NomeSensor_ENG, Unidade, IndMax, IndMin, ValorMaximo, ValorMinimo, PDecimal, Alterar) VALUES
  (24, 0, 'Termopar J', 'Termopar J', 'Thermocouple J', '°C', 760, -110, 760, -110, 0, 0),

@@ -1,4 +1,4 @@
--- Constante.mdb: WUC401 (ids 12 to 15, Nome WUC401) tables and rows (owner: famc). frmSelecEquip copies
+-- Constante.mdb: WUC401 (ids 12 to 15, Nome WUC401) tables and rows. frmSelecEquip copies
 -- WUC401_Config and WUC401_Modbus into Trab.mdb for a new configuration. Register map: offsets run from 0
 -- without gaps, Modbus_End = 40001 + Offset; 22 to 25 are the port registers that frmCommPrm reads by number
 -- (address, baud code, parity code, answer delay), out of the download. The two Pertence rows are the

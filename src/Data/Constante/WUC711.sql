@@ -1,4 +1,4 @@
--- Constante.mdb: WUC711 (Equipamento id 2, prefix WUC711, 16 channels; owner: wuc711). frmSelecEquip copies
+-- Constante.mdb: WUC711 (Equipamento id 2, prefix WUC711, 16 channels). frmSelecEquip copies
 -- WUC711_Modbus into Trab.mdb, frmWUC711AlarmeConfig WUC711_AlarmeReport. Register map: offsets 0..243 without a gap
 -- (the upload reads every row from offset 0 in blocks of 100); Modbus_End = 40001 + Offset. The per-channel blocks
 -- hold one register per channel in channel order from their first mnemonic (TS01, OF01, PD01, IL01, IH01, H101,

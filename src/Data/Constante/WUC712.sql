@@ -1,4 +1,4 @@
--- Constante.mdb: WUC712 (Equipamento id 26, prefix WUC712, 16 channels; owner: wuc711). The same register map as
+-- Constante.mdb: WUC712 (Equipamento id 26, prefix WUC712, 16 channels). The same register map as
 -- WUC711 (see WUC711.sql) with one serial port (BR1: baud, parity, delay, as Fun_BlnReadCommPrmWUC712 reads them)
 -- and no BURNOUT (the upload deletes it for id 26). Offsets 0..239.
 BEGIN;

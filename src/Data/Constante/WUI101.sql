@@ -1,4 +1,4 @@
--- Constante.mdb: WUI101 (Equipamento ids 22 and 40, table prefix WUI101; owner: wui). frmSelecEquip copies
+-- Constante.mdb: WUI101 (Equipamento ids 22 and 40, table prefix WUI101). frmSelecEquip copies
 -- WUI101_Modbus and WUI101_Config into Trab.mdb. One register per Offset from 0 with no gap (the uploads read
 -- blocks of 100 registers from address 0 and hand them out in Offset order); _Config holds the written
 -- settings (Escrita), matched to _Modbus by Modbus_End; TemPontoDecimal: scaled by the decimal point ENGDP.

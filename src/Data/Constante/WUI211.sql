@@ -1,5 +1,5 @@
--- Constante.mdb: WUI211 (Equipamento ids 1 and 6, prefix WUI211, 10 channels; id 5, prefix WUI211-16, 16 channels;
--- owner: wui). frmSelecEquip copies <prefix>_Modbus into Trab.mdb. One register per Offset from 0 with no gap;
+-- Constante.mdb: WUI211 (Equipamento ids 1 and 6, prefix WUI211, 10 channels; id 5, prefix WUI211-16, 16 channels).
+-- frmSelecEquip copies <prefix>_Modbus into Trab.mdb. One register per Offset from 0 with no gap;
 -- each per-channel block (TSnn ... S2nn) holds one register per channel in channel order, as the download
 -- (Mod_Comm MCM_FunBool_Download) and the upload (Mod_Funbool_UpdateUpload) walk them from the block's first
 -- mnemonic (TS01, OF01, PD01, IL01, IH01, TR01, RM01, RL01, H101, H201, C101, C201, T101, T201, S101, S201).

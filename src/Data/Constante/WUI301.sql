@@ -1,4 +1,4 @@
--- Constante.mdb: WUI301 (Equipamento id 27, prefix WUI301; owner: wui). frmSelecEquip copies both tables into
+-- Constante.mdb: WUI301 (Equipamento id 27, prefix WUI301). frmSelecEquip copies both tables into
 -- Trab.mdb; the WUI301 screens hold layouts only, so no register is listed.
 CREATE TABLE [WUI301_Modbus] (
   Mnemonico       TEXT(20) COLLATE NOCASE,

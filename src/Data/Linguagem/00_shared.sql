@@ -1,4 +1,4 @@
--- Linguagem.mdb: the program's texts (owner: db). GetStrings(n + gintLanguage) reads ID n in Portuguese
+-- Linguagem.mdb: the program's texts. GetStrings(n + gintLanguage) reads ID n in Portuguese
 -- (gintLanguage 0) and ID 10000 + n in English (gintLanguage 10000). Each text is the caption or message of
 -- the place in the code that asks for that ID. ID 392 is the suffix the code appends to language columns.
 CREATE TABLE Linguagem (

@@ -1,4 +1,4 @@
--- Preset "Caldo" of WMT305_Processos (owner: wmt305), WMT305 V1 (Profibus): a working file as frmMain saves it
+-- Preset "Caldo" of WMT305_Processos, WMT305 V1 (Profibus): a working file as frmMain saves it
 -- (Branco's tables and the model's register map) with the process values. The other models' presets read this
 -- file and change the model. Brix = a + b * defasagem on curve RF1: a = 1.5, b = 0.04 (COA1H/L, COB1H/L: the high
 -- and low words of the floats), equation type 0 (TEQ1), calibration points DEFV01 .. 05.
