@@ -214,14 +214,14 @@ Namespace Global.Nevron.Chart.WinForm
                     If Not a.Visible Then Continue For
                     Dim r As NRange1DD = a.ViewRange
                     Dim fmt As Nevron.Dom.NValueFormatter = If(a.ScaleConfigurator IsNot Nothing, a.ScaleConfigurator.LabelValueFormatter, Nothing)
-                    Dim text0 As String = If(fmt IsNot Nothing, SafeFormat(fmt, r.Begin), r.Begin.ToString())
-                    Dim text1 As String = If(fmt IsNot Nothing, SafeFormat(fmt, r.End), r.End.ToString())
+                    Dim beginText As String = If(fmt IsNot Nothing, SafeFormat(fmt, r.Begin), r.Begin.ToString())
+                    Dim endText As String = If(fmt IsNot Nothing, SafeFormat(fmt, r.End), r.End.ToString())
                     If a.Orientation = AxisOrientation.Horizontal Then
-                        g.DrawString(text0, f, Brushes.Black, area.Left, area.Bottom + 2)
-                        g.DrawString(text1, f, Brushes.Black, area.Right - g.MeasureString(text1, f).Width, area.Bottom + 2)
+                        g.DrawString(beginText, f, Brushes.Black, area.Left, area.Bottom + 2)
+                        g.DrawString(endText, f, Brushes.Black, area.Right - g.MeasureString(endText, f).Width, area.Bottom + 2)
                     ElseIf a.AxisId = StandardAxis.PrimaryY Then
-                        g.DrawString(text1, f, Brushes.Black, area.Left - 48, area.Top)
-                        g.DrawString(text0, f, Brushes.Black, area.Left - 48, area.Bottom - 10)
+                        g.DrawString(endText, f, Brushes.Black, area.Left - 48, area.Top)
+                        g.DrawString(beginText, f, Brushes.Black, area.Left - 48, area.Bottom - 10)
                     End If
                 Next
             End Using
