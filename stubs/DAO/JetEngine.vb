@@ -2,8 +2,7 @@
 ' here): an Access database of the program is an SQLite file under the name the code gives it, reached through
 ' Mono.Data.Sqlite. This module holds what DAO (stubs/DAO) and OleDb (stubs/OleDb) share: opening the file,
 ' running the code's Jet SQL as SQLite runs it (translated only where SQLite differs), and carrying values
-' between Access column types and SQLite storage (conventions: .work/notes/db-conventions.md in the session,
-' README "Databases").
+' between Access column types and SQLite storage (conventions: README "Databases").
 Option Strict On
 Option Explicit On
 
