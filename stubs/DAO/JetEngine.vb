@@ -463,7 +463,7 @@ Namespace Global.DAO
             Return JetError(3075, msg & " (" & sql & ")")
         End Function
 
-        ''' <summary>Runs a query to its end. With keyTable, rowid comes first in each row (dropped from the
+        ''' <summary>Runs a query to its end. With withRowId, rowid comes first in each row (dropped from the
         ''' columns) so that the rows can be written back.</summary>
         Friend Function RunQuery(ByVal conn As SqliteConnection, ByVal sql As String, ByVal values As IDictionary(Of String, Object), Optional ByVal withRowId As Boolean = False) As JetResult
             Dim res As New JetResult()
