@@ -199,10 +199,10 @@ Namespace Global.DAO
             Dim affinity As Integer = Convert.ToInt32(mAffinity.GetValue(mGetSqliteType.Invoke(r, New Object() {i})))
             Dim raw As Object
             Select Case affinity
-                Case 1 : raw = r.GetInt64(i)
-                Case 2 : raw = r.GetDouble(i)
-                Case 3 : raw = r.GetString(i)
-                Case 5 : Return DBNull.Value
+                Case TypeAffinity.Int64 : raw = r.GetInt64(i)
+                Case TypeAffinity.Double : raw = r.GetDouble(i)
+                Case TypeAffinity.Text : raw = r.GetString(i)
+                Case TypeAffinity.Null : Return DBNull.Value
                 Case Else : raw = r.GetValue(i)
             End Select
             Return FromStorage(raw, type)
