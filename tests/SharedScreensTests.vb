@@ -1023,7 +1023,7 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
-    ''' User screens of the WTC211 and the WCC201 (issue 28): Animação > Novo, named in frmScreenPropriedade,
+    ''' User screens of the WTC211 and the WCC201: Animação > Novo, named in frmScreenPropriedade,
     ''' gives the new screen its node in the Explorer's tree; then deleted.
     ''' </summary>
     <Fact>
