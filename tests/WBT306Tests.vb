@@ -6,7 +6,7 @@ Imports Xunit
 Imports Garravel
 
 ''' <summary>
-''' WBT306/WBT306A (issue 12), opened as frmSelecEquip leaves it (FamaApoio.AbreModelo): the Explorer's
+''' WBT306/WBT306A, opened as frmSelecEquip leaves it (FamaApoio.AbreModelo): the Explorer's
 ''' tree, the configuration screen and its linearization tables, download and upload through the
 ''' communication screen, the unlock of the adjustment registers, the status LEDs, the calibration
 ''' screen and the data log, each through the program's own routines and, online, the device stand-in.
@@ -399,8 +399,8 @@ Public Class WBT306Tests
             rs.Close()
             dbLog.Close()
 
-            ' Values typed in the second row go to that row's record, not the first's (issue 28), each
-            ' under its own column's field (issue 31).
+            ' Values typed in the second row go to that row's record, not the first's, each
+            ' under its own column's field.
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
                                                        frm.cmbLog.PerformClick()
                                                        frm.dgLog.Rows(1).Cells("colBrixMel").Value = 11.5
@@ -676,7 +676,7 @@ Public Class WBT306Tests
                 objXS.Rows(i).Cells(2).Value = i + 1
             Next
             objXS.CurrentCell = objXS.Rows(1).Cells(1)
-            ' It asks to insert, as the insert-above prompt (string 531) does (issue 28).
+            ' It asks to insert, as the insert-above prompt (string 531) does.
             Assert.Equal({"Deseja inserir uma linha?"}, Responde(Sub() frm.cmdAddLineDownXS.PerformClick()))
             Assert.Equal({"10/1", "0/0", "20/2", "30/3"}, {Celula(objXS, 0), Celula(objXS, 1), Celula(objXS, 2), Celula(objXS, 3)})
             Responde(Sub() frm.cmdDelLineXS.PerformClick())
@@ -722,7 +722,7 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
-    ''' Linearization chart (issue 41): the final and initial points typed several steps away bring
+    ''' Linearization chart: the final and initial points typed several steps away bring
     ''' in or drop all the points between, in order, from the configuration screen's XS table.
     ''' </summary>
     <Fact>
