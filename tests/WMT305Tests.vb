@@ -412,8 +412,8 @@ Public Class WMT305TelasTests
             rs.Close()
             dbLog.Close()
 
-            ' A ºBrix typed in the second row goes to that row's record, not the first's (issue 28), and
-            ' to BRIX, which the sample temperature typed after it leaves as it is (issue 31).
+            ' A ºBrix typed in the second row goes to that row's record, not the first's, and
+            ' to BRIX, which the sample temperature typed after it leaves as it is.
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
                                                        Clica(objTela.cmbLog)
                                                        objTela.dgLog.Rows(1).Cells("colBrix").Value = 28
