@@ -139,7 +139,7 @@ Public Class WUC711Tests
     End Sub
 
     ''' <summary>
-    ''' Channel configuration, each model's screen: the sensor and decimal point routes of issue 34, each on a channel
+    ''' Channel configuration, each model's screen: the sensor and decimal point routes below, each on a channel
     ''' of a new file, show no error and leave the offset and hysteresis in the last sensor's Equip_Detail range.
     ''' </summary>
     <Theory>
