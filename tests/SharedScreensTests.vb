@@ -1080,7 +1080,7 @@ Public Class SharedScreensTests
     ''' </summary>
     <Fact>
     Public Sub VBChart_HistoryFileUserScaleAndZoomOut()
-        ' (The WUI211 editor's channel tabs show string-table boxes; they are not this job's.)
+        ' (The WUI211 editor's channel tabs show string-table boxes; they are not what this test checks.)
         NovoArquivo("WUI211/V1")
         Fecha("frmConfigWUI211")
         Dim strArquivo As String = Path.Combine(NovaPasta(), "trend.his")
@@ -1212,7 +1212,7 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
-    ''' A sequence of pnPontos points recorded in a history file, as a chart's recording writes it.
+    ''' A sequence of pintPontos points recorded in a history file, as a chart's recording writes it.
     ''' </summary>
     Private Shared Sub GravaSequencia(ByVal pstrArquivo As String, ByVal pstrNome As String, ByVal pintId As Integer, ByVal pintSequencia As Integer, ByVal pintPontos As Integer)
         Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(pstrArquivo)
