@@ -143,9 +143,9 @@ Public Class SharedScreensTests
         End Try
         Assert.Equal(2, CInt(Mod_Comm.gbytTipoConexao))
         Assert.Equal("127.0.0.1", Mod_General.gstrENIP)
-        Assert.Equal(5, CInt(Mod_Comm.gbytID))
-        Assert.Equal(1500, CInt(Mod_Comm.glngTimeOutUser))
-        Assert.Equal(2, CInt(Mod_Comm.gbytNumRetrans))
+        Assert.Equal(5, Mod_Comm.gbytID)
+        Assert.Equal(1500, Mod_Comm.glngTimeOutUser)
+        Assert.Equal(2, Mod_Comm.gbytNumRetrans)
     End Sub
 
     ''' <summary>
@@ -391,7 +391,7 @@ Public Class SharedScreensTests
             Fecha("frmPreferencia")
         End Try
         Assert.True(Mod_General.gblnGeraArqCaliDM)
-        Assert.Equal(50, CInt(Mod_WED701.gintAjusteTCPWED701))
+        Assert.Equal(50, Mod_WED701.gintAjusteTCPWED701)
     End Sub
 
     ''' <summary>
@@ -450,7 +450,7 @@ Public Class SharedScreensTests
             Assert.Equal("3", CStr(objTela.dgridHistorico.Rows(0).Cells(3).Value))
             objTela.dgridHistorico.CurrentCell = objTela.dgridHistorico.Rows(0).Cells(0)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdOk.PerformClick()))
-            Assert.Equal(1, CInt(Mod_General.gstructDadosTrend.sintHistoricoSequencia))
+            Assert.Equal(1, Mod_General.gstructDadosTrend.sintHistoricoSequencia)
             Assert.Equal(strArquivo, Forms.frmWUC211_Chart.Text)
         Finally
             Fecha("frmHistorico", "frmWUC211_Chart")
@@ -1098,11 +1098,11 @@ Public Class SharedScreensTests
             objEscala.ndVMaxX.Value = 80
             objEscala.ndVMinX.Value = -10
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objEscala.cmdOk.PerformClick()))
-            Assert.Equal(1, CInt(Mod_General.gstrucChart.TipoEscala))
+            Assert.Equal(1, Mod_General.gstrucChart.TipoEscala)
             Assert.Equal(80.0, CDbl(Mod_General.gstrucChart.EsUsVMaxY))
             Assert.Equal(-10.0, CDbl(Mod_General.gstrucChart.EsUsVMinY))
             objTela.cmdZoomOut.PerformClick()
-            Assert.Equal(0, CInt(Mod_General.gstrucChart.TipoEscala))
+            Assert.Equal(0, Mod_General.gstrucChart.TipoEscala)
         Finally
             Fecha("frmEscalaUsuarioTrend", "frmVBChart")
         End Try
@@ -1123,7 +1123,7 @@ Public Class SharedScreensTests
             Dim objEscala As frmEscalaUsuarioTrend = Forms.frmEscalaUsuarioTrend
             objEscala.txtQtdPontos.Text = "99999999999"
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objEscala.cmdOk.PerformClick()))
-            Assert.Equal(60, CInt(Mod_General.gstrucChart.PontosJanela))
+            Assert.Equal(60, Mod_General.gstrucChart.PontosJanela)
             Assert.False(objEscala.Visible)
         Finally
             Fecha("frmEscalaUsuarioTrend", "frmVBChart")
