@@ -636,7 +636,7 @@ Public Class SharedScreensTests
                 objTela.cmdCyclic.PerformClick()
                 Espera(Function() CStr(objTela.DataGridView1.Rows(0).Cells("colValor").Value) = "7")
                 objTela.cmdCyclic.PerformClick()
-                Assert.Equal(0, Mod_Comm.gintOnLineStatus And 2)
+                Assert.Equal(0, Mod_Comm.gintOnLineStatus And Mod_Comm.gcstOLMonitoringState)
 
                 Assert.Single(Responde(Sub() objTela.cmbExportToExcel.PerformClick(), DialogResult.None, strPlanilha))
             Finally
@@ -758,7 +758,7 @@ Public Class SharedScreensTests
                 Espera(Function() Aceso(objTela.VbWidgetAl1C1) And Aceso(objTela.VbWidgetAl1C3))
                 Assert.False(Aceso(objTela.VbWidgetAl1C2))
                 objTela.cmdLeitura.PerformClick()
-                Assert.Equal(0, Mod_Comm.gintOnLineStatus And 32)
+                Assert.Equal(0, Mod_Comm.gintOnLineStatus And Mod_Comm.gcstOLUpdateStatusAlarm)
 
                 objTela.cmdResetRele1.PerformClick()
                 Espera(Function() objDevice.Registro().Contains("RX 00 00 00 00 00 06 01 06 00 F2 00 01"))
@@ -932,7 +932,7 @@ Public Class SharedScreensTests
                 Espera(Function() objGauge.NeedleList.Item(0).Value = 37)
                 CliqueDireito(objArvore, objAnimacao.Nodes(0))
                 objExplorer.mnuParar.PerformClick()
-                Assert.Equal(0, Mod_Comm.gintOnLineStatus And &H200)
+                Assert.Equal(0, Mod_Comm.gintOnLineStatus And Mod_Comm.gcstOLAnimation)
 
                 CliqueDireito(objArvore, objAnimacao.Nodes(0))
                 objExplorer.MnuDeletar.PerformClick()
