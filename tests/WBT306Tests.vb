@@ -146,7 +146,7 @@ Public Class WBT306Tests
             Mod_Comm.gintOnLineStatus = 1
             Forms.frmMain.sub_AjustaMenuToolBar(Forms.frmMain.MnuDownload, , True)
             Assert.Single(FamdApoio.RespondeCaixas(Sub() Forms.frmMain.MnuDownload.PerformClick(), "Yes"))
-            Assert.Equal(501, FamaApoio.UltimoComando().CommandIndex)
+            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, FamaApoio.UltimoComando().CommandIndex)
             Assert.Equal(300.0!, FamaApoio.Valor("WBT306_Config", "LINOXS02"))
         Finally
             Mod_Comm.gintOnLineStatus = 0
@@ -806,7 +806,7 @@ Public Class WBT306Tests
             frm.dgViewLinXS.BeginEdit(True)
             frm.dgViewLinXS.EditingControl.Text = "300"
             Forms.frmWBT306_Dwl_Up.cmdDownload.PerformClick()
-            Assert.Equal(501, FamaApoio.UltimoComando().CommandIndex)
+            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, FamaApoio.UltimoComando().CommandIndex)
             Assert.Equal(300.0!, FamaApoio.Valor("WBT306_Config", "LINOXS02"))
         Finally
             Mod_Comm.gintOnLineStatus = 0
