@@ -333,7 +333,7 @@ Public Class WED701Tests
         Using objDevice As DispositivoStandIn = Logger(PastaNova())
             Assert.True(Mod_WED701.FunBlnSendCmdIniciarRegra(1))
             Assert.True(Mod_WED701.FunBlnSendCmdIniciarRegra(4))
-            Mod_Comm.gintOnLineStatus = 1 Or 32
+            Mod_Comm.gintOnLineStatus = Mod_Comm.gcstOnlineState Or Mod_Comm.gcstOLUpdateStatusAlarm
             Dim objWorker As System.ComponentModel.BackgroundWorker = Garravel.My.MyProject.Forms.frmMain.bgwThread_Comm_Status_WED701
             objWorker.RunWorkerAsync()
             Assert.True(EsperaAte(Function() Not objWorker.IsBusy And objTela.lblStatusRegra1.Text <> "", 10))
