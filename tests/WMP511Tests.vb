@@ -73,7 +73,7 @@ Public Class WMP511Tests
             Escreve(2, 450)
             Escreve(3, &H100)
             Escreve(5, 1)
-            Mod_Comm.gintOnLineStatus = 1 Or 16
+            Mod_Comm.gintOnLineStatus = Mod_Comm.gcstOnlineState Or Mod_Comm.gcstOLUpdateFormConfig
             Dim objWorker As System.ComponentModel.BackgroundWorker = Garravel.My.MyProject.Forms.frmMain.bgwThread_Comm_03_WMP511
             Dim blnFim As Boolean = False
             Dim objFim As System.ComponentModel.RunWorkerCompletedEventHandler = Sub() blnFim = True
@@ -228,7 +228,7 @@ Public Class WMP511Tests
         objTela.tabWMP511Config.SelectedTab = objTela.tabCalibracao
         objTela.txtSenha.Text = "70000"
         Assert.Null(Record.Exception(Sub() objTela.cmdConfSenha.PerformClick()))
-        Assert.Equal(7, UltimoComando().CommandIndex)
+        Assert.Equal(Mod_Comm.gcstAsyncOLSendSenhaCalibWMP511, UltimoComando().CommandIndex)
         ReDim Mod_Comm.gAsyncCmmdSend(0)
         Mod_Comm.gintOnLineStatus = 0
         objTela.Close()
