@@ -389,14 +389,14 @@ Public Class WMP511Tests
         objMouse("OnMouseDown", intLargura \ 3, intAltura \ 3)
         objMouse("OnMouseMove", intLargura \ 2, intAltura \ 2)
         objMouse("OnMouseUp", intLargura \ 2, intAltura \ 2)
-        Assert.Equal(1, CInt(Mod_General.gstrucChart.TipoEscala))
+        Assert.Equal(1, Mod_General.gstrucChart.TipoEscala)
         Assert.InRange(CDbl(Mod_General.gstrucChart.EsUsVMinY), 5.0, 100.0)
         Assert.InRange(CDbl(Mod_General.gstrucChart.EsUsVMaxY), CDbl(Mod_General.gstrucChart.EsUsVMinY) + 0.01, 100.0)
         Assert.Equal(CDbl(Mod_General.gstrucChart.EsUsVMaxY), objTela.VbChartWin1.Chart.Grid.AxisY.GetActiveMaxValue(), 2)
 
         Assert.Empty(RodaEvento(objTela, "cmdZoomOut_Click"))
-        Assert.Equal(0, CInt(Mod_General.gstrucChart.TipoEscala))
-        Assert.Equal(60, CInt(Mod_General.gstrucChart.PontosJanela))
+        Assert.Equal(0, Mod_General.gstrucChart.TipoEscala)
+        Assert.Equal(60, Mod_General.gstrucChart.PontosJanela)
 
         Assert.Empty(RodaEvento(objTela, "cmdStop_Click"))
         Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False
