@@ -332,7 +332,7 @@ Public Class WUC401Tests
                 objDispositivo.Para()
             End Try
             Assert.False(objTela.gbCalibracao.Visible)
-            Assert.Equal(0, Mod_Comm.gintOnLineStatus And 8)
+            Assert.Equal(0, Mod_Comm.gintOnLineStatus And Mod_Comm.gcstOLCalibration)
 
             objDispositivo = New DispositivoResposta(Function(p) DispositivoResposta.Calibracao(p, 0, 0))
             Try
