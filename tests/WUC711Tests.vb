@@ -272,7 +272,7 @@ Public Class WUC711Tests
                 strHistorico = NovoHistorico(pstrNome)
                 Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "_Chart", CallType.Get)
                 objTela.Show()
-                Mod_Comm.gintOnLineStatus = 1 Or 4
+                Mod_Comm.gintOnLineStatus = Mod_Comm.gcstOnlineState Or Mod_Comm.gcstOLTrendState
                 Try
                     FamdApoio.Invoca(Garravel.My.MyProject.Forms.frmMain, "bgwThread_Comm_" & pstrTrabalho & "_RunWorkerCompleted", New System.ComponentModel.RunWorkerCompletedEventArgs(2, Nothing, False))
                 Finally
