@@ -496,7 +496,7 @@ Public Class WUITests
                 objTela.FunblnUpdateChartWUI211(False)
                 ' A read error saves a row of zeros.
                 objTela.FunblnUpdateChartWUI211(True)
-                Mod_Comm.gintOnLineStatus = 1 Or 4
+                Mod_Comm.gintOnLineStatus = Mod_Comm.gcstOnlineState Or Mod_Comm.gcstOLTrendState
                 For Each strTrabalho As String In New String() {"1B", "03"}
                     FamdApoio.Invoca(Garravel.My.MyProject.Forms.frmMain, "bgwThread_Comm_" & strTrabalho & "_RunWorkerCompleted", New System.ComponentModel.RunWorkerCompletedEventArgs(2, Nothing, False))
                 Next
