@@ -43,8 +43,7 @@ Friend Module FamaApoio
     End Sub
 
     ''' <summary>
-    ''' The program's working database, opened again from DB_Inst_N where a test of another part
-    ''' closed it.
+    ''' The program's working database, opened again from DB_Inst_N where another test closed it.
     ''' </summary>
     Private Function Aberto(ByVal objBanco As DAO.Database, ByVal pstrArquivo As String) As DAO.Database
         Try
