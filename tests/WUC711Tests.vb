@@ -13,7 +13,7 @@ Imports Xunit
 Imports Garravel
 
 ''' <summary>
-''' WUC711 and WUC712: their jobs through the program's own screens and modules, on copies of the
+''' WUC711 and WUC712 through the program's own screens and modules, on copies of the
 ''' databases the build ships (Branco.mdb as Trab.mdb, Constante.mdb), with the model chosen as
 ''' frmSelecEquip leaves it (one _Config row per channel, two _Alarm rows per channel).
 ''' </summary>
