@@ -7,7 +7,7 @@ Imports Xunit
 Imports Garravel
 
 ''' <summary>
-''' WUI101, WUI211 and WUI301: their jobs through the program's own screens, modules and online
+''' WUI101, WUI211 and WUI301 through the program's own screens, modules and online
 ''' executor, in the program as it starts (ProgramaTeste), with the model chosen as frmSelecEquip
 ''' leaves it and the device stand-in on the network link.
 ''' </summary>
