@@ -11,7 +11,7 @@ Imports Xunit
 Imports Garravel
 
 ''' <summary>
-''' WMT305/WMT306: the database side of the configuration jobs (Mod_WMT305), on SQLite files made
+''' WMT305/WMT306: the database side of the configuration (Mod_WMT305), on SQLite files made
 ''' through the program's DAO stand-in.
 ''' </summary>
 Public Class WMT305Tests
