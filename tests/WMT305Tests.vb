@@ -44,10 +44,10 @@ Public Class WMT305Tests
         ' V1: uma frequência por curva; ALIN bit 2 = RF1 em defasagem, bit 3 = RF2 em defasagem.
         CriaTabela(db, "V1", "FRE1", 400, "FRE2", 500, "ALIN", 4 + 1)
         CriaTabela(db, "V2", "FRE1_DEF", 0, "FRE1_ATEN", 0, "FRE2_DEF", 0, "FRE2_ATEN", 0)
-        Dim f1, f2, t1, t2 As Integer
-        Assert.True(Mod_WMT305.Mod_Funbool_Get_FREQ1_FREQ2(db, "V1", f1, f2))
-        Assert.True(Mod_WMT305.Mod_Funbool_GetTipoCurvaATENorDEF(db, "V1", t1, t2))
-        Assert.Equal(-1, Mod_WMT305.MDBFunInt_Atualiza_FREQV2_WMT305(db, "V2", f1, f2, t1, t2))
+        Dim intFreq1, intFreq2, intTipoCurva1, intTipoCurva2 As Integer
+        Assert.True(Mod_WMT305.Mod_Funbool_Get_FREQ1_FREQ2(db, "V1", intFreq1, intFreq2))
+        Assert.True(Mod_WMT305.Mod_Funbool_GetTipoCurvaATENorDEF(db, "V1", intTipoCurva1, intTipoCurva2))
+        Assert.Equal(-1, Mod_WMT305.MDBFunInt_Atualiza_FREQV2_WMT305(db, "V2", intFreq1, intFreq2, intTipoCurva1, intTipoCurva2))
         Assert.Equal(400.0F, Valor(db, "V2", "FRE1_DEF"))
         Assert.Equal(0.0F, Valor(db, "V2", "FRE1_ATEN"))
         Assert.Equal(500.0F, Valor(db, "V2", "FRE2_ATEN"))
@@ -55,15 +55,15 @@ Public Class WMT305Tests
 
         ' V2 para V1: RF1 em atenuação, RF2 em defasagem.
         CriaTabela(db, "V2b", "FRE1_DEF", 410, "FRE1_ATEN", 420, "FRE2_DEF", 430, "FRE2_ATEN", 440, "ALIN", 8)
-        Dim g1, g2, g1c, g2c As Integer
-        Assert.True(Mod_WMT305.Mod_Funbool_Get_ALL_FREQ_V2(db, "V2b", g1, g2, g1c, g2c))
-        Assert.True(Mod_WMT305.Mod_Funbool_GetTipoCurvaATENorDEF(db, "V2b", t1, t2))
-        Assert.Equal(-1, Mod_WMT305.MDBFunInt_Atualiza_FREQV1_WMT305(db, "V1", g1, g2, g1c, g2c, t1, t2))
+        Dim intFreqDef1, intFreqDef2, intFreqAten1, intFreqAten2 As Integer
+        Assert.True(Mod_WMT305.Mod_Funbool_Get_ALL_FREQ_V2(db, "V2b", intFreqDef1, intFreqDef2, intFreqAten1, intFreqAten2))
+        Assert.True(Mod_WMT305.Mod_Funbool_GetTipoCurvaATENorDEF(db, "V2b", intTipoCurva1, intTipoCurva2))
+        Assert.Equal(-1, Mod_WMT305.MDBFunInt_Atualiza_FREQV1_WMT305(db, "V1", intFreqDef1, intFreqDef2, intFreqAten1, intFreqAten2, intTipoCurva1, intTipoCurva2))
         Assert.Equal(420.0F, Valor(db, "V1", "FRE1"))
         Assert.Equal(430.0F, Valor(db, "V1", "FRE2"))
 
         ' Uma tabela sem as frequências da versão não é convertida.
-        Assert.False(Mod_WMT305.Mod_Funbool_Get_ALL_FREQ_V2(db, "V1", g1, g2, g1c, g2c))
+        Assert.False(Mod_WMT305.Mod_Funbool_Get_ALL_FREQ_V2(db, "V1", intFreqDef1, intFreqDef2, intFreqAten1, intFreqAten2))
         db.Close()
     End Sub
 
