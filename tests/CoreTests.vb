@@ -303,7 +303,7 @@ Public Class CoreTests
     <Fact>
     Public Sub Online_DownloadAndUploadQueuedByTheScreen_ReachTheDeviceAndComeBack()
         ProgramaTeste.Abre()
-        FamaApoio.AbreModelo(24, "WUC211", 1)
+        ApoioModelo.AbreModelo(24, "WUC211", 1)
         DefineValor("WUC211_Config", "ENGHI", 750)
         Using objDevice As New DispositivoStandIn(24)
             Mod_Comm.gintOnLineStatus = 1
@@ -364,14 +364,14 @@ Public Class CoreTests
     ''' </summary>
     <Fact>
     Public Sub File_SaveAsCloseThenOpen_BringTheConfigurationBack_AlsoFromTheRecentList()
-        FamaApoio.AbreModelo(24, "WUC211", 1)
+        ApoioModelo.AbreModelo(24, "WUC211", 1)
         Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
         Dim strArquivo As String = NovaPasta() & "linha.wbs"
         ' The menus as File > New leaves them (frmSelecEquip).
         objMain.Sub_EnableMenusStart(True)
         objMain.sub_AjustaMenuToolBar(objMain.mnuFileSaveAs, , True)
         gobjFileStatus.FileOpened = True
-        FamaApoio.DefineValor("WUC211_Config", "ENGHI", 750)
+        ApoioModelo.DefineValor("WUC211_Config", "ENGHI", 750)
         Try
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileSaveAs.PerformClick(), strArquivo))
             Assert.True(File.Exists(strArquivo))
@@ -387,15 +387,15 @@ Public Class CoreTests
             Assert.False(gobjFileStatus.FileOpened)
             Assert.False(objMain.mnuFileSaveAs.Enabled)
             ' What the working database holds after Close is not the file's.
-            FamaApoio.DefineValor("WUC211_Config", "ENGHI", 0)
+            ApoioModelo.DefineValor("WUC211_Config", "ENGHI", 0)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuHistoryFilePath0.PerformClick()))
-            Assert.Equal(750.0!, FamaApoio.Valor("WUC211_Config", "ENGHI"))
+            Assert.Equal(750.0!, ApoioModelo.Valor("WUC211_Config", "ENGHI"))
             Assert.True(gobjFileStatus.FileOpened)
 
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileClose.PerformClick()))
-            FamaApoio.DefineValor("WUC211_Config", "ENGHI", 0)
+            ApoioModelo.DefineValor("WUC211_Config", "ENGHI", 0)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileOpen.PerformClick(), strArquivo))
-            Assert.Equal(750.0!, FamaApoio.Valor("WUC211_Config", "ENGHI"))
+            Assert.Equal(750.0!, ApoioModelo.Valor("WUC211_Config", "ENGHI"))
             Assert.Equal(strArquivo, gobjFileStatus.FilePath)
             ' The model's screen opens once its tag is confirmed on frmSelecEquip.
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Garravel.My.MyProject.Forms.frmSelecEquip.cmdFechar.PerformClick()))
@@ -413,7 +413,7 @@ Public Class CoreTests
     <Fact>
     Public Sub FileOpen_OlderFile_IsUpgradedAndKeepsABackup()
         ProgramaTeste.Abre()
-        FamaApoio.FechaTelas()
+        ApoioModelo.FechaTelas()
         Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
         Dim strArquivo As String = NovaPasta() & "painel.wbs"
         File.Copy(Mod_General.gstrAppPathDB & "Branco.mdb", strArquivo)
@@ -453,7 +453,7 @@ Public Class CoreTests
     <Fact>
     Public Sub FileOpen_WMT305FileMissingAParameter_IsUpgraded()
         ProgramaTeste.Abre()
-        FamaApoio.FechaTelas()
+        ApoioModelo.FechaTelas()
         Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
         Dim strDir As String = NovaPasta()
         File.Copy(Mod_General.gstrAppPathDB & "Branco.mdb", strDir & "wmt.wbs")
@@ -495,7 +495,7 @@ Public Class CoreTests
             Assert.False(objMain.mnuLangEnglish.Enabled)
         Finally
             lstCaixas = ProgramaTeste.FechaCaixas(Sub() objMain.mnuLangPortuguese.PerformClick())
-            FamaApoio.FechaTelas()
+            ApoioModelo.FechaTelas()
         End Try
         Assert.Empty(lstCaixas)
         Assert.Equal("1", CStr(objChave.GetValue("linguagem")))
@@ -512,7 +512,7 @@ Public Class CoreTests
         objMain.Sub_IndicarMudanca(False)
         objMain.Sub_EnableMenusStart(True)
         ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileClose.PerformClick())
-        FamaApoio.FechaTelas()
+        ApoioModelo.FechaTelas()
     End Sub
 
     Private Function NovaPasta() As String
@@ -529,7 +529,7 @@ Public Class CoreTests
     <Fact>
     Public Sub Download_WUI211_FailedWithTheFileOn_TheNextDownloadGoesThrough()
         ProgramaTeste.Abre()
-        FamaApoio.FechaTelas()
+        ApoioModelo.FechaTelas()
         Mod_Comm.MCO_SubCloseConfigUpl()
         gdbTrab.Execute("DELETE FROM Equipamento")
         gdbTrab.Execute("INSERT INTO Equipamento (EqIndex, EqId, Nome, Versao) VALUES (0, 1, 'WUI211', 1)")

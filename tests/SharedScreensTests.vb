@@ -86,11 +86,11 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
-    ''' The model opened as File > New leaves it (FamaApoio.AbreModelo), with the menus that frmSelecEquip
+    ''' The model opened as File > New leaves it (ApoioModelo.AbreModelo), with the menus that frmSelecEquip
     ''' enables.
     ''' </summary>
     Private Shared Sub AbreModelo(ByVal pintId As Integer, ByVal pstrNome As String, ByVal pintVersao As Integer)
-        FamaApoio.AbreModelo(pintId, pstrNome, pintVersao)
+        ApoioModelo.AbreModelo(pintId, pstrNome, pintVersao)
         Forms.frmMain.Sub_EnableMenusStart(True)
         gobjFileStatus.FileOpened = True
     End Sub
@@ -199,7 +199,7 @@ Public Class SharedScreensTests
     <Fact>
     Public Sub Online_ScanDownloadThenUpload()
         AbreModelo(24, "WUC211", 1)
-        FamaApoio.DefineValor("WUC211_Config", "ENGHI", 750)
+        ApoioModelo.DefineValor("WUC211_Config", "ENGHI", 750)
         gobjFileStatus.FileOpened = True
         gobjFileStatus.FileSaved = True
         gobjFileStatus.Modified = False
@@ -226,13 +226,13 @@ Public Class SharedScreensTests
 
                 VaiOffline()
                 Fecha("frmWUC211_Explorer", "frmWUC211_Config")
-                FamaApoio.DefineValor("WUC211_Config", "ENGHI", 0)
+                ApoioModelo.DefineValor("WUC211_Config", "ENGHI", 0)
                 objTela.Show()
                 objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
                 Dim lstCaixas As List(Of String) = Responde(Sub() objTela.cmdUpl.PerformClick(), DialogResult.No)
                 Assert.True(lstCaixas.Count = 1, String.Join(" | ", lstCaixas))
                 Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWUC211_Explorer"))
-                Assert.Equal(750.0!, FamaApoio.Valor("WUC211_Config", "ENGHI"))
+                Assert.Equal(750.0!, ApoioModelo.Valor("WUC211_Config", "ENGHI"))
                 Assert.True(gobjFileStatus.FileOpened)
                 Assert.False(gobjFileStatus.FileSaved)
             Finally

@@ -6,7 +6,7 @@ Imports Xunit
 Imports Garravel
 
 ''' <summary>
-''' WBT306/WBT306A, opened as frmSelecEquip leaves it (FamaApoio.AbreModelo): the Explorer's
+''' WBT306/WBT306A, opened as frmSelecEquip leaves it (ApoioModelo.AbreModelo): the Explorer's
 ''' tree, the configuration screen and its linearization tables, download and upload through the
 ''' communication screen, the unlock of the adjustment registers, the status LEDs, the calibration
 ''' screen and the data log, each through the program's own routines and, online, the device stand-in.
@@ -18,7 +18,7 @@ Public Class WBT306Tests
     End Function
 
     Private Shared Sub AbreWBT306()
-        FamaApoio.AbreModelo(19, "WBT306", 1)
+        ApoioModelo.AbreModelo(19, "WBT306", 1)
     End Sub
 
     Private Shared Sub Fecha(ByVal ParamArray pstrTelas() As String)
@@ -79,7 +79,7 @@ Public Class WBT306Tests
     <Fact>
     Public Sub Config_MostraEditaESalva()
         AbreWBT306()
-        FamaApoio.DefineValor("WBT306_Config", "LINOXS02", 250)
+        ApoioModelo.DefineValor("WBT306_Config", "LINOXS02", 250)
         Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
         Try
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
@@ -91,8 +91,8 @@ Public Class WBT306Tests
             frm.cmbPontoDecimal.SelectedIndex = 1
             frm.nUpDowIndMax.Value = 12.5D
             Assert.True(frm.FunBlnSalvarConfigDB_WBT306())
-            Assert.Equal(12.5!, FamaApoio.Valor("WBT306_Config", "ENGH"))
-            Assert.Equal(250.0!, FamaApoio.Valor("WBT306_Config", "LINOXS02"))
+            Assert.Equal(12.5!, ApoioModelo.Valor("WBT306_Config", "ENGH"))
+            Assert.Equal(250.0!, ApoioModelo.Valor("WBT306_Config", "LINOXS02"))
         Finally
             Fecha("frmWBT306_Config")
         End Try
@@ -105,28 +105,28 @@ Public Class WBT306Tests
     <Fact>
     Public Sub DownloadEUpload_PelaTelaDeComunicacao()
         AbreWBT306()
-        FamaApoio.DefineValor("WBT306_Config", "SPAL1", 75)
+        ApoioModelo.DefineValor("WBT306_Config", "SPAL1", 75)
         Using objDevice As New DispositivoStandIn(19)
             Mod_Comm.gintOnLineStatus = 1
             Dim frm As frmWBT306_Dwl_Up = Forms.frmWBT306_Dwl_Up
             Try
                 Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
                 frm.cmdDownload.PerformClick()
-                Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, FamaApoio.UltimoComando().CommandIndex)
-                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, ApoioModelo.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer))
                 ' The writable block starts at the decimal point register (PDMA).
-                Assert.Contains(String.Format(" 01 10 00 {0:X2} ", FamaApoio.Offset("WBT306_Config", "PDMA")), objDevice.Registro())
+                Assert.Contains(String.Format(" 01 10 00 {0:X2} ", ApoioModelo.Offset("WBT306_Config", "PDMA")), objDevice.Registro())
 
-                FamaApoio.DefineValor("WBT306_Config", "SPAL1", 0)
+                ApoioModelo.DefineValor("WBT306_Config", "SPAL1", 0)
                 frm.cmdUpload.PerformClick()
-                Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWBT306, FamaApoio.UltimoComando().CommandIndex)
-                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWBT306, ApoioModelo.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer))
             Finally
                 Mod_Comm.gintOnLineStatus = 0
                 Fecha("frmWBT306_Dwl_Up")
             End Try
         End Using
-        Assert.Equal(75.0!, FamaApoio.Valor("WBT306_Config", "SPAL1"))
+        Assert.Equal(75.0!, ApoioModelo.Valor("WBT306_Config", "SPAL1"))
     End Sub
 
     ''' <summary>
@@ -145,9 +145,9 @@ Public Class WBT306Tests
             ' Online, the Download menu on, as Sub_GoOnline leaves them.
             Mod_Comm.gintOnLineStatus = 1
             Forms.frmMain.sub_AjustaMenuToolBar(Forms.frmMain.MnuDownload, , True)
-            Assert.Single(FamdApoio.RespondeCaixas(Sub() Forms.frmMain.MnuDownload.PerformClick(), "Yes"))
-            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, FamaApoio.UltimoComando().CommandIndex)
-            Assert.Equal(300.0!, FamaApoio.Valor("WBT306_Config", "LINOXS02"))
+            Assert.Single(ApoioTela.RespondeCaixas(Sub() Forms.frmMain.MnuDownload.PerformClick(), "Yes"))
+            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, ApoioModelo.UltimoComando().CommandIndex)
+            Assert.Equal(300.0!, ApoioModelo.Valor("WBT306_Config", "LINOXS02"))
         Finally
             Mod_Comm.gintOnLineStatus = 0
             ReDim Mod_Comm.gAsyncCmmdSend(0)
@@ -162,28 +162,28 @@ Public Class WBT306Tests
     <Fact>
     Public Sub Download_ValorVazioVaiComoZero()
         AbreWBT306()
-        FamaApoio.DefineValor("WBT306_Config", "SPAL1", 75)
+        ApoioModelo.DefineValor("WBT306_Config", "SPAL1", 75)
         Using objDevice As New DispositivoStandIn(19)
             Mod_Comm.gintOnLineStatus = 1
             Dim frm As frmWBT306_Dwl_Up = Forms.frmWBT306_Dwl_Up
             Try
                 Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
                 frm.cmdDownload.PerformClick()
-                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Empty(ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer))
 
                 gdbTrab.Execute("UPDATE [WBT306_Config] SET Valor = NULL WHERE Mnemonico = 'SPAL1'")
                 frm.cmdDownload.PerformClick()
-                Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, FamaApoio.UltimoComando().CommandIndex)
-                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, ApoioModelo.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer))
 
                 frm.cmdUpload.PerformClick()
-                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Empty(ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer))
             Finally
                 Mod_Comm.gintOnLineStatus = 0
                 Fecha("frmWBT306_Dwl_Up")
             End Try
         End Using
-        Assert.Equal(0.0!, FamaApoio.Valor("WBT306_Config", "SPAL1"))
+        Assert.Equal(0.0!, ApoioModelo.Valor("WBT306_Config", "SPAL1"))
     End Sub
 
     ''' <summary>
@@ -194,15 +194,15 @@ Public Class WBT306Tests
     <Fact>
     Public Sub Upload_PontoDecimalEComplementoDeDois()
         AbreWBT306()
-        FamaApoio.DefineValor("WBT306_Modbus", "ENGH", 1234)
-        FamaApoio.DefineValor("WBT306_Modbus", "OSETMA", 65526)
-        FamaApoio.DefineValor("WBT306_Modbus", "DA1", 77)
+        ApoioModelo.DefineValor("WBT306_Modbus", "ENGH", 1234)
+        ApoioModelo.DefineValor("WBT306_Modbus", "OSETMA", 65526)
+        ApoioModelo.DefineValor("WBT306_Modbus", "DA1", 77)
 
         Assert.True(Mod_WBT306.Mod_Funbool_UpdateUploadWBT306(1, "WBT306"))
 
-        Assert.Equal(123.4!, FamaApoio.Valor("WBT306_Config", "ENGH"), 3)
-        Assert.Equal(65535.0!, FamaApoio.Valor("WBT306_Config", "OSETMA"))
-        Assert.Equal(0.0!, FamaApoio.Valor("WBT306_Config", "DA1"))
+        Assert.Equal(123.4!, ApoioModelo.Valor("WBT306_Config", "ENGH"), 3)
+        Assert.Equal(65535.0!, ApoioModelo.Valor("WBT306_Config", "OSETMA"))
+        Assert.Equal(0.0!, ApoioModelo.Valor("WBT306_Config", "DA1"))
     End Sub
 
     ''' <summary>
@@ -240,8 +240,8 @@ Public Class WBT306Tests
         Dim frm As frmWBT306_MonitoraStatus = Forms.frmWBT306_MonitoraStatus
         Try
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
-            FamaApoio.DefineValor("WBT306_Modbus", "STA", 2)
-            FamaApoio.DefineValor("WBT306_Modbus", "STR", &H101)
+            ApoioModelo.DefineValor("WBT306_Modbus", "STA", 2)
+            ApoioModelo.DefineValor("WBT306_Modbus", "STR", &H101)
             Assert.True(frm.funblnUpdateStatusALarm())
             Assert.False(Aceso(frm.VbWidgetAl1C1))
             Assert.True(Aceso(frm.VbWidgetAl2C1))
@@ -249,7 +249,7 @@ Public Class WBT306Tests
             Assert.False(Aceso(frm.VbWSRRele2))
             Assert.True(Aceso(frm.VbWSRA1R1))
 
-            FamaApoio.DefineValor("WBT306_Modbus", "STR", 0)
+            ApoioModelo.DefineValor("WBT306_Modbus", "STR", 0)
             Assert.True(frm.funblnUpdateStatusALarm())
             Assert.False(Aceso(frm.VbWSRRele1))
         Finally
@@ -265,7 +265,7 @@ Public Class WBT306Tests
     <Fact>
     Public Sub Calibracao_SenhaEPassoPeloEquipamento()
         AbreWBT306()
-        FamaApoio.DefineValor("WBT306_Config", "DA2", 12)
+        ApoioModelo.DefineValor("WBT306_Config", "DA2", 12)
         Dim frm As frmWBT306_Calibracao = Forms.frmWBT306_Calibracao
         Using objDevice As New DispositivoStandIn(19)
             Try
@@ -284,8 +284,8 @@ Public Class WBT306Tests
 
                 frm.tabCalibracao.SelectedTab = frm.tabGeral
                 frm.cmdZeroAD1.PerformClick()
-                Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWBT306ZeroAD1, FamaApoio.UltimoComando().CommandIndex)
-                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWBT306ZeroAD1, ApoioModelo.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer))
                 Assert.Contains(" 01 40 01 02 07 00 00 00 00", objDevice.Registro())
                 ' The stand-in measures nothing: it answers 0.
                 Assert.Equal("0", frm.txtZeroAD1.Text)
@@ -322,34 +322,34 @@ Public Class WBT306Tests
                 frm.tabCalibracao.SelectedTab = frm.TabTrocaSerial
                 frm.nUDSerial.Value = 1234
                 frm.cmdEnviarSerial.PerformClick()
-                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Empty(ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer))
                 Assert.Contains(" 01 40 01 02 11 04 D2 00 00", objDevice.Registro())
                 frm.cmdLerSerial.PerformClick()
-                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Empty(ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer))
                 Assert.Equal("4711", frm.txtSerial.Text)
 
                 frm.tabCalibracao.SelectedTab = frm.tabGeral
                 Responde(Sub() frm.cmdDefault.PerformClick())
-                Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWBT306Default, FamaApoio.UltimoComando().CommandIndex)
-                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendCalibWBT306Default, ApoioModelo.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer))
                 Assert.Contains(" 01 40 01 02 13 00 00 00 00", objDevice.Registro())
                 Assert.Equal(Mod_General.DefColorOK, frm.txtDefaultSent.BackColor)
 
                 frm.nUDZeroEscalaXS.Value = 100
                 For Each objBotao As System.Windows.Forms.Button In New System.Windows.Forms.Button() {frm.cmdZeroEscalaXS, frm.cmdSpanEscalaXS, frm.cmdZeroEscalaRS}
                     objBotao.PerformClick()
-                    Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
+                    Assert.Empty(ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer))
                 Next
                 ' The fourth box filled: the step's own exchange asks and records step 2.
                 frm.cmdSpanEscalaRS.PerformClick()
-                Assert.Equal(2, Responde(Sub() Mod_Comm.MDOSub_OnlineCmdAssincrono(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer, 1000)).Count)
+                Assert.Equal(2, Responde(Sub() Mod_Comm.MDOSub_OnlineCmdAssincrono(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer, 1000)).Count)
                 ' 100 as the float 42C80000, after the password and the step code 1.
                 Assert.Contains(" 01 40 01 02 01 42 C8 00 00", objDevice.Registro())
                 Assert.Equal({"0", "0", "0", "0"}, {frm.txtZeroEscalaXS.Text, frm.txtSpanEscalaXS.Text, frm.txtZeroEscalaRS.Text, frm.txtSpanEscalaRS.Text})
 
                 ' Save (the boxes still filled, it asks again: closed, nothing more is recorded).
                 frm.cmdSalvar.PerformClick()
-                ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer)
+                ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer)
                 Assert.Contains(" 01 40 01 02 12 00 00 00 00", objDevice.Registro())
             Finally
                 Mod_Comm.gintOnLineStatus = 0
@@ -375,7 +375,7 @@ Public Class WBT306Tests
     <Fact>
     Public Sub DataLog_RegistraALeitura()
         AbreWBT306()
-        FamaApoio.DefineValor("WBT306_Modbus", "CXSV", 1500)
+        ApoioModelo.DefineValor("WBT306_Modbus", "CXSV", 1500)
         Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(strPasta)
         Mod_DataBase.ModSub_CriaBancoDeDados(strPasta & "\", "teste.Log", True, False, ".Log")
@@ -555,10 +555,10 @@ Public Class WBT306Tests
                 frm.nDUDA2.Value = 5
                 frm.nDUDA4.Value = 7
                 GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.cmdSendCmdDAs, New Object() {EventArgs.Empty})
-                Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdDAs, FamaApoio.UltimoComando().CommandIndex)
-                Assert.Empty(ProgramaTeste.Executa(FamaApoio.UltimoComando().CommandIndex, FamaApoio.UltimoComando().Buffer))
-                Assert.Contains(String.Format(" 01 10 00 {0:X2} 00 04 08 01 2C 00 05 00 00 00 07", FamaApoio.Offset("WBT306_Config", "DA1")), objDevice.Registro())
-                Assert.Equal(5.0!, FamaApoio.Valor("WBT306_Config", "DA2"))
+                Assert.Equal(Mod_Comm.gcstAsyncOLSendCmdDAs, ApoioModelo.UltimoComando().CommandIndex)
+                Assert.Empty(ProgramaTeste.Executa(ApoioModelo.UltimoComando().CommandIndex, ApoioModelo.UltimoComando().Buffer))
+                Assert.Contains(String.Format(" 01 10 00 {0:X2} 00 04 08 01 2C 00 05 00 00 00 07", ApoioModelo.Offset("WBT306_Config", "DA1")), objDevice.Registro())
+                Assert.Equal(5.0!, ApoioModelo.Valor("WBT306_Config", "DA2"))
             Finally
                 Mod_Comm.gintOnLineStatus = 0
                 Fecha("frmWBT306_Config")
@@ -573,7 +573,7 @@ Public Class WBT306Tests
     <Fact>
     Public Sub Grafico_RegistraAsLeiturasNoHistorico()
         AbreWBT306()
-        FamaApoio.DefineValor("WBT306_Modbus", "CXSV", 1500)
+        ApoioModelo.DefineValor("WBT306_Modbus", "CXSV", 1500)
         Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(strPasta)
         Mod_DataBase.ModSub_CriaBancoDeDados(strPasta & "\", "trend.mdb", True, False)
@@ -717,7 +717,7 @@ Public Class WBT306Tests
             Responde(Sub() frm.cmdAddValorRS.PerformClick())
             Assert.Equal("77/0", Celula(objRS, 0))
         Finally
-            FamaApoio.FechaTelas()
+            ApoioModelo.FechaTelas()
         End Try
     End Sub
 
@@ -746,7 +746,7 @@ Public Class WBT306Tests
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objGraf.nUDNumInicialRegXS.Value = 2))
             Assert.Equal({11, 20, 30, 40}, {objXS.Rows.Count, CInt(objXS.Rows(0).Cells(1).Value), CInt(objXS.Rows(1).Cells(1).Value), CInt(objXS.Rows(2).Cells(1).Value)})
         Finally
-            FamaApoio.FechaTelas()
+            ApoioModelo.FechaTelas()
         End Try
     End Sub
 
@@ -757,7 +757,7 @@ Public Class WBT306Tests
     ''' </summary>
     <Fact>
     Public Sub Config_ReleDeLimpezaERetransmissaoSimulada()
-        FamaApoio.AbreModelo(34, "WBT306", 1)
+        ApoioModelo.AbreModelo(34, "WBT306", 1)
         Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
         Using objDevice As New DispositivoStandIn(34)
             Try
@@ -778,14 +778,14 @@ Public Class WBT306Tests
                 For i As Integer = 1 To 3
                     Assert.Empty(ProgramaTeste.Executa(Mod_Comm.gAsyncCmmdSend(i).CommandIndex, Mod_Comm.gAsyncCmmdSend(i).Buffer))
                 Next
-                Dim strRSA As String = FamaApoio.Hex4(FamaApoio.Offset("WBT306_Modbus", "RSA"))
+                Dim strRSA As String = ApoioModelo.Hex4(ApoioModelo.Offset("WBT306_Modbus", "RSA"))
                 Assert.Contains(" 01 06 " & strRSA & " 00 08", objDevice.Registro())
                 Assert.Contains(" 01 06 " & strRSA & " 00 02", objDevice.Registro())
-                Assert.Contains(" 01 06 " & FamaApoio.Hex4(FamaApoio.Offset("WBT306_Modbus", "SRET")) & " 00 28", objDevice.Registro())
+                Assert.Contains(" 01 06 " & ApoioModelo.Hex4(ApoioModelo.Offset("WBT306_Modbus", "SRET")) & " 00 28", objDevice.Registro())
             Finally
                 Mod_Comm.gintOnLineStatus = 0
                 ReDim Mod_Comm.gAsyncCmmdSend(0)
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Try
         End Using
     End Sub
@@ -806,8 +806,8 @@ Public Class WBT306Tests
             frm.dgViewLinXS.BeginEdit(True)
             frm.dgViewLinXS.EditingControl.Text = "300"
             Forms.frmWBT306_Dwl_Up.cmdDownload.PerformClick()
-            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, FamaApoio.UltimoComando().CommandIndex)
-            Assert.Equal(300.0!, FamaApoio.Valor("WBT306_Config", "LINOXS02"))
+            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWBT306, ApoioModelo.UltimoComando().CommandIndex)
+            Assert.Equal(300.0!, ApoioModelo.Valor("WBT306_Config", "LINOXS02"))
         Finally
             Mod_Comm.gintOnLineStatus = 0
             ReDim Mod_Comm.gAsyncCmmdSend(0)

@@ -12,7 +12,7 @@ Imports Garravel
 ''' the boxes and input boxes that a handler shows answered as a user would, and a wait on the
 ''' program's own events (the gateway's answers, a worker's end).
 ''' </summary>
-Friend Module FamdApoio
+Friend Module ApoioTela
 
     ''' <summary>Runs a private event handler of a screen, as its control (objOrigem, else the screen) would.</summary>
     Friend Sub Invoca(ByVal objTela As Object, ByVal pstrNome As String, Optional ByVal objArgs As EventArgs = Nothing, Optional ByVal objOrigem As Object = Nothing)
@@ -91,7 +91,7 @@ Friend Module FamdApoio
 
     ''' <summary>A new empty folder.</summary>
     Friend Function PastaNova() As String
-        Dim strDir As String = Path.Combine(Path.GetTempPath(), "famd" & Guid.NewGuid().ToString("N"))
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "pasta" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(strDir)
         Return strDir
     End Function

@@ -136,7 +136,7 @@ Public Class WMP511Tests
                 objMain.sub_GoOffline()
                 EsperaAte(Function() Not (objMain.tmrOnLineComm.Enabled Or objMain.bgwThread_Comm_03.IsBusy Or objMain.bgwThread_Comm_03_WMP511.IsBusy), 10)
                 ReDim Mod_Comm.gAsyncCmmdSend(0)
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Try
         End Using
     End Sub

@@ -37,7 +37,7 @@ Public Class WMT305ConfigTests
     ''' <summary>The screen's handler run as its button's click, then the command it queued run by the executor.</summary>
     Private Sub Clica(ByVal pstrHandler As String)
         ReDim Mod_Comm.gAsyncCmmdSend(0)
-        FamdApoio.Invoca(mobjTela, pstrHandler)
+        ApoioTela.Invoca(mobjTela, pstrHandler)
         Assert.Equal(1, UBound(Mod_Comm.gAsyncCmmdSend))
         Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
     End Sub

@@ -543,11 +543,11 @@ Public Class WMT305TelasTests
             Assert.Equal("100/10 300/30 200/20 0/0", Pontos(dgvGrade, 4))
 
             dgvGrade.CurrentCell = dgvGrade.Rows(1).Cells(1)
-            Assert.Single(FamdApoio.RespondeCaixas(Sub() Clica(objTela.cmdAddLineDownDEF_RF1), "Yes"))
+            Assert.Single(ApoioTela.RespondeCaixas(Sub() Clica(objTela.cmdAddLineDownDEF_RF1), "Yes"))
             Assert.Equal("100/10 0/0 300/30 200/20 0/0", Pontos(dgvGrade, 5))
             ' The live reading, as the online polling leaves it in WMT305_Modbus.
             DefineValor("WMT305_Modbus", "DEFA", 250)
-            Assert.Single(FamdApoio.RespondeCaixas(Sub() Clica(objTela.cmdAddValorDEF_RF1), "Yes"))
+            Assert.Single(ApoioTela.RespondeCaixas(Sub() Clica(objTela.cmdAddValorDEF_RF1), "Yes"))
             dgvGrade.Rows(1).Cells(2).Value = 25
             Assert.Equal("100/10 250/25 300/30 200/20 0/0", Pontos(dgvGrade, 5))
 
@@ -556,7 +556,7 @@ Public Class WMT305TelasTests
             dgvGrade.CurrentCell = dgvGrade.Rows(0).Cells(1)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdDEF_MoveDownLine_RF1)))
             Assert.Equal("250/25 300/30 200/20 100/10 0/0", Pontos(dgvGrade, 5))
-            Assert.Single(FamdApoio.RespondeCaixas(Sub() Clica(objTela.cmdDelLineDEF_RF1), "Yes"))
+            Assert.Single(ApoioTela.RespondeCaixas(Sub() Clica(objTela.cmdDelLineDEF_RF1), "Yes"))
             Assert.Equal("250/25 200/20 100/10 0/0", Pontos(dgvGrade, 4))
 
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.MnuOrdenarCrescenteLINO_XS.PerformClick()))

@@ -12,7 +12,7 @@ Imports Garravel
 ''' Shared by the WUC211, WTC211 and WCC201 tests: the model opened as frmSelecEquip leaves it, the
 ''' values of its tables and a test device on the network link.
 ''' </summary>
-Friend Module FamaApoio
+Friend Module ApoioModelo
 
     ''' <summary>
     ''' frmMain up (its Load makes DB_Inst_N with Trab.mdb from the shipped databases), the screens

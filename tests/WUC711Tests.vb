@@ -51,7 +51,7 @@ Public Class WUC711Tests
             Sub()
                 Ambiente(pintId, pstrNome)
                 GravaCanal(pstrNome & "_Config", "IndexCanal = 3", "TipoSensor = 11, PDecimal = 1, Offset = 1.5, Alarme_1 = 2")
-                strOF01 = Hex(FamaApoio.Offset(pstrNome & "_Modbus", "OF01") + &H10000).Substring(1).Insert(2, " ")
+                strOF01 = Hex(ApoioModelo.Offset(pstrNome & "_Modbus", "OF01") + &H10000).Substring(1).Insert(2, " ")
                 Using objDispositivo As New DispositivoStandIn(pintId)
                     ReDim Mod_Comm.gAsyncCmmdSend(0)
                     Mod_Comm.gintOnLineStatus = 1
@@ -59,14 +59,14 @@ Public Class WUC711Tests
                         Dim objTela As Object = CallByName(Garravel.My.MyProject.Forms, "frm" & pstrNome & "_Dwl_Up", CallType.Get)
                         objTela.Show()
                         Controle(objTela, "cmdDownload").PerformClick()
-                        intDownload = FamaApoio.UltimoComando().CommandIndex
-                        lstCaixas.AddRange(ProgramaTeste.Executa(intDownload, FamaApoio.UltimoComando().Buffer))
+                        intDownload = ApoioModelo.UltimoComando().CommandIndex
+                        lstCaixas.AddRange(ProgramaTeste.Executa(intDownload, ApoioModelo.UltimoComando().Buffer))
                         strRegistro = objDispositivo.Registro()
 
                         GravaCanal(pstrNome & "_Config", "IndexCanal = 3", "TipoSensor = 0, PDecimal = 0, Offset = 0, Alarme_1 = 0")
                         Controle(objTela, "cmdUpload").PerformClick()
-                        intUpload = FamaApoio.UltimoComando().CommandIndex
-                        lstCaixas.AddRange(ProgramaTeste.Executa(intUpload, FamaApoio.UltimoComando().Buffer))
+                        intUpload = ApoioModelo.UltimoComando().CommandIndex
+                        lstCaixas.AddRange(ProgramaTeste.Executa(intUpload, ApoioModelo.UltimoComando().Buffer))
                     Finally
                         Mod_Comm.gintOnLineStatus = 0
                         ReDim Mod_Comm.gAsyncCmmdSend(0)
@@ -274,7 +274,7 @@ Public Class WUC711Tests
                 objTela.Show()
                 Mod_Comm.gintOnLineStatus = Mod_Comm.gcstOnlineState Or Mod_Comm.gcstOLTrendState
                 Try
-                    FamdApoio.Invoca(Garravel.My.MyProject.Forms.frmMain, "bgwThread_Comm_" & pstrTrabalho & "_RunWorkerCompleted", New System.ComponentModel.RunWorkerCompletedEventArgs(2, Nothing, False))
+                    ApoioTela.Invoca(Garravel.My.MyProject.Forms.frmMain, "bgwThread_Comm_" & pstrTrabalho & "_RunWorkerCompleted", New System.ComponentModel.RunWorkerCompletedEventArgs(2, Nothing, False))
                 Finally
                     Mod_Comm.gintOnLineStatus = 0
                     objTela.Close()
@@ -552,7 +552,7 @@ Public Class WUC711Tests
                 Catch ex As Exception
                     objErro = ex
                 Finally
-                    FamaApoio.FechaTelas()   ' the screens it opened, while the test's tables stand
+                    ApoioModelo.FechaTelas()   ' the screens it opened, while the test's tables stand
                     tmrFecha.Dispose()
                 End Try
             End Sub)

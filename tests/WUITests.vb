@@ -26,7 +26,7 @@ Public Class WUITests
                 objTela.Show()
                 objTela.trwWUI101Config.SelectedNode = objTela.trwWUI101Config.Nodes.Find("nVizualizarStatus", True)(0)
                 blnAberta = Mod_General.MGE_CheckIsFormOpened("frmWUI101_MonitoraStatus")
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
         Assert.True(blnAberta)
     End Sub
@@ -65,7 +65,7 @@ Public Class WUITests
                 objTela.nUpDowIndMax.Value = 500
                 objTela.nUpDowIndMin.Value = 10
                 blnSalvo = objTela.FunBlnSalvarConfigDB_WUI101()
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
 
         Assert.True(blnSalvo)
@@ -109,7 +109,7 @@ Public Class WUITests
             Assert.Equal(Mod_Comm.gcstAsyncOLSendUploadWUI101, UltimoComando().CommandIndex)
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
             Mod_Comm.gintOnLineStatus = 0
-            FamaApoio.FechaTelas()
+            ApoioModelo.FechaTelas()
         End Using
         Assert.Equal(123.4!, Valor("WUI101_Config", "ENGHI"))
         Assert.Equal(65535.0!, Valor("WUI101_Config", "OFSIN"))
@@ -166,7 +166,7 @@ Public Class WUITests
                 objTela.dgViewLin.Rows(1).Cells(2).Value = 12.347
                 objFora = objTela.dgViewLin.Rows(0).Cells(1).Value
                 objDentro = objTela.dgViewLin.Rows(1).Cells(2).Value
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub)
         Assert.Single(lstCaixas)
         Assert.Equal(0.0, CDbl(objFora))
@@ -195,7 +195,7 @@ Public Class WUITests
                 objSaida = objTela.dgViewLin.Rows(0).Cells(2).Value
             End Sub))
         Dim blnUsavel As Boolean = Garravel.My.MyProject.Forms.frmMain.Enabled And objTela.Enabled
-        FamaApoio.FechaTelas()
+        ApoioModelo.FechaTelas()
         Assert.Equal(123.0, CDbl(objSaida))
         Assert.True(blnUsavel)
     End Sub
@@ -223,7 +223,7 @@ Public Class WUITests
                     objTela.nUpDowIndMin.Value = -50
                     objTela.nUpDowIndMax.Value = 150
                     decLimites.AddRange({objTela.nUpDowIndMin.Minimum, objTela.nUpDowIndMax.Maximum, objTela.nUpDowIndMin.Value})
-                    FamaApoio.FechaTelas()
+                    ApoioModelo.FechaTelas()
                 End Sub))
             Assert.True(decLimites(0) <= decLimites(1), "id " & intId & ": min " & decLimites(0) & " > max " & decLimites(1))
             Assert.Equal({-30D, 30D, -30000D, 30000D, -50D}, decLimites.Skip(2))
@@ -244,7 +244,7 @@ Public Class WUITests
             Mod_Comm.gintOnLineStatus = 0
             Assert.Equal(1, UBound(Mod_Comm.gAsyncCmmdSend))
             Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
-            FamaApoio.FechaTelas()
+            ApoioModelo.FechaTelas()
             Assert.Contains(" 01 06 " & Hex4(Offset("WUI101_Modbus", "LDREL")) & " ", objDevice.Registro())
         End Using
     End Sub
@@ -275,7 +275,7 @@ Public Class WUITests
                 Assert.Empty(ProgramaTeste.Executa(UltimoComando().CommandIndex, UltimoComando().Buffer))
                 Dim blnLiberada As Boolean = objTela.gbCalibracao.Visible And objTela.cmdSalvar.Enabled
                 Mod_Comm.gintOnLineStatus = 0
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
                 Assert.True(blnLiberada)
                 Assert.Contains(" 01 40 ", objDevice.Registro())
             End Using
@@ -301,7 +301,7 @@ Public Class WUITests
                 Dim objTela As frmWUI101_Chart = Garravel.My.MyProject.Forms.frmWUI101_Chart
                 objTela.Show()
                 objTela.FunblnUpdateChartWUI101(False)
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
 
         Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
@@ -356,7 +356,7 @@ Public Class WUITests
                 RemoveHandler objTela.TextChanged, objTitulo
                 objTela.cmdOk.PerformClick()
                 blnAberta = Mod_General.MGE_CheckIsFormOpened("frmConfigWUI211")
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
 
         Assert.True(blnColar)
@@ -382,7 +382,7 @@ Public Class WUITests
                 objTela.cmbTipoSensor.SelectedIndex = 8
                 decMin = objTela.nUpDowIndMin.Value
                 decMax = objTela.nUpDowIndMax.Value
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
         Assert.Equal(-99.9D, decMin)
         Assert.Equal(530D, decMax)
@@ -421,7 +421,7 @@ Public Class WUITests
             ' The screen shows the channel as the device holds it.
             Assert.Equal(11, objTela.cmbTipoSensor.SelectedIndex)
             Mod_Comm.gintOnLineStatus = 0
-            FamaApoio.FechaTelas()
+            ApoioModelo.FechaTelas()
         End Using
         Assert.Equal(11, CInt(Campo("SELECT TipoSensor FROM [WUI211_Config] WHERE IndexCanal = 1")))
         Assert.Equal(1.0!, Valor("WUI211_Modbus", "ID"))
@@ -431,7 +431,7 @@ Public Class WUITests
             Sub()
                 Garravel.My.MyProject.Forms.frmConfigWUI211.Show()
                 intTipo = Garravel.My.MyProject.Forms.frmConfigWUI211.cmbTipoSensor.SelectedIndex
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
         Assert.Equal(11, intTipo)
     End Sub
@@ -472,7 +472,7 @@ Public Class WUITests
                 Mod_Comm.gintOnLineStatus = 0
                 Garravel.My.MyProject.Forms.frmMain.sub_GoOffline()
                 ReDim Mod_Comm.gAsyncCmmdSend(0)
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Try
         End Using
         Assert.Equal(7, intTipo)
@@ -498,10 +498,10 @@ Public Class WUITests
                 objTela.FunblnUpdateChartWUI211(True)
                 Mod_Comm.gintOnLineStatus = Mod_Comm.gcstOnlineState Or Mod_Comm.gcstOLTrendState
                 For Each strTrabalho As String In New String() {"1B", "03"}
-                    FamdApoio.Invoca(Garravel.My.MyProject.Forms.frmMain, "bgwThread_Comm_" & strTrabalho & "_RunWorkerCompleted", New System.ComponentModel.RunWorkerCompletedEventArgs(2, Nothing, False))
+                    ApoioTela.Invoca(Garravel.My.MyProject.Forms.frmMain, "bgwThread_Comm_" & strTrabalho & "_RunWorkerCompleted", New System.ComponentModel.RunWorkerCompletedEventArgs(2, Nothing, False))
                 Next
                 Mod_Comm.gintOnLineStatus = 0
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
 
         Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
@@ -542,7 +542,7 @@ Public Class WUITests
                 objMain.MnuCalibracao.PerformClick()
                 objMain.sub_GoOffline()
                 lstAbertas.AddRange(Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).Select(Function(f) f.Name))
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
         For Each strTela As String In New String() {"frmWUI301_Explorer", "frmWUI301_Chart", "frmWUI301_MonitoraStatus", "frmWUI301_Calibracao"}
             Assert.Contains(strTela, lstAbertas)
@@ -584,7 +584,7 @@ Public Class WUITests
                 End Try
                 objTela.dtpDataInicial.Value = objTela.dtpDataFinal.Value.AddDays(-2)
                 strVisto = objTela.optDias.Checked & " " & objTela.nUDDias.Value
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
         Assert.Equal("True 2", strVisto)
     End Sub
@@ -600,7 +600,7 @@ Public Class WUITests
     Private Sub Modelo(ByVal pintId As Integer, ByVal pstrNome As String)
         ProgramaTeste.Abre()
         Mod_Comm.gintOnLineStatus = 0
-        FamaApoio.FechaTelas()
+        ApoioModelo.FechaTelas()
         ' A blank working database from Branco.mdb, as File > New and the closing of a file leave it.
         Mod_Comm.MCO_SubCloseConfigUpl()
         Mod_General.gdbTrab.Execute("DELETE FROM Equipamento")
@@ -714,7 +714,7 @@ Public Class WUITests
                 intRele1 = objTela.cmdModoRele1.SelectedIndex
                 intRele2 = objTela.cmdModoRele2.SelectedIndex
                 blnModificado = Mod_Comm.gobjFileStatus.Modified
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
         Assert.Equal(0, intRele1)
         Assert.Equal(1, intRele2)
@@ -739,7 +739,7 @@ Public Class WUITests
                 objTela.txtFatorMulLINI.Text = (1.5).ToString()
                 objTela.cmdFatorMulLINI.PerformClick()
                 objEntrada = objTela.dgViewLin.Rows(0).Cells(1).Value
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
         Assert.Equal(150.0, CDbl(objEntrada))
     End Sub
@@ -762,7 +762,7 @@ Public Class WUITests
                 Dim objTela As frmWUI101_Config = Garravel.My.MyProject.Forms.frmWUI101_Config
                 objTela.funblnUpdateTotMonitTOT()
                 strTotal = objTela.txtMonit_Tot_Acum.Text
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
         Assert.Equal("20000001", strTotal)
     End Sub
@@ -790,7 +790,7 @@ Public Class WUITests
                     Next
                 End Sub))
         Finally
-            FamaApoio.FechaTelas()
+            ApoioModelo.FechaTelas()
         End Try
         Assert.Equal({"1..13/13", "4..13/10", "1..13/13", "1..10/10"}, strPontos)
     End Sub
@@ -811,7 +811,7 @@ Public Class WUITests
                 objTela.optMinutos.PerformClick()
                 objTela.nUDMinutos.Value = 90
                 strVisto = objTela.optMinutos.Checked & " " & objTela.nUDMinutos.Value & " " & (objTela.dtpTimeFinal.Value - objTela.dtpTimeInicial.Value).ToString()
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
         Assert.Equal("True 90 01:30:00", strVisto)
     End Sub
@@ -831,7 +831,7 @@ Public Class WUITests
                 Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
                 objTela.Show()
                 objTela.SubHistoricoWUI211Chart()
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub)
         Assert.Single(lstCaixas)
         Assert.Contains(Path.GetFileName(strHistorico), lstCaixas(0))
@@ -858,7 +858,7 @@ Public Class WUITests
                 strVisto = objPen.Text & " " & objCampo("m_AxDarkCyan_C3").Cursors.Count
                 objPen.SelectedIndex = objPen.Items.Count - 1
                 strVisto &= "; " & objPen.Text & " " & objCampo("m_AxMagenta_TEMP").Cursors.Count
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Sub))
         Assert.Equal("Canal 3 1; Temp Amb 1", strVisto)
     End Sub
