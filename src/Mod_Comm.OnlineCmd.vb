@@ -33,7 +33,7 @@ Partial Module Mod_Comm
             ' File > Save ("1") and Save As ("2"), and the online button that takes the link
             ' offline, queued while online.
             Case gcstAsyncOLExeCmdSave
-                If pstrBuffer = CStr(2) Then
+                If pstrBuffer = "2" Then
                     Call frmMain.CmdFileSaveAs()
                 Else
                     Call frmMain.cmdFileSave()
