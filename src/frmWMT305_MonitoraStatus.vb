@@ -3,13 +3,13 @@ Option Compare Text
 Public Class frmWMT305_MonitoraStatus
 
     Private Sub frmWMT305_MonitoraStatus_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim IntTemp As Integer = 0
+        Dim intIDEquip As Integer = 0
         Dim strNamEquip As String = ""
 
-        Call Sub_GetIDandNomeEqui(IntTemp, strNamEquip)
+        Call Sub_GetIDandNomeEqui(intIDEquip, strNamEquip)
         Text = strNamEquip + " Status"
         ' Modelos 36 e 37 não têm data logger.
-        gbDataLogger.Visible = Not (IntTemp = 36 Or IntTemp = 37)
+        gbDataLogger.Visible = Not (intIDEquip = 36 Or intIDEquip = 37)
         Call funblnUpdateStatusALarm()
     End Sub
 
