@@ -1544,7 +1544,7 @@ RecalcScrollBarErro:
         VbChartWin1.Chart.Grid.AxisX.LabelProperties.RotateAngle = 270 ' Reverse a força de texto para a vertical
         VbChartWin1.Chart.Grid.AxisX.GridLineProperties.Transparency = 50 'Plota as linhas vertical meio transparente
 
-        If CType(gstrucChart.TipoEscala, Integer) <> 1 Then VbChartWin1.Chart.Grid.AxisY.GridLinesOn = True
+        If gstrucChart.TipoEscala <> 1 Then VbChartWin1.Chart.Grid.AxisY.GridLinesOn = True
         VbChartWin1.Chart.Grid.AxisY.GridLineProperties.Transparency = 50
 
         CType(VbChartWin1.Chart.Grid.AxisX, AxisBase).Color = Color.Black
