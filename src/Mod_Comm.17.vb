@@ -194,7 +194,7 @@ trata_erro:
         Next
 
         Try
-            If gbytTipoConexao < 2 Then
+            If gbytTipoConexao < CommConnectType.Enet Then
                 With SerialPort
                     ' Stale input is dropped so it is not taken for the reply to this command.
                     .DiscardInBuffer()
