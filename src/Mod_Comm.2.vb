@@ -239,7 +239,7 @@ SubErrorTmrAjustaComm_Err:
     ''' </summary>
     Public Sub MCO_SubChecaPortaCom(ByRef pblnErro As Boolean, ByRef pstrMsg As String)
         pblnErro = False
-        If gbytTipoConexao < 2 And Not (SerialPort.IsOpen And SerialPort.PortName = "COM" & gstrNumPortaCom) Then
+        If gbytTipoConexao < CommConnectType.Enet And Not (SerialPort.IsOpen And SerialPort.PortName = "COM" & gstrNumPortaCom) Then
             Try
                 Using objPorta As New System.IO.Ports.SerialPort("COM" & gstrNumPortaCom)
                     objPorta.Open()
