@@ -1597,7 +1597,7 @@ Public Class frmOnline
         lblPortaE.Text = CStr(gintENPort)
 
         ' Types below 2, the serial links, show the serial settings; every other value shows the network ones.
-        If gbytTipoConexao < 2 Then
+        If gbytTipoConexao < CommConnectType.Enet Then
             cmbParity.Visible = True
             lblParity.Visible = True
             cmbPort.Visible = True
