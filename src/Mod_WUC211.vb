@@ -233,7 +233,7 @@ subErr:
                 MsgBox(GetStrings(102 + gintLanguage), MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, GetStrings(103 + gintLanguage))
                 Exit For
             End If
-            If gbytTipoConexao < 2 Then Application.DoEvents()
+            If gbytTipoConexao < CommConnectType.Enet Then Application.DoEvents()
 
             Call MCO_Sub_GeraCRC_TCP_Com(strBufferIn)
             If Len(strBufferIn) > 2 Then
