@@ -173,7 +173,7 @@ Module Mod_WUC711
                 MsgBox(GetStrings(102 + gintLanguage), MsgBoxStyle.Critical, GetStrings(103 + gintLanguage))
                 Exit Function
             End If
-            If gbytTipoConexao < 2 Then Application.DoEvents()
+            If gbytTipoConexao < CommConnectType.Enet Then Application.DoEvents()
             MCO_Sub_GeraCRC_TCP_Com(pstrBufferIn)
             If Len(pstrBufferIn) > 2 Then
                 If Not MCO_funbool_ComparaCRC(pstrBufferIn) Then
