@@ -56,10 +56,10 @@ Partial Public Class frmCommPrm
             MsgBox(strInfo, vbCritical, gcstPrgExcp)
             Exit Function
         End If
-        If gbytTipoConexao < 2 Then
+        If gbytTipoConexao < CommConnectType.Enet Then
             MCO_AjustaPorta(gstrBaudRate, gstrConfigPorta, CType(Val(gstrNumPortaCom), Short))
             If gblnErrorPortNumber = True Then Exit Function
-        ElseIf gbytTipoConexao = 2 Then
+        ElseIf gbytTipoConexao = CommConnectType.Enet Then
             sub_ConnectEneth()
         End If
 
@@ -103,7 +103,7 @@ Partial Public Class frmCommPrm
             Application.UseWaitCursor = False
             Exit Function
         End If
-        If gbytTipoConexao < 2 Then Application.DoEvents()
+        If gbytTipoConexao < CommConnectType.Enet Then Application.DoEvents()
         MCO_Sub_GeraCRC_TCP_Com(strResp)
 
         If Len(strResp) <= 2 OrElse MCO_funbool_ComparaCRC(strResp) = False Then
