@@ -126,7 +126,7 @@ quit_funBlnUpdateRegCalib:
 
 			If gAsyncCmmdSend(X).CommandIndex = 304 Then
 				' Each queued entry must be acknowledged before success is reported again.
-				If FunBln_WUC401_SendSenhaCalibrar Then gintOnLineStatus = gintOnLineStatus And (Not 8)
+				If FunBln_WUC401_SendSenhaCalibrar Then gintOnLineStatus = gintOnLineStatus And (Not gcstOLCalibration)
 				FunBln_WUC401_SendSenhaCalibrar = False
 
 				' Save stays disabled and the calibration group hidden while the command is
