@@ -112,7 +112,7 @@ Partial Public Class frmWUC401_Calibracao
         For J = 0 To UBound(gAsyncCmmdSend)
             If gAsyncCmmdSend(J).CommandIndex = 304 Then
                 ' Each queued entry must be acknowledged before success is reported again.
-                If FunBln_WUC401_SendSenhaCalibrar Then gintOnLineStatus = gintOnLineStatus And (Not 8)
+                If FunBln_WUC401_SendSenhaCalibrar Then gintOnLineStatus = gintOnLineStatus And (Not gcstOLCalibration)
                 FunBln_WUC401_SendSenhaCalibrar = False
 
                 'aqui irei controlar os diversos botoes de Commando Com que podem existir na tela
