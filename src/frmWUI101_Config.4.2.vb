@@ -741,7 +741,7 @@ Partial Public Class frmWUI101_Config
                         nUpDowIndMax.Value = CType(tmpIndicador, Decimal)
                     End If
                 Else
-                    If (CType(sObjBussinesWUI101.GetIndMax(fintCanal), Integer) And &H8000) = &H8000 Then 'Valor negativo
+                    If (sObjBussinesWUI101.GetIndMax(fintCanal) And &H8000) = &H8000 Then 'Valor negativo
                         nUpDowIndMax.Value = (-1) * (65536 - CType(sObjBussinesWUI101.GetIndMax(fintCanal), Decimal))
                     Else
                         nUpDowIndMax.Value = CType(sObjBussinesWUI101.GetIndMax(fintCanal), Decimal)
@@ -761,7 +761,7 @@ Partial Public Class frmWUI101_Config
                         nUpDowIndMin.Value = CType(tmpIndicador, Decimal)
                     End If
                 Else
-                    If (CType(sObjBussinesWUI101.GetIndMin(fintCanal), Integer) And &H8000) = &H8000 Then 'Valor negativo
+                    If (sObjBussinesWUI101.GetIndMin(fintCanal) And &H8000) = &H8000 Then 'Valor negativo
                         nUpDowIndMin.Value = (-1) * (65536 - CType(sObjBussinesWUI101.GetIndMin(fintCanal), Decimal))
                     Else
                         nUpDowIndMin.Value = CType(sObjBussinesWUI101.GetIndMin(fintCanal), Decimal)
