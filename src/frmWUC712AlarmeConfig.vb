@@ -948,7 +948,7 @@ error_trap:
                         nUpDowIndMax.Value = sngValor
                     End If
                 Else
-                    If (CLng(sObjBussinesWUC712.GetIndMax(fintCanal)) And 32768) = 32768 Then
+                    If (sObjBussinesWUC712.GetIndMax(fintCanal) And 32768) = 32768 Then
                         nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUC712.GetIndMax(fintCanal))
                     Else
                         nUpDowIndMax.Value = sObjBussinesWUC712.GetIndMax(fintCanal)
@@ -964,7 +964,7 @@ error_trap:
                         nUpDowIndMin.Value = sngValor
                     End If
                 Else
-                    If (CLng(sObjBussinesWUC712.GetIndMin(fintCanal)) And 32768) = 32768 Then
+                    If (sObjBussinesWUC712.GetIndMin(fintCanal) And 32768) = 32768 Then
                         nUpDowIndMin.Value = -1 * (65536 - sObjBussinesWUC712.GetIndMin(fintCanal))
                     Else
                         nUpDowIndMin.Value = sObjBussinesWUC712.GetIndMin(fintCanal)
