@@ -1175,7 +1175,7 @@ Erro_Carregar_grdWUC711_alarme:
                     nUpDowIndMax.Value = sngIndMax
                 End If
             Else
-                If (Convert.ToInt64(sObjBussinesWUC711.GetIndMax(fintCanal)) And 32768) = 32768 Then
+                If (sObjBussinesWUC711.GetIndMax(fintCanal) And 32768) = 32768 Then
                     nUpDowIndMax.Value = -1 * (65536 - sObjBussinesWUC711.GetIndMax(fintCanal))
                 Else
                     nUpDowIndMax.Value = sObjBussinesWUC711.GetIndMax(fintCanal)
@@ -1191,7 +1191,7 @@ Erro_Carregar_grdWUC711_alarme:
                     nUpDowIndMin.Value = sngIndMin
                 End If
             Else
-                If (Convert.ToInt64(sObjBussinesWUC711.GetIndMin(fintCanal)) And 32768) = 32768 Then
+                If (sObjBussinesWUC711.GetIndMin(fintCanal) And 32768) = 32768 Then
                     nUpDowIndMin.Value = -1 * (65536 - sObjBussinesWUC711.GetIndMin(fintCanal))
                 Else
                     nUpDowIndMin.Value = sObjBussinesWUC711.GetIndMin(fintCanal)
