@@ -253,7 +253,7 @@ Public Class frmWUI101_RepGrafLin
             If value > valueMax Or value < valueMin Then
                 MsgBox("O Parâmetro da Linearização: " & Me.dgViewLin.Rows(CInt(e.RowIndex)).Cells(0).Value & " não esta dentro da faixa permitida.", MsgBoxStyle.Critical)
                 Me.dgViewLin.Rows(CInt(e.RowIndex)).Cells(CInt(e.ColumnIndex)).Value = 0
-            ElseIf Not Equals(Me.dgViewLin.Rows(CInt(e.RowIndex)).Cells(CInt(e.ColumnIndex)).Value, value) Then
+            ElseIf Not Equals(Me.dgViewLin.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, value) Then
                 ' Written only when it changes: Mono's grid raises CellValueChanged on every write, Windows' only on a change.
                 Me.dgViewLin.Rows(CInt(e.RowIndex)).Cells(CInt(e.ColumnIndex)).Value = value
             End If
