@@ -449,7 +449,7 @@ Public Class frmWUI101_Chart
                 pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(adifDate.Minutes)), NDateTimeUnit.Minute))
                 pagingView.Enabled = True
             Else
-                pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(CInt(Fix(adifDate.Seconds)), NDateTimeUnit.Second))
+                pagingView = New NDateTimeAxisPagingView(dtInicial, New NDateTimeSpan(Fix(adifDate.Seconds), NDateTimeUnit.Second))
                 pagingView.Enabled = True
             End If
 
