@@ -270,7 +270,7 @@ Partial Public Class frmWUI211_Chart
                 nDTAxPagView = New NDateTimeAxisPagingView(dtDateInicial, New NDateTimeSpan(CInt(Fix(tiSpan.Minutes)), NDateTimeUnit.Minute))
                 nDTAxPagView.Enabled = True
             Else
-                nDTAxPagView = New NDateTimeAxisPagingView(dtDateInicial, New NDateTimeSpan(CInt(Fix(tiSpan.Seconds)), NDateTimeUnit.Second))
+                nDTAxPagView = New NDateTimeAxisPagingView(dtDateInicial, New NDateTimeSpan(Fix(tiSpan.Seconds), NDateTimeUnit.Second))
                 nDTAxPagView.Enabled = True
             End If
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = nDTAxPagView
