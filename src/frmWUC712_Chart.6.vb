@@ -360,20 +360,20 @@ SubFecha:
 
         Dim oleDBConnTrend As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection
         Dim oleDBCmdSeriesReadDataStream As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand
-        Dim oleDBDataAWUI211apter As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
+        Dim oleDBAdapterTrend As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
 
         oleDBConnTrend.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstructDadosTrend.strPathFileHistoricoTrend
         oleDBCmdSeriesReadDataStream.Connection = oleDBConnTrend
         ' Reads only the given sequence, in write order, so each curve's points come out in time
         ' order.
         oleDBCmdSeriesReadDataStream.CommandText = "Select * From WUC712_Grafico WHERE Sequencia = " & CStr(pintSequence) & " ORDER BY IndexTotal ASC ;"
-        oleDBDataAWUI211apter.SelectCommand = oleDBCmdSeriesReadDataStream
+        oleDBAdapterTrend.SelectCommand = oleDBCmdSeriesReadDataStream
 
         'On remplit manuellement le DataTable
         Dim dataTableTemp As System.Data.DataTable = New System.Data.DataTable()
         ' Fill opens the connection itself and closes it again when done, so no explicit Open is
         ' needed.
-        oleDBDataAWUI211apter.Fill(dataTableTemp)
+        oleDBAdapterTrend.Fill(dataTableTemp)
 
 
         'Remplir cada Série (Eixo) com os valores
@@ -570,7 +570,7 @@ SubFecha:
         'liberar recurso (memória)
         oleDBConnTrend.Dispose()
         oleDBCmdSeriesReadDataStream.Dispose()
-        oleDBDataAWUI211apter.Dispose()
+        oleDBAdapterTrend.Dispose()
         dataTableTemp.Dispose()
 
     End Sub
