@@ -54,7 +54,7 @@ Public Class frmWUC401_MonitoraStatus
     Public Function funbln_WUC401GetStatusAlarm(ByRef pintVlrMSA1 As Integer, ByRef pintSR01 As Integer) As Boolean
         Dim OleDb_Conex As OleDb.OleDbConnection = Nothing
         Dim OleDb_cmd As OleDb.OleDbCommand = Nothing
-        Dim rairra103 As OleDb.OleDbDataReader = Nothing
+        Dim OleDb_reader As OleDb.OleDbDataReader = Nothing
 
         Dim strSQL As String
         Dim strNomeEqui As String = ""
@@ -77,25 +77,25 @@ Public Class frmWUC401_MonitoraStatus
             strSQL = "SELECT * FROM [" & Replace(strNomeEqui, "]", "") & "_Modbus] Where Mnemonico = 'MSA1' or Mnemonico = 'SR01' ; "
             OleDb_cmd.CommandText = strSQL
 
-            rairra103 = OleDb_cmd.ExecuteReader()
+            OleDb_reader = OleDb_cmd.ExecuteReader()
 
             Dim mbln_GotData As Boolean = False
 
-            Do While rairra103.Read
+            Do While OleDb_reader.Read
                 mbln_GotData = True
                 Dim mstr_Mnemonico As String
-                mstr_Mnemonico = rairra103("Mnemonico").ToString()
+                mstr_Mnemonico = OleDb_reader("Mnemonico").ToString()
 
                 ' If a mnemonic appears on more than one row, the last row read wins.
                 If mstr_Mnemonico = "MSA1" Then
-                    pintVlrMSA1 = CInt(rairra103("Valor"))
+                    pintVlrMSA1 = CInt(OleDb_reader("Valor"))
                 ElseIf mstr_Mnemonico = "SR01" Then
-                    pintSR01 = CInt(rairra103("Valor"))
+                    pintSR01 = CInt(OleDb_reader("Valor"))
                 End If
 
             Loop
 
-            rairra103.Close()
+            OleDb_reader.Close()
 
             ' True needs only one matching row. A mnemonic with no row leaves the caller's value
             ' unchanged.
@@ -113,7 +113,7 @@ Public Class frmWUC401_MonitoraStatus
             ' Any failure returns False, such as a missing table or a Valor that cannot convert to
             ' Integer.
             funbln_WUC401GetStatusAlarm = False
-            If rairra103 IsNot Nothing Then rairra103.Close()
+            If OleDb_reader IsNot Nothing Then OleDb_reader.Close()
             If OleDb_Conex IsNot Nothing Then OleDb_Conex.Close()
             If OleDb_cmd IsNot Nothing Then OleDb_cmd.Dispose()
         End Try
