@@ -491,12 +491,12 @@ Public Class frmWUC711Explorer
     ''' <summary>
     ''' Sets Visible on every item of the given menu to pblnControl.
     ''' </summary>
-    Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal MnuWUC711_Animation As Object, ByVal pblnControl As Boolean)
+    Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal pmnuPopUp As Object, ByVal pblnControl As Boolean)
         Dim lintCount As Integer = 0
 
 
-        For lintCount = 0 To (MnuWUC711_Animation.Items.Count - 1)
-            MnuWUC711_Animation.Items(lintCount).Visible = pblnControl
+        For lintCount = 0 To (pmnuPopUp.Items.Count - 1)
+            pmnuPopUp.Items(lintCount).Visible = pblnControl
         Next
 
     End Sub
