@@ -599,11 +599,11 @@ Partial Public Class frmWUC712Explorer
     ''' <summary>
     ''' Sets Visible on every item of the given menu to pblnControl.
     ''' </summary>
-    Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal MnuWUC712_Animation As ContextMenuStrip, ByVal pblnControl As Boolean)
+    Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal pmnuPopUp As ContextMenuStrip, ByVal pblnControl As Boolean)
 
         Dim fintIndex As Integer = 0
-        While fintIndex <= MnuWUC712_Animation.Items.Count - 1
-            MnuWUC712_Animation.Items(fintIndex).Visible = pblnControl
+        While fintIndex <= pmnuPopUp.Items.Count - 1
+            pmnuPopUp.Items(fintIndex).Visible = pblnControl
             fintIndex = fintIndex + 1
         End While
 
