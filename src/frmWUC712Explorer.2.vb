@@ -592,10 +592,10 @@ Public Class frmWUC712Explorer
         End If
     End Sub
 
-    Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal MnuWUC712_Animation As System.Windows.Forms.ContextMenuStrip, ByVal pblnControl As Boolean)
+    Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal pmnuPopUp As System.Windows.Forms.ContextMenuStrip, ByVal pblnControl As Boolean)
         Dim iCnt As Integer = 0
-        For iCnt = 0 To MnuWUC712_Animation.Items.Count - 1
-            MnuWUC712_Animation.Items.Item(iCnt).Visible = pblnControl
+        For iCnt = 0 To pmnuPopUp.Items.Count - 1
+            pmnuPopUp.Items.Item(iCnt).Visible = pblnControl
         Next
     End Sub
 
