@@ -563,7 +563,7 @@ Partial Public Class frmWUI101_Config
     Public Function funblnUpdateTotMonitTOT() As Boolean
 
         Dim sSQL As String = ""
-        Dim sngValue As Double
+        Dim dblValue As Double
         Dim iTipoEqui As Integer = 0
         Dim sNomeEqui As String = ""
         Call Sub_GetIDandNomeEqui(iTipoEqui, sNomeEqui)
@@ -581,24 +581,24 @@ Partial Public Class frmWUI101_Config
 
         Try
             Dim argbytBuffer() As Byte = {intValueL Mod 256, intValueL \ 256, intValueH Mod 256, intValueH \ 256}
-            sngValue = BitConverter.ToInt32(argbytBuffer, 0)
+            dblValue = BitConverter.ToInt32(argbytBuffer, 0)
         Catch Exp As Exception
-            sngValue = 0
+            dblValue = 0
             funblnUpdateTotMonitTOT = False
         End Try
 
         If fintPDecimal = 1 Then
-            sngValue = sngValue / 10
+            dblValue = dblValue / 10
         ElseIf fintPDecimal = 2 Then
-            sngValue = sngValue / 100
+            dblValue = dblValue / 100
         ElseIf fintPDecimal = 3 Then
-            sngValue = sngValue / 1000
+            dblValue = dblValue / 1000
         Else
-            sngValue = sngValue
+            dblValue = dblValue
         End If
 
         ' Shows the scaled total without rounding to fintPDecimal places.
-        Me.txtMonit_Tot_Acum.Text = sngValue
+        Me.txtMonit_Tot_Acum.Text = dblValue
 
         sSQL = "SELECT * FROM [" & sNomeEqui & "_Modbus] WHERE Mnemonico = 'PARCL' ;"
         intValueL = CInt(MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", sSQL, "Mnemonico"))
@@ -609,23 +609,23 @@ Partial Public Class frmWUI101_Config
 
         Try
             Dim argbytBuffer() As Byte = {intValueL Mod 256, intValueL \ 256, intValueH Mod 256, intValueH \ 256}
-            sngValue = BitConverter.ToInt32(argbytBuffer, 0)
+            dblValue = BitConverter.ToInt32(argbytBuffer, 0)
         Catch Exp As Exception
-            sngValue = 0
+            dblValue = 0
             funblnUpdateTotMonitTOT = False
         End Try
 
         If fintPDecimal = 1 Then
-            sngValue = sngValue / 10
+            dblValue = dblValue / 10
         ElseIf fintPDecimal = 2 Then
-            sngValue = sngValue / 100
+            dblValue = dblValue / 100
         ElseIf fintPDecimal = 3 Then
-            sngValue = sngValue / 1000
+            dblValue = dblValue / 1000
         Else
-            sngValue = sngValue
+            dblValue = dblValue
         End If
 
-        Me.txtMonit_Tot_Parcial.Text = sngValue
+        Me.txtMonit_Tot_Parcial.Text = dblValue
 
     End Function
 
