@@ -570,21 +570,21 @@ Partial Public Class frmWMT305_Config
 
 
             Dim strSql As String = ""
-            Dim sngTipoEquacao1 As Single = 0
+            Dim sngTipoEquacao2 As Single = 0
 
             ' A value of -1 selects the first combo entry but loads no coefficients. Any value
             ' outside 0 to 3 leaves the combo unchanged, as on the first channel.
             strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'TEQ2' "
             strSql = strSql & ";"
-            sngTipoEquacao1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
-            If (sngTipoEquacao1 <> -1) Then
-                If sngTipoEquacao1 = 0 Then
+            sngTipoEquacao2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+            If (sngTipoEquacao2 <> -1) Then
+                If sngTipoEquacao2 = 0 Then
                     cmbTipoEqLinear_DEF_RF2.SelectedIndex = 0
-                ElseIf sngTipoEquacao1 = 1 Then
+                ElseIf sngTipoEquacao2 = 1 Then
                     cmbTipoEqLinear_DEF_RF2.SelectedIndex = 1
-                ElseIf sngTipoEquacao1 = 2 Then
+                ElseIf sngTipoEquacao2 = 2 Then
                     cmbTipoEqLinear_DEF_RF2.SelectedIndex = 2
-                ElseIf sngTipoEquacao1 = 3 Then
+                ElseIf sngTipoEquacao2 = 3 Then
                     cmbTipoEqLinear_DEF_RF2.SelectedIndex = 3
                 End If
 
@@ -593,197 +593,195 @@ Partial Public Class frmWMT305_Config
             End If
 
 
-            ' Despite their names, these two variables hold the 2H and 2L rows of the second
-            ' channel.
-            Dim sngCoef_a_1 As Single = 0
-            Dim sngCoef_b_1 As Single = 0
+            Dim sngCoef_a_2 As Single = 0
+            Dim sngCoef_b_2 As Single = 0
 
-            Dim intValorEquat1 As Single = 0
+            Dim intValorEquat2 As Single = 0
 
 
             ' The branches use the same cumulative layout as the first channel. Boxes that a lower
             ' type does not read keep their old text.
-            If sngTipoEquacao1 = 0 Then
+            If sngTipoEquacao2 = 0 Then
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 ' The same byte order applies as on the first channel, with the L row in the low
                 ' word. A row value that is negative or above 65535 throws on the Byte conversion.
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_b_Def_RF2.Text = intValorEquat1
+                txtCoef_b_Def_RF2.Text = intValorEquat2
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_a_Def_RF2.Text = intValorEquat1
+                txtCoef_a_Def_RF2.Text = intValorEquat2
 
-            ElseIf sngTipoEquacao1 = 1 Then
+            ElseIf sngTipoEquacao2 = 1 Then
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_c_Def_RF2.Text = intValorEquat1
+                txtCoef_c_Def_RF2.Text = intValorEquat2
 
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_b_Def_RF2.Text = intValorEquat1
+                txtCoef_b_Def_RF2.Text = intValorEquat2
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_a_Def_RF2.Text = intValorEquat1
+                txtCoef_a_Def_RF2.Text = intValorEquat2
 
-            ElseIf sngTipoEquacao1 = 2 Then
+            ElseIf sngTipoEquacao2 = 2 Then
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COD2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COD2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_d_Def_RF2.Text = intValorEquat1
+                txtCoef_d_Def_RF2.Text = intValorEquat2
 
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_c_Def_RF2.Text = intValorEquat1
+                txtCoef_c_Def_RF2.Text = intValorEquat2
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_b_Def_RF2.Text = intValorEquat1
+                txtCoef_b_Def_RF2.Text = intValorEquat2
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_a_Def_RF2.Text = intValorEquat1
+                txtCoef_a_Def_RF2.Text = intValorEquat2
 
-            ElseIf sngTipoEquacao1 = 3 Then
+            ElseIf sngTipoEquacao2 = 3 Then
 
                 ' Only type 3 fills txtCoef_e_Def_RF2.
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COE2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COE2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_e_Def_RF2.Text = intValorEquat1
+                txtCoef_e_Def_RF2.Text = intValorEquat2
 
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COD2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COD2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_d_Def_RF2.Text = intValorEquat1
+                txtCoef_d_Def_RF2.Text = intValorEquat2
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COC2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_c_Def_RF2.Text = intValorEquat1
+                txtCoef_c_Def_RF2.Text = intValorEquat2
 
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COB2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_b_Def_RF2.Text = intValorEquat1
+                txtCoef_b_Def_RF2.Text = intValorEquat2
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2H' "
                 strSql = strSql & ";"
-                sngCoef_b_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_b_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
                 strSql = "SELECT * FROM [" & strNomeTabelaEquipto & "_Config] WHERE Mnemonico = 'COA2L' "
                 strSql = strSql & ";"
-                sngCoef_a_1 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
+                sngCoef_a_2 = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
 
-                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_1 Mod 256), (sngCoef_a_1 \ 256), (sngCoef_b_1 Mod 256), (sngCoef_b_1 \ 256)}, intValorEquat1)
+                Call FunBln_Convert_4BytesToFloat(New Byte() {(sngCoef_a_2 Mod 256), (sngCoef_a_2 \ 256), (sngCoef_b_2 Mod 256), (sngCoef_b_2 \ 256)}, intValorEquat2)
 
-                txtCoef_a_Def_RF2.Text = intValorEquat1
+                txtCoef_a_Def_RF2.Text = intValorEquat2
             End If
 
             ' This is reached only when every read and conversion above has succeeded. A failure
