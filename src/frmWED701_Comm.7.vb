@@ -246,7 +246,7 @@ Partial Public Class frmWED701_Comm
     ''' <summary>
     ''' A box of the download worker, shown on this screen's thread; the worker waits for its answer. A box
     ''' made on the worker's own thread would make its form and fonts off the screens' thread. A screen closed
-    ''' during the download leaves the box to the worker, as before.
+    ''' during the download leaves the box to the worker.
     ''' </summary>
     Private Function FunMsgBoxTela(ByVal pstrTexto As String, ByVal penmEstilo As MsgBoxStyle, Optional ByVal pstrTitulo As String = Nothing) As MsgBoxResult
         Try
