@@ -460,7 +460,7 @@ Partial Public Class frmWED701_Comm
             ReDim Preserve gAsyncCmmdSend(lngnext)
             gAsyncCmmdSend(lngnext).Buffer = CStr(4)
             gAsyncCmmdSend(lngnext).TimeOut = 1000
-            gAsyncCmmdSend(lngnext).CommandIndex = 604
+            gAsyncCmmdSend(lngnext).CommandIndex = gcstAsyncOLSendCmdIniciarRegra4
 
         Else
 
