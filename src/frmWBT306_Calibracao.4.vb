@@ -118,7 +118,7 @@ Partial Public Class frmWBT306_Calibracao
     Private Sub SubEnviarCalibWBT306(ByVal pintPasso As Integer, ByVal pstrOutrosDados As String, ByVal pintComando As Integer)
         Dim intQtdeDadosEnviadosAux As Long
 
-        If gintOnLineStatus And &H1 Then
+        If gintOnLineStatus And gcstOnlineState Then
             intQtdeDadosEnviadosAux = UBound(gAsyncCmmdSend) + 1
             ReDim Preserve gAsyncCmmdSend(intQtdeDadosEnviadosAux)
             gAsyncCmmdSend(intQtdeDadosEnviadosAux).Buffer = Chr(gbytID) + "@" + Chr(gintSenhaCalibWBT306 \ 256) + Chr(gintSenhaCalibWBT306 Mod 256) + Chr(pintPasso) & pstrOutrosDados
@@ -594,7 +594,7 @@ Partial Public Class frmWBT306_Calibracao
         Dim intQtdeDadosEnviadosAux As Long
         Dim intOffset As Integer
 
-        If gintOnLineStatus And &H1 Then
+        If gintOnLineStatus And gcstOnlineState Then
             If psngValor < 0 Then
                 psngValor = 65536 - psngValor * -1
             End If
@@ -617,7 +617,7 @@ Partial Public Class frmWBT306_Calibracao
         Dim intID As Integer = 0
         Dim strNomeEqui As String = ""
 
-        If gintOnLineStatus And &H1 Then
+        If gintOnLineStatus And gcstOnlineState Then
             Call Sub_GetIDandNomeEqui(intID, strNomeEqui)
             sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", "SELECT * FROM [" & strNomeEqui & "_Modbus] WHERE Mnemonico = '" & pstrMnemonico & "' ;", "Mnemonico")
             If sngValue <> -1 Then
