@@ -331,7 +331,7 @@ Public Class frmWBT306_Explorer
                         End If
                     ElseIf ntAtual.Name = "nGrafico" Then
                         If Not MGE_CheckIsFormOpened("frmWBT306_Chart") Then
-                            If gintOnLineStatus And 1 Then
+                            If gintOnLineStatus And gcstOnlineState Then
                                 gblnShowFormGrafico = True
                             Else
                                 frmWBT306_Chart.Show()
