@@ -315,7 +315,7 @@ Public Class frmWBT301_Explorer
 
                     ElseIf objNode.Name = "nGrafico" Then
                         If MGE_CheckIsFormOpened("frmWBT301_Chart") = False Then
-                            If gintOnLineStatus And 1 Then
+                            If gintOnLineStatus And gcstOnlineState Then
                                 gblnShowFormGrafico = True
                             Else
                                 frmWBT301_Chart.Show()
