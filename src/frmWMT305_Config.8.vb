@@ -1125,7 +1125,7 @@ Partial Public Class frmWMT305_Config
     ' Escreve um registro no equipamento (Modbus função 6 no Offset do mnemônico) pela fila assíncrona; com a função 3,
     ' lê pintValor registros a partir dele (o executor entrega a resposta a Sub_MostraLeituraWMT305).
     Private Sub Sub_EnviaRegistroWMT305(ByVal pstrMnemonico As String, ByVal pintValor As Integer, ByVal pintComando As Integer, Optional ByVal pintFuncao As Integer = 6)
-        If (gintOnLineStatus And 1) = 0 Then Exit Sub
+        If (gintOnLineStatus And gcstOnlineState) = 0 Then Exit Sub
         Dim intIDEqui As Integer = 0
         Dim strNomeEqui As String = ""
         Call Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
