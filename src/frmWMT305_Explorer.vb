@@ -504,7 +504,7 @@ Public Class frmWMT305_Explorer
 
                 ElseIf tNodeAtual.Name = "nGrafico" Then
                     If Not (MGE_CheckIsFormOpened("frmWMT305_Chart")) Then
-                        If (gintOnLineStatus And 1) Then
+                        If (gintOnLineStatus And gcstOnlineState) Then
 
                             gblnShowFormGrafico = True
                             Exit Sub
