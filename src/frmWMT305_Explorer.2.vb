@@ -467,7 +467,7 @@ Public Class frmWMT305_Explorer
 
                     ElseIf noAux.Name = "nGrafico" Then
                         If MGE_CheckIsFormOpened("frmWMT305_Chart") = False Then
-                            If (gintOnLineStatus And 1) <> 0 Then
+                            If (gintOnLineStatus And gcstOnlineState) <> 0 Then
                                 gblnShowFormGrafico = True
                             Else
                                 frmWMT305_Chart.Show()
