@@ -631,7 +631,7 @@ Partial Public Class frmWMT305_Calibracao
     ' defaults 16 and 17 as on the WUC211 screen; serial 3; air set point and frequency 5 and 6).
     Private Sub Sub_FilaComandoCalib(ByVal pintCodigo As Integer, ByVal pstrDados As String, ByVal pintComando As Integer)
         Dim lLen As Long = 0
-        If (gintOnLineStatus And 1) = 0 Then Exit Sub
+        If (gintOnLineStatus And enumCommStatus.IsOnline) = 0 Then Exit Sub
         lLen = UBound(gAsyncCmmdSend) + 1
         ReDim Preserve gAsyncCmmdSend(lLen)
         gAsyncCmmdSend(lLen).Buffer = Chr(gbytID) & "@" & Chr(gintSenhaCalibWMT305 \ 256) & Chr(gintSenhaCalibWMT305 Mod 256) & Chr(pintCodigo) & pstrDados
@@ -751,7 +751,7 @@ Partial Public Class frmWMT305_Calibracao
         Dim lLen As Long = 0
         Dim intID As Integer = 0
         Dim strNomeEqui As String = ""
-        If (gintOnLineStatus And 1) = 0 Then Exit Sub
+        If (gintOnLineStatus And enumCommStatus.IsOnline) = 0 Then Exit Sub
         Call Sub_GetIDandNomeEqui(intID, strNomeEqui)
         Dim intOffset As Integer = MDBFunInt_GetOffsetWMT305(strNomeEqui & "_Modbus", "MINUTE")
         If intOffset < 0 Then Exit Sub
