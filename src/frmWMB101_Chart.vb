@@ -200,19 +200,19 @@ Public Class frmWMB101_Chart
         Try
 
             ' IIf evaluates both arguments. When the paging view is not an
-            ' NDateTimeAxisPagingView, asd is Nothing, the next line throws, and the empty Catch
+            ' NDateTimeAxisPagingView, pagingView is Nothing, the next line throws, and the empty Catch
             ' leaves the pickers unchanged.
-            Dim asd As NDateTimeAxisPagingView = IIf(TypeOf chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView Is NDateTimeAxisPagingView, chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView, Nothing)
+            Dim pagingView As NDateTimeAxisPagingView = IIf(TypeOf chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView Is NDateTimeAxisPagingView, chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView, Nothing)
 
             ' ATUALIZA DATA INICIAL E FINAL
-            Dim Start As Date = asd.Begin
-            dtpDataInicial.Value = asd.Begin
-            dtpTimeInicial.Value = asd.Begin
+            Dim Start As Date = pagingView.Begin
+            dtpDataInicial.Value = pagingView.Begin
+            dtpTimeInicial.Value = pagingView.Begin
             ' The end is Begin plus the view length. Example: Begin 10:31:02 with a 3 minute
             ' length gives 10:34:02.
-            Dim ts2 As New TimeSpan(asd.Length.Ticks)
-            dtpDataFinal.Value = asd.Begin + ts2
-            dtpTimeFinal.Value = asd.Begin + ts2
+            Dim ts2 As New TimeSpan(pagingView.Length.Ticks)
+            dtpDataFinal.Value = pagingView.Begin + ts2
+            dtpTimeFinal.Value = pagingView.Begin + ts2
 
             ' CALCULA AS HORAS
             MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
@@ -253,47 +253,47 @@ Public Class frmWMB101_Chart
             If ts.TotalSeconds <= 0 Then Exit Sub
 
             Dim MovePaging As TimeSpan
-            Dim asd As NDateTimeAxisPagingView
+            Dim pagingView As NDateTimeAxisPagingView
             ' The window ends at the picker end time and reaches back the chosen amount. Example:
             ' Horas set to 2 with an end of 14:00:00 shows 12:00:00 to 14:00:00.
             If optMinutos.Checked Then
                 ' define scroll interval in minutes
                 MovePaging = New TimeSpan(0, Convert.ToInt32(nUDMinutos.Value), 0)
                 'Minutos
-                asd = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDMinutos.Value)), Nevron.NDateTimeUnit.Minute))
-                asd.Enabled = True
+                pagingView = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDMinutos.Value)), Nevron.NDateTimeUnit.Minute))
+                pagingView.Enabled = True
 
             ElseIf optHoras.Checked Then
                 ' define scroll interval in hours
                 MovePaging = New TimeSpan(Convert.ToInt32(nUDHoras.Value), 0, 0)
                 'horas
-                asd = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDHoras.Value)), Nevron.NDateTimeUnit.Hour))
-                asd.Enabled = True
+                pagingView = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDHoras.Value)), Nevron.NDateTimeUnit.Hour))
+                pagingView.Enabled = True
 
 
             Else
                 ' define scroll interval in days
                 MovePaging = New TimeSpan(Convert.ToInt32(nUDDias.Value), 0, 0, 0, 0)
                 ' Days
-                asd = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDDias.Value)), Nevron.NDateTimeUnit.Day))
-                asd.Enabled = True
+                pagingView = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDDias.Value)), Nevron.NDateTimeUnit.Day))
+                pagingView.Enabled = True
             End If
 
-            m_Chart.Axis(StandardAxis.PrimaryX).PagingView = asd
+            m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
 
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
             'Adiciona o scroll
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             ' ATUALIZA DATA INICIAL E FINAL
-            Dim Start As Date = asd.Begin
+            Dim Start As Date = pagingView.Begin
             ' These assignments raise the pickers' ValueChanged handlers, which rebuild the view
             ' from the pickers unless fblnControlChart or fblnCameFromScroll is set.
-            dtpDataInicial.Value = asd.Begin
-            dtpTimeInicial.Value = asd.Begin
-            Dim ts2 As New TimeSpan(asd.Length.Ticks)
-            dtpDataFinal.Value = asd.Begin + ts2
-            dtpTimeFinal.Value = asd.Begin + ts2
+            dtpDataInicial.Value = pagingView.Begin
+            dtpTimeInicial.Value = pagingView.Begin
+            Dim ts2 As New TimeSpan(pagingView.Length.Ticks)
+            dtpDataFinal.Value = pagingView.Begin + ts2
+            dtpTimeFinal.Value = pagingView.Begin + ts2
 
             ' CALCULA AS HORAS
             MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")
@@ -325,7 +325,7 @@ Public Class frmWMB101_Chart
             Inicial = New Date(dtpDataInicial.Value.Year, dtpDataInicial.Value.Month, dtpDataInicial.Value.Day, dtpTimeInicial.Value.Hour, dtpTimeInicial.Value.Minute, dtpTimeInicial.Value.Second)
 
             ts = Final - Inicial
-            Dim asd As NDateTimeAxisPagingView = Nothing
+            Dim pagingView As NDateTimeAxisPagingView = Nothing
             ' A reversed range is rejected with a message, and an empty one is ignored. Otherwise
             ' the span uses the largest whole unit and cuts off the rest. Example: 08:00 to 11:40
             ' gives a 3 hour view from 08:00 to 11:00. Under one minute the view is its seconds.
@@ -336,23 +336,23 @@ Public Class frmWMB101_Chart
                 Exit Sub
             ElseIf ts.Days > 0 Then
 
-                asd = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Days), Nevron.NDateTimeUnit.Day))
-                asd.Enabled = True
+                pagingView = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Days), Nevron.NDateTimeUnit.Day))
+                pagingView.Enabled = True
             ElseIf ts.Hours > 0 Then
 
-                asd = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Hours), Nevron.NDateTimeUnit.Hour))
-                asd.Enabled = True
+                pagingView = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Hours), Nevron.NDateTimeUnit.Hour))
+                pagingView.Enabled = True
             ElseIf ts.Minutes > 0 Then
 
-                asd = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Minutes), Nevron.NDateTimeUnit.Minute))
-                asd.Enabled = True
+                pagingView = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Minutes), Nevron.NDateTimeUnit.Minute))
+                pagingView.Enabled = True
             Else
 
-                asd = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Seconds), Nevron.NDateTimeUnit.Second))
-                asd.Enabled = True
+                pagingView = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Seconds), Nevron.NDateTimeUnit.Second))
+                pagingView.Enabled = True
             End If
 
-            chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = asd
+            chartControl.Charts(0).Axis(StandardAxis.PrimaryX).PagingView = pagingView
 
 
             chartControl.Charts(0).Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
@@ -453,30 +453,30 @@ Public Class frmWMB101_Chart
             ts = Final - Inicial
 
             Dim MovePaging As TimeSpan
-            Dim asd As NDateTimeAxisPagingView
+            Dim pagingView As NDateTimeAxisPagingView
             ' The view always ends at the newest sample and reaches back the chosen amount.
             ' Example: Minutos set to 3 with a last sample at 10:34:02 shows 10:31:02 to 10:34:02.
             If optMinutos.Checked Then
                 ' define scroll interval in minutes
                 MovePaging = New TimeSpan(0, Convert.ToInt32(nUDMinutos.Value), 0)
                 'Minutos
-                asd = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDMinutos.Value)), Nevron.NDateTimeUnit.Minute))
+                pagingView = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDMinutos.Value)), Nevron.NDateTimeUnit.Minute))
 
             ElseIf optHoras.Checked Then
                 ' define scroll interval in hours
                 MovePaging = New TimeSpan(Convert.ToInt32(nUDHoras.Value), 0, 0)
                 'horas
-                asd = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDHoras.Value)), Nevron.NDateTimeUnit.Hour))
+                pagingView = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDHoras.Value)), Nevron.NDateTimeUnit.Hour))
 
             Else
                 ' define scroll interval in days
                 MovePaging = New TimeSpan(Convert.ToInt32(nUDDias.Value), 0, 0, 0, 0)
                 ' Days
-                asd = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDDias.Value)), Nevron.NDateTimeUnit.Day))
+                pagingView = New NDateTimeAxisPagingView(Final - MovePaging, New NDateTimeSpan(Convert.ToInt32(Fix(nUDDias.Value)), Nevron.NDateTimeUnit.Day))
             End If
-            asd.Enabled = True
+            pagingView.Enabled = True
 
-            m_Chart.Axis(StandardAxis.PrimaryX).PagingView = asd
+            m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
 
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = True
 
@@ -856,37 +856,37 @@ Erro:
             ts = Final - Inicial
 
             Dim MovePaging As TimeSpan
-            Dim asd As NDateTimeAxisPagingView = Nothing
+            Dim pagingView As NDateTimeAxisPagingView = Nothing
             ' The first view starts at the oldest sample and spans the whole range in its largest
             ' whole unit, with the remainder cut off. The scroll step is one twentieth of that
             ' span. Examples: 3 days gives a 3 day view and a 3 hour step (72/20 = 3.6, cut to 3);
             ' 5 hours gives a 15 minute step; 7 minutes gives a 21 second step. A range under one
-            ' minute matches no branch and leaves asd as Nothing.
+            ' minute matches no branch and leaves pagingView as Nothing.
             If ts.Days > 0 Then
                 MovePaging = New TimeSpan(0, ts.Days, 0)
                 'dias
-                asd = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Days), Nevron.NDateTimeUnit.Day))
-                asd.SmallChange = New NDateTimeSpan(CLng(Fix((ts.Days * 24) / 20)), Nevron.NDateTimeUnit.Hour)
-                asd.Enabled = True
-                asd.AutoSmallChange = True
+                pagingView = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Days), Nevron.NDateTimeUnit.Day))
+                pagingView.SmallChange = New NDateTimeSpan(CLng(Fix((ts.Days * 24) / 20)), Nevron.NDateTimeUnit.Hour)
+                pagingView.Enabled = True
+                pagingView.AutoSmallChange = True
             ElseIf ts.Hours > 0 Then
                 MovePaging = New TimeSpan(0, ts.Hours, 0)
                 'horas
-                asd = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Hours), Nevron.NDateTimeUnit.Hour))
-                asd.SmallChange = New NDateTimeSpan(CLng(Fix((ts.Hours * 60) / 20)), Nevron.NDateTimeUnit.Minute)
-                asd.Enabled = True
-                asd.AutoSmallChange = True
+                pagingView = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Hours), Nevron.NDateTimeUnit.Hour))
+                pagingView.SmallChange = New NDateTimeSpan(CLng(Fix((ts.Hours * 60) / 20)), Nevron.NDateTimeUnit.Minute)
+                pagingView.Enabled = True
+                pagingView.AutoSmallChange = True
             ElseIf ts.Minutes > 0 Then
                 MovePaging = New TimeSpan(0, ts.Minutes, 0)
                 'minutos
-                asd = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Minutes), Nevron.NDateTimeUnit.Minute))
-                asd.SmallChange = New NDateTimeSpan(CLng(Fix((ts.Minutes * 60) / 20)), Nevron.NDateTimeUnit.Second)
-                asd.Enabled = True
-                asd.AutoSmallChange = True
+                pagingView = New NDateTimeAxisPagingView(Inicial, New NDateTimeSpan(Fix(ts.Minutes), Nevron.NDateTimeUnit.Minute))
+                pagingView.SmallChange = New NDateTimeSpan(CLng(Fix((ts.Minutes * 60) / 20)), Nevron.NDateTimeUnit.Second)
+                pagingView.Enabled = True
+                pagingView.AutoSmallChange = True
             End If
 
             'ativa o scroll 
-            m_Chart.Axis(StandardAxis.PrimaryX).PagingView = asd
+            m_Chart.Axis(StandardAxis.PrimaryX).PagingView = pagingView
             'mostra a barra de rolagem do eixo X
             m_Chart.Axis(StandardAxis.PrimaryX).ScrollBar.Visible = True
             'mostra o botão de reset do scroll
