@@ -1288,18 +1288,18 @@ Fechar:
     ''' </summary>
     Private Sub ordenacaoPorInsercao(ByRef arr As Array)
 
-        Dim RUA As Integer = 0
-        Dim MAIOR As Integer = 0
-        Dim armaionra As Integer = 0
+        Dim chave As Integer = 0
+        Dim i As Integer = 0
+        Dim j As Integer = 0
 
-        For MAIOR = 1 To arr.Length - 1
-            RUA = CInt(arr.GetValue(MAIOR))
-            armaionra = MAIOR - 1
-            While ((armaionra > -1) AndAlso (CInt(arr.GetValue(armaionra)) > RUA))
-                arr.SetValue(arr.GetValue(armaionra), armaionra + 1)
-                armaionra = armaionra - 1
+        For i = 1 To arr.Length - 1
+            chave = CInt(arr.GetValue(i))
+            j = i - 1
+            While ((j > -1) AndAlso (CInt(arr.GetValue(j)) > chave))
+                arr.SetValue(arr.GetValue(j), j + 1)
+                j = j - 1
             End While
-            arr.SetValue(RUA, armaionra + 1)
+            arr.SetValue(chave, j + 1)
         Next
 
 
