@@ -23,7 +23,7 @@ Partial Public Class frmWBT306_Calibracao
             Dim nomeEquipamento As String = ""
             Dim Sql As String = ""
             Dim gTbAligné1 As DAO.Recordset
-            Dim algumacoisa As Integer = 0
+            Dim intValorDA2 As Integer = 0
 
             Sub_GetIDandNomeEqui(id, nomeEquipamento)
 
@@ -39,7 +39,7 @@ Partial Public Class frmWBT306_Calibracao
                 If Not .EOF Then
                     gslSkOffS = .Fields("Offset").Value
                     ' The value shown in txt_DA2 is the Valor field of the table row.
-                    algumacoisa = .Fields("Valor").Value
+                    intValorDA2 = .Fields("Valor").Value
                 Else
                     MsgBox(GetStrings(233 + gintLanguage), MsgBoxStyle.Exclamation)
                     .Close()
@@ -49,7 +49,7 @@ Partial Public Class frmWBT306_Calibracao
 
             gTbAligné1.Close()
 
-            txt_DA2.Text = algumacoisa
+            txt_DA2.Text = intValorDA2
         End If
     End Sub
 
