@@ -86,11 +86,11 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
-    ''' The model opened as File > New leaves it (FamaApoio.AbreModelo), with the menus that frmSelecEquip
+    ''' The model opened as File > New leaves it (ApoioModelo.AbreModelo), with the menus that frmSelecEquip
     ''' enables.
     ''' </summary>
     Private Shared Sub AbreModelo(ByVal pintId As Integer, ByVal pstrNome As String, ByVal pintVersao As Integer)
-        FamaApoio.AbreModelo(pintId, pstrNome, pintVersao)
+        ApoioModelo.AbreModelo(pintId, pstrNome, pintVersao)
         Forms.frmMain.Sub_EnableMenusStart(True)
         gobjFileStatus.FileOpened = True
     End Sub
@@ -143,9 +143,9 @@ Public Class SharedScreensTests
         End Try
         Assert.Equal(2, CInt(Mod_Comm.gbytTipoConexao))
         Assert.Equal("127.0.0.1", Mod_General.gstrENIP)
-        Assert.Equal(5, CInt(Mod_Comm.gbytID))
-        Assert.Equal(1500, CInt(Mod_Comm.glngTimeOutUser))
-        Assert.Equal(2, CInt(Mod_Comm.gbytNumRetrans))
+        Assert.Equal(5, Mod_Comm.gbytID)
+        Assert.Equal(1500, Mod_Comm.glngTimeOutUser)
+        Assert.Equal(2, Mod_Comm.gbytNumRetrans)
     End Sub
 
     ''' <summary>
@@ -199,7 +199,7 @@ Public Class SharedScreensTests
     <Fact>
     Public Sub Online_ScanDownloadThenUpload()
         AbreModelo(24, "WUC211", 1)
-        FamaApoio.DefineValor("WUC211_Config", "ENGHI", 750)
+        ApoioModelo.DefineValor("WUC211_Config", "ENGHI", 750)
         gobjFileStatus.FileOpened = True
         gobjFileStatus.FileSaved = True
         gobjFileStatus.Modified = False
@@ -226,13 +226,13 @@ Public Class SharedScreensTests
 
                 VaiOffline()
                 Fecha("frmWUC211_Explorer", "frmWUC211_Config")
-                FamaApoio.DefineValor("WUC211_Config", "ENGHI", 0)
+                ApoioModelo.DefineValor("WUC211_Config", "ENGHI", 0)
                 objTela.Show()
                 objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
                 Dim lstCaixas As List(Of String) = Responde(Sub() objTela.cmdUpl.PerformClick(), DialogResult.No)
                 Assert.True(lstCaixas.Count = 1, String.Join(" | ", lstCaixas))
                 Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWUC211_Explorer"))
-                Assert.Equal(750.0!, FamaApoio.Valor("WUC211_Config", "ENGHI"))
+                Assert.Equal(750.0!, ApoioModelo.Valor("WUC211_Config", "ENGHI"))
                 Assert.True(gobjFileStatus.FileOpened)
                 Assert.False(gobjFileStatus.FileSaved)
             Finally
@@ -391,7 +391,7 @@ Public Class SharedScreensTests
             Fecha("frmPreferencia")
         End Try
         Assert.True(Mod_General.gblnGeraArqCaliDM)
-        Assert.Equal(50, CInt(Mod_WED701.gintAjusteTCPWED701))
+        Assert.Equal(50, Mod_WED701.gintAjusteTCPWED701)
     End Sub
 
     ''' <summary>
@@ -450,7 +450,7 @@ Public Class SharedScreensTests
             Assert.Equal("3", CStr(objTela.dgridHistorico.Rows(0).Cells(3).Value))
             objTela.dgridHistorico.CurrentCell = objTela.dgridHistorico.Rows(0).Cells(0)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdOk.PerformClick()))
-            Assert.Equal(1, CInt(Mod_General.gstructDadosTrend.sintHistoricoSequencia))
+            Assert.Equal(1, Mod_General.gstructDadosTrend.sintHistoricoSequencia)
             Assert.Equal(strArquivo, Forms.frmWUC211_Chart.Text)
         Finally
             Fecha("frmHistorico", "frmWUC211_Chart")
@@ -636,7 +636,7 @@ Public Class SharedScreensTests
                 objTela.cmdCyclic.PerformClick()
                 Espera(Function() CStr(objTela.DataGridView1.Rows(0).Cells("colValor").Value) = "7")
                 objTela.cmdCyclic.PerformClick()
-                Assert.Equal(0, Mod_Comm.gintOnLineStatus And 2)
+                Assert.Equal(0, Mod_Comm.gintOnLineStatus And Mod_Comm.gcstOLMonitoringState)
 
                 Assert.Single(Responde(Sub() objTela.cmbExportToExcel.PerformClick(), DialogResult.None, strPlanilha))
             Finally
@@ -758,7 +758,7 @@ Public Class SharedScreensTests
                 Espera(Function() Aceso(objTela.VbWidgetAl1C1) And Aceso(objTela.VbWidgetAl1C3))
                 Assert.False(Aceso(objTela.VbWidgetAl1C2))
                 objTela.cmdLeitura.PerformClick()
-                Assert.Equal(0, Mod_Comm.gintOnLineStatus And 32)
+                Assert.Equal(0, Mod_Comm.gintOnLineStatus And Mod_Comm.gcstOLUpdateStatusAlarm)
 
                 objTela.cmdResetRele1.PerformClick()
                 Espera(Function() objDevice.Registro().Contains("RX 00 00 00 00 00 06 01 06 00 F2 00 01"))
@@ -932,7 +932,7 @@ Public Class SharedScreensTests
                 Espera(Function() objGauge.NeedleList.Item(0).Value = 37)
                 CliqueDireito(objArvore, objAnimacao.Nodes(0))
                 objExplorer.mnuParar.PerformClick()
-                Assert.Equal(0, Mod_Comm.gintOnLineStatus And &H200)
+                Assert.Equal(0, Mod_Comm.gintOnLineStatus And Mod_Comm.gcstOLAnimation)
 
                 CliqueDireito(objArvore, objAnimacao.Nodes(0))
                 objExplorer.MnuDeletar.PerformClick()
@@ -1023,7 +1023,7 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
-    ''' User screens of the WTC211 and the WCC201 (issue 28): Animação > Novo, named in frmScreenPropriedade,
+    ''' User screens of the WTC211 and the WCC201: Animação > Novo, named in frmScreenPropriedade,
     ''' gives the new screen its node in the Explorer's tree; then deleted.
     ''' </summary>
     <Fact>
@@ -1080,7 +1080,7 @@ Public Class SharedScreensTests
     ''' </summary>
     <Fact>
     Public Sub VBChart_HistoryFileUserScaleAndZoomOut()
-        ' (The WUI211 editor's channel tabs show string-table boxes; they are not this job's.)
+        ' (The WUI211 editor's channel tabs show string-table boxes; they are not what this test checks.)
         NovoArquivo("WUI211/V1")
         Fecha("frmConfigWUI211")
         Dim strArquivo As String = Path.Combine(NovaPasta(), "trend.his")
@@ -1098,11 +1098,11 @@ Public Class SharedScreensTests
             objEscala.ndVMaxX.Value = 80
             objEscala.ndVMinX.Value = -10
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objEscala.cmdOk.PerformClick()))
-            Assert.Equal(1, CInt(Mod_General.gstrucChart.TipoEscala))
+            Assert.Equal(1, Mod_General.gstrucChart.TipoEscala)
             Assert.Equal(80.0, CDbl(Mod_General.gstrucChart.EsUsVMaxY))
             Assert.Equal(-10.0, CDbl(Mod_General.gstrucChart.EsUsVMinY))
             objTela.cmdZoomOut.PerformClick()
-            Assert.Equal(0, CInt(Mod_General.gstrucChart.TipoEscala))
+            Assert.Equal(0, Mod_General.gstrucChart.TipoEscala)
         Finally
             Fecha("frmEscalaUsuarioTrend", "frmVBChart")
         End Try
@@ -1123,7 +1123,7 @@ Public Class SharedScreensTests
             Dim objEscala As frmEscalaUsuarioTrend = Forms.frmEscalaUsuarioTrend
             objEscala.txtQtdPontos.Text = "99999999999"
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objEscala.cmdOk.PerformClick()))
-            Assert.Equal(60, CInt(Mod_General.gstrucChart.PontosJanela))
+            Assert.Equal(60, Mod_General.gstrucChart.PontosJanela)
             Assert.False(objEscala.Visible)
         Finally
             Fecha("frmEscalaUsuarioTrend", "frmVBChart")
@@ -1212,7 +1212,7 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
-    ''' A sequence of pnPontos points recorded in a history file, as a chart's recording writes it.
+    ''' A sequence of pintPontos points recorded in a history file, as a chart's recording writes it.
     ''' </summary>
     Private Shared Sub GravaSequencia(ByVal pstrArquivo As String, ByVal pstrNome As String, ByVal pintId As Integer, ByVal pintSequencia As Integer, ByVal pintPontos As Integer)
         Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(pstrArquivo)

@@ -73,7 +73,7 @@ Public Class WMP511Tests
             Escreve(2, 450)
             Escreve(3, &H100)
             Escreve(5, 1)
-            Mod_Comm.gintOnLineStatus = 1 Or 16
+            Mod_Comm.gintOnLineStatus = Mod_Comm.gcstOnlineState Or Mod_Comm.gcstOLUpdateFormConfig
             Dim objWorker As System.ComponentModel.BackgroundWorker = Garravel.My.MyProject.Forms.frmMain.bgwThread_Comm_03_WMP511
             Dim blnFim As Boolean = False
             Dim objFim As System.ComponentModel.RunWorkerCompletedEventHandler = Sub() blnFim = True
@@ -136,7 +136,7 @@ Public Class WMP511Tests
                 objMain.sub_GoOffline()
                 EsperaAte(Function() Not (objMain.tmrOnLineComm.Enabled Or objMain.bgwThread_Comm_03.IsBusy Or objMain.bgwThread_Comm_03_WMP511.IsBusy), 10)
                 ReDim Mod_Comm.gAsyncCmmdSend(0)
-                FamaApoio.FechaTelas()
+                ApoioModelo.FechaTelas()
             End Try
         End Using
     End Sub
@@ -228,7 +228,7 @@ Public Class WMP511Tests
         objTela.tabWMP511Config.SelectedTab = objTela.tabCalibracao
         objTela.txtSenha.Text = "70000"
         Assert.Null(Record.Exception(Sub() objTela.cmdConfSenha.PerformClick()))
-        Assert.Equal(7, UltimoComando().CommandIndex)
+        Assert.Equal(Mod_Comm.gcstAsyncOLSendSenhaCalibWMP511, UltimoComando().CommandIndex)
         ReDim Mod_Comm.gAsyncCmmdSend(0)
         Mod_Comm.gintOnLineStatus = 0
         objTela.Close()
@@ -389,14 +389,14 @@ Public Class WMP511Tests
         objMouse("OnMouseDown", intLargura \ 3, intAltura \ 3)
         objMouse("OnMouseMove", intLargura \ 2, intAltura \ 2)
         objMouse("OnMouseUp", intLargura \ 2, intAltura \ 2)
-        Assert.Equal(1, CInt(Mod_General.gstrucChart.TipoEscala))
+        Assert.Equal(1, Mod_General.gstrucChart.TipoEscala)
         Assert.InRange(CDbl(Mod_General.gstrucChart.EsUsVMinY), 5.0, 100.0)
         Assert.InRange(CDbl(Mod_General.gstrucChart.EsUsVMaxY), CDbl(Mod_General.gstrucChart.EsUsVMinY) + 0.01, 100.0)
         Assert.Equal(CDbl(Mod_General.gstrucChart.EsUsVMaxY), objTela.VbChartWin1.Chart.Grid.AxisY.GetActiveMaxValue(), 2)
 
         Assert.Empty(RodaEvento(objTela, "cmdZoomOut_Click"))
-        Assert.Equal(0, CInt(Mod_General.gstrucChart.TipoEscala))
-        Assert.Equal(60, CInt(Mod_General.gstrucChart.PontosJanela))
+        Assert.Equal(0, Mod_General.gstrucChart.TipoEscala)
+        Assert.Equal(60, Mod_General.gstrucChart.PontosJanela)
 
         Assert.Empty(RodaEvento(objTela, "cmdStop_Click"))
         Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False

@@ -11,7 +11,7 @@ Imports Xunit
 Imports Garravel
 
 ''' <summary>
-''' WMT305/WMT306: the database side of the configuration jobs (Mod_WMT305), on SQLite files made
+''' WMT305/WMT306: the database side of the configuration (Mod_WMT305), on SQLite files made
 ''' through the program's DAO stand-in.
 ''' </summary>
 Public Class WMT305Tests
@@ -44,10 +44,10 @@ Public Class WMT305Tests
         ' V1: uma frequência por curva; ALIN bit 2 = RF1 em defasagem, bit 3 = RF2 em defasagem.
         CriaTabela(db, "V1", "FRE1", 400, "FRE2", 500, "ALIN", 4 + 1)
         CriaTabela(db, "V2", "FRE1_DEF", 0, "FRE1_ATEN", 0, "FRE2_DEF", 0, "FRE2_ATEN", 0)
-        Dim f1, f2, t1, t2 As Integer
-        Assert.True(Mod_WMT305.Mod_Funbool_Get_FREQ1_FREQ2(db, "V1", f1, f2))
-        Assert.True(Mod_WMT305.Mod_Funbool_GetTipoCurvaATENorDEF(db, "V1", t1, t2))
-        Assert.Equal(-1, Mod_WMT305.MDBFunInt_Atualiza_FREQV2_WMT305(db, "V2", f1, f2, t1, t2))
+        Dim intFreq1, intFreq2, intTipoCurva1, intTipoCurva2 As Integer
+        Assert.True(Mod_WMT305.Mod_Funbool_Get_FREQ1_FREQ2(db, "V1", intFreq1, intFreq2))
+        Assert.True(Mod_WMT305.Mod_Funbool_GetTipoCurvaATENorDEF(db, "V1", intTipoCurva1, intTipoCurva2))
+        Assert.Equal(-1, Mod_WMT305.MDBFunInt_Atualiza_FREQV2_WMT305(db, "V2", intFreq1, intFreq2, intTipoCurva1, intTipoCurva2))
         Assert.Equal(400.0F, Valor(db, "V2", "FRE1_DEF"))
         Assert.Equal(0.0F, Valor(db, "V2", "FRE1_ATEN"))
         Assert.Equal(500.0F, Valor(db, "V2", "FRE2_ATEN"))
@@ -55,15 +55,15 @@ Public Class WMT305Tests
 
         ' V2 para V1: RF1 em atenuação, RF2 em defasagem.
         CriaTabela(db, "V2b", "FRE1_DEF", 410, "FRE1_ATEN", 420, "FRE2_DEF", 430, "FRE2_ATEN", 440, "ALIN", 8)
-        Dim g1, g2, g1c, g2c As Integer
-        Assert.True(Mod_WMT305.Mod_Funbool_Get_ALL_FREQ_V2(db, "V2b", g1, g2, g1c, g2c))
-        Assert.True(Mod_WMT305.Mod_Funbool_GetTipoCurvaATENorDEF(db, "V2b", t1, t2))
-        Assert.Equal(-1, Mod_WMT305.MDBFunInt_Atualiza_FREQV1_WMT305(db, "V1", g1, g2, g1c, g2c, t1, t2))
+        Dim intFreqDef1, intFreqDef2, intFreqAten1, intFreqAten2 As Integer
+        Assert.True(Mod_WMT305.Mod_Funbool_Get_ALL_FREQ_V2(db, "V2b", intFreqDef1, intFreqDef2, intFreqAten1, intFreqAten2))
+        Assert.True(Mod_WMT305.Mod_Funbool_GetTipoCurvaATENorDEF(db, "V2b", intTipoCurva1, intTipoCurva2))
+        Assert.Equal(-1, Mod_WMT305.MDBFunInt_Atualiza_FREQV1_WMT305(db, "V1", intFreqDef1, intFreqDef2, intFreqAten1, intFreqAten2, intTipoCurva1, intTipoCurva2))
         Assert.Equal(420.0F, Valor(db, "V1", "FRE1"))
         Assert.Equal(430.0F, Valor(db, "V1", "FRE2"))
 
         ' Uma tabela sem as frequências da versão não é convertida.
-        Assert.False(Mod_WMT305.Mod_Funbool_Get_ALL_FREQ_V2(db, "V1", g1, g2, g1c, g2c))
+        Assert.False(Mod_WMT305.Mod_Funbool_Get_ALL_FREQ_V2(db, "V1", intFreqDef1, intFreqDef2, intFreqAten1, intFreqAten2))
         db.Close()
     End Sub
 
@@ -412,8 +412,8 @@ Public Class WMT305TelasTests
             rs.Close()
             dbLog.Close()
 
-            ' A ºBrix typed in the second row goes to that row's record, not the first's (issue 28), and
-            ' to BRIX, which the sample temperature typed after it leaves as it is (issue 31).
+            ' A ºBrix typed in the second row goes to that row's record, not the first's, and
+            ' to BRIX, which the sample temperature typed after it leaves as it is.
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
                                                        Clica(objTela.cmbLog)
                                                        objTela.dgLog.Rows(1).Cells("colBrix").Value = 28
@@ -543,11 +543,11 @@ Public Class WMT305TelasTests
             Assert.Equal("100/10 300/30 200/20 0/0", Pontos(dgvGrade, 4))
 
             dgvGrade.CurrentCell = dgvGrade.Rows(1).Cells(1)
-            Assert.Single(FamdApoio.RespondeCaixas(Sub() Clica(objTela.cmdAddLineDownDEF_RF1), "Yes"))
+            Assert.Single(ApoioTela.RespondeCaixas(Sub() Clica(objTela.cmdAddLineDownDEF_RF1), "Yes"))
             Assert.Equal("100/10 0/0 300/30 200/20 0/0", Pontos(dgvGrade, 5))
             ' The live reading, as the online polling leaves it in WMT305_Modbus.
             DefineValor("WMT305_Modbus", "DEFA", 250)
-            Assert.Single(FamdApoio.RespondeCaixas(Sub() Clica(objTela.cmdAddValorDEF_RF1), "Yes"))
+            Assert.Single(ApoioTela.RespondeCaixas(Sub() Clica(objTela.cmdAddValorDEF_RF1), "Yes"))
             dgvGrade.Rows(1).Cells(2).Value = 25
             Assert.Equal("100/10 250/25 300/30 200/20 0/0", Pontos(dgvGrade, 5))
 
@@ -556,7 +556,7 @@ Public Class WMT305TelasTests
             dgvGrade.CurrentCell = dgvGrade.Rows(0).Cells(1)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdDEF_MoveDownLine_RF1)))
             Assert.Equal("250/25 300/30 200/20 100/10 0/0", Pontos(dgvGrade, 5))
-            Assert.Single(FamdApoio.RespondeCaixas(Sub() Clica(objTela.cmdDelLineDEF_RF1), "Yes"))
+            Assert.Single(ApoioTela.RespondeCaixas(Sub() Clica(objTela.cmdDelLineDEF_RF1), "Yes"))
             Assert.Equal("250/25 200/20 100/10 0/0", Pontos(dgvGrade, 4))
 
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.MnuOrdenarCrescenteLINO_XS.PerformClick()))

@@ -12,7 +12,7 @@ Imports Garravel
 ''' Shared by the WUC211, WTC211 and WCC201 tests: the model opened as frmSelecEquip leaves it, the
 ''' values of its tables and a test device on the network link.
 ''' </summary>
-Friend Module FamaApoio
+Friend Module ApoioModelo
 
     ''' <summary>
     ''' frmMain up (its Load makes DB_Inst_N with Trab.mdb from the shipped databases), the screens
@@ -43,8 +43,7 @@ Friend Module FamaApoio
     End Sub
 
     ''' <summary>
-    ''' The program's working database, opened again from DB_Inst_N where a test of another part
-    ''' closed it.
+    ''' The program's working database, opened again from DB_Inst_N where another test closed it.
     ''' </summary>
     Private Function Aberto(ByVal objBanco As DAO.Database, ByVal pstrArquivo As String) As DAO.Database
         Try

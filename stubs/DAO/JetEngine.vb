@@ -2,8 +2,7 @@
 ' here): an Access database of the program is an SQLite file under the name the code gives it, reached through
 ' Mono.Data.Sqlite. This module holds what DAO (stubs/DAO) and OleDb (stubs/OleDb) share: opening the file,
 ' running the code's Jet SQL as SQLite runs it (translated only where SQLite differs), and carrying values
-' between Access column types and SQLite storage (conventions: .work/notes/db-conventions.md in the session,
-' README "Databases").
+' between Access column types and SQLite storage (conventions: README "Databases").
 Option Strict On
 Option Explicit On
 
@@ -200,10 +199,10 @@ Namespace Global.DAO
             Dim affinity As Integer = Convert.ToInt32(mAffinity.GetValue(mGetSqliteType.Invoke(r, New Object() {i})))
             Dim raw As Object
             Select Case affinity
-                Case 1 : raw = r.GetInt64(i)
-                Case 2 : raw = r.GetDouble(i)
-                Case 3 : raw = r.GetString(i)
-                Case 5 : Return DBNull.Value
+                Case TypeAffinity.Int64 : raw = r.GetInt64(i)
+                Case TypeAffinity.Double : raw = r.GetDouble(i)
+                Case TypeAffinity.Text : raw = r.GetString(i)
+                Case TypeAffinity.Null : Return DBNull.Value
                 Case Else : raw = r.GetValue(i)
             End Select
             Return FromStorage(raw, type)
@@ -464,7 +463,7 @@ Namespace Global.DAO
             Return JetError(3075, msg & " (" & sql & ")")
         End Function
 
-        ''' <summary>Runs a query to its end. With keyTable, rowid comes first in each row (dropped from the
+        ''' <summary>Runs a query to its end. With withRowId, rowid comes first in each row (dropped from the
         ''' columns) so that the rows can be written back.</summary>
         Friend Function RunQuery(ByVal conn As SqliteConnection, ByVal sql As String, ByVal values As IDictionary(Of String, Object), Optional ByVal withRowId As Boolean = False) As JetResult
             Dim res As New JetResult()
