@@ -219,7 +219,7 @@ Public Class WCC201Tests
                 objTela.Show()
                 Mod_General.gintSenhaCalibWUC211 = 0
                 Mod_Comm.gintOnLineStatus = 1
-                objTela.txtUsuario.Text = "fama"
+                objTela.txtUsuario.Text = "operador"
                 objTela.txtSenha.Text = "1234"
                 objTela.btnLogin.PerformClick()
                 Assert.Equal(Mod_Comm.gcstAsyncOLSendSenhaCalibWCC201, UltimoComando().CommandIndex)

@@ -629,7 +629,7 @@ Public Class WMT305TelasTests
                 Try
                     Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
                     Mod_Comm.gintOnLineStatus = 1
-                    objTela.txtUsuario.Text = "fama"
+                    objTela.txtUsuario.Text = "operador"
                     objTela.txtSenha.Text = "1234"
                     Clica(objTela.btnLogin)
                     Assert.Equal(Mod_Comm.gcstAsyncOLSendSenhaCalibWMT305, UltimoComando().CommandIndex)
@@ -661,7 +661,7 @@ Public Class WMT305TelasTests
     ''' </summary>
     Private Shared Sub NaCalibracao(ByVal pintNivel As Integer, ByVal objRotina As Action(Of frmWMT305_Calibracao))
         Dim objUsers As DAO.Database = NovoOperador()
-        objUsers.Execute("UPDATE Cadastros SET [Level] = " & pintNivel & " WHERE Nome = 'Fama'")
+        objUsers.Execute("UPDATE Cadastros SET [Level] = " & pintNivel & " WHERE Nome = 'Operador'")
         Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
         Dim blnTimer As Boolean = objMain.tmrOnLineComm.Enabled
         Try
@@ -672,7 +672,7 @@ Public Class WMT305TelasTests
                                                    End Sub))
             Dim objTela As frmWMT305_Calibracao = Garravel.My.MyProject.Forms.frmWMT305_Calibracao
             Assert.True(objTela.Visible)
-            objTela.txtUsuario.Text = "fama"
+            objTela.txtUsuario.Text = "operador"
             objTela.txtSenha.Text = "1234"
             Clica(objTela.btnLogin)
             ExecutaUltimo()

@@ -188,7 +188,7 @@ Public Class WTC211Tests
                 Dim objTela As frmWTC211_Calibracao = Garravel.My.MyProject.Forms.frmWTC211_Calibracao
                 objTela.Show()
                 Mod_Comm.gintOnLineStatus = 1
-                objTela.txtUsuario.Text = "fama"
+                objTela.txtUsuario.Text = "operador"
                 objTela.txtSenha.Text = "1234"
                 objTela.btnLogin.PerformClick()
                 Assert.Equal(Mod_Comm.gcstAsyncOLSendSenhaCalibWTC211, UltimoComando().CommandIndex)

@@ -164,13 +164,13 @@ Friend Module ApoioModelo
     Friend Function NovoOperador() As DAO.Database
         Dim strUsers As String = Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb")
         Dim objUsers As DAO.Database = New DAO.DBEngine().OpenDatabase(strUsers)
-        objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Fama'")
-        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Fama', 'Teste', 'fama', '1234', 0)")
+        objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Operador'")
+        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Operador', 'Teste', 'operador', '1234', 0)")
         Return objUsers
     End Function
 
     Friend Sub RemoveOperador(ByVal objUsers As DAO.Database)
-        objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Fama'")
+        objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Operador'")
         objUsers.Close()
     End Sub
 
