@@ -504,7 +504,6 @@ Public Class WUC711Tests
         Catch ex As SocketException
         Catch ex As IOException
         Catch ex As InvalidOperationException
-        Catch ex As ObjectDisposedException
         End Try
     End Sub
 
