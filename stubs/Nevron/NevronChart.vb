@@ -807,7 +807,7 @@ Namespace Global.Nevron.Chart
         Public Property VerticalAxisValueSnapMode As AxisValueSnapMode
     End Class
 
-    ''' <summary>Ties a data table to the chart's series; it keeps what it is given.</summary>
+    ''' <summary>Ties a data table to the chart's series; the program only declares fields of this type.</summary>
     Public Class NDataBindingManager
     End Class
 #End Region
