@@ -175,15 +175,15 @@ Partial Module Mod_Comm
                     st_Retorno = Left$(st_Retorno, Len(st_Retorno) - 2)
 
                     For i = 1 To intend Step 2
-                        Dim value_taliabu_0 As Integer
-                        value_taliabu_0 = Asc(Mid(st_Retorno, i, 1)) * gcstOLWUC401_Meter + Asc(Mid(st_Retorno, i + 1, 1))
+                        Dim intValorRegistro As Integer
+                        intValorRegistro = Asc(Mid(st_Retorno, i, 1)) * gcstOLWUC401_Meter + Asc(Mid(st_Retorno, i + 1, 1))
 
                         Indice_PD = Indice_PD + 1
                         ' Indice_PD keeps counting across PD0 to PD4, so with one word per reply
                         ' PD0 lands in intRecebido(1) and PD4 in intRecebido(5). The offset groups
                         ' below depend on that order, and bytTentativas must be at least 5 for
                         ' this model or the store raises an index error.
-                        intRecebido(Indice_PD) = value_taliabu_0
+                        intRecebido(Indice_PD) = intValorRegistro
                     Next
                 End If
             Next
@@ -200,11 +200,11 @@ Partial Module Mod_Comm
                 Indice_Unico = 0
                 For i = 1 To intend Step 2
 
-                    Dim value_taliabu_2 As Integer
-                    value_taliabu_2 = Asc(Mid(st_Retorno, i, 1)) * gcstOLWUC401_Meter + Asc(Mid(st_Retorno, i + 1, 1))
+                    Dim intValorRegistro As Integer
+                    intValorRegistro = Asc(Mid(st_Retorno, i, 1)) * gcstOLWUC401_Meter + Asc(Mid(st_Retorno, i + 1, 1))
 
                     Indice_Unico = Indice_Unico + 1
-                    intRecebido(Indice_Unico) = value_taliabu_2
+                    intRecebido(Indice_Unico) = intValorRegistro
 
                 Next i
             End If
