@@ -32,7 +32,7 @@ Partial Module Mod_Comm
         'atualizado em 20/09/2013 inclusão de nova variável Mnemônico = "PDCO"
         '-------------------------------------------------------------------------------
         Dim intI As Integer
-        Dim intY As Integer
+        Dim intQtdRegistros As Integer
         Dim intX As Integer
         Dim intResto As Integer
         Dim intDiv As Integer
@@ -141,14 +141,14 @@ Partial Module Mod_Comm
                 rst.MoveLast()
                 ' A DAO dynaset's RecordCount only counts rows already visited, so MoveLast is
                 ' needed before reading it.
-                intY = rst.RecordCount 'Baixa 100 registros
+                intQtdRegistros = rst.RecordCount 'Baixa 100 registros
             End If
             rst.Close()
             strOL = vbNullString ' Zera String
             ' Registers are read in blocks of 100 (&H64). For example, 250 rows give 3 blocks: two
             ' of 100 and a last one of 50.
-            intCycle = (intY \ gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13) + 1 'Quantidade de Ciclos de 100 registros
-            intResto = intY Mod gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13 'Resto da Divião dos registros por 100
+            intCycle = (intQtdRegistros \ gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13) + 1 'Quantidade de Ciclos de 100 registros
+            intResto = intQtdRegistros Mod gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13 'Resto da Divião dos registros por 100
             If (intResto = 0) And (intCycle <> 1) Then
                 intCycle = intCycle - 1
                 intResto = gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13
@@ -374,7 +374,7 @@ Partial Module Mod_Comm
         'Ajustes para atualizar tabela
         '........................................................................................
         Dim intI As Integer
-        Dim intY As Integer
+        Dim intQtdRegistros As Integer
         Dim intX As Integer
         Dim intResto As Integer
         Dim intDiv As Integer
@@ -451,13 +451,13 @@ Partial Module Mod_Comm
             rst = gdbTrab.OpenRecordset(strSQL, RecordsetTypeEnum.dbOpenDynaset)
             If Not rst.EOF Then
                 rst.MoveLast()
-                intY = rst.RecordCount 'Baixa 100 registros
+                intQtdRegistros = rst.RecordCount 'Baixa 100 registros
                 rst.MoveFirst()
             End If
             rst.Close()
             strOL = vbNullString ' Zera String
-            intCycle = (intY \ gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13) + 1 'Quantidade de Ciclos de 100 registros
-            intResto = intY Mod gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13 'Resto da Divião dos registros por 100
+            intCycle = (intQtdRegistros \ gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13) + 1 'Quantidade de Ciclos de 100 registros
+            intResto = intQtdRegistros Mod gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13 'Resto da Divião dos registros por 100
             If (intResto = 0) And (intCycle <> 1) Then
                 intCycle = intCycle - 1
                 intResto = gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13
