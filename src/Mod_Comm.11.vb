@@ -50,7 +50,7 @@ Partial Module Mod_Comm
 
         Dim Query As String = String.Empty
         Dim Tab As Boolean
-        Dim ss2 As String = String.Empty
+        Dim strSQL As String = String.Empty
         Dim ss3 As String
         Dim rst_Table As DAO.Recordset     ''   Para os cálculos
         Dim rst_Modbus As DAO.Recordset     ''   Para os cálculos
@@ -102,10 +102,10 @@ Partial Module Mod_Comm
 
 
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'TS01' ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'TS01' ;"
             ' Only the Offset of the first-channel mnemonic is read here; the values themselves
             ' come from the range query below.
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -115,9 +115,9 @@ Partial Module Mod_Comm
             ' 4 channels and TS01 at offset 100, the query covers 100 to 103.
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     ' The channel number is the position of the row within this recordset,
@@ -125,8 +125,8 @@ Partial Module Mod_Comm
                     ' matching Config row is skipped, but x still advances, so later registers
                     ' keep their channel numbers.
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
-                    rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
+                    rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                     If (rst_Table.EOF = False) Then
                         rst_Table.Edit()
                         ' Sensor type is copied raw; no scaling applies.
@@ -140,8 +140,8 @@ Partial Module Mod_Comm
             rst_Modbus.Close()
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'OF01' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'OF01' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
                 Tab = True
@@ -150,14 +150,14 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (Tab AndAlso rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
-                    rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
+                    rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                     If (rst_Table.EOF = False) Then
                         rst_Table.Edit()
                         ' Stored raw here and scaled by PDecimal in the next block.
@@ -170,8 +170,8 @@ Partial Module Mod_Comm
             End If
             rst_Modbus.Close()
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'PD01' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'PD01' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -179,14 +179,14 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
-                    rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
+                    rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                     If (rst_Table.EOF = False) Then
                         rst_Table.Edit()
 
@@ -249,8 +249,8 @@ Partial Module Mod_Comm
             rst_Modbus.Close()
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'IL01' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'IL01' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -258,14 +258,14 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
-                    rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
+                    rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                     If (rst_Table.EOF = False) Then
                         rst_Table.Edit()
 
@@ -310,8 +310,8 @@ Partial Module Mod_Comm
             End If
             rst_Modbus.Close()
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'IH01' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'IH01' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -319,14 +319,14 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
-                    rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
+                    rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                     If (rst_Table.EOF = False) Then
                         rst_Table.Edit()
 
@@ -370,8 +370,8 @@ Partial Module Mod_Comm
             End If
             rst_Modbus.Close()
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " ;"
-            rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " ;"
+            rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Table.EOF = False) Then
                 While (rst_Table.EOF = False)
                     rst_Table.Edit()
@@ -390,10 +390,10 @@ Partial Module Mod_Comm
             Num = 0
             ' ORDER BY makes the first row the lowest offset, which becomes the start of the range
             ' queried below.
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" &
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" &
                                     " WHERE Mnemonico = 'MA11' OR Mnemonico = 'MA12' OR Mnemonico = 'MA21' OR Mnemonico = 'MA22' " &
                                      "ORDER BY Offset ASC  ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
                 rst_Modbus.MoveLast()
@@ -405,7 +405,7 @@ Partial Module Mod_Comm
 
             Tamanho = (Num + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             ' From here QtdCanais is the number of bits tested in each alarm word, not the number
             ' of channels. WPD312, WPD313 and any other model keep the channel count read from
             ' Config.
@@ -426,7 +426,7 @@ Partial Module Mod_Comm
 
                 Case enuWiMoWPD313lp.WIMOWPD313
             End Select
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     ' Each bit of the word maps to one channel, bit 0 to channel 1. With Valor 5
@@ -434,8 +434,8 @@ Partial Module Mod_Comm
                     For x = 1 To QtdCanais
                         Dim Aux2 As Integer = CInt(rst_Modbus("Valor").Value And (2 ^ (x - 1)))
 
-                        ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
-                        rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                        strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
+                        rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                         If (rst_Table.EOF = False) Then
                             rst_Table.Edit()
 
@@ -471,8 +471,8 @@ Partial Module Mod_Comm
             rst_Modbus.Close()
 
             ''   Freqüência__________________________________________________________________________
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " ;"
-            rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " ;"
+            rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Table.EOF = False) Then
                 While (rst_Table.EOF = False)
                     rst_Table.Edit()
@@ -486,10 +486,10 @@ Partial Module Mod_Comm
             rst_Table.Close()
 
             Num = 0
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" &
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" &
                                     " WHERE Mnemonico = 'FREQ1' OR Mnemonico = 'FREQ2' OR Mnemonico = 'FREQ3' OR Mnemonico = 'FREQ4' " &
                                      "ORDER BY Offset ASC  ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
                 rst_Modbus.MoveLast()
@@ -502,9 +502,9 @@ Partial Module Mod_Comm
             ' channels 1, 2, 3, 4 in the order the rows come back.
             Tamanho = (Num + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
 
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
@@ -513,8 +513,8 @@ Partial Module Mod_Comm
                     ' and returns False.
                     Dim Aux2 As Integer = CInt(rst_Modbus("Valor").Value)
 
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & Aux & ";"
-                    rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & Aux & ";"
+                    rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
                     If (rst_Table.EOF = False) Then
                         rst_Table.Edit()
@@ -541,10 +541,10 @@ Partial Module Mod_Comm
 
             ''   Alarmes CANAIS__________________________________________________________________________
             ''   ALARMES INDIVIDUAIS______________________________________________________________________
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" &
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" &
                                     " WHERE Alarme = 1 ;"   ''''''    <Alarme 1>  pra pegar a quantidade
 
-            rst_Alarm = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Alarm = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Alarm.EOF = False) Then
                 rst_Alarm.MoveLast()
                 ' From here QtdCanais is the number of channels that have an alarm 1 row. It
@@ -555,8 +555,8 @@ Partial Module Mod_Comm
             rst_Alarm.Close()
 
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'H101' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'H101' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -565,16 +565,16 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
                     ' Alarm 1 rows are matched by channel and Alarme = 1. The H201, C201, T201 and
                     ' S201 blocks use Alarme = 2 with the same channel numbering.
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 1  ;"
-                    rst_Alarm = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 1  ;"
+                    rst_Alarm = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                     If (rst_Alarm.EOF = False) Then
                         rst_Alarm.Edit()
 
@@ -583,8 +583,8 @@ Partial Module Mod_Comm
                         rst_Alarm("Histerese").Value = rst_Modbus("Valor").Value
 
                         '' Histerese deve ir pro config pelo  PDecimal
-                        ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
-                        rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                        strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
+                        rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
                         ' Same conversion rules as the channel offset. The Config row is opened
                         ' only to read PDecimal and is closed without being edited.
@@ -628,8 +628,8 @@ Partial Module Mod_Comm
             rst_Modbus.Close()
 
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'H201' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'H201' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -637,22 +637,22 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 2;"
-                    rst_Alarm = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 2;"
+                    rst_Alarm = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                     If (rst_Alarm.EOF = False) Then
                         rst_Alarm.Edit()
                         ' Same as alarm 1 hysteresis, applied to the channel's Alarme = 2 row.
                         rst_Alarm("Histerese").Value = rst_Modbus("Valor").Value
 
                         '' Histerese deve ir pro config pelo  PDecimal
-                        ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
-                        rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                        strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
+                        rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
                         Select Case rst_Table("PDecimal").Value
                             Case 0
@@ -695,8 +695,8 @@ Partial Module Mod_Comm
 
             ''''''  Condição dos alarmes
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'C101' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'C101' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -704,14 +704,14 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 1 ;"
-                    rst_Alarm = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 1 ;"
+                    rst_Alarm = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                     If (rst_Alarm.EOF = False) Then
                         rst_Alarm.Edit()
                         ' The alarm condition is copied raw, without PDecimal scaling.
@@ -725,8 +725,8 @@ Partial Module Mod_Comm
             rst_Modbus.Close()
 
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'C201' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'C201' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -734,14 +734,14 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 2 ;"
-                    rst_Alarm = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 2 ;"
+                    rst_Alarm = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                     If (rst_Alarm.EOF = False) Then
                         rst_Alarm.Edit()
                         rst_Alarm("Cond_Alarme").Value = rst_Modbus("Valor").Value
@@ -754,8 +754,8 @@ Partial Module Mod_Comm
             rst_Modbus.Close()
 
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'T101' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'T101' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -763,14 +763,14 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 1 ;"
-                    rst_Alarm = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 1 ;"
+                    rst_Alarm = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                     If (rst_Alarm.EOF = False) Then
                         rst_Alarm.Edit()
                         ' The delay is copied raw, without PDecimal scaling.
@@ -784,8 +784,8 @@ Partial Module Mod_Comm
             rst_Modbus.Close()
 
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'T201' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'T201' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -793,14 +793,14 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 2 ;"
-                    rst_Alarm = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 2 ;"
+                    rst_Alarm = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                     If (rst_Alarm.EOF = False) Then
                         rst_Alarm.Edit()
                         rst_Alarm("Espera").Value = rst_Modbus("Valor").Value
@@ -813,8 +813,8 @@ Partial Module Mod_Comm
             rst_Modbus.Close()
 
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'S101' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'S101' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -822,14 +822,14 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 1 ;"
-                    rst_Alarm = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 1 ;"
+                    rst_Alarm = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
                     If (rst_Alarm.EOF = False) Then
                         rst_Alarm.Edit()
@@ -839,8 +839,8 @@ Partial Module Mod_Comm
                         rst_Alarm("SetPoint").Value = rst_Modbus("Valor").Value
 
                         '' SetPoint deve ir pro config pelo  PDecimal
-                        ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
-                        rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                        strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
+                        rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
                         Select Case rst_Table("PDecimal").Value
                             Case 0
@@ -883,8 +883,8 @@ Partial Module Mod_Comm
             rst_Modbus.Close()
 
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'S201' ;"
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'S201' ;"
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 OffSet = rst_Modbus("Offset").Value       'Ok
             End If
@@ -892,14 +892,14 @@ Partial Module Mod_Comm
 
             Tamanho = (QtdCanais + OffSet) - 1              ''''''    <OFFSET E REGISTRO FINAL> 
 
-            ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
+            strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus" & "]" & " WHERE Offset >= " & OffSet & " AND Offset <= " & Tamanho & " ;"
             x = 0
-            rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
             If (rst_Modbus.EOF = False) Then
                 While (rst_Modbus.EOF = False)
                     x = x + 1
-                    ss2 = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 2 ;"
-                    rst_Alarm = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    strSQL = "SELECT * FROM [" & EquiNome & "_" & "Alarm" & "]" & " WHERE IndexCanal = " & x & " AND Alarme = 2 ;"
+                    rst_Alarm = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
                     If (rst_Alarm.EOF = False) Then
                         rst_Alarm.Edit()
@@ -908,8 +908,8 @@ Partial Module Mod_Comm
                         rst_Alarm("SetPoint").Value = rst_Modbus("Valor").Value
 
                         '' SetPoint deve ir pro config pelo  PDecimal
-                        ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
-                        rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                        strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
+                        rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
                         Select Case rst_Table("PDecimal").Value
                             Case 0
@@ -959,16 +959,16 @@ Partial Module Mod_Comm
                  (FWversion = 2 And FWrevision = 6 And FWbuild >= 3))) Then
                 ' Burnout is read only for WIPI311 firmware 2.6.3 or later: 2.6.2 is skipped,
                 ' while 2.6.3, 2.7.0 and 3.0.0 are read. Only the first BURNOUT row is used.
-                ss2 = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'BURNOUT' ;"
+                strSQL = "SELECT * FROM [" & EquiNome & "_" & "Modbus]" & " WHERE Mnemonico = 'BURNOUT' ;"
                 x = 0
-                rst_Modbus = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                rst_Modbus = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                 If (rst_Modbus.EOF = False) Then
                     ' Always runs channels 1 to 16, regardless of QtdCanais. Channels without a
                     ' Config row are skipped.
                     While (x < 16)
                         x = x + 1
-                        ss2 = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
-                        rst_Table = gdbTrab.OpenRecordset(ss2, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                        strSQL = "SELECT * FROM [" & EquiNome & "_" & "Config" & "]" & " WHERE IndexCanal = " & x & ";"
+                        rst_Table = gdbTrab.OpenRecordset(strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
                         If (rst_Table.EOF = False) Then
                             rst_Table.Edit()
                             ' The single BURNOUT value goes to every channel, divided by the same
