@@ -31,7 +31,7 @@ Partial Module Mod_Comm
         '* definicao de variaveis
         Dim intIndexCanal As Short = 0
         Dim intIndexAlmr As Short = 0
-        Dim intTest As Short = 0
+        Dim intBloco As Short = 0
         Dim strConfig As String = ""
         Dim strBufferOut As String = ""
         Dim dtsTrab As DAO.Recordset
@@ -560,7 +560,7 @@ Partial Module Mod_Comm
         '* Monta Mnemonico MAxx
         '* Ordenando tabela Modbus com os mnemonicos MAxx em ordem crescente
         Dim strbiOpc11 As String = ""
-        Dim accBT As Integer = 0
+        Dim intNumMA As Integer = 0
         'Constroi mnemonico MA11 *************************************************************************************
         strSql = "SELECT * FROM [" & strNameEq & "_Modbus] WHERE Mnemonico = 'MA11' OR Mnemonico = 'MA12' OR Mnemonico = 'MA21' OR Mnemonico = 'MA22' ORDER BY Offset ASC  ;"
 
@@ -574,7 +574,7 @@ Partial Module Mod_Comm
             ' The block starts at the lowest Offset among the MA11, MA12, MA21 and MA22 rows and
             ' declares one register per row found. The mask data is always packed in the fixed
             ' order strAlarme1, strR_Admin, strDirection, strRxtx01.
-            accBT = dtsTrab.RecordCount
+            intNumMA = dtsTrab.RecordCount
         Else
             'no records
             dtsTrab.Close()
@@ -594,7 +594,7 @@ Partial Module Mod_Comm
         ' inserir a informacao do item 5 acima  depois do tamanho
         strbiOpc11 = Chr(Len(strbiOpc11)) & strbiOpc11
         ' inserir a informacao com o tamanho do bloco do tem 6
-        strbiOpc11 = Chr(accBT \ 256) & Chr(accBT Mod 256) & strbiOpc11
+        strbiOpc11 = Chr(intNumMA \ 256) & Chr(intNumMA Mod 256) & strbiOpc11
         ' inserir posicao do bloco no array 
         strbiOpc11 = Chr(intPosIniBlock \ 256) & Chr(intPosIniBlock Mod 256) & strbiOpc11
 
@@ -1164,11 +1164,11 @@ Partial Module Mod_Comm
         End If
 
         '* loop do protocolo dos blocos de parametros
-        For intTest = 1 To intNumBlocos
+        For intBloco = 1 To intNumBlocos
             ' The Case number is the send order, so renumbering changes the sequence the device
             ' receives. A block number with no Case keeps the previous strBufferOut, and that
             ' frame is sent again.
-            Select Case intTest
+            Select Case intBloco
                 Case 1
                     ' Each frame is slave ID, function code 16, then the block, which is the
                     ' layout of a Modbus write-multiple-registers request. No CRC is added in this
