@@ -25,8 +25,8 @@ Partial Public Class frmCommPrm
         Dim strComando As String
         Dim strMsgErro As String
         Dim strSql As String
-        Dim rsX As DAO.Recordset
-        Dim rsY As DAO.Recordset
+        Dim rsBaudRate As DAO.Recordset
+        Dim rsParidade As DAO.Recordset
         Dim intIndiceTmp As Integer
         Dim intNumLeituras As Integer
         Dim intRegID As Integer
@@ -235,12 +235,12 @@ Partial Public Class frmCommPrm
                                 ' Keeps the table index for the delay step.
                                 intIndiceTmp = intValorLido
                                 strSql = "SELECT * FROM BaudRate WHERE Index = " & intValorLido & " ; "
-                                rsX = gdbConst.OpenRecordset(strSql, DAO.RecordsetTypeEnum.dbOpenDynaset)
-                                If Not rsX.EOF Then
+                                rsBaudRate = gdbConst.OpenRecordset(strSql, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                                If Not rsBaudRate.EOF Then
                                     'mostra na caixa de texto o elemento da tabela de BR
-                                    txtAtualBaudRateP1.Text = rsX.Fields("Taxa").Value
+                                    txtAtualBaudRateP1.Text = rsBaudRate.Fields("Taxa").Value
                                 End If
-                                rsX.Close()
+                                rsBaudRate.Close()
                                 If pintID = 4 Then
                                     cmbNovoBaudRateP1.SelectedIndex = intValorLido - 2
                                 ElseIf (pintID = 10 Or pintID = 11 Or (pintID >= 12 And pintID <= 15) Or pintID = 22 Or pintID = 40 Or pintID = 24 Or pintID = 25 Or pintID = 27 Or pintID = 30 Or pintID = 31 Or pintID = 36 Or pintID = 37 Or pintID = 38 Or pintID = 39 Or pintID = 41 Or pintID = 42) Then
@@ -253,12 +253,12 @@ Partial Public Class frmCommPrm
                             ElseIf intCont1 = 3 Then
                                 intValorLido = Asc(Mid(strDadoRec, 4, 1)) * 256 + Asc(Mid(strDadoRec, 5, 1))
                                 strSql = "SELECT * FROM Paridade WHERE Index = " & intValorLido & " ; "
-                                rsY = gdbConst.OpenRecordset(strSql, DAO.RecordsetTypeEnum.dbOpenDynaset)
-                                If Not rsY.EOF Then
+                                rsParidade = gdbConst.OpenRecordset(strSql, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                                If Not rsParidade.EOF Then
                                     'mostra na caixa de texto o elemento da tabela de paridade
-                                    txtAtualParidadeP1.Text = rsY.Fields("Paridade").Value
+                                    txtAtualParidadeP1.Text = rsParidade.Fields("Paridade").Value
                                 End If
-                                rsY.Close()
+                                rsParidade.Close()
                                 ' The parity code is used unchanged as both table index and combo
                                 ' index.
                                 cmbNovoParidadeP1.SelectedIndex = intValorLido
