@@ -23,8 +23,8 @@ Partial Public Class frmCommPrm
 
         Dim strSQLDB1 As String
         Dim strEscrita As String
-        Dim cstTcrono2a8 As String
-        Dim intAuxILoopNewValue As Integer
+        Dim strMnemonico As String
+        Dim intTamResp As Integer
         Dim intFirmwareVersaoPrincipal As Integer
         Dim intFirmwareVersaoSecundaria As Integer
         Dim intFirmwareTipoEquipamento As Integer
@@ -68,8 +68,8 @@ Partial Public Class frmCommPrm
         Application.UseWaitCursor = True
 
         '**** Coleta os dados para leitura da PORTA 1 ****
-        cstTcrono2a8 = "END"
-        intIndexProcuraOff = MDB_FunGetOffsetFromMnemonico(cstTcrono2a8, pstrEquip)
+        strMnemonico = "END"
+        intIndexProcuraOff = MDB_FunGetOffsetFromMnemonico(strMnemonico, pstrEquip)
         ' -1 means the "END" mnemonic is not defined for this equipment.
         If intIndexProcuraOff = -1 Then
             GoTo PARM_DEF_ERRO
@@ -79,14 +79,14 @@ Partial Public Class frmCommPrm
         ' byte 0 and low byte the "END" offset, then count 7. The offset must fit in one byte.
         strSQLDB1 = Chr(pintAddress) & Chr(&H3) & Chr(0) & Chr(intIndexProcuraOff) & Chr(0) + Chr(&H7)
 
-        intAuxILoopNewValue = 17
+        intTamResp = 17
         intCount = 1
         ' The body runs only once. Success leaves through Exit Do. Every other path either returns
         ' or reaches the intCount > 0 check below, which is always true on this pass, so a short
         ' reply ends with message 99.
         Do While (intCount < 2)
             bYTDadosRecebidos = vbNullString
-            blnReadOK = MCO_FunboolEnvRecDado(CByte(intCount), strSQLDB1, bYTDadosRecebidos, CShort(intAuxILoopNewValue), False, 100)
+            blnReadOK = MCO_FunboolEnvRecDado(CByte(intCount), strSQLDB1, bYTDadosRecebidos, CShort(intTamResp), False, 100)
 
             If Not blnReadOK Then
                 MsgBox(GetStrings(102 + gintLanguage), MsgBoxStyle.Critical, GetStrings(102 + gintLanguage))
