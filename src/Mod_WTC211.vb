@@ -156,7 +156,7 @@ Module Mod_WTC211
         Dim intB As Integer
         Dim intC As Integer
         Dim intD As Integer
-        Dim intE As Integer
+        Dim intTimeOut As Integer
 
         Dim sngResult As Single 'valor para ponto decimal após conversão inteiro para _
         'float decimal ou COMFATOR de 4 dígitos antes do envio da configuração do WTC211
@@ -478,9 +478,9 @@ Module Mod_WTC211
                 ' Tries up to gbytNumRetrans + 1 times. A failed send/receive call or a reply with
                 ' a bad CRC ends the download at once. Only a reply of 2 bytes or fewer leads to
                 ' another attempt.
-                intE = 100
+                intTimeOut = 100
                 If MCO_FunboolEnvRecDado(CByte(intC), strCommandDownload, _
-                                            strBufferIn, intLinha, False, intE) = False Then 'funçao original envio de bytes nao eng.
+                                            strBufferIn, intLinha, False, intTimeOut) = False Then 'funçao original envio de bytes nao eng.
 
                     Call MsgBox(GetStrings(102 + gintLanguage), MsgBoxStyle.Critical, GetStrings(103 + gintLanguage))
                     frmPrgBar.Close()
@@ -582,9 +582,9 @@ Module Mod_WTC211
         ' Same attempt rules as the block writes. A valid reply whose second byte is 193 is not
         ' accepted, and the frame is sent again until attempts run out; 144 ends the download.
         For intC = 1 To gbytNumRetrans + 1
-            intE = 200
+            intTimeOut = 200
             If MCO_FunboolEnvRecDado(CByte(intC), strBufferPart, _
-                strBufferIn, intLinha, False, intE) = False Then
+                strBufferIn, intLinha, False, intTimeOut) = False Then
                 Call MsgBox(GetStrings(102 + gintLanguage), MsgBoxStyle.Critical, GetStrings(103 + gintLanguage))
                 frmPrgBar.Close()
                 Application.UseWaitCursor = False
@@ -717,11 +717,11 @@ errTratar:
             ' Padrão Parity='N' desbaste se não for nenhum acima (par  ou impar)
             gstrConfigPorta = "N,8,1"
         End If
-        Dim blnEorr As Boolean = False
+        Dim blnErro As Boolean = False
         Dim strMsgErro As String = Nothing
         '------------------------------------------------------------------------------------------------
-        Call MCO_SubChecaPortaCom(blnEorr, strMsgErro)
-        If blnEorr = True Then
+        Call MCO_SubChecaPortaCom(blnErro, strMsgErro)
+        If blnErro = True Then
             Call MsgBox(strMsgErro, MsgBoxStyle.Critical, gcstPrgExcp)
             Application.UseWaitCursor = False
             gblnIsCommPolling.IsCommPoll = False
