@@ -493,7 +493,7 @@ L1:
     Private Sub frmComunicacao_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         Dim intCount As Integer
-        Dim objAPoint As Byte
+        Dim bytPosPonto As Byte
         Dim strTmpLeft As String
         Dim strTmpRight As String
 
@@ -523,10 +523,10 @@ L1:
             While intCount <= 3
                 If Len(strTmpLeft) > 0 Then
 
-                    objAPoint = InStr(1, strTmpLeft, ".", CompareMethod.Text)
-                    If (objAPoint > 0) Then
-                        txtENIP(intCount).Text = Microsoft.VisualBasic.Left(strTmpLeft, objAPoint - 1)
-                        strTmpLeft = Microsoft.VisualBasic.Right(strTmpLeft, Microsoft.VisualBasic.Len(strTmpLeft) - objAPoint)
+                    bytPosPonto = InStr(1, strTmpLeft, ".", CompareMethod.Text)
+                    If (bytPosPonto > 0) Then
+                        txtENIP(intCount).Text = Microsoft.VisualBasic.Left(strTmpLeft, bytPosPonto - 1)
+                        strTmpLeft = Microsoft.VisualBasic.Right(strTmpLeft, Microsoft.VisualBasic.Len(strTmpLeft) - bytPosPonto)
                     ElseIf intCount = 3 Then
                         txtENIP(intCount).Text = strTmpLeft
                     Else
