@@ -19,10 +19,10 @@ Partial Public Class frmWMT305_Config
         Try
             'Busca ID do Equipamento
             Dim lngIDEq As Integer
-            Dim lngNomeEqui As String = ""
+            Dim strNomeEqui As String = ""
             ' The device name becomes part of the table name [<name>_Config], so each device has
             ' its own configuration table in Trab.mdb.
-            Call Sub_GetIDandNomeEqui(lngIDEq, lngNomeEqui)
+            Call Sub_GetIDandNomeEqui(lngIDEq, strNomeEqui)
 
             Dim strQuery As String
             strQuery = ""
@@ -31,7 +31,7 @@ Partial Public Class frmWMT305_Config
             sngTipoEqa = 0
 
             'TIPO DA EQUACAO DA REGRESSAO
-            strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'TEQ2' ;"
+            strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'TEQ2' ;"
             ' The type is stored as a number. Values 0 to 3 map straight onto combo index 0 to 3,
             ' and each step adds one power: 0 reads X1..X0, 3 reads X4..X0.
             sngTipoEqa = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
@@ -77,12 +77,12 @@ Partial Public Class frmWMT305_Config
             ' degree are never written here and keep whatever they held before.
             If sngTipoEqa = 0 Then
                 'Coef X1
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB2H' ;"
                 ' Mnemonic pattern: CO, then the coefficient letter (A = X0 up to E = X4), then
                 ' the curve digit (2 = attenuation RF2, 1 = phase shift), then H or L for the high
                 ' or low 16-bit word.
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ' Splits the two 16-bit words into four bytes, least significant first: low byte
                 ' of L, high byte of L, low byte of H, high byte of H. For example, L = 4660 and H
@@ -104,9 +104,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_b_Aten_RF2.Text = sngAuxCoefa
 
                 'Coef X0
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA2H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ' Each coefficient gets a new four-byte array, so no byte carries over from the
                 ' previous coefficient.
@@ -120,11 +120,11 @@ Partial Public Class frmWMT305_Config
 
             ElseIf sngTipoEqa = 1 Then
                 'Coef X2
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC2H' ;"
                 ' Type 1 reads C, B and A (x^2 down to x^0). The d and e text boxes keep their
                 ' earlier contents.
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -135,9 +135,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_c_Aten_RF2.Text = sngAuxCoefa
 
                 'Coef X1
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB2H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -148,9 +148,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_b_Aten_RF2.Text = sngAuxCoefa
 
                 'Coef X0
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA2H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -162,11 +162,11 @@ Partial Public Class frmWMT305_Config
 
             ElseIf sngTipoEqa = 2 Then
                 'Coef X3
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COD2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COD2H' ;"
                 ' Type 2 reads four coefficients, from D (x^3) down to A (x^0). The e text box is
                 ' not touched.
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COD2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COD2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -177,9 +177,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_d_Aten_RF2.Text = sngAuxCoefa
 
                 'Coef X2
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC2H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -190,9 +190,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_c_Aten_RF2.Text = sngAuxCoefa
 
                 'Coef X1
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB2H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -203,9 +203,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_b_Aten_RF2.Text = sngAuxCoefa
 
                 'Coef X0
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA2H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -217,11 +217,11 @@ Partial Public Class frmWMT305_Config
 
             ElseIf sngTipoEqa = 3 Then
                 'Coef X4
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COE2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COE2H' ;"
                 ' Type 3 is the highest degree here. It reads five coefficients, from E (x^4) down
                 ' to A (x^0).
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COE2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COE2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -232,9 +232,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_e_Aten_RF2.Text = sngAuxCoefa
 
                 'Coef X3
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COD2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COD2H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COD2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COD2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -245,9 +245,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_d_Aten_RF2.Text = sngAuxCoefa
 
                 'Coef X2
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC2H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -258,9 +258,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_c_Aten_RF2.Text = sngAuxCoefa
 
                 'Coef X1
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB2H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -271,9 +271,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_b_Aten_RF2.Text = sngAuxCoefa
 
                 'Coef X0
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA2H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA2H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA2L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA2L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -308,8 +308,8 @@ Partial Public Class frmWMT305_Config
         Try
             'Busca ID do Equipamento
             Dim lngIDEq As Integer
-            Dim lngNomeEqui As String = ""
-            Call Sub_GetIDandNomeEqui(lngIDEq, lngNomeEqui)
+            Dim strNomeEqui As String = ""
+            Call Sub_GetIDandNomeEqui(lngIDEq, strNomeEqui)
 
             Dim strQuery As String
             strQuery = ""
@@ -318,7 +318,7 @@ Partial Public Class frmWMT305_Config
             sngTipoEqa = 0
 
             'TIPO DA EQUACAO DA REGRESSAO
-            strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'TEQ1' ;"
+            strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'TEQ1' ;"
             ' TEQ1 holds the phase-shift equation type, using the same 0 to 3 mapping as TEQ2.
             sngTipoEqa = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
 
@@ -354,9 +354,9 @@ Partial Public Class frmWMT305_Config
             ' outside 0 to 3 reads no coefficient and leaves all _Def text boxes unchanged.
             If sngTipoEqa = 0 Then
                 'Coef X1
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -367,9 +367,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_b_Def.Text = sngAuxCoefa
 
                 'Coef X0
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -381,9 +381,9 @@ Partial Public Class frmWMT305_Config
 
             ElseIf sngTipoEqa = 1 Then
                 'Coef X2
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -394,9 +394,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_c_Def.Text = sngAuxCoefa
 
                 'Coef X1
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -407,9 +407,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_b_Def.Text = sngAuxCoefa
 
                 'Coef X0
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -421,9 +421,9 @@ Partial Public Class frmWMT305_Config
 
             ElseIf sngTipoEqa = 2 Then
                 'Coef X3
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COD1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COD1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COD1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COD1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -434,9 +434,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_d_Def.Text = sngAuxCoefa
 
                 'Coef X2
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -447,9 +447,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_c_Def.Text = sngAuxCoefa
 
                 'Coef X1
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -460,9 +460,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_b_Def.Text = sngAuxCoefa
 
                 'Coef X0
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -474,11 +474,11 @@ Partial Public Class frmWMT305_Config
 
             ElseIf sngTipoEqa = 3 Then
                 'Coef X4
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COE1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COE1H' ;"
                 ' Type 3 for the phase-shift curve reads COE1 down to COA1 into the e to a text
                 ' boxes.
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COE1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COE1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -489,9 +489,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_e_Def.Text = sngAuxCoefa
 
                 'Coef X3
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COD1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COD1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COD1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COD1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -502,9 +502,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_d_Def.Text = sngAuxCoefa
 
                 'Coef X2
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COC1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COC1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -515,9 +515,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_c_Def.Text = sngAuxCoefa
 
                 'Coef X1
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COB1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COB1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
@@ -528,9 +528,9 @@ Partial Public Class frmWMT305_Config
                 txtCoef_b_Def.Text = sngAuxCoefa
 
                 'Coef X0
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA1H' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA1H' ;"
                 sngAuxH = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
-                strQuery = "SELECT * FROM [" & lngNomeEqui & "_Config] WHERE Mnemonico = 'COA1L' ;"
+                strQuery = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'COA1L' ;"
                 sngAuxL = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strQuery, "Mnemonico")
                 ReDim bytCoefAuxH(3)
                 bytCoefAuxH(0) = Math.Round(sngAuxL Mod 256)
