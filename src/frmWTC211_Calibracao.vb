@@ -185,8 +185,8 @@ errofuncao:
         txtSpanMVC4.Text <> "" Then
 
             'verificar resultados para concluir situação do equipamento
-            Dim strResult1 As DialogResult
-            Dim strResult2 As Integer
+            Dim opResult As DialogResult
+            Dim StatusCal As Integer
             Dim VerdeVermelho As String
             Dim v0c0 As Integer, v0c1 As Integer, v0c2 As Integer,
             v0c3 As Integer, v0c4 As Integer, vspt100c0 As Integer,
@@ -198,18 +198,18 @@ errofuncao:
             vsmvc4 As Integer
 
 
-            strResult1 = Nothing
-            strResult1 = MessageBox.Show("A calibração foi concluída com sucesso?" & vbCrLf & vbCrLf & _
+            opResult = Nothing
+            opResult = MessageBox.Show("A calibração foi concluída com sucesso?" & vbCrLf & vbCrLf & _
                                          "Sim, os valores de AD estão corretos e o equipamento foi calibrado." & vbCrLf &
                                          "Não, os valores de AD estão irregulares, o equipamento apresenta problemas." & vbCrLf &
                                          "Cancelar, algo ainda deve ser feito ou o número serial está incorreto," & vbCrLf &
                                         "não registrar valores ainda.", "Atenção", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             'associar valor inteiro yes=1 ou no=0
-            If strResult1 = Windows.Forms.DialogResult.Yes Then
-                strResult2 = 1
-            ElseIf strResult1 = Windows.Forms.DialogResult.No Then
-                strResult2 = 0
-            ElseIf strResult1 = Windows.Forms.DialogResult.Cancel Then
+            If opResult = Windows.Forms.DialogResult.Yes Then
+                StatusCal = 1
+            ElseIf opResult = Windows.Forms.DialogResult.No Then
+                StatusCal = 0
+            ElseIf opResult = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -279,7 +279,7 @@ errofuncao:
             Dim vStVersion As String = My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build & "." & My.Application.Info.Version.Revision
             ' The arguments are positional. The operator answer and the colour status are logged
             ' separately, so a Yes can be stored with VERMELHO.
-            Call frmADLogger.WTC211_ADLog(nUDSerial.Value, strResult2, VerdeVermelho, v0c0, v0c1,
+            Call frmADLogger.WTC211_ADLog(nUDSerial.Value, StatusCal, VerdeVermelho, v0c0, v0c1,
             v0c2, v0c3, v0c4, vspt100c0, vspt100c1, vspt100c2, vspt100c3,
             vspt100c4, vzmvc0, vzmvc1, vzmvc2, vzmvc3, vzmvc4, vsmvc0, vsmvc1, vsmvc2, vsmvc3,
             vsmvc4, FWVersionString, vStVersion)
