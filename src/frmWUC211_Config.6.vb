@@ -18,13 +18,13 @@ Partial Public Class frmWUC211_Config
         Dim strSepDec As String = My.Application.UICulture.NumberFormat.CurrencyDecimalSeparator
         'Relembre o ponto decimal relembrado e coloque na variável BytSepDec
         Dim bytSepdec As Short = Asc(strSepDec)
-        Dim strKeyAscii As Short = 0
+        Dim KeyAscii As Short = 0
         'Pega o ascii da tecla que está sendo pressionada
-        strKeyAscii = Asc(e.KeyChar)
+        KeyAscii = Asc(e.KeyChar)
 
         'Só permitirá os caracteres numéricos e vírgula
-        If Not strKeyAscii = 8 And Not strKeyAscii = bytSepdec Then
-            If Not (strKeyAscii > 47 And strKeyAscii < 58) Then
+        If Not KeyAscii = 8 And Not KeyAscii = bytSepdec Then
+            If Not (KeyAscii > 47 And KeyAscii < 58) Then
                 e.KeyChar = Chr(0)
                 Beep()
             End If
@@ -40,13 +40,13 @@ Partial Public Class frmWUC211_Config
         Dim strSepDec As String = My.Application.UICulture.NumberFormat.CurrencyDecimalSeparator
         'Relembre o ponto decimal relembrado e coloque na variável BytSepDec
         Dim bytSepdec As Short = Asc(strSepDec)
-        Dim strKeyAscii As Short = 0
+        Dim KeyAscii As Short = 0
         'Pega o ascii da tecla que está sendo pressionada
-        strKeyAscii = Asc(e.KeyChar)
+        KeyAscii = Asc(e.KeyChar)
 
         'Só permitirá os caracteres numéricos e vírgula
-        If Not strKeyAscii = 8 And Not strKeyAscii = bytSepdec Then
-            If Not (strKeyAscii > 47 And strKeyAscii < 58) Then
+        If Not KeyAscii = 8 And Not KeyAscii = bytSepdec Then
+            If Not (KeyAscii > 47 And KeyAscii < 58) Then
                 e.KeyChar = Chr(0)
                 Beep()
             End If
