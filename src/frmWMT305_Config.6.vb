@@ -107,16 +107,16 @@ Partial Public Class frmWMT305_Config
         Try
             '"////// Análise gráfica/////
             Point_Defasagem.Values.Clear()
-            For bnf6 As Integer = 0 To dgViewLinDefasagem_RF1.Rows.Count - 1
+            For i As Integer = 0 To dgViewLinDefasagem_RF1.Rows.Count - 1
                 ' ReDim Preserve per row leaves ffase and fbrix_fase exactly as long as the grid
                 ' row count.
-                ReDim Preserve ffase(bnf6)
-                ffase(bnf6) = dgViewLinDefasagem_RF1.Rows(bnf6).Cells(1).Value
-                ReDim Preserve fbrix_fase(bnf6)
-                fbrix_fase(bnf6) = dgViewLinDefasagem_RF1.Rows(bnf6).Cells(2).Value
-                Point_Defasagem.AddDataPoint(New NDataPoint(ffase(bnf6), fbrix_fase(bnf6), "P" & bnf6))
-                Point_Defasagem.InteractivityStyles.Add(bnf6, New NInteractivityStyle("Valor " & Point_Defasagem.Values.GetValueForIndex(bnf6), CursorType.Custom))
-            Next bnf6
+                ReDim Preserve ffase(i)
+                ffase(i) = dgViewLinDefasagem_RF1.Rows(i).Cells(1).Value
+                ReDim Preserve fbrix_fase(i)
+                fbrix_fase(i) = dgViewLinDefasagem_RF1.Rows(i).Cells(2).Value
+                Point_Defasagem.AddDataPoint(New NDataPoint(ffase(i), fbrix_fase(i), "P" & i))
+                Point_Defasagem.InteractivityStyles.Add(i, New NInteractivityStyle("Valor " & Point_Defasagem.Values.GetValueForIndex(i), CursorType.Custom))
+            Next i
 
             ' Tools are cleared before adding, so repeated runs do not stack tooltip and cursor
             ' tools.
