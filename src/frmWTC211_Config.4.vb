@@ -258,7 +258,7 @@ Partial Public Class frmWTC211_Config
         Dim strId As String
         Dim retornoEquip As OleDb.OleDbDataReader
         Dim strNomeEquip As String
-        Dim retiparyDataReader As OleDb.OleDbDataReader
+        Dim retTipoSensorDataReader As OleDb.OleDbDataReader
         Dim retPontoDecymalDataReader As OleDb.OleDbDataReader
         Dim stItm As Integer
         Dim intJ As Integer
@@ -324,18 +324,18 @@ Partial Public Class frmWTC211_Config
                 ' position need not match a row position.
                 strCommand = "SELECT * FROM [Equip_Detail] WHERE Index = " & CStr(intId) & " ORDER BY TipoSensor ASC "
                 objcm.CommandText = strCommand
-                retiparyDataReader = objcm.ExecuteReader()
-                While retiparyDataReader.Read
+                retTipoSensorDataReader = objcm.ExecuteReader()
+                While retTipoSensorDataReader.Read
 
 
-                    If Not IsDBNull(retiparyDataReader("NomeSensor")) Then
+                    If Not IsDBNull(retTipoSensorDataReader("NomeSensor")) Then
 
-                        fcmbTipoSensor(intI).Items.Add(retiparyDataReader("NomeSensor"))
+                        fcmbTipoSensor(intI).Items.Add(retTipoSensorDataReader("NomeSensor"))
                     End If
                 End While
                 ' Each reader is closed before the next ExecuteReader because an OLE DB connection
                 ' allows only one open reader at a time.
-                retiparyDataReader.Close()
+                retTipoSensorDataReader.Close()
 
             Next intI
             ' Carrega combo de ponto decimal
@@ -397,7 +397,7 @@ Partial Public Class frmWTC211_Config
             MsgBox("Error unexpected.", MsgBoxStyle.Critical)
         Finally
             If retornoEquip IsNot Nothing Then retornoEquip.Close()
-            If retiparyDataReader IsNot Nothing Then retiparyDataReader.Close()
+            If retTipoSensorDataReader IsNot Nothing Then retTipoSensorDataReader.Close()
             If retPontoDecymalDataReader IsNot Nothing Then retPontoDecymalDataReader.Close()
             If retCalarme IsNot Nothing Then retCalarme.Close()
             If objcn IsNot Nothing Then objcn.Dispose()
