@@ -106,9 +106,9 @@ Partial Public Class frmWMT305_Config
         Else
         End If
 
-        Dim ValorTempLinDefasagem_Real_DEFA_RF1 As Integer = -1   'Tem que ter Offsetpara y > 0. Tratamento esta na rotina.
+        Dim ValorTempLinAtenuacao_Real_ATEN_RF2 As Integer = -1   'Tem que ter Offsetpara y > 0. Tratamento esta na rotina.
         ' The loop stops at the first row whose cells 1 and 2 are both zero.
-        ' ValorTempLinDefasagem_Real_DEFA_RF1 then holds the index of the last filled row before
+        ' ValorTempLinAtenuacao_Real_ATEN_RF2 then holds the index of the last filled row before
         ' it. Example: rows 0 to 3 filled and row 4 zero gives 4 - 1 = 3. If no row is all zero,
         ' the loop runs to the end and the value stays -1.
         For intFOR = 0 To dgViewAtenuacao_RF2.Rows.Count - 1
@@ -117,7 +117,7 @@ Partial Public Class frmWMT305_Config
             ' cells at zero counts as filled and does not end the scan.
             If (dgViewAtenuacao_RF2.Rows.Item(intFOR).Cells(1).Value = 0) And (dgViewAtenuacao_RF2.Rows.Item(intFOR).Cells(2).Value = 0) Then
 
-                ValorTempLinDefasagem_Real_DEFA_RF1 = intFOR - 1
+                ValorTempLinAtenuacao_Real_ATEN_RF2 = intFOR - 1
                 Exit For
 
             End If
@@ -126,7 +126,7 @@ Partial Public Class frmWMT305_Config
         ' 0 means only one row is filled. In both cases the method returns with TEQ2 already
         ' stored and every coefficient word still zero. So a table needs at least two filled rows
         ' followed by an all-zero row before any coefficient is saved.
-        If (ValorTempLinDefasagem_Real_DEFA_RF1 = -1) Or (ValorTempLinDefasagem_Real_DEFA_RF1 = 0) Then
+        If (ValorTempLinAtenuacao_Real_ATEN_RF2 = -1) Or (ValorTempLinAtenuacao_Real_ATEN_RF2 = 0) Then
             Exit Sub
         End If
 
