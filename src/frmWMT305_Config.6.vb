@@ -30,16 +30,16 @@ Partial Public Class frmWMT305_Config
         m_Legend_Defasagem_RF2.Data.ExpandMode = LegendExpandMode.RowsFixed
         m_Legend_Defasagem_RF2.SetPredefinedLegendStyle(PredefinedLegendStyle.Top)
 
-        ' x_axis_config configures the PrimaryY axis, which carries Brix. y_axis_config below
+        ' y_axis_config configures the PrimaryY axis, which carries Brix. x_axis_config below
         ' configures PrimaryX, which carries phase.
-        Dim x_axis_config As NStandardScaleConfigurator = CType(Chart_Defasagem_RF2.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NStandardScaleConfigurator)
-        x_axis_config.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 270.0F)
-        x_axis_config.Title.Text = "BRIX"
-        x_axis_config.LabelValueFormatter = New NNumericValueFormatter("#0.##")
+        Dim y_axis_config As NStandardScaleConfigurator = CType(Chart_Defasagem_RF2.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NStandardScaleConfigurator)
+        y_axis_config.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 270.0F)
+        y_axis_config.Title.Text = "BRIX"
+        y_axis_config.LabelValueFormatter = New NNumericValueFormatter("#0.##")
 
-        Dim y_axis_config As NStandardScaleConfigurator = CType(Chart_Defasagem_RF2.Axis(StandardAxis.PrimaryX).ScaleConfigurator, NStandardScaleConfigurator)
-        y_axis_config.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 0.0F)
-        y_axis_config.Title.Text = "FASE (mV)"
+        Dim x_axis_config As NStandardScaleConfigurator = CType(Chart_Defasagem_RF2.Axis(StandardAxis.PrimaryX).ScaleConfigurator, NStandardScaleConfigurator)
+        x_axis_config.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 0.0F)
+        x_axis_config.Title.Text = "FASE (mV)"
 
         CType(Chart_Defasagem_RF2, NContentPanel).BoundsMode = BoundsMode.Stretch
 
