@@ -292,16 +292,16 @@ Partial Public Class frmWMT305_Config
         m_Legend_Atenuacao.SetPredefinedLegendStyle(PredefinedLegendStyle.Top)
 
         ''' Write BRIX
-        Dim xscale As NStandardScaleConfigurator = TryCast(Chart_Atenuacao.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NStandardScaleConfigurator)
-        xscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 270.0F)
-        xscale.Title.Text = "BRIX"
-        xscale.LabelValueFormatter = New NNumericValueFormatter("#0.##")
+        Dim yscale As NStandardScaleConfigurator = TryCast(Chart_Atenuacao.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NStandardScaleConfigurator)
+        yscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 270.0F)
+        yscale.Title.Text = "BRIX"
+        yscale.LabelValueFormatter = New NNumericValueFormatter("#0.##")
 
         ''Write Atenuação (mV)
 
-        Dim yscale As NStandardScaleConfigurator = TryCast(Chart_Atenuacao.Axis(StandardAxis.PrimaryX).ScaleConfigurator, NStandardScaleConfigurator)
-        yscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 0.0F)
-        yscale.Title.Text = "Atenuação (mV)"
+        Dim xscale As NStandardScaleConfigurator = TryCast(Chart_Atenuacao.Axis(StandardAxis.PrimaryX).ScaleConfigurator, NStandardScaleConfigurator)
+        xscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 0.0F)
+        xscale.Title.Text = "Atenuação (mV)"
 
         Chart_Atenuacao.BoundsMode = BoundsMode.Stretch
         ' Requires the Y axis scale to be linear. TryCast returns Nothing otherwise, and the next
@@ -411,16 +411,16 @@ Partial Public Class frmWMT305_Config
         m_Legend_Atenuacao_RF2.SetPredefinedLegendStyle(PredefinedLegendStyle.Top)
 
         ''' Write BRIX
-        Dim xscale As NStandardScaleConfigurator = TryCast(Chart_Atenuacao_RF2.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NStandardScaleConfigurator)
-        xscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 270.0F)
-        xscale.Title.Text = "BRIX"
-        xscale.LabelValueFormatter = New NNumericValueFormatter("#0.##")
+        Dim yscale As NStandardScaleConfigurator = TryCast(Chart_Atenuacao_RF2.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NStandardScaleConfigurator)
+        yscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 270.0F)
+        yscale.Title.Text = "BRIX"
+        yscale.LabelValueFormatter = New NNumericValueFormatter("#0.##")
 
         ''Write Atenuação (mV)
 
-        Dim yscale As NStandardScaleConfigurator = TryCast(Chart_Atenuacao_RF2.Axis(StandardAxis.PrimaryX).ScaleConfigurator, NStandardScaleConfigurator)
-        yscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 0.0F)
-        yscale.Title.Text = "Atenuação (mV)"
+        Dim xscale As NStandardScaleConfigurator = TryCast(Chart_Atenuacao_RF2.Axis(StandardAxis.PrimaryX).ScaleConfigurator, NStandardScaleConfigurator)
+        xscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 0.0F)
+        xscale.Title.Text = "Atenuação (mV)"
 
         Chart_Atenuacao_RF2.BoundsMode = BoundsMode.Stretch
         Dim scaleC As NLinearScaleConfigurator = TryCast(Chart_Atenuacao_RF2.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NLinearScaleConfigurator)
@@ -529,18 +529,18 @@ Partial Public Class frmWMT305_Config
         m_Legend_Defasagem.SetPredefinedLegendStyle(PredefinedLegendStyle.Top)
 
         ''' Write BRIX
-        Dim xscale As NStandardScaleConfigurator = TryCast(Chart_Defasagem.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NStandardScaleConfigurator)
-        xscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 270.0F)
-        xscale.Title.Text = "BRIX"
-        xscale.LabelValueFormatter = New NNumericValueFormatter("#0.##")
+        Dim yscale As NStandardScaleConfigurator = TryCast(Chart_Defasagem.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NStandardScaleConfigurator)
+        yscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 270.0F)
+        yscale.Title.Text = "BRIX"
+        yscale.LabelValueFormatter = New NNumericValueFormatter("#0.##")
 
         ''Write Defasagem (mV)
 
-        Dim yscale As NStandardScaleConfigurator = TryCast(Chart_Defasagem.Axis(StandardAxis.PrimaryX).ScaleConfigurator, NStandardScaleConfigurator)
-        yscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 0.0F)
+        Dim xscale As NStandardScaleConfigurator = TryCast(Chart_Defasagem.Axis(StandardAxis.PrimaryX).ScaleConfigurator, NStandardScaleConfigurator)
+        xscale.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 0.0F)
         ' The phase value is on the X axis, and BRIX is on the Y axis as in the attenuation
         ' charts.
-        yscale.Title.Text = "FASE (mV)"
+        xscale.Title.Text = "FASE (mV)"
 
         Chart_Defasagem.BoundsMode = BoundsMode.Stretch
         Dim scaleC As NLinearScaleConfigurator = TryCast(Chart_Defasagem.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NLinearScaleConfigurator)
