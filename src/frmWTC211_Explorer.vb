@@ -42,8 +42,8 @@ Public Class frmWTC211_Explorer
         'alimenta Lista de animação
         Dim res As Object = trwWTC211Config.Nodes.Find("nAnimation", True)
         ' The designer always creates nAnimation, so Find returns at least one node.
-        Dim TesNode As TreeNode = res(0)
-        If IsNothing(TesNode) = False Then 'Valida se achou o indice
+        Dim tAnimation As TreeNode = res(0)
+        If IsNothing(tAnimation) = False Then 'Valida se achou o indice
             Dim sstrQuerySQL As String
             Dim strNome As String
             Dim intIndice As Integer
@@ -62,18 +62,18 @@ Public Class frmWTC211_Explorer
 
                     strNome = Recordset.Fields("Nome").Value
                     intIndice = CInt(Recordset.Fields("Indice").Value)
-                    TesNode.Nodes.Add(strNome)
+                    tAnimation.Nodes.Add(strNome)
                     ' Relies on Indice values running 0, 1, 2, … with no gaps, in ascending order,
                     ' so each row's Indice is also the position of the node just added. A gap or a
                     ' duplicate Indice would index the wrong node or throw.
-                    TesNode.Nodes(intIndice).Name = "Tela_" & intIndice
+                    tAnimation.Nodes(intIndice).Name = "Tela_" & intIndice
 
                     Recordset.MoveNext()
                 Loop
             End If
 
             Recordset.Close()
-            TesNode.ExpandAll()
+            tAnimation.ExpandAll()
 
         End If
 
