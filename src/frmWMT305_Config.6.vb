@@ -97,11 +97,11 @@ Partial Public Class frmWMT305_Config
 
         Dim xexemplo As Double() = {1, 2, 3, 4, 5, 6, 7}
         Dim yexemplo As Double() = {7, 8, 9, 10, 11, 12, 45}
-        Dim aaa As Double() = Fit.Polynomial(xexemplo, yexemplo, 3, DirectRegressionMethod.QR)
+        Dim coefCubicaExemplo As Double() = Fit.Polynomial(xexemplo, yexemplo, 3, DirectRegressionMethod.QR)
 
 
-        Dim bbb As Double() = Fit.Polynomial(xteste, yteste, 1, DirectRegressionMethod.QR)
-        Dim eee As Double = GoodnessOfFit.CoefficientOfDetermination(xexemplo, yexemplo)
+        Dim coefRetaTeste As Double() = Fit.Polynomial(xteste, yteste, 1, DirectRegressionMethod.QR)
+        Dim r2Exemplo As Double = GoodnessOfFit.CoefficientOfDetermination(xexemplo, yexemplo)
 
 
         Try
