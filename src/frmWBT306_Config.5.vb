@@ -313,33 +313,33 @@ Err_dgViewConfigVarAnalog_CellValueChanged:
         ' The RS table uses the same layout and encoding as the XS table above.
         For i As Byte = 1 To dgViewLinRS.Rows.Count
             Dim mstrMnemonico As String = ""
-            Dim mstrMnemonicoOXS As String = ""
+            Dim mstrMnemonicoORS As String = ""
 
             If i < 10 Then
                 mstrMnemonico = "LINIRS0" + CStr(dgViewLinRS.Rows(i - 1).Cells(0).Value)
-                mstrMnemonicoOXS = "LINORS0" + CStr(dgViewLinRS.Rows(i - 1).Cells(0).Value)
+                mstrMnemonicoORS = "LINORS0" + CStr(dgViewLinRS.Rows(i - 1).Cells(0).Value)
             Else
                 mstrMnemonico = "LINIRS" + CStr(dgViewLinRS.Rows(i - 1).Cells(0).Value)
-                mstrMnemonicoOXS = "LINORS" + CStr(dgViewLinRS.Rows(i - 1).Cells(0).Value)
+                mstrMnemonicoORS = "LINORS" + CStr(dgViewLinRS.Rows(i - 1).Cells(0).Value)
             End If
 
-            Dim valIXS As Single = CSng(dgViewLinRS.Rows(i - 1).Cells(1).Value)
-            Dim valOXS As Single = CSng(dgViewLinRS.Rows(i - 1).Cells(2).Value)
+            Dim valIRS As Single = CSng(dgViewLinRS.Rows(i - 1).Cells(1).Value)
+            Dim valORS As Single = CSng(dgViewLinRS.Rows(i - 1).Cells(2).Value)
 
-            If valIXS < 0 Then
-                valIXS = 65536 - (valIXS * -1)
+            If valIRS < 0 Then
+                valIRS = 65536 - (valIRS * -1)
             End If
 
-            If MDBFunInt_UpdateConfigWBT306(mstrMnemonico, valIXS) > 0 Then
+            If MDBFunInt_UpdateConfigWBT306(mstrMnemonico, valIRS) > 0 Then
             Else
                 rst = False
             End If
 
-            If valOXS < 0 Then
-                valOXS = 65536 - (valOXS * -1)
+            If valORS < 0 Then
+                valORS = 65536 - (valORS * -1)
             End If
 
-            If MDBFunInt_UpdateConfigWBT306(mstrMnemonicoOXS, valOXS) > 0 Then
+            If MDBFunInt_UpdateConfigWBT306(mstrMnemonicoORS, valORS) > 0 Then
             Else
                 rst = False
             End If
