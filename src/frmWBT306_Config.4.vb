@@ -24,7 +24,7 @@ Partial Public Class frmWBT306_Config
 
             Dim strSQLCMD As String = Nothing
             Dim sngValue As Single = Nothing
-            Dim intSerialNumber As Integer = Nothing
+            Dim intIDEqui As Integer = Nothing
             Dim strEquipamento As String = ""
             Dim intStatusVersion As Integer = Nothing
             Dim intStatusRevision As Integer = Nothing
@@ -34,11 +34,11 @@ Partial Public Class frmWBT306_Config
             Call Mod_Comm.FunGetFirmwareVersion(intStatusVersion, intStatusRevision, intStatusUnidade)
 
             'Verificar se o equipamento ligado é um WUG308
-            Sub_GetIDandNomeEqui(intSerialNumber, strEquipamento)
+            Sub_GetIDandNomeEqui(intIDEqui, strEquipamento)
 
             ' Only ids 34 and 19 are handled. Any other id leaves visibility as it is and skips
             ' every model-specific read and write below.
-            If intSerialNumber = 34 Then ' se for um WUG308
+            If intIDEqui = 34 Then ' se for um WUG308
 
                 'Parametros Exclusivos do WUG308
                 gbAlarme2.Visible = False
@@ -51,7 +51,7 @@ Partial Public Class frmWBT306_Config
                 lbRele1.Visible = True
                 lbRele2.Visible = True
 
-            ElseIf intSerialNumber = 19 Then ' se for um WBT306
+            ElseIf intIDEqui = 19 Then ' se for um WBT306
 
                 'Parametros Exclusivos do WBT306
                 gbAlarme2.Visible = True
@@ -261,16 +261,16 @@ Partial Public Class frmWBT306_Config
                     ' DAL2 and SPAL2 hold different settings per model. On id 19 they fill
                     ' nUpDowTEspera2 and nUpDowSetPoint2, and on id 34 they fill nUpDownIntervalo
                     ' and nUpDownInjec. The save writes them back from the same controls.
-                    If intSerialNumber = 19 Then
+                    If intIDEqui = 19 Then
                         nUpDowTEspera2.Value = -1 * (65536 - sngValue)
-                    ElseIf intSerialNumber = 34 Then
+                    ElseIf intIDEqui = 34 Then
                         nUpDownIntervalo.Value = -1 * (65536 - sngValue)
                     End If
                 Else
                     Try
-                        If intSerialNumber = 19 Then
+                        If intIDEqui = 19 Then
                             nUpDowTEspera2.Value = sngValue
-                        ElseIf intSerialNumber = 34 Then
+                        ElseIf intIDEqui = 34 Then
                             nUpDownIntervalo.Value = sngValue
                         End If
 
@@ -283,9 +283,9 @@ Partial Public Class frmWBT306_Config
                     End Try
                 End If
 
-                If intSerialNumber = 19 Then
+                If intIDEqui = 19 Then
                     nUpDowTEspera2.Value = Math.Round(nUpDowTEspera2.Value, fintPDecimal)
-                ElseIf intSerialNumber = 34 Then
+                ElseIf intIDEqui = 34 Then
                     nUpDownIntervalo.Value = Math.Round(nUpDownIntervalo.Value, fintPDecimal)
                 End If
             Else
@@ -320,16 +320,16 @@ Partial Public Class frmWBT306_Config
             sngValue = Mod_DataBase.MDBFunSng_GetValueFromConfig(gstrAppPathDB + "Trab.mdb", strSQLCMD, "Mnemonico")
             If sngValue <> -1 Then
                 If sngValue > 32768 Then
-                    If intSerialNumber = 19 Then
+                    If intIDEqui = 19 Then
                         nUpDowSetPoint2.Value = -1 * (65536 - sngValue)
-                    ElseIf intSerialNumber = 34 Then
+                    ElseIf intIDEqui = 34 Then
                         nUpDownInjec.Value = -1 * (65536 - sngValue)
                     End If
                 Else
                     Try
-                        If intSerialNumber = 19 Then
+                        If intIDEqui = 19 Then
                             nUpDowSetPoint2.Value = sngValue
-                        ElseIf intSerialNumber = 34 Then
+                        ElseIf intIDEqui = 34 Then
                             nUpDownInjec.Value = sngValue
                         End If
 
@@ -339,9 +339,9 @@ Partial Public Class frmWBT306_Config
                         FunBlnUpdateControlsWBT306 = False
                     End Try
                 End If
-                If intSerialNumber = 19 Then
+                If intIDEqui = 19 Then
                     nUpDowSetPoint2.Value = Math.Round(nUpDowSetPoint2.Value, fintPDecimal)
-                ElseIf intSerialNumber = 34 Then
+                ElseIf intIDEqui = 34 Then
                     nUpDownInjec.Value = Math.Round(nUpDownInjec.Value, fintPDecimal)
                 End If
             Else
@@ -381,7 +381,7 @@ Partial Public Class frmWBT306_Config
                 Try
                     ' The CTRLA low nibble is the alarm 1 variable on both models. The high nibble
                     ' is the alarm 2 variable on id 19 and the auto/manual mode on id 34.
-                    If intSerialNumber = 19 Then
+                    If intIDEqui = 19 Then
                         'Extracting and selecting the nulling bits
                         intVarAlarmShift = CLng(sngValue) And 15
                         cmbVarAlarm1.SelectedIndex = intVarAlarmShift
@@ -391,7 +391,7 @@ Partial Public Class frmWBT306_Config
                         sngValue = Math.Floor(sngValue / 16)
                         intAuxShift = CLng(sngValue) And 15
                         cmbVarAlarm2.SelectedIndex = intAuxShift
-                    ElseIf intSerialNumber = 34 Then
+                    ElseIf intIDEqui = 34 Then
                         'Extracting and selecting the nulling bits
                         intVarAlarmShift = CLng(sngValue) And 15
                         cmbVarAlarm1.SelectedIndex = intVarAlarmShift
@@ -417,7 +417,7 @@ Partial Public Class frmWBT306_Config
                 cmbAutoManual.SelectedIndex = 0
             End If
 
-            If intSerialNumber = 34 Then
+            If intIDEqui = 34 Then
                 strSQLCMD = "SELECT * FROM [" + strEquipamento + "_Config] WHERE Mnemonico = 'TMDESC' ;"
                 sngValue = Mod_DataBase.MDBFunSng_GetValueFromConfig(gstrAppPathDB + "Trab.mdb", strSQLCMD, "Mnemonico")
                 If sngValue <> -1 Then
@@ -432,7 +432,7 @@ Partial Public Class frmWBT306_Config
             'Leitura Modbus nos Equipamentos
             'SRET - Valor Percentagem para retransmissão
             Dim newblrx, newbly As Integer
-            If intSerialNumber = 34 Then
+            If intIDEqui = 34 Then
 
                 ' On id 34, SRET is read only from firmware version 1.1 onwards. The save applies
                 ' the same test, so the two must change together.
@@ -456,7 +456,7 @@ Partial Public Class frmWBT306_Config
                         Throw New System.Exception("An exception has occurred.")
                     End If
                 End If
-            ElseIf intSerialNumber = 19 Then
+            ElseIf intIDEqui = 19 Then
 
                 ' On id 19, SRET is read from version 1.0 with intStatusUnidade 24 or higher, and
                 ' from any later version. The save repeats this test, so keep the two in step.
@@ -636,14 +636,14 @@ Partial Public Class frmWBT306_Config
     Public Function FunBlnSalvarConfigDB_WBT306() As Boolean
         Dim sngValue As Single = 0
         Dim blnSavedSucessfull As Boolean = True
-        Dim intSerialNumber As Integer = Nothing
+        Dim intIDEqui As Integer = Nothing
         Dim strEquipamento As String = ""
         Dim intStatusVersion As Integer = Nothing
         Dim intStatusRevision As Integer = Nothing
         Dim intStatusUnidade As Integer = Nothing
 
         'Verificar a qual equipamento se referem os dados
-        Sub_GetIDandNomeEqui(intSerialNumber, strEquipamento)
+        Sub_GetIDandNomeEqui(intIDEqui, strEquipamento)
 
         'Identificar a versão e revsão do Firmware
         Call Mod_Comm.FunGetFirmwareVersion(intStatusVersion, intStatusRevision, intStatusUnidade)
@@ -787,7 +787,7 @@ Partial Public Class frmWBT306_Config
         Dim intOutputLogicShift As Integer = 0
 
         ' Id 34 writes DAL2 and SPAL2 from its own controls, matching how the load fills them.
-        If intSerialNumber = 34 Then
+        If intIDEqui = 34 Then
 
             'CONFIG - Intervalo de Injecção
             'Intervalo de Injecção - Apenas válido para o WUG308
@@ -868,7 +868,7 @@ Partial Public Class frmWBT306_Config
                 End If
             End If
 
-        ElseIf intSerialNumber = 19 Then
+        ElseIf intIDEqui = 19 Then
 
             'CONFIG - Alarm Delay 2
             sngValue = Math.Round(nUpDowTEspera2.Value, inttemp3)
