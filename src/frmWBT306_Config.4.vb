@@ -649,8 +649,8 @@ Partial Public Class frmWBT306_Config
         Call Mod_Comm.FunGetFirmwareVersion(intStatusVersion, intStatusRevision, intStatusUnidade)
 
         'CONFIG - Ponto Decimal
-        Dim inttemp3 As Integer = cmbPontoDecimal.SelectedIndex
-        sngValue = inttemp3
+        Dim intPontoDecimal As Integer = cmbPontoDecimal.SelectedIndex
+        sngValue = intPontoDecimal
         If MDBFunInt_UpdateConfigWBT306("PDMA", sngValue) > 0 Then
 
         Else
@@ -658,7 +658,7 @@ Partial Public Class frmWBT306_Config
         End If
 
         'CONFIG - Offset
-        sngValue = Math.Round(nUpDowOffSet.Value, inttemp3)
+        sngValue = Math.Round(nUpDowOffSet.Value, intPontoDecimal)
         If sngValue < 0 Then
             ' Negatives are stored as 16-bit two's complement, the inverse of the load decoding:
             ' -10 becomes 65536 - 10 = 65526. Because of this, a stored negative never equals the
@@ -672,7 +672,7 @@ Partial Public Class frmWBT306_Config
         End If
 
         'CONFIG - Indicação Superior
-        sngValue = Math.Round(nUpDowIndMax.Value, inttemp3)
+        sngValue = Math.Round(nUpDowIndMax.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -682,7 +682,7 @@ Partial Public Class frmWBT306_Config
         End If
 
         'CONFIG - Indicação Inferior
-        sngValue = Math.Round(nUpDowIndMin.Value, inttemp3)
+        sngValue = Math.Round(nUpDowIndMin.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -734,7 +734,7 @@ Partial Public Class frmWBT306_Config
 
         'CONFIG - Histerese 1
         'Valor de Histerese do Alarme1
-        sngValue = Math.Round(nUpDowHisterese1.Value, inttemp3)
+        sngValue = Math.Round(nUpDowHisterese1.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -745,7 +745,7 @@ Partial Public Class frmWBT306_Config
         End If
         'CONFIG - Histerese 2
         'Valor de Histerese do Alarme2
-        sngValue = Math.Round(nUpDowHisterese2.Value, inttemp3)
+        sngValue = Math.Round(nUpDowHisterese2.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -757,7 +757,7 @@ Partial Public Class frmWBT306_Config
 
         'CONFIG - Tempo de Espera 1
         'Validade de Espera do Alarme1 - Agora é válido tanto para o WBT306 como para o WUG308
-        sngValue = Math.Round(nUpDowTEspera1.Value, inttemp3)
+        sngValue = Math.Round(nUpDowTEspera1.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -768,7 +768,7 @@ Partial Public Class frmWBT306_Config
         End If
 
         'CONFIG - SetPoint 1
-        sngValue = Math.Round(nUpDowSetPoint1.Value, inttemp3)
+        sngValue = Math.Round(nUpDowSetPoint1.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -791,7 +791,7 @@ Partial Public Class frmWBT306_Config
 
             'CONFIG - Intervalo de Injecção
             'Intervalo de Injecção - Apenas válido para o WUG308
-            sngValue = Math.Round(nUpDownIntervalo.Value, inttemp3)
+            sngValue = Math.Round(nUpDownIntervalo.Value, intPontoDecimal)
             If sngValue < 0 Then
                 sngValue = 65536 - (sngValue * -1)
             End If
@@ -802,7 +802,7 @@ Partial Public Class frmWBT306_Config
             End If
 
             'CONFIG - SetPoint 2
-            sngValue = Math.Round(nUpDownInjec.Value, inttemp3)
+            sngValue = Math.Round(nUpDownInjec.Value, intPontoDecimal)
             If sngValue < 0 Then
                 sngValue = 65536 - (sngValue * -1)
             End If
@@ -833,7 +833,7 @@ Partial Public Class frmWBT306_Config
             End If
 
             'CONFIG - TempDescongelar
-            sngValue = Math.Round(nUpDownTempDescongelar.Value, inttemp3)
+            sngValue = Math.Round(nUpDownTempDescongelar.Value, intPontoDecimal)
             If sngValue < 0 Then
                 sngValue = &H10000 - (sngValue * -1)
             End If
@@ -871,7 +871,7 @@ Partial Public Class frmWBT306_Config
         ElseIf intIDEqui = 19 Then
 
             'CONFIG - Alarm Delay 2
-            sngValue = Math.Round(nUpDowTEspera2.Value, inttemp3)
+            sngValue = Math.Round(nUpDowTEspera2.Value, intPontoDecimal)
             If sngValue < 0 Then
                 sngValue = 65536 - (sngValue * -1)
             End If
@@ -882,7 +882,7 @@ Partial Public Class frmWBT306_Config
             End If
 
             'SetPoint 2
-            sngValue = Math.Round(nUpDowSetPoint2.Value, inttemp3)
+            sngValue = Math.Round(nUpDowSetPoint2.Value, intPontoDecimal)
             If sngValue < 0 Then
                 sngValue = 65536 - (sngValue * -1)
             End If
@@ -1090,8 +1090,8 @@ Partial Public Class frmWBT306_Config
         End If
 
         'Salvar parâmetros lineares e as opções de retransmissão
-        blnSavedSucessfull = FunBln_SaveDBGridValueLin(inttemp3) And blnSavedSucessfull
-        blnSavedSucessfull = FunblnSaveDBCtrlRetrans(inttemp3) And blnSavedSucessfull
+        blnSavedSucessfull = FunBln_SaveDBGridValueLin(intPontoDecimal) And blnSavedSucessfull
+        blnSavedSucessfull = FunblnSaveDBCtrlRetrans(intPontoDecimal) And blnSavedSucessfull
 
         'Update data saved status 
         If gobjFileStatus.FileOpened = True Or gobjFileStatus.FileSaved Then
