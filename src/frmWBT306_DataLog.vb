@@ -90,7 +90,7 @@ Public Class frmWBT306_DataLog
     ''' </summary>
     Private Sub Sub_ShowDataGridLog()
 
-        Dim intIndex As Integer = 0
+        Dim intIDEqui As Integer = 0
         Dim strTag As String = ""
         Dim strEvento As String = ""
         Dim dblBrixMel As String = ""
@@ -102,7 +102,7 @@ Public Class frmWBT306_DataLog
         Dim dblXSLin As String = ""
         Dim dblRSLin As String = ""
         Dim strSQL As String = ""
-        Dim strDateHour As String = ""
+        Dim strNomeEqui As String = ""
         Dim intPos As Integer
         Dim blnSelected As Boolean
         Dim dbDAO_Log As DAO.Database
@@ -115,9 +115,9 @@ Public Class frmWBT306_DataLog
 
             'bug quando datalog aberto e troca equipamento
             'Abre o log para preencher o grid
-            intIndex = 0
-            strDateHour = ""
-            Call Sub_GetIDandNomeEqui(intIndex, strDateHour)
+            intIDEqui = 0
+            strNomeEqui = ""
+            Call Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
 
             dbDAO_Log = UpgradeSupport.DAODBEngine_definst.OpenDatabase(gstrFilePathLOG)
 
@@ -135,7 +135,7 @@ Public Class frmWBT306_DataLog
 
             ' Rows come in ascending Index so that grid row numbers match Index values, which the
             ' delete menu relies on.
-            strSQL = "SELECT * FROM [" + strDateHour + "_Log] ORDER BY [Index] ASC " & " ; "
+            strSQL = "SELECT * FROM [" + strNomeEqui + "_Log] ORDER BY [Index] ASC " & " ; "
             rsDAO_Log = dbDAO_Log.OpenRecordset(strSQL, RecordsetTypeEnum.dbOpenDynaset)
 
             If rsDAO_Log.EOF = False Then 'Não está vazio
