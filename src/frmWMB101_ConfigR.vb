@@ -1026,7 +1026,7 @@ Public Class frmWMB101_ConfigR
 		Dim strsql As String = ""
 		Dim intVMax As Integer = 0
 		Dim intVMin As Integer = 0
-		Dim intRes As Single = 0
+		Dim sngRes As Single = 0
 		Dim intColunaOffSet As Integer = 0
 		Dim intColunaIndMinMax As Integer = 0
 		Dim intDivide As Integer = 0
@@ -1072,28 +1072,28 @@ Public Class frmWMB101_ConfigR
 				' index 1 gives -2.
 				intVMax = intVMax / intDivide
 				intVMin = intVMin / intDivide
-				intRes = 1 / intDivide
+				sngRes = 1 / intDivide
 				intColunaIndMinMax = 0
 				
 			Case 1
 				intDivide = 10
 				intVMax = intVMax / intDivide
 				intVMin = intVMin / intDivide
-				intRes = 1 / intDivide
+				sngRes = 1 / intDivide
 				intColunaIndMinMax = 1
 				
 			Case 2
 				intDivide = 100
 				intVMax = intVMax / intDivide
 				intVMin = intVMin / intDivide
-				intRes = 1 / intDivide
+				sngRes = 1 / intDivide
 				intColunaIndMinMax = 2
 				
 			Case 3
 				intDivide = 1000
 				intVMax = intVMax / intDivide
 				intVMin = intVMin / intDivide
-				intRes = 1 / intDivide
+				sngRes = 1 / intDivide
 				intColunaIndMinMax = 3
 		End Select
 		
@@ -1103,20 +1103,20 @@ Public Class frmWMB101_ConfigR
 		nUpDowEnOffSet.Maximum = intVMax
 		nUpDowEnOffSet.Minimum = intVMin
 		' The increment matches the displayed precision. For example, index 2 steps by 0.01.
-		nUpDowEnOffSet.Increment = intRes
+		nUpDowEnOffSet.Increment = sngRes
 		nUpDowEnOffSet.DecimalPlaces = intColunaIndMinMax
 		
 		If ((nUpDowEnIndMax.Value > intVMax) Or (nUpDowEnIndMax.Value < intVMin)) Then nUpDowEnIndMax.Value = intVMax
 		nUpDowEnIndMax.Maximum = intVMax
 		nUpDowEnIndMax.Minimum = intVMin
 		'Ajusta limites para caixa de ajuste de indMinMax
-		nUpDowEnIndMax.Increment = intRes
+		nUpDowEnIndMax.Increment = sngRes
 		nUpDowEnIndMax.DecimalPlaces = intColunaIndMinMax
 		
 		If ((nUpDowEnIndMin.Value > intVMax) Or (nUpDowEnIndMin.Value < intVMin)) Then nUpDowEnIndMin.Value = intVMax
 		nUpDowEnIndMin.Maximum = intVMax
 		nUpDowEnIndMin.Minimum = intVMin
-		nUpDowEnIndMin.Increment = intRes
+		nUpDowEnIndMin.Increment = sngRes
 		nUpDowEnIndMin.DecimalPlaces = intColunaIndMinMax
 		
 		' The document is marked as modified only when a file is open or has been saved. This also
@@ -1176,7 +1176,7 @@ Public Class frmWMB101_ConfigR
 		Dim strsql As String = ""
 		Dim intVMax As Integer = 0
 		Dim intVMin As Integer = 0
-		Dim intRes As Single = 0
+		Dim sngRes As Single = 0
 		Dim intColunaOffSet As Integer = 0
 		Dim intColunaIndMinMax As Integer = 0
 		Dim intDivide As Integer = 0
@@ -1217,28 +1217,28 @@ Public Class frmWMB101_ConfigR
 				intDivide = 1
 				intVMax = intVMax / intDivide
 				intVMin = intVMin / intDivide
-				intRes = 1 / intDivide
+				sngRes = 1 / intDivide
 				intColunaIndMinMax = 0
 				
 			Case 1
 				intDivide = 10
 				intVMax = intVMax / intDivide
 				intVMin = intVMin / intDivide
-				intRes = 1 / intDivide
+				sngRes = 1 / intDivide
 				intColunaIndMinMax = 1
 				
 			Case 2
 				intDivide = 100
 				intVMax = intVMax / intDivide
 				intVMin = intVMin / intDivide
-				intRes = 1 / intDivide
+				sngRes = 1 / intDivide
 				intColunaIndMinMax = 2
 				
 			Case 3
 				intDivide = 1000
 				intVMax = intVMax / intDivide
 				intVMin = intVMin / intDivide
-				intRes = 1 / intDivide
+				sngRes = 1 / intDivide
 				intColunaIndMinMax = 3
 		End Select
 		
@@ -1247,13 +1247,13 @@ Public Class frmWMB101_ConfigR
 		If ((nUpDowOutIndMax.Value > intVMax) Or (nUpDowOutIndMax.Value < intVMin)) Then nUpDowOutIndMax.Value = intVMax
 		nUpDowOutIndMax.Maximum = intVMax
 		nUpDowOutIndMax.Minimum = intVMin
-		nUpDowOutIndMax.Increment = intRes
+		nUpDowOutIndMax.Increment = sngRes
 		nUpDowOutIndMax.DecimalPlaces = intColunaIndMinMax
 		
 		If ((nUpDowOutIndMin.Value > intVMax) Or (nUpDowOutIndMin.Value < intVMin)) Then nUpDowOutIndMin.Value = intVMax
 		nUpDowOutIndMin.Maximum = intVMax
 		nUpDowOutIndMin.Minimum = intVMin
-		nUpDowOutIndMin.Increment = intRes
+		nUpDowOutIndMin.Increment = sngRes
 		nUpDowOutIndMin.DecimalPlaces = intColunaIndMinMax
 		
 		If (gobjFileStatus.FileOpened Or gobjFileStatus.FileSaved) Then
