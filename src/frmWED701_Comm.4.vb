@@ -16,10 +16,10 @@ Partial Public Class frmWED701_Comm
     ''' </summary>
     Public Function FunBlnSendCmdFormatarMem() As Boolean
         Dim lclblnResp As Boolean = False
-        Dim sngBaudRate As Short = 0
+        Dim shtTamMinResposta As Short = 0
         Dim strCmdFormatCard As String
 
-        sngBaudRate = CShort(300)
+        shtTamMinResposta = CShort(300)
         strCmdFormatCard = ""
         Dim SBufferOut As String = "DL200 FORMAT"
         Dim intCountTentativas As Integer = 0
@@ -31,7 +31,7 @@ Partial Public Class frmWED701_Comm
 
             strCmdFormatCard = Nothing
             sub_RxTxImg(False) 'Ligar Led de TX
-            If Not MCO_FunboolEnvRecDado(CByte(intCountTentativas), SBufferOut, strCmdFormatCard, sngBaudRate, False, 2000) Then
+            If Not MCO_FunboolEnvRecDado(CByte(intCountTentativas), SBufferOut, strCmdFormatCard, shtTamMinResposta, False, 2000) Then
                 MsgBox("Erro Enviar comando Formatar Memoria!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, GetStrings(103 + gintLanguage))
 
                 frmPrgBar.Close()
