@@ -40,9 +40,9 @@ Public Class frmWMB101_Calibracao
         Dim intPartCount As Long
 
         Dim strBufferTx As String
-        Dim aasync As String
+        Dim strBufferRx As String
 
-        aasync = ""
+        strBufferRx = ""
 
         On Error GoTo FunBln_WMB101_SendSenhaCalibrar_Error
 
@@ -86,14 +86,14 @@ Public Class frmWMB101_Calibracao
                 strBufferTx = gAsyncCmmdSend(intOnLineCount).Buffer
                 intDelayTime = 0
                 intDelayTime = 9
-                aasync = ""
+                strBufferRx = ""
                 ' Gives gbytNumRetrans+1 attempts, e.g. 3 when gbytNumRetrans is 2. The counter
                 ' goes through CByte, so more than 255 attempts overflows into the error handler.
                 For intLoopIncrement = 1 To (gbytNumRetrans + 1)
                     d = CByte(intLoopIncrement)
 
                     ' A send/receive failure aborts at once, without using the remaining attempts.
-                    If (MCO_FunboolEnvRecDado(d, strBufferTx, aasync, intDelayTime, False, 0) = False) Then
+                    If (MCO_FunboolEnvRecDado(d, strBufferTx, strBufferRx, intDelayTime, False, 0) = False) Then
                         Call MsgBox(GetStrings(102 + gintLanguage), vbCritical + vbOKOnly, GetStrings(103 + gintLanguage))
                         frmPrgBar.Close()
                         Application.UseWaitCursor = False
@@ -107,18 +107,18 @@ Public Class frmWMB101_Calibracao
                         System.Windows.Forms.Application.DoEvents()
                     End If
 
-                    MCO_Sub_GeraCRC_TCP_Com(aasync)
+                    MCO_Sub_GeraCRC_TCP_Com(strBufferRx)
                     ' A reply of two characters or fewer is neither accepted nor rejected; it just
                     ' uses up an attempt.
-                    If (Len(aasync) > 2) Then
-                        If (MCO_funbool_ComparaCRC(aasync) = True) Then 'CHECA CRC
+                    If (Len(strBufferRx) > 2) Then
+                        If (MCO_funbool_ComparaCRC(strBufferRx) = True) Then 'CHECA CRC
                             ' Byte 2 of the reply decides the outcome. &HC0 ends the function with
                             ' False, while any other CRC-valid reply leaves the retry loop and
                             ' counts as the unlock succeeding.
-                            If Not (Asc(Mid(aasync, 2, 1)) = &HC0) Then
+                            If Not (Asc(Mid(strBufferRx, 2, 1)) = &HC0) Then
                                 Exit For
                             Else 'ACK
-                                If (Asc(Mid(aasync, 2, 1)) = &HC0) Then 'ACK
+                                If (Asc(Mid(strBufferRx, 2, 1)) = &HC0) Then 'ACK
                                     Application.UseWaitCursor = False
                                     frmPrgBar.Close()
                                     frmMain.sbStatusBar_Panel3.Visible = False
