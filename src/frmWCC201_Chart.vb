@@ -1251,22 +1251,22 @@ Fechar:
             ' 2.
             Dim lintTemp As Integer = 0
             lintTemp = 5
-            Dim temprario As Array = New Integer(lintTemp) {}
+            Dim arrExtremos As Array = New Integer(lintTemp) {}
 
-            temprario.SetValue(CInt(fdbdMaxValueEntrada), 0)
-            temprario.SetValue(CInt(fdbdMaxValueSaida1), 1)
-            temprario.SetValue(CInt(fdbdMaxValueTAMB), 2)
-            temprario.SetValue(CInt(fdbdMinValueTAMB), 3)
-            temprario.SetValue(CInt(fdbdMinValueEntrada), 4)
-            temprario.SetValue(CInt(fdbdMinValueSaida1), 5)
+            arrExtremos.SetValue(CInt(fdbdMaxValueEntrada), 0)
+            arrExtremos.SetValue(CInt(fdbdMaxValueSaida1), 1)
+            arrExtremos.SetValue(CInt(fdbdMaxValueTAMB), 2)
+            arrExtremos.SetValue(CInt(fdbdMinValueTAMB), 3)
+            arrExtremos.SetValue(CInt(fdbdMinValueEntrada), 4)
+            arrExtremos.SetValue(CInt(fdbdMinValueSaida1), 5)
 
             ' After the ascending sort, index 0 holds the lowest of the six values and index 5 the
             ' highest. Maxima 120, 95, 31 and minima 18, 40, 30 sort to 18, 30, 31, 40, 95, 120,
             ' giving 18 and 120.
-            ordenacaoPorInsercao(temprario)
+            ordenacaoPorInsercao(arrExtremos)
 
-            fdblValorMax = temprario(lintTemp)
-            fdblValorMin = temprario(0)
+            fdblValorMax = arrExtremos(lintTemp)
+            fdblValorMin = arrExtremos(0)
 
         Catch exIndex As System.IndexOutOfRangeException
             Debug.Print(exIndex.Message)
