@@ -249,7 +249,7 @@ Public Class frmWCC201_Chart
 
             ' The scroll bar value is an OLE Automation date: whole days plus a fraction of a day,
             ' where a fraction of 0.5 is noon.
-            Dim datadelet As Date = DateTime.FromOADate(axis.ScrollBar.Value)
+            Dim dtDataScroll As Date = DateTime.FromOADate(axis.ScrollBar.Value)
 
             Dim qdf As DAO.QueryDef
 
@@ -262,7 +262,7 @@ Public Class frmWCC201_Chart
             Dim strSQL As Object = "PARAMETERS pSequencia Long, pDateTimeText Text ( 255 ); SELECT * FROM [" & lstr_NomeEqui & "_grafico] WHERE Sequencia = pSequencia AND date_Time_Text = pDateTimeText;"
             qdf = db.CreateQueryDef("", strSQL)
             qdf.Parameters("pSequencia").Value = gstructDadosTrend.sintHistoricoSequencia
-            qdf.Parameters("pDateTimeText").Value = datadelet.ToString
+            qdf.Parameters("pDateTimeText").Value = dtDataScroll.ToString
             rs = qdf.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             ' Only in "Scroll Bar" mode do the value boxes follow the scroll position.
@@ -288,7 +288,7 @@ Public Class frmWCC201_Chart
                         txtTemp.Text = String.Empty
                     End If
 
-                    txtAxisX.Text = datadelet.ToString
+                    txtAxisX.Text = dtDataScroll.ToString
 
 
                 End If
