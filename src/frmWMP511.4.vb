@@ -225,17 +225,17 @@ Partial Public Class frmWMP511
         Dim strSNDRead As String = 0
         Dim strRCVRead As String = 0
         Dim intUltimo As Integer
-        Dim intMyUtil As Integer = 0
+        Dim intIDEqui As Integer = 0
         Dim strMyEqui As String = ""
 
         ' Any runtime error, DAO errors included, ends in the same stop sequence as a timeout.
         On Error GoTo ErroMSCOMM_WMP511
 
-        Call Sub_GetIDandNomeEqui(intMyUtil, strMyEqui)
+        Call Sub_GetIDandNomeEqui(intIDEqui, strMyEqui)
 
         ' Only equipment type 4 is read; any other type goes straight to the error handler and
         ' shows the communication error message.
-        Select Case intMyUtil
+        Select Case intIDEqui
             Case 4    'WMP511
             Case Else
                 GoTo ErroMSCOMM_WMP511
