@@ -9,8 +9,8 @@ Partial Friend Class frmWGE701
 
         Try
 
-            Dim strIPAdd, strGW, strMac, strMask, strSerial, strfabrica, strVinage As String
-            strIPAdd = "" : strGW = "" : strMac = "" : strMask = "" : strSerial = "" : strfabrica = "" : strVinage = ""
+            Dim strIPAdd, strGW, strMac, strMask, strSerial, strfabrica, strMacAntigo As String
+            strIPAdd = "" : strGW = "" : strMac = "" : strMask = "" : strSerial = "" : strfabrica = "" : strMacAntigo = ""
             strIPAdd = Chr(CInt(Split(txtIPAddress.Text, ".")(0))) & Chr(CInt(Split(txtIPAddress.Text, ".")(1))) & Chr(CInt(Split(txtIPAddress.Text, ".")(2))) & Chr(CInt(Split(txtIPAddress.Text, ".")(3)))
 
             If typDataCurrent(0, gintIndexNode).ID = 26 Then
@@ -34,7 +34,7 @@ Partial Friend Class frmWGE701
             strfabrica = Chr(CInt(typDataCurrent(0, gintIndexNode).FirmV.Major)) & Chr(CInt(typDataCurrent(0, gintIndexNode).FirmV.Minor)) & Chr(CInt(typDataCurrent(0, gintIndexNode).FirmV.Revision))
             ' These six bytes come from the MAC already stored for the node, not from the typed
             ' MAC (strMac). That way the old and new addresses both appear in the command.
-            strVinage = Chr(CInt("&H" & Split(typDataCurrent(0, gintIndexNode).Mac, ".")(0))) &
+            strMacAntigo = Chr(CInt("&H" & Split(typDataCurrent(0, gintIndexNode).Mac, ".")(0))) &
                         Chr(CInt("&H" & Split(typDataCurrent(0, gintIndexNode).Mac, ".")(1))) &
                         Chr(CInt("&H" & Split(typDataCurrent(0, gintIndexNode).Mac, ".")(2))) &
                         Chr(CInt("&H" & Split(typDataCurrent(0, gintIndexNode).Mac, ".")(3))) &
@@ -94,11 +94,11 @@ Partial Friend Class frmWGE701
                 ArrayFlagByPass(0) = Chr(nValorSwitch)
                 If intCountChn = 0 Then
                     If typDataCurrent(0, gintIndexNode).ID = 35 Then
-                        strcmpar = " ChangeALL" & strVinage & strIPAdd & strMac & strMask & ArraycmbBR(intCountChn) & ArrayTimeOut(intCountChn) &
+                        strcmpar = " ChangeALL" & strMacAntigo & strIPAdd & strMac & strMask & ArraycmbBR(intCountChn) & ArrayTimeOut(intCountChn) &
                         ArraycmbParidade(intCountChn) & strSerial & strfabrica & ArrayFlagByPass(0) & nArrayOffsetCmd(0)
                     Else
                         If typDataCurrent(0, gintIndexNode).ID <> 26 Then
-                            strcmpar = " ChangeALL" & strVinage & strIPAdd & strMac & strMask & ArraycmbBR(intCountChn) & ArrayTimeOut(intCountChn) &
+                            strcmpar = " ChangeALL" & strMacAntigo & strIPAdd & strMac & strMask & ArraycmbBR(intCountChn) & ArrayTimeOut(intCountChn) &
                                     ArraycmbParidade(intCountChn) & strSerial & strfabrica & ArrayFlagByPass(0)
                         Else
                             'rev 2.3
@@ -106,11 +106,11 @@ Partial Friend Class frmWGE701
                                 ' Only ID 26 with firmware 2.3 or newer uses the "2ChangeALL"
                                 ' prefix. This layout has no serial-channel fields and puts the
                                 ' gateway before the serial number and firmware bytes.
-                                strcmpar = "2ChangeALL" & strVinage & strIPAdd & strMac & strMask & strGW & strSerial & strfabrica
+                                strcmpar = "2ChangeALL" & strMacAntigo & strIPAdd & strMac & strMask & strGW & strSerial & strfabrica
                             Else
                                 ' Older ID 26 firmware takes the full single-channel layout and
                                 ' appends the four gateway bytes at the end.
-                                strcmpar = " ChangeALL" & strVinage & strIPAdd & strMac & strMask & ArraycmbBR(intCountChn) & ArrayTimeOut(intCountChn) &
+                                strcmpar = " ChangeALL" & strMacAntigo & strIPAdd & strMac & strMask & ArraycmbBR(intCountChn) & ArrayTimeOut(intCountChn) &
                                 ArraycmbParidade(intCountChn) & strSerial & strfabrica & ArrayFlagByPass(0) & strGW
                             End If
 
@@ -120,7 +120,7 @@ Partial Friend Class frmWGE701
                 ElseIf typDataCurrent(0, gintIndexNode).ID = 20 Then
                     ' The order of concatenation sets each field's byte position in the command.
                     ' Moving or dropping a piece shifts every later field.
-                    strcmpar = " ChangeALL" & strVinage & strIPAdd & strMac & strMask & ArraycmbBR(0) & ArrayTimeOut(0) &
+                    strcmpar = " ChangeALL" & strMacAntigo & strIPAdd & strMac & strMask & ArraycmbBR(0) & ArrayTimeOut(0) &
                     ArraycmbParidade(0) & strSerial & strfabrica & ArrayEndInit(0) & ArrayEndFinal(0) & ArraycmbBR(1) & ArrayTimeOut(1) &
                     ArraycmbParidade(1) & ArrayEndInit(1) & ArrayEndFinal(1) & ArraycmbBR(2) & ArrayTimeOut(2) &
                     ArraycmbParidade(2) & ArrayEndInit(2) & ArrayEndFinal(2) & ArraycmbBR(3) & ArrayTimeOut(3) &
@@ -128,7 +128,7 @@ Partial Friend Class frmWGE701
                 ElseIf typDataCurrent(0, gintIndexNode).ID = 33 Then
                     ' Same layout as ID 20, except the last channel's end address comes after the
                     ' bypass byte.
-                    strcmpar = " ChangeALL" & strVinage & strIPAdd & strMac & strMask & ArraycmbBR(0) & ArrayTimeOut(0) &
+                    strcmpar = " ChangeALL" & strMacAntigo & strIPAdd & strMac & strMask & ArraycmbBR(0) & ArrayTimeOut(0) &
                     ArraycmbParidade(0) & strSerial & strfabrica & ArrayEndInit(0) & ArrayEndFinal(0) & ArraycmbBR(1) & ArrayTimeOut(1) &
                     ArraycmbParidade(1) & ArrayEndInit(1) & ArrayEndFinal(1) & ArraycmbBR(2) & ArrayTimeOut(2) &
                     ArraycmbParidade(2) & ArrayEndInit(2) & ArrayEndFinal(2) & ArraycmbBR(3) & ArrayTimeOut(3) &
@@ -142,14 +142,14 @@ Partial Friend Class frmWGE701
                     arrayKeepAlive(0) = Chr(nValorKeepAlive)
 
                     If typDataCurrent(0, gintIndexNode).ID = 21 And (typDataCurrent(0, gintIndexNode).FirmV.Major > 1 Or (typDataCurrent(0, gintIndexNode).FirmV.Major = 1 And (typDataCurrent(0, gintIndexNode).FirmV.Minor > 0 Or typDataCurrent(0, gintIndexNode).FirmV.Revision >= 25))) Then
-                        strcmpar = " ChangeALL" & strVinage & strIPAdd & strMac & strMask & ArraycmbBR(intCountChn) & ArrayTimeOut(intCountChn) &
+                        strcmpar = " ChangeALL" & strMacAntigo & strIPAdd & strMac & strMask & ArraycmbBR(intCountChn) & ArrayTimeOut(intCountChn) &
                                 ArraycmbParidade(intCountChn) & strSerial & strfabrica & ArrayFlagByPass(0) & arrayKeepAlive(0)
                     Else
-                        strcmpar = " ChangeALL" & strVinage & strIPAdd & strMac & strMask & ArraycmbBR(intCountChn) & ArrayTimeOut(intCountChn) &
+                        strcmpar = " ChangeALL" & strMacAntigo & strIPAdd & strMac & strMask & ArraycmbBR(intCountChn) & ArrayTimeOut(intCountChn) &
                                 ArraycmbParidade(intCountChn) & strSerial & strfabrica
                     End If
                 Else
-                    strcmpar = " ChangeALL" & strVinage & strIPAdd & strMac & strMask & ArraycmbBR(0) & ArrayTimeOut(0) &
+                    strcmpar = " ChangeALL" & strMacAntigo & strIPAdd & strMac & strMask & ArraycmbBR(0) & ArrayTimeOut(0) &
                     ArraycmbParidade(0) & strSerial & strfabrica & ArrayEndInit(0) & ArrayEndFinal(0) & ArraycmbBR(1) & ArrayTimeOut(1) &
                     ArraycmbParidade(1) & ArrayEndInit(1) & ArrayEndFinal(1) & ArraycmbBR(2) & ArrayTimeOut(2) &
                     ArraycmbParidade(2) & ArrayEndInit(2) & ArrayEndFinal(2) & ArraycmbBR(3) & ArrayTimeOut(3) &
