@@ -99,14 +99,14 @@ Public Class frmWBT306_GrafRSxT
                 .Data.Items.Clear()
                 .Mode = Nevron.Chart.LegendMode.Manual
 
-                Dim dolItem As New Nevron.Chart.NLegendItemCellData
+                Dim legendItemData As New Nevron.Chart.NLegendItemCellData
                 ' The text index is offset by gintLanguage, so the same slot gives the text in the
                 ' current language.
-                dolItem.Text = GetStrings(585 + gintLanguage)
-                dolItem.MarkShape = Nevron.Chart.LegendMarkShape.Plane
-                dolItem.MarkLineStyle.Width = New Nevron.GraphicsCore.NLength(3, Nevron.GraphicsCore.NGraphicsUnit.Pixel)
-                dolItem.MarkLineStyle.Color = System.Drawing.Color.Orange
-                .Data.Items.Add(dolItem)
+                legendItemData.Text = GetStrings(585 + gintLanguage)
+                legendItemData.MarkShape = Nevron.Chart.LegendMarkShape.Plane
+                legendItemData.MarkLineStyle.Width = New Nevron.GraphicsCore.NLength(3, Nevron.GraphicsCore.NGraphicsUnit.Pixel)
+                legendItemData.MarkLineStyle.Color = System.Drawing.Color.Orange
+                .Data.Items.Add(legendItemData)
 
                 'Mostra 
                 NlineCanalRS.Visible = True
