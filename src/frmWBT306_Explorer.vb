@@ -476,8 +476,8 @@ Public Class frmWBT306_Explorer
     End Sub
 
     Private Function GiveNameTela(ByVal pintTelaProp As Integer) As String
-        Dim teste As Integer = pintTelaProp
-        For i As Integer = teste To 200
+        Dim intTelaInicial As Integer = pintTelaProp
+        For i As Integer = intTelaInicial To 200
             Dim nome As String = "Screen " & i
             Dim strSQL As String = "SELECT * FROM TelasDef WHERE Nome = '" & nome & "' ; "
             Dim rcrdSet As Recordset = gdbTrab.OpenRecordset(strSQL, RecordsetTypeEnum.dbOpenDynaset)
