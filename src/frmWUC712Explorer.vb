@@ -32,13 +32,13 @@ Partial Public Class frmWUC712Explorer
         ' ------------------------------------------------------
         ' Inicializar Form com as ultimas informacoes de trabalho
         ' ------------------------------------------------------
-        Dim nnn As TreeNode, iii As Integer
+        Dim objEquipNode As TreeNode, intTotalNodes As Integer
         Dim AnimaNode As TreeNode
 
         Me.trwWUC712Config.ExpandAll()
 
-        nnn = Me.trwWUC712Config.Nodes(0)
-        iii = nnn.GetNodeCount(True)
+        objEquipNode = Me.trwWUC712Config.Nodes(0)
+        intTotalNodes = objEquipNode.GetNodeCount(True)
         ' Nodes(0).Nodes(0).Nodes(0) is "Canal 1". Setting SelectedNode raises AfterSelect, which
         ' loads channel 1 into frmWUC712AlarmeConfig.
         Me.trwWUC712Config.SelectedNode = Me.trwWUC712Config.Nodes(0).Nodes(0).Nodes(0)
