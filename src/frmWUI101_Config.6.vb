@@ -22,9 +22,9 @@ Partial Public Class frmWUI101_Config
     Private Sub cmdAddLineDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddLineDown.Click
 
         Try
-            Dim x As Integer = dgViewLin.CurrentCellAddress.Y
+            Dim intSelLinha As Integer = dgViewLin.CurrentCellAddress.Y
 
-            Dim y As Integer = dgViewLin.CurrentCellAddress.X
+            Dim intSelColuna As Integer = dgViewLin.CurrentCellAddress.X
 
             If MsgBox("Os valores de linearização serão deslocados para baixo. Portanto, o último ponto será perdido. Você deseja continuar?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = vbNo Then Exit Sub
 
@@ -33,8 +33,8 @@ Partial Public Class frmWUI101_Config
             Dim dgvAux As New System.Windows.Forms.DataGridView
 
             Dim i As Integer
-            ' The snapshot comes first. Each row below x copies from i - 1, which the loop has
-            ' already overwritten one step earlier.
+            ' The snapshot comes first. Each row below intSelLinha copies from i - 1, which the loop
+            ' has already overwritten one step earlier.
             For i = 0 To dgViewLin.Rows.Count - 1
                 fdgvAuxLin(i).sintLinIn = dgViewLin.Rows(i).Cells(1).Value
                 fdgvAuxLin(i).sintLinOut = dgViewLin.Rows(i).Cells(2).Value
@@ -42,20 +42,20 @@ Partial Public Class frmWUI101_Config
 
 
             For i = 0 To dgViewLin.Rows.Count - 1
-                If i >= x Then
-                    If i = x Then
-                        ' The freed row gets 0/0. With x = 3, row 3 becomes 0/0, row 4 gets the
-                        ' old row 3, and so on.
+                If i >= intSelLinha Then
+                    If i = intSelLinha Then
+                        ' The freed row gets 0/0. With intSelLinha = 3, row 3 becomes 0/0, row 4
+                        ' gets the old row 3, and so on.
                         dgViewLin.Rows(i).Cells(1).Value = 0
                         dgViewLin.Rows(i).Cells(2).Value = 0
                     Else
-                        If i > x Then
+                        If i > intSelLinha Then
                             dgViewLin.Rows(i).Cells(1).Value = fdgvAuxLin(i - 1).sintLinIn
                             dgViewLin.Rows(i).Cells(2).Value = fdgvAuxLin(i - 1).sintLinOut
                         End If
-                    End If ''(i = x)
+                    End If ''(i = intSelLinha)
                 Else
-                    If i < x Then
+                    If i < intSelLinha Then
                     End If
                 End If
             Next ''i
@@ -72,9 +72,9 @@ Partial Public Class frmWUI101_Config
     ''' </summary>
     Private Sub cmdDelLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelLine.Click
         Try
-            Dim x As Integer = dgViewLin.CurrentCellAddress.Y
+            Dim intSelLinha As Integer = dgViewLin.CurrentCellAddress.Y
 
-            Dim y As Integer = dgViewLin.CurrentCellAddress.X
+            Dim intSelColuna As Integer = dgViewLin.CurrentCellAddress.X
 
             If MsgBox("Os valores desta linha serão apagados, deseja continuar?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = vbNo Then Exit Sub
 
@@ -91,14 +91,14 @@ Partial Public Class frmWUI101_Config
             Next
 
             For i = 0 To dgViewLin.Rows.Count - 1
-                If i >= x Then
+                If i >= intSelLinha Then
                     ' For the last row this reads index Rows.Count, so the snapshot needs one
                     ' entry more than the grid has rows. If an index fails, the catch shows the
                     ' message, and the rows already shifted stay shifted.
                     dgViewLin.Rows(i).Cells(1).Value = fdgvAuxLin(i + 1).sintLinIn
                     dgViewLin.Rows(i).Cells(2).Value = fdgvAuxLin(i + 1).sintLinOut
                 Else
-                    If i < x Then
+                    If i < intSelLinha Then
 
                     End If
                 End If
