@@ -487,25 +487,25 @@ L0:
         Dim Zero_PT100 As Integer
         Dim Span_PT100 As Integer
         Dim Sts As Integer
-        Dim FWver As DialogResult
+        Dim resultado As DialogResult
 
         ' Logging happens only when all twelve AD boxes hold text. After Reset every reading must
         ' be taken again before anything is recorded.
         If txtZero10V.Text <> "" And txtZero5V.Text <> "" And txtZero100mV.Text <> "" And txtZeroCurr0mA.Text <> "" And txtZeroCurr4mA.Text() <> "" And _
            txtSpanAD10V.Text <> "" And txtSpanAD5V.Text <> "" And txtSpanAD44mV.Text <> "" And txtSpanCorrenteAD_20mA_C1.Text <> "" And _
            txtSpanAD88mV.Text <> "" And txtZeroPT100AD_C1.Text <> "" And txtSpanPT100_AD700mV.Text <> "" Then
-            FWver = MessageBox.Show("A calibração foi concluída com sucesso?" & vbNewLine & vbNewLine & _
+            resultado = MessageBox.Show("A calibração foi concluída com sucesso?" & vbNewLine & vbNewLine & _
                               "Sim, os valores de AD estão corretos e o equipamento foi calibrado." & vbNewLine & _
                               "Não, os valores de AD estão irregulares, o equipamento apresenta problemas." & vbNewLine & _
                               "Cancelar, algo ainda deve ser feito ou o número serial está incorreto," & vbNewLine & _
                               "não registrar valores ainda.", "Atenção", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             ' Yes logs status 1 and No logs status 0. Cancel, including closing the dialog, logs
             ' nothing.
-            If FWver = Windows.Forms.DialogResult.Yes Then
+            If resultado = Windows.Forms.DialogResult.Yes Then
                 Sts = 1
-            ElseIf FWver = Windows.Forms.DialogResult.No Then
+            ElseIf resultado = Windows.Forms.DialogResult.No Then
                 Sts = 0
-            ElseIf FWver = Windows.Forms.DialogResult.Cancel Then
+            ElseIf resultado = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -1232,11 +1232,11 @@ L0:
 
     Private Sub cmdResetCalib_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdResetCalib.Click
 
-        Dim FWver As DialogResult
+        Dim resultado As DialogResult
 
 
-        FWver = MessageBox.Show("Deseja realmente resetar a calibração?", "Garravel", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        If FWver = Windows.Forms.DialogResult.Yes Then
+        resultado = MessageBox.Show("Deseja realmente resetar a calibração?", "Garravel", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+        If resultado = Windows.Forms.DialogResult.Yes Then
 
 
             ' Clears only what is on screen and sends nothing to the device.
@@ -1282,7 +1282,7 @@ L0:
             Me.txtZeroPT100AD_C1_Linha.BackColor = SystemColors.Control
             Me.txtSpanPT100_700mV.BackColor = SystemColors.Control
             Me.txtSpanPT100_AD700mV.BackColor = SystemColors.Control
-        ElseIf FWver = Windows.Forms.DialogResult.No Then
+        ElseIf resultado = Windows.Forms.DialogResult.No Then
         End If
     End Sub
 
