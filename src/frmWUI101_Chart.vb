@@ -229,7 +229,7 @@ Public Class frmWUI101_Chart
     Call Sub_GetIDandNomeEqui(intEquipID, strNomeEquip)
     ' The scroll value is an OLE Automation date. The lookup below finds a row only if one was
     ' stored at exactly this second, with text written in the same format.
-    Dim datata As DateTime = DateTime.FromOADate(axis.ScrollBar.Value)
+    Dim dtData As DateTime = DateTime.FromOADate(axis.ScrollBar.Value)
 
     Dim lRS As DAO.Recordset
     Dim lDB As DAO.Database = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
@@ -238,7 +238,7 @@ Public Class frmWUI101_Chart
     ' Single quotes in the date text are doubled so the SQL literal stays closed. Only rows of the
     ' history sequence held in gstructDadosTrend are searched.
     sSQL = "SELECT * FROM " + strNomeEquip + "_grafico WHERE Sequencia = " & _
-    gstructDadosTrend.sintHistoricoSequencia & " AND date_Time_Text = '" & Replace(datata.ToString, "'", "''") & "';"
+    gstructDadosTrend.sintHistoricoSequencia & " AND date_Time_Text = '" & Replace(dtData.ToString, "'", "''") & "';"
     
     lRS = lDB.OpenRecordset(sSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
@@ -257,7 +257,7 @@ Public Class frmWUI101_Chart
           If chkTotParcial.Checked Then txtTotParcial.Text = lRS.Fields("TotParcial").Value Else txtTotParcial.Text = String.Empty
           If chkTotTotal.Checked Then txtTotTotal.Text = lRS.Fields("TotTotal").Value Else txtTotTotal.Text = String.Empty
         End If
-        txtAxisX.Text = datata.ToString
+        txtAxisX.Text = dtData.ToString
       End If
     End If
     lRS.Close()
