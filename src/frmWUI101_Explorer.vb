@@ -43,16 +43,16 @@ Public Class frmWUI101_Explorer
         End If
 
         Dim lc As Object = trwWUI101Config.Nodes.Find("nAnimation", True)
-        Dim comp As TreeNode
+        Dim tnAnimation As TreeNode
 
-        comp = lc(0)
+        tnAnimation = lc(0)
 
-        If Not IsNothing(comp) Then
+        If Not IsNothing(tnAnimation) Then
 
-            Dim srtsqlrec As String
+            Dim sstrSel_TelasDef As String
 
-            srtsqlrec = "SELECT * FROM TelasDef Order by Indice ASC ;"
-            Dim rs As DAO.Recordset = gdbTrab.OpenRecordset(srtsqlrec, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            sstrSel_TelasDef = "SELECT * FROM TelasDef Order by Indice ASC ;"
+            Dim rs As DAO.Recordset = gdbTrab.OpenRecordset(sstrSel_TelasDef, DAO.RecordsetTypeEnum.dbOpenDynaset)
             With rs
                 If Not .EOF Then
                     Dim sstrNomeTela As String
@@ -63,12 +63,12 @@ Public Class frmWUI101_Explorer
 
                         Dim lintIndex As Integer = .Fields("Indice").Value
 
-                        DirectCast(comp, TreeNode).Nodes.Add(sstrNomeTela)
+                        DirectCast(tnAnimation, TreeNode).Nodes.Add(sstrNomeTela)
 
                         ' The node just added is found by position, not by name, so Indice values
                         ' must run 0, 1, 2… without gaps in ascending order. Each Indice must
                         ' equal the node's position under the animation node.
-                        DirectCast(comp, TreeNode).Nodes(lintIndex).Name = "Tela_" & lintIndex
+                        DirectCast(tnAnimation, TreeNode).Nodes(lintIndex).Name = "Tela_" & lintIndex
 
                         .MoveNext()
                     Loop
@@ -77,7 +77,7 @@ Public Class frmWUI101_Explorer
                 .Close()
             End With
 
-            DirectCast(comp, TreeNode).ExpandAll()
+            DirectCast(tnAnimation, TreeNode).ExpandAll()
         End If
 
         ' The array is rebuilt from the same table and order as the tree, so array index and node
