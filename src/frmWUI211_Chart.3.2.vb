@@ -27,15 +27,15 @@ Partial Public Class frmWUI211_Chart
 
         UpdatePreviewChart()
         'ID do Equipamento
-        Dim strID As Integer = 0
+        Dim intID As Integer = 0
         Dim strNomeEqui As String = ""
-        Call Sub_GetIDandNomeEqui(strID, strNomeEqui)
+        Call Sub_GetIDandNomeEqui(intID, strNomeEqui)
 
         'Alterado para o ajuste para 10 canais de medição
         Dim iTotalCanais As Integer = 0
 
         ' IDs 1 and 6 have 10 channels. Every other ID is read as 16.
-        If strID = 1 Or strID = 6 Then
+        If intID = 1 Or intID = 6 Then
             iTotalCanais = 10
         Else
             iTotalCanais = 16
@@ -292,9 +292,9 @@ Partial Public Class frmWUI211_Chart
     End Sub
     Private Sub UpdateAxisAnchors()
         ' ===WUI211
-        Dim strID As Integer = 0
+        Dim intID As Integer = 0
         Dim strNomeEqui As String = ""
-        Call Sub_GetIDandNomeEqui(strID, strNomeEqui)
+        Call Sub_GetIDandNomeEqui(intID, strNomeEqui)
 
         ' Every axis docks in the same front-left zone. Channels 1 to 10 and the ambient axis are
         ' always docked.
@@ -310,7 +310,7 @@ Partial Public Class frmWUI211_Chart
         m_AxDarkRed_C10.Anchor = New NDockAxisAnchor(AxisDockZone.FrontLeft, True)
 
         ' Axes 11 to 16 are docked only for ID 5.
-        If strID = 5 Then
+        If intID = 5 Then
             m_AxDarkSalmon_C11.Anchor = New NDockAxisAnchor(AxisDockZone.FrontLeft, True)
             m_AxDarkSeaGreen_C12.Anchor = New NDockAxisAnchor(AxisDockZone.FrontLeft, True)
             m_AxDarkTurquoise_C13.Anchor = New NDockAxisAnchor(AxisDockZone.FrontLeft, True)
