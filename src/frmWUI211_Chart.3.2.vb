@@ -151,11 +151,11 @@ Partial Public Class frmWUI211_Chart
             Dim dtEscolhidoInicio As New DateTime(dtpDataInicial.Value.Year, dtpDataInicial.Value.Month, dtpDataInicial.Value.Day, _
                                        dtpTimeInicial.Value.Hour, dtpTimeInicial.Value.Minute, dtpTimeInicial.Value.Second)
 
-            Dim lgTemporary As TimeSpan = dtEscolhidoFinal - dtEscolhidoInicio
+            Dim tsIntervalo As TimeSpan = dtEscolhidoFinal - dtEscolhidoInicio
 
             ' A zero or negative window returns without a message and leaves the current paging
             ' view in place.
-            If lgTemporary.TotalSeconds <= 0 Then
+            If tsIntervalo.TotalSeconds <= 0 Then
 
                 Exit Sub    'O usuario escolheu um TimeInterval com valor menor que 0(zero).
             End If
@@ -234,13 +234,13 @@ Partial Public Class frmWUI211_Chart
             Dim dtEscolhidoInicio As New DateTime(dtpDataInicial.Value.Year, dtpDataInicial.Value.Month, dtpDataInicial.Value.Day, _
                                        dtpTimeInicial.Value.Hour, dtpTimeInicial.Value.Minute, dtpTimeInicial.Value.Second)
 
-            Dim lgTemporary As TimeSpan = dtEscolhidoFinal - dtEscolhidoInicio
+            Dim tsIntervalo As TimeSpan = dtEscolhidoFinal - dtEscolhidoInicio
 
             ' A negative window warns the user. A zero window returns without a message.
-            If lgTemporary.TotalDays < 0 Then
+            If tsIntervalo.TotalDays < 0 Then
                 MsgBox("Data/hora final deve ser superior a data/hora inicial.", MsgBoxStyle.Exclamation)
                 Exit Sub
-            ElseIf lgTemporary.TotalSeconds = 0 Then
+            ElseIf tsIntervalo.TotalSeconds = 0 Then
                 Exit Sub
             End If
 
@@ -250,17 +250,17 @@ Partial Public Class frmWUI211_Chart
 
             ' Anchored at the start, not the end. Only the largest non-zero unit is kept, so 2
             ' days 5 hours gives a 2-day window from the start.
-            If lgTemporary.Days > 0 Then
-                dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(lgTemporary.Days), NDateTimeUnit.Day))
+            If tsIntervalo.Days > 0 Then
+                dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(tsIntervalo.Days), NDateTimeUnit.Day))
                 dTpaging.Enabled = True
-            ElseIf lgTemporary.Hours > 0 Then
-                dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(lgTemporary.Hours), NDateTimeUnit.Hour))
+            ElseIf tsIntervalo.Hours > 0 Then
+                dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(tsIntervalo.Hours), NDateTimeUnit.Hour))
                 dTpaging.Enabled = True
-            ElseIf lgTemporary.Minutes > 0 Then
-                dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(lgTemporary.Minutes), NDateTimeUnit.Minute))
+            ElseIf tsIntervalo.Minutes > 0 Then
+                dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(tsIntervalo.Minutes), NDateTimeUnit.Minute))
                 dTpaging.Enabled = True
             Else
-                dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(lgTemporary.Seconds), NDateTimeUnit.Second))
+                dTpaging = New NDateTimeAxisPagingView(dtEscolhidoInicio, New NDateTimeSpan(Fix(tsIntervalo.Seconds), NDateTimeUnit.Second))
                 dTpaging.Enabled = True
             End If
 
