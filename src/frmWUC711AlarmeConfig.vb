@@ -843,8 +843,8 @@ Erro_Carregar_grdWUC711_alarme:
     Private Sub dgViewSaida_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgViewSaida.CellValueChanged
 
         Dim bln_OK As Boolean = False 'error control variable
-        Dim intTemp As Integer = 0 'Alarme Min atual
-        Dim intTemp2 As Integer = 0 'Alarme Max atual
+        Dim intAlarmeType1 As Integer = 0 'Alarme Min atual
+        Dim intAlarmeType2 As Integer = 0 'Alarme Max atual
 
         ' Sub_InicializaWUC711 fills the grid from the constructor, before the window handle
         ' exists. Created is then False, so the initial rows are not written back to the database.
@@ -853,7 +853,7 @@ Erro_Carregar_grdWUC711_alarme:
                 ' Grid row position plus one is taken as IndexCanal, so the grid rows must be in
                 ' IndexCanal order starting at channel 1.
                 Dim pintIndex As Int16 = e.RowIndex + 1
-                bln_OK = FunBlnGetOnlyAlarmsDB(pintIndex, intTemp, intTemp2)
+                bln_OK = FunBlnGetOnlyAlarmsDB(pintIndex, intAlarmeType1, intAlarmeType2)
 
                 Dim mstrSaidaAlarmMin, mstrSaidaAlarmMax As String
 
@@ -875,7 +875,7 @@ Erro_Carregar_grdWUC711_alarme:
                 End If
 
                 '2. change saida value (stored into array)
-                If intTemp <> mintSaidaAlarmMin Then
+                If intAlarmeType1 <> mintSaidaAlarmMin Then
                     ' The change flag is raised only when the relay choice differs from the stored
                     ' one and a file is open or saved. The row is written below in every case.
                     If gobjFileStatus.FileOpened = True Or gobjFileStatus.FileSaved = True Then
@@ -899,7 +899,7 @@ Erro_Carregar_grdWUC711_alarme:
                 End If
 
                 '2. change saida value (stored into array)
-                If intTemp2 <> mintSaidaAlarmMax Then
+                If intAlarmeType2 <> mintSaidaAlarmMax Then
                     If gobjFileStatus.FileOpened = True Or gobjFileStatus.FileSaved = True Then
                         frmMain.Sub_IndicarMudanca(True)
                     End If
