@@ -91,7 +91,7 @@ Public Class frmWUC712_Dwl_Up
         Dim strResposta As String = String.Empty
         Dim strComando As String = String.Empty
         Dim strMsg As String = String.Empty
-        Dim srtQuery As String = String.Empty
+        Dim strQuery As String = String.Empty
         Dim intEndp As Int32 = 0
         Dim rs As DAO.Recordset
 
@@ -181,8 +181,8 @@ Public Class frmWUC712_Dwl_Up
                             ' Each word is read high byte first, so bytes 0x01 0x02 give 1 * 256 +
                             ' 2 = 258.
                             intBaudRate = Asc(Mid(strResposta, intCount, 1)) * 256 + Asc(Mid(strResposta, intCount + 1, 1))
-                            srtQuery = "SELECT * FROM BaudRate WHERE Index = " & intBaudRate & " ; "
-                            rs = gdbConst.OpenRecordset(srtQuery, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                            strQuery = "SELECT * FROM BaudRate WHERE Index = " & intBaudRate & " ; "
+                            rs = gdbConst.OpenRecordset(strQuery, DAO.RecordsetTypeEnum.dbOpenDynaset)
                             ' With no matching row, the box keeps its previous text.
                             If Not rs.EOF Then
                                 txtAtualBaudRateP2.Text = rs.Fields("Taxa").Value
@@ -190,8 +190,8 @@ Public Class frmWUC712_Dwl_Up
                             rs.Close()
                             intCount = intCount + 2
                             intparidade = Asc(Mid(strResposta, intCount, 1)) * 256 + Asc(Mid(strResposta, intCount + 1, 1))
-                            srtQuery = "SELECT * FROM Paridade WHERE Index = " & intparidade & " ; "
-                            rs = gdbConst.OpenRecordset(srtQuery, DAO.RecordsetTypeEnum.dbOpenDynaset)
+                            strQuery = "SELECT * FROM Paridade WHERE Index = " & intparidade & " ; "
+                            rs = gdbConst.OpenRecordset(strQuery, DAO.RecordsetTypeEnum.dbOpenDynaset)
                             If Not rs.EOF Then
                                 txtAtualParidadeP2.Text = rs.Fields("Paridade").Value
                             End If
