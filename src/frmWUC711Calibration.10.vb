@@ -257,15 +257,15 @@ Partial Public Class frmWUC711Calibration
                 lblModificadoEm.Text = fileinf.LastWriteTime
                 lblTamanho.Text = fileinf.Length
 
-                Dim flatP As Short = 0
+                Dim ultimoIndice As Short = 0
                 Dim auxPath As String = ""
                 Dim auxSep() As String
 
                 ' The name is taken from after the last backslash and cut at the first dot. For
                 ' example, "C:\a\cal.v2.dmc" gives "cal".
                 auxSep = pathArquivoCal.Split("\")
-                flatP = auxSep.GetUpperBound(0)
-                auxPath = auxSep(flatP)
+                ultimoIndice = auxSep.GetUpperBound(0)
+                auxPath = auxSep(ultimoIndice)
 
                 Me.txtPathArquivoCal.Text = pathArquivoCal
 
