@@ -144,13 +144,13 @@ Partial Public Class frmMain
         Dim diaAbrir As New System.Windows.Forms.OpenFileDialog
         Dim nfile As String
         Dim strKind As String
-        Dim srtPath As String
+        Dim strPath As String
         Dim str As String
         Dim strcaminho1 As String
         Dim strcaminho2 As String
         Dim strfileModel As String
         Dim strPathAndFName As String
-        Dim strone As String
+        Dim strArquivo As String
         Dim strtwo As String
         Dim strArray() As String
         Dim shtMax As Short
@@ -204,18 +204,18 @@ Partial Public Class frmMain
 
                 strcaminho2 = Dir(gstrAppPathDB & "Trab.mdb")
 
-                ' For "C:\A\B\site.wbs": strone = "site.wbs" and srtPath = "C:\A\B\" with the
+                ' For "C:\A\B\site.wbs": strArquivo = "site.wbs" and strPath = "C:\A\B\" with the
                 ' trailing backslash kept.
                 strArray = nfile.Split("\")
                 shtMax = strArray.GetUpperBound(0)
-                strone = strArray(shtMax)       'Arquivo
+                strArquivo = strArray(shtMax)       'Arquivo
                 '-> Apresentando barra de titulo Wconfig-Arquivo aberto
-                stBarTitle.Text = strone
-                srtPath = ""
+                stBarTitle.Text = strArquivo
+                strPath = ""
                 For intX = 0 To strArray.GetUpperBound(0) - 1
-                    srtPath = srtPath & strArray(intX) & "\"
+                    strPath = strPath & strArray(intX) & "\"
                 Next
-                strArray = strone.Split(".")
+                strArray = strArquivo.Split(".")
 
                 ' Only the text before the first dot is kept, so "a.b.wbs" gives "a".
                 strtwo = strArray(0)
@@ -276,7 +276,7 @@ Partial Public Class frmMain
                 If Not nfile = gstrAppPath & gcstDNUntitled & ".wbs" Then
                     '-> Copiar o path e nome aberto para história de arquivos
                     '-> Load arquivo na historia de arquivos abertos
-                    Sub_AddFileHistory(srtPath, strone)
+                    Sub_AddFileHistory(strPath, strArquivo)
 
                 End If
 
