@@ -304,9 +304,9 @@ Partial Public Class frmMain
             ' The prompt appears when an opened file was never saved, or was saved but changed
             ' since. Yes saves first, No discards, Cancel leaves everything as it was.
             If (gobjFileStatus.FileOpened = True And gobjFileStatus.FileSaved = False) Or (gobjFileStatus.FileOpened = True And gobjFileStatus.FileSaved = True And gobjFileStatus.Modified) Then
-                Dim i1 As MsgBoxResult = MsgBox(GetStrings(180 + gintLanguage), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, GetStrings(195 + gintLanguage))
+                Dim intResult As MsgBoxResult = MsgBox(GetStrings(180 + gintLanguage), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, GetStrings(195 + gintLanguage))
 
-                Select Case i1
+                Select Case intResult
                     Case MsgBoxResult.Yes
                         Call mnuFileSave_Click(mnuFileSave, New System.EventArgs)
                         'Gravar arquivo
@@ -549,9 +549,9 @@ Partial Public Class frmMain
             End If
 
             'Se não estiver on-line
-            Dim I As MsgBoxResult = MsgBox(GetStrings(196 + gintLanguage), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel)
+            Dim intResult As MsgBoxResult = MsgBox(GetStrings(196 + gintLanguage), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel)
 
-            Select Case I
+            Select Case intResult
                 Case MsgBoxResult.Yes
                     ' For a file that was never saved, this save goes through Save As.
                     Call mnuFileSave_Click(mnuFileSave, New System.EventArgs)
@@ -570,7 +570,7 @@ Partial Public Class frmMain
 
         gobjFileStatus.FileOpened = False
         sub_AjustaMenuToolBar(mnuFileSaveAs, Nothing, False, Nothing, Nothing, Nothing, Nothing, Nothing)
-        Dim AllChildFrom() As Form = Me.MdiChildren
+        Dim AllChildForm() As Form = Me.MdiChildren
 
         Dim A As Integer = 0
         gobjFileStatus.FilePath = ""
@@ -583,8 +583,8 @@ Partial Public Class frmMain
         End If
 
         ' Unlike New, Close also closes frmWGE701; every MDI child is closed.
-        For A = 0 To AllChildFrom.Length - 1
-            AllChildFrom(A).Close()
+        For A = 0 To AllChildForm.Length - 1
+            AllChildForm(A).Close()
         Next A
 
         For Each frm As Form In My.Application.OpenForms
