@@ -28,13 +28,13 @@ Partial Public Class frmMain
             Case 1 'Form Grafico
                 sub_AjustaMenuToolBar(mnuGrafico, Nothing, False, True, _tbToolBar_Grafico, Nothing, False, True)
                 Dim lngEquipID As Integer
-                Dim lngProgVersion As String
+                Dim strNomeEquip As String
                 ' The ID starts at 0 so that, if Sub_GetIDandNomeEqui leaves it unchanged, no
                 ' chart Case matches and no chart opens.
                 lngEquipID = 0
-                lngProgVersion = ""
+                strNomeEquip = ""
 
-                Sub_GetIDandNomeEqui(lngEquipID, lngProgVersion)
+                Sub_GetIDandNomeEqui(lngEquipID, strNomeEquip)
 
                 ' Several device IDs share one chart form. An ID with no Case here opens nothing
                 ' and shows no message. ID 3 is matched on purpose and also does nothing.
