@@ -463,8 +463,8 @@ Partial Public Class frmVBChart
 
     Public Sub Sub_InitializefrmVBChart()
         Dim fChart As Chart
-        Dim fintNumChannels As Integer
-        Dim fstrChannels As String = ""
+        Dim fintIDEqui As Integer
+        Dim fstrNomeEqui As String = ""
 
         fChart = VbChartWin1.Chart
         fChart.RemoveAllSeries()
@@ -482,10 +482,10 @@ Partial Public Class frmVBChart
 
         Me.Text = GetStrings(120 + gintLanguage)
 
-        Call Sub_GetIDandNomeEqui(fintNumChannels, fstrChannels)
+        Call Sub_GetIDandNomeEqui(fintIDEqui, fstrNomeEqui)
 
         'ID's da serie: 1,6,92,93
-        Select Case fintNumChannels
+        Select Case fintIDEqui
 
             ' The arrays are indexed from 1 and slot 0 stays empty. With 10 channels, the controls
             ' for channels 11 to 16 are hidden.
@@ -642,7 +642,7 @@ Partial Public Class frmVBChart
 
             ' The ID obtained above is replaced by the EqId of the first Equipamento row in
             ' gdbTrab. If that table is empty, the earlier ID is kept.
-            fintNumChannels = CInt(fResult.Fields("EqId").Value)
+            fintIDEqui = CInt(fResult.Fields("EqId").Value)
             gstrEquip = CStr(fResult.Fields("Nome").Value)
 
         End If
@@ -651,7 +651,7 @@ Partial Public Class frmVBChart
 
 
         'Monta o SQL com base no ID do equipamento
-        fSQL = "SELECT * FROM Equipamento WHERE Id = " & fintNumChannels & ";"
+        fSQL = "SELECT * FROM Equipamento WHERE Id = " & fintIDEqui & ";"
         fResult = gdbConst.OpenRecordset(fSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
         If Not fResult.EOF Then
@@ -664,7 +664,7 @@ Partial Public Class frmVBChart
         For i = 1 To intQtde
 
             'Busca os itens de configuração do equipamento para o canal atual
-            fSQL = "SELECT * FROM [Equip_Detail] WHERE [Index] = " + CStr(fintNumChannels) + " AND TipoSensor = " + CStr(FunStrGetTypeSensor(i)) + " ; "
+            fSQL = "SELECT * FROM [Equip_Detail] WHERE [Index] = " + CStr(fintIDEqui) + " AND TipoSensor = " + CStr(FunStrGetTypeSensor(i)) + " ; "
             fResult = gdbConst.OpenRecordset(fSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             If Not fResult.EOF Then
@@ -711,7 +711,7 @@ Partial Public Class frmVBChart
 
         ' This test runs after the database read, so it uses EqId rather than the ID from
         ' Sub_GetIDandNomeEqui.
-        If fintNumChannels = 2 Or fintNumChannels = 26 Then
+        If fintIDEqui = 2 Or fintIDEqui = 26 Then
             Me.gbTemAmb.Visible = True
         Else
             Me.gbTemAmb.Visible = False
