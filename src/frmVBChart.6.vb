@@ -95,8 +95,8 @@ Partial Public Class frmVBChart
 
         Dim rs As Recordset
         Dim strSQLQuery As String = String.Empty
-        Dim sDatePosition As Integer = 0
-        Dim sDateStr As String = "" 'converte a data para string
+        Dim intIDEqui As Integer = 0
+        Dim strNomeEqui As String = "" 'converte a data para string
         Dim strName As String = String.Empty
 
         ' Set before OpenDatabase so a failure to open the trend file also reaches the handler.
@@ -104,10 +104,10 @@ Partial Public Class frmVBChart
 
         'Abre o banco de dados (trend log)
         Dim db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
-        ' Fills sDateStr, which names the table as sDateStr & "_Grafico" in the query below.
-        Call Sub_GetIDandNomeEqui(sDatePosition, sDateStr)
+        ' Fills strNomeEqui, which names the table as strNomeEqui & "_Grafico" in the query below.
+        Call Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
 
-        strSQLQuery = "SELECT * FROM [" & sDateStr & "_Grafico] Where Sequencia = " & gstructDadosTrend.sintHistoricoSequencia & " ORDER BY Index ASC ;"
+        strSQLQuery = "SELECT * FROM [" & strNomeEqui & "_Grafico] Where Sequencia = " & gstructDadosTrend.sintHistoricoSequencia & " ORDER BY Index ASC ;"
         rs = db.OpenRecordset(strSQLQuery, RecordsetTypeEnum.dbOpenDynaset)
 
         Dim RecordCount As Integer = 0
@@ -394,14 +394,14 @@ ErrHandler:
         Dim strSQLQuery As String = ""  'variavel para guardar strings
         Dim sIniIndex As Integer = 0
         Dim sFinalIndex As Integer = 0
-        Dim sDatePosition As Integer = 0
-        Dim sDateStr As String = ""
+        Dim intIDEqui As Integer = 0
+        Dim strNomeEqui As String = ""
 
-        Call Sub_GetIDandNomeEqui(sDatePosition, sDateStr)
+        Call Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
 
         Dim db = DAODBEngine_definst.OpenDatabase(gstructDadosTrend.strPathFileHistoricoTrend)
 
-        strSQLQuery = "SELECT * FROM [" & sDateStr & "_Grafico] Where Sequencia = " & gstructDadosTrend.sintHistoricoSequencia & " ORDER BY Index ASC ;"
+        strSQLQuery = "SELECT * FROM [" & strNomeEqui & "_Grafico] Where Sequencia = " & gstructDadosTrend.sintHistoricoSequencia & " ORDER BY Index ASC ;"
         rs = db.OpenRecordset(strSQLQuery, RecordsetTypeEnum.dbOpenDynaset)
 
         ' With an empty sequence the scroll range and sintSizeSequencia keep their previous
