@@ -38,14 +38,14 @@ Partial Public Class frmWBT306_Calibracao
             'Esta alteração foi realizada para alterar a leitura do nome do CLP,
             'pois com a leitura do Modbus.Ini, a versão do WBT306 nº V2.0 e V2.1
             'verificava o primeiro nome que surgia da leitura do arquivo.
-            Dim intAddr As Integer = 0
-            Dim straddr As String = ""
-            Call Sub_GetIDandNomeEqui(intAddr, straddr)
+            Dim intID As Integer = 0
+            Dim strNomeEqui As String = ""
+            Call Sub_GetIDandNomeEqui(intID, strNomeEqui)
             Dim strSQL As String
             Dim sngValue As Single
             ' The table name is built from the equipment name returned by Sub_GetIDandNomeEqui, so
             ' each device reads its own "_Config" table.
-            strSQL = "SELECT * FROM [" & straddr & "_Config] WHERE Mnemonico = 'CTRL' ;"
+            strSQL = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'CTRL' ;"
             sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
 
             ' The code treats -1 as "no value found"; a stored value of -1 cannot be told apart
@@ -64,7 +64,7 @@ Partial Public Class frmWBT306_Calibracao
                 optCtlrXSHabilita.Checked = False
             End If
 
-            strSQL = "SELECT * FROM [" & straddr & "_Config] WHERE Mnemonico = 'DA1' ;"
+            strSQL = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'DA1' ;"
             sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
 
             If sngValue <> -1 Then
@@ -78,7 +78,7 @@ Partial Public Class frmWBT306_Calibracao
                 Throw New Exception("An exception has occurred.")
             End If
 
-            strSQL = "SELECT * FROM [" & straddr & "_Config] WHERE Mnemonico = 'DA2' ;"
+            strSQL = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'DA2' ;"
             sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
             If sngValue <> -1 Then
                 nDUDA2.Value = Convert.ToDecimal(sngValue)
@@ -87,7 +87,7 @@ Partial Public Class frmWBT306_Calibracao
                 Throw New Exception("An exception has occurred.")
             End If
 
-            strSQL = "SELECT * FROM [" & straddr & "_Config] WHERE Mnemonico = 'DA4' ;"
+            strSQL = "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'DA4' ;"
             sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
             If sngValue <> -1 Then
                 nDUDA4.Value = Convert.ToDecimal(sngValue)
@@ -113,17 +113,17 @@ Partial Public Class frmWBT306_Calibracao
         Dim strSQL As String = ""
         Dim sngValue As Single = 0
 
-        Dim intAddr As Integer = 0
-        Dim straddr As String = ""
+        Dim intID As Integer = 0
+        Dim strNomeEqui As String = ""
         ' These values come from the "_Modbus" table. DA1, DA2 and DA4 are also read from
         ' "_Config" at load, and the two sets fill different controls.
-        Call Sub_GetIDandNomeEqui(intAddr, straddr)
+        Call Sub_GetIDandNomeEqui(intID, strNomeEqui)
 
         ' ***************************************************
         ' *** Tudo pela calibração em Modbus
         ' ***************************************************
 
-        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'MXS' ;"
+        strSQL = "SELECT * FROM [" & strNomeEqui & "_Modbus] WHERE Mnemonico = 'MXS' ;"
         sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
         If sngValue <> -1 Then
             nDUMetaXs.Value = Convert.ToDecimal(sngValue)
@@ -134,7 +134,7 @@ Partial Public Class frmWBT306_Calibracao
             Throw New Exception("An exception has occurred.")
         End If
 
-        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'DA1' ;"
+        strSQL = "SELECT * FROM [" & strNomeEqui & "_Modbus] WHERE Mnemonico = 'DA1' ;"
         sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
         If sngValue <> -1 Then
             nDUCanal1DA1.Value = Convert.ToDecimal(sngValue)
@@ -143,7 +143,7 @@ Partial Public Class frmWBT306_Calibracao
             Throw New Exception("An exception has occurred.")
         End If
 
-        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'DA2' ;"
+        strSQL = "SELECT * FROM [" & strNomeEqui & "_Modbus] WHERE Mnemonico = 'DA2' ;"
         sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
         If sngValue <> -1 Then
             nDU_DA2.Value = Convert.ToDecimal(sngValue)
@@ -152,7 +152,7 @@ Partial Public Class frmWBT306_Calibracao
             Throw New Exception("An exception has occurred.")
         End If
 
-        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'DA4' ;"
+        strSQL = "SELECT * FROM [" & strNomeEqui & "_Modbus] WHERE Mnemonico = 'DA4' ;"
         sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
         If sngValue <> -1 Then
             nDUCanal4DA1.Value = Convert.ToDecimal(sngValue)
@@ -161,7 +161,7 @@ Partial Public Class frmWBT306_Calibracao
             Throw New Exception("An exception has occurred.")
         End If
 
-        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'FILD' ;"
+        strSQL = "SELECT * FROM [" & strNomeEqui & "_Modbus] WHERE Mnemonico = 'FILD' ;"
         sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
         If sngValue <> -1 Then
             nDUFiltroDefa.Value = Convert.ToDecimal(sngValue)
@@ -170,7 +170,7 @@ Partial Public Class frmWBT306_Calibracao
             Throw New Exception("An exception has occurred.")
         End If
 
-        strSQL = "SELECT * FROM [" & straddr & "_Modbus] WHERE Mnemonico = 'ERRD' ;"
+        strSQL = "SELECT * FROM [" & strNomeEqui & "_Modbus] WHERE Mnemonico = 'ERRD' ;"
         sngValue = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico")
         If sngValue <> -1 Then
             nDUErroDefa.Value = Convert.ToDecimal(sngValue)
