@@ -659,13 +659,13 @@ Public Class frmHistorico
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
         'Define que tipo de arquivo que será apresentado no gráfico de Trend
 
-        Dim intTempCount As Integer = 0
+        Dim intTipoEquip As Integer = 0
         Dim strTempName As String = ""
 
 
         ' The device ID decides which chart form is used. The name returned here is not used.
-        Call Sub_GetIDandNomeEqui(intTempCount, strTempName)
-        Select Case intTempCount
+        Call Sub_GetIDandNomeEqui(intTipoEquip, strTempName)
+        Select Case intTipoEquip
             Case 1, 5, 6
                 If MGE_CheckIsFormOpened("frmWUI211_Chart") = True Then
                     frmWUI211_Chart.Text = txtFilePath.Text
@@ -884,12 +884,12 @@ Public Class frmHistorico
     ''' 36 to 42 have no branch here, so for them the form only closes.
     ''' </summary>
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
-        Dim intTempCount As Integer = 0
+        Dim intTipoEquip As Integer = 0
         Dim strTempName As String = ""
 
 
-        Call Sub_GetIDandNomeEqui(intTempCount, strTempName)
-        Select Case intTempCount
+        Call Sub_GetIDandNomeEqui(intTipoEquip, strTempName)
+        Select Case intTipoEquip
             Case 1, 5, 6
                 If MGE_CheckIsFormOpened("frmWUI211_Chart") = True Then
                     frmWUI211_Chart.Text = txtFilePath.Text
@@ -1056,11 +1056,11 @@ Public Class frmHistorico
         Dim iLastRecord As Integer = 0
         Dim iStartLine As Short = 0
 
-        Dim intTempCount As Integer = 0
+        Dim intTipoEquip As Integer = 0
         Dim strTempName As String = ""
 
 
-        Call Sub_GetIDandNomeEqui(intTempCount, strTempName)
+        Call Sub_GetIDandNomeEqui(intTipoEquip, strTempName)
 
         ' Rows.Count decides between showing history and returning the chart to its plain state.
         If dgridHistorico.Rows.Count > 0 Then
@@ -1073,7 +1073,7 @@ Public Class frmHistorico
             iStartLine = pintSequence
             ' The sequence is stored before the chart routines run.
             gstructDadosTrend.sintHistoricoSequencia = iStartLine
-            Select Case intTempCount
+            Select Case intTipoEquip
                 Case 1, 5, 6
                     With frmWUI211_Chart
                         .cmdIniciar.Enabled = True
@@ -1226,7 +1226,7 @@ Public Class frmHistorico
             fdbHistTemp.Close()
 
         Else
-            Select Case intTempCount
+            Select Case intTipoEquip
                 Case 1, 5, 6 'Apresenta o WUI211
                     frmWUI211_Chart.cmdIniciar.Enabled = True
                     ' Both Start and Stop are enabled, and the history button gets the same text
@@ -1323,7 +1323,7 @@ Public Class frmHistorico
     Private Sub cmdNovo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNovo.Click
         Dim strTempTabelaTabela As String = ""
         Dim iCont2 As Short
-        Dim intTempCounter As Integer = 0
+        Dim intTipoEquip As Integer = 0
         Dim strFileName As String = ""
         Dim openFileDialog1 As New SaveFileDialog()
         Dim strPath As String = String.Empty
@@ -1336,7 +1336,7 @@ Public Class frmHistorico
 
         ' The second argument receives the device name, which is then used to build table names
         ' below.
-        Call Sub_GetIDandNomeEqui(intTempCounter, strTempTabelaTabela)
+        Call Sub_GetIDandNomeEqui(intTipoEquip, strTempTabelaTabela)
         'Abre o kernel do Banco de Dados por ex.: .mdb .nort ...
         Try
             openFileDialog1.InitialDirectory = gstrAppPath + "Working"
@@ -1372,7 +1372,7 @@ Public Class frmHistorico
                 ' A new file has no sequences listed yet, so the grid starts empty.
                 dgridHistorico.Rows.Clear()
                 'Apaga os dados do campo antigo
-                Select Case intTempCounter
+                Select Case intTipoEquip
                     Case 1, 2, 5, 6
                         If MGE_CheckIsFormOpened("frmVBChart") = True Then
                             With frmVBChart.VbChartWin1.Chart
@@ -1442,7 +1442,7 @@ Public Class frmHistorico
                             .sintSizeSequencia = 0
                             .sintHistoricoSequencia = 0
                             .sstrNameTabela = strTempTabelaTabela & "_Grafico"
-                            .sintIdTabela = intTempCounter
+                            .sintIdTabela = intTipoEquip
                         End With
 
                 End Select
