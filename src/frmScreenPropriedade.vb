@@ -55,10 +55,10 @@ Public Class frmScreenPropriedade
         ' screen list and the tree must keep screens in the same order.
         lstrTreeview.SelectedNode = nAnimation.Nodes.Item(fintIndex)
 
-        Dim nNodeety As TreeNode = lstrTreeview.SelectedNode
+        Dim nTela As TreeNode = lstrTreeview.SelectedNode
 
         ' Uses the name just saved above.
-        nNodeety.Text = gstrucPropTela(fintIndex).sstrNomeTela
+        nTela.Text = gstrucPropTela(fintIndex).sstrNomeTela
 
         Me.Close()
 
