@@ -210,16 +210,16 @@ Partial Public Class frmGeneralCalibration
                 lblCriadoEm.Text = prjDAtaBaseInfo.CreationTime
                 lblModificadoEm.Text = prjDAtaBaseInfo.LastWriteTime
                 lblTamanho.Text = prjDAtaBaseInfo.Length
-                Dim i2treg2 As Short
+                Dim iUltimoIndice As Short
                 Dim istrPathAux As String
                 Dim splArrayBarraInvert() As String
 
-                i2treg2 = 0
+                iUltimoIndice = 0
                 istrPathAux = ""
                 ' Only the segment after the last backslash is kept as the bare file name.
                 splArrayBarraInvert = stream.Split(CChar("\"))
-                i2treg2 = splArrayBarraInvert.GetUpperBound(0)
-                istrPathAux = splArrayBarraInvert(i2treg2)
+                iUltimoIndice = splArrayBarraInvert.GetUpperBound(0)
+                istrPathAux = splArrayBarraInvert(iUltimoIndice)
 
                 txtPathArquivoCal.Text = stream
                 ''------------------------------
