@@ -431,9 +431,9 @@ Partial Public Class frmWBT306_Calibracao
         If gintOnLineStatus And &H1 Then
 
             Dim intIDEqui As Integer
-            Dim strnomeEEqui As String = ""
+            Dim strNomeEqui As String = ""
 
-            Sub_GetIDandNomeEqui(intIDEqui, strnomeEEqui)
+            Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
 
             Dim intValEmpresaPath As Integer
             intValEmpresaPath = 0
@@ -446,7 +446,7 @@ Partial Public Class frmWBT306_Calibracao
 
             ' The table name is built from the equipment name, so each equipment has its own
             ' "_Config" table in Trab.mdb.
-            strParamAux = "SELECT * " + "FROM [" + strnomeEEqui + "_Config]" + " WHERE Mnemonico = 'CTRL' ;"
+            strParamAux = "SELECT * " + "FROM [" + strNomeEqui + "_Config]" + " WHERE Mnemonico = 'CTRL' ;"
 
             IndValParam = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strParamAux, "Mnemonico")
             ' A result of -1 skips this block, so bit 1 stays 0 and a missing CTRL entry ends up
