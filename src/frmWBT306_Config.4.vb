@@ -24,7 +24,7 @@ Partial Public Class frmWBT306_Config
 
             Dim strSQLCMD As String = Nothing
             Dim sngValue As Single = Nothing
-            Dim intSerialNumber As Integer = Nothing
+            Dim intIDEqui As Integer = Nothing
             Dim strEquipamento As String = ""
             Dim intStatusVersion As Integer = Nothing
             Dim intStatusRevision As Integer = Nothing
@@ -34,11 +34,11 @@ Partial Public Class frmWBT306_Config
             Call Mod_Comm.FunGetFirmwareVersion(intStatusVersion, intStatusRevision, intStatusUnidade)
 
             'Verificar se o equipamento ligado é um WUG308
-            Sub_GetIDandNomeEqui(intSerialNumber, strEquipamento)
+            Sub_GetIDandNomeEqui(intIDEqui, strEquipamento)
 
             ' Only ids 34 and 19 are handled. Any other id leaves visibility as it is and skips
             ' every model-specific read and write below.
-            If intSerialNumber = 34 Then ' se for um WUG308
+            If intIDEqui = 34 Then ' se for um WUG308
 
                 'Parametros Exclusivos do WUG308
                 gbAlarme2.Visible = False
@@ -51,7 +51,7 @@ Partial Public Class frmWBT306_Config
                 lbRele1.Visible = True
                 lbRele2.Visible = True
 
-            ElseIf intSerialNumber = 19 Then ' se for um WBT306
+            ElseIf intIDEqui = 19 Then ' se for um WBT306
 
                 'Parametros Exclusivos do WBT306
                 gbAlarme2.Visible = True
@@ -261,16 +261,16 @@ Partial Public Class frmWBT306_Config
                     ' DAL2 and SPAL2 hold different settings per model. On id 19 they fill
                     ' nUpDowTEspera2 and nUpDowSetPoint2, and on id 34 they fill nUpDownIntervalo
                     ' and nUpDownInjec. The save writes them back from the same controls.
-                    If intSerialNumber = 19 Then
+                    If intIDEqui = 19 Then
                         nUpDowTEspera2.Value = -1 * (65536 - sngValue)
-                    ElseIf intSerialNumber = 34 Then
+                    ElseIf intIDEqui = 34 Then
                         nUpDownIntervalo.Value = -1 * (65536 - sngValue)
                     End If
                 Else
                     Try
-                        If intSerialNumber = 19 Then
+                        If intIDEqui = 19 Then
                             nUpDowTEspera2.Value = sngValue
-                        ElseIf intSerialNumber = 34 Then
+                        ElseIf intIDEqui = 34 Then
                             nUpDownIntervalo.Value = sngValue
                         End If
 
@@ -283,9 +283,9 @@ Partial Public Class frmWBT306_Config
                     End Try
                 End If
 
-                If intSerialNumber = 19 Then
+                If intIDEqui = 19 Then
                     nUpDowTEspera2.Value = Math.Round(nUpDowTEspera2.Value, fintPDecimal)
-                ElseIf intSerialNumber = 34 Then
+                ElseIf intIDEqui = 34 Then
                     nUpDownIntervalo.Value = Math.Round(nUpDownIntervalo.Value, fintPDecimal)
                 End If
             Else
@@ -320,16 +320,16 @@ Partial Public Class frmWBT306_Config
             sngValue = Mod_DataBase.MDBFunSng_GetValueFromConfig(gstrAppPathDB + "Trab.mdb", strSQLCMD, "Mnemonico")
             If sngValue <> -1 Then
                 If sngValue > 32768 Then
-                    If intSerialNumber = 19 Then
+                    If intIDEqui = 19 Then
                         nUpDowSetPoint2.Value = -1 * (65536 - sngValue)
-                    ElseIf intSerialNumber = 34 Then
+                    ElseIf intIDEqui = 34 Then
                         nUpDownInjec.Value = -1 * (65536 - sngValue)
                     End If
                 Else
                     Try
-                        If intSerialNumber = 19 Then
+                        If intIDEqui = 19 Then
                             nUpDowSetPoint2.Value = sngValue
-                        ElseIf intSerialNumber = 34 Then
+                        ElseIf intIDEqui = 34 Then
                             nUpDownInjec.Value = sngValue
                         End If
 
@@ -339,9 +339,9 @@ Partial Public Class frmWBT306_Config
                         FunBlnUpdateControlsWBT306 = False
                     End Try
                 End If
-                If intSerialNumber = 19 Then
+                If intIDEqui = 19 Then
                     nUpDowSetPoint2.Value = Math.Round(nUpDowSetPoint2.Value, fintPDecimal)
-                ElseIf intSerialNumber = 34 Then
+                ElseIf intIDEqui = 34 Then
                     nUpDownInjec.Value = Math.Round(nUpDownInjec.Value, fintPDecimal)
                 End If
             Else
@@ -381,7 +381,7 @@ Partial Public Class frmWBT306_Config
                 Try
                     ' The CTRLA low nibble is the alarm 1 variable on both models. The high nibble
                     ' is the alarm 2 variable on id 19 and the auto/manual mode on id 34.
-                    If intSerialNumber = 19 Then
+                    If intIDEqui = 19 Then
                         'Extracting and selecting the nulling bits
                         intVarAlarmShift = CLng(sngValue) And 15
                         cmbVarAlarm1.SelectedIndex = intVarAlarmShift
@@ -391,7 +391,7 @@ Partial Public Class frmWBT306_Config
                         sngValue = Math.Floor(sngValue / 16)
                         intAuxShift = CLng(sngValue) And 15
                         cmbVarAlarm2.SelectedIndex = intAuxShift
-                    ElseIf intSerialNumber = 34 Then
+                    ElseIf intIDEqui = 34 Then
                         'Extracting and selecting the nulling bits
                         intVarAlarmShift = CLng(sngValue) And 15
                         cmbVarAlarm1.SelectedIndex = intVarAlarmShift
@@ -417,7 +417,7 @@ Partial Public Class frmWBT306_Config
                 cmbAutoManual.SelectedIndex = 0
             End If
 
-            If intSerialNumber = 34 Then
+            If intIDEqui = 34 Then
                 strSQLCMD = "SELECT * FROM [" + strEquipamento + "_Config] WHERE Mnemonico = 'TMDESC' ;"
                 sngValue = Mod_DataBase.MDBFunSng_GetValueFromConfig(gstrAppPathDB + "Trab.mdb", strSQLCMD, "Mnemonico")
                 If sngValue <> -1 Then
@@ -432,7 +432,7 @@ Partial Public Class frmWBT306_Config
             'Leitura Modbus nos Equipamentos
             'SRET - Valor Percentagem para retransmissão
             Dim newblrx, newbly As Integer
-            If intSerialNumber = 34 Then
+            If intIDEqui = 34 Then
 
                 ' On id 34, SRET is read only from firmware version 1.1 onwards. The save applies
                 ' the same test, so the two must change together.
@@ -456,7 +456,7 @@ Partial Public Class frmWBT306_Config
                         Throw New System.Exception("An exception has occurred.")
                     End If
                 End If
-            ElseIf intSerialNumber = 19 Then
+            ElseIf intIDEqui = 19 Then
 
                 ' On id 19, SRET is read from version 1.0 with intStatusUnidade 24 or higher, and
                 ' from any later version. The save repeats this test, so keep the two in step.
@@ -636,21 +636,21 @@ Partial Public Class frmWBT306_Config
     Public Function FunBlnSalvarConfigDB_WBT306() As Boolean
         Dim sngValue As Single = 0
         Dim blnSavedSucessfull As Boolean = True
-        Dim intSerialNumber As Integer = Nothing
+        Dim intIDEqui As Integer = Nothing
         Dim strEquipamento As String = ""
         Dim intStatusVersion As Integer = Nothing
         Dim intStatusRevision As Integer = Nothing
         Dim intStatusUnidade As Integer = Nothing
 
         'Verificar a qual equipamento se referem os dados
-        Sub_GetIDandNomeEqui(intSerialNumber, strEquipamento)
+        Sub_GetIDandNomeEqui(intIDEqui, strEquipamento)
 
         'Identificar a versão e revsão do Firmware
         Call Mod_Comm.FunGetFirmwareVersion(intStatusVersion, intStatusRevision, intStatusUnidade)
 
         'CONFIG - Ponto Decimal
-        Dim inttemp3 As Integer = cmbPontoDecimal.SelectedIndex
-        sngValue = inttemp3
+        Dim intPontoDecimal As Integer = cmbPontoDecimal.SelectedIndex
+        sngValue = intPontoDecimal
         If MDBFunInt_UpdateConfigWBT306("PDMA", sngValue) > 0 Then
 
         Else
@@ -658,7 +658,7 @@ Partial Public Class frmWBT306_Config
         End If
 
         'CONFIG - Offset
-        sngValue = Math.Round(nUpDowOffSet.Value, inttemp3)
+        sngValue = Math.Round(nUpDowOffSet.Value, intPontoDecimal)
         If sngValue < 0 Then
             ' Negatives are stored as 16-bit two's complement, the inverse of the load decoding:
             ' -10 becomes 65536 - 10 = 65526. Because of this, a stored negative never equals the
@@ -672,7 +672,7 @@ Partial Public Class frmWBT306_Config
         End If
 
         'CONFIG - Indicação Superior
-        sngValue = Math.Round(nUpDowIndMax.Value, inttemp3)
+        sngValue = Math.Round(nUpDowIndMax.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -682,7 +682,7 @@ Partial Public Class frmWBT306_Config
         End If
 
         'CONFIG - Indicação Inferior
-        sngValue = Math.Round(nUpDowIndMin.Value, inttemp3)
+        sngValue = Math.Round(nUpDowIndMin.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -734,7 +734,7 @@ Partial Public Class frmWBT306_Config
 
         'CONFIG - Histerese 1
         'Valor de Histerese do Alarme1
-        sngValue = Math.Round(nUpDowHisterese1.Value, inttemp3)
+        sngValue = Math.Round(nUpDowHisterese1.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -745,7 +745,7 @@ Partial Public Class frmWBT306_Config
         End If
         'CONFIG - Histerese 2
         'Valor de Histerese do Alarme2
-        sngValue = Math.Round(nUpDowHisterese2.Value, inttemp3)
+        sngValue = Math.Round(nUpDowHisterese2.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -757,7 +757,7 @@ Partial Public Class frmWBT306_Config
 
         'CONFIG - Tempo de Espera 1
         'Validade de Espera do Alarme1 - Agora é válido tanto para o WBT306 como para o WUG308
-        sngValue = Math.Round(nUpDowTEspera1.Value, inttemp3)
+        sngValue = Math.Round(nUpDowTEspera1.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -768,7 +768,7 @@ Partial Public Class frmWBT306_Config
         End If
 
         'CONFIG - SetPoint 1
-        sngValue = Math.Round(nUpDowSetPoint1.Value, inttemp3)
+        sngValue = Math.Round(nUpDowSetPoint1.Value, intPontoDecimal)
         If sngValue < 0 Then
             sngValue = 65536 - (sngValue * -1)
         End If
@@ -787,11 +787,11 @@ Partial Public Class frmWBT306_Config
         Dim intOutputLogicShift As Integer = 0
 
         ' Id 34 writes DAL2 and SPAL2 from its own controls, matching how the load fills them.
-        If intSerialNumber = 34 Then
+        If intIDEqui = 34 Then
 
             'CONFIG - Intervalo de Injecção
             'Intervalo de Injecção - Apenas válido para o WUG308
-            sngValue = Math.Round(nUpDownIntervalo.Value, inttemp3)
+            sngValue = Math.Round(nUpDownIntervalo.Value, intPontoDecimal)
             If sngValue < 0 Then
                 sngValue = 65536 - (sngValue * -1)
             End If
@@ -802,7 +802,7 @@ Partial Public Class frmWBT306_Config
             End If
 
             'CONFIG - SetPoint 2
-            sngValue = Math.Round(nUpDownInjec.Value, inttemp3)
+            sngValue = Math.Round(nUpDownInjec.Value, intPontoDecimal)
             If sngValue < 0 Then
                 sngValue = 65536 - (sngValue * -1)
             End If
@@ -833,7 +833,7 @@ Partial Public Class frmWBT306_Config
             End If
 
             'CONFIG - TempDescongelar
-            sngValue = Math.Round(nUpDownTempDescongelar.Value, inttemp3)
+            sngValue = Math.Round(nUpDownTempDescongelar.Value, intPontoDecimal)
             If sngValue < 0 Then
                 sngValue = &H10000 - (sngValue * -1)
             End If
@@ -868,10 +868,10 @@ Partial Public Class frmWBT306_Config
                 End If
             End If
 
-        ElseIf intSerialNumber = 19 Then
+        ElseIf intIDEqui = 19 Then
 
             'CONFIG - Alarm Delay 2
-            sngValue = Math.Round(nUpDowTEspera2.Value, inttemp3)
+            sngValue = Math.Round(nUpDowTEspera2.Value, intPontoDecimal)
             If sngValue < 0 Then
                 sngValue = 65536 - (sngValue * -1)
             End If
@@ -882,7 +882,7 @@ Partial Public Class frmWBT306_Config
             End If
 
             'SetPoint 2
-            sngValue = Math.Round(nUpDowSetPoint2.Value, inttemp3)
+            sngValue = Math.Round(nUpDowSetPoint2.Value, intPontoDecimal)
             If sngValue < 0 Then
                 sngValue = 65536 - (sngValue * -1)
             End If
@@ -1090,8 +1090,8 @@ Partial Public Class frmWBT306_Config
         End If
 
         'Salvar parâmetros lineares e as opções de retransmissão
-        blnSavedSucessfull = FunBln_SaveDBGridValueLin(inttemp3) And blnSavedSucessfull
-        blnSavedSucessfull = FunblnSaveDBCtrlRetrans(inttemp3) And blnSavedSucessfull
+        blnSavedSucessfull = FunBln_SaveDBGridValueLin(intPontoDecimal) And blnSavedSucessfull
+        blnSavedSucessfull = FunblnSaveDBCtrlRetrans(intPontoDecimal) And blnSavedSucessfull
 
         'Update data saved status 
         If gobjFileStatus.FileOpened = True Or gobjFileStatus.FileSaved Then

@@ -249,7 +249,7 @@ Public Class frmWCC201_Chart
 
             ' The scroll bar value is an OLE Automation date: whole days plus a fraction of a day,
             ' where a fraction of 0.5 is noon.
-            Dim datadelet As Date = DateTime.FromOADate(axis.ScrollBar.Value)
+            Dim dtDataScroll As Date = DateTime.FromOADate(axis.ScrollBar.Value)
 
             Dim qdf As DAO.QueryDef
 
@@ -262,7 +262,7 @@ Public Class frmWCC201_Chart
             Dim strSQL As Object = "PARAMETERS pSequencia Long, pDateTimeText Text ( 255 ); SELECT * FROM [" & lstr_NomeEqui & "_grafico] WHERE Sequencia = pSequencia AND date_Time_Text = pDateTimeText;"
             qdf = db.CreateQueryDef("", strSQL)
             qdf.Parameters("pSequencia").Value = gstructDadosTrend.sintHistoricoSequencia
-            qdf.Parameters("pDateTimeText").Value = datadelet.ToString
+            qdf.Parameters("pDateTimeText").Value = dtDataScroll.ToString
             rs = qdf.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             ' Only in "Scroll Bar" mode do the value boxes follow the scroll position.
@@ -288,7 +288,7 @@ Public Class frmWCC201_Chart
                         txtTemp.Text = String.Empty
                     End If
 
-                    txtAxisX.Text = datadelet.ToString
+                    txtAxisX.Text = dtDataScroll.ToString
 
 
                 End If
@@ -1251,22 +1251,22 @@ Fechar:
             ' 2.
             Dim lintTemp As Integer = 0
             lintTemp = 5
-            Dim temprario As Array = New Integer(lintTemp) {}
+            Dim arrExtremos As Array = New Integer(lintTemp) {}
 
-            temprario.SetValue(CInt(fdbdMaxValueEntrada), 0)
-            temprario.SetValue(CInt(fdbdMaxValueSaida1), 1)
-            temprario.SetValue(CInt(fdbdMaxValueTAMB), 2)
-            temprario.SetValue(CInt(fdbdMinValueTAMB), 3)
-            temprario.SetValue(CInt(fdbdMinValueEntrada), 4)
-            temprario.SetValue(CInt(fdbdMinValueSaida1), 5)
+            arrExtremos.SetValue(CInt(fdbdMaxValueEntrada), 0)
+            arrExtremos.SetValue(CInt(fdbdMaxValueSaida1), 1)
+            arrExtremos.SetValue(CInt(fdbdMaxValueTAMB), 2)
+            arrExtremos.SetValue(CInt(fdbdMinValueTAMB), 3)
+            arrExtremos.SetValue(CInt(fdbdMinValueEntrada), 4)
+            arrExtremos.SetValue(CInt(fdbdMinValueSaida1), 5)
 
             ' After the ascending sort, index 0 holds the lowest of the six values and index 5 the
             ' highest. Maxima 120, 95, 31 and minima 18, 40, 30 sort to 18, 30, 31, 40, 95, 120,
             ' giving 18 and 120.
-            ordenacaoPorInsercao(temprario)
+            ordenacaoPorInsercao(arrExtremos)
 
-            fdblValorMax = temprario(lintTemp)
-            fdblValorMin = temprario(0)
+            fdblValorMax = arrExtremos(lintTemp)
+            fdblValorMin = arrExtremos(0)
 
         Catch exIndex As System.IndexOutOfRangeException
             Debug.Print(exIndex.Message)

@@ -30,16 +30,16 @@ Partial Public Class frmWMT305_Config
         m_Legend_Defasagem_RF2.Data.ExpandMode = LegendExpandMode.RowsFixed
         m_Legend_Defasagem_RF2.SetPredefinedLegendStyle(PredefinedLegendStyle.Top)
 
-        ' x_axis_config configures the PrimaryY axis, which carries Brix. y_axis_config below
+        ' y_axis_config configures the PrimaryY axis, which carries Brix. x_axis_config below
         ' configures PrimaryX, which carries phase.
-        Dim x_axis_config As NStandardScaleConfigurator = CType(Chart_Defasagem_RF2.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NStandardScaleConfigurator)
-        x_axis_config.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 270.0F)
-        x_axis_config.Title.Text = "BRIX"
-        x_axis_config.LabelValueFormatter = New NNumericValueFormatter("#0.##")
+        Dim y_axis_config As NStandardScaleConfigurator = CType(Chart_Defasagem_RF2.Axis(StandardAxis.PrimaryY).ScaleConfigurator, NStandardScaleConfigurator)
+        y_axis_config.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 270.0F)
+        y_axis_config.Title.Text = "BRIX"
+        y_axis_config.LabelValueFormatter = New NNumericValueFormatter("#0.##")
 
-        Dim y_axis_config As NStandardScaleConfigurator = CType(Chart_Defasagem_RF2.Axis(StandardAxis.PrimaryX).ScaleConfigurator, NStandardScaleConfigurator)
-        y_axis_config.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 0.0F)
-        y_axis_config.Title.Text = "FASE (mV)"
+        Dim x_axis_config As NStandardScaleConfigurator = CType(Chart_Defasagem_RF2.Axis(StandardAxis.PrimaryX).ScaleConfigurator, NStandardScaleConfigurator)
+        x_axis_config.Title.Angle = New NScaleLabelAngle(ScaleLabelAngleMode.View, 0.0F)
+        x_axis_config.Title.Text = "FASE (mV)"
 
         CType(Chart_Defasagem_RF2, NContentPanel).BoundsMode = BoundsMode.Stretch
 
@@ -97,26 +97,26 @@ Partial Public Class frmWMT305_Config
 
         Dim xexemplo As Double() = {1, 2, 3, 4, 5, 6, 7}
         Dim yexemplo As Double() = {7, 8, 9, 10, 11, 12, 45}
-        Dim aaa As Double() = Fit.Polynomial(xexemplo, yexemplo, 3, DirectRegressionMethod.QR)
+        Dim coefCubicaExemplo As Double() = Fit.Polynomial(xexemplo, yexemplo, 3, DirectRegressionMethod.QR)
 
 
-        Dim bbb As Double() = Fit.Polynomial(xteste, yteste, 1, DirectRegressionMethod.QR)
-        Dim eee As Double = GoodnessOfFit.CoefficientOfDetermination(xexemplo, yexemplo)
+        Dim coefRetaTeste As Double() = Fit.Polynomial(xteste, yteste, 1, DirectRegressionMethod.QR)
+        Dim r2Exemplo As Double = GoodnessOfFit.CoefficientOfDetermination(xexemplo, yexemplo)
 
 
         Try
             '"////// Análise gráfica/////
             Point_Defasagem.Values.Clear()
-            For bnf6 As Integer = 0 To dgViewLinDefasagem_RF1.Rows.Count - 1
+            For i As Integer = 0 To dgViewLinDefasagem_RF1.Rows.Count - 1
                 ' ReDim Preserve per row leaves ffase and fbrix_fase exactly as long as the grid
                 ' row count.
-                ReDim Preserve ffase(bnf6)
-                ffase(bnf6) = dgViewLinDefasagem_RF1.Rows(bnf6).Cells(1).Value
-                ReDim Preserve fbrix_fase(bnf6)
-                fbrix_fase(bnf6) = dgViewLinDefasagem_RF1.Rows(bnf6).Cells(2).Value
-                Point_Defasagem.AddDataPoint(New NDataPoint(ffase(bnf6), fbrix_fase(bnf6), "P" & bnf6))
-                Point_Defasagem.InteractivityStyles.Add(bnf6, New NInteractivityStyle("Valor " & Point_Defasagem.Values.GetValueForIndex(bnf6), CursorType.Custom))
-            Next bnf6
+                ReDim Preserve ffase(i)
+                ffase(i) = dgViewLinDefasagem_RF1.Rows(i).Cells(1).Value
+                ReDim Preserve fbrix_fase(i)
+                fbrix_fase(i) = dgViewLinDefasagem_RF1.Rows(i).Cells(2).Value
+                Point_Defasagem.AddDataPoint(New NDataPoint(ffase(i), fbrix_fase(i), "P" & i))
+                Point_Defasagem.InteractivityStyles.Add(i, New NInteractivityStyle("Valor " & Point_Defasagem.Values.GetValueForIndex(i), CursorType.Custom))
+            Next i
 
             ' Tools are cleared before adding, so repeated runs do not stack tooltip and cursor
             ' tools.
