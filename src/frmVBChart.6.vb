@@ -96,7 +96,7 @@ Partial Public Class frmVBChart
         Dim rs As Recordset
         Dim strSQLQuery As String = String.Empty
         Dim intIDEqui As Integer = 0
-        Dim strNomeEqui As String = "" 'converte a data para string
+        Dim strNomeEqui As String = ""
         Dim strName As String = String.Empty
 
         ' Set before OpenDatabase so a failure to open the trend file also reaches the handler.
