@@ -246,15 +246,12 @@ Public Class WUC401Tests
     ''' </summary>
     <Fact>
     Public Sub Calibration_LoginThenPt100Zero_ShowsTheDeviceAnswer()
-        Dim strUsers As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb")
-        Dim objUsers As DAO.Database = New DAO.DBEngine().OpenDatabase(strUsers)
-        objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Teste401'")
-        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Teste401', 'WUC', 'wuc401', '1234', 0)")
+        Dim objUsers As DAO.Database = NovoOperador()
         Dim objTela As frmWUC401_Calibracao = Garravel.My.MyProject.Forms.frmWUC401_Calibracao
         Try
             objTela.Show()
             Mod_Comm.gintOnLineStatus = 1
-            objTela.txtUsuario.Text = "wuc401"
+            objTela.txtUsuario.Text = "operador"
             objTela.txtSenha.Text = "1234"
             objTela.btnLogin.PerformClick()
             Dim objSenha As Mod_Comm.gtypOnLineAsyncStructure = UltimoComando()
@@ -292,8 +289,7 @@ Public Class WUC401Tests
         Finally
             Mod_Comm.gintOnLineStatus = 0
             objTela.Close()
-            objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Teste401'")
-            objUsers.Close()
+            RemoveOperador(objUsers)
         End Try
     End Sub
 
@@ -305,16 +301,13 @@ Public Class WUC401Tests
     ''' </summary>
     <Fact>
     Public Sub Calibration_Firmware2_LoginZeroAndSave()
-        Dim strUsers As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb")
-        Dim objUsers As DAO.Database = New DAO.DBEngine().OpenDatabase(strUsers)
-        objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Teste401'")
-        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Teste401', 'WUC', 'wuc401', '1234', 0)")
+        Dim objUsers As DAO.Database = NovoOperador()
         Mod_Comm.gtypCmdLook.strFirmwareVersion = "2.0.0"
         Dim objTela As frmWUC401_Calibracao = Garravel.My.MyProject.Forms.frmWUC401_Calibracao
         Try
             objTela.Show()
             Mod_Comm.gintOnLineStatus = 1
-            objTela.txtUsuario.Text = "wuc401"
+            objTela.txtUsuario.Text = "operador"
             objTela.txtSenha.Text = "1234"
             objTela.btnLogin.PerformClick()
             objTela.btnLogin.PerformClick()
@@ -363,8 +356,7 @@ Public Class WUC401Tests
             Mod_Comm.gtypCmdLook.strFirmwareVersion = Nothing
             ReDim Mod_Comm.gAsyncCmmdSend(0)
             objTela.Close()
-            objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Teste401'")
-            objUsers.Close()
+            RemoveOperador(objUsers)
         End Try
     End Sub
 
@@ -376,19 +368,14 @@ Public Class WUC401Tests
         DefineValor("WUC401_Modbus", "EAI1", 25)
         DefineValor("WUC401_Modbus", "EAI2", 220)
         DefineValor("WUC401_Modbus", "TAMB", 31)
-        Dim strArquivo As String = Mod_General.gstrAppPathDB & "TesteWUC401.his"
-        If IO.File.Exists(strArquivo) Then IO.File.Delete(strArquivo)
-        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
-        Mod_DataBase.ModSub_CopiaTabela("WUC401_Grafico", gdbTrab, objHistorico, Mod_General.gstrAppPathDB, "TesteWUC401.his", "WUC401_Grafico")
-        objHistorico.Close()
-        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
+        Dim strArquivo As String = NovoHistorico("WUC401")
 
         Dim objTela As frmWUC401_Chart = Garravel.My.MyProject.Forms.frmWUC401_Chart
         objTela.Show()
         objTela.FunblnUpdateChartWUC401(False)
         objTela.Close()
 
-        objHistorico = New DAO.DBEngine().OpenDatabase(strArquivo)
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().OpenDatabase(strArquivo)
         Try
             Dim rs As DAO.Recordset = objHistorico.OpenRecordset("SELECT * FROM [WUC401_Grafico]")
             Assert.False(rs.EOF)
@@ -408,14 +395,11 @@ Public Class WUC401Tests
     ''' </summary>
     <Fact>
     Public Sub Chart_ScrollShowsTheNewestRowOfThePage()
-        Dim strArquivo As String = Mod_General.gstrAppPathDB & "TesteWUC401s.his"
-        If IO.File.Exists(strArquivo) Then IO.File.Delete(strArquivo)
-        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
-        Mod_DataBase.ModSub_CopiaTabela("WUC401_Grafico", gdbTrab, objHistorico, Mod_General.gstrAppPathDB, "TesteWUC401s.his", "WUC401_Grafico")
+        Dim strArquivo As String = NovoHistorico("WUC401")
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().OpenDatabase(strArquivo)
         objHistorico.Execute("INSERT INTO [WUC401_Grafico] ([Index], IndexTotal, Date_Time, EAI1) VALUES (1, 1, #03/05/2026 10:00:00#, 11)")
         objHistorico.Execute("INSERT INTO [WUC401_Grafico] ([Index], IndexTotal, Date_Time, EAI1) VALUES (2, 2, #03/05/2026 10:00:10#, 42)")
         objHistorico.Close()
-        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
 
         Dim objTela As frmWUC401_Chart = Garravel.My.MyProject.Forms.frmWUC401_Chart
         Try
