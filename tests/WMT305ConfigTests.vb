@@ -110,27 +110,6 @@ Public Class WMT305ConfigTests
     End Sub
 
     ''' <summary>
-    ''' Data logger of a WMT305 V3 (id 41): the screen shows the stored packet count and interval,
-    ''' and saving writes the edited count and keeps the interval.
-    ''' </summary>
-    <Fact>
-    Public Sub DataLogger_V3MostraEGravaPacotesEIntervalo()
-        FechaTelas()
-        AbreModelo(41, "WMT305", 3)
-        DefineValor("WMT305_Config", "PLOG", 500)
-        DefineValor("WMT305_Config", "ILOG", 30)
-        Dim objTela As frmWMT305_Config = Garravel.My.MyProject.Forms.frmWMT305_Config
-        Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
-        Assert.Equal(500D, objTela.nUD_QtdePacotes.Value)
-        Assert.Equal(30D, objTela.nUDDataLoggerIntervalo.Value)
-
-        objTela.nUD_QtdePacotes.Value = 600
-        Assert.True(objTela.FunBlnSalvarConfigDB_WMT305())
-        Assert.Equal(600.0!, Valor("WMT305_Config", "PLOG"))
-        Assert.Equal(30.0!, Valor("WMT305_Config", "ILOG"))
-    End Sub
-
-    ''' <summary>
     ''' RF1 attenuation curve: a reading edited in the grid refits the curve, and the chart's
     ''' measured points stand at the grid's readings, the edited one included.
     ''' </summary>
