@@ -576,7 +576,7 @@ Public Class WUITests
             Sub()
                 Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
                 objTela.Show()
-                Dim objFerramenta As ComboBox = GetType(frmWUI211_Chart).GetProperty("InteractivityToolComboBox", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(objTela)
+                Dim objFerramenta As ComboBox = objTela.Controls.Find("InteractivityToolComboBox", True)(0)
                 objFerramenta.SelectedIndex = 3
                 Try
                     objTela.chartControl.Charts(0).Axis(Nevron.Chart.StandardAxis.PrimaryX).ScrollBar.Value = datLinha.ToOADate()
