@@ -306,7 +306,7 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
-    ''' Tools > Online > Com Prm with a WMT305: its own change (frmCommPrm.ChangeCommPrmWMT305) writes the new
+    ''' Tools > Online > Com Prm with a WMT305: its own change (frmCommPrm.Fun_Bln_ChangeCommPrm_WMT305) writes the new
     ''' address, baud code (from 9600) and parity, and the device answers at the new address.
     ''' </summary>
     <Fact>
