@@ -341,7 +341,7 @@ Public Class frmWCC201_Chart
 
             ' The days, hours, minutes and seconds of the difference are used, so a range of 2
             ' days and 3 hours selects Dias with 2.
-            Dim span As New System.TimeSpan((dtpTimeFinal.Value - dtpTimeInicial.Value).Days, (dtpTimeFinal.Value - dtpTimeInicial.Value).Hours, (dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, (dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds)
+            Dim span As System.TimeSpan = dtpTimeFinal.Value - dtpTimeInicial.Value
 
             ' Checking an option or changing a counter raises its handler, which calls
             ' SubUpdateScalaTempoX. That method checks neither fblnControlChart nor
