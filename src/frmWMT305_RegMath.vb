@@ -309,7 +309,6 @@ Public Class frmWMT305_RegMath
         screenCoord = Cursor.Position
         Dim X = screenCoord.X
         Dim series As NSeries
-        Dim datapoint As NDataPoint
         Dim scattersrs As NDataSeriesCollection
         Dim graphser As NLineSeries
 
@@ -321,7 +320,6 @@ Public Class frmWMT305_RegMath
         End If
 
         series = m_ChartControlXS.Charts(0).Series(0)
-        datapoint = New NDataPoint()
         Dim k As Single
         For j As Short = 0 To series.GetDataPointCount - 1
             k = series.Values(j)
@@ -363,7 +361,6 @@ Public Class frmWMT305_RegMath
         screenCoord = Cursor.Position
         Dim X = screenCoord.X
         Dim series As NSeries
-        Dim datapoint As NDataPoint
         Dim scattersrs As NDataSeriesCollection
         Dim graphser As NLineSeries
 
@@ -375,7 +372,6 @@ Public Class frmWMT305_RegMath
         End If
 
         series = m_ChartControlRS.Charts(0).Series(0)
-        datapoint = New NDataPoint()
         Dim k As Single
         For j As Short = 0 To series.GetDataPointCount - 1
             k = series.Values(j)
