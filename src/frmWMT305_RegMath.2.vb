@@ -343,7 +343,6 @@ Public Class frmWMT305_RegMath
         End If
 
         Dim series As NSeries = CType(m_ChartControlXS.Charts(0).Series(0), NSeries)
-        Dim dataPoint As NDataPoint = New NDataPoint()
 
         Dim valorY As Single
         For j As Short = 0 To CShort(series.GetDataPointCount() - 1) Step 1
@@ -386,7 +385,6 @@ Public Class frmWMT305_RegMath
         End If
 
         Dim series As NSeries = CType(m_ChartControlRS.Charts(0).Series(0), NSeries)
-        Dim dataPoint As NDataPoint = New NDataPoint()
 
         Dim valorY As Single
         For j As Short = 0 To CShort(series.GetDataPointCount() - 1) Step 1
