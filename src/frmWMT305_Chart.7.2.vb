@@ -48,7 +48,6 @@ Partial Public Class frmWMT305_Chart
                     myTool = New NAxisScrollTool()
 
                     chartControl.Controller.Tools.Add(myTool)
-                    Dim firstChart As Object = chartControl.Charts(0)
                     tool = m_DataZoomTool
                     primaryXAxis.Cursors.Clear()
                     primaryYAxis.Cursors.Clear()
