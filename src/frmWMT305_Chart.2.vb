@@ -494,12 +494,11 @@ Partial Public Class frmWMT305_Chart
             YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString()
 
 
-            fblnCameFromScroll = False
-
         Catch objectException As Exception
             Dim objectName As String = CStr(0)
-            fblnCameFromScroll = False
 
+        Finally
+            fblnCameFromScroll = False
         End Try
 
     End Sub
