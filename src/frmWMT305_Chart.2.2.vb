@@ -374,9 +374,8 @@ Partial Public Class frmWMT305_Chart
             ' The value is shown with at most three decimals, e.g. 12.34567 becomes "12.346".
             YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString
 
-            fblnCameFromScroll = False
-
         Catch ex As Exception
+        Finally
             fblnCameFromScroll = False
         End Try
 
