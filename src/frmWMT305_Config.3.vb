@@ -384,9 +384,6 @@ fim:
             cmbAl1Rele.Visible = True
             lblAl1Rele.Visible = True
 
-            dbConexao.Close()
-            dbConexao.Dispose()
-            dbComando.Dispose()
         Catch ex As Exception
             Debug.Print("Erro: " & ex.Message)
         Finally
