@@ -390,9 +390,6 @@ Partial Public Class frmWTC211_Config
                 fcmbTipoBurnOut(intK).Items.Add("High")
                 fcmbTipoBurnOut(intK).Items.Add("Low e High")
             Next
-            objcn.Close()
-            objcn.Dispose()
-            objcm.Dispose()
         Catch ex As Exception
             MsgBox("Error unexpected.", MsgBoxStyle.Critical)
         Finally
