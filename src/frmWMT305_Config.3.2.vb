@@ -463,13 +463,9 @@ Partial Public Class frmWMT305_Config
             cmbAl1Rele.Visible = True
             lblAl1Rele.Visible = True
 
-            ' The connection and command are released here, and also in Finally on any path.
-            lcnnDB.Close()
-            lcnnDB.Dispose()
-            lcmdDB.Dispose()
-
         Catch ex As Exception
         Finally
+            ' The connection and command are released here on any path.
             If lcmdDB IsNot Nothing Then lcmdDB.Dispose()
             If lcnnDB IsNot Nothing Then lcnnDB.Dispose()
         End Try
