@@ -365,19 +365,18 @@ Public Class frmWMB101_Chart
 
 
             ' MARCA DE SELEÇÃO
-            Dim ts2 As TimeSpan = Final - Inicial
             ' Assigning Checked and Value raises the option and up-down handlers, which call
             ' SubUpdateScalaTempoX. The greater-than-zero tests keep zero away from nUDHoras and
             ' nUDDias, whose Minimum is 1. Example: a 2 hour 15 minute range selects Horas with 2.
-            If Math.Abs(ts2.Days) > 0 Then
+            If Math.Abs(ts.Days) > 0 Then
                 optDias.Checked = True
-                nUDDias.Value = Math.Min(ts2.Days, nUDDias.Maximum)
-            ElseIf Math.Abs(ts2.Hours) > 0 Then
+                nUDDias.Value = Math.Min(ts.Days, nUDDias.Maximum)
+            ElseIf Math.Abs(ts.Hours) > 0 Then
                 optHoras.Checked = True
-                nUDHoras.Value = ts2.Hours
-            ElseIf Math.Abs(ts2.Minutes) > 0 Then
+                nUDHoras.Value = ts.Hours
+            ElseIf Math.Abs(ts.Minutes) > 0 Then
                 optMinutos.Checked = True
-                nUDMinutos.Value = ts2.Minutes
+                nUDMinutos.Value = ts.Minutes
             End If
 
             chartControl.Refresh()
