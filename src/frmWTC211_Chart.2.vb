@@ -518,17 +518,15 @@ Partial Public Class frmWTC211_Chart
 			lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
 			'' Check
-			Dim tspn As TimeSpan = dtDataFinal - dtDataInicial
-
-			If Math.Abs(tspn.Days) > 0 Then
+			If Math.Abs(tfTS.Days) > 0 Then
 				optDias.Checked = True
-				nUDDias.Value = Math.Min(tspn.Days, nUDDias.Maximum)
-			ElseIf Math.Abs(tspn.Hours) > 0 Then
+				nUDDias.Value = Math.Min(tfTS.Days, nUDDias.Maximum)
+			ElseIf Math.Abs(tfTS.Hours) > 0 Then
 				optHoras.Checked = True
-				nUDHoras.Value = tspn.Hours
-			ElseIf Math.Abs(tspn.Minutes) > 0 Then
+				nUDHoras.Value = tfTS.Hours
+			ElseIf Math.Abs(tfTS.Minutes) > 0 Then
 				optMinutos.Checked = True
-				nUDMinutos.Value = tspn.Minutes
+				nUDMinutos.Value = tfTS.Minutes
 			End If
 
 			chartControl.Refresh()
