@@ -172,19 +172,17 @@ Partial Public Class frmWMT305_Chart
                 Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
                 Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")
 
-                Dim ts1 As TimeSpan = dT - dT1
-
-                If Math.Abs(ts1.Days) > 0 Then
+                If Math.Abs(ts.Days) > 0 Then
                     Me.optDias.Checked = True
-                    Me.nUDDias.Value = ts1.Days
+                    Me.nUDDias.Value = ts.Days
 
-                ElseIf Math.Abs(ts1.Hours) > 0 Then
+                ElseIf Math.Abs(ts.Hours) > 0 Then
                     Me.optHoras.Checked = True
-                    Me.nUDHoras.Value = ts1.Hours
+                    Me.nUDHoras.Value = ts.Hours
 
-                ElseIf Math.Abs(ts1.Minutes) > 0 Then
+                ElseIf Math.Abs(ts.Minutes) > 0 Then
                     Me.optMinutos.Checked = True
-                    Me.nUDMinutos.Value = ts1.Minutes
+                    Me.nUDMinutos.Value = ts.Minutes
                 End If
                 Me.chartControl.Refresh()
             End If
