@@ -414,18 +414,17 @@ MsgBox("Internal error!", MsgBoxStyle.Critical)
 
             ' objetos para realizar a transferencia do time span para 
             ' os conts dos radiobuttons e do times spans
-            Dim tsDif2 As TimeSpan = tsDif
-            If Math.Abs(tsDif2.Days) > 0 Then
+            If Math.Abs(tsDif.Days) > 0 Then
                 Me.optDias.Checked = True
-                Me.nUDDias.Value = CDec(tsDif2.Days)
+                Me.nUDDias.Value = CDec(tsDif.Days)
 
-            ElseIf Math.Abs(tsDif2.Hours) > 0 Then
+            ElseIf Math.Abs(tsDif.Hours) > 0 Then
                 Me.optHoras.Checked = True
-                Me.nUDHoras.Value = CDec(tsDif2.Hours)
+                Me.nUDHoras.Value = CDec(tsDif.Hours)
 
-            ElseIf Math.Abs(tsDif2.Minutes) > 0 Then
+            ElseIf Math.Abs(tsDif.Minutes) > 0 Then
                 Me.optMinutos.Checked = True
-                Me.nUDMinutos.Value = CDec(tsDif2.Minutes)
+                Me.nUDMinutos.Value = CDec(tsDif.Minutes)
             End If
 
             Me.chartControl.Refresh()
