@@ -98,20 +98,15 @@ Partial Public Class frmWTC211_Chart
             Me.lblTimeFinal.Text = Format(dtpTimeFinal.Value, "HH:mm:ss")
 
 
-            Dim lTimeSpan_Hora As TimeSpan
-
-            'TimeSpan
-            lTimeSpan_Hora = fData_AxisFinal - fData_AxisInicial
-
-            If Math.Abs(lTimeSpan_Hora.Days) > 0 Then
+            If Math.Abs(fTimeSpan_Data.Days) > 0 Then
                 Me.optDias.Checked = True
-                Me.nUDDias.Value = Math.Min(lTimeSpan_Hora.Days, Me.nUDDias.Maximum)
-            ElseIf Math.Abs(lTimeSpan_Hora.Hours) > 0 Then
+                Me.nUDDias.Value = Math.Min(fTimeSpan_Data.Days, Me.nUDDias.Maximum)
+            ElseIf Math.Abs(fTimeSpan_Data.Hours) > 0 Then
                 Me.optHoras.Checked = True
-                Me.nUDHoras.Value = lTimeSpan_Hora.Hours
-            ElseIf Math.Abs(lTimeSpan_Hora.Minutes) > 0 Then
+                Me.nUDHoras.Value = fTimeSpan_Data.Hours
+            ElseIf Math.Abs(fTimeSpan_Data.Minutes) > 0 Then
                 Me.optMinutos.Checked = True
-                Me.nUDMinutos.Value = lTimeSpan_Hora.Minutes
+                Me.nUDMinutos.Value = fTimeSpan_Data.Minutes
 
             End If
 
