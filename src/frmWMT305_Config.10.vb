@@ -19,15 +19,7 @@ Partial Public Class frmWMT305_Config
     ''' </summary>
     Public Sub Sub_SalvaCoeficientesDEFA_RF2()
         ' Confere as caixas lidas para o grau escolhido antes de zerar os coeficientes
-        Dim grauDEFA_RF2 As Integer = Me.cmbTipoEqLinear_DEF_RF2.SelectedIndex
-        If grauDEFA_RF2 < 0 Or grauDEFA_RF2 > 3 Then grauDEFA_RF2 = 0
-        Dim caixasDEFA_RF2() As System.Windows.Forms.Control = {Me.txtCoef_a_Def_RF2, Me.txtCoef_b_Def_RF2, Me.txtCoef_c_Def_RF2, Me.txtCoef_d_Def_RF2, Me.txtCoef_e_Def_RF2}
-        For k As Integer = 0 To grauDEFA_RF2 + 1
-            If Not IsNumeric(caixasDEFA_RF2(k).Text) Then
-                MsgBox("Coeficiente inválido: """ & caixasDEFA_RF2(k).Text & """. Os coeficientes não foram gravados.", MsgBoxStyle.Exclamation)
-                Exit Sub
-            End If
-        Next k
+        If Not FunBln_CoeficientesNumericos(Me.cmbTipoEqLinear_DEF_RF2, Me.txtCoef_a_Def_RF2, Me.txtCoef_b_Def_RF2, Me.txtCoef_c_Def_RF2, Me.txtCoef_d_Def_RF2, Me.txtCoef_e_Def_RF2) Then Exit Sub
 
         '.........................................................................
         'FAZ O RESET DOS COEFICIENTES DE DEFASAGEM

@@ -333,15 +333,7 @@ Partial Public Class frmWMT305_Config
     ''' </summary>
     Public Sub Sub_SalvaCoeficientesATEN()
         ' Confere as caixas lidas para o grau escolhido antes de zerar os coeficientes
-        Dim grauATEN As Integer = Me.cmbTipoEqLinear_ATEN.SelectedIndex
-        If grauATEN < 0 Or grauATEN > 3 Then grauATEN = 0
-        Dim caixasATEN() As System.Windows.Forms.Control = {Me.txtCoef_a_Aten, Me.txtCoef_b_Aten, Me.txtCoef_c_Aten, Me.txtCoef_d_Aten, Me.txtCoef_e_Aten}
-        For k As Integer = 0 To grauATEN + 1
-            If Not IsNumeric(caixasATEN(k).Text) Then
-                MsgBox("Coeficiente inválido: """ & caixasATEN(k).Text & """. Os coeficientes não foram gravados.", MsgBoxStyle.Exclamation)
-                Exit Sub
-            End If
-        Next k
+        If Not FunBln_CoeficientesNumericos(Me.cmbTipoEqLinear_ATEN, Me.txtCoef_a_Aten, Me.txtCoef_b_Aten, Me.txtCoef_c_Aten, Me.txtCoef_d_Aten, Me.txtCoef_e_Aten) Then Exit Sub
 
         'inicilaisa a linha a sr gravada
         If MDBFunInt_UpdateConfigWMT305("COA1H", 0) > 0 Then
@@ -866,6 +858,20 @@ Partial Public Class frmWMT305_Config
         Next
         pdgvGrid.Update()
     End Sub
+
+    ' Confere as caixas que o grau do combo lê (grau + 2, de a em diante; fora de 0 a 3 vale o
+    ' grau 0). A primeira que não for numérica é mostrada na mensagem e a função devolve False.
+    Private Function FunBln_CoeficientesNumericos(ByVal pcmbGrau As ComboBox, ByVal ParamArray ptxtCoef() As TextBox) As Boolean
+        Dim intGrau As Integer = pcmbGrau.SelectedIndex
+        If intGrau < 0 Or intGrau > 3 Then intGrau = 0
+        For k As Integer = 0 To intGrau + 1
+            If Not IsNumeric(ptxtCoef(k).Text) Then
+                MsgBox("Coeficiente inválido: """ & ptxtCoef(k).Text & """. Os coeficientes não foram gravados.", MsgBoxStyle.Exclamation)
+                Return False
+            End If
+        Next k
+        Return True
+    End Function
 
     Private Sub cmdAddLineDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddLineDownDEF_RF1.Click, cmdAddLineDownATEN_RF1.Click, cmdAddLineDownDEF_RF2.Click, cmdAddLineDownATEN_RF2.Click, MnuAddLineDownXS.Click, MnuAddLineDownRS.Click
         If MsgBox(GetStrings(532 + gintLanguage), MsgBoxStyle.Question Or vbYesNo) = MsgBoxResult.No Then Exit Sub

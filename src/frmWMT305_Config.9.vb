@@ -31,15 +31,7 @@ Partial Public Class frmWMT305_Config
     ''' </summary>
     Public Sub Sub_SalvaCoeficientesATEN_RF2()
         ' Confere as caixas lidas para o grau escolhido antes de zerar os coeficientes
-        Dim grauATEN_RF2 As Integer = Me.cmbTipoEqLinear_ATEN_RF2.SelectedIndex
-        If grauATEN_RF2 < 0 Or grauATEN_RF2 > 3 Then grauATEN_RF2 = 0
-        Dim caixasATEN_RF2() As System.Windows.Forms.Control = {Me.txtCoef_a_Aten_RF2, Me.txtCoef_b_Aten_RF2, Me.txtCoef_c_Aten_RF2, Me.txtCoef_d_Aten_RF2, Me.txtCoef_e_Aten_RF2}
-        For k As Integer = 0 To grauATEN_RF2 + 1
-            If Not IsNumeric(caixasATEN_RF2(k).Text) Then
-                MsgBox("Coeficiente inválido: """ & caixasATEN_RF2(k).Text & """. Os coeficientes não foram gravados.", MsgBoxStyle.Exclamation)
-                Exit Sub
-            End If
-        Next k
+        If Not FunBln_CoeficientesNumericos(Me.cmbTipoEqLinear_ATEN_RF2, Me.txtCoef_a_Aten_RF2, Me.txtCoef_b_Aten_RF2, Me.txtCoef_c_Aten_RF2, Me.txtCoef_d_Aten_RF2, Me.txtCoef_e_Aten_RF2) Then Exit Sub
 
         'Atualiza os valores de Offset do grafico
         '*******************************************************
@@ -527,15 +519,7 @@ Partial Public Class frmWMT305_Config
     ''' </summary>
     Public Sub Sub_SalvaCoeficientesDEFA()
         ' Confere as caixas lidas para o grau escolhido antes de zerar os coeficientes
-        Dim grauDEFA As Integer = Me.cmbTipoEqLinear_DEF.SelectedIndex
-        If grauDEFA < 0 Or grauDEFA > 3 Then grauDEFA = 0
-        Dim caixasDEFA() As System.Windows.Forms.Control = {Me.txtCoef_a_Def, Me.txtCoef_b_Def, Me.txtCoef_c_Def, Me.txtCoef_d_Def, Me.txtCoef_e_Def}
-        For k As Integer = 0 To grauDEFA + 1
-            If Not IsNumeric(caixasDEFA(k).Text) Then
-                MsgBox("Coeficiente inválido: """ & caixasDEFA(k).Text & """. Os coeficientes não foram gravados.", MsgBoxStyle.Exclamation)
-                Exit Sub
-            End If
-        Next k
+        If Not FunBln_CoeficientesNumericos(Me.cmbTipoEqLinear_DEF, Me.txtCoef_a_Def, Me.txtCoef_b_Def, Me.txtCoef_c_Def, Me.txtCoef_d_Def, Me.txtCoef_e_Def) Then Exit Sub
 
         'Atualiza os valores de Offset do grafico
         '*******************************************************
