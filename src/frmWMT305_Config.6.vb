@@ -309,7 +309,7 @@ Partial Public Class frmWMT305_Config
             MsgBox("Será alterada a ordem do polinômio para ordem: " & Eq_SelecRF2, MsgBoxStyle.Information)
             ' The fallback index Eq_SelecRF2 - 1 stands for order Eq_SelecRF2, the point count
             ' minus one, kept within the combo's entries.
-            cmbTipoEqLinear_DEF_RF2.SelectedIndex = Math.Max(-1, Math.Min(Eq_SelecRF2 - 1, cmbTipoEqLinear_DEF_RF2.Items.Count - 1))
+            Call Sub_SelecionaOrdemPolinomio(cmbTipoEqLinear_DEF_RF2, Eq_SelecRF2)
         End Try
         Return bln_sucesso
     End Function

@@ -150,7 +150,7 @@ Partial Public Class frmWMT305_Config
             ' - 1, that is order iSeeCur1, kept within the combo's entries.
             MsgBox(Err.Description, vbExclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & iSeeCur1, vbInformation)
-            cmbTipoEqLinear_ATEN.SelectedIndex = Math.Max(-1, Math.Min(iSeeCur1 - 1, cmbTipoEqLinear_ATEN.Items.Count - 1))
+            Call Sub_SelecionaOrdemPolinomio(cmbTipoEqLinear_ATEN, iSeeCur1)
         End Try
 
     End Function
@@ -315,7 +315,7 @@ Partial Public Class frmWMT305_Config
             MsgBox(Err.Description, vbExclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & iSeeCur1, vbInformation)
             ' Same fallback as in the best-curve search: index iSeeCur1 - 1.
-            cmbTipoEqLinear_ATEN.SelectedIndex = Math.Max(-1, Math.Min(iSeeCur1 - 1, cmbTipoEqLinear_ATEN.Items.Count - 1))
+            Call Sub_SelecionaOrdemPolinomio(cmbTipoEqLinear_ATEN, iSeeCur1)
         End Try
     End Sub
 
@@ -468,8 +468,16 @@ Partial Public Class frmWMT305_Config
             Dim strErro As String = ""
             MsgBox(Err.Description, vbExclamation)
             MsgBox("Será alterada a ordem do polinômio para ordem: " & iSeeCur1, vbInformation)
-            cmbTipoEqLinear_ATEN_RF2.SelectedIndex = Math.Max(-1, Math.Min(iSeeCur1 - 1, cmbTipoEqLinear_ATEN_RF2.Items.Count - 1))
+            Call Sub_SelecionaOrdemPolinomio(cmbTipoEqLinear_ATEN_RF2, iSeeCur1)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Selects polynomial order pintOrdem in the combo, that is index pintOrdem - 1, kept within
+    ''' the combo's entries; an order below 1 or an empty combo leaves no selection (-1).
+    ''' </summary>
+    Private Sub Sub_SelecionaOrdemPolinomio(ByVal pcmbTipoEq As ComboBox, ByVal pintOrdem As Integer)
+        pcmbTipoEq.SelectedIndex = Math.Max(-1, Math.Min(pintOrdem - 1, pcmbTipoEq.Items.Count - 1))
     End Sub
 
 

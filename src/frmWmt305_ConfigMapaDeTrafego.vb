@@ -211,7 +211,7 @@ Partial Public Class frmWMT305_Config
 
             ' This picks the highest order the points fix exactly. With 3 data rows
             ' ordemPolinomial is 2, and index 1 selects order 2.
-            Me.cmbTipoEqLinear_DEF.SelectedIndex = Math.Max(-1, Math.Min(ordemPolinomial - 1, Me.cmbTipoEqLinear_DEF.Items.Count - 1))
+            Call Sub_SelecionaOrdemPolinomio(Me.cmbTipoEqLinear_DEF, ordemPolinomial)
 
         End Try
 
@@ -389,7 +389,7 @@ Partial Public Class frmWMT305_Config
             MsgBox("Será alterada a ordem do polinômio para ordem: " & ordemPolinomial, MsgBoxStyle.Information)
 
 
-            Me.cmbTipoEqLinear_DEF_RF2.SelectedIndex = Math.Max(-1, Math.Min(ordemPolinomial - 1, Me.cmbTipoEqLinear_DEF_RF2.Items.Count - 1))
+            Call Sub_SelecionaOrdemPolinomio(Me.cmbTipoEqLinear_DEF_RF2, ordemPolinomial)
 
         End Try
 
@@ -531,7 +531,7 @@ Partial Public Class frmWMT305_Config
 
             ' Points the combo at order ordemPolinomial, the highest the data rows fix exactly;
             ' the function still returns False.
-            Me.cmbTipoEqLinear_ATEN_RF2.SelectedIndex = Math.Max(-1, Math.Min(ordemPolinomial - 1, Me.cmbTipoEqLinear_ATEN_RF2.Items.Count - 1))
+            Call Sub_SelecionaOrdemPolinomio(Me.cmbTipoEqLinear_ATEN_RF2, ordemPolinomial)
 
         End Try
 
