@@ -288,8 +288,6 @@ Public Class frmWUC211_Chart
 
             XAxisTextBox.Text = CStr(DateTime.FromOADate(m_HorizontalAxisCursor.Value))
             YAxisTextBox.Text = Math.Round(m_VerticalAxisCursor.Value, 3).ToString()
-
-            fblnCameFromScroll = False
         Catch ex As Exception
             Debug.Print("Error: ScrollBar_ValueChanged ")
         Finally
