@@ -183,7 +183,6 @@ Public Class frmWUI101_RepGrafLin
 
         Dim series As Nevron.Chart.NSeries = Me.m_ChartControl.Charts(0).Series(0)
 
-        Dim dataPoint As New Nevron.Chart.NDataPoint
         x1 = CType(series.GetDataPointCount() - 1, Int16)
         Dim i As Int16
 
