@@ -771,8 +771,6 @@ Partial Public Class frmWUC211_Config
 
 
             dbConst.Close()
-            dbConst.Dispose()
-            cmdConst.Dispose()
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
