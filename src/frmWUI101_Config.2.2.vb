@@ -407,9 +407,6 @@ Partial Public Class frmWUI101_Config
 
             dbConnstr.Close()
 
-            dbConnstr.Dispose()
-            dbCMD.Dispose()
-
         Catch ex As Exception
         Finally
             dbCMD.Dispose()
