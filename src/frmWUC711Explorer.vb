@@ -482,7 +482,7 @@ Public Class frmWUC711Explorer
     ''' <summary>
     ''' Sets Visible on every item of the given menu to pblnControl.
     ''' </summary>
-    Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal pmnuPopUp As Object, ByVal pblnControl As Boolean)
+    Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal pmnuPopUp As ContextMenuStrip, ByVal pblnControl As Boolean)
 
         Dim intCont As Integer = 0
         For intCont = 0 To pmnuPopUp.Items.Count - 1
