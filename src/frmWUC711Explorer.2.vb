@@ -491,7 +491,7 @@ Public Class frmWUC711Explorer
     ''' <summary>
     ''' Sets Visible on every item of the given menu to pblnControl.
     ''' </summary>
-    Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal pmnuPopUp As Object, ByVal pblnControl As Boolean)
+    Private Sub Sub_HabilitaDesabilitaMenuPopUp(ByVal pmnuPopUp As ContextMenuStrip, ByVal pblnControl As Boolean)
         Dim lintCount As Integer = 0
 
 
