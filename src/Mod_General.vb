@@ -98,9 +98,9 @@ Module Mod_General
 
     End Function
     Public Function FunBln_Convert_4BytesToInt32(ByVal bytes() As Byte, _
-                                                 ByRef psngValue As Single) As Boolean
+                                                 ByRef pdblValue As Double) As Boolean
 
-        psngValue = BitConverter.ToInt32(bytes, 0)
+        pdblValue = BitConverter.ToInt32(bytes, 0)
 
     End Function
 
