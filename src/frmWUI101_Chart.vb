@@ -802,7 +802,7 @@ Public Class frmWUI101_Chart
         ' high word of &H0001 give {&H34, &H12, &H01, &H00}. For words from 0 to 65535, each Mod
         ' and \ result fits in a Byte.
         Dim h As Byte() = {bytGetLSB Mod 256, bytGetLSB \ 256, bytGetMSB Mod 256, bytGetMSB \ 256}
-        dblValorTot = BitConverter.ToInt32(h, 0)
+        Call FunBln_Convert_4BytesToInt32(h, dblValorTot)
 
         lRS.Fields("TotParcial").Value = dblValorTot
 
@@ -822,7 +822,7 @@ Public Class frmWUI101_Chart
         bytGetMSB = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSql, "Mnemonico")
         If bytGetMSB < 0 Then bytGetMSB = 65536 - (bytGetMSB * -1)
         h = {bytGetLSB Mod 256, bytGetLSB \ 256, bytGetMSB Mod 256, bytGetMSB \ 256}
-        dblValorTot = BitConverter.ToInt32(h, 0)
+        Call FunBln_Convert_4BytesToInt32(h, dblValorTot)
 
         lRS.Fields("TotTotal").Value = dblValorTot
 
