@@ -581,7 +581,7 @@ Partial Public Class frmWUI101_Config
 
         Try
             Dim argbytBuffer() As Byte = {intValueL Mod 256, intValueL \ 256, intValueH Mod 256, intValueH \ 256}
-            dblValue = BitConverter.ToInt32(argbytBuffer, 0)
+            FunBln_Convert_4BytesToInt32(argbytBuffer, dblValue)
         Catch Exp As Exception
             dblValue = 0
             funblnUpdateTotMonitTOT = False
@@ -609,7 +609,7 @@ Partial Public Class frmWUI101_Config
 
         Try
             Dim argbytBuffer() As Byte = {intValueL Mod 256, intValueL \ 256, intValueH Mod 256, intValueH \ 256}
-            dblValue = BitConverter.ToInt32(argbytBuffer, 0)
+            FunBln_Convert_4BytesToInt32(argbytBuffer, dblValue)
         Catch Exp As Exception
             dblValue = 0
             funblnUpdateTotMonitTOT = False
