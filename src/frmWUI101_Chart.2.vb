@@ -775,7 +775,8 @@ Public Class frmWUI101_Chart
                 If ByteHigh < 0 Then ByteHigh = (&H10000 - (ByteHigh * -1))
                 ' The four bytes are ordered low word first, and low byte first within each word.
                 ' For example, ByteLow 4660 and ByteHigh 1 give {52, 18, 1, 0}.
-                Dim dblTotal As Double = BitConverter.ToInt32(New Byte() {CByte(ByteLow Mod 256), CByte(ByteLow \ 256), CByte(ByteHigh Mod 256), CByte(ByteHigh \ 256)}, 0)
+                Dim dblTotal As Double
+                FunBln_Convert_4BytesToInt32(New Byte() {CByte(ByteLow Mod 256), CByte(ByteLow \ 256), CByte(ByteHigh Mod 256), CByte(ByteHigh \ 256)}, dblTotal)
                 objRecordSet.Fields("TotParcial").Value = dblTotal
                 If chkTotParcial.Checked Then
                     txtTotParcial.Text = dblTotal
@@ -789,7 +790,7 @@ Public Class frmWUI101_Chart
                 strSQL = "SELECT * FROM [" & strTipoEquip & "_Modbus" & "]" & " WHERE Mnemonico = 'ACUMH' ;"
                 ByteHigh = CInt(MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico"))
                 If ByteHigh < 0 Then ByteHigh = (&H10000 - (ByteHigh * -1))
-                dblTotal = BitConverter.ToInt32(New Byte() {CByte(ByteLow Mod 256), CByte(ByteLow \ 256), CByte(ByteHigh Mod 256), CByte(ByteHigh \ 256)}, 0)
+                FunBln_Convert_4BytesToInt32(New Byte() {CByte(ByteLow Mod 256), CByte(ByteLow \ 256), CByte(ByteHigh Mod 256), CByte(ByteHigh \ 256)}, dblTotal)
                 objRecordSet.Fields("TotTotal").Value = dblTotal
                 If chkTotTotal.Checked Then
                     txtTotTotal.Text = dblTotal
