@@ -592,7 +592,7 @@ Partial Public Class frmWUI101_Config
 
         Try
             ' For L = 65535 and H = 0 the array is {255, 255, 0, 0}, which is 65535.
-            vReg = BitConverter.ToInt32(New Byte() {fIntAuxTotLow Mod 256, fIntAuxTotLow \ 256, fIntAuxTotHigh Mod 256, fIntAuxTotHigh \ (256)}, 0)
+            Call FunBln_Convert_4BytesToInt32(New Byte() {fIntAuxTotLow Mod 256, fIntAuxTotLow \ 256, fIntAuxTotHigh Mod 256, fIntAuxTotHigh \ (256)}, vReg)
         Catch ex As Exception
             vReg = 0
             funblnUpdateTotMonitTOT = False
@@ -624,7 +624,7 @@ Partial Public Class frmWUI101_Config
         If fIntAuxTotHigh < 0 Then fIntAuxTotHigh = 65536 - ((-1) * (fIntAuxTotHigh))
 
         Try
-            vReg = BitConverter.ToInt32(New Byte() {fIntAuxTotLow Mod 256, fIntAuxTotLow \ 256, fIntAuxTotHigh Mod 256, fIntAuxTotHigh \ (256)}, 0)
+            Call FunBln_Convert_4BytesToInt32(New Byte() {fIntAuxTotLow Mod 256, fIntAuxTotLow \ 256, fIntAuxTotHigh Mod 256, fIntAuxTotHigh \ (256)}, vReg)
         Catch ex As Exception
             vReg = 0
             funblnUpdateTotMonitTOT = False
