@@ -523,10 +523,8 @@ Module Mod_General
         ' Reads bytes 0 to 3. An array shorter than four bytes raises an ArgumentException.
         psngValue = BitConverter.ToSingle(bytes, 0)
     End Function
-    Public Function FunBln_Convert_4BytesToInt32(ByVal bytes() As Byte, ByRef psngValue As Single) As Boolean
-        ' The Int32 is stored in a Single, so magnitudes above 16,777,216 are rounded to the
-        ' nearest value a Single can hold.
-        psngValue = BitConverter.ToInt32(bytes, 0)
+    Public Function FunBln_Convert_4BytesToInt32(ByVal bytes() As Byte, ByRef pdblValue As Double) As Boolean
+        pdblValue = BitConverter.ToInt32(bytes, 0)
     End Function
 
     Public Sub Sub_AtualizaArray()
