@@ -423,6 +423,7 @@ Public Class frmWMT305_DataLog
         '
         If gstrFilePathLOG.Length > 0 Then
             Dim db As DAO.Database = DAODBEngine_definst.OpenDatabase(gstrFilePathLOG)
+            intIndex = dgLog.Rows(pintIndexRow).Cells("colIndex").Value
             strSQL1 = "SELECT * FROM [" & strNomeEqui & "_Log] WHERE [Index] = " & intIndex & "  ; "
             Dim rs1 As DAO.Recordset = db.OpenRecordset(strSQL1)
             '
