@@ -1317,7 +1317,7 @@ deu_erro:
                 ' Only integers 0..32767 are accepted. Any other input sets gintSenhaCalibWCC201
                 ' to 0, so commands queued afterwards carry password 0 until a valid one is
                 ' entered.
-                If (CShort(strPasswordValue) <= 32767) And (CShort(strPasswordValue) >= 0) Then
+                If (CDbl(strPasswordValue) <= 32767) And (CDbl(strPasswordValue) >= 0) Then
                     lngPassword = CInt(strPasswordValue)
                     'LSB
                     strPassword = Chr(lngPassword \ 256) & Chr(lngPassword Mod 256)
