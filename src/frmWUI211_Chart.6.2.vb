@@ -48,8 +48,10 @@ Partial Public Class frmWUI211_Chart
             NlineCanal1.XValues.Clear()
             NlineCanal1.XValues.FillFromDataTable(la_dset, "Date_Time")
             ' Every series is emptied before it is filled again, so a new fill does not add the
-            ' points already shown a second time.
+            ' points already shown a second time. Series 11 to 16 exist only for ID 5 and are
+            ' skipped while Nothing.
             For Each objSerie As NLineSeries In New NLineSeries() {NlineCanal2, NlineCanal3, NlineCanal4, NlineCanal5, NlineCanal6, NlineCanal7, NlineCanal8, NlineCanal9, NlineCanal10, NlineCanal11, NlineCanal12, NlineCanal13, NlineCanal14, NlineCanal15, NlineCanal16, NlineTempAmb}
+                If objSerie Is Nothing Then Continue For
                 objSerie.Values.Clear()
                 objSerie.XValues.Clear()
             Next

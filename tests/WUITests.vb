@@ -863,4 +863,27 @@ Public Class WUITests
         Assert.Equal("Canal 3 1; Temp Amb 1", strVisto)
     End Sub
 
+    ''' <summary>
+    ''' WUI211 chart, 10 channels: a reading is stored and the chart redrawn with it, reported as
+    ''' done.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUI211_TenChannelReadingRedrawsTheChart()
+        Modelo(1, "WUI211")
+        DefineValor("WUI211_Modbus", "EAI3", 42)
+        NovoHistorico("WUI211")
+        Dim blnLida As Boolean = False
+        Dim intPontos As Integer = -1
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
+                objTela.Show()
+                blnLida = objTela.FunblnUpdateChartWUI211(False)
+                intPontos = objTela.chartControl.Charts(0).Series(2).Values.Count
+                ApoioModelo.FechaTelas()
+            End Sub))
+        Assert.True(blnLida)
+        Assert.Equal(1, intPontos)
+    End Sub
+
 End Class
