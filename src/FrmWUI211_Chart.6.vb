@@ -77,8 +77,8 @@ Partial Public Class frmWUI211_Chart
         rstZControl.Fields("Tipo_Grafico").Value = 1
         rstZControl.Fields("IndexTotal").Value = intIndexTotal
 
-        ' Equipment types 1 and 6 record 10 channels, every other type 16.
-        If intTipoEquipId = 1 Or intTipoEquipId = 6 Then
+        ' Equipment type 5 records 16 channels, every other type 10.
+        If intTipoEquipId <> 5 Then
             intNChannels = 10
         Else
             intNChannels = 16

@@ -403,9 +403,9 @@ Partial Public Class frmWUI211_Chart
 
         Dim mMaxCanale As Integer = 0
 
-        ' IDs 1 and 6 get 10 channel slots. Every other ID, including 0, gets 16, even though the
-        ' controls for channels 11 to 16 are filled in only for ID 5.
-        If mIDApparecchio = 1 Or mIDApparecchio = 6 Then
+        ' ID 5 gets 16 channel slots, the only ID whose controls for channels 11 to 16 are filled
+        ' in below. Every other ID, including 0, gets 10.
+        If mIDApparecchio <> 5 Then
             mMaxCanale = 10
         Else
             mMaxCanale = 16
@@ -431,8 +431,7 @@ Partial Public Class frmWUI211_Chart
         fArrayOfCheckBox(9) = chkCanal_9
         fArrayOfCheckBox(10) = chkCanal_10
         ' Slot 11 first gets the temperature checkbox, which is the ten-channel layout. For ID 5
-        ' it is overwritten just below. For IDs other than 1, 5 and 6, slots 12 to 17 stay
-        ' Nothing.
+        ' it is overwritten just below.
         fArrayOfCheckBox(11) = chkTempAmb
 
         If mIDApparecchio = 5 Then
@@ -507,8 +506,7 @@ Partial Public Class frmWUI211_Chart
 
         If mIDApparecchio = 5 Then
 
-            ' Unit labels 11 to 16 are stored only for ID 5. For any other ID with 16 slots, those
-            ' entries stay Nothing.
+            ' Unit labels 11 to 16 are stored only for ID 5, the only ID with 16 slots.
             fArrayOfUnitLabel(11) = lblUnit_11
             fArrayOfUnitLabel(12) = lblUnit_12
             fArrayOfUnitLabel(13) = lblUnit_13

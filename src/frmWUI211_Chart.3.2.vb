@@ -34,8 +34,8 @@ Partial Public Class frmWUI211_Chart
         'Alterado para o ajuste para 10 canais de medição
         Dim iTotalCanais As Integer = 0
 
-        ' IDs 1 and 6 have 10 channels. Every other ID is read as 16.
-        If intID = 1 Or intID = 6 Then
+        ' ID 5 has 16 channels. Every other ID is read as 10.
+        If intID <> 5 Then
             iTotalCanais = 10
         Else
             iTotalCanais = 16

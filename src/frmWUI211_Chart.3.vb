@@ -50,10 +50,9 @@ Partial Class frmWUI211_Chart
             idEqui = 0 'invalloro variabili che devo passare x reference
             NomeEqui = ""
             ' idEqui decides the layout for the rest of this method. 5 adds channels 11 to 16 with
-            ' their axes, series and controls, and 1 or 6 sizes the control arrays for 10
+            ' their axes, series, controls and control array slots; any other value gives 10
             ' channels. NomeEqui is not used further here. The value 0 set above stays in effect
-            ' if the call leaves idEqui unchanged, which gives the 10-channel chart with 16-wide
-            ' arrays.
+            ' if the call leaves idEqui unchanged, which gives the 10-channel chart.
             Mod_Comm.Sub_GetIDandNomeEqui(idEqui, NomeEqui)
 
             '############################################################
@@ -565,10 +564,9 @@ Partial Class frmWUI211_Chart
             'SE C'E' LO FACCIO VEDERE QUINDI 
             'iNIZIALIZZO LA VARIABILE MAXINDICE
             Dim maxIndice As Integer
-            ' maxIndice follows its own device test, separate from the idEqui = 5 test that adds
-            ' channels 11 to 16. Only idEqui 1 or 6 gives 10; every other value, including 0,
-            ' gives 16. The two tests have to be read together when changing the channel count.
-            If idEqui = 1 Or idEqui = 6 Then
+            ' maxIndice follows the idEqui = 5 test that adds channels 11 to 16: only idEqui 5
+            ' gives 16; every other value, including 0, gives 10.
+            If idEqui <> 5 Then
                 'LE DOPPIE SONO CHECKBOX 10 + 1 PERCHE' HO
                 'TEMP AMBIENTE CHE DEVE SEMPRE ESSERE PRESENTE
                 'OPPURE NULLA SE IN NUMERI DI CANALI SONO 2
@@ -610,8 +608,7 @@ Partial Class frmWUI211_Chart
             fArrayOfCheckBox(10) = chkCanal_10
             ' Ambient temperature is placed in slot 11 first. When idEqui is 5, slot 11 is
             ' overwritten by channel 11 and ambient temperature moves to 17, so it always sits in
-            ' the slot after the last channel filled. For an idEqui other than 1, 5 or 6,
-            ' maxIndice is 16 but only slots 1 to 11 are filled, and slots 12 to 17 hold Nothing.
+            ' the slot after the last channel filled.
             fArrayOfCheckBox(11) = chkTempAmb
             If idEqui = 5 Then
 

@@ -81,8 +81,8 @@ Partial Public Class frmWUI211_Chart
         'retorna: sTable e iSubTipo
         Call Sub_GetIDandNomeEqui(iSubTipo, sTable)
         Dim iQuantidadeCanais As Integer = 0
-        ' Subtypes 1 and 6 read 10 channels; every other subtype reads 16.
-        If iSubTipo = 1 Or iSubTipo = 6 Then
+        ' Subtype 5 reads 16 channels; every other subtype reads 10.
+        If iSubTipo <> 5 Then
             iQuantidadeCanais = 10
         Else
             iQuantidadeCanais = 16

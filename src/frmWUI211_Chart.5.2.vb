@@ -69,14 +69,14 @@ Partial Public Class frmWUI211_Chart
         objRs.Fields("Tipo_Grafico").Value = 1
         objRs.Fields("IndexTotal").Value = intLastIDTab
         '--- Equipamentos 
-        If intIDEqui = 1 Or intIDEqui = 6 Then
+        If intIDEqui <> 5 Then
             intCanal_Final = 10
         Else
             intCanal_Final = 16
         End If
         ' The loop runs one step past the last channel, and that extra step handles ambient
-        ' temperature. Example: equipment 1 or 6 gives channels 1 to 10, with n = 11 for
-        ' temperature. Every other equipment gives 1 to 16, with n = 17.
+        ' temperature. Example: equipment 5 gives channels 1 to 16, with n = 17 for
+        ' temperature. Every other equipment gives 1 to 10, with n = 11.
         For n = 1 To intCanal_Final + 1
             If pblnErrorLeitura Then
                 If n <> intCanal_Final + 1 Then

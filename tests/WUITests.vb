@@ -886,4 +886,34 @@ Public Class WUITests
         Assert.Equal(1, intPontos)
     End Sub
 
+    ''' <summary>
+    ''' WUI211 chart of a file whose model code is not set (the lookup leaves it at 0): the ten
+    ''' channels it builds are read, and the ambient temperature is stored with them.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUI211_ModelCodeNotSetReadsTenChannelsAndTheAmbient()
+        Modelo(1, "WUI211")
+        Mod_General.gdbTrab.Execute("UPDATE Equipamento SET EqId = Null")
+        DefineValor("WUI211_Modbus", "TAMB", 25)
+        Dim strHistorico As String = NovoHistorico("WUI211")
+        Dim blnLida As Boolean = False
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
+                objTela.Show()
+                blnLida = objTela.FunblnUpdateChartWUI211(False)
+                ApoioModelo.FechaTelas()
+            End Sub))
+
+        Assert.True(blnLida)
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
+        Try
+            Dim rs As DAO.Recordset = objBanco.OpenRecordset("SELECT * FROM [WUI211_Grafico]")
+            Assert.Equal(25.0, CDbl(rs.Fields("TempAmbiente").Value), 3)
+            rs.Close()
+        Finally
+            objBanco.Close()
+        End Try
+    End Sub
+
 End Class
