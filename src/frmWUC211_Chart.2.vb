@@ -1442,7 +1442,7 @@ Public Class frmWUC211_Chart
 
         If m_DateTimeScale Is Nothing Then Exit Sub
 
-        Dim autoDateTimeUnits As New ArrayList()
+        Dim autoDateTimeUnits As New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
 
         Dim units As NDateTimeUnit() = New NDateTimeUnit(autoDateTimeUnits.Count - 1) {}
         For i As Integer = 0 To units.Length - 1

@@ -1280,7 +1280,7 @@ l0:
         If m_DateTimeScale Is Nothing Then
             Exit Sub
         End If
-        Dim autoDateTimeUnits As New ArrayList()
+        Dim autoDateTimeUnits As New ArrayList(New Nevron.NDateTimeUnit() {Nevron.NDateTimeUnit.Second, Nevron.NDateTimeUnit.Minute, Nevron.NDateTimeUnit.Hour, Nevron.NDateTimeUnit.Day})
         Dim units As Nevron.NDateTimeUnit() = New Nevron.NDateTimeUnit(autoDateTimeUnits.Count - 1) {}
         For i As Integer = 0 To units.Length - 1
             Try

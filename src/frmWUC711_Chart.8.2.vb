@@ -246,7 +246,7 @@ Partial Class frmWUC711_Chart
         If Not Me.m_DateTimeScale Is Nothing Then
             'obtem as unidades selecionadas
             'unidade -  indica trecho de tempo diferentes para excibição no chart
-            Dim unitList As ArrayList = New ArrayList()
+            Dim unitList As ArrayList = New ArrayList(New Nevron.NDateTimeUnit() {Nevron.NDateTimeUnit.Second, Nevron.NDateTimeUnit.Minute, Nevron.NDateTimeUnit.Hour, Nevron.NDateTimeUnit.Day})
             ' An upper bound of Count - 1 gives an array of exactly Count elements. With an empty
             ' list the bound is -1, the array has zero elements, and the loop below does not run.
             Dim list(unitList.Count - 1) As Nevron.NDateTimeUnit
@@ -263,7 +263,7 @@ Partial Class frmWUC711_Chart
 
             'ativa as unidades selecionadas
             Me.m_DateTimeScale.EnableUnitSensitiveFormatting = True
-            ' AutoDateTimeUnits receives whatever array was built above, including an empty one.
+            ' AutoDateTimeUnits receives the array built above, from second to day.
             Me.m_DateTimeScale.AutoDateTimeUnits = list
 
             ' The chart is refreshed so the new unit settings appear without waiting for another

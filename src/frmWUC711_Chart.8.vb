@@ -214,7 +214,7 @@ Partial Public Class frmWUC711_Chart
             Return
         End If
 
-        Dim units As ArrayList = New ArrayList()
+        Dim units As ArrayList = New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
 
 
         Dim DateTimeUnits() As NDateTimeUnit = New NDateTimeUnit(units.Count - 1) {}

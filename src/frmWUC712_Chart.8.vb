@@ -221,7 +221,7 @@ Partial Public Class frmWUC712_Chart
         ' With no date-time scale there is nothing to update, and the chart is not refreshed.
         If m_DateTimeScale Is Nothing Then Exit Sub
 
-        Dim strUnites As New ArrayList
+        Dim strUnites As New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
 
         ' An upper bound of Count - 1 gives exactly Count elements; an empty list gives an empty
         ' array and the loop below does not run.

@@ -1340,7 +1340,7 @@ Handle_Error:
 
     Private Sub UpdateDateTimeScale()
         If m_DateTimeScale IsNot Nothing Then
-            Dim unitNames As New ArrayList()
+            Dim unitNames As New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
             Dim units(unitNames.Count - 1) As NDateTimeUnit
 
             For i As Integer = 0 To units.Length - 1

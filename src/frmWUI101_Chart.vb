@@ -1382,9 +1382,8 @@ L0:
       Return
     End If
 
-    Dim unitsList As New ArrayList
-    ' With the list empty, this declares a zero-length array (upper bound -1), so the loop does
-    ' not run.
+    Dim unitsList As New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
+    ' The upper bound is unitsList.Count - 1, so the array holds one slot per unit in the list.
     Dim units(unitsList.Count - 1) As NDateTimeUnit
 
     For i As Integer = 0 To units.Length - 1

@@ -264,7 +264,7 @@ Partial Public Class frmWUI211_Chart
             Exit Sub
         End If
 
-        Dim items As New ArrayList()
+        Dim items As New ArrayList(New Nevron.NDateTimeUnit() {Nevron.NDateTimeUnit.Second, Nevron.NDateTimeUnit.Minute, Nevron.NDateTimeUnit.Hour, Nevron.NDateTimeUnit.Day})
         Dim units() As Nevron.NDateTimeUnit = New Nevron.NDateTimeUnit(items.Count - 1) {}
         Dim i As Integer
         For i = 0 To units.Length - 1

@@ -198,9 +198,8 @@ Partial Public Class frmWUI211_Chart
             Exit Sub
         End If
 
-        Dim units As New ArrayList()         'Gerar forçadamente vazio
-        ' With units empty, the upper bound is -1, so this declares a zero-length array and the
-        ' loop body below never runs.
+        Dim units As New ArrayList(New Nevron.NDateTimeUnit() {Nevron.NDateTimeUnit.Second, Nevron.NDateTimeUnit.Minute, Nevron.NDateTimeUnit.Hour, Nevron.NDateTimeUnit.Day})
+        ' The upper bound is units.Count - 1, so the array holds one slot per unit in the list.
         Dim arrayUnits(units.Count - 1) As Nevron.NDateTimeUnit
         Dim i As Integer
         For i = 0 To (arrayUnits.Length - 1)
@@ -211,8 +210,7 @@ Partial Public Class frmWUI211_Chart
             End Try
         Next i
         m_DateTimeScale.EnableUnitSensitiveFormatting = True
-        ' AutoDateTimeUnits always receives the zero-length array built above, never a populated
-        ' list.
+        ' AutoDateTimeUnits receives the units built above, from second to day.
         m_DateTimeScale.AutoDateTimeUnits = arrayUnits
 
         m_Chart.Refresh()
