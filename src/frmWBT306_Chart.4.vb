@@ -421,7 +421,7 @@ Partial Public Class frmWBT306_Chart
             Exit Sub
         End If
 
-        Dim arrayList As New System.Collections.ArrayList
+        Dim arrayList As New System.Collections.ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
         ' Count - 1 is the upper bound, so an empty list gives a zero-length array and the loop
         ' does not run.
         Dim units(arrayList.Count - 1) As NDateTimeUnit

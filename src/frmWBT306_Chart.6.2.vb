@@ -289,7 +289,7 @@ Partial Public Class frmWBT306_Chart
 
     Private Sub UpdateDateTimeScale()
         If m_DateTimeScale IsNot Nothing Then
-            Dim a As New ArrayList()
+            Dim a As New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
             Dim units As NDateTimeUnit() = New NDateTimeUnit(a.Count - 1) {}
 
             For n As Integer = 0 To units.Length - 1

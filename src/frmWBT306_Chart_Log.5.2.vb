@@ -317,7 +317,7 @@ Partial Public Class frmWBT306_Chart_Log
 	End Sub
 	Private Sub UpdateDateTimeScale()
 		If m_DateTimeScale Is Nothing = False Then
-			Dim units As New ArrayList()
+			Dim units As New ArrayList(New Nevron.NDateTimeUnit() {Nevron.NDateTimeUnit.Second, Nevron.NDateTimeUnit.Minute, Nevron.NDateTimeUnit.Hour, Nevron.NDateTimeUnit.Day})
 			' add the selected units to the index list
 			Dim index(units.Count - 1) As Nevron.NDateTimeUnit
 			Dim i As Integer

@@ -321,7 +321,7 @@ Partial Public Class frmWBT306_Chart_Log
         If m_DateTimeScale IsNot Nothing Then
 
             ' Get selected units
-            Dim alSelectedUnits As ArrayList = New ArrayList()
+            Dim alSelectedUnits As ArrayList = New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
             ' Sizing the array with Count - 1 gives exactly Count elements, and an empty list
             ' gives a zero-length array.
             Dim selectedUnits(alSelectedUnits.Count - 1) As NDateTimeUnit

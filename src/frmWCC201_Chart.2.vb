@@ -1285,7 +1285,7 @@ ErrorHandler:
     ' Updates the DateTime scale configurator
     Private Sub UpdateDateTimeScale()
         If Not m_DateTimeScale Is Nothing Then
-            Dim list As New ArrayList
+            Dim list As New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
 
             ' build array from the list
             Dim AutoDateTimeUnits(list.Count - 1) As NDateTimeUnit

@@ -1363,7 +1363,7 @@ Fechar:
             Return
         End If
 
-        Dim items As New System.Collections.ArrayList()
+        Dim items As New System.Collections.ArrayList(New Nevron.NDateTimeUnit() {Nevron.NDateTimeUnit.Second, Nevron.NDateTimeUnit.Minute, Nevron.NDateTimeUnit.Hour, Nevron.NDateTimeUnit.Day})
 
         Dim timeScales(items.Count - 1) As Nevron.NDateTimeUnit
         Dim i As Integer

@@ -1016,7 +1016,7 @@ err_Proc:
         If m_DateTimeScale Is Nothing Then
             Return
         End If
-        Dim timeUnitsList As ArrayList = New ArrayList()
+        Dim timeUnitsList As ArrayList = New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
         Dim timeUnits(timeUnitsList.Count - 1) As NDateTimeUnit
         Dim i As Integer
         For i = 0 To timeUnits.Length - 1

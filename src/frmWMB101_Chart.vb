@@ -965,7 +965,7 @@ Erro:
             Return
         End If
 
-        Dim unitsList As New ArrayList
+        Dim unitsList As New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
 
         Dim units(unitsList.Count - 1) As NDateTimeUnit
 

@@ -269,7 +269,7 @@ Partial Public Class frmWMT305_Chart
         If (m_DateTimeScale Is Nothing) Then
             Return
         End If
-        Dim list As New ArrayList
+        Dim list As New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
         ' An upper bound of Count - 1 sizes the array to exactly Count elements, and zero entries
         ' give an empty array rather than an error.
         Dim array As NDateTimeUnit() = New NDateTimeUnit(list.Count - 1) {}

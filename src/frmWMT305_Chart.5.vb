@@ -338,7 +338,7 @@ Partial Public Class frmWMT305_Chart
             Return
         End If
 
-        Dim dateTimeUnitArray As New System.Collections.ArrayList()
+        Dim dateTimeUnitArray As New System.Collections.ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
         ' With Count at zero the upper bound is -1, which VB treats as an empty array rather than
         ' an error.
         Dim units(dateTimeUnitArray.Count - 1) As NDateTimeUnit

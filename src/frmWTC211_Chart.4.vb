@@ -448,7 +448,7 @@ Partial Public Class frmWTC211_Chart
             Exit Sub
         End If
 
-        Dim strValues As New ArrayList
+        Dim strValues As New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
 
         Dim arr(strValues.Count - 1) As NDateTimeUnit
 

@@ -486,7 +486,7 @@ Partial Public Class frmWTC211_Chart
     Private Sub UpdateDateTimeScale()
         ' Get checked units
         If Not m_DateTimeScale Is Nothing Then
-            Dim myArrayList As New Collections.ArrayList()
+            Dim myArrayList As New Collections.ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
             Dim myUnits(myArrayList.Count - 1) As NDateTimeUnit
             Dim n As Integer
             For n = 0 To myUnits.Length - 1

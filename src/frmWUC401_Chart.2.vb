@@ -1149,7 +1149,7 @@ Public Class frmWUC401_Chart
 
     Private Sub UpdateDateTimeScale()
         If Not m_DateTimeScale Is Nothing Then
-            Dim units As New ArrayList
+            Dim units As New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
             Dim result(units.Count - 1) As NDateTimeUnit
             For i As Integer = 0 To result.Length - 1
                 Try

@@ -1052,7 +1052,7 @@ Fecha:
             Exit Sub
         End If
 
-        Dim units As New ArrayList()
+        Dim units As New ArrayList(New NDateTimeUnit() {NDateTimeUnit.Second, NDateTimeUnit.Minute, NDateTimeUnit.Hour, NDateTimeUnit.Day})
         Dim dateTimeUnits(units.Count - 1) As NDateTimeUnit
         For i As Integer = 0 To dateTimeUnits.Length - 1
             Try
