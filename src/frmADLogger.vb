@@ -1435,7 +1435,7 @@ Public Class frmADLogger
                     rsaved.Fields("Nome").Value = txtNome.Text
                     rsaved.Fields("Sobrenome").Value = txtSobrenome.Text
                     rsaved.Fields("Usuário").Value = txtUser.Text
-                    rsaved.Fields("Senha").Value = txtSenha.Text
+                    rsaved.Fields("Senha").Value = SenhaCifrada(txtSenha.Text)
                     rsaved.Fields("Level").Value = managerLevel
                     rsaved.Update()
 
@@ -1557,6 +1557,16 @@ Public Class frmADLogger
         End If
     End Sub
 
+    ' Stored form of a password: a salt (new and random, or the one of the stored form given) and the
+    ' password's PBKDF2 hash with it, both in Base64
+    Friend Shared Function SenhaCifrada(ByVal senha As String, Optional ByVal guardada As String = Nothing) As String
+        Dim sal(15) As Byte
+        If guardada Is Nothing Then System.Security.Cryptography.RandomNumberGenerator.Create().GetBytes(sal) Else sal = Convert.FromBase64String(Split(guardada, ":")(0))
+        Using pbkdf2 As New System.Security.Cryptography.Rfc2898DeriveBytes(senha, sal, 100000, System.Security.Cryptography.HashAlgorithmName.SHA256)
+            Return Convert.ToBase64String(sal) & ":" & Convert.ToBase64String(pbkdf2.GetBytes(32))
+        End Using
+    End Function
+
     Function verificarCadastro(ByVal user As String, ByVal password As String) As Boolean
 
         Dim rsaved As DAO.Recordset
@@ -1565,9 +1575,9 @@ Public Class frmADLogger
 
             ' Open database
             gdbUsers = DAODBEngine_definst.OpenDatabase(My.Application.Info.DirectoryPath & "\Users.mdb")
-            rsaved = gdbUsers.OpenRecordset("SELECT * FROM Cadastros WHERE Usuário = " & Chr(34) & Replace(user, Chr(34), Chr(34) & Chr(34)) & Chr(34) & " AND Senha = " & Chr(34) & Replace(password, Chr(34), Chr(34) & Chr(34)) & Chr(34), RecordsetTypeEnum.dbOpenDynaset)
+            rsaved = gdbUsers.OpenRecordset("SELECT * FROM Cadastros WHERE Usuário = " & Chr(34) & Replace(user, Chr(34), Chr(34) & Chr(34)) & Chr(34), RecordsetTypeEnum.dbOpenDynaset)
 
-            If rsaved.EOF = False Then
+            If rsaved.EOF = False AndAlso String.CompareOrdinal(SenhaCifrada(password, rsaved.Fields("Senha").Value), rsaved.Fields("Senha").Value) = 0 Then
                 loggedUser = rsaved.Fields("Usuário").Value
                 loggedNome = rsaved.Fields("Nome").Value
                 loggedSobrenome = rsaved.Fields("Sobrenome").Value

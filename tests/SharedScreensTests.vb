@@ -428,6 +428,36 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > Gerenciador: a registered operator's password is kept in Users.mdb in a stored form,
+    ''' not as typed, and its login still takes it.
+    ''' </summary>
+    <Fact>
+    Public Sub Gerenciador_KeepsNoPlainPassword()
+        ProgramaTeste.Abre()
+        Dim strUsuario As String = "op" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim objTela As frmADLogger = Forms.frmADLogger
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb"))
+        Try
+            objTela.Show()
+            objTela.gbSenhaADLogger.Visible = False
+            objTela.gbADLogger.Visible = True
+            objTela.txtNome.Text = "Ana"
+            objTela.txtSobrenome.Text = "Lima"
+            objTela.txtUser.Text = strUsuario
+            objTela.txtSenha.Text = "s1"
+            Assert.Single(ProgramaTeste.FechaCaixas(Sub() objTela.btnCadastrar.PerformClick()))
+            Dim rs As DAO.Recordset = objBanco.OpenRecordset("SELECT Senha FROM Cadastros WHERE [Usuário] = '" & strUsuario & "'")
+            Assert.NotEqual("s1", CStr(rs.Fields("Senha").Value))
+            rs.Close()
+            Assert.True(objTela.verificarCadastro(strUsuario, "s1"))
+        Finally
+            objBanco.Execute("DELETE FROM Cadastros WHERE [Usuário] = '" & strUsuario & "'")
+            objBanco.Close()
+            Fecha("frmADLogger")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' frmHistorico, opened by a chart's History button: New makes a history file with the model's
     ''' chart table; an existing file lists its recorded sequences, and OK shows the chosen one on the
     ''' chart.
@@ -870,7 +900,7 @@ Public Class SharedScreensTests
             rs.Fields("Nome").Value = "Ana"
             rs.Fields("Sobrenome").Value = "Lima"
             rs.Fields("Usuário").Value = strUsuario
-            rs.Fields("Senha").Value = "s1"
+            rs.Fields("Senha").Value = frmADLogger.SenhaCifrada("s1")
             rs.Fields("Level").Value = pintNivel
             rs.Update()
             rs.Close()

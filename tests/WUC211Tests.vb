@@ -165,7 +165,7 @@ Friend Module ApoioModelo
         Dim strUsers As String = Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb")
         Dim objUsers As DAO.Database = New DAO.DBEngine().OpenDatabase(strUsers)
         objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Operador'")
-        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Operador', 'Teste', 'operador', '1234', 0)")
+        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Operador', 'Teste', 'operador', '" & frmADLogger.SenhaCifrada("1234") & "', 0)")
         Return objUsers
     End Function
 

@@ -259,7 +259,7 @@ Public Class WUITests
         Dim strUsers As String = Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb")
         Dim objUsers As DAO.Database = New DAO.DBEngine().OpenDatabase(strUsers)
         objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Teste'")
-        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Teste', 'WUI', 'wui', '1234', 0)")
+        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Teste', 'WUI', 'wui', '" & frmADLogger.SenhaCifrada("1234") & "', 0)")
         Try
             Using objDevice As New DispositivoStandIn(22)
                 Dim objTela As frmWUI101_Calibracao = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Calibracao)
