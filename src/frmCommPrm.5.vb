@@ -423,8 +423,8 @@ Partial Public Class frmCommPrm
                     End If
                 End If
                 'Fim Valida os dados com o crc
-                'se a quantidade de repetição for maior que 1 -> atualiza a tela
-                If lintCont > 1 Then
+                'sem resposta (dois bytes ou menos) -> atualiza a tela
+                If Len(lstrOut) <= 2 Then
                     MsgBox(GetStrings(202 + gintLanguage))
                     Me.lblInformacao1.Text = GetStrings(202 + gintLanguage)
                     Application.UseWaitCursor = False

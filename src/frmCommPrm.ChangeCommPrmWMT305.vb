@@ -140,7 +140,7 @@ Partial Public Class frmCommPrm
                         Exit Function
                     End If
                 End If
-                If intRetries > 1 Then
+                If Len(strResp) <= 2 Then
                     MsgBox(GetStrings(202 + gintLanguage), MsgBoxStyle.OkOnly)
                     'Display info status
                     lblInformacao1.Text = GetStrings(202 + gintLanguage)

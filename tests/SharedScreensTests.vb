@@ -339,6 +339,55 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > Online > Com Prm with a WUC211: when the device gives no reply to the change, the change
+    ''' is reported as failed, not as done.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_CommPrm_NoReplyToTheChangeIsAFailure()
+        Assert.Contains("Problemas na troca de parametros de porta de comunicação.", MudaSemResposta(24, "WUC211"))
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Online > Com Prm with a WMT305: when the device gives no reply to its change, the change
+    ''' is reported as failed, not as done.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_CommPrm_NoReplyToAWMT305sChangeIsAFailure()
+        Assert.Contains("Problemas na troca de parametros de porta de comunicação.", MudaSemResposta(36, "WMT305"))
+    End Sub
+
+    ''' <summary>
+    ''' Com Prm opened on the device found by the scan; new settings are sent while the link leads to a
+    ''' device that takes the connection and never answers. Returns the message boxes shown.
+    ''' </summary>
+    Private Shared Function MudaSemResposta(ByVal pintId As Integer, ByVal pstrNome As String) As List(Of String)
+        AbreModelo(pintId, pstrNome, 1)
+        Dim objTela As frmOnline = Forms.frmOnline
+        Using objDevice As New DispositivoStandIn(pintId)
+            Dim objMudo As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, Mod_Comm.gintENPort + 1)
+            Try
+                objMudo.Start()
+                objTela.Show()
+                objTela.optEndereco.Checked = True
+                objTela.nUpDownEndereco.Value = 1
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdProcurar_Click(objTela.cmdProcurar, EventArgs.Empty)))
+                objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdCommPrm.PerformClick()))
+                Dim objPrm As frmCommPrm = Forms.frmCommPrm
+                objPrm.cmbNovoIDP1.SelectedIndex = 4
+                objPrm.cmbNovoBaudRateP1.SelectedIndex = objPrm.cmbNovoBaudRateP1.Items.IndexOf(19200)
+                objPrm.cmbNovoParidadeP1.SelectedIndex = 0
+                objPrm.nUDDelayRespostaP1.Value = 20
+                Mod_Comm.gintENPort += 1S
+                Return ProgramaTeste.FechaCaixas(Sub() objPrm.cmdEnviar.PerformClick())
+            Finally
+                objMudo.Stop()
+                Fecha("frmCommPrm", "frmOnline")
+            End Try
+        End Using
+    End Function
+
+    ''' <summary>
     ''' Tools > Communication Test, offline: the hex frame typed is sent to the device and its reply is
     ''' shown in hex with its CRC; a Profibus preset gets its checksum and end byte, and a frame sent
     ''' cyclically as Profibus has its reply shown too.
