@@ -418,7 +418,7 @@ Partial Public Class frmMain
                 Case "frmGeneralCalibration"
                     frmGeneralCalibration.Sub_AtualizaLinguafrmGeneralCalibration()
                 Case "frmWUC711Calibration"
-                    frmGeneralCalibration.Sub_AtualizaLinguafrmGeneralCalibration()
+                    frmWUC711Calibration.Sub_AtualizaLinguafrmGeneralCalibration()
                 Case "frmEscalaUsuarioTrend"
                     frmEscalaUsuarioTrend.Sub_AtualizaLinguafrmEsUsuaTrend()
                 Case "frmExportToExcel"

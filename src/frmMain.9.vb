@@ -71,7 +71,7 @@ Partial Public Class frmMain
 
 
                 Case "frmWUC711Calibration"
-                    frmGeneralCalibration.Sub_AtualizaLinguafrmGeneralCalibration()
+                    frmWUC711Calibration.Sub_AtualizaLinguafrmGeneralCalibration()
 
 
                 Case "frmEscalaUsuarioTrend"

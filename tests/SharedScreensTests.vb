@@ -477,6 +477,24 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > English with the WUC711 calibration screen open re-translates that screen.
+    ''' </summary>
+    <Fact>
+    Public Sub Language_SwitchRetranslatesAnOpenWUC711Calibration()
+        AbreModelo(2, "WUC711", 1)
+        Dim objMain As frmMain = Forms.frmMain
+        Dim objTela As frmWUC711Calibration = Forms.frmWUC711Calibration
+        Try
+            objTela.Show()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuLangEnglish.PerformClick()))
+            Assert.Equal(Mod_General.GetStrings(36 + Mod_General.gintLanguage), objTela.cmdSalvar.Text)
+        Finally
+            ProgramaTeste.FechaCaixas(Sub() objMain.mnuLangPortuguese.PerformClick())
+            Fecha("frmWUC711Calibration", "frmGeneralCalibration")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Tools > Gerenciador: a registered operator's password is kept in Users.mdb in a stored form,
     ''' not as typed, and its login still takes it.
     ''' </summary>
