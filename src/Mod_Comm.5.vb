@@ -372,14 +372,12 @@ Partial Module Mod_Comm
                                                 Else
                                                     v_str_resp = -1 * (gcstOLMonitAllWMT305 - intValor)
                                                 End If
-                                            Else
-                                                v_str_resp = -1 * (gcstOLMonitAllWMT305 - intValor)
                                             End If
 
 
-                                            ' Every path of this block assigns v_str_resp, so this
-                                            ' block sets the stored value for any word with the
-                                            ' sign bit set.
+                                            ' The first block sets the signed value for any model;
+                                            ' the blocks for model 30 and this one change it only for
+                                            ' their own raw words.
                                             If NumEqui = gcstAsyncOLSendCmdCalibrarZeroSAna Then
                                                 Dim mnemonico_alarme As String
                                                 mnemonico_alarme = TabMod.Fields("Mnemonico").Value
@@ -393,8 +391,6 @@ Partial Module Mod_Comm
                                                 Else
                                                     v_str_resp = -1 * (gcstOLMonitAllWMT305 - intValor)
                                                 End If
-                                            Else
-                                                v_str_resp = -1 * (gcstOLMonitAllWMT305 - intValor)
                                             End If
 
                                         Else

@@ -564,6 +564,22 @@ Public Class CoreTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The register poll of a WCC201 keeps its alarm status word (SALAR) as it came when its bit 15
+    ''' is set (alarm 16 on): it holds bits, not a negative number.
+    ''' </summary>
+    <Fact>
+    Public Sub Poll_WCC201AlarmStatusWithBit15_KeepsTheWord()
+        ApoioModelo.AbreModelo(30, "WCC201", 1)
+        Dim intErro As Integer = 0
+        Using objDevice As New DispositivoStandIn(30)
+            ' SALAR (register 115) holds &H8001.
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(115) & Chr(128) & Chr(1)))
+            Assert.True(Mod_Comm.Funbln_UpdateTabelaModbusCmd03(intErro))
+        End Using
+        Assert.Equal(32769.0!, Valor("WCC201_Modbus", "SALAR"))
+    End Sub
+
 End Class
 
 ''' <summary>
