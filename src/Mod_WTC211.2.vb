@@ -30,65 +30,59 @@ Module Mod_WTC211
                             ' copy in Valor.
                             Select Case Laux
                                 Case 0
-                                    ' Raw words below 32767 are taken as positive: 12345 with two
+                                    ' Raw words below 32768 are taken as positive: 12345 with two
                                     ' decimals becomes 123.45.
-                                    If mRsConfig!Valor < (32767) Then
+                                    If mRsConfig!Valor < (32768) Then
                                         mRsConfig!Valor = mRsConfig!Valor / 1
                                     Else
                                         'Cálculo para valores negativos
                                         mRsConfig!Valor = (-1) * (((65536) - (mRsConfig!Valor)) / 1)
-                                        mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                                     End If
                                     mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 0)
 
                                 Case 1
-                                    If mRsConfig!Valor < (32767) Then
+                                    If mRsConfig!Valor < (32768) Then
                                         mRsConfig!Valor = mRsConfig!Valor / 10
                                     Else
                                         'Cálculo para valores negativos
                                         mRsConfig!Valor = (-1) * (((65536) - (mRsConfig!Valor)) / 10)
-                                        mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                                     End If
                                     mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 1)
 
                                 Case 2
-                                    If mRsConfig!Valor < (32767) Then
+                                    If mRsConfig!Valor < (32768) Then
                                         mRsConfig!Valor = mRsConfig!Valor / 100
                                     Else
                                         'Cálculo para valores negativos
                                         mRsConfig!Valor = (-1) * (((65536) - (mRsConfig!Valor)) / 100)
-                                        mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                                     End If
                                     mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 2)
 
                                 Case 3
-                                    If mRsConfig!Valor < (32767) Then
+                                    If mRsConfig!Valor < (32768) Then
                                         mRsConfig!Valor = mRsConfig!Valor / 1000
                                     Else
                                         'Cálculo para valores negativos
                                         mRsConfig!Valor = (-1) * (((65536) - (mRsConfig!Valor)) / 1000)
-                                        mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                                     End If
                                     mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 3)
 
                                 Case 4
-                                    If mRsConfig!Valor < (32767) Then
+                                    If mRsConfig!Valor < (32768) Then
                                         mRsConfig!Valor = mRsConfig!Valor / 10000
                                     Else
                                         'Cálculo para valores negativos
                                         mRsConfig!Valor = (-1) * (((65536) - (mRsConfig!Valor)) / 10000)
-                                        mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                                     End If
                                     mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 4)
 
                             End Select
                         Else
-                            If mRsConfig!Valor < (32767) Then
+                            If mRsConfig!Valor < (32768) Then
                                 mRsConfig!Valor = mRsConfig!Valor / 1
                             Else
                                 'Cálculo para valores negativos
                                 mRsConfig!Valor = (-1) * ((65536) - (mRsConfig!Valor))
-                                mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                             End If
                             mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 0)
                         End If

@@ -40,54 +40,48 @@ Module Mod_WTC211
                             ' setting 0 it stays 1234.
                             Select Case pintPontoDecimal
                                 Case 0
-                                    ' Raw words below 32767 are taken as positive.
-                                    If rsWTC211_Config!Valor < 32767 Then
+                                    ' Raw words below 32768 are taken as positive, the others as negative.
+                                    If rsWTC211_Config!Valor < 32768 Then
                                         rsWTC211_Config!Valor = rsWTC211_Config!Valor / 1
                                     Else
                                         rsWTC211_Config!Valor = (((65536 - rsWTC211_Config!Valor) / 1) * -1)
-                                        rsWTC211_Config!Valor = 65536 - (rsWTC211_Config!Valor * -1)
                                     End If
                                     rsWTC211_Config!Valor = Math.Round(rsWTC211_Config!Valor, 0)
                                 Case 1
-                                    If rsWTC211_Config!Valor < 32767 Then
+                                    If rsWTC211_Config!Valor < 32768 Then
                                         rsWTC211_Config!Valor = rsWTC211_Config!Valor / 10
                                     Else
                                         rsWTC211_Config!Valor = (((65536 - rsWTC211_Config!Valor) / 10) * -1)
-                                        rsWTC211_Config!Valor = 65536 - (rsWTC211_Config!Valor * -1)
                                     End If
                                     rsWTC211_Config!Valor = Math.Round(rsWTC211_Config!Valor, 1)
                                 Case 2
-                                    If rsWTC211_Config!Valor < 32767 Then
+                                    If rsWTC211_Config!Valor < 32768 Then
                                         rsWTC211_Config!Valor = rsWTC211_Config!Valor / 100
                                     Else
                                         rsWTC211_Config!Valor = (((65536 - rsWTC211_Config!Valor) / 100) * -1)
-                                        rsWTC211_Config!Valor = 65536 - (rsWTC211_Config!Valor * -1)
                                     End If
                                     rsWTC211_Config!Valor = Math.Round(rsWTC211_Config!Valor, 2)
                                 Case 3
-                                    If rsWTC211_Config!Valor < 32767 Then
+                                    If rsWTC211_Config!Valor < 32768 Then
                                         rsWTC211_Config!Valor = rsWTC211_Config!Valor / 1000
                                     Else
                                         rsWTC211_Config!Valor = (((65536 - rsWTC211_Config!Valor) / 1000) * -1)
-                                        rsWTC211_Config!Valor = 65536 - (rsWTC211_Config!Valor * -1)
                                     End If
                                     rsWTC211_Config!Valor = Math.Round(rsWTC211_Config!Valor, 3)
                                 Case 4
-                                    If rsWTC211_Config!Valor < 32767 Then
+                                    If rsWTC211_Config!Valor < 32768 Then
                                         rsWTC211_Config!Valor = rsWTC211_Config!Valor / 10000
                                     Else
                                         rsWTC211_Config!Valor = (((65536 - rsWTC211_Config!Valor) / 10000) * -1)
-                                        rsWTC211_Config!Valor = 65536 - (rsWTC211_Config!Valor * -1)
                                     End If
                                     rsWTC211_Config!Valor = Math.Round(rsWTC211_Config!Valor, 4)
                             End Select
 
                         Else
-                            If rsWTC211_Config!Valor < 32767 Then
+                            If rsWTC211_Config!Valor < 32768 Then
                                 rsWTC211_Config!Valor = rsWTC211_Config!Valor / 1
                             Else
                                 rsWTC211_Config!Valor = (65536 - rsWTC211_Config!Valor) * -1
-                                rsWTC211_Config!Valor = 65536 - rsWTC211_Config!Valor * -1
                             End If
                             rsWTC211_Config!Valor = Math.Round(rsWTC211_Config!Valor, 0)
                         End If

@@ -159,6 +159,26 @@ Public Class WTC211Tests
     End Sub
 
     ''' <summary>
+    ''' Upload then download: a negative setting read at 0.000 (channel 1 offset -1.235, the word
+    ''' 64301) goes back to the device as the same word.
+    ''' </summary>
+    <Fact>
+    Public Sub UploadThenDownload_NegativeValueAt3Decimals_KeepsTheWord()
+        DefineValor("WTC211_Modbus", "OF01", 64301)
+        DefineValor("WTC211_Modbus", "PD0", 3)
+        Assert.True(Mod_WTC211.Mod_Funbool_UpdateUploadWTC211(3))
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "2.1.0"
+        Dim objDispositivo As New DispositivoTeste()
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Assert.True(Mod_WTC211.FunBln_DownConfigWTC211())))
+        Finally
+            objDispositivo.Para()
+        End Try
+
+        Assert.Equal(64301, PalavraEscrita(objDispositivo, Offset("WTC211_Config", "OF01")))
+    End Sub
+
+    ''' <summary>
     ''' Status: Force on relay 1 (online) writes the relay command into SRRL's register of the
     ''' device.
     ''' </summary>
