@@ -4,8 +4,8 @@ Module Mod_WTC211
 #Region "FunBln_UpdateUploadWTC211"
     ''' <summary>
     ''' Copies each raw register value from WTC211_Modbus into the WTC211_Config row with the same
-    ''' Modbus_End. For fields with a decimal point, it divides by 10 to the power of
-    ''' pintPontoDecimal. Returns False if any step throws.
+    ''' Modbus_End. For fields with a decimal point, it divides by 10 to the power of their
+    ''' channel's decimal point (pintPontoDecimal if none). Returns False if any step throws.
     ''' </summary>
     Function Mod_Funbool_UpdateUploadWTC211(ByVal pintPontoDecimal As Integer) As Boolean
         Try
@@ -15,6 +15,8 @@ Module Mod_WTC211
             Mod_Funbool_UpdateUploadWTC211 = True
             Dim mRs As DAO.Recordset
             Dim mRsConfig As DAO.Recordset
+            Dim mQdfPD As DAO.QueryDef
+            Dim mRsPD As DAO.Recordset
 
             mRs = gdbTrab.OpenRecordset("WTC211_Modbus", DAO.RecordsetTypeEnum.dbOpenDynaset)
             If Not mRs.EOF Then
@@ -26,6 +28,12 @@ Module Mod_WTC211
                         mRsConfig!Valor = mRs!Valor
                         If mRsConfig!Tempontodecimal Then
                             Laux = pintPontoDecimal
+                            ' The row's channel has its own decimal point (PD0 to PD4, by Canal).
+                            mQdfPD = gdbTrab.CreateQueryDef("", "PARAMETERS pMne Text ( 255 ); SELECT Valor FROM WTC211_Modbus WHERE Mnemonico = pMne ;")
+                            mQdfPD.Parameters("pMne").Value = "PD" & (mRs!Canal - 1)
+                            mRsPD = mQdfPD.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+                            If Not mRsPD.EOF Then Laux = mRsPD!Valor
+                            mRsPD.Close()
                             ' Only 0 to 4 decimals are handled. Any other value leaves the raw
                             ' copy in Valor.
                             Select Case Laux

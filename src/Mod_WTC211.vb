@@ -15,6 +15,8 @@ Module Mod_WTC211
             Mod_Funbool_UpdateUploadWTC211 = True
 
             Dim rsModbus As DAO.Recordset
+            Dim qdfPD As DAO.QueryDef
+            Dim rsPD As DAO.Recordset
             Dim strCalculoValor As String = ""
             Dim intValorDecimal As Integer
             Dim intValorInt As Integer
@@ -32,13 +34,20 @@ Module Mod_WTC211
                         rsWTC211_Config.Edit()
                         rsWTC211_Config!Valor = rsModbus!Valor
                         ' Only rows flagged Tempontodecimal are divided by the decimal-point
-                        ' setting. pintPontoDecimal must be 0 to 4; any other value leaves the raw
-                        ' word unscaled.
+                        ' setting of their channel (PD0 to PD4 of WTC211_Modbus, by the row's Canal,
+                        ' as the download scales them; pintPontoDecimal if that row is missing). It
+                        ' must be 0 to 4; any other value leaves the raw word unscaled.
                         If rsWTC211_Config!Tempontodecimal Then
+                            intValorDecimal = pintPontoDecimal
+                            qdfPD = gdbTrab.CreateQueryDef("", "PARAMETERS pMne Text ( 255 ); SELECT Valor FROM WTC211_Modbus WHERE Mnemonico = pMne ;")
+                            qdfPD.Parameters("pMne").Value = "PD" & (rsModbus!Canal - 1)
+                            rsPD = qdfPD.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+                            If rsPD.EOF = False Then intValorDecimal = rsPD!Valor
+                            rsPD.Close()
                             ' Each case divides by 10 to the power of the setting and rounds to
                             ' that many places. Example: raw 1234 with setting 2 gives 12.34; with
                             ' setting 0 it stays 1234.
-                            Select Case pintPontoDecimal
+                            Select Case intValorDecimal
                                 Case 0
                                     ' Raw words below 32768 are taken as positive, the others as negative.
                                     If rsWTC211_Config!Valor < 32768 Then

@@ -159,6 +159,22 @@ Public Class WTC211Tests
     End Sub
 
     ''' <summary>
+    ''' Upload: each channel's settings are divided by 10 ^ its own decimal point (PD0..PD4), as the
+    ''' download multiplies them.
+    ''' </summary>
+    <Fact>
+    Public Sub Upload_ScalesEachChannelByItsOwnDecimalPoint()
+        DefineValor("WTC211_Modbus", "PD0", 0)
+        DefineValor("WTC211_Modbus", "PD2", 1)
+        DefineValor("WTC211_Modbus", "IH01", 25)
+        DefineValor("WTC211_Modbus", "IH03", 255)
+        Assert.True(Mod_WTC211.Mod_Funbool_UpdateUploadWTC211(0))
+
+        Assert.Equal(25.0!, Valor("WTC211_Config", "IH01"))
+        Assert.Equal(25.5!, Valor("WTC211_Config", "IH03"))
+    End Sub
+
+    ''' <summary>
     ''' Upload then download: a negative setting read at 0.000 (channel 1 offset -1.235, the word
     ''' 64301) goes back to the device as the same word.
     ''' </summary>
