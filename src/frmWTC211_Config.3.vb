@@ -34,8 +34,8 @@ Partial Public Class frmWTC211_Config
     End Function
 
     ''' <summary>
-    ''' Reads Valor of the _Config row with this mnemonic from Trab.mdb. Returns -1 when the row is
-    ''' missing, Valor is Null or the read fails, as MDBFunSng_GetValueFromConfig does.
+    ''' Reads Valor of the _Config row with this mnemonic from Trab.mdb. Returns NaN when the row is
+    ''' missing, Valor is Null or the read fails, since -1 is a value a setting can hold.
     ''' </summary>
     Private Function FunSngLeConfigWTC211(ByVal pstrMnemonico As String) As Single
         Dim intIDEqui As Integer = 0
@@ -44,7 +44,7 @@ Partial Public Class frmWTC211_Config
         Dim cmdConfig As New OleDb.OleDbCommand
         Dim drConfig As OleDb.OleDbDataReader
 
-        FunSngLeConfigWTC211 = -1
+        FunSngLeConfigWTC211 = Single.NaN
         Try
             Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
             cnConfig.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source = " & gstrAppPathDB & "Trab.mdb"
@@ -58,7 +58,7 @@ Partial Public Class frmWTC211_Config
             End If
             drConfig.Close()
         Catch ex As Exception
-            FunSngLeConfigWTC211 = -1
+            FunSngLeConfigWTC211 = Single.NaN
         Finally
             cmdConfig.Dispose()
             cnConfig.Close()
@@ -68,14 +68,14 @@ Partial Public Class frmWTC211_Config
 
     ''' <summary>
     ''' Puts a stored value into a NumericUpDown. Values above 32768 are negative numbers stored as
-    ''' 65536 - |value|. A missing value (-1) or one outside the control's range is replaced by the
+    ''' 65536 - |value|. A missing value (NaN) or one outside the control's range is replaced by the
     ''' nearest limit (0 when missing) and makes the result False.
     ''' </summary>
     Private Function FunBlnAtribuiValorWTC211(ByVal pnUpDow As NumericUpDown, ByVal psngValor As Single) As Boolean
         Dim decValor As Decimal
 
         FunBlnAtribuiValorWTC211 = True
-        If psngValor = -1 Then
+        If Single.IsNaN(psngValor) Then
             decValor = 0
             FunBlnAtribuiValorWTC211 = False
         ElseIf psngValor > 32768 Then

@@ -110,6 +110,24 @@ Public Class WTC211Tests
     End Sub
 
     ''' <summary>
+    ''' Config: a channel offset of -1 read from the device (the word 65535 at 0 decimals) is shown
+    ''' as -1, not taken for a missing value.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_UploadedOffsetOfMinus1_IsShownAsMinus1()
+        DefineValor("WTC211_Modbus", "PD0", 0)
+        DefineValor("WTC211_Modbus", "OF01", 65535)
+        Assert.True(Mod_WTC211.Mod_Funbool_UpdateUploadWTC211(0))
+        Dim objTela As frmWTC211_Config = Garravel.My.MyProject.Forms.frmWTC211_Config
+        objTela.Show()
+
+        objTela.FunBlnUpdateControlsWTC211()
+        Dim decOffset As Decimal = objTela.nUpDowOffSet_C1.Value
+        FechaTelas()
+        Assert.Equal(-1D, decOffset)
+    End Sub
+
+    ''' <summary>
     ''' Communication screen: the download it queues writes the configuration into the device, and
     ''' the upload reads it back into WTC211_Config.
     ''' </summary>
