@@ -108,12 +108,11 @@ Partial Public Class frmWTC211_Config
     End Function
 
     ''' <summary>
-    ''' Value of a NumericUpDown as it is stored: rounded to its decimal places, and a negative
-    ''' value as 65536 - |value|.
+    ''' Value of a NumericUpDown as it is stored: rounded to its decimal places, a negative value
+    ''' kept as it is (the download turns it into its 16-bit word).
     ''' </summary>
     Private Function FunSngValorDBWTC211(ByVal pnUpDow As NumericUpDown) As Single
         Dim sngValor As Single = Math.Round(pnUpDow.Value, pnUpDow.DecimalPlaces)
-        If sngValor < 0 Then sngValor = 65536 - sngValor * -1
         Return sngValor
     End Function
 

@@ -128,6 +128,26 @@ Public Class WTC211Tests
     End Sub
 
     ''' <summary>
+    ''' Config: a negative offset at 0.000 (-1.235 on 0-50 mV) is saved and shown again with all
+    ''' its digits.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_NegativeOffsetAt0000_IsSavedAndShownAgain()
+        Dim objTela As frmWTC211_Config = Garravel.My.MyProject.Forms.frmWTC211_Config
+        objTela.Show()
+
+        objTela.cmbTipoSensor_C1.SelectedIndex = 9      ' 0-50 mV
+        objTela.cmbPontoDecimal_C1.SelectedIndex = 3    ' 0.000
+        objTela.nUpDowOffSet_C1.Value = -1.235D
+        Assert.True(objTela.FunBlnSalvarConfigDB_WTC211())
+        objTela.nUpDowOffSet_C1.Value = 0
+        objTela.FunBlnUpdateControlsWTC211()
+        Dim decOffset As Decimal = objTela.nUpDowOffSet_C1.Value
+        FechaTelas()
+        Assert.Equal(-1.235D, decOffset)
+    End Sub
+
+    ''' <summary>
     ''' Communication screen: the download it queues writes the configuration into the device, and
     ''' the upload reads it back into WTC211_Config.
     ''' </summary>
