@@ -582,6 +582,18 @@ Public Class WGE701Tests
         Fecha(objTela)
     End Sub
 
+    ''' <summary>The password is taken as typed: its upper-case form leaves the MAC read-only.</summary>
+    <Fact>
+    Public Sub Password_UpperCaseIsRefused()
+        Using objDevice As DispositivoStandIn = Gateway(16)
+            Dim objTela As frmWGE701 = Localiza()
+            Seleciona(objTela, "C1")
+            Assert.Contains("Wrong password!", RespondeCaixas(Sub() objTela.cmdPasswordNet.PerformClick(), "OK", "002EML"))
+            Assert.True(objTela.txtMacAddress.ReadOnly)
+            Fecha(objTela)
+        End Using
+    End Sub
+
     ''' <summary>Interfaces: the PC's network cards are listed; the one chosen is where the search goes out.</summary>
     <Fact>
     Public Sub Interfaces_TheChosenCardIsKept()
