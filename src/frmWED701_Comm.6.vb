@@ -498,13 +498,20 @@ Partial Public Class frmWED701_Comm
                     fstrCmdBaixarDados = "DL200 DWL " & strNomeArquivoDwl
                     MWED701_ProIntIndexArquivo = fintIndexArquivo
 
-                    ' The Else branch runs only when both workers are busy. CancelAsync only
-                    ' requests cancellation and does not wait, and RunWorkerAsync throws if the
-                    ' download worker is still busy.
-                    If (bgwThread_Comm_Baixar_WED701.IsBusy = False) Or (frmMain.bgwThread_Comm_Status_WED701.IsBusy = False) Then
+                    ' The download worker starts only once it and frmMain's status worker are both
+                    ' idle, so the two never share the link and RunWorkerAsync never meets a busy
+                    ' worker. CancelAsync only requests cancellation, so their ends are awaited
+                    ' (a second request meanwhile is refused); a download's end turns the online
+                    ' timer back on, so it is stopped again.
+                    If (bgwThread_Comm_Baixar_WED701.IsBusy = False) And (frmMain.bgwThread_Comm_Status_WED701.IsBusy = False) Then
                         bgwThread_Comm_Baixar_WED701.RunWorkerAsync()
                     Else
                         frmMain.bgwThread_Comm_Status_WED701.CancelAsync()
+                        gblnBaixarArquivoWED701 = True
+                        Do While bgwThread_Comm_Baixar_WED701.IsBusy Or frmMain.bgwThread_Comm_Status_WED701.IsBusy
+                            Application.DoEvents()
+                        Loop
+                        frmMain.tmrOnLineComm.Enabled = False
                         bgwThread_Comm_Baixar_WED701.RunWorkerAsync()
                     End If
                 Else

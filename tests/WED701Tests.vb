@@ -447,6 +447,35 @@ Public Class WED701Tests
     End Sub
 
     ''' <summary>
+    ''' Memory: Download file asked while frmMain's status poll runs starts once the poll has ended,
+    ''' so the two never share the link.
+    ''' </summary>
+    <Fact>
+    Public Sub Memory_DownloadWaitsForTheStatusPoll()
+        Dim strCartao As String = PastaNova()
+        File.WriteAllText(Path.Combine(strCartao, "REGRA1.TXT"), "FORMAT: N")
+        Dim objTela As frmWED701_Comm = Tela()
+        Dim objStatus As System.ComponentModel.BackgroundWorker = Garravel.My.MyProject.Forms.frmMain.bgwThread_Comm_Status_WED701
+        Dim blnJuntos As Boolean
+        Using objDevice As DispositivoStandIn = Logger(strCartao)
+            RodaEvento(objTela, "cmdExplorarMem_Click")
+            ExecutaFila()
+            objTela.txtFileOpened.Text = PastaNova()
+            objTela.ListView1.Items(0).Selected = True
+            RespondeCaixas(
+                Sub()
+                    objStatus.RunWorkerAsync()
+                    objTela.MnuBaixarFile.PerformClick()
+                    blnJuntos = objTela.bgwThread_Comm_Baixar_WED701.IsBusy And objStatus.IsBusy
+                    EsperaAte(Function() Not objTela.bgwThread_Comm_Baixar_WED701.IsBusy And Not objStatus.IsBusy, 10)
+                End Sub, "OK")
+        End Using
+        Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False
+        objTela.Close()
+        Assert.False(blnJuntos)
+    End Sub
+
+    ''' <summary>
     ''' Memory: "DL200 DIR" fills the list with each file's name and size; the selected file is
     ''' deleted from the card; Format empties it.
     ''' </summary>
