@@ -37,14 +37,15 @@ Friend Class frmWED701_Config
     ''' </summary>
     Public fblnFlagNaoChecarRegistros As Boolean = False
     ''' <summary>
-    ''' False after a load that did not complete, so closing the form does not save partly loaded
-    ''' values.
+    ''' False after a load that did not complete, so neither closing the form nor any other save
+    ''' writes partly loaded values.
     ''' </summary>
     Private fblnRegraCarregada As Boolean = True
 
     Public Function FunBlnSalvarBDDadosCanal(ByVal pintCanal As Short) As Boolean
 
         FunBlnSalvarBDDadosCanal = False
+        If Not fblnRegraCarregada Then Exit Function
 
         Dim r As Integer
         Dim strEquipamento As String = ""

@@ -27,17 +27,19 @@ Partial Friend Class frmWED701_Config
     ''' </summary>
     Public fblnFlagNaoChecarRegistros As Boolean = False
     ''' <summary>
-    ''' False after a load that did not complete, so closing the form does not save partly loaded
-    ''' values.
+    ''' False after a load that did not complete, so neither closing the form nor any other save
+    ''' writes partly loaded values.
     ''' </summary>
     Private fblnRegraCarregada As Boolean = True
 
     ''' <summary>
     ''' Writes the form values into the existing row for the rule. It never inserts a row: if the
-    ''' rule has no row, nothing is written and True is still returned.
+    ''' rule has no row, nothing is written and True is still returned. After a load that did not
+    ''' complete, nothing is written and False is returned.
     ''' </summary>
     Public Function _
         FunBlnSalvarBDDadosCanal(ByVal pintCanal As Short) As Boolean
+        If Not fblnRegraCarregada Then Return False
         Dim blnRetorno As Boolean = False
         Dim IdEqui As Integer = 0
         Dim nomeEqui As String = ""

@@ -283,6 +283,25 @@ Public Class WED701Tests
     End Sub
 
     ''' <summary>
+    ''' Explorer: a rule whose ID is empty does not load; leaving it for another rule keeps its
+    ''' stored row, not the half-filled screen.
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_ARuleThatDidNotLoadIsNotSavedOver()
+        DefineRegra(2, "ID", DBNull.Value)
+        DefineRegra(2, "EndFinal", 20)
+        Mod_Comm.gintOnLineStatus = 0
+        Dim objExplorer As frmWED701_Explorer = Garravel.My.MyProject.Forms.frmWED701_Explorer
+        objExplorer.Show()
+        Dim objRegras As TreeNodeCollection = objExplorer.trwWED701Config.Nodes(0).Nodes(0).Nodes
+        RespondeCaixas(Sub() objExplorer.trwWED701Config.SelectedNode = objRegras(1), "OK")
+        RespondeCaixas(Sub() objExplorer.trwWED701Config.SelectedNode = objRegras(2), "OK")
+        Assert.Equal(20, CInt(Regra(2, "EndFinal")))
+        Garravel.My.MyProject.Forms.frmWED701_Config.Close()
+        objExplorer.Close()
+    End Sub
+
+    ''' <summary>
     ''' Acquisition: rule 4's Start and Stop queue rule 4's commands, and the executor sends
     ''' "DL200 CAPTURE4" and "DL200 STOP4".
     ''' </summary>
