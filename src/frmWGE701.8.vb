@@ -73,9 +73,9 @@ Partial Class frmWGE701
                     & "." & typDataCurrent(0, index).FirmV.Revision
 
                 typDataCurrent(icanal, index).BR = fcmbBR(icanal).SelectedIndex
-                ' Empty or non-numeric text makes CInt throw, so parity, range and bypass for this
-                ' channel are not saved.
-                typDataCurrent(icanal, index).TimeOut = CInt(ftxtTimeOut(icanal).Text)
+                ' Empty or non-numeric text keeps the stored timeout; parity, range and bypass for
+                ' this channel are still saved.
+                If IsNumeric(ftxtTimeOut(icanal).Text) Then typDataCurrent(icanal, index).TimeOut = CInt(ftxtTimeOut(icanal).Text)
                 typDataCurrent(icanal, index).Parity = fcmbParidade(icanal).SelectedIndex
                 typDataCurrent(icanal, index).EndInit = fnUDEndInit(icanal).Value
                 typDataCurrent(icanal, index).EndFinal = fnUDEndFinal(icanal).Value

@@ -598,6 +598,23 @@ Public Class WGE701Tests
         End Using
     End Sub
 
+    ''' <summary>A port's tab left with its timeout box empty still keeps the port's other settings.</summary>
+    <Fact>
+    Public Sub Tabs_AnEmptyTimeoutKeepsThePortSettings()
+        Using objDevice As DispositivoStandIn = Gateway(16, "--gateway-type 20")
+            Dim objTela As frmWGE701 = Localiza()
+            objTela.trwGate.SelectedNode = objTela.trwGate.Nodes.Find("C1", True)(0)
+            Seleciona(objTela, "C1")
+            objTela.tabGeneral.SelectedTabPage = objTela.tabGenModbus
+            objTela.tabModbus.SelectedTabPage = objTela.tabCanal1
+            objTela.txtTimeOut_C1.Text = ""
+            objTela.cmbParidade_C1.SelectedIndex = 2
+            objTela.tabModbus.SelectedTabPage = objTela.tabCanal2
+            Assert.Equal(2, CInt(Mod_General.typDataCurrent(0, 1).Parity))
+            Fecha(objTela)
+        End Using
+    End Sub
+
     ''' <summary>Stop ends a send even when a field was changed to a wrong value meanwhile.</summary>
     <Fact>
     Public Sub Send_StopsWithAWrongField()
