@@ -4,8 +4,8 @@ Module Mod_WTC211
 #Region "FunBln_UpdateUploadWTC211"
     ''' <summary>
     ''' Copies each raw register value from WTC211_Modbus into the WTC211_Config row with the same
-    ''' Modbus_End. For fields with a decimal point, it divides by 10 to the power of
-    ''' pintPontoDecimal. Returns False if any step throws.
+    ''' Modbus_End. For fields with a decimal point, it divides by 10 to the power of their
+    ''' channel's decimal point (pintPontoDecimal if none). Returns False if any step throws.
     ''' </summary>
     Function Mod_Funbool_UpdateUploadWTC211(ByVal pintPontoDecimal As Integer) As Boolean
         Try
@@ -15,6 +15,8 @@ Module Mod_WTC211
             Mod_Funbool_UpdateUploadWTC211 = True
             Dim mRs As DAO.Recordset
             Dim mRsConfig As DAO.Recordset
+            Dim mQdfPD As DAO.QueryDef
+            Dim mRsPD As DAO.Recordset
 
             mRs = gdbTrab.OpenRecordset("WTC211_Modbus", DAO.RecordsetTypeEnum.dbOpenDynaset)
             If Not mRs.EOF Then
@@ -26,69 +28,69 @@ Module Mod_WTC211
                         mRsConfig!Valor = mRs!Valor
                         If mRsConfig!Tempontodecimal Then
                             Laux = pintPontoDecimal
+                            ' The row's channel has its own decimal point (PD0 to PD4, by Canal).
+                            mQdfPD = gdbTrab.CreateQueryDef("", "PARAMETERS pMne Text ( 255 ); SELECT Valor FROM WTC211_Modbus WHERE Mnemonico = pMne ;")
+                            mQdfPD.Parameters("pMne").Value = "PD" & (mRs!Canal - 1)
+                            mRsPD = mQdfPD.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+                            If Not mRsPD.EOF Then Laux = mRsPD!Valor
+                            mRsPD.Close()
                             ' Only 0 to 4 decimals are handled. Any other value leaves the raw
                             ' copy in Valor.
                             Select Case Laux
                                 Case 0
-                                    ' Raw words below 32767 are taken as positive: 12345 with two
+                                    ' Raw words below 32768 are taken as positive: 12345 with two
                                     ' decimals becomes 123.45.
-                                    If mRsConfig!Valor < (32767) Then
+                                    If mRsConfig!Valor < (32768) Then
                                         mRsConfig!Valor = mRsConfig!Valor / 1
                                     Else
                                         'Cálculo para valores negativos
                                         mRsConfig!Valor = (-1) * (((65536) - (mRsConfig!Valor)) / 1)
-                                        mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                                     End If
                                     mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 0)
 
                                 Case 1
-                                    If mRsConfig!Valor < (32767) Then
+                                    If mRsConfig!Valor < (32768) Then
                                         mRsConfig!Valor = mRsConfig!Valor / 10
                                     Else
                                         'Cálculo para valores negativos
                                         mRsConfig!Valor = (-1) * (((65536) - (mRsConfig!Valor)) / 10)
-                                        mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                                     End If
                                     mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 1)
 
                                 Case 2
-                                    If mRsConfig!Valor < (32767) Then
+                                    If mRsConfig!Valor < (32768) Then
                                         mRsConfig!Valor = mRsConfig!Valor / 100
                                     Else
                                         'Cálculo para valores negativos
                                         mRsConfig!Valor = (-1) * (((65536) - (mRsConfig!Valor)) / 100)
-                                        mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                                     End If
                                     mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 2)
 
                                 Case 3
-                                    If mRsConfig!Valor < (32767) Then
+                                    If mRsConfig!Valor < (32768) Then
                                         mRsConfig!Valor = mRsConfig!Valor / 1000
                                     Else
                                         'Cálculo para valores negativos
                                         mRsConfig!Valor = (-1) * (((65536) - (mRsConfig!Valor)) / 1000)
-                                        mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                                     End If
                                     mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 3)
 
                                 Case 4
-                                    If mRsConfig!Valor < (32767) Then
+                                    If mRsConfig!Valor < (32768) Then
                                         mRsConfig!Valor = mRsConfig!Valor / 10000
                                     Else
                                         'Cálculo para valores negativos
                                         mRsConfig!Valor = (-1) * (((65536) - (mRsConfig!Valor)) / 10000)
-                                        mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                                     End If
                                     mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 4)
 
                             End Select
                         Else
-                            If mRsConfig!Valor < (32767) Then
+                            If mRsConfig!Valor < (32768) Then
                                 mRsConfig!Valor = mRsConfig!Valor / 1
                             Else
                                 'Cálculo para valores negativos
                                 mRsConfig!Valor = (-1) * ((65536) - (mRsConfig!Valor))
-                                mRsConfig!Valor = (65536) - (mRsConfig!Valor * (-1))
                             End If
                             mRsConfig!Valor = System.Math.Round(mRsConfig!Valor, 0)
                         End If

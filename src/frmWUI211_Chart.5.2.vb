@@ -69,14 +69,14 @@ Partial Public Class frmWUI211_Chart
         objRs.Fields("Tipo_Grafico").Value = 1
         objRs.Fields("IndexTotal").Value = intLastIDTab
         '--- Equipamentos 
-        If intIDEqui = 1 Or intIDEqui = 6 Then
+        If intIDEqui <> 5 Then
             intCanal_Final = 10
         Else
             intCanal_Final = 16
         End If
         ' The loop runs one step past the last channel, and that extra step handles ambient
-        ' temperature. Example: equipment 1 or 6 gives channels 1 to 10, with n = 11 for
-        ' temperature. Every other equipment gives 1 to 16, with n = 17.
+        ' temperature. Example: equipment 5 gives channels 1 to 16, with n = 17 for
+        ' temperature. Every other equipment gives 1 to 10, with n = 11.
         For n = 1 To intCanal_Final + 1
             If pblnErrorLeitura Then
                 If n <> intCanal_Final + 1 Then
@@ -233,8 +233,10 @@ Shared_Fecha:
         NlineCanal1.XValues.Clear()
         NlineCanal1.XValues.FillFromDataTable(objDataTable, "Date_Time")
         ' Every series is emptied before it is filled again, so a new fill does not add the
-        ' points already shown a second time.
+        ' points already shown a second time. Series 11 to 16 exist only for ID 5 and are
+        ' skipped while Nothing.
         For Each objSerie As NLineSeries In New NLineSeries() {NlineCanal2, NlineCanal3, NlineCanal4, NlineCanal5, NlineCanal6, NlineCanal7, NlineCanal8, NlineCanal9, NlineCanal10, NlineCanal11, NlineCanal12, NlineCanal13, NlineCanal14, NlineCanal15, NlineCanal16, NlineTempAmb}
+            If objSerie Is Nothing Then Continue For
             objSerie.Values.Clear()
             objSerie.XValues.Clear()
         Next

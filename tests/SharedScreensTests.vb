@@ -339,6 +339,55 @@ Public Class SharedScreensTests
     End Sub
 
     ''' <summary>
+    ''' Tools > Online > Com Prm with a WUC211: when the device gives no reply to the change, the change
+    ''' is reported as failed, not as done.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_CommPrm_NoReplyToTheChangeIsAFailure()
+        Assert.Contains("Problemas na troca de parametros de porta de comunicação.", MudaSemResposta(24, "WUC211"))
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Online > Com Prm with a WMT305: when the device gives no reply to its change, the change
+    ''' is reported as failed, not as done.
+    ''' </summary>
+    <Fact>
+    Public Sub Online_CommPrm_NoReplyToAWMT305sChangeIsAFailure()
+        Assert.Contains("Problemas na troca de parametros de porta de comunicação.", MudaSemResposta(36, "WMT305"))
+    End Sub
+
+    ''' <summary>
+    ''' Com Prm opened on the device found by the scan; new settings are sent while the link leads to a
+    ''' device that takes the connection and never answers. Returns the message boxes shown.
+    ''' </summary>
+    Private Shared Function MudaSemResposta(ByVal pintId As Integer, ByVal pstrNome As String) As List(Of String)
+        AbreModelo(pintId, pstrNome, 1)
+        Dim objTela As frmOnline = Forms.frmOnline
+        Using objDevice As New DispositivoStandIn(pintId)
+            Dim objMudo As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, Mod_Comm.gintENPort + 1)
+            Try
+                objMudo.Start()
+                objTela.Show()
+                objTela.optEndereco.Checked = True
+                objTela.nUpDownEndereco.Value = 1
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdProcurar_Click(objTela.cmdProcurar, EventArgs.Empty)))
+                objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
+                Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmdCommPrm.PerformClick()))
+                Dim objPrm As frmCommPrm = Forms.frmCommPrm
+                objPrm.cmbNovoIDP1.SelectedIndex = 4
+                objPrm.cmbNovoBaudRateP1.SelectedIndex = objPrm.cmbNovoBaudRateP1.Items.IndexOf(19200)
+                objPrm.cmbNovoParidadeP1.SelectedIndex = 0
+                objPrm.nUDDelayRespostaP1.Value = 20
+                Mod_Comm.gintENPort += 1S
+                Return ProgramaTeste.FechaCaixas(Sub() objPrm.cmdEnviar.PerformClick())
+            Finally
+                objMudo.Stop()
+                Fecha("frmCommPrm", "frmOnline")
+            End Try
+        End Using
+    End Function
+
+    ''' <summary>
     ''' Tools > Communication Test, offline: the hex frame typed is sent to the device and its reply is
     ''' shown in hex with its CRC; a Profibus preset gets its checksum and end byte, and a frame sent
     ''' cyclically as Profibus has its reply shown too.
@@ -423,6 +472,54 @@ Public Class SharedScreensTests
             Responde(Sub() objTela.btnRemover.PerformClick(), DialogResult.Yes)
             Assert.DoesNotContain(strItem, objTela.lbUsers.Items.Cast(Of Object)().Select(Function(o) CStr(o)))
         Finally
+            Fecha("frmADLogger")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tools > English with the WUC711 calibration screen open re-translates that screen.
+    ''' </summary>
+    <Fact>
+    Public Sub Language_SwitchRetranslatesAnOpenWUC711Calibration()
+        AbreModelo(2, "WUC711", 1)
+        Dim objMain As frmMain = Forms.frmMain
+        Dim objTela As frmWUC711Calibration = Forms.frmWUC711Calibration
+        Try
+            objTela.Show()
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuLangEnglish.PerformClick()))
+            Assert.Equal(Mod_General.GetStrings(36 + Mod_General.gintLanguage), objTela.cmdSalvar.Text)
+        Finally
+            ProgramaTeste.FechaCaixas(Sub() objMain.mnuLangPortuguese.PerformClick())
+            Fecha("frmWUC711Calibration", "frmGeneralCalibration")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Gerenciador: a registered operator's password is kept in Users.mdb in a stored form,
+    ''' not as typed, and its login still takes it.
+    ''' </summary>
+    <Fact>
+    Public Sub Gerenciador_KeepsNoPlainPassword()
+        ProgramaTeste.Abre()
+        Dim strUsuario As String = "op" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim objTela As frmADLogger = Forms.frmADLogger
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb"))
+        Try
+            objTela.Show()
+            objTela.gbSenhaADLogger.Visible = False
+            objTela.gbADLogger.Visible = True
+            objTela.txtNome.Text = "Ana"
+            objTela.txtSobrenome.Text = "Lima"
+            objTela.txtUser.Text = strUsuario
+            objTela.txtSenha.Text = "s1"
+            Assert.Single(ProgramaTeste.FechaCaixas(Sub() objTela.btnCadastrar.PerformClick()))
+            Dim rs As DAO.Recordset = objBanco.OpenRecordset("SELECT Senha FROM Cadastros WHERE [Usuário] = '" & strUsuario & "'")
+            Assert.NotEqual("s1", CStr(rs.Fields("Senha").Value))
+            rs.Close()
+            Assert.True(objTela.verificarCadastro(strUsuario, "s1"))
+        Finally
+            objBanco.Execute("DELETE FROM Cadastros WHERE [Usuário] = '" & strUsuario & "'")
+            objBanco.Close()
             Fecha("frmADLogger")
         End Try
     End Sub
@@ -870,7 +967,7 @@ Public Class SharedScreensTests
             rs.Fields("Nome").Value = "Ana"
             rs.Fields("Sobrenome").Value = "Lima"
             rs.Fields("Usuário").Value = strUsuario
-            rs.Fields("Senha").Value = "s1"
+            rs.Fields("Senha").Value = frmADLogger.SenhaCifrada("s1")
             rs.Fields("Level").Value = pintNivel
             rs.Update()
             rs.Close()

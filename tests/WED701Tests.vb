@@ -283,6 +283,25 @@ Public Class WED701Tests
     End Sub
 
     ''' <summary>
+    ''' Explorer: a rule whose ID is empty does not load; leaving it for another rule keeps its
+    ''' stored row, not the half-filled screen.
+    ''' </summary>
+    <Fact>
+    Public Sub Explorer_ARuleThatDidNotLoadIsNotSavedOver()
+        DefineRegra(2, "ID", DBNull.Value)
+        DefineRegra(2, "EndFinal", 20)
+        Mod_Comm.gintOnLineStatus = 0
+        Dim objExplorer As frmWED701_Explorer = Garravel.My.MyProject.Forms.frmWED701_Explorer
+        objExplorer.Show()
+        Dim objRegras As TreeNodeCollection = objExplorer.trwWED701Config.Nodes(0).Nodes(0).Nodes
+        RespondeCaixas(Sub() objExplorer.trwWED701Config.SelectedNode = objRegras(1), "OK")
+        RespondeCaixas(Sub() objExplorer.trwWED701Config.SelectedNode = objRegras(2), "OK")
+        Assert.Equal(20, CInt(Regra(2, "EndFinal")))
+        Garravel.My.MyProject.Forms.frmWED701_Config.Close()
+        objExplorer.Close()
+    End Sub
+
+    ''' <summary>
     ''' Acquisition: rule 4's Start and Stop queue rule 4's commands, and the executor sends
     ''' "DL200 CAPTURE4" and "DL200 STOP4".
     ''' </summary>
@@ -447,6 +466,35 @@ Public Class WED701Tests
     End Sub
 
     ''' <summary>
+    ''' Memory: Download file asked while frmMain's status poll runs starts once the poll has ended,
+    ''' so the two never share the link.
+    ''' </summary>
+    <Fact>
+    Public Sub Memory_DownloadWaitsForTheStatusPoll()
+        Dim strCartao As String = PastaNova()
+        File.WriteAllText(Path.Combine(strCartao, "REGRA1.TXT"), "FORMAT: N")
+        Dim objTela As frmWED701_Comm = Tela()
+        Dim objStatus As System.ComponentModel.BackgroundWorker = Garravel.My.MyProject.Forms.frmMain.bgwThread_Comm_Status_WED701
+        Dim blnJuntos As Boolean
+        Using objDevice As DispositivoStandIn = Logger(strCartao)
+            RodaEvento(objTela, "cmdExplorarMem_Click")
+            ExecutaFila()
+            objTela.txtFileOpened.Text = PastaNova()
+            objTela.ListView1.Items(0).Selected = True
+            RespondeCaixas(
+                Sub()
+                    objStatus.RunWorkerAsync()
+                    objTela.MnuBaixarFile.PerformClick()
+                    blnJuntos = objTela.bgwThread_Comm_Baixar_WED701.IsBusy And objStatus.IsBusy
+                    EsperaAte(Function() Not objTela.bgwThread_Comm_Baixar_WED701.IsBusy And Not objStatus.IsBusy, 10)
+                End Sub, "OK")
+        End Using
+        Garravel.My.MyProject.Forms.frmMain.tmrOnLineComm.Enabled = False
+        objTela.Close()
+        Assert.False(blnJuntos)
+    End Sub
+
+    ''' <summary>
     ''' Memory: "DL200 DIR" fills the list with each file's name and size; the selected file is
     ''' deleted from the card; Format empties it.
     ''' </summary>
@@ -550,6 +598,23 @@ Public Class WGE701Tests
         End Using
     End Sub
 
+    ''' <summary>A port's tab left with its timeout box empty still keeps the port's other settings.</summary>
+    <Fact>
+    Public Sub Tabs_AnEmptyTimeoutKeepsThePortSettings()
+        Using objDevice As DispositivoStandIn = Gateway(16, "--gateway-type 20")
+            Dim objTela As frmWGE701 = Localiza()
+            objTela.trwGate.SelectedNode = objTela.trwGate.Nodes.Find("C1", True)(0)
+            Seleciona(objTela, "C1")
+            objTela.tabGeneral.SelectedTabPage = objTela.tabGenModbus
+            objTela.tabModbus.SelectedTabPage = objTela.tabCanal1
+            objTela.txtTimeOut_C1.Text = ""
+            objTela.cmbParidade_C1.SelectedIndex = 2
+            objTela.tabModbus.SelectedTabPage = objTela.tabCanal2
+            Assert.Equal(2, CInt(Mod_General.typDataCurrent(0, 1).Parity))
+            Fecha(objTela)
+        End Using
+    End Sub
+
     ''' <summary>Stop ends a send even when a field was changed to a wrong value meanwhile.</summary>
     <Fact>
     Public Sub Send_StopsWithAWrongField()
@@ -580,6 +645,18 @@ Public Class WGE701Tests
         Assert.True(objTela.txtSerialShow.ReadOnly)
         Assert.True(objTela.cmdPwSerial.Enabled)
         Fecha(objTela)
+    End Sub
+
+    ''' <summary>The password is taken as typed: its upper-case form leaves the MAC read-only.</summary>
+    <Fact>
+    Public Sub Password_UpperCaseIsRefused()
+        Using objDevice As DispositivoStandIn = Gateway(16)
+            Dim objTela As frmWGE701 = Localiza()
+            Seleciona(objTela, "C1")
+            Assert.Contains("Wrong password!", RespondeCaixas(Sub() objTela.cmdPasswordNet.PerformClick(), "OK", "002EML"))
+            Assert.True(objTela.txtMacAddress.ReadOnly)
+            Fecha(objTela)
+        End Using
     End Sub
 
     ''' <summary>Interfaces: the PC's network cards are listed; the one chosen is where the search goes out.</summary>

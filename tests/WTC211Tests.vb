@@ -110,6 +110,44 @@ Public Class WTC211Tests
     End Sub
 
     ''' <summary>
+    ''' Config: a channel offset of -1 read from the device (the word 65535 at 0 decimals) is shown
+    ''' as -1, not taken for a missing value.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_UploadedOffsetOfMinus1_IsShownAsMinus1()
+        DefineValor("WTC211_Modbus", "PD0", 0)
+        DefineValor("WTC211_Modbus", "OF01", 65535)
+        Assert.True(Mod_WTC211.Mod_Funbool_UpdateUploadWTC211(0))
+        Dim objTela As frmWTC211_Config = Garravel.My.MyProject.Forms.frmWTC211_Config
+        objTela.Show()
+
+        objTela.FunBlnUpdateControlsWTC211()
+        Dim decOffset As Decimal = objTela.nUpDowOffSet_C1.Value
+        FechaTelas()
+        Assert.Equal(-1D, decOffset)
+    End Sub
+
+    ''' <summary>
+    ''' Config: a negative offset at 0.000 (-1.235 on 0-50 mV) is saved and shown again with all
+    ''' its digits.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_NegativeOffsetAt0000_IsSavedAndShownAgain()
+        Dim objTela As frmWTC211_Config = Garravel.My.MyProject.Forms.frmWTC211_Config
+        objTela.Show()
+
+        objTela.cmbTipoSensor_C1.SelectedIndex = 9      ' 0-50 mV
+        objTela.cmbPontoDecimal_C1.SelectedIndex = 3    ' 0.000
+        objTela.nUpDowOffSet_C1.Value = -1.235D
+        Assert.True(objTela.FunBlnSalvarConfigDB_WTC211())
+        objTela.nUpDowOffSet_C1.Value = 0
+        objTela.FunBlnUpdateControlsWTC211()
+        Dim decOffset As Decimal = objTela.nUpDowOffSet_C1.Value
+        FechaTelas()
+        Assert.Equal(-1.235D, decOffset)
+    End Sub
+
+    ''' <summary>
     ''' Communication screen: the download it queues writes the configuration into the device, and
     ''' the upload reads it back into WTC211_Config.
     ''' </summary>
@@ -156,6 +194,42 @@ Public Class WTC211Tests
 
         Assert.Equal(25, PalavraEscrita(objDispositivo, Offset("WTC211_Config", "IH01")))
         Assert.Equal(255, PalavraEscrita(objDispositivo, Offset("WTC211_Config", "IH03")))
+    End Sub
+
+    ''' <summary>
+    ''' Upload: each channel's settings are divided by 10 ^ its own decimal point (PD0..PD4), as the
+    ''' download multiplies them.
+    ''' </summary>
+    <Fact>
+    Public Sub Upload_ScalesEachChannelByItsOwnDecimalPoint()
+        DefineValor("WTC211_Modbus", "PD0", 0)
+        DefineValor("WTC211_Modbus", "PD2", 1)
+        DefineValor("WTC211_Modbus", "IH01", 25)
+        DefineValor("WTC211_Modbus", "IH03", 255)
+        Assert.True(Mod_WTC211.Mod_Funbool_UpdateUploadWTC211(0))
+
+        Assert.Equal(25.0!, Valor("WTC211_Config", "IH01"))
+        Assert.Equal(25.5!, Valor("WTC211_Config", "IH03"))
+    End Sub
+
+    ''' <summary>
+    ''' Upload then download: a negative setting read at 0.000 (channel 1 offset -1.235, the word
+    ''' 64301) goes back to the device as the same word.
+    ''' </summary>
+    <Fact>
+    Public Sub UploadThenDownload_NegativeValueAt3Decimals_KeepsTheWord()
+        DefineValor("WTC211_Modbus", "OF01", 64301)
+        DefineValor("WTC211_Modbus", "PD0", 3)
+        Assert.True(Mod_WTC211.Mod_Funbool_UpdateUploadWTC211(3))
+        Mod_Comm.gtypCmdLook.strFirmwareVersion = "2.1.0"
+        Dim objDispositivo As New DispositivoTeste()
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() Assert.True(Mod_WTC211.FunBln_DownConfigWTC211())))
+        Finally
+            objDispositivo.Para()
+        End Try
+
+        Assert.Equal(64301, PalavraEscrita(objDispositivo, Offset("WTC211_Config", "OF01")))
     End Sub
 
     ''' <summary>

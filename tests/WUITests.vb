@@ -259,7 +259,7 @@ Public Class WUITests
         Dim strUsers As String = Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Users.mdb")
         Dim objUsers As DAO.Database = New DAO.DBEngine().OpenDatabase(strUsers)
         objUsers.Execute("DELETE FROM Cadastros WHERE Nome = 'Teste'")
-        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Teste', 'WUI', 'wui', '1234', 0)")
+        objUsers.Execute("INSERT INTO Cadastros (Nome, Sobrenome, [Usuário], Senha, [Level]) VALUES ('Teste', 'WUI', 'wui', '" & frmADLogger.SenhaCifrada("1234") & "', 0)")
         Try
             Using objDevice As New DispositivoStandIn(22)
                 Dim objTela As frmWUI101_Calibracao = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Calibracao)
@@ -861,6 +861,59 @@ Public Class WUITests
                 ApoioModelo.FechaTelas()
             End Sub))
         Assert.Equal("Canal 3 1; Temp Amb 1", strVisto)
+    End Sub
+
+    ''' <summary>
+    ''' WUI211 chart, 10 channels: a reading is stored and the chart redrawn with it, reported as
+    ''' done.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUI211_TenChannelReadingRedrawsTheChart()
+        Modelo(1, "WUI211")
+        DefineValor("WUI211_Modbus", "EAI3", 42)
+        NovoHistorico("WUI211")
+        Dim blnLida As Boolean = False
+        Dim intPontos As Integer = -1
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
+                objTela.Show()
+                blnLida = objTela.FunblnUpdateChartWUI211(False)
+                intPontos = objTela.chartControl.Charts(0).Series(2).Values.Count
+                ApoioModelo.FechaTelas()
+            End Sub))
+        Assert.True(blnLida)
+        Assert.Equal(1, intPontos)
+    End Sub
+
+    ''' <summary>
+    ''' WUI211 chart of a file whose model code is not set (the lookup leaves it at 0): the ten
+    ''' channels it builds are read, and the ambient temperature is stored with them.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_WUI211_ModelCodeNotSetReadsTenChannelsAndTheAmbient()
+        Modelo(1, "WUI211")
+        Mod_General.gdbTrab.Execute("UPDATE Equipamento SET EqId = Null")
+        DefineValor("WUI211_Modbus", "TAMB", 25)
+        Dim strHistorico As String = NovoHistorico("WUI211")
+        Dim blnLida As Boolean = False
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI211_Chart = Garravel.My.MyProject.Forms.frmWUI211_Chart
+                objTela.Show()
+                blnLida = objTela.FunblnUpdateChartWUI211(False)
+                ApoioModelo.FechaTelas()
+            End Sub))
+
+        Assert.True(blnLida)
+        Dim objBanco As DAO.Database = New DAO.DBEngine().OpenDatabase(strHistorico)
+        Try
+            Dim rs As DAO.Recordset = objBanco.OpenRecordset("SELECT * FROM [WUI211_Grafico]")
+            Assert.Equal(25.0, CDbl(rs.Fields("TempAmbiente").Value), 3)
+            rs.Close()
+        Finally
+            objBanco.Close()
+        End Try
     End Sub
 
 End Class
