@@ -19,6 +19,7 @@ Module Mod_WTC211
             Dim mRsPD As DAO.Recordset
 
             mRs = gdbTrab.OpenRecordset("WTC211_Modbus", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            mQdfPD = gdbTrab.CreateQueryDef("", "PARAMETERS pMne Text ( 255 ); SELECT Valor FROM WTC211_Modbus WHERE Mnemonico = pMne ;")
             If Not mRs.EOF Then
                 Do While Not mRs.EOF
                     mRsConfig = gdbTrab.OpenRecordset("SELECT * FROM WTC211_Config WHERE Modbus_End = " & mRs!Modbus_End & ";", DAO.RecordsetTypeEnum.dbOpenDynaset)
@@ -29,7 +30,6 @@ Module Mod_WTC211
                         If mRsConfig!Tempontodecimal Then
                             Laux = pintPontoDecimal
                             ' The row's channel has its own decimal point (PD0 to PD4, by Canal).
-                            mQdfPD = gdbTrab.CreateQueryDef("", "PARAMETERS pMne Text ( 255 ); SELECT Valor FROM WTC211_Modbus WHERE Mnemonico = pMne ;")
                             mQdfPD.Parameters("pMne").Value = "PD" & (mRs!Canal - 1)
                             mRsPD = mQdfPD.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
                             If Not mRsPD.EOF Then Laux = mRsPD!Valor

@@ -26,6 +26,7 @@ Module Mod_WTC211
             Dim varValorOffset As String
 
             rsModbus = gdbTrab.OpenRecordset("WTC211_Modbus", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            qdfPD = gdbTrab.CreateQueryDef("", "PARAMETERS pMne Text ( 255 ); SELECT Valor FROM WTC211_Modbus WHERE Mnemonico = pMne ;")
             If rsModbus.EOF = False Then
                 While rsModbus.EOF = False
                     ' Modbus_End is concatenated without quotes, so the column must be numeric.
@@ -39,7 +40,6 @@ Module Mod_WTC211
                         ' must be 0 to 4; any other value leaves the raw word unscaled.
                         If rsWTC211_Config!Tempontodecimal Then
                             intValorDecimal = pintPontoDecimal
-                            qdfPD = gdbTrab.CreateQueryDef("", "PARAMETERS pMne Text ( 255 ); SELECT Valor FROM WTC211_Modbus WHERE Mnemonico = pMne ;")
                             qdfPD.Parameters("pMne").Value = "PD" & (rsModbus!Canal - 1)
                             rsPD = qdfPD.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
                             If rsPD.EOF = False Then intValorDecimal = rsPD!Valor
