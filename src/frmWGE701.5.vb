@@ -422,13 +422,18 @@ Partial Friend Class frmWGE701
     ' SHA-256 digest (upper-case hex) of the password that unlocks the MAC and serial fields.
     Private Const mstrSenhaSHA256 As String = "CCEA9A56F175F2A5B3AB23010357831F44926EF4EE463823E91F549F01EB06CB"
 
+    ' True when the entry's SHA-256 digest matches mstrSenhaSHA256 exactly.
+    Private Function FunBlnSenhaCorreta(ByVal pstrSenha As String) As Boolean
+        Return BitConverter.ToString(System.Security.Cryptography.SHA256.Create().ComputeHash(System.Text.Encoding.UTF8.GetBytes(pstrSenha))).Replace("-", "") = mstrSenhaSHA256
+    End Function
+
     Private Sub cmdPasswordNet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPasswordNet.Click
         Dim Password As String
         Password = InputBox("Please entry with a valid password:", "Password")
         ' Only the password's SHA-256 digest is kept; the entry's digest must match it exactly, so
         ' the match is case-sensitive. A cancelled InputBox returns an empty string and takes the
         ' Else branch.
-        If BitConverter.ToString(System.Security.Cryptography.SHA256.Create().ComputeHash(System.Text.Encoding.UTF8.GetBytes(Password))).Replace("-", "") = mstrSenhaSHA256 Then
+        If FunBlnSenhaCorreta(Password) Then
             Me.txtMacAddress.ReadOnly = False
             ' After a correct entry the button is disabled, so the field stays editable for the
             ' rest of the form's life without asking again.
@@ -447,7 +452,7 @@ Partial Friend Class frmWGE701
         Password = InputBox("Please entry with a valid password:", "Password")
         ' Same unlock rule as the network identifier, applied to the serial field and its own
         ' button. Unlocking one field does not unlock the other.
-        If BitConverter.ToString(System.Security.Cryptography.SHA256.Create().ComputeHash(System.Text.Encoding.UTF8.GetBytes(Password))).Replace("-", "") = mstrSenhaSHA256 Then
+        If FunBlnSenhaCorreta(Password) Then
             Me.txtSerialShow.ReadOnly = False
             Me.cmdPwSerial.Enabled = False
         Else
