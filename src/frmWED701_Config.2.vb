@@ -408,9 +408,7 @@ Friend Class frmWED701_Config
         frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, True, False, frmMain._tbToolBar_Configuracao, Nothing, True, False)
 
         Dim blnRet As Boolean
-        If fblnRegraCarregada Then
-            blnRet = FunBlnSalvarBDDadosCanal(fintCanal)
-        End If
+        blnRet = FunBlnSalvarBDDadosCanal(fintCanal)
 
 	End Sub
 	

@@ -399,9 +399,7 @@ Partial Friend Class frmWED701_Config
     Private Sub frmWED701_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Call frmMain.sub_AjustaMenuToolBar(frmMain.mnuConfiguracao, Nothing, True, False, frmMain._tbToolBar_Configuracao, Nothing, True, False)
         ' Closing the form saves the current rule, unless its load did not complete.
-        If fblnRegraCarregada Then
-            Dim blnPronto As Boolean = FunBlnSalvarBDDadosCanal(fintCanal)
-        End If
+        Dim blnPronto As Boolean = FunBlnSalvarBDDadosCanal(fintCanal)
 
     End Sub
     Private Sub frmWork_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
