@@ -229,7 +229,7 @@ Partial Public Class frmMonit_Alarmes
 
         ' Makes up to gbytNumRetrans + 1 attempts, but only a reply of two bytes or fewer leads to
         ' another attempt. A failed send, a CRC mismatch or an exception reply ends the read at
-        ' once. If every attempt is that short, the ByRef outputs keep the caller's values.
+        ' once. If every attempt is that short, the read ends with message 99 and the timer off.
         For i = 1 To gbytNumRetrans + 1
             ' Lets other events, including this form's buttons, run between attempts.
             Application.DoEvents()
@@ -330,14 +330,14 @@ Partial Public Class frmMonit_Alarmes
                     Application.UseWaitCursor = False
                     Exit Sub
                 End If
-                If i > gbytNumRetrans Then
-                    tmrWUI211Alarme.Enabled = False
-                    MsgBox(GetStrings(99 + gintLanguage), vbOKOnly + vbInformation)
-                    frmMain.tmrOnLineComm.Enabled = True
-                    gblnIsCommPolling.IsCommPoll = False
-                    Application.UseWaitCursor = False
-                    Exit Sub
-                End If
+            End If
+            If i > gbytNumRetrans Then
+                tmrWUI211Alarme.Enabled = False
+                MsgBox(GetStrings(99 + gintLanguage), vbOKOnly + vbInformation)
+                frmMain.tmrOnLineComm.Enabled = True
+                gblnIsCommPolling.IsCommPoll = False
+                Application.UseWaitCursor = False
+                Exit Sub
             End If
 
         Next

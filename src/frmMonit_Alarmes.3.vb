@@ -354,8 +354,7 @@ Partial Public Class frmMonit_Alarmes
 
         strReceb = ""
         ' Runs gbytNumRetrans + 1 times. A new attempt happens only when the reply is two bytes or
-        ' shorter. If every attempt is that short, the loop ends with the ByRef values unchanged
-        ' and no message.
+        ' shorter. If every attempt is that short, the read ends with message 99 and the timer off.
         For bytN_Tent = 1 To gbytNumRetrans + 1
             System.Windows.Forms.Application.DoEvents()
 
@@ -455,17 +454,17 @@ Partial Public Class frmMonit_Alarmes
                     System.Windows.Forms.Application.UseWaitCursor = False
                     Exit Sub
                 End If
+            End If
 
-                If bytN_Tent > gbytNumRetrans Then
-                    tmrWUI211Alarme.Enabled = False
+            If bytN_Tent > gbytNumRetrans Then
+                tmrWUI211Alarme.Enabled = False
 
-                    MsgBox(GetStrings((99 + gintLanguage)), MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
+                MsgBox(GetStrings((99 + gintLanguage)), MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
 
-                    frmMain.tmrOnLineComm.Enabled = True
-                    gblnIsCommPolling.IsCommPoll = False
-                    System.Windows.Forms.Application.UseWaitCursor = False
-                    Exit Sub
-                End If
+                frmMain.tmrOnLineComm.Enabled = True
+                gblnIsCommPolling.IsCommPoll = False
+                System.Windows.Forms.Application.UseWaitCursor = False
+                Exit Sub
             End If
         Next
 

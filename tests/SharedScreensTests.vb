@@ -868,6 +868,33 @@ Public Class SharedScreensTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' frmMonit_Alarmes' own read of the alarm words (Sub_ReadAlarmesWUI211, what its timer runs), from a
+    ''' device that takes the connection and never answers: once the attempts are spent the failure is
+    ''' shown, and the timer is left off instead of starting the next read.
+    ''' </summary>
+    <Fact>
+    Public Sub MonitAlarmes_NoReplyToTheReadIsAFailure()
+        NovoArquivo("WUC711/V1")
+        Using objDevice As New DispositivoStandIn(2)
+            Dim objMudo As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, Mod_Comm.gintENPort + 1)
+            Dim objTela As frmMonit_Alarmes = Forms.frmMonit_Alarmes
+            Try
+                objMudo.Start()
+                Mod_Comm.gintENPort += 1S
+                objTela.tmrWUI211Alarme.Enabled = True
+                Dim intMSA1, intMSA2, intSR01 As Integer
+                Assert.Contains(Mod_General.GetStrings(99 + Mod_General.gintLanguage),
+                                ProgramaTeste.FechaCaixas(Sub() objTela.Sub_ReadAlarmesWUI211(intMSA1, intMSA2, intSR01)))
+                Assert.False(objTela.tmrWUI211Alarme.Enabled)
+            Finally
+                objTela.tmrWUI211Alarme.Enabled = False
+                objMudo.Stop()
+                Fecha("frmMonit_Alarmes", "frmWUC711Explorer")
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>The LED of a status widget: its one StopLight's one Bulb.</summary>
     Private Shared Function Aceso(ByVal objWidget As GraphicsServer.GSNet.Widgets.VBWidgetWin) As Boolean
         Return CType(objWidget.Widget.DeviceList.Item(0), GraphicsServer.GSNet.Widgets.StopLight).BulbList.GetBulb(0).IsActive
