@@ -85,7 +85,8 @@ Partial Public Class frmCommPrm
                     strMsg = Chr(pintAddress) & Chr(intFuncao) & String.Empty & Chr(intNovoID \ 256) _
                         & Chr(intNovoID Mod 256) _
                        & Chr(intNovoBaudRate \ 256) & Chr(intNovoBaudRate Mod 256) _
-                       & Chr(intNovoParidade \ 256) & Chr(intNovoParidade Mod 256)
+                       & Chr(intNovoParidade \ 256) & Chr(intNovoParidade Mod 256) _
+                       & Chr(intFatorDR \ 256) & Chr(intFatorDR Mod 256)
             End Select
             intRetries = 1
             Do

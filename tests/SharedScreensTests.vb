@@ -307,7 +307,7 @@ Public Class SharedScreensTests
 
     ''' <summary>
     ''' Tools > Online > Com Prm with a WMT305: its own change (frmCommPrm.Fun_Bln_ChangeCommPrm_WMT305) writes the new
-    ''' address, baud code (from 9600) and parity, and the device answers at the new address.
+    ''' address, baud code (from 9600), parity and response delay, and the device answers at the new address.
     ''' </summary>
     <Fact>
     Public Sub Online_CommPrm_ChangesAWMT305sLink()
@@ -327,10 +327,12 @@ Public Class SharedScreensTests
                 objPrm.cmbNovoIDP1.SelectedIndex = 6
                 objPrm.cmbNovoBaudRateP1.SelectedIndex = objPrm.cmbNovoBaudRateP1.Items.IndexOf(38400)
                 objPrm.cmbNovoParidadeP1.SelectedIndex = 1
+                objPrm.nUDDelayRespostaP1.Value = 20
                 Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objPrm.cmdEnviar.PerformClick()))
 
-                Assert.Contains("RX 00 00 00 00 00 08 01 10 00 07 00 02 00 01", objDevice.Registro())
+                Assert.Contains("RX 00 00 00 00 00 0A 01 10 00 07 00 02 00 01 00 14", objDevice.Registro())
                 Assert.Equal("38400", objPrm.txtAtualBaudRateP1.Text)
+                Assert.Equal("20", objPrm.txtDR1Atual.Text)
                 Assert.Contains("RX 00 00 00 00 00 02 07 11", objDevice.Registro())
             Finally
                 Fecha("frmCommPrm", "frmOnline")
