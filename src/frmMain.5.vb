@@ -559,7 +559,7 @@ TratarErro:
         Dim lintSizeAsync As Long
         Dim lstrTmp As String = ""
 
-        If gintOnLineStatus <> 0 Then
+        If (gintOnLineStatus And 1) <> 0 Then
             ' Appends one slot to the command queue, so UBound 3 gives new index 4. gAsyncCmmdSend
             ' must already be allocated, because UBound on an unallocated array raises an error.
             lintSizeAsync = UBound(gAsyncCmmdSend) + 1

@@ -210,9 +210,8 @@ Partial Public Class frmMain
         lngNewIndex = 0
         strDummy = ""
 
-        ' Any nonzero value counts here, not just bit 0. For example 2 queues the command instead
-        ' of saving to file.
-        If gintOnLineStatus Then
+        ' Bit 0 set means connected; the other bits of gintOnLineStatus are ignored here.
+        If gintOnLineStatus And 1 Then
             ' Appends one entry after the current last index. Preserve keeps the commands already
             ' queued.
             lngNewIndex = UBound(gAsyncCmmdSend) + 1

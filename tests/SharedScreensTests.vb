@@ -897,6 +897,33 @@ Public Class SharedScreensTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' File > Save As, then File > Save, offline while a status bit other than the online one is still
+    ''' set (bit 64, which a calibration screen's Ler button sets): the file is written at once, not
+    ''' queued for an online poll that does not run.
+    ''' </summary>
+    <Fact>
+    Public Sub File_SaveOfflineWithAReadBitSetWritesTheFile()
+        AbreModelo(24, "WUC211", 1)
+        Dim objMain As frmMain = Forms.frmMain
+        Dim strArquivo As String = Path.Combine(NovaPasta(), "leitura.wbs")
+        objMain.sub_AjustaMenuToolBar(objMain.mnuFileSaveAs, , True)
+        ReDim Mod_Comm.gAsyncCmmdSend(0)
+        Mod_Comm.gintOnLineStatus = 64
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileSaveAs.PerformClick(), strArquivo))
+            Assert.True(File.Exists(strArquivo))
+            File.Delete(strArquivo)
+            objMain.Sub_IndicarMudanca(True)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileSave.PerformClick()))
+            Assert.True(File.Exists(strArquivo))
+            Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileClose.PerformClick())
+        End Try
+    End Sub
+
     ''' <summary>The LED of a status widget: its one StopLight's one Bulb.</summary>
     Private Shared Function Aceso(ByVal objWidget As GraphicsServer.GSNet.Widgets.VBWidgetWin) As Boolean
         Return CType(objWidget.Widget.DeviceList.Item(0), GraphicsServer.GSNet.Widgets.StopLight).BulbList.GetBulb(0).IsActive
