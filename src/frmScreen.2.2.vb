@@ -272,6 +272,7 @@ Partial Public Class frmScreen
 
                 Dim sliderCtl As Slider
                 sliderCtl = ctrSelected
+                Exit Sub
             End If
 
             frmScreenMenu.ShowDialog()

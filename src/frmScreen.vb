@@ -225,10 +225,11 @@ Partial Public Class frmScreen
             ElseIf objReturn.GetDeviceType = DeviceType.Slider Then
                 Dim objSlider As GraphicsServer.GSNet.Widgets.Slider
                 objSlider = objReturn
+                Exit Sub
 
             End If
-            ' The dialog opens for any selected widget. For a slider, gstrucSelectedControl keeps
-            ' whatever values it held before.
+            ' The dialog opens for a meter, thermometer, gauge or stop light. A slider has no kind
+            ' in TelaControleDef, so it opens none rather than one for the widget selected before.
             frmScreenMenu.ShowDialog()
         End If
 
