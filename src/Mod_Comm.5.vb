@@ -267,6 +267,7 @@ Partial Module Mod_Comm
         ' 0, so the count becomes 2.
         If intQtdUltimoPacote = 0 And Not intQtdPacotes = 1 Then
             intQtdPacotes = intQtdPacotes - 1
+            intQtdUltimoPacote = gcstAsyncOLSendCalibWUI211ZeroCorrente_20mA_C13
         End If
         '''
 

@@ -580,6 +580,24 @@ Public Class CoreTests
         Assert.Equal(32769.0!, Valor("WCC201_Modbus", "SALAR"))
     End Sub
 
+    ''' <summary>
+    ''' The register poll of a table whose row count is an exact multiple of its packet of 100 (a
+    ''' WCC201 table cut to offsets 0 to 99): the last packet asks for the full 100 registers, so
+    ''' its rows take the device's words.
+    ''' </summary>
+    <Fact>
+    Public Sub Poll_RowCountAnExactMultipleOfThePacket_ReadsTheLastPacket()
+        ApoioModelo.AbreModelo(30, "WCC201", 1)
+        gdbTrab.Execute("DELETE FROM [WCC201_Modbus] WHERE Offset >= 100")
+        Dim intErro As Integer = 0
+        Using objDevice As New DispositivoStandIn(30)
+            ' FLTIN (register 5) holds 25.
+            Assert.True(Mod_Comm.FunBlnSendGenericCmd06(Chr(1) & Chr(6) & Chr(0) & Chr(5) & Chr(0) & Chr(25)))
+            Assert.True(Mod_Comm.Funbln_UpdateTabelaModbusCmd03(intErro))
+        End Using
+        Assert.Equal(25.0!, Valor("WCC201_Modbus", "FLTIN"))
+    End Sub
+
 End Class
 
 ''' <summary>
