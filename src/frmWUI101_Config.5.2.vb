@@ -324,9 +324,10 @@ Partial Public Class frmWUI101_Config
                 Next
             End If
 
-            ' The file is marked changed only when the selection differs from GetTipoSensor and a
-            ' file is open or saved.
-            If cmbPontoDecimal.SelectedIndex <> sObjBussinesWUI101.GetTipoSensor Then
+            ' The file is marked changed only when the selection differs from the stored ENGDP and
+            ' a file is open or saved.
+            strSQL = "SELECT * FROM [" & strCanal & "_Config] WHERE Mnemonico = 'ENGDP' ;"
+            If cmbPontoDecimal.SelectedIndex <> MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico") Then
                 If gobjFileStatus.FileOpened Or gobjFileStatus.FileSaved Then
                     frmMain.Sub_IndicarMudanca(True)
                 End If

@@ -294,7 +294,8 @@ Partial Public Class frmWUI101_Config
                 Next
 
             End If
-            If cmbPontoDecimal.SelectedIndex <> sObjBussinesWUI101.GetTipoSensor Then
+            strSQL = "SELECT * FROM [" & strFormatStr & "_Config] WHERE Mnemonico = 'ENGDP' ;"
+            If cmbPontoDecimal.SelectedIndex <> MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", strSQL, "Mnemonico") Then
                 ' The change flag is raised only while a file is opened or saved.
                 If gobjFileStatus.FileOpened Or gobjFileStatus.FileSaved Then
                     frmMain.Sub_IndicarMudanca(True)

@@ -916,4 +916,28 @@ Public Class WUITests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' WUI101 configuration of a saved file (input 0 a 10 V, no decimal places): the screen opened
+    ''' alone leaves the file unchanged, and one decimal place chosen on it marks the file changed.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_OpenedUnchangedAndADecimalPlaceMarksTheChange()
+        Modelo(22, "WUI101")
+        Mod_Comm.gobjFileStatus.FileSaved = True
+        Mod_Comm.gobjFileStatus.Modified = False
+        Dim blnAoAbrir As Boolean = True
+        Dim blnAoMudar As Boolean = False
+        Assert.Empty(ProgramaTeste.FechaCaixas(
+            Sub()
+                Dim objTela As frmWUI101_Config = Garravel.My.MyProject.Forms.frmWUI101_Config
+                objTela.Show()
+                blnAoAbrir = Mod_Comm.gobjFileStatus.Modified
+                objTela.cmbPontoDecimal.SelectedIndex = 1
+                blnAoMudar = Mod_Comm.gobjFileStatus.Modified
+                ApoioModelo.FechaTelas()
+            End Sub))
+        Assert.False(blnAoAbrir)
+        Assert.True(blnAoMudar)
+    End Sub
+
 End Class
