@@ -408,6 +408,7 @@ Partial Public Class frmWUI101_Config
             dbConnstr.Close()
 
         Catch ex As Exception
+            MsgBox("Erro: " & ex.Message)
         Finally
             dbCMD.Dispose()
             dbConnstr.Dispose()

@@ -320,9 +320,9 @@ Partial Public Class frmWUI101_Config
     End Sub
     ''' <summary>
     ''' Fills the sensor, decimal-point and alarm-condition lists from Trab.mdb and Constante.mdb.
-    ''' It also trims alarm options when the connected firmware is older. Any exception is only
-    ''' printed, and the rest of the list setup is skipped. The menu and toolbar adjustment at the
-    ''' end still runs.
+    ''' It also trims alarm options when the connected firmware is older. Any exception is shown
+    ''' in a message, and the rest of the list setup is skipped. The menu and toolbar adjustment at
+    ''' the end still runs.
     ''' </summary>
     Public Sub Sub_InicializaWUI101()
         Dim strlsAlarm As String
@@ -534,7 +534,7 @@ Partial Public Class frmWUI101_Config
             oCommand.Dispose()
 
         Catch ex As Exception
-            Debug.Print("Erro: " & ex.Message)
+            MsgBox("Erro: " & ex.Message)
             If oRDR IsNot Nothing Then oRDR.Close()
             If MyReaderWUI101 IsNot Nothing Then MyReaderWUI101.Close()
             If MyReaderWUI100_D IsNot Nothing Then MyReaderWUI100_D.Close()

@@ -940,4 +940,20 @@ Public Class WUITests
         Assert.True(blnAoMudar)
     End Sub
 
+    ''' <summary>
+    ''' WUI101 configuration opened on a working database whose Equipamento table is empty: the
+    ''' failed setup of its lists is shown.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_FailedSetupIsShown()
+        Modelo(22, "WUI101")
+        Mod_General.gdbTrab.Execute("DELETE FROM Equipamento")
+        Dim lstCaixas As List(Of String) = ProgramaTeste.FechaCaixas(
+            Sub()
+                Garravel.My.MyProject.Forms.frmWUI101_Config.Show()
+                ApoioModelo.FechaTelas()
+            End Sub)
+        Assert.Contains(lstCaixas, Function(s) s.StartsWith("Erro: "))
+    End Sub
+
 End Class
