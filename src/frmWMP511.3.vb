@@ -347,9 +347,9 @@ Sub_AtualizaCampos_Erro:
 
 
     ''' <summary>
-    ''' Copies the form back into WMP511_Config. Most empty text boxes leave the stored value
-    ''' unchanged, but the filter and the local setpoint write 0 instead. There is no error handler
-    ''' here, so an exception leaves the sub before the flag is lowered.
+    ''' Copies the form back into WMP511_Config. Most empty or non-numeric text boxes leave the
+    ''' stored value unchanged, but the filter and the local setpoint write 0 instead. There is no
+    ''' error handler here, so an exception leaves the sub before the flag is lowered.
     ''' </summary>
     Public Sub Sub_UpdTableWMP511()
         'Sub usada para atualizacao da tabela do TWMP511 a partir de UI
@@ -386,29 +386,29 @@ Sub_AtualizaCampos_Erro:
             SubSetValue(4, 1)
         End If
 
-        ' An empty filter box writes 0, unlike the other boxes, which leave the stored value
-        ' alone.
-        If Len(txtFiltroPV.Text) > 0 Then
+        ' An empty or non-numeric filter box writes 0, unlike the other boxes, which leave the
+        ' stored value alone.
+        If IsNumeric(txtFiltroPV.Text) Then
             SubSetValue(17, txtFiltroPV.Text)
         Else
             SubSetValue(17, 0)
         End If
 
-        If txtFrequenciaPV.Text.Length > 0 Then
+        If IsNumeric(txtFrequenciaPV.Text) Then
             SubSetValue(6, txtFrequenciaPV.Text)
         End If
 
-        If txtRotMin.Text.Length > 0 Then
+        If IsNumeric(txtRotMin.Text) Then
             SubSetValue(7, txtRotMin.Text)
         End If
-        If txtRotMax.Text.Length > 0 Then
+        If IsNumeric(txtRotMax.Text) Then
             SubSetValue(8, txtRotMax.Text)
         End If
 
-        If txtZero_retrans.Text.Length > 0 Then
+        If IsNumeric(txtZero_retrans.Text) Then
             SubSetValue(18, txtZero_retrans.Text)
         End If
-        If txtSpan_retrans.Text.Length > 0 Then
+        If IsNumeric(txtSpan_retrans.Text) Then
             SubSetValue(19, txtSpan_retrans.Text)
         End If
         '*** SP Remoto =0, SP Local =1
@@ -418,32 +418,32 @@ Sub_AtualizaCampos_Erro:
             SubSetValue(5, 0)
         End If
 
-        If txtRotMinAtuadorFechaSP.Text.Length > 0 Then
+        If IsNumeric(txtRotMinAtuadorFechaSP.Text) Then
             SubSetValue(9, txtRotMinAtuadorFechaSP.Text)
         End If
 
-        If txtRotMaxAtuadorAbertoSP.Text.Length > 0 Then
+        If IsNumeric(txtRotMaxAtuadorAbertoSP.Text) Then
             SubSetValue(10, txtRotMaxAtuadorAbertoSP.Text)
         End If
 
-        If txtTempExcursaoValSP.Text.Length > 0 Then
+        If IsNumeric(txtTempExcursaoValSP.Text) Then
             SubSetValue(16, txtTempExcursaoValSP.Text)
         End If
 
 
-        If txtTempReleLig.Text.Length > 0 Then
+        If IsNumeric(txtTempReleLig.Text) Then
             SubSetValue(13, txtTempReleLig.Text)
         End If
-        If txtTempReleDeslig.Text.Length > 0 Then
+        If IsNumeric(txtTempReleDeslig.Text) Then
             SubSetValue(14, txtTempReleDeslig.Text)
         End If
-        If txtZonaMorta.Text.Length > 0 Then
+        If IsNumeric(txtZonaMorta.Text) Then
             SubSetValue(11, txtZonaMorta.Text)
         End If
-        If txtRotProt.Text.Length > 0 Then
+        If IsNumeric(txtRotProt.Text) Then
             SubSetValue(12, txtRotProt.Text)
         End If
-        If txtRotFechaAtuador.Text.Length > 0 Then
+        If IsNumeric(txtRotFechaAtuador.Text) Then
             SubSetValue(15, txtRotFechaAtuador.Text)
         End If
 
@@ -460,10 +460,10 @@ Sub_AtualizaCampos_Erro:
             End If
         End If
 
-        If txtAlarme1SP.Text.Length > 0 Then
+        If IsNumeric(txtAlarme1SP.Text) Then
             SubSetValue(21, txtAlarme1SP.Text)
         End If
-        If txtHistereseAlarme1.Text.Length > 0 Then SubSetValue(22, txtHistereseAlarme1.Text)
+        If IsNumeric(txtHistereseAlarme1.Text) Then SubSetValue(22, txtHistereseAlarme1.Text)
 
         '*** AL2 >> EVENTO B & A
         If optAlarme2_Off.Checked Then
@@ -476,14 +476,14 @@ Sub_AtualizaCampos_Erro:
             End If
         End If
 
-        If txtAlarme2SP.Text.Length > 0 Then
+        If IsNumeric(txtAlarme2SP.Text) Then
             SubSetValue(24, txtAlarme2SP.Text)
         End If
-        If txtHistereseAlarme2.Text.Length > 0 Then
+        If IsNumeric(txtHistereseAlarme2.Text) Then
             SubSetValue(25, txtHistereseAlarme2.Text)
         End If
 
-        If txtId.Text.Length > 0 Then
+        If IsNumeric(txtId.Text) Then
             SubSetValue(26, txtId.Text)
         End If
         '*** DISABLE A 0 >> 4800,1 >> 9600, OUTROS 19200
@@ -512,10 +512,10 @@ Sub_AtualizaCampos_Erro:
 
         objNeedleSP.Value = FunIntGetValue(2)
 
-        ' Setpoint offset 2 is written only when remote is not selected, and an empty box writes
-        ' 0. In remote mode the stored setpoint is left alone.
+        ' Setpoint offset 2 is written only when remote is not selected, and an empty or
+        ' non-numeric box writes 0. In remote mode the stored setpoint is left alone.
         If optSPRemoto.Checked = False Then
-            If Len(txtAterarParaSPLocal.Text) > 0 Then
+            If IsNumeric(txtAterarParaSPLocal.Text) Then
                 SubSetValue(2, txtAterarParaSPLocal.Text)
             Else
                 SubSetValue(2, 0)
@@ -635,7 +635,7 @@ Sub_AtualizaCampos_Erro:
     ''' <summary>
     ''' Writes one Integer into Valor for the row with this offset. If no such row exists, nothing
     ''' is written and no error is raised. Text passed by callers is converted to Integer at the
-    ''' call, so non-numeric text throws before this runs.
+    ''' call, so callers pass only numeric text.
     ''' </summary>
     Private Sub SubSetValue(ByVal pintOffset As Integer, ByVal pintValor As Integer)
         'Sub usada para atualizacao da tabela do WMP511

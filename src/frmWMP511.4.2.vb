@@ -357,8 +357,8 @@ err_Renamed:
     End Sub
 
     ''' <summary>
-    ''' Writes the screen back to WMP511_Config. For most text fields an empty box leaves the stored
-    ''' value as it was, but offsets 17 and 2 store 0 instead.
+    ''' Writes the screen back to WMP511_Config. For most text fields an empty or non-numeric
+    ''' box leaves the stored value as it was, but offsets 17 and 2 store 0 instead.
     ''' </summary>
     Sub Sub_UpdTableWMP511()
 
@@ -370,30 +370,31 @@ err_Renamed:
             SubSetValue(4, 1)
         End If
 
-        If Len(txtFiltroPV.Text) > 0 Then
+        If IsNumeric(txtFiltroPV.Text) Then
             SubSetValue(17, txtFiltroPV.Text)
         Else
-            ' An empty filter is stored as 0, which the next load shows as the default 5.
+            ' An empty or non-numeric filter is stored as 0, which the next load shows as the
+            ' default 5.
             SubSetValue(17, 0)
         End If
 
-        If Not txtFrequenciaPV.Text.Length = 0 Then
+        If IsNumeric(txtFrequenciaPV.Text) Then
             SubSetValue(6, txtFrequenciaPV.Text)
         End If
 
-        If Not txtRotMin.Text.Length = 0 Then
+        If IsNumeric(txtRotMin.Text) Then
             SubSetValue(7, txtRotMin.Text)
         End If
 
-        If Not txtRotMax.Text.Length = 0 Then
+        If IsNumeric(txtRotMax.Text) Then
             SubSetValue(8, txtRotMax.Text)
         End If
 
-        If Not txtZero_retrans.Text.Length = 0 Then
+        If IsNumeric(txtZero_retrans.Text) Then
             SubSetValue(18, txtZero_retrans.Text)
         End If
 
-        If Not txtSpan_retrans.Text.Length = 0 Then
+        If IsNumeric(txtSpan_retrans.Text) Then
             SubSetValue(19, txtSpan_retrans.Text)
         End If
 
@@ -403,35 +404,35 @@ err_Renamed:
             SubSetValue(5, 0)
         End If
 
-        If Not txtRotMinAtuadorFechaSP.Text.Length = 0 Then
+        If IsNumeric(txtRotMinAtuadorFechaSP.Text) Then
             SubSetValue(9, txtRotMinAtuadorFechaSP.Text)
         End If
 
-        If Not txtRotMaxAtuadorAbertoSP.Text.Length = 0 Then
+        If IsNumeric(txtRotMaxAtuadorAbertoSP.Text) Then
             SubSetValue(10, txtRotMaxAtuadorAbertoSP.Text)
         End If
 
-        If Not txtTempExcursaoValSP.Text.Length = 0 Then
+        If IsNumeric(txtTempExcursaoValSP.Text) Then
             SubSetValue(16, txtTempExcursaoValSP.Text)
         End If
 
-        If Not txtTempReleLig.Text.Length = 0 Then
+        If IsNumeric(txtTempReleLig.Text) Then
             SubSetValue(13, txtTempReleLig.Text)
         End If
 
-        If Not txtTempReleDeslig.Text.Length = 0 Then
+        If IsNumeric(txtTempReleDeslig.Text) Then
             SubSetValue(14, txtTempReleDeslig.Text)
         End If
 
-        If Not txtZonaMorta.Text.Length = 0 Then
+        If IsNumeric(txtZonaMorta.Text) Then
             SubSetValue(11, txtZonaMorta.Text)
         End If
 
-        If Not txtRotProt.Text.Length = 0 Then
+        If IsNumeric(txtRotProt.Text) Then
             SubSetValue(12, txtRotProt.Text)
         End If
 
-        If Not txtRotFechaAtuador.Text.Length = 0 Then
+        If IsNumeric(txtRotFechaAtuador.Text) Then
             SubSetValue(15, txtRotFechaAtuador.Text)
         End If
 
@@ -446,10 +447,10 @@ err_Renamed:
             End If
         End If
 
-        If Not txtAlarme1SP.Text.Length = 0 Then
+        If IsNumeric(txtAlarme1SP.Text) Then
             SubSetValue(21, txtAlarme1SP.Text)
         End If
-        If Not txtHistereseAlarme1.Text.Length = 0 Then
+        If IsNumeric(txtHistereseAlarme1.Text) Then
             SubSetValue(22, txtHistereseAlarme1.Text)
         End If
 
@@ -463,15 +464,15 @@ err_Renamed:
             End If
         End If
 
-        If Not txtAlarme2SP.Text.Length = 0 Then
+        If IsNumeric(txtAlarme2SP.Text) Then
             SubSetValue(24, txtAlarme2SP.Text)
         End If
 
-        If Not txtHistereseAlarme2.Text.Length = 0 Then
+        If IsNumeric(txtHistereseAlarme2.Text) Then
             SubSetValue(25, txtHistereseAlarme2.Text)
         End If
 
-        If Not txtId.Text.Length = 0 Then
+        If IsNumeric(txtId.Text) Then
             SubSetValue(26, txtId.Text)
         End If
 
@@ -506,7 +507,7 @@ err_Renamed:
         ' The setpoint is stored only in local mode. In remote mode offset 2 is left as it was
         ' read.
         If optSPRemoto.Checked = False Then
-            If Len(txtAterarParaSPLocal.Text) > 0 Then
+            If IsNumeric(txtAterarParaSPLocal.Text) Then
                 SubSetValue(2, txtAterarParaSPLocal.Text)
             Else
                 SubSetValue(2, 0)
@@ -629,9 +630,8 @@ err_Renamed:
 
     ''' <summary>
     ''' Only an existing row is changed, and an offset with no row is ignored without notice.
-    ''' Callers pass text box contents, which are converted to Integer at the call. Non-numeric text
-    ''' raises an exception there, and Sub_UpdTableWMP511 has no handler, so the exception reaches
-    ''' its caller.
+    ''' Callers pass text box contents, which are converted to Integer at the call, and only
+    ''' numeric ones.
     ''' </summary>
     Private Sub SubSetValue(ByVal pintOffset As Integer, ByVal pintValor As Integer)
         'Desc: a partir do offset de entrada atribui o valor

@@ -62,6 +62,21 @@ Public Class WMP511Tests
     End Sub
 
     ''' <summary>
+    ''' Config: a box left holding text that is no number (pasted in) keeps the stored value, and
+    ''' the screen still closes.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_TextThatIsNoNumberIsNotSavedAndTheScreenCloses()
+        Dim objTela As frmWMP511 = Tela()
+        objTela.txtRotMax.Text = "1500"
+        objTela.Sub_UpdTableWMP511()
+        objTela.txtRotMax.Text = "15OO"
+        objTela.Close()
+        Assert.True(objTela.IsDisposed)
+        Assert.Equal(1500.0!, Valor("WMP511_Config", "RotMax"))
+    End Sub
+
+    ''' <summary>
     ''' Live reading: frmMain's WMP511 worker reads the device into WMP511_Modbus, and on its end
     ''' the screen puts the process value and set point on the gauge and the relay on its lamp.
     ''' </summary>
