@@ -576,8 +576,7 @@ Partial Public Class frmWED701_Comm
                 ' current index shrinks any larger array left from an earlier run, so after the
                 ' loop the array ends at the last row stored.
                 For shtContaLinhasDwl = 0 To ListView1.Items.Count - 1
-                    ' With no folder chosen, this message appears once per row and the command
-                    ' below is still queued.
+                    ' With no folder chosen, this message appears once and nothing is queued.
                     If (txtFileOpened.Text.Length > 0 And ListView1.Items.Item(shtContaLinhasDwl).SubItems(0).Text.Length > 0) Then
                         Dim strNomeArquivoDwl As String
                         Dim intTamanhoDwlArq As Integer
@@ -609,6 +608,7 @@ Partial Public Class frmWED701_Comm
                         gstructBaixarTodosArquivos(shtContaLinhasDwl).slngTamanho = glngNumFramesWED701BaixarArquivo
                     Else
                         MsgBox("É necessário selecionar um caminho para download do arquivo!", vbExclamation)
+                        If txtFileOpened.Text.Length = 0 Then Exit Sub
                     End If
                 Next shtContaLinhasDwl
 

@@ -431,6 +431,34 @@ Public Class WED701Tests
     End Sub
 
     ''' <summary>
+    ''' Memory: Download all with no folder chosen (its dialog cancelled) warns once and brings
+    ''' nothing, not even the files listed by the Download all before.
+    ''' </summary>
+    <Fact>
+    Public Sub Memory_DownloadAllWithNoFolderBringsNothing()
+        Dim strCartao As String = PastaNova()
+        File.WriteAllText(Path.Combine(strCartao, "REGRA1.TXT"), "FORMAT: N")
+        File.WriteAllText(Path.Combine(strCartao, "REGRA2.TXT"), "FORMAT: N")
+        Dim strPasta As String = PastaNova()
+        Dim objTela As frmWED701_Comm = Tela()
+        Using objDevice As DispositivoStandIn = Logger(strCartao)
+            RodaEvento(objTela, "cmdExplorarMem_Click")
+            ExecutaFila()
+            objTela.txtFileOpened.Text = strPasta
+            objTela.ListView1.Items(0).Selected = True
+            Assert.True(objTela.MnuBaixarTodos.Available)
+            RespondeCaixas(Sub() objTela.MnuBaixarTodos.PerformClick(), "OK")
+            ExecutaFila()
+            Array.ForEach(Directory.GetFiles(strPasta), AddressOf File.Delete)
+            objTela.txtFileOpened.Text = ""
+            Assert.Equal({"É necessário selecionar um caminho para download do arquivo!"}, RespondeCaixas(Sub() objTela.MnuBaixarTodos.PerformClick(), "OK"))
+            Assert.Empty(ExecutaFila())
+        End Using
+        Assert.Empty(Directory.GetFiles(strPasta))
+        objTela.Close()
+    End Sub
+
+    ''' <summary>
     ''' Memory: Download file brings the selected file, frame by frame, into the chosen folder,
     ''' through the screen's own download worker; a file of that name there is replaced once the
     ''' user answers Yes.
