@@ -431,36 +431,36 @@ Public Class frmWMT305_DataLog
                 'realiza a edição do primeiro registro
                 rs1.Edit()
                 Select Case pintIndexCol
-                    Case 0
-                        intIndex = dgLog.Rows(pintIndexRow).Cells(0).Value
                     Case 1
-                        Dim strData As String = dgLog.Rows(pintIndexRow).Cells(1).Value
+                        intIndex = dgLog.Rows(pintIndexRow).Cells(1).Value
                     Case 2
-                        strTAG = dgLog.Rows(pintIndexRow).Cells(2).Value
-                        rs1.Fields("TAG").Value = strTAG
+                        Dim strData As String = dgLog.Rows(pintIndexRow).Cells(2).Value
                     Case 3
-                        strEvento = dgLog.Rows(pintIndexRow).Cells(3).Value
-                        rs1.Fields("Evento").Value = strEvento
+                        strTAG = dgLog.Rows(pintIndexRow).Cells(3).Value
+                        rs1.Fields("TAG").Value = strTAG
                     Case 4
-                        dblDefa = dgLog.Rows(pintIndexRow).Cells(4).Value
-                        rs1.Fields("DEFA").Value = dblDefa
+                        strEvento = dgLog.Rows(pintIndexRow).Cells(4).Value
+                        rs1.Fields("Evento").Value = strEvento
                     Case 5
-                        dblAten = dgLog.Rows(pintIndexRow).Cells(5).Value
-                        rs1.Fields("ATEN").Value = dblAten
-                    Case 6
-                        dblPote = dgLog.Rows(pintIndexRow).Cells(6).Value
-                        rs1.Fields("POTE").Value = dblPote
+                        dblDefa = dgLog.Rows(pintIndexRow).Cells(5).Value
+                        rs1.Fields("DEFA").Value = dblDefa
                     Case 7
-                        dblFreq = dgLog.Rows(pintIndexRow).Cells(7).Value
-                        rs1.Fields("FREQ").Value = dblFreq
-                    Case 9
-                        dblBrix = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(9).Value), dgLog.Rows(pintIndexRow).Cells(9).Value, 0)
-                        rs1.Fields("Brix").Value = Math.Round(dblBrix, 3)
-                    Case 10
-                        dblPol = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(10).Value), dgLog.Rows(pintIndexRow).Cells(10).Value, 0)
-                        rs1.Fields("Pol").Value = Math.Round(dblPol, 3)
+                        dblAten = dgLog.Rows(pintIndexRow).Cells(7).Value
+                        rs1.Fields("ATEN").Value = dblAten
+                    Case 11
+                        dblPote = dgLog.Rows(pintIndexRow).Cells(11).Value
+                        rs1.Fields("POTE").Value = dblPote
                     Case 12
-                        Dim dblPureza As Double = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(12).Value), dgLog.Rows(pintIndexRow).Cells(12).Value, 0)
+                        dblFreq = dgLog.Rows(pintIndexRow).Cells(12).Value
+                        rs1.Fields("FREQ").Value = dblFreq
+                    Case 13
+                        dblBrix = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(13).Value), dgLog.Rows(pintIndexRow).Cells(13).Value, 0)
+                        rs1.Fields("Brix").Value = Math.Round(dblBrix, 3)
+                    Case 15
+                        dblPol = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(15).Value), dgLog.Rows(pintIndexRow).Cells(15).Value, 0)
+                        rs1.Fields("Pol").Value = Math.Round(dblPol, 3)
+                    Case 17
+                        Dim dblPureza As Double = IIf(IsNumeric(dgLog.Rows(pintIndexRow).Cells(17).Value), dgLog.Rows(pintIndexRow).Cells(17).Value, 0)
                         rs1.Fields("Pureza").Value = Math.Round(dblPureza, 3)
                 End Select
                 '
