@@ -477,7 +477,7 @@ Partial Public Class frmWUC211_Config
                     fUpDowSetPoint(lngIndice).Value = nUpDowIndMin.Value
                 End If
             Next lngIndice
-            If Not cmbPontoDecimal.SelectedIndex = sObjBussinesWUC211.GetTipoSensor Then
+            If Not cmbPontoDecimal.SelectedIndex = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", "SELECT * FROM [" & strNomeEqui & "_Config] WHERE Mnemonico = 'ENGDP' ;", "Mnemonico") Then
                 ' Nothing is flagged unless a file is open or already saved.
                 If gobjFileStatus.FileOpened Or gobjFileStatus.FileSaved Then
                     frmMain.Sub_IndicarMudanca(True)

@@ -553,8 +553,8 @@ Partial Public Class frmWUC211_Config
             Next
 
             ' The main form is told of unsaved changes only when a file is open or saved and the
-            ' new index differs from GetTipoSensor.
-            If Me.cmbPontoDecimal.SelectedIndex = Me.sObjBussinesWUC211.GetTipoSensor Then
+            ' new index differs from the stored decimal point (ENGDP).
+            If Me.cmbPontoDecimal.SelectedIndex = MDBFunSng_GetValueFromConfig(gstrAppPathDB & "Trab.mdb", "SELECT * FROM [" & lstrNomeEquipamento & "_Config] WHERE Mnemonico = 'ENGDP' ;", "Mnemonico") Then
             Else
                 If gobjFileStatus.FileOpened Or gobjFileStatus.FileSaved Then
                     frmMain.Sub_IndicarMudanca(True)

@@ -229,8 +229,10 @@ Public Class SharedScreensTests
                 ApoioModelo.DefineValor("WUC211_Config", "ENGHI", 0)
                 objTela.Show()
                 objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
+                ' The open file is saved and unchanged (opening its screens marks nothing), so the upload
+                ' asks nothing before it replaces it.
                 Dim lstCaixas As List(Of String) = Responde(Sub() objTela.cmdUpl.PerformClick(), DialogResult.No)
-                Assert.True(lstCaixas.Count = 1, String.Join(" | ", lstCaixas))
+                Assert.True(lstCaixas.Count = 0, String.Join(" | ", lstCaixas))
                 Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWUC211_Explorer"))
                 Assert.Equal(750.0!, ApoioModelo.Valor("WUC211_Config", "ENGHI"))
                 Assert.True(gobjFileStatus.FileOpened)

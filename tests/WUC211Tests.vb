@@ -452,6 +452,30 @@ Public Class WUC211Tests
     End Sub
 
     ''' <summary>
+    ''' Config: the screen opened on an open file shows its stored decimal point and leaves the
+    ''' file unchanged; another decimal point chosen marks the file as changed.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_DecimalPointMarksTheFileOnlyWhenChanged()
+        DefineValor("WUC211_Config", "TYPIN", 10)   ' 4-20 mA: the decimal point can be changed
+        DefineValor("WUC211_Config", "ENGDP", 1)
+        gobjFileStatus.FileOpened = True
+        Garravel.My.MyProject.Forms.frmMain.Sub_IndicarMudanca(False)
+        Dim objTela As frmWUC211_Config = Garravel.My.MyProject.Forms.frmWUC211_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            Assert.Equal(1, objTela.cmbPontoDecimal.SelectedIndex)
+            Assert.False(gobjFileStatus.Modified)
+            objTela.cmbPontoDecimal.SelectedIndex = 2
+            Assert.True(gobjFileStatus.Modified)
+        Finally
+            FechaTelas()
+            gobjFileStatus.FileOpened = False
+            Garravel.My.MyProject.Forms.frmMain.Sub_IndicarMudanca(False)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Config: frequency and counter chosen after a linear type at 0.000 leave the decimal point free
     ''' (Alterar -1), so choosing 0 again gives their rows' range of 0 to 30000.
     ''' </summary>
