@@ -106,8 +106,9 @@ Partial Public Class frmWUC401_Calibracao
                     Exit Sub
                 End If
                 ' Sends the temperature in tenths as two bytes, high byte first. For example, 25.3
-                ' becomes 253, sent as Chr(0) Chr(253).
-                intTemp = CInt(CSng(txtPT100_1Temp_In.Text) * 10)
+                ' becomes 253, sent as Chr(0) Chr(253); a negative value goes out as its 16-bit
+                ' two's complement, so -25.3 is sent as Chr(255) Chr(3).
+                intTemp = CInt(CSng(txtPT100_1Temp_In.Text) * 10) And &HFFFF
                 strTemp = Chr(intTemp \ 256) & Chr(intTemp Mod 256)
             Else
                 MsgBox(GetStrings(250 + gintLanguage), MsgBoxStyle.Exclamation)

@@ -106,9 +106,10 @@ Partial Public Class frmWUC401_Calibracao
                 ' valores para calibrar entrada de temperatura do PT100 1
                 sngValuePT100_1Temp = sngValuePT100_1Temp * 10
 
-                ' Assigning the Single to an Integer rounds it. Only values from 0 to 6553.5 split
-                ' into two bytes in the range 0 to 255.
+                ' Assigning the Single to an Integer rounds it. A negative value goes out as its
+                ' 16-bit two's complement, so -25.3 is sent as Chr(255) Chr(3).
                 lngVarLong1 = sngValuePT100_1Temp
+                lngVarLong1 = lngVarLong1 And &HFFFF
                 strBufferPt100_1 &= Chr(lngVarLong1 \ 256)
                 strBufferPt100_1 &= Chr(lngVarLong1 Mod 256)
             Else
