@@ -826,7 +826,7 @@ Partial Public Class frmWUC711Calibration
 
                 txtZeroCorrenteAD_20mA_C2.Text = pintValorAD
 
-            Case 36, 37
+            Case 36
 
 
                 'Verifica qual o equipamento e define a faixa de aceitação
@@ -856,6 +856,35 @@ Partial Public Class frmWUC711Calibration
                 End If
 
                 txtZeroCorrenteAD_20mA_C3.Text = pintValorAD
+
+            Case 37
+
+
+                'Verifica qual o equipamento e define a faixa de aceitação
+                If intTipoEquipamento = 2 Or intTipoEquipamento = 26 Then 'WUC-800CP3 e WUC-500CP3
+                    intADLimiteMinimo = 165
+                    intADLimiteMaximo = 175
+                Else
+                    sngErro = 20 - pintValor / 100
+                    intADLimiteMinimo = 29000
+                    intADLimiteMaximo = 32700
+                End If
+
+                If sngErro > 0.05 Or sngErro < -0.05 Then
+                    txtZeroCorrente_20mA_C4.BackColor = DefColorError
+                Else
+                    txtZeroCorrente_20mA_C4.BackColor = DefColorOK
+                End If
+
+                txtZeroCorrente_20mA_C4.Text = pintValor / 100
+
+                If pintValorAD < intADLimiteMinimo Or pintValorAD > intADLimiteMaximo Then
+                    txtZeroCorrenteAD_20mA_C4.BackColor = DefColorError
+                Else
+                    txtZeroCorrenteAD_20mA_C4.BackColor = DefColorOK
+                End If
+
+                txtZeroCorrenteAD_20mA_C4.Text = pintValorAD
 
             Case 38
 

@@ -829,7 +829,7 @@ Partial Public Class frmWUC711Calibration
 
                 txtZeroCorrenteAD_20mA_C2.Text = pintValorAD
 
-            Case 36, 37   'Zero 4mA C3
+            Case 36   'Zero 4mA C3
 
                 ' Identifiquei que ao calibrar o Canal 2 tinha ALERTA no AD, pois a escala mudou e o codigo precisava ser alterado
                 ' Pois ao executar a calibracao dele outro tambem alarmava também, mas o erro estava no Canal 2 mas seu ALERTA era ignorado.
@@ -859,6 +859,33 @@ Partial Public Class frmWUC711Calibration
                 End If
 
                 txtZeroCorrenteAD_20mA_C3.Text = pintValorAD
+
+            Case 37   'Zero 4mA C4
+
+                If intID = 2 Or intID = 26 Then
+                    intADInferior = 165.0
+                    intADSuperior = 175.0
+                Else
+                    dblSpan = 20 - (pintValor / 100.0)
+                    intADInferior = 29000
+                    intADSuperior = 32700
+                End If
+
+                If dblSpan > 0.05 Or dblSpan < -0.05 Then
+                    txtZeroCorrente_20mA_C4.BackColor = DefColorError
+                Else
+                    txtZeroCorrente_20mA_C4.BackColor = DefColorOK
+                End If
+
+                txtZeroCorrente_20mA_C4.Text = pintValor / 100.0
+
+                If pintValorAD < intADInferior Or pintValorAD > intADSuperior Then
+                    txtZeroCorrenteAD_20mA_C4.BackColor = DefColorError
+                Else
+                    txtZeroCorrenteAD_20mA_C4.BackColor = DefColorOK
+                End If
+
+                txtZeroCorrenteAD_20mA_C4.Text = pintValorAD
 
             Case 38   'Zero 4mA C5
 
