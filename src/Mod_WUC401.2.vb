@@ -181,10 +181,10 @@ Module Mod_WUC401
                                 Or (dbcfg.Fields("Mnemonico").Value = "RL01") _
                                 Or (dbcfg.Fields("Mnemonico").Value = "RL02")
 
-                        ' Only RM01, RM02, RL01 and RL02 are multiplied by the decimal-point
-                        ' factor. Other decimal-point fields are sent as CInt of the stored value.
-                        ' Example: 12.5 with decimal point 1 is sent as 125.
-                        If bFields Then
+                        ' RM01, RM02, RL01 and RL02 are sent as CInt of the stored value. Other
+                        ' decimal-point fields are multiplied by the decimal-point factor, as the
+                        ' upload divided them. Example: 12.5 with decimal point 1 is sent as 125.
+                        If Not bFields Then
                             Select Case sngPontoDecimal
                                 Case 0
                                     intValor = CInt(dbcfg.Fields("Valor").Value * 1)
@@ -211,9 +211,9 @@ Module Mod_WUC401
                             Or (dbcfg.Fields("Mnemonico").Value = "RL01") _
                             Or (dbcfg.Fields("Mnemonico").Value = "RL02")
 
-                    ' Above 32767, only the four RM/RL mnemonics are rewritten. Any other mnemonic
-                    ' keeps the CInt value taken from Valor.
-                    If CBool(bFields) Then
+                    ' Above 32767, the four RM/RL mnemonics keep the CInt value taken from Valor.
+                    ' Any other mnemonic is rewritten.
+                    If Not CBool(bFields) Then
                         If dbcfg.Fields("TemPontoDecimal").Value = True Then
                             Select Case sngPontoDecimal
                                 Case 0
