@@ -229,8 +229,10 @@ Public Class SharedScreensTests
                 ApoioModelo.DefineValor("WUC211_Config", "ENGHI", 0)
                 objTela.Show()
                 objTela.dgViewScan.CurrentCell = objTela.dgViewScan.Rows(0).Cells(0)
+                ' The open file is saved and unchanged (opening its screens marks nothing), so the upload
+                ' asks nothing before it replaces it.
                 Dim lstCaixas As List(Of String) = Responde(Sub() objTela.cmdUpl.PerformClick(), DialogResult.No)
-                Assert.True(lstCaixas.Count = 1, String.Join(" | ", lstCaixas))
+                Assert.True(lstCaixas.Count = 0, String.Join(" | ", lstCaixas))
                 Assert.True(Mod_General.MGE_CheckIsFormOpened("frmWUC211_Explorer"))
                 Assert.Equal(750.0!, ApoioModelo.Valor("WUC211_Config", "ENGHI"))
                 Assert.True(gobjFileStatus.FileOpened)
@@ -307,7 +309,7 @@ Public Class SharedScreensTests
 
     ''' <summary>
     ''' Tools > Online > Com Prm with a WMT305: its own change (frmCommPrm.Fun_Bln_ChangeCommPrm_WMT305) writes the new
-    ''' address, baud code (from 9600) and parity, and the device answers at the new address.
+    ''' address, baud code (from 9600), parity and response delay, and the device answers at the new address.
     ''' </summary>
     <Fact>
     Public Sub Online_CommPrm_ChangesAWMT305sLink()
@@ -327,10 +329,12 @@ Public Class SharedScreensTests
                 objPrm.cmbNovoIDP1.SelectedIndex = 6
                 objPrm.cmbNovoBaudRateP1.SelectedIndex = objPrm.cmbNovoBaudRateP1.Items.IndexOf(38400)
                 objPrm.cmbNovoParidadeP1.SelectedIndex = 1
+                objPrm.nUDDelayRespostaP1.Value = 20
                 Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objPrm.cmdEnviar.PerformClick()))
 
-                Assert.Contains("RX 00 00 00 00 00 08 01 10 00 07 00 02 00 01", objDevice.Registro())
+                Assert.Contains("RX 00 00 00 00 00 0A 01 10 00 07 00 02 00 01 00 14", objDevice.Registro())
                 Assert.Equal("38400", objPrm.txtAtualBaudRateP1.Text)
+                Assert.Equal("20", objPrm.txtDR1Atual.Text)
                 Assert.Contains("RX 00 00 00 00 00 02 07 11", objDevice.Registro())
             Finally
                 Fecha("frmCommPrm", "frmOnline")
@@ -866,6 +870,60 @@ Public Class SharedScreensTests
                 Fecha("frmMonit_Alarmes", "frmWUC711Explorer")
             End Try
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' frmMonit_Alarmes' own read of the alarm words (Sub_ReadAlarmesWUI211, what its timer runs), from a
+    ''' device that takes the connection and never answers: once the attempts are spent the failure is
+    ''' shown, and the timer is left off instead of starting the next read.
+    ''' </summary>
+    <Fact>
+    Public Sub MonitAlarmes_NoReplyToTheReadIsAFailure()
+        NovoArquivo("WUC711/V1")
+        Using objDevice As New DispositivoStandIn(2)
+            Dim objMudo As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, Mod_Comm.gintENPort + 1)
+            Dim objTela As frmMonit_Alarmes = Forms.frmMonit_Alarmes
+            Try
+                objMudo.Start()
+                Mod_Comm.gintENPort += 1S
+                objTela.tmrWUI211Alarme.Enabled = True
+                Dim intMSA1, intMSA2, intSR01 As Integer
+                Assert.Contains(Mod_General.GetStrings(99 + Mod_General.gintLanguage),
+                                ProgramaTeste.FechaCaixas(Sub() objTela.Sub_ReadAlarmesWUI211(intMSA1, intMSA2, intSR01)))
+                Assert.False(objTela.tmrWUI211Alarme.Enabled)
+            Finally
+                objTela.tmrWUI211Alarme.Enabled = False
+                objMudo.Stop()
+                Fecha("frmMonit_Alarmes", "frmWUC711Explorer")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' File > Save As, then File > Save, offline while a status bit other than the online one is still
+    ''' set (bit 64, which a calibration screen's Ler button sets): the file is written at once, not
+    ''' queued for an online poll that does not run.
+    ''' </summary>
+    <Fact>
+    Public Sub File_SaveOfflineWithAReadBitSetWritesTheFile()
+        AbreModelo(24, "WUC211", 1)
+        Dim objMain As frmMain = Forms.frmMain
+        Dim strArquivo As String = Path.Combine(NovaPasta(), "leitura.wbs")
+        objMain.sub_AjustaMenuToolBar(objMain.mnuFileSaveAs, , True)
+        ReDim Mod_Comm.gAsyncCmmdSend(0)
+        Mod_Comm.gintOnLineStatus = 64
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileSaveAs.PerformClick(), strArquivo))
+            Assert.True(File.Exists(strArquivo))
+            File.Delete(strArquivo)
+            objMain.Sub_IndicarMudanca(True)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileSave.PerformClick()))
+            Assert.True(File.Exists(strArquivo))
+            Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            ProgramaTeste.FechaCaixas(Sub() objMain.mnuFileClose.PerformClick())
+        End Try
     End Sub
 
     ''' <summary>The LED of a status widget: its one StopLight's one Bulb.</summary>
