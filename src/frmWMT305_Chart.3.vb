@@ -28,8 +28,9 @@ Partial Public Class frmWMT305_Chart
 
             Dim dif As TimeSpan = (dataFim - dataInicio)
             Dim tempo As TimeSpan
-            ' A zero or reversed range leaves the chart unchanged.
-            If dif.TotalSeconds <= 0 Then Exit Sub
+            ' A zero or reversed range, or a chart not built yet (the designer's optMinutos while
+            ' the pickers' clock crosses a second), leaves the chart unchanged.
+            If dif.TotalSeconds <= 0 Or m_Chart Is Nothing Then Exit Sub
 
             Dim pagingView As NDateTimeAxisPagingView
 
