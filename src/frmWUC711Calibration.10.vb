@@ -313,6 +313,7 @@ Partial Public Class frmWUC711Calibration
                 Finally
                 FileClose(fnum)
                 End Try
+                Application.UseWaitCursor = False
             End If
 
             ' pathArquivo stays empty when the dialog is cancelled, so a cancel disables Download
@@ -324,6 +325,7 @@ Partial Public Class frmWUC711Calibration
             End If
 
         Catch ex As Exception
+            Application.UseWaitCursor = False
             cmdDownload.Enabled = False
             txtPathArquivoCal.Text = ""
             MsgBox(ex.Message, MsgBoxStyle.Information)
