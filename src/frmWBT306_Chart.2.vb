@@ -171,7 +171,7 @@ Partial Public Class frmWBT306_Chart
             Dim dateRangePager As NDateTimeAxisPagingView
 
             ' An end at or before the start leaves the current paging view in place.
-            If timeSpanHistorico.TotalSeconds <= 0 Then
+            If timeSpanHistorico.TotalSeconds <= 0 Or m_Chart Is Nothing Then
                 Exit Sub
             End If
 

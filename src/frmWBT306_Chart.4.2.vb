@@ -26,7 +26,7 @@ Partial Public Class frmWBT306_Chart
             Diff = Data1 - Data2
 
             ' A zero or negative span leaves the current view and pickers as they are.
-            If Diff.TotalSeconds <= 0 Then Exit Sub
+            If Diff.TotalSeconds <= 0 Or m_Chart Is Nothing Then Exit Sub
             '   configura escala
             Dim pv As NDateTimeAxisPagingView
             Dim tdiff As System.TimeSpan

@@ -77,7 +77,7 @@ Partial Public Class frmWBT306_Chart_Log
             Dim ltspControl As TimeSpan = lstDtFinal - lstDtInicial
 
             'atualiza cursor
-            If ltspControl.TotalSeconds <= 0 Then Exit Sub
+            If ltspControl.TotalSeconds <= 0 Or m_Chart Is Nothing Then Exit Sub
 
             Dim dateTimeAxisPagingView As NDateTimeAxisPagingView
             Dim lstsTime As New TimeSpan

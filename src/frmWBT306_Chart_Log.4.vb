@@ -28,7 +28,7 @@ Partial Public Class frmWBT306_Chart_Log
             Dim daxisPaginView As NDateTimeAxisPagingView
 
             ' An end at or before the start leaves the current view as it is, with no message.
-            If timDiferencia.TotalSeconds <= 0 Then
+            If timDiferencia.TotalSeconds <= 0 Or m_Chart Is Nothing Then
                 Exit Sub
             End If
 

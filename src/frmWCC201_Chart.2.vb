@@ -336,7 +336,7 @@ Public Class frmWCC201_Chart
 
             tsTimeInicialXFinal = dtFinal - dtInicial
             ' Rebuilding is refused when the end is not after the start.
-            If tsTimeInicialXFinal.TotalSeconds <= 0 Then Exit Sub
+            If tsTimeInicialXFinal.TotalSeconds <= 0 Or m_Chart Is Nothing Then Exit Sub
 
             Dim pagingView As NDateTimeAxisPagingView
             Dim axisTimeSpan As TimeSpan

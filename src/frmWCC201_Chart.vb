@@ -377,7 +377,7 @@ Public Class frmWCC201_Chart
 
             Dim myTimeSpan As System.TimeSpan = final - inicial
 
-            If myTimeSpan.TotalSeconds <= 0 Then
+            If myTimeSpan.TotalSeconds <= 0 Or m_Chart Is Nothing Then
                 Exit Sub
             End If
 

@@ -74,7 +74,7 @@ Partial Public Class frmWMT305_Chart
 
 
             ' A final time at or before the initial time leaves the current view unchanged.
-            If ts.TotalSeconds <= 0 Then
+            If ts.TotalSeconds <= 0 Or m_Chart Is Nothing Then
 
                 Exit Sub
 

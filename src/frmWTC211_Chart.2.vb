@@ -398,7 +398,7 @@ Partial Public Class frmWTC211_Chart
 			tfTS = dtDataFinal - dtDataInicial
 
 			' An end not after the start leaves the chart unchanged without a message.
-			If tfTS.TotalSeconds <= 0 Then Exit Sub
+			If tfTS.TotalSeconds <= 0 Or m_Chart Is Nothing Then Exit Sub
 
 			Dim pT As TimeSpan
 

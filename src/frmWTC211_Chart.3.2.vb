@@ -402,7 +402,7 @@ Partial Public Class frmWTC211_Chart
 
             ' Nothing is changed when the final moment is not after the initial one, so the chart
             ' keeps its current window.
-            If TimeSpTotal0.TotalSeconds <= 0 Then Exit Sub
+            If TimeSpTotal0.TotalSeconds <= 0 Or m_Chart Is Nothing Then Exit Sub
 
             Dim datePaging As NDateTimeAxisPagingView
             Dim timIntervalo As TimeSpan

@@ -423,7 +423,7 @@ Public Class frmWUC211_Chart
             tspn = ldtFinal - ldtInicial
 
             ' A span of zero or less leaves the current paging view in place, with no message.
-            If tspn.TotalSeconds <= 0 Then
+            If tspn.TotalSeconds <= 0 Or m_Chart Is Nothing Then
 
                 Exit Sub
 

@@ -353,7 +353,7 @@ Public Class frmWUC211_Chart
             Dim tsDuracao As TimeSpan = dtDataFinal - dtDataInicial
 
             ' If the end is not after the start, the current view is kept.
-            If (tsDuracao.TotalSeconds <= 0) Then
+            If (tsDuracao.TotalSeconds <= 0 Or m_Chart Is Nothing) Then
                 Return
             End If
             Dim tsTime As TimeSpan

@@ -150,7 +150,7 @@ Partial Public Class frmWUC711_Chart
             ' Calculation of the actual timespan
             NewTimeSpan = FinalDateTime - InicialDateTime
             ' An end at or before the start leaves the current view untouched.
-            If NewTimeSpan.TotalSeconds <= 0 Then
+            If NewTimeSpan.TotalSeconds <= 0 Or m_Chart Is Nothing Then
                 Exit Sub
             End If
 

@@ -163,7 +163,7 @@ Partial Public Class frmWUC711_Chart
             NewDateTimeStart = New Date(Me.dtpDataInicial.Value.Year, Me.dtpDataInicial.Value.Month, Me.dtpDataInicial.Value.Day, Me.dtpTimeInicial.Value.Hour, Me.dtpTimeInicial.Value.Minute, Me.dtpTimeInicial.Value.Second)
             DifDateTime = NewDateTimeEnd - NewDateTimeStart
             ' A zero or negative window leaves the chart unchanged without any message.
-            If DifDateTime.TotalSeconds <= 0 Then
+            If DifDateTime.TotalSeconds <= 0 Or m_Chart Is Nothing Then
                 Exit Sub
             End If
 

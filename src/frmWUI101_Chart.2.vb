@@ -360,7 +360,7 @@ Public Class frmWUI101_Chart
 
             Dim adifDate As TimeSpan = dtFinal - dtInicial
             ' A zero or negative window leaves the current paging view untouched.
-            If adifDate.TotalSeconds <= 0 Then Exit Sub
+            If adifDate.TotalSeconds <= 0 Or m_Chart Is Nothing Then Exit Sub
 
             Dim pagingView As NDateTimeAxisPagingView
             Dim endDate As TimeSpan

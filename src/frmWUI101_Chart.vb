@@ -335,7 +335,7 @@ Public Class frmWUI101_Chart
 
       Dim Diferenca As TimeSpan = datDataFinal - datDatainicial
 
-      If (Diferenca.TotalSeconds <= 0) Then
+      If (Diferenca.TotalSeconds <= 0 Or m_Chart Is Nothing) Then
         Exit Sub
       End If
 

@@ -155,7 +155,7 @@ Partial Public Class frmWUI211_Chart
 
             ' A zero or negative window returns without a message and leaves the current paging
             ' view in place.
-            If tsIntervalo.TotalSeconds <= 0 Then
+            If tsIntervalo.TotalSeconds <= 0 Or m_Chart Is Nothing Then
 
                 Exit Sub    'O usuario escolheu um TimeInterval com valor menor que 0(zero).
             End If

@@ -194,7 +194,7 @@ Partial Public Class frmWUI211_Chart
 
             ' A zero or negative span returns without any message, leaving the current paging
             ' view.
-            If tiSpan.TotalSeconds <= 0 Then
+            If tiSpan.TotalSeconds <= 0 Or m_Chart Is Nothing Then
                 Exit Sub
             End If
 
