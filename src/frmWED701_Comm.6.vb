@@ -386,6 +386,10 @@ Partial Public Class frmWED701_Comm
     Private Sub cmdDelArquivo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim nintNewIndex As Long = 0
         If (gintOnLineStatus And 1) Then
+            If (fintIndexArquivo < 0 Or fintIndexArquivo >= ListView1.Items.Count) Then
+                MsgBox("Não existe arquivo selecionado! Função Apagar arquivo não pode continuar.", vbCritical)
+                Exit Sub
+            End If
             Application.UseWaitCursor = True
             Dim ciclo As Integer = 0
             Dim strMsgCmd As String = ""
@@ -538,6 +542,10 @@ Partial Public Class frmWED701_Comm
 
         Dim nintNewIndex As Long = 0
         If (gintOnLineStatus And 1) Then
+            If (fintIndexArquivo < 0 Or fintIndexArquivo >= ListView1.Items.Count) Then
+                MsgBox("Não existe arquivo selecionado! Função Apagar arquivo não pode continuar.", vbCritical)
+                Exit Sub
+            End If
             Application.UseWaitCursor = True
             Dim ciclo As Integer = 0
             Dim strMsgCmd As String = ""

@@ -523,8 +523,9 @@ Public Class WED701Tests
     End Sub
 
     ''' <summary>
-    ''' Memory: "DL200 DIR" fills the list with each file's name and size; the selected file is
-    ''' deleted from the card; Format empties it.
+    ''' Memory: Delete with the list still empty warns and queues nothing; "DL200 DIR" fills the
+    ''' list with each file's name and size; the selected file is deleted from the card; Format
+    ''' empties it.
     ''' </summary>
     <Fact>
     Public Sub Memory_DeleteAFileThenFormat()
@@ -533,6 +534,8 @@ Public Class WED701Tests
         File.WriteAllText(Path.Combine(strCartao, "REGRA2.TXT"), New String("b"c, 80))
         Dim objTela As frmWED701_Comm = Tela()
         Using objDevice As DispositivoStandIn = Logger(strCartao)
+            Assert.Equal({"Não existe arquivo selecionado! Função Apagar arquivo não pode continuar."}, RespondeCaixas(Sub() objTela.MnuDeletar.PerformClick(), "OK"))
+            Assert.Equal(0, UBound(Mod_Comm.gAsyncCmmdSend))
             RodaEvento(objTela, "cmdExplorarMem_Click")
             Assert.Empty(ExecutaFila())
             Assert.Equal(2, objTela.ListView1.Items.Count)
