@@ -151,6 +151,8 @@ Partial Public Class frmMain
                     gAsyncCmmdSend(lngMessages).TimeOut = 1000 'Informa o timeout para envio do comando
                     gAsyncCmmdSend(lngMessages).CommandIndex = 1201 'Informa qual é o comando
                 Case 27
+                    gAsyncCmmdSend(lngMessages).TimeOut = 1000 'Informa o timeout para envio do comando
+                    gAsyncCmmdSend(lngMessages).CommandIndex = gcstAsyncOLDownloadOnlineWUI301 'Informa qual é o comando
                 Case 30
                     Call Mod_AtualizaDBCanalWCC201()
                     gAsyncCmmdSend(lngMessages).TimeOut = 1000 'Informa o timeout para envio do comando

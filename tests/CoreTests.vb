@@ -565,6 +565,27 @@ Public Class CoreTests
     End Sub
 
     ''' <summary>
+    ''' frmMain's Download (answered Yes) for a WUI301 queues the WUI301 download, with the timeout
+    ''' that the other models' downloads get.
+    ''' </summary>
+    <Fact>
+    Public Sub Download_WUI301_QueuesTheWUI301DownloadCommand()
+        ApoioModelo.AbreModelo(27, "WUI301", 1)
+        Dim objMain As frmMain = Garravel.My.MyProject.Forms.frmMain
+        Try
+            ' Online, the Download menu on, as Sub_GoOnline leaves them.
+            Mod_Comm.gintOnLineStatus = 1
+            objMain.sub_AjustaMenuToolBar(objMain.MnuDownload, , True)
+            Assert.Single(ApoioTela.RespondeCaixas(Sub() objMain.MnuDownload.PerformClick(), "Yes"))
+            Assert.Equal(Mod_Comm.gcstAsyncOLDownloadOnlineWUI301, UltimoComando().CommandIndex)
+            Assert.Equal(1000L, UltimoComando().TimeOut)
+        Finally
+            Mod_Comm.gintOnLineStatus = 0
+            ReDim Mod_Comm.gAsyncCmmdSend(0)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The register poll of a WCC201 keeps its alarm status word (SALAR) as it came when its bit 15
     ''' is set (alarm 16 on): it holds bits, not a negative number.
     ''' </summary>
