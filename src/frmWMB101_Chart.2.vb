@@ -334,12 +334,16 @@ Public Class frmWMB101_Chart
             If Not chartControl.Controller.Tools.OfType(Of NAxisScrollTool)().Any() Then chartControl.Controller.Tools.Add(New NAxisScrollTool())
 
             Dim dtpBegin As Date = pagingView.Begin
+            ' fblnControlChart keeps the pickers' ValueChanged handlers from rebuilding the view
+            ' and count chosen above from pickers that are only half updated.
+            Me.fblnControlChart = True
             Me.dtpDataInicial.Value = pagingView.Begin
             Me.dtpTimeInicial.Value = pagingView.Begin
 
             Dim tsAxis As TimeSpan = New TimeSpan(pagingView.Length.Ticks)
             Me.dtpDataFinal.Value = pagingView.Begin + tsAxis
             Me.dtpTimeFinal.Value = pagingView.Begin + tsAxis
+            Me.fblnControlChart = False
             Me.MaskedTextBox1.Text = Format(Fix((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Minutes, "00") & ":" & Format((Me.dtpTimeFinal.Value - Me.dtpTimeInicial.Value).Seconds, "00")
             Me.lblTimeInicial.Text = Format(Me.dtpTimeInicial.Value, "HH:mm:ss")
             Me.lblTimeFinal.Text = Format(Me.dtpTimeFinal.Value, "HH:mm:ss")

@@ -288,12 +288,16 @@ Public Class frmWMB101_Chart
             ' ATUALIZA DATA INICIAL E FINAL
             Dim Start As Date = pagingView.Begin
             ' These assignments raise the pickers' ValueChanged handlers, which rebuild the view
-            ' from the pickers unless fblnControlChart or fblnCameFromScroll is set.
+            ' from the pickers unless fblnControlChart or fblnCameFromScroll is set. fblnControlChart
+            ' is set around them, so the view and count chosen above are not rebuilt from pickers
+            ' that are only half updated.
+            fblnControlChart = True
             dtpDataInicial.Value = pagingView.Begin
             dtpTimeInicial.Value = pagingView.Begin
             Dim ts2 As New TimeSpan(pagingView.Length.Ticks)
             dtpDataFinal.Value = pagingView.Begin + ts2
             dtpTimeFinal.Value = pagingView.Begin + ts2
+            fblnControlChart = False
 
             ' CALCULA AS HORAS
             MaskedTextBox1.Text = Format(Fix((dtpTimeFinal.Value - dtpTimeInicial.Value).TotalHours), "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Minutes, "00") & ":" & Format((dtpTimeFinal.Value - dtpTimeInicial.Value).Seconds, "00")

@@ -485,4 +485,31 @@ Public Class WMB101Tests
         Assert.Equal(objEntrada.Values.Count, objSaida.XValues.Count)
     End Sub
 
+    ''' <summary>
+    ''' Chart: after a reading, Horas with a count of 30 keeps Horas and 30, and the pickers span
+    ''' the 30 hours.
+    ''' </summary>
+    <Fact>
+    Public Sub Chart_PeriodInHoursIsKept()
+        Dim strArquivo As String = Mod_General.gstrAppPathDB & "TesteWMB101c.his"
+        If IO.File.Exists(strArquivo) Then IO.File.Delete(strArquivo)
+        Dim objHistorico As DAO.Database = New DAO.DBEngine().CreateDatabase(strArquivo, "")
+        Mod_DataBase.ModSub_CopiaTabela("WMB101_Grafico", gdbTrab, objHistorico, Mod_General.gstrAppPathDB, "TesteWMB101c.his", "WMB101_Grafico")
+        objHistorico.Close()
+        Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = strArquivo
+
+        Dim objTela As frmWMB101_Chart = Garravel.My.MyProject.Forms.frmWMB101_Chart
+        objTela.Show()
+        objTela.FunblnUpdateChartWMB101(False)
+        objTela.optHoras.Checked = True
+        objTela.nUDHoras.Value = 30
+        Dim blnHoras As Boolean = objTela.optHoras.Checked
+        Dim decHoras As Decimal = objTela.nUDHoras.Value
+        Dim tsPeriodo As TimeSpan = objTela.dtpTimeFinal.Value - objTela.dtpTimeInicial.Value
+        objTela.Close()
+        Assert.True(blnHoras)
+        Assert.Equal(30D, decHoras)
+        Assert.Equal(TimeSpan.FromHours(30), tsPeriodo)
+    End Sub
+
 End Class
