@@ -300,8 +300,9 @@ Public Class frmWMB101_Chart
             logging_Begin = New DateTime(Me.dtpDataInicial.Value.Year, Me.dtpDataInicial.Value.Month, Me.dtpDataInicial.Value.Day, Me.dtpTimeInicial.Value.Hour, Me.dtpTimeInicial.Value.Minute, Me.dtpTimeInicial.Value.Second)
             Dim tsDif As TimeSpan = logging_End - logging_Begin
             Dim dblDifSeconds As Double = tsDif.TotalSeconds
-            ' A zero or negative span leaves the axis unchanged.
-            If dblDifSeconds <= 0 Then
+            ' A zero or negative span, or a chart not built yet (the designer's optMinutos while the
+            ' pickers' clock crosses a second), leaves the axis unchanged.
+            If dblDifSeconds <= 0 Or m_Chart Is Nothing Then
                 Exit Sub
             End If
             Dim pagingView As NDateTimeAxisPagingView

@@ -249,8 +249,9 @@ Public Class frmWMB101_Chart
 
             ts = Final - Inicial
 
-            ' An equal or reversed picker range leaves the current view as it is.
-            If ts.TotalSeconds <= 0 Then Exit Sub
+            ' An equal or reversed picker range, or a chart not built yet (the designer's optMinutos
+            ' while the pickers' clock crosses a second), leaves the current view as it is.
+            If ts.TotalSeconds <= 0 Or m_Chart Is Nothing Then Exit Sub
 
             Dim MovePaging As TimeSpan
             Dim pagingView As NDateTimeAxisPagingView
