@@ -992,6 +992,7 @@ Public Class frmWBT306_DataLog
 
         Dim SearchText As String
         Dim limit As Integer = 50 'A table linearizada tem 50 linhas
+        Dim sent As New List(Of Integer)
 
         Try
 
@@ -1020,6 +1021,7 @@ Public Class frmWBT306_DataLog
                     ' LINIXS01, Index 11 gives LINIXS12. The input point takes XS and the output
                     ' point (LINOXS) takes Brix massa.
                     ind = rs_LOG.Fields("Index").Value + 1
+                    sent.Add(ind)
 
                     If ind < 10 Then
                         CellIndex = "LINIXS0" & CStr(ind)
@@ -1059,12 +1061,11 @@ Public Class frmWBT306_DataLog
             rs_LOG.Close()
             dbLog.Close()
 
-            ' Slots after the last copied one are zeroed up to 50. Example: a last copied Index of
-            ' 7 fills slot 8, so slots 9 to 50 are set to 0. With no rows, ind is 0 and slots 1 to
-            ' 50 are all zeroed. Slots of unticked rows below the last copied one keep their
-            ' previous values.
-            ind = ind + 1
-            For Index = ind To limit
+            ' Every slot no row was copied to is zeroed up to 50. Example: copied Indexes 0 and 3
+            ' fill slots 1 and 4, so slots 2, 3 and 5 to 50 are set to 0. With no rows, slots 1 to
+            ' 50 are all zeroed.
+            For Index = 1 To limit
+                If sent.Contains(Index) Then Continue For
                 If Index < 10 Then
                     CellIndex = "LINIXS0" & CStr(Index)
                 Else
@@ -1107,6 +1108,7 @@ Public Class frmWBT306_DataLog
 
         Dim SearchText As String
         Dim limit As Integer = 50 'A table linearizada tem 50 linhas
+        Dim sent As New List(Of Integer)
 
         Try
             Call Sub_GetIDandNomeEqui(lngIDprrog, strNomeComponetLOG)
@@ -1130,6 +1132,7 @@ Public Class frmWBT306_DataLog
                     ' Same slot numbering as the XS transfer, with LINIRS taking RS and LINORS
                     ' taking Brix massa.
                     ind = rs_LOG.Fields("Index").Value + 1
+                    sent.Add(ind)
 
                     If ind < 10 Then
                         CellIndex = "LINIRS0" & CStr(ind)
@@ -1169,9 +1172,9 @@ Public Class frmWBT306_DataLog
             rs_LOG.Close()
             dbLog.Close()
 
-            ' As in the XS transfer, slots after the last copied one are zeroed up to 50.
-            ind = ind + 1
-            For Index = ind To limit
+            ' As in the XS transfer, every slot no row was copied to is zeroed up to 50.
+            For Index = 1 To limit
+                If sent.Contains(Index) Then Continue For
                 If Index < 10 Then
                     CellIndex = "LINIRS0" & CStr(Index)
                 Else

@@ -1115,6 +1115,7 @@ Public Class frmWBT306_DataLog
             Dim strIndexDesc_Dec As String = ""
             Dim intIndexTo As Integer = 0
             Dim intIndexFrom As Integer = 0
+            Dim lstIndexSent As New List(Of Integer)
 
             Dim intIndexEqui As Integer = 0
             Dim strEquidt_Mnemonico As String = ""
@@ -1140,6 +1141,7 @@ Public Class frmWBT306_DataLog
 
                     'get index from datalog
                     intIndexTo = rsDAO_DATALOG.Fields("Index").Value + 1
+                    lstIndexSent.Add(intIndexTo)
                     If intIndexTo < 10 Then
                         strIndexName = "LINIXS0" & intIndexTo     'to be updated on WBT306 and Archive
                     Else
@@ -1189,12 +1191,12 @@ Public Class frmWBT306_DataLog
             dbDAO_IN.Close()
 
             'index input array to zero. fill all indexes, up to the last one, with zeros 
-            intIndexTo = intIndexTo + 1
             Dim intRowIndex As Integer
-            ' Zero-fill starts one point past the last record sent. If the last selected row has
-            ' Index 7, points 1 to 8 come from the log and 9 to 50 are zeroed. With no selected
-            ' rows intIndexTo stays 0, so all 50 input and output points are zeroed.
-            For intRowIndex = intIndexTo To 50
+            ' Every point no record was sent to is zeroed. If the selected rows have Index 0 and
+            ' 3, points 1 and 4 come from the log and 2, 3 and 5 to 50 are zeroed. With no
+            ' selected rows all 50 input and output points are zeroed.
+            For intRowIndex = 1 To 50
+                If lstIndexSent.Contains(intRowIndex) Then Continue For
                 If intRowIndex < 10 Then
                     strIndexName = "LINIXS0" & intRowIndex     'to be updated on WBT306
                 Else
@@ -1241,6 +1243,7 @@ Public Class frmWBT306_DataLog
             Dim strIndexDesc_Dec As String = ""
             Dim intIndexTo As Integer = 0
             Dim intIndexFrom As Integer = 0
+            Dim lstIndexSent As New List(Of Integer)
 
             Dim intIndexEqui As Integer = 0
             Dim strEquidt_Mnemonico As String = ""
@@ -1266,6 +1269,7 @@ Public Class frmWBT306_DataLog
 
                     'get index from datalog
                     intIndexTo = rsDAO_DATALOG.Fields("Index").Value + 1
+                    lstIndexSent.Add(intIndexTo)
 
                     If intIndexTo < 10 Then
                         strIndexName = "LINIRS0" & intIndexTo     'to be updated on WBT306 and Archive
@@ -1314,9 +1318,9 @@ Public Class frmWBT306_DataLog
             dbDAO_IN.Close()
 
             'index input array to zero. fill all indexes, up to the last one, with zeros 
-            intIndexTo = intIndexTo + 1
             Dim intRowIndex As Integer
-            For intRowIndex = intIndexTo To 50
+            For intRowIndex = 1 To 50
+                If lstIndexSent.Contains(intRowIndex) Then Continue For
                 If intRowIndex < 10 Then
                     strIndexName = "LINIRS0" & intRowIndex     'to be updated on WBT306
                 Else

@@ -507,6 +507,46 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' Data log: Lin XS, answered Yes, with only the rows of Index 0 and 3 ticked sends their XS and
+    ''' ºBrix Massa to points 1 and 4 and zeroes points 2 and 3 of the unticked rows between.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_LinXSZeraOsPontosDasLinhasNaoMarcadas()
+        AbreWBT306()
+        Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strPasta)
+        Mod_DataBase.ModSub_CriaBancoDeDados(strPasta & "\", "teste.Log", True, False, ".Log")
+        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "teste.Log"))
+        Mod_DataBase.ModSub_CopiaTabela("WBT306_Log", gdbTrab, dbLog, strPasta & "\", "teste.Log", "WBT306_Log")
+        Dim rs As DAO.Recordset = dbLog.OpenRecordset("WBT306_Log")
+        For intIndex As Integer = 0 To 3
+            rs.AddNew()
+            rs.Fields("Index").Value = intIndex
+            rs.Fields("Date_Time").Value = #3/1/2024 9:00:00 AM#.AddMinutes(intIndex)
+            rs.Fields("XS").Value = 100 * (intIndex + 1)
+            rs.Fields("BrixMassa").Value = intIndex + 1
+            rs.Fields("Selecionado").Value = (intIndex = 0 Or intIndex = 3)
+            rs.Update()
+        Next
+        rs.Close()
+        dbLog.Close()
+        For Each strPonto As String In {"LINIXS02", "LINOXS02", "LINIXS03", "LINOXS03"}
+            ApoioModelo.DefineValor("WBT306_Config", strPonto, 77)
+        Next
+
+        Dim frm As frmWBT306_DataLog = Forms.frmWBT306_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            frm.txtFilePath.Text = Path.Combine(strPasta, "teste.Log")
+            ApoioModelo.Responde(Sub() frm.cmbTransfLinXS.PerformClick())
+            Assert.Equal({100.0F, 0, 0, 400}, {ApoioModelo.Valor("WBT306_Config", "LINIXS01"), ApoioModelo.Valor("WBT306_Config", "LINIXS02"), ApoioModelo.Valor("WBT306_Config", "LINIXS03"), ApoioModelo.Valor("WBT306_Config", "LINIXS04")})
+            Assert.Equal({1.0F, 0, 0, 4}, {ApoioModelo.Valor("WBT306_Config", "LINOXS01"), ApoioModelo.Valor("WBT306_Config", "LINOXS02"), ApoioModelo.Valor("WBT306_Config", "LINOXS03"), ApoioModelo.Valor("WBT306_Config", "LINOXS04")})
+        Finally
+            Fecha("frmWBT306_DataLog")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Linearization table: the factor multiplies the BRIX column of every point; addition only
     ''' touches the points whose input is above zero.
     ''' </summary>
