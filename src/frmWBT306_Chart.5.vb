@@ -500,6 +500,7 @@ Partial Public Class frmWBT306_Chart
 
         Catch ex As Exception
             System.Windows.Forms.Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 

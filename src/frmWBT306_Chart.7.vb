@@ -375,6 +375,7 @@ Partial Public Class frmWBT306_Chart
         Catch ex As Exception
             Call Sub_FecharDAO(rdoHistorico, db)
             System.Windows.Forms.Application.UseWaitCursor = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub

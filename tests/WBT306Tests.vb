@@ -698,6 +698,44 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' History: a file made before the date-part columns, with an old run's row that holds no date,
+    ''' shows why those columns could not be filled when Resetar eixos reloads the run.
+    ''' </summary>
+    <Fact>
+    Public Sub Grafico_HistoricoAntigoSemDataMostraOErro()
+        AbreWBT306()
+        Dim strPasta As String = Path.Combine(Path.GetTempPath(), "wbt306" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strPasta)
+        Mod_DataBase.ModSub_CriaBancoDeDados(strPasta & "\", "trend.mdb", True, False)
+        Dim dbHist As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.Combine(strPasta, "trend.mdb"))
+        Mod_DataBase.ModSub_CopiaTabela("WBT306_Grafico", gdbTrab, dbHist, strPasta & "\", "trend.mdb", "WBT306_Grafico")
+        Dim rs As DAO.Recordset = dbHist.OpenRecordset("WBT306_Grafico", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        For intSequencia As Integer = 0 To 1
+            rs.AddNew()
+            rs.Fields("Sequencia").Value = intSequencia
+            rs.Fields("IndexTotal").Value = intSequencia + 1
+            If intSequencia = 1 Then rs.Fields("Date_Time").Value = New Date(2020, 5, 4, 14, 0, 0)
+            rs.Update()
+        Next
+        rs.Close()
+        Mod_DataBase.ModSub_DeletaCampo(dbHist, "WBT306_Grafico", "Ano")
+        dbHist.Close()
+
+        Dim intSequenciaAntes As Integer = Mod_General.gstructDadosTrend.sintHistoricoSequencia
+        Dim frm As frmWBT306_Chart = Forms.frmWBT306_Chart
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            Mod_General.gstructDadosTrend.strPathFileHistoricoTrend = Path.Combine(strPasta, "trend.mdb")
+            Mod_General.gstructDadosTrend.sintHistoricoSequencia = 1
+            Dim btnResetar As System.Windows.Forms.Button = frm.Controls.Find("ResetAxesButton", True)(0)
+            Assert.Contains("DBNull", Assert.Single(ProgramaTeste.FechaCaixas(Sub() btnResetar.PerformClick())))
+        Finally
+            Mod_General.gstructDadosTrend.sintHistoricoSequencia = intSequenciaAntes
+            Fecha("frmWBT306_Chart")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Linearization tables, through the tabs' own buttons and menu, each answered Yes: XS insert a
     ''' point below and above, delete, move up, sort the first points by input, add the XS reading;
     ''' RS move down, sort by output descending, delete, insert, add the RS reading.
