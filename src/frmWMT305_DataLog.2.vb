@@ -1078,9 +1078,9 @@ Public Class frmWMT305_DataLog
     End Sub
 
     Private Sub MnuApagarReg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuApagarReg.Click
-        ' This is the row position of the current cell. The delete below uses it directly as the
-        ' stored Index.
-        Dim intRow As Integer = dgLog.CurrentCellAddress.Y
+        ' This is the stored Index shown in the current row (colIndex), whatever the grid's sort
+        ' order. The delete below uses it directly.
+        Dim intRow As Integer = CInt(dgLog.Rows(dgLog.CurrentCellAddress.Y).Cells("colIndex").Value)
         Dim intCol As Integer = dgLog.CurrentCellAddress.X
         Dim blnHabTempComp As Boolean = False
         '
@@ -1104,8 +1104,6 @@ Public Class frmWMT305_DataLog
             Call db.Execute("DELETE * FROM [" & strNomeEqui & "_Log] WHERE Index = " & intRow & "; ")
             ' Deleting a record and shifting every later Index down by one keeps the numbering
             ' contiguous. Removing 3 from 0..5 leaves 0..4, with the old 4 and 5 becoming 3 and 4.
-            ' The grid row number is used as the Index, which only matches while Index runs from 0
-            ' with no gaps and the grid is in ascending order.
             Call db.Execute("UPDATE [" & strNomeEqui & "_Log] SET Index = Index - 1 WHERE Index > " & intRow & "; ")
             '
             db.Close()

@@ -1093,14 +1093,13 @@ Public Class frmWMT305_DataLog
 
     End Sub
     ''' <summary>
-    ''' Deletes the log record whose Index equals the grid row position (CurrentCellAddress.Y). Then
-    ''' every higher Index is shifted down by one so the numbering stays contiguous. Example: with
-    ''' Index 0..4, deleting row 2 removes Index 2, and 3 and 4 become 2 and 3. This only hits the
-    ''' right record while the grid shows rows in ascending Index order, starting at 0, with no
-    ''' gaps.
+    ''' Deletes the log record whose Index is the one shown in the current row (colIndex), whatever
+    ''' the grid's sort order. Then every higher Index is shifted down by one so the numbering stays
+    ''' contiguous. Example: with Index 0..4, deleting the row of Index 2 removes it, and 3 and 4
+    ''' become 2 and 3.
     ''' </summary>
     Private Sub MnuApagarReg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuApagarReg.Click
-        Dim intSelectRow As Integer = dgLog.CurrentCellAddress.Y
+        Dim intSelectRow As Integer = CInt(dgLog.Rows(dgLog.CurrentCellAddress.Y).Cells("colIndex").Value)
 
         Dim intSelectColumn As Integer = dgLog.CurrentCellAddress.X
         Dim intID As Integer = 0, strNomeEqui As String = ""
@@ -1117,8 +1116,8 @@ Public Class frmWMT305_DataLog
             Dim dbLog As DAO.Database = DAODBEngine_definst.OpenDatabase(gstrFilePathLOG)
 
             dbLog.Execute("DELETE * FROM [" & strNomeEqui & "_Log] WHERE Index = " & intSelectRow & "; ")
-            ' This shift is what keeps the row-position-equals-Index rule true for the next
-            ' delete. It also keeps cmbLog_Click numbering new points from the highest Index.
+            ' This shift keeps the numbering contiguous. It also keeps cmbLog_Click numbering new
+            ' points from the highest Index.
             dbLog.Execute("UPDATE [" & strNomeEqui & "_Log] SET Index = Index - 1 WHERE Index > " & intSelectRow & "; ")
             dbLog.Close()
             Call Sub_ShowDataGridLog()

@@ -454,6 +454,44 @@ Public Class WMT305TelasTests
         End Try
     End Sub
 
+    ''' <summary>A new .Log file of the WMT306 V2, as cmdNovo makes it (the _Log table of the working database).</summary>
+    Private Shared Function NovoLog() As String
+        AbreModelo(39, "WMT306", 2)
+        Dim strNome As String = "wmt306_" & Guid.NewGuid().ToString("N") & ".Log"
+        Mod_DataBase.ModSub_CriaBancoDeDados(Path.GetTempPath(), strNome, True, False, ".Log")
+        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.GetTempPath() & strNome)
+        Mod_DataBase.ModSub_CopiaTabela("WMT306_Log", gdbTrab, dbLog, Path.GetTempPath(), strNome, "WMT306_Log")
+        dbLog.Close()
+        Return Path.GetTempPath() & strNome
+    End Function
+
+    ''' <summary>
+    ''' Data log: with the grid sorted by Index, highest first, Apagar on the first row deletes that
+    ''' row's record (P2), not the record whose Index is the row's position.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_ApagaORegistroDaLinhaComAGradeOrdenada()
+        Dim strArquivo As String = NovoLog()
+        Mod_General.gstrFilePathLOG = strArquivo
+        Dim objTela As frmWMT305_DataLog = Garravel.My.MyProject.Forms.frmWMT305_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.Show()
+                                                       For i As Integer = 0 To 2
+                                                           objTela.cmbLog.PerformClick()
+                                                       Next
+                                                   End Sub))
+            objTela.dgLog.Sort(objTela.dgLog.Columns("colIndex"), System.ComponentModel.ListSortDirection.Descending)
+            objTela.dgLog.CurrentCell = objTela.dgLog.Rows(0).Cells("colIndex")
+            Assert.Single(Responde(Sub() objTela.MnuApagarReg.PerformClick()))
+            Assert.Equal(New String() {"P0", "P1"}, objTela.dgLog.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("colTag").Value)).ToArray())
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            FechaTelas()
+            File.Delete(strArquivo)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Explorer (offline): it opens with the configuration screen; its nodes open the status, data
     ''' log, monitoring and chart screens, and the communication node asks for the link (frmOnline).
