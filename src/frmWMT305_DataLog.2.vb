@@ -830,14 +830,17 @@ Public Class frmWMT305_DataLog
                         vDefaultvalue = False
                     End If
                     '
-                    blnCriaCampo = Not (MOD_FunBool_CampoExistente(dbOpen, strNomeEqui & "_Log", strRecurso))
-                    If blnCriaCampo Then Call Mod_SubAdicionaCampo(dbOpen, strNomeEqui & "_Log", strRecurso, intTamanho, 2, False, False, False)
+                    ' Once any field has been added, blnCriaCampo stays True for the update below.
+                    If Not (MOD_FunBool_CampoExistente(dbOpen, strNomeEqui & "_Log", strRecurso)) Then
+                        Call Mod_SubAdicionaCampo(dbOpen, strNomeEqui & "_Log", strRecurso, intTamanho, 2, False, False, False)
+                        blnCriaCampo = True
+                    End If
                 Next
                 '
                 'atualiza dados no banco
                 If blnCriaCampo = True Then
-                    ' blnCriaCampo holds the result for the last field in the list, HabTempComp.
-                    ' Existing rows get the default values only when that field had to be added.
+                    ' When any field had to be added, existing rows get the default values in the
+                    ' fields that are empty; the values they have are kept.
                     Dim newdb1 As DAO.Recordset
                     '
                     strSQL = "SELECT * FROM [" & strNomeEqui & "_Log]  ORDER BY [Index] ASC  ; "
@@ -845,10 +848,10 @@ Public Class frmWMT305_DataLog
                     If Not newdb1.EOF Then
                         While Not newdb1.EOF
                             newdb1.Edit()
-                            newdb1.Fields("Selecionado").Value = True
-                            newdb1.Fields("Nivel").Value = 0
-                            newdb1.Fields("Pureza").Value = 0
-                            newdb1.Fields("BRIX_ON").Value = 0
+                            If IsDBNull(newdb1.Fields("Selecionado").Value) Then newdb1.Fields("Selecionado").Value = True
+                            If IsDBNull(newdb1.Fields("Nivel").Value) Then newdb1.Fields("Nivel").Value = 0
+                            If IsDBNull(newdb1.Fields("Pureza").Value) Then newdb1.Fields("Pureza").Value = 0
+                            If IsDBNull(newdb1.Fields("BRIX_ON").Value) Then newdb1.Fields("BRIX_ON").Value = 0
                             newdb1.Update(1, False)
                             '
                             'proximo registro

@@ -867,17 +867,17 @@ Public Class frmWMT305_DataLog
                             valueDefault = False
                     End Select
 
-                    ' blnUpDateTable is overwritten on each pass, so after the loop it reflects
-                    ' only the last entry, HabTempComp.
-                    blnUpDateTable = Not MOD_FunBool_CampoExistente(dbLog, strNomeEqui & "_Log", strCmdName)
-
-                    If blnUpDateTable Then
+                    ' Once any column has been added, blnUpDateTable stays True for the backfill
+                    ' below.
+                    If Not MOD_FunBool_CampoExistente(dbLog, strNomeEqui & "_Log", strCmdName) Then
                         Mod_DataBase.Mod_SubAdicionaCampo(dbLog, strNomeEqui & "_Log", strCmdName, intValueType, 2, False, False, False)
+                        blnUpDateTable = True
                     End If
                 Next
 
-                ' The backfill sets Selecionado to True and Nivel, Pureza and BRIX_ON to 0 on
-                ' every row. The compensation columns stay null, and the display shows them empty.
+                ' The backfill sets Selecionado to True and Nivel, Pureza and BRIX_ON to 0 where
+                ' they are empty, keeping the values a row has. The compensation columns stay
+                ' null, and the display shows them empty.
                 If blnUpDateTable Then
                     strQuery = "SELECT * FROM [" & strNomeEqui & "_Log] " & _
                                         " ORDER BY [Index] ASC  ; "
@@ -886,10 +886,10 @@ Public Class frmWMT305_DataLog
                     If Not rsCmd.EOF Then
                         While Not rsCmd.EOF
                             rsCmd.Edit()
-                            rsCmd.Fields("Selecionado").Value = True
-                            rsCmd.Fields("Nivel").Value = 0
-                            rsCmd.Fields("Pureza").Value = 0
-                            rsCmd.Fields("BRIX_ON").Value = 0
+                            If IsDBNull(rsCmd.Fields("Selecionado").Value) Then rsCmd.Fields("Selecionado").Value = True
+                            If IsDBNull(rsCmd.Fields("Nivel").Value) Then rsCmd.Fields("Nivel").Value = 0
+                            If IsDBNull(rsCmd.Fields("Pureza").Value) Then rsCmd.Fields("Pureza").Value = 0
+                            If IsDBNull(rsCmd.Fields("BRIX_ON").Value) Then rsCmd.Fields("BRIX_ON").Value = 0
                             rsCmd.Update(1, False)
                             rsCmd.MoveNext()
                         End While

@@ -493,6 +493,42 @@ Public Class WMT305TelasTests
     End Sub
 
     ''' <summary>
+    ''' Data log: an older file without Selecionado, opened with Existente, gets the column with its
+    ''' rows selected, and keeps the values it has (Nivel).
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_ArquivoAntigoGanhaAColunaEMantemOsValores()
+        Dim strArquivo As String = NovoLog()
+        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
+        dbLog.Execute("ALTER TABLE [WMT306_Log] DROP COLUMN Selecionado")
+        Dim rs As DAO.Recordset = dbLog.OpenRecordset("WMT306_Log", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        rs.AddNew()
+        rs.Fields("Index").Value = 0
+        rs.Fields("Date_Time").Value = Date.Now
+        rs.Fields("Nivel").Value = 5
+        rs.Update()
+        rs.Close()
+        dbLog.Close()
+        Dim objTela As frmWMT305_DataLog = Garravel.My.MyProject.Forms.frmWMT305_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.Show()
+                                                       objTela.cmdExistente.PerformClick()
+                                                   End Sub, strArquivo))
+            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
+            rs = dbLog.OpenRecordset("SELECT * FROM [WMT306_Log] WHERE Selecionado = -1", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            Assert.False(rs.EOF)
+            Assert.Equal(5.0, CDbl(rs.Fields("Nivel").Value))
+            rs.Close()
+            dbLog.Close()
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            FechaTelas()
+            File.Delete(strArquivo)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Explorer (offline): it opens with the configuration screen; its nodes open the status, data
     ''' log, monitoring and chart screens, and the communication node asks for the link (frmOnline).
     ''' </summary>
