@@ -2353,10 +2353,12 @@ Error1:
                         'SE TEMPERATURA DA AMOSTRA FOR ABAIXO DE 350
                         rs.Edit()
                         sng_AL_DEFA_T_1_Comp = Math.Round((350 - rs.Fields("TAMO").Value) * sng_COEF_T_1_DEFA + rs.Fields("DEFA").Value)
+                        rs.Fields("DEFA_COMP").Value = sng_AL_DEFA_T_1_Comp
                     Else
                         'SE TEMPERATURA DA AMOSTRA FOR ACIMA DE 350
                         rs.Edit()
                         sng_AL_DEFA_T_2_Comp = Math.Round((350 - rs.Fields("TAMO").Value) * sng_COEF_T_2_DEFA + rs.Fields("DEFA").Value)
+                        rs.Fields("DEFA_COMP").Value = sng_AL_DEFA_T_2_Comp
                     End If
                     '
                     rs.Update(1, False)

@@ -2368,6 +2368,7 @@ ERROR_HANDLER:
                         sngCalcAUX = Math.Round((350 - rsCmdv2.Fields("TAMO").Value) * sngSegLin_Brix2 + rsCmdv2.Fields("DEFA").Value)
 
                     End If
+                    rsCmdv2.Fields("DEFA_COMP").Value = sngCalcAUX
 
                     rsCmdv2.Update(1, False)
                 End If

@@ -529,6 +529,39 @@ Public Class WMT305TelasTests
     End Sub
 
     ''' <summary>
+    ''' Data log, compensation by the device's serial (Defasagem): each row's DEFA_COMP is
+    ''' (350 - TAMO) * COEFTEMP_F1_A + DEFA for a sample at or below 350.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_CompensacaoPeloSerialGravaADefasagemCompensada()
+        Dim strArquivo As String = NovoLog()
+        DefineValor("WMT306_Modbus", "DEFA", 1000)
+        DefineValor("WMT306_Modbus", "TAMO", 30)
+        Mod_Comm.gtypCmdLook.intSerialNumber = 1234
+        gdbTrab.Execute("INSERT INTO [WMT306_TEMPCOMPV2] (SERIAL_NUMBER, COEFTEMP_F1_A) VALUES (1234, 0.5)")
+        Mod_General.gstrFilePathLOG = strArquivo
+        Dim objTela As frmWMT305_DataLog = Garravel.My.MyProject.Forms.frmWMT305_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.Show()
+                                                       objTela.cmbLog.PerformClick()
+                                                       objTela.txtCompTemp.Text = "25"
+                                                       Clica(objTela.cmdCompTempDefaNew)
+                                                   End Sub))
+            Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
+            Dim rs As DAO.Recordset = dbLog.OpenRecordset("WMT306_Log", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            ' (350 - 30) * 0.5 + 1000
+            Assert.Equal(1160.0, CDbl(rs.Fields("DEFA_COMP").Value))
+            rs.Close()
+            dbLog.Close()
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            FechaTelas()
+            File.Delete(strArquivo)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Explorer (offline): it opens with the configuration screen; its nodes open the status, data
     ''' log, monitoring and chart screens, and the communication node asks for the link (frmOnline).
     ''' </summary>
