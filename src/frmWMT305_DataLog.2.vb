@@ -1104,10 +1104,10 @@ Public Class frmWMT305_DataLog
             'abre o banco de dados ativo
             Dim db As DAO.Database = DAODBEngine_definst.OpenDatabase(gstrFilePathLOG)
             '
-            Call db.Execute("DELETE * FROM [" & strNomeEqui & "_Log] WHERE Index = " & intRow & "; ")
+            Call db.Execute("DELETE * FROM [" & strNomeEqui & "_Log] WHERE [Index] = " & intRow & "; ")
             ' Deleting a record and shifting every later Index down by one keeps the numbering
             ' contiguous. Removing 3 from 0..5 leaves 0..4, with the old 4 and 5 becoming 3 and 4.
-            Call db.Execute("UPDATE [" & strNomeEqui & "_Log] SET Index = Index - 1 WHERE Index > " & intRow & "; ")
+            Call db.Execute("UPDATE [" & strNomeEqui & "_Log] SET [Index] = [Index] - 1 WHERE [Index] > " & intRow & "; ")
             '
             db.Close()
             Call Sub_ShowDataGridLog()

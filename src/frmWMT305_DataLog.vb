@@ -1115,10 +1115,10 @@ Public Class frmWMT305_DataLog
             dgLog.Rows.Clear()
             Dim dbLog As DAO.Database = DAODBEngine_definst.OpenDatabase(gstrFilePathLOG)
 
-            dbLog.Execute("DELETE * FROM [" & strNomeEqui & "_Log] WHERE Index = " & intSelectRow & "; ")
+            dbLog.Execute("DELETE * FROM [" & strNomeEqui & "_Log] WHERE [Index] = " & intSelectRow & "; ")
             ' This shift keeps the numbering contiguous. It also keeps cmbLog_Click numbering new
             ' points from the highest Index.
-            dbLog.Execute("UPDATE [" & strNomeEqui & "_Log] SET Index = Index - 1 WHERE Index > " & intSelectRow & "; ")
+            dbLog.Execute("UPDATE [" & strNomeEqui & "_Log] SET [Index] = [Index] - 1 WHERE [Index] > " & intSelectRow & "; ")
             dbLog.Close()
             Call Sub_ShowDataGridLog()
 
