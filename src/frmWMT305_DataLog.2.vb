@@ -1805,9 +1805,9 @@ Public Class frmWMT305_DataLog
         End Try
 
         'SAI CASO TEMPERATURA REFERENCIA É ZERO
-        If txtCompTemp.Text = "" Then
-            ' Only an empty box is rejected here. The text is converted with CSng for every row
-            ' below.
+        If Not IsNumeric(txtCompTemp.Text) Then
+            ' A box that is empty or not a number is rejected here. The text is converted with
+            ' CSng for every row below.
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If

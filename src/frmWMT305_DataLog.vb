@@ -1792,7 +1792,7 @@ Public Class frmWMT305_DataLog
             Exit Sub
         End If
 
-        If String.IsNullOrEmpty(txtCompTemp.Text) Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If

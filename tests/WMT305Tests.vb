@@ -562,6 +562,30 @@ Public Class WMT305TelasTests
     End Sub
 
     ''' <summary>
+    ''' Data log: a compensation temperature that is not a number asks for the temperature, as an
+    ''' empty one does, and the rows are left as they were.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_TemperaturaDeCompensacaoNaoNumerica()
+        Dim strArquivo As String = NovoLog()
+        Mod_General.gstrFilePathLOG = strArquivo
+        Dim objTela As frmWMT305_DataLog = Garravel.My.MyProject.Forms.frmWMT305_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.Show()
+                                                       objTela.cmbLog.PerformClick()
+                                                       objTela.chkHabCompTemp.Checked = True
+                                                   End Sub))
+            objTela.txtCompTemp.Text = "abc"
+            Assert.StartsWith("É necessário selecionar a temperatura", Assert.Single(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdCompFase))))
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            FechaTelas()
+            File.Delete(strArquivo)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Explorer (offline): it opens with the configuration screen; its nodes open the status, data
     ''' log, monitoring and chart screens, and the communication node asks for the link (frmOnline).
     ''' </summary>
