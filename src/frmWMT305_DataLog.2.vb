@@ -1984,7 +1984,7 @@ Public Class frmWMT305_DataLog
         End Try
 
         'SAI CASO TEMPERATURA REFERENCIA É ZERO
-        If txtCompTemp.Text = "" Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -2333,7 +2333,7 @@ Error1:
         End Try
 
         'SAI CASO TEMPERATURA REFERENCIA É ZERO
-        If txtCompTemp.Text = "" Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If

@@ -1992,7 +1992,7 @@ Public Class frmWMT305_DataLog
             Exit Sub
         End Try
 
-        If txtCompTemp.Text = "" Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
 
             Exit Sub
@@ -2334,7 +2334,7 @@ ERROR_HANDLER:
             Exit Sub
         End Try
 
-        If txtCompTemp.Text = "" Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
             Exit Sub
         Else

@@ -578,6 +578,7 @@ Public Class WMT305TelasTests
                                                    End Sub))
             objTela.txtCompTemp.Text = "abc"
             Assert.StartsWith("É necessário selecionar a temperatura", Assert.Single(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdCompFase))))
+            Assert.StartsWith("É necessário selecionar a temperatura", Assert.Single(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdCompATEN))))
         Finally
             Mod_General.gstrFilePathLOG = ""
             FechaTelas()
