@@ -1850,8 +1850,9 @@ Public Class frmWMT305_DataLog
         Call Mod_Comm.Sub_GetIDandNomeEqui(intEquiID, strNomeEqui)
 
         'REALIZA ATUALIZAÇÃO DOS DADOS DE TEMPERATURA DE COMPENSAÇÃO NO BANCO DE DADOS
-        If txtCompTemp.Text.Length = 0 Then
-            ' Empty text is stored as 0 so that the CSng conversions below have a number to read.
+        If Not IsNumeric(txtCompTemp.Text) Then
+            ' Empty text, or text that is no number, is stored as 0 so that the CSng conversions below
+            ' have a number to read.
             txtCompTemp.Text = 0
         End If
 

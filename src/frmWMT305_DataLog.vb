@@ -1877,7 +1877,7 @@ Public Class frmWMT305_DataLog
         Dim intIDEqui As Integer = 0, strNomeEqui As String = ""
         Call Mod_Comm.Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
 
-        If txtCompTemp.Text.Length = 0 Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             txtCompTemp.Text = CStr(0)
         End If
 

@@ -563,7 +563,7 @@ Public Class WMT305TelasTests
 
     ''' <summary>
     ''' Data log: a compensation temperature that is not a number asks for the temperature, as an
-    ''' empty one does, and the rows are left as they were.
+    ''' empty one does, and the rows are left as they were; a transfer stores it as 0, as an empty one.
     ''' </summary>
     <Fact>
     Public Sub DataLog_TemperaturaDeCompensacaoNaoNumerica()
@@ -579,6 +579,12 @@ Public Class WMT305TelasTests
             objTela.txtCompTemp.Text = "abc"
             Assert.StartsWith("É necessário selecionar a temperatura", Assert.Single(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdCompFase))))
             Assert.StartsWith("É necessário selecionar a temperatura", Assert.Single(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdCompATEN))))
+            Dim tmrCurva As New System.Windows.Forms.Timer() With {.Interval = 100}
+            AddHandler tmrCurva.Tick, Sub() If Garravel.My.MyProject.Forms.frmWMT305_PopUp_RF.Visible Then Garravel.My.MyProject.Forms.frmWMT305_PopUp_RF.cmdFechar.PerformClick()
+            tmrCurva.Start()
+            ProgramaTeste.FechaCaixas(Sub() objTela.cmbTransfLinDEF.PerformClick())
+            tmrCurva.Dispose()
+            Assert.Equal("0", objTela.txtCompTemp.Text)
         Finally
             Mod_General.gstrFilePathLOG = ""
             FechaTelas()
