@@ -830,14 +830,17 @@ Public Class frmWMT305_DataLog
                         vDefaultvalue = False
                     End If
                     '
-                    blnCriaCampo = Not (MOD_FunBool_CampoExistente(dbOpen, strNomeEqui & "_Log", strRecurso))
-                    If blnCriaCampo Then Call Mod_SubAdicionaCampo(dbOpen, strNomeEqui & "_Log", strRecurso, intTamanho, 2, False, False, False)
+                    ' Once any field has been added, blnCriaCampo stays True for the update below.
+                    If Not (MOD_FunBool_CampoExistente(dbOpen, strNomeEqui & "_Log", strRecurso)) Then
+                        Call Mod_SubAdicionaCampo(dbOpen, strNomeEqui & "_Log", strRecurso, intTamanho, 2, False, False, False)
+                        blnCriaCampo = True
+                    End If
                 Next
                 '
                 'atualiza dados no banco
                 If blnCriaCampo = True Then
-                    ' blnCriaCampo holds the result for the last field in the list, HabTempComp.
-                    ' Existing rows get the default values only when that field had to be added.
+                    ' When any field had to be added, existing rows get the default values in the
+                    ' fields that are empty; the values they have are kept.
                     Dim newdb1 As DAO.Recordset
                     '
                     strSQL = "SELECT * FROM [" & strNomeEqui & "_Log]  ORDER BY [Index] ASC  ; "
@@ -845,10 +848,10 @@ Public Class frmWMT305_DataLog
                     If Not newdb1.EOF Then
                         While Not newdb1.EOF
                             newdb1.Edit()
-                            newdb1.Fields("Selecionado").Value = True
-                            newdb1.Fields("Nivel").Value = 0
-                            newdb1.Fields("Pureza").Value = 0
-                            newdb1.Fields("BRIX_ON").Value = 0
+                            If IsDBNull(newdb1.Fields("Selecionado").Value) Then newdb1.Fields("Selecionado").Value = True
+                            If IsDBNull(newdb1.Fields("Nivel").Value) Then newdb1.Fields("Nivel").Value = 0
+                            If IsDBNull(newdb1.Fields("Pureza").Value) Then newdb1.Fields("Pureza").Value = 0
+                            If IsDBNull(newdb1.Fields("BRIX_ON").Value) Then newdb1.Fields("BRIX_ON").Value = 0
                             newdb1.Update(1, False)
                             '
                             'proximo registro
@@ -1078,9 +1081,9 @@ Public Class frmWMT305_DataLog
     End Sub
 
     Private Sub MnuApagarReg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuApagarReg.Click
-        ' This is the row position of the current cell. The delete below uses it directly as the
-        ' stored Index.
-        Dim intRow As Integer = dgLog.CurrentCellAddress.Y
+        ' This is the stored Index shown in the current row (colIndex), whatever the grid's sort
+        ' order. The delete below uses it directly.
+        Dim intRow As Integer = CInt(dgLog.Rows(dgLog.CurrentCellAddress.Y).Cells("colIndex").Value)
         Dim intCol As Integer = dgLog.CurrentCellAddress.X
         Dim blnHabTempComp As Boolean = False
         '
@@ -1101,12 +1104,10 @@ Public Class frmWMT305_DataLog
             'abre o banco de dados ativo
             Dim db As DAO.Database = DAODBEngine_definst.OpenDatabase(gstrFilePathLOG)
             '
-            Call db.Execute("DELETE * FROM [" & strNomeEqui & "_Log] WHERE Index = " & intRow & "; ")
+            Call db.Execute("DELETE * FROM [" & strNomeEqui & "_Log] WHERE [Index] = " & intRow & "; ")
             ' Deleting a record and shifting every later Index down by one keeps the numbering
             ' contiguous. Removing 3 from 0..5 leaves 0..4, with the old 4 and 5 becoming 3 and 4.
-            ' The grid row number is used as the Index, which only matches while Index runs from 0
-            ' with no gaps and the grid is in ascending order.
-            Call db.Execute("UPDATE [" & strNomeEqui & "_Log] SET Index = Index - 1 WHERE Index > " & intRow & "; ")
+            Call db.Execute("UPDATE [" & strNomeEqui & "_Log] SET [Index] = [Index] - 1 WHERE [Index] > " & intRow & "; ")
             '
             db.Close()
             Call Sub_ShowDataGridLog()
@@ -1804,9 +1805,9 @@ Public Class frmWMT305_DataLog
         End Try
 
         'SAI CASO TEMPERATURA REFERENCIA É ZERO
-        If txtCompTemp.Text = "" Then
-            ' Only an empty box is rejected here. The text is converted with CSng for every row
-            ' below.
+        If Not IsNumeric(txtCompTemp.Text) Then
+            ' A box that is empty or not a number is rejected here. The text is converted with
+            ' CSng for every row below.
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -1849,8 +1850,9 @@ Public Class frmWMT305_DataLog
         Call Mod_Comm.Sub_GetIDandNomeEqui(intEquiID, strNomeEqui)
 
         'REALIZA ATUALIZAÇÃO DOS DADOS DE TEMPERATURA DE COMPENSAÇÃO NO BANCO DE DADOS
-        If txtCompTemp.Text.Length = 0 Then
-            ' Empty text is stored as 0 so that the CSng conversions below have a number to read.
+        If Not IsNumeric(txtCompTemp.Text) Then
+            ' Empty text, or text that is no number, is stored as 0 so that the CSng conversions below
+            ' have a number to read.
             txtCompTemp.Text = 0
         End If
 
@@ -1983,7 +1985,7 @@ Public Class frmWMT305_DataLog
         End Try
 
         'SAI CASO TEMPERATURA REFERENCIA É ZERO
-        If txtCompTemp.Text = "" Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -2332,7 +2334,7 @@ Error1:
         End Try
 
         'SAI CASO TEMPERATURA REFERENCIA É ZERO
-        If txtCompTemp.Text = "" Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -2352,10 +2354,12 @@ Error1:
                         'SE TEMPERATURA DA AMOSTRA FOR ABAIXO DE 350
                         rs.Edit()
                         sng_AL_DEFA_T_1_Comp = Math.Round((350 - rs.Fields("TAMO").Value) * sng_COEF_T_1_DEFA + rs.Fields("DEFA").Value)
+                        rs.Fields("DEFA_COMP").Value = sng_AL_DEFA_T_1_Comp
                     Else
                         'SE TEMPERATURA DA AMOSTRA FOR ACIMA DE 350
                         rs.Edit()
                         sng_AL_DEFA_T_2_Comp = Math.Round((350 - rs.Fields("TAMO").Value) * sng_COEF_T_2_DEFA + rs.Fields("DEFA").Value)
+                        rs.Fields("DEFA_COMP").Value = sng_AL_DEFA_T_2_Comp
                     End If
                     '
                     rs.Update(1, False)

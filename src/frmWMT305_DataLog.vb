@@ -867,17 +867,17 @@ Public Class frmWMT305_DataLog
                             valueDefault = False
                     End Select
 
-                    ' blnUpDateTable is overwritten on each pass, so after the loop it reflects
-                    ' only the last entry, HabTempComp.
-                    blnUpDateTable = Not MOD_FunBool_CampoExistente(dbLog, strNomeEqui & "_Log", strCmdName)
-
-                    If blnUpDateTable Then
+                    ' Once any column has been added, blnUpDateTable stays True for the backfill
+                    ' below.
+                    If Not MOD_FunBool_CampoExistente(dbLog, strNomeEqui & "_Log", strCmdName) Then
                         Mod_DataBase.Mod_SubAdicionaCampo(dbLog, strNomeEqui & "_Log", strCmdName, intValueType, 2, False, False, False)
+                        blnUpDateTable = True
                     End If
                 Next
 
-                ' The backfill sets Selecionado to True and Nivel, Pureza and BRIX_ON to 0 on
-                ' every row. The compensation columns stay null, and the display shows them empty.
+                ' The backfill sets Selecionado to True and Nivel, Pureza and BRIX_ON to 0 where
+                ' they are empty, keeping the values a row has. The compensation columns stay
+                ' null, and the display shows them empty.
                 If blnUpDateTable Then
                     strQuery = "SELECT * FROM [" & strNomeEqui & "_Log] " & _
                                         " ORDER BY [Index] ASC  ; "
@@ -886,10 +886,10 @@ Public Class frmWMT305_DataLog
                     If Not rsCmd.EOF Then
                         While Not rsCmd.EOF
                             rsCmd.Edit()
-                            rsCmd.Fields("Selecionado").Value = True
-                            rsCmd.Fields("Nivel").Value = 0
-                            rsCmd.Fields("Pureza").Value = 0
-                            rsCmd.Fields("BRIX_ON").Value = 0
+                            If IsDBNull(rsCmd.Fields("Selecionado").Value) Then rsCmd.Fields("Selecionado").Value = True
+                            If IsDBNull(rsCmd.Fields("Nivel").Value) Then rsCmd.Fields("Nivel").Value = 0
+                            If IsDBNull(rsCmd.Fields("Pureza").Value) Then rsCmd.Fields("Pureza").Value = 0
+                            If IsDBNull(rsCmd.Fields("BRIX_ON").Value) Then rsCmd.Fields("BRIX_ON").Value = 0
                             rsCmd.Update(1, False)
                             rsCmd.MoveNext()
                         End While
@@ -1093,14 +1093,13 @@ Public Class frmWMT305_DataLog
 
     End Sub
     ''' <summary>
-    ''' Deletes the log record whose Index equals the grid row position (CurrentCellAddress.Y). Then
-    ''' every higher Index is shifted down by one so the numbering stays contiguous. Example: with
-    ''' Index 0..4, deleting row 2 removes Index 2, and 3 and 4 become 2 and 3. This only hits the
-    ''' right record while the grid shows rows in ascending Index order, starting at 0, with no
-    ''' gaps.
+    ''' Deletes the log record whose Index is the one shown in the current row (colIndex), whatever
+    ''' the grid's sort order. Then every higher Index is shifted down by one so the numbering stays
+    ''' contiguous. Example: with Index 0..4, deleting the row of Index 2 removes it, and 3 and 4
+    ''' become 2 and 3.
     ''' </summary>
     Private Sub MnuApagarReg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuApagarReg.Click
-        Dim intSelectRow As Integer = dgLog.CurrentCellAddress.Y
+        Dim intSelectRow As Integer = CInt(dgLog.Rows(dgLog.CurrentCellAddress.Y).Cells("colIndex").Value)
 
         Dim intSelectColumn As Integer = dgLog.CurrentCellAddress.X
         Dim intID As Integer = 0, strNomeEqui As String = ""
@@ -1116,10 +1115,10 @@ Public Class frmWMT305_DataLog
             dgLog.Rows.Clear()
             Dim dbLog As DAO.Database = DAODBEngine_definst.OpenDatabase(gstrFilePathLOG)
 
-            dbLog.Execute("DELETE * FROM [" & strNomeEqui & "_Log] WHERE Index = " & intSelectRow & "; ")
-            ' This shift is what keeps the row-position-equals-Index rule true for the next
-            ' delete. It also keeps cmbLog_Click numbering new points from the highest Index.
-            dbLog.Execute("UPDATE [" & strNomeEqui & "_Log] SET Index = Index - 1 WHERE Index > " & intSelectRow & "; ")
+            dbLog.Execute("DELETE * FROM [" & strNomeEqui & "_Log] WHERE [Index] = " & intSelectRow & "; ")
+            ' This shift keeps the numbering contiguous. It also keeps cmbLog_Click numbering new
+            ' points from the highest Index.
+            dbLog.Execute("UPDATE [" & strNomeEqui & "_Log] SET [Index] = [Index] - 1 WHERE [Index] > " & intSelectRow & "; ")
             dbLog.Close()
             Call Sub_ShowDataGridLog()
 
@@ -1793,7 +1792,7 @@ Public Class frmWMT305_DataLog
             Exit Sub
         End If
 
-        If String.IsNullOrEmpty(txtCompTemp.Text) Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -1878,7 +1877,7 @@ Public Class frmWMT305_DataLog
         Dim intIDEqui As Integer = 0, strNomeEqui As String = ""
         Call Mod_Comm.Sub_GetIDandNomeEqui(intIDEqui, strNomeEqui)
 
-        If txtCompTemp.Text.Length = 0 Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             txtCompTemp.Text = CStr(0)
         End If
 
@@ -1993,7 +1992,7 @@ Public Class frmWMT305_DataLog
             Exit Sub
         End Try
 
-        If txtCompTemp.Text = "" Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
 
             Exit Sub
@@ -2335,7 +2334,7 @@ ERROR_HANDLER:
             Exit Sub
         End Try
 
-        If txtCompTemp.Text = "" Then
+        If Not IsNumeric(txtCompTemp.Text) Then
             MsgBox("É necessário selecionar a temperatura de compensação antes de continuar.", MsgBoxStyle.Exclamation)
             Exit Sub
         Else
@@ -2369,6 +2368,7 @@ ERROR_HANDLER:
                         sngCalcAUX = Math.Round((350 - rsCmdv2.Fields("TAMO").Value) * sngSegLin_Brix2 + rsCmdv2.Fields("DEFA").Value)
 
                     End If
+                    rsCmdv2.Fields("DEFA_COMP").Value = sngCalcAUX
 
                     rsCmdv2.Update(1, False)
                 End If

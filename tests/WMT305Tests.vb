@@ -454,6 +454,144 @@ Public Class WMT305TelasTests
         End Try
     End Sub
 
+    ''' <summary>A new .Log file of the WMT306 V2, as cmdNovo makes it (the _Log table of the working database).</summary>
+    Private Shared Function NovoLog() As String
+        AbreModelo(39, "WMT306", 2)
+        Dim strNome As String = "wmt306_" & Guid.NewGuid().ToString("N") & ".Log"
+        Mod_DataBase.ModSub_CriaBancoDeDados(Path.GetTempPath(), strNome, True, False, ".Log")
+        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(Path.GetTempPath() & strNome)
+        Mod_DataBase.ModSub_CopiaTabela("WMT306_Log", gdbTrab, dbLog, Path.GetTempPath(), strNome, "WMT306_Log")
+        dbLog.Close()
+        Return Path.GetTempPath() & strNome
+    End Function
+
+    ''' <summary>
+    ''' Data log: with the grid sorted by Index, highest first, Apagar on the first row deletes that
+    ''' row's record (P2), not the record whose Index is the row's position.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_ApagaORegistroDaLinhaComAGradeOrdenada()
+        Dim strArquivo As String = NovoLog()
+        Mod_General.gstrFilePathLOG = strArquivo
+        Dim objTela As frmWMT305_DataLog = Garravel.My.MyProject.Forms.frmWMT305_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.Show()
+                                                       For i As Integer = 0 To 2
+                                                           objTela.cmbLog.PerformClick()
+                                                       Next
+                                                   End Sub))
+            objTela.dgLog.Sort(objTela.dgLog.Columns("colIndex"), System.ComponentModel.ListSortDirection.Descending)
+            objTela.dgLog.CurrentCell = objTela.dgLog.Rows(0).Cells("colIndex")
+            Assert.Single(Responde(Sub() objTela.MnuApagarReg.PerformClick()))
+            Assert.Equal(New String() {"P0", "P1"}, objTela.dgLog.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("colTag").Value)).ToArray())
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            FechaTelas()
+            File.Delete(strArquivo)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Data log: an older file without Selecionado, opened with Existente, gets the column with its
+    ''' rows selected, and keeps the values it has (Nivel).
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_ArquivoAntigoGanhaAColunaEMantemOsValores()
+        Dim strArquivo As String = NovoLog()
+        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
+        dbLog.Execute("ALTER TABLE [WMT306_Log] DROP COLUMN Selecionado")
+        Dim rs As DAO.Recordset = dbLog.OpenRecordset("WMT306_Log", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        rs.AddNew()
+        rs.Fields("Index").Value = 0
+        rs.Fields("Date_Time").Value = Date.Now
+        rs.Fields("Nivel").Value = 5
+        rs.Update()
+        rs.Close()
+        dbLog.Close()
+        Dim objTela As frmWMT305_DataLog = Garravel.My.MyProject.Forms.frmWMT305_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.Show()
+                                                       objTela.cmdExistente.PerformClick()
+                                                   End Sub, strArquivo))
+            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
+            rs = dbLog.OpenRecordset("SELECT * FROM [WMT306_Log] WHERE Selecionado = -1", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            Assert.False(rs.EOF)
+            Assert.Equal(5.0, CDbl(rs.Fields("Nivel").Value))
+            rs.Close()
+            dbLog.Close()
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            FechaTelas()
+            File.Delete(strArquivo)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Data log, compensation by the device's serial (Defasagem): each row's DEFA_COMP is
+    ''' (350 - TAMO) * COEFTEMP_F1_A + DEFA for a sample at or below 350.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_CompensacaoPeloSerialGravaADefasagemCompensada()
+        Dim strArquivo As String = NovoLog()
+        DefineValor("WMT306_Modbus", "DEFA", 1000)
+        DefineValor("WMT306_Modbus", "TAMO", 30)
+        Mod_Comm.gtypCmdLook.intSerialNumber = 1234
+        gdbTrab.Execute("INSERT INTO [WMT306_TEMPCOMPV2] (SERIAL_NUMBER, COEFTEMP_F1_A) VALUES (1234, 0.5)")
+        Mod_General.gstrFilePathLOG = strArquivo
+        Dim objTela As frmWMT305_DataLog = Garravel.My.MyProject.Forms.frmWMT305_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.Show()
+                                                       objTela.cmbLog.PerformClick()
+                                                       objTela.txtCompTemp.Text = "25"
+                                                       Clica(objTela.cmdCompTempDefaNew)
+                                                   End Sub))
+            Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
+            Dim rs As DAO.Recordset = dbLog.OpenRecordset("WMT306_Log", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            ' (350 - 30) * 0.5 + 1000
+            Assert.Equal(1160.0, CDbl(rs.Fields("DEFA_COMP").Value))
+            rs.Close()
+            dbLog.Close()
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            FechaTelas()
+            File.Delete(strArquivo)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Data log: a compensation temperature that is not a number asks for the temperature, as an
+    ''' empty one does, and the rows are left as they were; a transfer stores it as 0, as an empty one.
+    ''' </summary>
+    <Fact>
+    Public Sub DataLog_TemperaturaDeCompensacaoNaoNumerica()
+        Dim strArquivo As String = NovoLog()
+        Mod_General.gstrFilePathLOG = strArquivo
+        Dim objTela As frmWMT305_DataLog = Garravel.My.MyProject.Forms.frmWMT305_DataLog
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
+                                                       objTela.Show()
+                                                       objTela.cmbLog.PerformClick()
+                                                       objTela.chkHabCompTemp.Checked = True
+                                                   End Sub))
+            objTela.txtCompTemp.Text = "abc"
+            Assert.StartsWith("É necessário selecionar a temperatura", Assert.Single(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdCompFase))))
+            Assert.StartsWith("É necessário selecionar a temperatura", Assert.Single(ProgramaTeste.FechaCaixas(Sub() Clica(objTela.cmdCompATEN))))
+            Dim tmrCurva As New System.Windows.Forms.Timer() With {.Interval = 100}
+            AddHandler tmrCurva.Tick, Sub() If Garravel.My.MyProject.Forms.frmWMT305_PopUp_RF.Visible Then Garravel.My.MyProject.Forms.frmWMT305_PopUp_RF.cmdFechar.PerformClick()
+            tmrCurva.Start()
+            ProgramaTeste.FechaCaixas(Sub() objTela.cmbTransfLinDEF.PerformClick())
+            tmrCurva.Dispose()
+            Assert.Equal("0", objTela.txtCompTemp.Text)
+        Finally
+            Mod_General.gstrFilePathLOG = ""
+            FechaTelas()
+            File.Delete(strArquivo)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Explorer (offline): it opens with the configuration screen; its nodes open the status, data
     ''' log, monitoring and chart screens, and the communication node asks for the link (frmOnline).
