@@ -1083,7 +1083,7 @@ Public Class frmWMT305_DataLog
     Private Sub MnuApagarReg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuApagarReg.Click
         ' This is the stored Index shown in the current row (colIndex), whatever the grid's sort
         ' order. The delete below uses it directly.
-        Dim intRow As Integer = CInt(dgLog.Rows(dgLog.CurrentCellAddress.Y).Cells("colIndex").Value)
+        Dim intRow As Integer = If(dgLog.CurrentRow Is Nothing, dgLog.CurrentCellAddress.Y, CInt(dgLog.CurrentRow.Cells("colIndex").Value))
         Dim intCol As Integer = dgLog.CurrentCellAddress.X
         Dim blnHabTempComp As Boolean = False
         '

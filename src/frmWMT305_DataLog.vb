@@ -1099,7 +1099,7 @@ Public Class frmWMT305_DataLog
     ''' become 2 and 3.
     ''' </summary>
     Private Sub MnuApagarReg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuApagarReg.Click
-        Dim intSelectRow As Integer = CInt(dgLog.Rows(dgLog.CurrentCellAddress.Y).Cells("colIndex").Value)
+        Dim intSelectRow As Integer = If(dgLog.CurrentRow Is Nothing, dgLog.CurrentCellAddress.Y, CInt(dgLog.CurrentRow.Cells("colIndex").Value))
 
         Dim intSelectColumn As Integer = dgLog.CurrentCellAddress.X
         Dim intID As Integer = 0, strNomeEqui As String = ""
