@@ -404,16 +404,11 @@ Public Class WMT305TelasTests
     ''' </summary>
     <Fact>
     Public Sub DataLog_RegistraALeituraECompensaATemperatura()
-        AbreModelo(39, "WMT306", 2)
+        Dim strArquivo As String = NovoLog()
         DefineValor("WMT306_Modbus", "DEFA", 1000)
         DefineValor("WMT306_Modbus", "TAMO", 30)
-        Dim strPasta As String = Path.GetTempPath()
-        Dim strNome As String = "wmt306_" & Guid.NewGuid().ToString("N") & ".Log"
-        Mod_DataBase.ModSub_CriaBancoDeDados(strPasta, strNome, True, False, ".Log")
-        Dim dbLog As DAO.Database = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strPasta & strNome)
-        Mod_DataBase.ModSub_CopiaTabela("WMT306_Log", gdbTrab, dbLog, strPasta, strNome, "WMT306_Log")
-        dbLog.Close()
-        Mod_General.gstrFilePathLOG = strPasta & strNome
+        Dim dbLog As DAO.Database
+        Mod_General.gstrFilePathLOG = strArquivo
         Dim objTela As frmWMT305_DataLog = Garravel.My.MyProject.Forms.frmWMT305_DataLog
         Try
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub()
@@ -425,7 +420,7 @@ Public Class WMT305TelasTests
                                                        Clica(objTela.cmdCompFase)
                                                    End Sub))
             Assert.Equal(1, objTela.dgLog.Rows.Count)
-            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strPasta & strNome)
+            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
             Dim rs As DAO.Recordset = dbLog.OpenRecordset("WMT306_Log", DAO.RecordsetTypeEnum.dbOpenDynaset)
             Assert.Equal(1000.0!, CSng(rs.Fields("DEFA").Value))
             ' round((25 - 30) * 0.841 + 1000)
@@ -440,7 +435,7 @@ Public Class WMT305TelasTests
                                                        objTela.dgLog.Rows(1).Cells("colBrix").Value = 28
                                                        objTela.dgLog.Rows(1).Cells("ColTempAmostra").Value = 31
                                                    End Sub))
-            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strPasta & strNome)
+            dbLog = UpgradeSupport.DAODBEngine_definst.OpenDatabase(strArquivo)
             rs = dbLog.OpenRecordset("SELECT * FROM [WMT306_Log] ORDER BY [Index] ASC", DAO.RecordsetTypeEnum.dbOpenDynaset)
             Assert.True(IsDBNull(rs.Fields("BRIX").Value))
             rs.MoveNext()
@@ -450,7 +445,7 @@ Public Class WMT305TelasTests
         Finally
             Mod_General.gstrFilePathLOG = ""
             FechaTelas()
-            File.Delete(strPasta & strNome)
+            File.Delete(strArquivo)
         End Try
     End Sub
 
