@@ -48,6 +48,10 @@ Public Class frmScreenPropriedade
             gTreeviewScreen = frmWUI301_Explorer.trwWUI301Config
         ElseIf lintID_Equipment = 26 Then
             gTreeviewScreen = frmWUC712Explorer.trwWUC712Config
+        ElseIf lintID_Equipment = 30 Then
+            gTreeviewScreen = frmWCC201_Explorer.trwWCC201Config
+        ElseIf lintID_Equipment = 31 Then
+            gTreeviewScreen = frmWTC211_Explorer.trwWTC211Config
         ElseIf lintID_Equipment = 36 Or lintID_Equipment = 37 Or lintID_Equipment = 38 Or lintID_Equipment = 39 Or lintID_Equipment = 41 Or lintID_Equipment = 42 Then
             gTreeviewScreen = frmWMT305_Explorer.trwWMT305Config
         End If
