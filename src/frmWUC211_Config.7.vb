@@ -5,8 +5,8 @@ Partial Public Class frmWUC211_Config
     Inherits System.Windows.Forms.Form
 
     Public Structure LinAux
-        Dim sintLinIn As Integer
-        Dim sintLinOut As Integer
+        Dim sintLinIn As Single
+        Dim sintLinOut As Single
     End Structure
 
     '   ordenação    ====

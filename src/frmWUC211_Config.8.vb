@@ -12,8 +12,8 @@ Partial Public Class frmWUC211_Config
     Inherits System.Windows.Forms.Form
 
     Public Structure LinAux
-        Public sintLinIn As Integer
-        Public sintLinOut As Integer
+        Public sintLinIn As Single
+        Public sintLinOut As Single
     End Structure
 
 

@@ -563,6 +563,30 @@ Public Class WUC211Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Config, linearization table at 0.00: a point moved up with the arrow button keeps its
+    ''' decimal places, and so does the point it changes place with.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_LinearizationMoveUpKeepsTheDecimalPlaces()
+        DefineValor("WUC211_Config", "ENGDP", 2)
+        Dim objTela As frmWUC211_Config = Garravel.My.MyProject.Forms.frmWUC211_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            objTela.tabWUI101.SelectedTab = objTela.tabLin
+            Dim objLin As System.Windows.Forms.DataGridView = objTela.dgViewLin
+            objLin.Rows(0).Cells(1).Value = 1.25!
+            objLin.Rows(0).Cells(2).Value = 0.5!
+            objLin.Rows(1).Cells(1).Value = 2.75!
+            objLin.Rows(1).Cells(2).Value = 3.5!
+            objLin.CurrentCell = objLin.Rows(1).Cells(1)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmd_MoveUPLine.PerformClick()))
+            Assert.Equal({2.75!, 3.5!, 1.25!, 0.5!}, Enumerable.Range(0, 4).Select(Function(i) CSng(objLin.Rows(i \ 2).Cells(1 + i Mod 2).Value)).ToArray())
+        Finally
+            FechaTelas()
+        End Try
+    End Sub
+
     ''' <summary>The first rows of the linearization table as "in/out".</summary>
     Private Shared Function Celulas(ByVal objGrid As System.Windows.Forms.DataGridView, ByVal pintLinhas As Integer) As String()
         Return Enumerable.Range(0, pintLinhas).Select(Function(i) CDbl(objGrid.Rows(i).Cells(1).Value) & "/" & CDbl(objGrid.Rows(i).Cells(2).Value)).ToArray()
