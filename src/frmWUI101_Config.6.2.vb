@@ -8,8 +8,8 @@ Partial Public Class frmWUI101_Config
     ''' shifted.
     ''' </summary>
     Public Structure LinAux
-        Dim sintLinIn As Integer
-        Dim sintLinOut As Integer
+        Dim sintLinIn As Single
+        Dim sintLinOut As Single
     End Structure
 
     'Variável auxiliar no processamento da linearização (para deslocamento das linhas, adição de linhas, etc).

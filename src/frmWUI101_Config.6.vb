@@ -11,8 +11,8 @@ Partial Public Class frmWUI101_Config
     ''' One linearization point, as held in grid cells 1 (input) and 2 (output).
     ''' </summary>
     Structure LinAux
-        Dim sintLinIn As Integer
-        Dim sintLinOut As Integer
+        Dim sintLinIn As Single
+        Dim sintLinOut As Single
     End Structure ''LinAux
 
     ''' <summary>

@@ -201,6 +201,31 @@ Public Class WUITests
     End Sub
 
     ''' <summary>
+    ''' WUI101 linearization table at 0.00: a point moved up with the arrow button keeps its
+    ''' decimal places, and so does the point it changes place with.
+    ''' </summary>
+    <Fact>
+    Public Sub Config_WUI101_LinearizationMoveUpKeepsTheDecimalPlaces()
+        Modelo(22, "WUI101")
+        DefineValor("WUI101_Config", "ENGDP", 2)
+        Dim objTela As frmWUI101_Config = Tela(Function() Garravel.My.MyProject.Forms.frmWUI101_Config)
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.Show()))
+            objTela.tabWUI101.SelectedTab = objTela.tabLin
+            Dim objLin As DataGridView = objTela.dgViewLin
+            objLin.Rows(0).Cells(1).Value = 1.25!
+            objLin.Rows(0).Cells(2).Value = 0.5!
+            objLin.Rows(1).Cells(1).Value = 2.75!
+            objLin.Rows(1).Cells(2).Value = 3.5!
+            objLin.CurrentCell = objLin.Rows(1).Cells(1)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmd_MoveUPLine.PerformClick()))
+            Assert.Equal({2.75!, 3.5!, 1.25!, 0.5!}, Enumerable.Range(0, 4).Select(Function(i) CSng(objLin.Rows(i \ 2).Cells(1 + i Mod 2).Value)).ToArray())
+        Finally
+            ApoioModelo.FechaTelas()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' WUI101 (ids 22 and 40) linear inputs: each decimal point gives the ±30000 row scaled, so a
     ''' negative minimum can be set, and Pt100 then 0 a 20 mA leaves the minimum below the maximum.
     ''' </summary>
