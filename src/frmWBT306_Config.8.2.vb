@@ -11,8 +11,8 @@ Partial Public Class frmWBT306_Config
     ''' One row of the linearization table: column 1 (input) and column 2 (output).
     ''' </summary>
     Public Structure LinAux
-        Dim sintLinIn As Integer
-        Dim sintLinOut As Integer
+        Dim sintLinIn As Single
+        Dim sintLinOut As Single
     End Structure
     'Vetor Dinamico para gerenciar a tabela de Pontos de rádio x Saidas
 

@@ -92,8 +92,8 @@ Partial Public Class frmWBT306_Config
     End Sub
 
     Public Structure LinAux
-        Public sintLinIn As Integer
-        Public sintLinOut As Integer
+        Public sintLinIn As Single
+        Public sintLinOut As Single
     End Structure
 
     ' Positions of cmbPontoDecimal: the number of decimal places.

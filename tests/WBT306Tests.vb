@@ -800,6 +800,32 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
+    ''' Linearization table XS at 0.00 (PDMA 2): a point moved up with the arrow button keeps its
+    ''' decimal places, and so does the point it changes place with.
+    ''' </summary>
+    <Fact>
+    Public Sub Linearizacao_SubirLinhaMantemAsCasasDecimais()
+        AbreWBT306()
+        ApoioModelo.DefineValor("WBT306_Config", "PDMA", 2)
+        Dim frm As frmWBT306_Config = Forms.frmWBT306_Config
+        Try
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.Show()))
+            frm.tabWBT306.SelectedTab = frm.tabLin
+            frm.tabLinPrm.SelectedTab = frm.tabXS
+            Dim objXS As System.Windows.Forms.DataGridView = frm.dgViewLinXS
+            objXS.Rows(0).Cells(1).Value = 1.25!
+            objXS.Rows(0).Cells(2).Value = 0.5!
+            objXS.Rows(1).Cells(1).Value = 2.75!
+            objXS.Rows(1).Cells(2).Value = 3.5!
+            objXS.CurrentCell = objXS.Rows(1).Cells(1)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdXS_MoveUPLine.PerformClick()))
+            Assert.Equal({2.75!, 3.5!, 1.25!, 0.5!}, Enumerable.Range(0, 4).Select(Function(i) CSng(objXS.Rows(i \ 2).Cells(1 + i Mod 2).Value)).ToArray())
+        Finally
+            Fecha("frmWBT306_Config")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Linearization chart: the final and initial points typed several steps away bring
     ''' in or drop all the points between, in order, from the configuration screen's XS table.
     ''' </summary>
