@@ -306,8 +306,8 @@ Partial Public Class frmWBT306_Config
         ' the grid cells are overwritten. fdgvAuxLin must have at least as many slots as the grid
         ' has rows.
         For I = 0 To dgViewLinRS.Rows.Count - 1
-            fdgvAuxLin(I).sintLinIn = CInt(dgViewLinRS.Rows(I).Cells(1).Value)
-            fdgvAuxLin(I).sintLinOut = CInt(dgViewLinRS.Rows(I).Cells(2).Value)
+            fdgvAuxLin(I).sintLinIn = CSng(dgViewLinRS.Rows(I).Cells(1).Value)
+            fdgvAuxLin(I).sintLinOut = CSng(dgViewLinRS.Rows(I).Cells(2).Value)
         Next
 
         ' Only columns 1 (input line) and 2 (output line) are swapped. Column 0 stays with its row
@@ -349,8 +349,8 @@ Partial Public Class frmWBT306_Config
         ' Faz a cópia da variável global dgViewLinRS para dgvAuxRS
         dgvAuxRS = New DataGridView
         For I = 0 To dgViewLinRS.Rows.Count - 1
-            fdgvAuxLin(I).sintLinIn = CInt(dgViewLinRS.Rows(I).Cells(1).Value)
-            fdgvAuxLin(I).sintLinOut = CInt(dgViewLinRS.Rows(I).Cells(2).Value)
+            fdgvAuxLin(I).sintLinIn = CSng(dgViewLinRS.Rows(I).Cells(1).Value)
+            fdgvAuxLin(I).sintLinOut = CSng(dgViewLinRS.Rows(I).Cells(2).Value)
         Next
 
         ' Only columns 1 and 2 are swapped with the row below. Column 0 stays in place.

@@ -800,8 +800,8 @@ Public Class WBT306Tests
     End Sub
 
     ''' <summary>
-    ''' Linearization table XS at 0.00 (PDMA 2): a point moved up with the arrow button keeps its
-    ''' decimal places, and so does the point it changes place with.
+    ''' Linearization tables XS and RS at 0.00 (PDMA 2): a point moved up with the arrow button keeps
+    ''' its decimal places, and so does the point it changes place with.
     ''' </summary>
     <Fact>
     Public Sub Linearizacao_SubirLinhaMantemAsCasasDecimais()
@@ -820,6 +820,16 @@ Public Class WBT306Tests
             objXS.CurrentCell = objXS.Rows(1).Cells(1)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdXS_MoveUPLine.PerformClick()))
             Assert.Equal({2.75!, 3.5!, 1.25!, 0.5!}, Enumerable.Range(0, 4).Select(Function(i) CSng(objXS.Rows(i \ 2).Cells(1 + i Mod 2).Value)).ToArray())
+            ' RS: its move up button copies the points with its own conversion.
+            frm.tabLinPrm.SelectedTab = frm.tabRS
+            Dim objRS As System.Windows.Forms.DataGridView = frm.dgViewLinRS
+            objRS.Rows(0).Cells(1).Value = 1.25!
+            objRS.Rows(0).Cells(2).Value = 0.5!
+            objRS.Rows(1).Cells(1).Value = 2.75!
+            objRS.Rows(1).Cells(2).Value = 3.5!
+            objRS.CurrentCell = objRS.Rows(1).Cells(1)
+            Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdRS_MoveUPLine.PerformClick()))
+            Assert.Equal({2.75!, 3.5!, 1.25!, 0.5!}, Enumerable.Range(0, 4).Select(Function(i) CSng(objRS.Rows(i \ 2).Cells(1 + i Mod 2).Value)).ToArray())
         Finally
             Fecha("frmWBT306_Config")
         End Try
