@@ -819,7 +819,7 @@ Public Class WBT306Tests
             objXS.Rows(1).Cells(2).Value = 3.5!
             objXS.CurrentCell = objXS.Rows(1).Cells(1)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdXS_MoveUPLine.PerformClick()))
-            Assert.Equal({2.75!, 3.5!, 1.25!, 0.5!}, Enumerable.Range(0, 4).Select(Function(i) CSng(objXS.Rows(i \ 2).Cells(1 + i Mod 2).Value)).ToArray())
+            Assert.Equal({"2,75/3,5", "1,25/0,5"}, {Celula(objXS, 0), Celula(objXS, 1)})
             ' RS: its move up button copies the points with its own conversion.
             frm.tabLinPrm.SelectedTab = frm.tabRS
             Dim objRS As System.Windows.Forms.DataGridView = frm.dgViewLinRS
@@ -829,7 +829,7 @@ Public Class WBT306Tests
             objRS.Rows(1).Cells(2).Value = 3.5!
             objRS.CurrentCell = objRS.Rows(1).Cells(1)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() frm.cmdRS_MoveUPLine.PerformClick()))
-            Assert.Equal({2.75!, 3.5!, 1.25!, 0.5!}, Enumerable.Range(0, 4).Select(Function(i) CSng(objRS.Rows(i \ 2).Cells(1 + i Mod 2).Value)).ToArray())
+            Assert.Equal({"2,75/3,5", "1,25/0,5"}, {Celula(objRS, 0), Celula(objRS, 1)})
         Finally
             Fecha("frmWBT306_Config")
         End Try

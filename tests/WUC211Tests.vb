@@ -581,7 +581,7 @@ Public Class WUC211Tests
             objLin.Rows(1).Cells(2).Value = 3.5!
             objLin.CurrentCell = objLin.Rows(1).Cells(1)
             Assert.Empty(ProgramaTeste.FechaCaixas(Sub() objTela.cmd_MoveUPLine.PerformClick()))
-            Assert.Equal({2.75!, 3.5!, 1.25!, 0.5!}, Enumerable.Range(0, 4).Select(Function(i) CSng(objLin.Rows(i \ 2).Cells(1 + i Mod 2).Value)).ToArray())
+            Assert.Equal({"2,75/3,5", "1,25/0,5"}, Celulas(objLin, 2))
         Finally
             FechaTelas()
         End Try
